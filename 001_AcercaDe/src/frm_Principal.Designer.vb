@@ -1,0 +1,54 @@
+Partial Class frm_Principal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents Label5 As Label
+    Friend WithEvents lblVersion As Label
+    Friend WithEvents lblFechaCad As Label
+    Friend WithEvents lblFechaInst As Label
+    Friend WithEvents lblInfoFecha2 As Label
+    Friend WithEvents lblInfoFecha1 As Label
+    Friend WithEvents lblTipoReg As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label21 As Label
+    Friend WithEvents cmdCondiciones As Button
+    Friend WithEvents cmdRegistro As Button
+    Friend WithEvents lblInfoMto As Label
+    Friend WithEvents frTPV As Panel
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label24 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents frLogoTPV As Panel
+    Friend WithEvents Label41 As Label
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents frProyectoTPV As Panel
+    Friend WithEvents cmdAyudaHtml As Button
+    Friend WithEvents frPanelFechas As Panel
+    Friend WithEvents Label32 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label28 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents frLogoGRATI As Panel
+    Friend WithEvents Label25 As Label
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents frProyectoGRATI As Panel
+    Friend WithEvents lblEmailsGrati As Label
+    Friend WithEvents lblEmailComprasGrati As Label
+    Friend WithEvents lblWhatsApp As Label
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents imgQRGrati As PictureBox
+    Friend WithEvents _tpvQrPicture As PictureBox
+    Friend WithEvents imgQrSolver As PictureBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents lblNomPrograma As Label
+    Friend WithEvents lblUltimaActualizacion As Label
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label27 As Label
+End Class

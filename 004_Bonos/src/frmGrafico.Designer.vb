@@ -1,0 +1,71 @@
+Option Strict Off
+Option Explicit On
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmGrafico
+    Inherits System.Windows.Forms.Form
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGrafico))
+        Me.InformesBindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.InformesDataSet = New InformesDataSet()
+        Me.ReportViewer1 = New Microsoft.Reporting.WinForms.ReportViewer()
+        Me.InformesTableAdapter = New InformesDataSetTableAdapters.InformesTableAdapter()
+        CType(Me.InformesBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.InformesDataSet, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'InformesBindingSource
+        '
+        Me.InformesBindingSource.DataMember = "Informes"
+        Me.InformesBindingSource.DataSource = Me.InformesDataSet
+        '
+        'InformesDataSet
+        '
+        Me.InformesDataSet.DataSetName = "InformesDataSet"
+        Me.InformesDataSet.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
+        '
+        'ReportViewer1
+        '
+        Me.ReportViewer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ReportViewer1.LocalReport.ReportEmbeddedResource = "Bonos.rptGranClientes.rdlc"
+        Me.ReportViewer1.Location = New System.Drawing.Point(0, 0)
+        Me.ReportViewer1.Name = "ReportViewer1"
+        Me.ReportViewer1.Size = New System.Drawing.Size(1028, 656)
+        Me.ReportViewer1.TabIndex = 0
+        '
+        'InformesTableAdapter
+        '
+        Me.InformesTableAdapter.ClearBeforeFill = True
+        '
+        'frmGrafico
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1028, 656)
+        Me.Controls.Add(Me.ReportViewer1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MinimumSize = New System.Drawing.Size(1044, 695)
+        Me.Name = "frmGrafico"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Informes de Gran Clientes"
+        Me.TopMost = True
+        CType(Me.InformesBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.InformesDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents ReportViewer1 As Microsoft.Reporting.WinForms.ReportViewer
+    Friend WithEvents InformesBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents InformesDataSet As InformesDataSet
+    Friend WithEvents InformesTableAdapter As InformesDataSetTableAdapters.InformesTableAdapter
+    Friend WithEvents SubInformesBindingSource As BindingSource
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class frm_Principal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label19 As Label
+    Friend WithEvents txtApeEmp As TextBox
+    Friend WithEvents Label20 As Label
+    Friend WithEvents Label21 As Label
+    Friend WithEvents txtNomEmp As TextBox
+    Friend WithEvents Label22 As Label
+    Friend WithEvents frServicios As Panel
+    Friend WithEvents txtSecServ As ComboBox
+    Friend WithEvents txtCodServ As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents txtNomServ As TextBox
+    Friend WithEvents Label32 As Label
+    Friend WithEvents frProductos As Panel
+    Friend WithEvents txtSecProd As ComboBox
+    Friend WithEvents txtCodBarrasProd As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents txtcodProd As TextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents Label25 As Label
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label27 As Label
+    Friend WithEvents txtNomProd As TextBox
+    Friend WithEvents Label28 As Label
+    Friend WithEvents frProveedores As Panel
+    Friend WithEvents txtNIFProv As TextBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents txtCodProv As TextBox
+    Friend WithEvents Label36 As Label
+    Friend WithEvents txtContactoProv As TextBox
+    Friend WithEvents Label37 As Label
+    Friend WithEvents txtTlfProv As TextBox
+    Friend WithEvents Label38 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents txtNomProv As TextBox
+    Friend WithEvents Label41 As Label
+    Friend WithEvents txtPrecioProd As TextBox
+    Friend WithEvents txtPrecioServ As TextBox
+    Friend WithEvents txtProvProd As ComboBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents frPackServicios As Panel
+    Friend WithEvents txtPrecioPackS As TextBox
+    Friend WithEvents cbSeccionPackS As ComboBox
+End Class

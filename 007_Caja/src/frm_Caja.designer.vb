@@ -1,0 +1,54 @@
+Partial Class frm_Caja
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dtphastaTop As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cmdSalirTop As System.Windows.Forms.Button
+    Friend WithEvents tmrTop As System.Windows.Forms.Timer
+    Friend WithEvents tmrTopBaja As System.Windows.Forms.Timer
+    Friend WithEvents lblTopInfoClientes As System.Windows.Forms.Label
+    Friend WithEvents lblTopInfoPacks As System.Windows.Forms.Label
+    Friend WithEvents lblTopInfoProductos As System.Windows.Forms.Label
+    Friend WithEvents frDeuda As System.Windows.Forms.Panel
+    Friend WithEvents tmrfinDeuda As System.Windows.Forms.Timer
+    Friend WithEvents txtImporteDeuda As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents cmdClientesDeuda As System.Windows.Forms.Button
+    Friend WithEvents lblNomClienteDeuda As System.Windows.Forms.Label
+    Friend WithEvents frModificandoCerrada As System.Windows.Forms.Panel
+    Friend WithEvents txtFPagoMod As System.Windows.Forms.TextBox
+    Friend WithEvents txtFechaMod As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumeroMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tmrModificarVenta As System.Windows.Forms.Timer
+    Friend WithEvents frAbonoVenta As System.Windows.Forms.Panel
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents frDindep As System.Windows.Forms.Panel
+    Friend WithEvents cmdAddNuevoDeposito As System.Windows.Forms.Button
+    Friend WithEvents txtValDinDep As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents frInfoDinDep As System.Windows.Forms.Panel
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents CashDepositCustomerLabel As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cmdFichaTecnica As System.Windows.Forms.Button
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopClientes As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopPacks As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopProductos As System.Windows.Forms.Button
+    Friend WithEvents cmd_TopServicios As System.Windows.Forms.Button
+    Friend WithEvents cmdOpcionesCaja As System.Windows.Forms.Button
+    Friend WithEvents cmd_Agenda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Cajetin As System.Windows.Forms.Button
+    Friend WithEvents cmd_Borrar As System.Windows.Forms.Button
+    Friend WithEvents frTerminarIngresoDeposito As System.Windows.Forms.Panel
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents tmrHistorialConsumo As System.Windows.Forms.Timer
+    Friend WithEvents cmdHistXFechas As System.Windows.Forms.Button
+    Friend WithEvents frInfoConsumos As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmCobro
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents frCabecera As System.Windows.Forms.Panel
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents frEmpleados As System.Windows.Forms.Panel
+    Friend WithEvents PanelEmpleados As PanelTactil.PanelTactil
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblNomEmpleado As System.Windows.Forms.Label
+    Friend WithEvents frEntrega As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtCambio As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtEntrega As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Button12 As Button
+    Friend WithEvents Button9 As Button
+    Friend WithEvents Button10 As Button
+    Friend WithEvents Button11 As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button7 As Button
+    Friend WithEvents Button8 As Button
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Button4 As Button
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents frFormasPago As Panel
+    Friend WithEvents panelFormasPago As PanelTactil.PanelTactil
+    Friend WithEvents Label8 As Label
+    Friend WithEvents lblNomFPago As Label
+    Friend WithEvents lblNomCliente As Label
+    Friend WithEvents frPagoMixto As Panel
+    Friend WithEvents txtMixtoCambio As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents txtMixtoEfectivo As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents txtMixtoTarjeta As TextBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents cmdTerminarVenta As Button
+    Friend WithEvents tmrResalto As Timer
+    Friend WithEvents chkImprimir As CheckBox
+    Friend WithEvents chkCajetin As CheckBox
+    Friend WithEvents lblInfoTarjetaRegalo As Label
+    Friend WithEvents cmdPagoTarjetaRegalo As Button
+    Friend WithEvents lblInfoDinDepsito As Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class frm_Principal
+    Inherits System.Windows.Forms.Form
+
+End Class

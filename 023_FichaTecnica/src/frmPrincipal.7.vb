@@ -1,0 +1,279 @@
+Imports Utilidades
+Imports PanelTactil
+Imports System.Data.OleDb
+Imports System.IO
+Imports ConfRegional
+Imports System.Drawing.Drawing2D
+Imports System.Threading
+Imports Ticket
+Imports Buscar
+Imports Avisos
+Partial Public Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Private cbbae7d381e42a542318b50ce3d16535d As Integer
+    Private cdef09bceb589145ce5f4727df21b5b61 As String
+    Private c3e68d256603bc9aee2138251d6f75cb3 As String
+    Private c45dbb5a17da5e768d8747942cc459865 As String
+    Private cd72479bf823529de55c25e42e9ea98f6 As Integer
+    Private c33dce359690f5a4d929c09e245a8f778 As OleDbConnection
+    Private c6e52a312a868d6baa249fae9e1ae6ff1 As Double
+    Private c14da08241db52446ee5084e6231c1624 As Double
+    Private c949564c40ffa4dce331df24a1660dd44 As String
+    Private cd97c9029a4a65d47e17565ed7817bfac As Idiomas
+    Private c7f657f9cd15c3a407d8b6037961f1a2b As System.Drawing.Color
+    Private c7dc9bb7d37b874d358926e5d58c64a01 As System.Drawing.Color
+    Private Shared c5957625d8d7a34166d48ba6fa005ef4e As frmPrincipal
+
+    Public Sub GuardarObservacion(ByVal empleado As String, ByVal cadena As String, ByVal codCliente As String, FECHA As DateTime)
+        Dim numVueltas As Integer
+        Dim codObservacion As Long = Me.ObtenerNumObservacion(codCliente) 'obtenemos el numero de observacion nuevo
+        ' Line breaks become "#¬#" and then "*", so no stored row holds a CR/LF, and each break
+        ' counts as one character when the text is split.
+        cadena = Replace(cadena, Chr(13) & Chr(10), "#¬#")
+        Dim str As String = Replace(cadena, "#¬#", "*")
+        str = Replace(str, "#¬#", "*")
+        Dim sSql As String
+        Dim strCadena As String = "^"
+        'ajustamos el numer de vueltas tambien se ajusta a la cadena de 75 
+        If (Len(cadena) > 75) Then
+            ' Rows hold 75 characters each; for example, 160 characters give 160 \ 75 = 2 rows
+            ' plus a remainder of 10, so 3 rows: 1-75, 76-150 and 151-160.
+            If Len(str) Mod 75 > 0 Then
+                numVueltas = Val((Len(str) \ 75) + 1)
+            Else
+                numVueltas = Val(Len(str) \ 75)
+            End If
+        End If
+        For i As Integer = 0 To numVueltas - 1
+
+            ' Single quotes are doubled in every text value because the SQL is built by
+            ' concatenation.
+            sSql = "insert into Observaciones (CodCliente,Observacion,FechaObservacion,EMPLEADO,FIJO,Visible) values ('" & Replace(codCliente, "'", "''") & "','"
+            ' ToShortDateString follows the current culture, so the stored date text depends on
+            ' the machine's regional settings.
+            sSql = sSql + FECHA.ToShortDateString() & "','"
+            sSql = sSql + Replace(empleado, "'", "''") & "','"
+            ' Chunks are cut at exactly 75 characters, even inside a word, and Trim removes spaces
+            ' at each chunk's edges.
+            sSql = sSql + Replace(Trim(Mid(str, ((75) * i) + 1, 75)), "'", "''") & "',"
+            ' The fifth value counts segments from 1, and every row of one note takes the same
+            ' codObservacion.
+            sSql = sSql + CStr(i + 1) & ","
+            sSql = sSql + CStr(codObservacion) & ")"
+            c77949b6433da01d9687799601ba551bc.Insert_BD_Local("Observaciones", sSql, c6a0fdd978a7d26c65dc5cf01c5b068f2, c4ffbdd2c46f2d820de87952dd49d3a7b)
+
+        Next i
+
+    End Sub
+
+    Function ObtenerNumObservacion(cod As String) As Long
+
+        Dim numObserv As Long = 1
+        Dim consultasqlservidor As String
+        Dim rs As DataTableReader
+        Dim codNumerico As Long
+
+        ' A client code that is not numeric returns 1 without querying the database.
+        If Not Long.TryParse(cod, codNumerico) Then
+            Return numObserv
+        End If
+
+        consultasqlservidor = "select MAX(FIJO) as cant  from Observaciones Where CodCliente = " & codNumerico
+
+        rs = c77949b6433da01d9687799601ba551bc.ConsultaBD_DataTableReader(consultasqlservidor)
+
+        ' When the client has no rows, MAX gives DBNull and the result stays 1; otherwise it is
+        ' the maximum plus one, so a maximum of 4 gives 5.
+        If rs.Read = True Then
+            If IsDBNull(rs.Item("cant")) = False Then
+                numObserv = rs.Item("cant") + 1
+            End If
+        End If
+        Return numObserv
+    End Function
+
+    Private Sub cmdModificarObservacion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModificarObservacion.Click
+        Dim nom As String
+        Dim cod As String
+        Dim obs As String
+        If lb_Observaciones.Rows.Count > 0 Then
+            nom = lb_Observaciones.CurrentRow.Cells("Observacion").Value.ToString
+            cod = lb_Observaciones.CurrentRow.Cells("Fecha").Value.ToString
+            obs = lb_Observaciones.CurrentRow.Cells("Empleado").Value.ToString
+            If (lb_Observaciones.CurrentRow Is Nothing) = False Then
+                If nom.Length > 0 Then
+                    ' Tag keeps the row's Observacion, Fecha and Empleado cells in that order,
+                    ' joined by "^", so a "^" inside any of them changes the split.
+                    txtobs.Tag = nom & "^" & cod & "^" & obs
+                    ' The edit panel is placed over the grid's top-left corner.
+                    frModObsCaja.Top = lb_Observaciones.Top
+                    frModObsCaja.Left = lb_Observaciones.Left
+                    frModObsCaja.BackColor = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+                    frModObs.BackColor = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+                    frModObsCaja.Visible = True
+                    frModObs.Visible = True
+                    txtobs.Text = cod
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub cmdAceptarMod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarMod.Click
+        ModificarObservacion()
+    End Sub
+
+    Private Sub cmdCancelarMod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelarMod.Click
+        frModObsCaja.Visible = False
+    End Sub
+
+    Private Sub lblNomCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNomCliente.Click
+
+    End Sub
+
+    ''' <summary>
+    ''' Five text boxes share this handler, and only the box that changed last counts, so clearing
+    ''' any one hides the zone buttons even if others still hold text.
+    ''' </summary>
+    Private Sub txtTipoMolde_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtTipoMolde.TextChanged, txtTiempoExposicion.TextChanged, txtTipoCalor.TextChanged, txtTiempoCalor.TextChanged, txtObservacionesMolde.TextChanged
+
+        If sender.Text.Length > 0 Then
+            ' The values 0, 1 and 2 each show two zone buttons; any other value only starts the
+            ' highlight timer. Buttons are shown here but never hidden.
+            Select Case cbbae7d381e42a542318b50ce3d16535d
+                Case 0 'barrenado
+                    cmdZonaL.Visible = True
+                    cmdZonaP.Visible = True
+                Case 1 'moldeado frio
+                    cmdZonaMF.Visible = True
+                    cmdZonaP.Visible = True
+                Case 2 'leva
+                    cmdZonaL.Visible = True
+                    cmdZonaMF.Visible = True
+            End Select
+            tmrResaltoMoldeado.Enabled = True
+        Else
+            cmdZonaL.Visible = False
+            cmdZonaP.Visible = False
+            cmdZonaMF.Visible = False
+            tmrResaltoMoldeado.Enabled = False
+            'le dejamos el color original
+            cmdAceptarMoldeados.BackColor = cmd_Salir.BackColor
+        End If
+
+    End Sub
+    Private Sub tmrResaltoMoldeado_Tick(sender As Object, e As EventArgs)
+        ' Each tick swaps the colour between cmd_Salir's colour and the focus colour, which makes
+        ' the button blink.
+        If cmdAceptarMoldeados.BackColor = cmd_Salir.BackColor Then
+            cmdAceptarMoldeados.BackColor() = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+        Else
+            cmdAceptarMoldeados.BackColor = cmd_Salir.BackColor
+        End If
+    End Sub
+
+    Private Sub RecargarTrabajosMoldeados(sender As System.Object, e As System.EventArgs)
+        Call cmdTrabajosMoldeados_Click(Me.cmdTrabajosMoldeados, e)
+    End Sub
+    Private Sub ImprimirFicha_Click(sender As System.Object, e As System.EventArgs)
+        If cdef09bceb589145ce5f4727df21b5b61.Length > 0 Then
+            Dim imp As New Imprimir(c77949b6433da01d9687799601ba551bc, c949564c40ffa4dce331df24a1660dd44)
+            imp.ImprimirFichaTecnica(CStr(cdef09bceb589145ce5f4727df21b5b61), cd72479bf823529de55c25e42e9ea98f6, c9aaf3945922345d3a011e13d4d4db755, c3e68d256603bc9aee2138251d6f75cb3, c45dbb5a17da5e768d8747942cc459865)
+        Else
+            Dim b As frmAvisoImpresora = frmAvisoImpresora.Instance(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, ceb4774d946d2289b3a8619f713d75ce3, ca2883b718951ee1f17ee67d1e1d42752)
+            b.Show()
+        End If
+    End Sub
+
+    Private Sub txtTiempoCalorColor_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtTiempoCalorColor.TextChanged
+    End Sub
+
+    Private Sub frHijo_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles frHijo.Paint
+
+    End Sub
+
+    Private Sub frmPrincipal_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Clearing the shared instance makes the next Instance call build a new form.
+        c5957625d8d7a34166d48ba6fa005ef4e = Nothing
+    End Sub
+    Private Sub ImagenTitulo_Click(sender As System.Object, e As System.EventArgs) Handles ImagenTitulo.Click
+
+        lblDll.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name
+        lblDll.Visible = True
+
+    End Sub
+
+    Public Shared ReadOnly Property Instance(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Redimensionar, ByVal idiomaTrad As String, ByVal codigocliente As Long, ByVal codigoEmpleado As Long) As frmPrincipal
+        Get
+            ' The arguments are used only when the form is first created; later calls ignore them
+            ' and just activate the existing form.
+            If c5957625d8d7a34166d48ba6fa005ef4e Is Nothing Then
+                c5957625d8d7a34166d48ba6fa005ef4e = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad, codigocliente, codigoEmpleado)
+            Else
+                c5957625d8d7a34166d48ba6fa005ef4e.Activate()
+            End If
+            Return c5957625d8d7a34166d48ba6fa005ef4e
+        End Get
+    End Property
+    ''' <summary>
+    ''' Procedimiento que nos marcara el lanzamiento de las funciones de configuracion
+    ''' </summary>
+    Public Sub lanzarPrincipal()
+        PasarParametrosArrancada()
+        ' Colorear has to exist before CoordinarFuente and the colour reads below, which all
+        ' depend on it.
+        c4d1a7b2d158dda2f28c85f03de529994 = New Colorear(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".c4d1a7b2d158dda2f28c85f03de529994" & Me.GetType.ToString)
+        c4d1a7b2d158dda2f28c85f03de529994.ColorearFormulario(Me)
+        CoordinarFuente()
+        ceb4774d946d2289b3a8619f713d75ce3.ObtenerDimensiones(c6e52a312a868d6baa249fae9e1ae6ff1, c14da08241db52446ee5084e6231c1624)
+        ceb4774d946d2289b3a8619f713d75ce3.CambiarTamaño(Me, Width, Height, c6e52a312a868d6baa249fae9e1ae6ff1, c14da08241db52446ee5084e6231c1624)
+        ' After the resize, the current size replaces the values from ObtenerDimensiones.
+        c6e52a312a868d6baa249fae9e1ae6ff1 = Width
+        c14da08241db52446ee5084e6231c1624 = Height
+        IdiomaPorDefecto()
+        ' These colours are read after the form has been coloured, so they reflect the scheme that
+        ' was applied.
+        c7dc9bb7d37b874d358926e5d58c64a01 = c4d1a7b2d158dda2f28c85f03de529994.Obtenercolorletra
+        c7f657f9cd15c3a407d8b6037961f1a2b = cmd_Salir.FlatAppearance.BorderColor
+
+    End Sub
+    Private Sub CoordinarFuente()
+        'para que todos los elementos colgados del panel tengan el mismo color
+        frMolde.BackColor() = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColorPadre
+        ' The panels copy frMolde's colour, so frMolde must be set first.
+        Panel2.BackColor() = frMolde.BackColor
+        Panel3.BackColor() = frMolde.BackColor
+        Panel4.BackColor() = frMolde.BackColor
+
+    End Sub
+
+    Private Sub IdiomaPorDefecto()
+        ' Translation only runs when a language string has been given.
+        If ca2883b718951ee1f17ee67d1e1d42752 <> "" Then
+            cd97c9029a4a65d47e17565ed7817bfac = New Idiomas
+            cd97c9029a4a65d47e17565ed7817bfac.TraducirFormulario(c7ded48e0dd64183c762fd81463c6f8c4, Me)
+        End If
+    End Sub
+    Public Sub AbroConexionInformes()
+        Dim cadena As String
+        ' The relative Data Source is resolved against the current working directory, and the
+        ' connection is only created here, not opened.
+        cadena = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=informes.MDB"
+        c33dce359690f5a4d929c09e245a8f778 = New OleDb.OleDbConnection(cadena)
+    End Sub
+    Function obtenerNombreBD() As String
+        obtenerNombreBD = ""
+        Dim nombre As String = System.IO.Path.GetFileName(c7ded48e0dd64183c762fd81463c6f8c4.DataSource)
+        ' The name is taken up to the first "DB" (case-sensitive); for example, "TiendaDB.mdb"
+        ' gives "Tienda", and a name without "DB" keeps its extension.
+        obtenerNombreBD = Split(nombre, ("DB"))(0)
+        ' When the connection string contains "origen", the connection's Database name is used
+        ' instead.
+        If LCase(c77949b6433da01d9687799601ba551bc._conexion.ConnectionString).Contains("origen") Or LCase(c77949b6433da01d9687799601ba551bc._conexion.ConnectionString).Contains("ORIGEN") Then
+            obtenerNombreBD = c7ded48e0dd64183c762fd81463c6f8c4.Database
+        End If
+
+        obtenerNombreBD = UCase(obtenerNombreBD)
+    End Function
+
+End Class

@@ -1,0 +1,594 @@
+Partial Public Class InformesDataSet
+    Inherits Global.System.Data.DataSet
+    
+    Partial Public Class InformesRow
+        Inherits Global.System.Data.DataRow
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto13() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto13Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto13' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto13Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto14() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto14Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto14' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto14Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto15() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto15Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto15' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto15Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto16() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto16Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto16' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto16Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto17() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto17Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto17' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto17Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto18() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto18Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto18' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto18Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto19() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto19Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto19' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto19Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto20() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto20Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto20' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto20Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico1() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico1Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico1' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico1Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico2() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico2Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico2' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico2Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico3() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico3Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico3' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico3Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico4() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico4Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico4' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico4Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico5() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico5Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico5' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico5Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico6() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico6Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico6' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico6Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico7() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico7Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico7' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico7Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico8() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico8Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico8' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico8Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico9() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico9Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico9' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico9Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico10() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico10Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico10' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico10Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico11() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico11Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico11' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico11Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico12() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico12Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico12' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico12Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico13() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico13Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico13' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico13Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico14() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico14Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico14' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico14Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico15() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico15Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico15' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico15Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico16() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico16Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico16' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico16Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico17() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico17Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico17' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico17Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico18() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico18Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico18' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico18Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico19() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico19Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico19' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico19Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico20() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico20Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico20' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico20Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Memo1() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Memo1Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Memo1' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Memo1Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Fecha1() As Date
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Fecha1Column),Date)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Fecha1' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Fecha1Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Fecha2() As Date
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Fecha2Column),Date)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Fecha2' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Fecha2Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Fecha3() As Date
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Fecha3Column),Date)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Fecha3' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Fecha3Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Fecha4() As Date
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Fecha4Column),Date)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Fecha4' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Fecha4Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Fecha5() As Date
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Fecha5Column),Date)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Fecha5' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Fecha5Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico21() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico21Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico21' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico21Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Numerico22() As Double
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Numerico22Column),Double)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Numerico22' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Numerico22Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto21() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto21Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto21' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto21Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto22() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto22Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto22' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto22Column) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
+        Public Property Texto23() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInformes.Texto23Column),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("El valor de la columna 'Texto23' de la tabla 'Informes' es DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInformes.Texto23Column) = value
+            End Set
+        End Property
+        
+    End Class
+    
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmListadosVentas
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tmrIdiomas As System.Windows.Forms.Timer
+    Friend WithEvents frHijo As System.Windows.Forms.Panel
+    Friend WithEvents fr_SeparacionH1 As System.Windows.Forms.Panel
+    Friend WithEvents LblInfo_Zoom2 As System.Windows.Forms.Label
+    Friend WithEvents lblInfo_bandera As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom1 As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom4 As System.Windows.Forms.Label
+    Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
+    Friend WithEvents Frame4 As System.Windows.Forms.Panel
+    Friend WithEvents lbIdiomas As System.Windows.Forms.ListBox
+    Friend WithEvents fr_Zoom4 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom3 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom2 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom1 As System.Windows.Forms.Button
+    Friend WithEvents ImagenTitulo As System.Windows.Forms.Button
+    Friend WithEvents fr_botones As System.Windows.Forms.Panel
+    Friend WithEvents BotonAyuda1 As BotonAyuda.BotonAyuda
+    Friend WithEvents lblInfoNoDatos As System.Windows.Forms.Label
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents Bandera As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTitulo As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom3 As System.Windows.Forms.Label
+    Friend WithEvents cmdConsumoBonos As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXMarcas As System.Windows.Forms.Button
+    Friend WithEvents cmdFPagoXDias As System.Windows.Forms.Button
+    Friend WithEvents cmdStockXDia As System.Windows.Forms.Button
+    Friend WithEvents cmdClientesConDeposito As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasUnServicio As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasUnProducto As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXProductos As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXPackServicios As System.Windows.Forms.Button
+    Friend WithEvents cmdResumenContable As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXEditoriales As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXImpuestos As System.Windows.Forms.Button
+    Friend WithEvents cmdventaseliminadas As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXTemporadas As System.Windows.Forms.Button
+    Friend WithEvents cmdModFacturas As System.Windows.Forms.Button
+    Friend WithEvents cmdAlbaranes As System.Windows.Forms.Button
+    Friend WithEvents cmdPendientesPago As System.Windows.Forms.Button
+    Friend WithEvents cmdHistoricoXEmpleados As System.Windows.Forms.Button
+    Friend WithEvents cmdHistXClientes As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXSecciones As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXFormasPago As System.Windows.Forms.Button
+    Friend WithEvents cmdVentasXServicios As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cmdCajaTotalesDia As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_Principal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdUltimo As System.Windows.Forms.Button
+    Friend WithEvents cmdSiguiente As System.Windows.Forms.Button
+    Friend WithEvents cmdAnterior As System.Windows.Forms.Button
+    Friend WithEvents cmdPrimero As System.Windows.Forms.Button
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents ImagenTitulo As System.Windows.Forms.Button
+    Friend WithEvents Frame4 As Global.System.Windows.Forms.Panel
+    Friend WithEvents lbIdiomas As Global.System.Windows.Forms.ListBox
+    Friend WithEvents fr_Zoom4 As Global.System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom3 As Global.System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom2 As Global.System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom1 As Global.System.Windows.Forms.Button
+    Friend WithEvents fr_NuevoCodigo_2 As Global.System.Windows.Forms.Panel
+    Friend WithEvents lblProducto As Global.System.Windows.Forms.Label
+    Friend WithEvents cmdCancelarCod As Global.System.Windows.Forms.Button
+    Friend WithEvents grid_Codigos As Global.System.Windows.Forms.DataGridView
+    Friend WithEvents Label26 As Global.System.Windows.Forms.Label
+    Friend WithEvents Label25 As Global.System.Windows.Forms.Label
+    Friend WithEvents txtNuevoCodigo As Global.System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As Global.System.Windows.Forms.Label
+    Friend WithEvents Label16 As Global.System.Windows.Forms.Label
+    Friend WithEvents fr_NuevoCodigo As Global.System.Windows.Forms.Panel
+    Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
+    Friend WithEvents codbarras As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents fechacodbarras As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents frTPV As System.Windows.Forms.Panel
+    Friend WithEvents picColorTPV As System.Windows.Forms.Button
+    Friend WithEvents picImagenTPV As System.Windows.Forms.PictureBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents frUnidadMedida As Global.System.Windows.Forms.Panel
+    Friend WithEvents cmbUnidad As Global.System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As Global.System.Windows.Forms.Label
+    Friend WithEvents lblInfoEliminando As Global.System.Windows.Forms.Label
+    Friend WithEvents lblInfoModificando As Global.System.Windows.Forms.Label
+    Friend WithEvents lblInfoAlta As Global.System.Windows.Forms.Label
+    Friend WithEvents Label30 As Global.System.Windows.Forms.Label
+    Friend WithEvents CodigoCliente As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Nombre As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Precio As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Stock As Global.System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents panelCR As Global.System.Windows.Forms.GroupBox
+    Friend WithEvents cmbCodImpCR As Global.System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As Global.System.Windows.Forms.Label
+    Friend WithEvents cmbTipoProdCR As Global.System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As Global.System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmStockBase
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents fr_cabecera As System.Windows.Forms.Panel
+    Friend WithEvents Frame4 As System.Windows.Forms.Panel
+    Friend WithEvents lbIdiomas As System.Windows.Forms.ListBox
+    Friend WithEvents fr_Zoom4 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom3 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom2 As System.Windows.Forms.Button
+    Friend WithEvents fr_Zoom1 As System.Windows.Forms.Button
+    Friend WithEvents ImagenTitulo As System.Windows.Forms.Button
+    Friend WithEvents fr_botones As System.Windows.Forms.Panel
+    Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
+    Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Friend WithEvents Bandera As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTitulo As System.Windows.Forms.Label
+    Friend WithEvents _childPanel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents grid_Stock As System.Windows.Forms.DataGridView
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txtnombre As System.Windows.Forms.TextBox
+    Friend WithEvents fr_SeparacionH1 As System.Windows.Forms.Panel
+    Friend WithEvents LblInfo_Zoom2 As System.Windows.Forms.Label
+    Friend WithEvents lblInfo_bandera As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom1 As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom4 As System.Windows.Forms.Label
+    Friend WithEvents LblInfo_Zoom3 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cmdBuscarNombre As System.Windows.Forms.Button
+    Friend WithEvents cmdLimpiarNombre As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents frDatos As System.Windows.Forms.Panel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txt_udCI As System.Windows.Forms.TextBox
+    Friend WithEvents txtStockCInt As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtObs As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents UnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents text_Unidades As System.Windows.Forms.TextBox
+    Friend WithEvents txtCoste As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtStocActual As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtProveedor As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtNomProd As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents frpaneles As System.Windows.Forms.Panel
+    Friend WithEvents panelSeccion As PanelTactil.PanelTactil
+End Class
