@@ -41,7 +41,7 @@ Partial Class PanelTactil
         Me.panelBotonesTactil.Controls.Add(Me.cmd_Izq, 0, 1)
         Me.panelBotonesTactil.Controls.Add(Me.lbl_SelMovimiento, 0, 0)
         Me.panelBotonesTactil.Controls.Add(Me.cmd_Der, 3, 1)
-        Me.panelBotonesTactil.Controls.Add(Me.panelMovimiento, 0, 1)
+        Me.panelBotonesTactil.Controls.Add(Me.panelMovimiento, 1, 1)
         Me.panelBotonesTactil.GrowStyle = System.Windows.Forms.TableLayoutPanelGrowStyle.FixedSize
         Me.panelBotonesTactil.Location = New System.Drawing.Point(3, 3)
         Me.panelBotonesTactil.Name = "panelBotonesTactil"
@@ -111,7 +111,7 @@ Partial Class PanelTactil
         Me.panelMovimiento.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.panelBotonesTactil.SetColumnSpan(Me.panelMovimiento, 4)
+        Me.panelBotonesTactil.SetColumnSpan(Me.panelMovimiento, 2)
         Me.panelMovimiento.Controls.Add(Me.Panel_3)
         Me.panelMovimiento.Controls.Add(Me.Panel_2)
         Me.panelMovimiento.Controls.Add(Me.Panel_1)

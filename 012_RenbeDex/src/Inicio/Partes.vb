@@ -1,0 +1,16 @@
+Namespace Inicio
+
+    ''' <summary>
+    ''' Las partes que el programa abre por su nombre: nombre, tipo del formulario principal
+    ''' ("Espacio.Tipo, Ensamblado") y los argumentos de su constructor, en orden.
+    ''' </summary>
+    Friend Module Partes
+
+        Friend ReadOnly Lista As String(,) = {
+            {"CondicionesUso", "CondicionesUso.frmPrincipal, CondicionesUso", "conexion disco proc tamaño idioma"},
+            {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"}
+        }
+
+    End Module
+
+End Namespace
