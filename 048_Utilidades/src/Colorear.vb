@@ -638,4 +638,74 @@ Public Class Colorear
     Private Function Escapar(ByVal valor As String) As String
         Return Replace(valor, "'", "''")
     End Function
+    ''' <summary>
+    ''' Colorea el formulario con la paleta guardada (Paleta, índice de ConteoColFormulario) y deshabilita
+    ''' los botones y selectores de fecha que Accesos lista para el usuario en este formulario. Los
+    ''' contenedores toman el color de su nivel (padre, hijo, nieto, bisnieto); un control cuyo Tag
+    ''' contiene "SinColo" se queda como está.
+    ''' </summary>
+    Public Sub ColorearFormulario(ByRef form As Form)
+        LS_restricciones = obtener_vector_accesos(form.Name)
+        definir_paleta(ObtenerIndicecol())
+        ColorearControles(form, 1)
+    End Sub
+
+    Private Sub ColorearControles(ByVal contenedor As Control, ByVal nivel As Integer)
+        ' Como en las otras copias de Colorear: un color que un control no admite se salta.
+        On Error Resume Next
+        Dim colorNivel As Color
+        Select Case nivel
+            Case 1 : colorNivel = ObtenerColorPadre
+            Case 2 : colorNivel = ObtenercolorHijo
+            Case 3 : colorNivel = ObtenercolorNieto
+            Case Else : colorNivel = ObtenercolorBisNieto
+        End Select
+        For Each ctrl As Control In contenedor.Controls
+            If ctrl.HasChildren AndAlso ctrl.Name <> "MenuStrip1" AndAlso ctrl.Name <> "StatusStripStd" AndAlso ctrl.Name <> "ToolStripEstandar" Then
+                ColorearControles(ctrl, nivel + 1)
+            End If
+            If ctrl.Tag IsNot Nothing AndAlso ctrl.Tag.ToString.Contains("SinColo") Then Continue For
+
+            If TypeOf ctrl Is Button OrElse TypeOf ctrl Is DateTimePicker Then
+                ' La lista de Accesos decide por sí sola qué botones quedan deshabilitados.
+                If TypeOf ctrl Is Button Then ctrl.Enabled = True
+                If LS_restricciones.Contains(ctrl.Name) Then ctrl.Enabled = False
+            End If
+
+            If TypeOf ctrl Is Panel OrElse TypeOf ctrl Is GroupBox Then
+                ctrl.BackColor = If(InStr(LCase(ctrl.Name), "grub") > 0, ObtenerColor_Barras, colorNivel)
+            ElseIf TypeOf ctrl Is TextBox OrElse TypeOf ctrl Is ComboBox OrElse TypeOf ctrl Is ProgressBar OrElse TypeOf ctrl Is MaskedTextBox OrElse TypeOf ctrl Is NumericUpDown Then
+                ctrl.BackColor = ObtenercolorTextBox
+            ElseIf TypeOf ctrl Is ListBox Then
+                ctrl.BackColor = ObtenerColor_Fondo_Lista
+            ElseIf TypeOf ctrl Is Label Then
+                ctrl.ForeColor = Obtenercolorletra
+            ElseIf TypeOf ctrl Is CheckBox OrElse TypeOf ctrl Is RadioButton OrElse TypeOf ctrl Is TrackBar Then
+                ctrl.BackColor = Color.Transparent
+                ctrl.ForeColor = Obtenercolorletra
+            ElseIf TypeOf ctrl Is Button Then
+                Select Case ctrl.Name
+                    Case "fr_Zoom1" : ctrl.BackColor = ObtenercolorZoom1
+                    Case "fr_Zoom2" : ctrl.BackColor = ObtenercolorZoom2
+                    Case "fr_Zoom3" : ctrl.BackColor = ObtenercolorZoom3
+                    Case "fr_Zoom4" : ctrl.BackColor = ObtenercolorZoom4
+                    Case Else : ctrl.BackColor = ObtenercolorFondoBoton
+                End Select
+                CType(ctrl, Button).FlatAppearance.BorderColor = ObtenerColor_MarcoBoton
+                ctrl.ForeColor = ObtenerColor_Letra_Boton
+            ElseIf TypeOf ctrl Is DataGridView Then
+                Dim rejilla As DataGridView = CType(ctrl, DataGridView)
+                rejilla.BackgroundColor = ObtenerColor_Fondo_Grid
+                rejilla.ColumnHeadersDefaultCellStyle.BackColor = ObtenerColor_Cabecera_Grid
+                rejilla.DefaultCellStyle.SelectionBackColor = ObtenerColor_Color_Foco_Grid
+                rejilla.DefaultCellStyle.SelectionForeColor = Color.Black
+            ElseIf TypeOf ctrl Is MonthCalendar Then
+                Dim calendario As MonthCalendar = CType(ctrl, MonthCalendar)
+                calendario.BackColor = ObtenercolorTextBox
+                calendario.TitleBackColor = ObtenerColor_Barras
+            ElseIf TypeOf ctrl Is PictureBox Then
+                ctrl.BackColor = Color.Transparent
+            End If
+        Next
+    End Sub
 End Class

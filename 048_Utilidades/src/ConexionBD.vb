@@ -699,4 +699,35 @@ Partial Public Class ConexionBD
 
         Return returnValue
     End Function
+
+    ''' <summary>Cierra el lector sin cerrar la conexión compartida.</summary>
+    Public Sub CerrarReaderSinCerrarConexion(ByVal lector As DataTableReader, ByVal modo As Integer)
+        If lector IsNot Nothing AndAlso Not lector.IsClosed Then lector.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Para cada uno de los tres campos de la incidencia (dato1_str, dato1_nuevo_str, descripcion_str)
+    ''' devuelve su valor actual en la fila de la condición y el nuevo valor de cadenaValores
+    ''' (campo='valor',...). False si la fila no se encuentra.
+    ''' </summary>
+    Private Function SeparaINFO_BD_IncidenciasModificacionEliminacion(ByVal Tabla As String, ByVal condicion As String, ByVal cadenaValores As String,
+            ByVal dato1_str As String, ByRef dato1 As String, ByRef dato2 As String,
+            ByVal dato1_nuevo_str As String, ByRef dato3 As String, ByRef dato4 As String,
+            ByVal descripcion_str As String, ByRef dato5 As String, ByRef desc1 As String) As Boolean
+        Dim dt As DataTable = ConsultaBD_DataTable("SELECT * FROM " & Tabla & If(condicion = "", "", " WHERE " & condicion))
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return False
+        Dim fila As DataRow = dt.Rows(0)
+        Dim actual = Function(campo As String) If(dt.Columns.Contains(Trim(campo)), fila(Trim(campo)).ToString, "")
+        Dim nuevo = Function(campo As String) As String
+                        Dim m = System.Text.RegularExpressions.Regex.Match(If(cadenaValores, ""), "(^|,)\s*" & System.Text.RegularExpressions.Regex.Escape(Trim(campo)) & "\s*=\s*('(?:[^']|'')*'|[^,]*)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                        If Not m.Success OrElse campo = "" Then Return ""
+                        Dim v = Trim(m.Groups(2).Value)
+                        If v.StartsWith("'") AndAlso v.EndsWith("'") AndAlso v.Length > 1 Then v = v.Substring(1, v.Length - 2).Replace("''", "'")
+                        Return v
+                    End Function
+        dato1 = actual(dato1_str) : dato2 = nuevo(dato1_str)
+        dato3 = actual(dato1_nuevo_str) : dato4 = nuevo(dato1_nuevo_str)
+        dato5 = actual(descripcion_str) : desc1 = nuevo(descripcion_str)
+        Return True
+    End Function
 End Class

@@ -1,0 +1,62 @@
+Imports System.Configuration
+Imports System.Data.OleDb
+
+''' <summary>
+''' Valores con los que arrancan los formularios: posiciones guardadas en la configuración del
+''' programa (appSettings), el idioma por defecto y el disco y el procesador de la base de datos
+''' del programa (tablas parconfgeneral y Parametro).
+''' </summary>
+Public Class VariablesIniciales
+
+    ''' <summary>El valor entero de la variable de la configuración del programa; 0 si no está.</summary>
+    Public Function ObtenerVariableEntera(ByVal nombre As String) As Integer
+        Return CInt(Val(ConfigurationManager.AppSettings(nombre)))
+    End Function
+
+    Public Function obtenerTop() As Integer
+        Return ObtenerVariableEntera("Top")
+    End Function
+
+    Public Function obtenerLeft() As Integer
+        Return ObtenerVariableEntera("Left")
+    End Function
+
+    ''' <summary>IdiomaPorDefecto de parconfgeneral; el idioma por defecto si no hay.</summary>
+    Public Function obtenerIdioma() As String
+        Dim idioma As String = Comunes.COD_IDIOMA_DEFECTO
+        LeerBaseDatos("SELECT IdiomaPorDefecto FROM parconfgeneral",
+                      Sub(fila) If Not IsDBNull(fila("IdiomaPorDefecto")) Then idioma = CStr(fila("IdiomaPorDefecto")))
+        Return idioma
+    End Function
+
+    ''' <summary>El disco de la tabla Parametro.</summary>
+    Public Function Codis() As String
+        Dim disco As String = ""
+        localizarProcesador(disco)
+        Return disco
+    End Function
+
+    ''' <summary>Devuelve el procesador de la tabla Parametro y deja su disco en disco.</summary>
+    Public Function localizarProcesador(ByRef disco As String) As String
+        Dim procesador As String = ""
+        Dim discoLeido As String = ""
+        LeerBaseDatos("SELECT disco, procesador FROM Parametro",
+                      Sub(fila)
+                          discoLeido = fila("disco").ToString
+                          procesador = fila("procesador").ToString
+                      End Sub)
+        disco = discoLeido
+        Return procesador
+    End Function
+
+    ''' <summary>Lee la primera fila de la consulta en la base de datos del programa.</summary>
+    Private Sub LeerBaseDatos(ByVal consulta As String, ByVal leerFila As Action(Of DataTableReader))
+        Using conexion As New OleDbConnection(Globales.ConnectionString)
+            conexion.Open()
+            Dim dtr As DataTableReader = New ConexionBD(conexion).ConsultaBD_DataTableReader(consulta)
+            If dtr IsNot Nothing AndAlso dtr.Read Then leerFila(dtr)
+            If dtr IsNot Nothing Then dtr.Close()
+        End Using
+    End Sub
+
+End Class
