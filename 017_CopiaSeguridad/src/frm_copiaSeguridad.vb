@@ -263,19 +263,19 @@ Public Class frm_copiaSeguridad
 
     Private Sub frm_copiaSeguridad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         conBD = New Utilidades.ConexionBD(conex)
-        If nom_base_datos.Contains("") Then
+        If nom_base_datos.Contains("frances") Then
             Frame4.Visible = False
         End If
         ' Quotes are doubled so disc and proces cannot break out of the SQL literal.
-        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("" & Replace(disc, "'", "''") & Replace(proces, "'", "''") & "")
+        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("SELECT idPrograma FROM CopiaSeguridad WHERE identificador='" & Replace(disc, "'", "''") & Replace(proces, "'", "''") & "'")
         If rs.Read Then
             ' A null id is stored as 0, and that 0 is what the backup incident records.
-            idPrograma = IIf(IsDBNull(rs("")), 0, rs(""))
+            idPrograma = IIf(IsDBNull(rs("idPrograma")), 0, rs("idPrograma"))
         End If
         rs.Close()
-        rs = conBD.ConsultaBD_DataTableReader("")
+        rs = conBD.ConsultaBD_DataTableReader("SELECT nomarchivo FROM CopiaSeguridad")
         If rs.Read Then
-            nomarchivo = IIf(IsDBNull(rs("")), "", rs(""))
+            nomarchivo = IIf(IsDBNull(rs("nomarchivo")), "", rs("nomarchivo"))
         End If
         rs.Close()
         If nomarchivo.ToLower() = "" Then
@@ -288,18 +288,18 @@ Public Class frm_copiaSeguridad
     ''' </summary>
     Public Function UltimoNumFactura() As Long
         Dim ultimo As Long = 0
-        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("")
+        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("select max(ID_TPV_CONTROL_FACTURA) from BASE_CONTROL_FACTURA")
         If rs.Read Then
-            ultimo = IIf(IsDBNull(rs("")), "", rs(""))
+            ultimo = IIf(IsDBNull(rs(0)), "0", rs(0))
         End If
         Return ultimo
     End Function
 
     Public Function UltimoNumRect() As Long
         Dim ultimo As Long = 0
-        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("")
+        Dim rs As System.Data.DataTableReader = conBD.ConsultaBD_DataTableReader("select max(ID_TPV_CONTROL_FACT_RECTI) from BASE_CONTROL_FACT_RECTI")
         If rs.Read Then
-            ultimo = IIf(IsDBNull(rs("")), "", rs(""))
+            ultimo = IIf(IsDBNull(rs(0)), "0", rs(0))
         End If
         Return ultimo
     End Function
@@ -318,7 +318,7 @@ Public Class frm_copiaSeguridad
             If Not String.IsNullOrEmpty(carpeta) AndAlso Directory.Exists(carpeta) = False Then
                 Directory.CreateDirectory(carpeta)
             End If
-            Dim temporal As String = ruta & ""
+            Dim temporal As String = ruta & ".tmp"
             File.WriteAllText(temporal, texto, Encoding.ASCII)
             ' File.Move fails when the destination exists, so the old file is removed first.
             If File.Exists(ruta) Then
@@ -361,7 +361,7 @@ Public Class frm_copiaSeguridad
         Dim resultado As Boolean = True
         If txtNumFacInicial.Text.Length > 0 Then
             If CLng(txtNumFacInicial.Text) > UltimoNumFactura() Then
-                crearArchivo(Application.StartupPath & "", CInt(txtNumFacInicial.Text))
+                crearArchivo(Application.StartupPath & "\NumFactura.txt", CInt(txtNumFacInicial.Text))
                 resultado = True
             Else
                 resultado = False
@@ -370,7 +370,7 @@ Public Class frm_copiaSeguridad
         End If
         If txtNumRectInicial.Text.Length > 0 Then
             If CLng(txtNumRectInicial.Text) > UltimoNumRect() Then
-                crearArchivo(Application.StartupPath & "", CInt(txtNumRectInicial.Text))
+                crearArchivo(Application.StartupPath & "\NumRectificativa.txt", CInt(txtNumRectInicial.Text))
             Else
                 resultado = False
                 MsgBox("", MsgBoxStyle.Exclamation, "")
@@ -509,14 +509,14 @@ Public Class frm_copiaSeguridad
     ''' tool starts.
     ''' </summary>
     Private Sub bt_aceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bt_aceptar.Click
-        If UCase(Application.StartupPath & "" & nom_base_datos & "") = UCase(conex.DataSource) Then
+        If UCase(Application.StartupPath & Path.DirectorySeparatorChar & nom_base_datos & ".accdb") = UCase(conex.DataSource) Then
             If nomarchivo.ToLower() = "" Then
                 If guardarNumeroFactura() = False Then
                     Exit Sub
                 End If
             End If
-            If File.Exists(Application.StartupPath & "") Then
-                Process.Start(Application.StartupPath & "" & nom_base_datos & "")
+            If File.Exists(Application.StartupPath & "\RecuperarBaseDatos.exe") Then
+                Process.Start(Application.StartupPath & "\RecuperarBaseDatos.exe")
             Else
                 Process.Start(Application.StartupPath & "" & nom_base_datos & "")
             End If

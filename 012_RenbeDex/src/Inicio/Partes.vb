@@ -8,7 +8,8 @@ Namespace Inicio
 
         Friend ReadOnly Lista As String(,) = {
             {"CondicionesUso", "CondicionesUso.frmPrincipal, CondicionesUso", "conexion disco proc tamaño idioma"},
-            {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"}
+            {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"},
+            {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"}
         }
 
     End Module
