@@ -238,12 +238,14 @@ Public Class frmAviso
 
     ''' <summary>
     ''' This mirrors tmrAbrir: it shrinks 5 pixels per tick and moves Top down so the bottom edge
-    ''' stays fixed, then closes once the height reaches zero.
+    ''' stays fixed, then closes once the height reaches zero or stops shrinking.
     ''' </summary>
     Private Sub tmrCerrar_Tick(sender As Object, e As EventArgs) Handles tmrCerrar.Tick
+        Dim altoAntes As Integer = Me.Height
         Me.Height = Me.Height - 5
         Me.Top = Me.Top + 5
-        If Me.Height <= 0 Then
+        ' Mono no deja una ventana con menos de 2 píxeles de alto: también se cierra cuando ya no encoge.
+        If Me.Height <= 0 Or Me.Height = altoAntes Then
             tmrCerrar.Enabled = False
             Me.Close()
         End If

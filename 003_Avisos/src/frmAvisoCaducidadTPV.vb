@@ -271,13 +271,15 @@ Public Class frmAvisoCaducidadTPV
 
     ''' <summary>
     ''' This mirrors tmrAbrir: each tick shrinks the form by 1 pixel and moves it down by 1. The
-    ''' form is closed only once it reaches zero height.
+    ''' form is closed only once it reaches zero height or stops shrinking.
     ''' </summary>
     Private Sub tmrCerrar_Tick(sender As Object, e As EventArgs) Handles tmrCerrar.Tick
         'Cerramos el panel
+        Dim altoAntes As Integer = Me.Height
         Me.Height -= 1
         Me.Top += 1
-        If Me.Height <= 0 Then
+        ' Mono no deja una ventana con menos de 2 píxeles de alto: también se cierra cuando ya no encoge.
+        If Me.Height <= 0 Or Me.Height = altoAntes Then
             tmrCerrar.Enabled = False
             Me.Close()
         End If

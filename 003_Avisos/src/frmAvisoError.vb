@@ -228,12 +228,13 @@ Public Class frmAvisoError
 
     Private Sub tmrCerrar_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCerrar.Tick
 
+        Dim altoAntes As Integer = Me.Height
         Me.Height = Me.Height - My.Resources.desplazamiento
         Me.Top = Me.Top + My.Resources.desplazamiento
 
-        ' Closing mirrors opening: the form shrinks downward until it reaches altoCerrado and only
-        ' then closes.
-        If Me.Height <= My.Resources.altoCerrado Then
+        ' Closing mirrors opening: the form shrinks downward until it reaches altoCerrado (or, as
+        ' Mono keeps a window at least 2 pixels high, stops shrinking) and only then closes.
+        If Me.Height <= My.Resources.altoCerrado Or Me.Height = altoAntes Then
 
             tmrCerrar.Enabled = False
             Me.Close()

@@ -12,6 +12,31 @@ Partial Public Class frmModCaducado
     Private vSalir, i As Integer
     Private VtView() As Color
 
+    Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal _tam As Utilidades.Redimensionar, ByVal idioma As String)
+        InitializeComponent()
+        cn = conexion
+        _dbConnectionAvisos = conexion
+        strcliente = disco
+        strNegocio = proc
+        Rs = _tam
+        strfehc = idioma
+        ' Ninguno de los que abren este aviso le pasa el tipo de caducidad: queda el aviso general.
+        strfechDmas = ""
+
+        Dim colores As New Utilidades.Colorear(conexion, disco, proc, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & "." & Me.GetType.ToString)
+        colores.ColorearFormulario(Me)
+        ' Colores de frNieto, frbisnieto, (sin panel), frPadre y frhijo, como quedan tras ColorearFormulario.
+        VtView = {colores.ObtenercolorNieto, colores.ObtenercolorBisNieto, colores.ObtenercolorFondoBoton, colores.ObtenerColorPadre, colores.ObtenercolorHijo}
+        vSalir = 20
+
+        Dim ancho, alto As Double
+        Rs.ObtenerDimensiones(ancho, alto)
+        Rs.CambiarTamaño(Me, Width, Height, ancho, alto, False)
+
+        CodLanguage = idioma
+        TraducirControlesFormulario(CodLanguage)
+    End Sub
+
     Private Sub cmdComprar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdComprar.Click
         'Iniciar el Navegador con pagina Datacenter
         Dim strNav As String
