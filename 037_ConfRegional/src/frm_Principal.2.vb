@@ -151,6 +151,8 @@ Partial Public Class frm_Principal
         _database.Delete_BD_Local("PARAMETROSTIENDA", _companyId, False, "")
         _database.Insert_BD_Local("PARAMETROSTIENDA", valor_colTabla, _companyId, False, "")
 
+        ' CONFREGIONAL es de donde MostrarConfRegional lee los decimales.
+        _database.Update_BD_Local("CONFREGIONAL", "Decimales=" & txtNumDecimales.Text & ",", _companyId, False, "", False, "", "", "", -1L)
         'Grabamos con los decimales como parametro porque sino el tactil no se actualiza con los decimales elegido
         Valor = "NUMDECIMALES='" & txtNumDecimales.Text & "',"
         If optQuitar_Punit.Checked = True Then
@@ -210,16 +212,16 @@ Partial Public Class frm_Principal
             End If
         End If
         ' An empty rate field is saved as 1. Rows 1 and 2 get only the rate, and row 3 also gets a
-        ' name and symbol.
-        Valor = "COTEURO=" & CDbl(IIf(txtCotEuro.Text = "", 1, txtCotEuro.Text)) & ","
-        Dim entrada_join_m1 As String = "ID='1'"
-        _database.Update_BD_Local("MONEDAS", Valor, "", False, entrada_join_m1, False, "", "", "", -1L)
+        ' name and symbol, as "name/symbol" in Moneda. They go to the Divisas rows MostrarConfRegional reads.
+        Valor = "Cotizacion=" & CDbl(IIf(txtCotEuro.Text = "", 1, txtCotEuro.Text)) & ","
+        Dim entrada_join_m1 As String = "id=1"
+        _database.Update_BD_Local("Divisas", Valor, "", False, entrada_join_m1, False, "", "", "", -1L)
 
-        Valor = "COTEURO=" & CDbl(IIf(txtCotDolar.Text = "", 1, txtCotDolar.Text)) & ","
-        Dim entrada_join_m2 As String = "ID='2'"
-        _database.Update_BD_Local("MONEDAS", Valor, "", False, entrada_join_m2, False, "", "", "", -1L)
+        Valor = "Cotizacion=" & CDbl(IIf(txtCotDolar.Text = "", 1, txtCotDolar.Text)) & ","
+        Dim entrada_join_m2 As String = "id=2"
+        _database.Update_BD_Local("Divisas", Valor, "", False, entrada_join_m2, False, "", "", "", -1L)
 
-        _database.GrabacionBD("UPDATE MONEDAS SET COTEURO=" & CDbl(IIf(txtCotOtro.Text = "", 1, txtCotOtro.Text)) & ",NOME='" & Replace(txtNomMoneda.Text, "'", "''") & "',SIMBOLOMON='" & Replace(txtSimboloOtro.Text, "'", "''") & "' WHERE ID='3'")
+        _database.GrabacionBD("UPDATE Divisas SET Cotizacion=" & CDbl(IIf(txtCotOtro.Text = "", 1, txtCotOtro.Text)) & ",Moneda='" & Replace(txtNomMoneda.Text, "'", "''") & "/" & Replace(txtSimboloOtro.Text, "'", "''") & "' WHERE id=3")
 
         Return True
     End Function
@@ -263,6 +265,15 @@ Partial Public Class frm_Principal
             If IsDBNull(oData("NUMFACTURA")) Then valor = 0 Else valor = CType(oData("NUMFACTURA"), Long)
         End If
         Return valor
+    End Function
+    ''' <summary>
+    ''' Código de la tienda cuyos próximos números se actualizan: el ID de la fila de TIENDA que
+    ''' guardar_datos lee.
+    ''' </summary>
+    Private Function idTienda() As String
+        Dim oData As DataTableReader = _database.ConsultaBD_DataTableReader("SELECT ID FROM TIENDA")
+        If oData.Read Then Return oData("ID").ToString
+        Return ""
     End Function
 
     Private Sub LoadFlags()
