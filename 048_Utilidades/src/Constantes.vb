@@ -44,8 +44,8 @@ Public NotInheritable Class Constantes
         Public Const aviso_anual As String = "AvisoAnual"
         Public Const aviso_cadMto As String = "CadMantenimiento"
         Public Const aviso_actualizacion_indebida As String = "ActualizacionIndebida"
-        ''' <summary>Marca del texto que se sustituye por la fecha de caducidad (como en frmAvisoCaducidadTPV).</summary>
-        Public Const FECHA_CADUCIDAD_PLACEHOLDER As String = "%FECHA%"
+        ''' <summary>La fecha de ejemplo del texto de frmAviso, que se sustituye por la fecha de caducidad.</summary>
+        Public Const FECHA_CADUCIDAD_PLACEHOLDER As String = "01/10/2004"
     End Class
 
     Public NotInheritable Class ConexionBD
