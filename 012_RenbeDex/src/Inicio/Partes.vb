@@ -9,6 +9,7 @@ Namespace Inicio
         Friend ReadOnly Lista As String(,) = {
             {"CondicionesUso", "CondicionesUso.frmPrincipal, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"},
+            {"ConfRegional", "ConfRegional.frm_Principal, ConfRegional", "conexion disco proc tamaño idioma"},
             {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"}
         }
 
