@@ -105,20 +105,22 @@ Public Class Razas
     End Function
 End Class
 Public Class Secciones
+    ' Devuelve "código#nombre", o "" si no se recupera nada (como lo lee Secciones).
     Public Function Recuperar(ByVal con As OleDbConnection) As String
-        Dim Resultado = "NULL"
+        Dim Resultado = ""
         ' Unlike the other catalogues, the notes column here has no Observaciones alias.
         Dim MyBuscar As New frm_Principal(con, "SELECT ciSeCodigo as K1,caSeNombre as Seccion,caSeObservaciones from Seccionestb")
         Dim result As DialogResult = MyBuscar.ShowDialog()
         If result = DialogResult.OK Then
-            Resultado = MyBuscar.MyResultado
+            Resultado = Replace(MyBuscar.MyResultado, " - ", "#", 1, 1)
         End If
         Return Resultado
     End Function
 End Class
 Public Class Servicios
+    ' "NO" si no se recupera nada (como lo lee Servicios).
     Public Function Recuperar(ByVal con As OleDbConnection) As String
-        Dim Resultado = "NULL"
+        Dim Resultado = "NO"
         Dim MyBuscar As New frm_Principal(con, "SELECT ciPsCodigo AS K1, caPsNombre AS Servicio, caPsObservaciones AS Observaciones From Serviciostb")
         Dim result As DialogResult = MyBuscar.ShowDialog()
         If result = DialogResult.OK Then
@@ -156,6 +158,43 @@ Public Class Temporadas
         Dim result As DialogResult = MyBuscar.ShowDialog()
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
+        End If
+        Return Resultado
+    End Function
+End Class
+Public Class Empleados
+    ' Devuelve "código-nombre", o RecuperacionCancelada si no se recupera nada (como lo lee Empleados).
+    Public ReadOnly Property RecuperacionCancelada As String = "NULL"
+    Public Function Recuperar(ByVal con As OleDbConnection) As String
+        Dim Resultado = RecuperacionCancelada
+        Dim MyBuscar As New frm_Principal(con, "SELECT codigoEmpleado AS K1, Nombre AS Empleado FROM tbl_Empleados")
+        Dim result As DialogResult = MyBuscar.ShowDialog()
+        If result = DialogResult.OK Then
+            Resultado = Replace(MyBuscar.MyResultado, " - ", "-", 1, 1)
+        End If
+        Return Resultado
+    End Function
+End Class
+Public Class Clientes
+    ' Devuelve "código,nombre", o "" si no se recupera nada (como lo lee Clientes).
+    Public Function Recuperar(ByVal con As OleDbConnection) As String
+        Dim Resultado = ""
+        Dim MyBuscar As New frm_Principal(con, Constantes.Clientes)
+        Dim result As DialogResult = MyBuscar.ShowDialog()
+        If result = DialogResult.OK Then
+            Resultado = Replace(MyBuscar.MyResultado, " - ", ",", 1, 1)
+        End If
+        Return Resultado
+    End Function
+End Class
+Public Class FormasPago
+    ' Devuelve el código y el nombre en dos líneas, o "@@@" si no se recupera nada (como lo lee FormasPago).
+    Public Function Recuperar(ByVal con As OleDbConnection) As String
+        Dim Resultado = "@@@"
+        Dim MyBuscar As New frm_Principal(con, "SELECT Codigo AS K1, Cuenta AS [Forma de Pago] FROM Formas_Pago")
+        Dim result As DialogResult = MyBuscar.ShowDialog()
+        If result = DialogResult.OK Then
+            Resultado = Replace(MyBuscar.MyResultado, " - ", vbCrLf, 1, 1)
         End If
         Return Resultado
     End Function

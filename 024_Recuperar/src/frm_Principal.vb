@@ -17,6 +17,10 @@ Public Class frm_Principal
     Dim miConexionKey As OleDbConnection
 
     Dim queRecupera As String
+    ' La tabla y los campos de código y descripción de la fila que se recupera.
+    Dim tablaRecupera As String
+    Dim campoCodigo As String
+    Dim campoDescripcion As String
 
     Dim clasR As Redimensionar
     Dim clasC As Colorear
@@ -73,7 +77,7 @@ Public Class frm_Principal
     Private Sub Obtener_ClavePadreSocio()
         Dim resul As DataTableReader
         resul = miConexionBD.ConsultaBD_DataTableReader("Select * from " + Constantes.Personal +
-                                                        " where " + Constantes.Personal + dbFields.NC + " = " + Ordenador + " ")
+                                                        " where " + Constantes.Personal + dbFields.NC + " = '" + Ordenador + "' ")
         If resul.Read = True Then
             Pier = resul.Item(dbFields.SCP)
         End If
@@ -118,6 +122,7 @@ Public Class frm_Principal
         lblTitulo.Text = lblTitulo.Text + " " + LCase(queRecupera) + ":"
         'EXTENSIBLE
         Dim CMD As String = ""
+        tablaRecupera = queRecupera
         Select Case queRecupera
             Case Constantes.Tarifas
                 CMD = Tablas.Tarifas
@@ -164,7 +169,15 @@ Public Class frm_Principal
             Case Constantes.Clientes
                 lblTitulo.Text = Replace(lblTitulo.Text, Constantes.Clientes, Textos.TituloClientes)
                 CMD = Tablas.Clientes
+            Case Else
+                ' Los envoltorios de Consultas.vb pasan su propia consulta, y su tabla es la del FROM.
+                CMD = queRecupera
+                tablaRecupera = System.Text.RegularExpressions.Regex.Match(queRecupera, "from\W+(\w+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value
+                lblTitulo.Text = Replace(lblTitulo.Text, LCase(queRecupera), LCase(tablaRecupera))
         End Select
+        ' Los campos de código (el alias K1) y descripción (el que le sigue) de la tabla.
+        campoCodigo = System.Text.RegularExpressions.Regex.Match(CMD, "(\w+)\s+as\s+K1", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value
+        campoDescripcion = System.Text.RegularExpressions.Regex.Match(CMD, "K1\s*,\s*(\w+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value
         'FIN EXTENSIBLE
 
         If CMD.Length > 4 Then
@@ -177,6 +190,7 @@ Public Class frm_Principal
         Dim Tabla_Datos As DataTable
         Tabla_Datos = miConexionBD.ConsultaBD_DataTable(Cmd_Select)
         Tabla_Datos.TableName = NombreTabla
+        If Cmd_Select = queRecupera Then Descripcion.DataPropertyName = Tabla_Datos.Columns(1).ColumnName
         Me.grid_resultado.DataSource = Tabla_Datos
         Dim c As Integer
         For c = 0 To grid_resultado.Columns.Count - 1
@@ -351,12 +365,12 @@ Public Class frm_Principal
             queRecupera = Constantes.Prescriptores Or
             queRecupera = Constantes.Administrativos Or
             queRecupera = Constantes.Ubicaciones Then
-            miConexionBD.Update_BD_Local(queRecupera, campos, miDescripcion, a_Baja, Consultas.WhereCodigo + miCodigo, True, "", "", "", 0)
+            miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, "", "", "", 0)
         Else
             If miDescripcion.Length > 0 Then
-                miConexionBD.Update_BD_Local(queRecupera, campos, miDescripcion, a_Baja, Consultas.WhereCodigo + miCodigo + Consultas.AndDescripcion + miDescripcion + " ", True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, QueX, "", "", Pier)
             Else
-                miConexionBD.Update_BD_Local(queRecupera, campos, miDescripcion, a_Baja, Consultas.WhereCodigo + miCodigo, True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, QueX, "", "", Pier)
             End If
         End If
 
@@ -366,12 +380,12 @@ Public Class frm_Principal
     Private Function comprobarCodigoNumerico(ByVal codigoNum As String, ByVal descripcion As String) As Boolean
         Dim numero As Boolean = False
 
-        Dim miCMD As String = "select * from " + queRecupera + Consultas.WhereCodigoNumerico + codigoNum +
-            Consultas.AndDescripcionNumerico + descripcion + " "
+        Dim miCMD As String = "select * from " + tablaRecupera + EnTabla(Consultas.WhereCodigoNumerico) + codigoNum +
+            EnTabla(Consultas.AndDescripcionNumerico) + descripcion + "'"
 
         If queRecupera = Constantes.GruposLaborales Then
-            miCMD = "select * from " + queRecupera + Consultas.WhereCodigoNumericoGrupo + codigoNum +
-                Consultas.AndDescripcionNumerico + descripcion + " "
+            miCMD = "select * from " + tablaRecupera + Consultas.WhereCodigoNumericoGrupo + codigoNum +
+                Consultas.AndDescripcionNumerico + descripcion + "'"
         End If
 
         If queRecupera = Constantes.Ejercicios Then
@@ -384,6 +398,11 @@ Public Class frm_Principal
 
         comprobarCodigoNumerico = numero
 
+    End Function
+
+    ' Las condiciones de Consultas con los campos de código y descripción de la tabla que se recupera.
+    Private Function EnTabla(ByVal condicion As String) As String
+        Return Replace(Replace(condicion, "Codigo ", campoCodigo + " "), "Descripcion ", campoDescripcion + " ")
     End Function
 
     Private Sub ImagenTitulo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagenTitulo.Click

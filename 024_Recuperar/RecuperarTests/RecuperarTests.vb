@@ -1,0 +1,142 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Windows.Forms
+
+Public Class RecuperarTests
+    Implements IDisposable
+
+    ' Cada prueba trabaja sobre una base de datos nueva, que el sustituto de OleDb crea desde schema/.
+    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly cn As OleDbConnection
+
+    Public Sub New()
+        Directory.CreateDirectory(carpeta)
+        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
+        cn.Open()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        cn.Close()
+        Directory.Delete(carpeta, True)
+    End Sub
+
+    Private Sub Ejecutar(ParamArray sentencias As String())
+        For Each sentencia In sentencias
+            Using cmd As New OleDbCommand(sentencia, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Function Leer(consulta As String) As Object
+        Using cmd As New OleDbCommand(consulta, cn)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ' Recuperar pasa por Utilidades.ConexionBD.Update_BD_Local, hecho de textos ocultos (Resources.StringResource):
+    ' hoy lanza ArgumentException y no llega a la base de datos.
+    Private Const SinUpdate As String = "Utilidades.ConexionBD.Update_BD_Local is built on hidden strings and throws"
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    ' Llama al envoltorio y, con el diálogo ya abierto, hace en él lo que haría el usuario.
+    Private Shared Function Usar(envoltorio As Func(Of String), usuario As Action(Of Form)) As String
+        Dim fallo As Exception = Nothing
+        Dim enDialogo As EventHandler = Nothing
+        enDialogo = Sub()
+                        RemoveHandler Application.Idle, enDialogo
+                        Dim f = Application.OpenForms.Cast(Of Form)().First(Function(x) x.Name = "frm_Principal")
+                        Try
+                            usuario(f)
+                        Catch ex As Exception
+                            fallo = ex
+                            f.Close()
+                        End Try
+                    End Sub
+        AddHandler Application.Idle, enDialogo
+        Dim resultado = envoltorio()
+        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
+        Return resultado
+    End Function
+
+    Private Shared Function Filas(f As Form) As List(Of String)
+        Return Ctl(Of DataGridView)(f, "grid_resultado").Rows.Cast(Of DataGridViewRow)().
+            Select(Function(r) r.Cells("Codigo").Value.ToString() & " " & r.Cells("Descripcion").Value.ToString()).ToList()
+    End Function
+
+    <Fact(Skip:=SinUpdate)>
+    Public Sub Secciones_RecuperaLaSeccionBorradaYDevuelveSuCodigo()
+        Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Bebidas', #2024-03-01#)")
+        Dim vistas As List(Of String) = Nothing
+        Dim r = Usar(Function() New Recuperar.Secciones().Recuperar(cn),
+                     Sub(f)
+                         vistas = Filas(f)
+                         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+                     End Sub)
+        Assert.Equal({"5 Bebidas"}, vistas)
+        Assert.Equal("5#Bebidas", r)
+        Assert.Equal(DBNull.Value, Leer("SELECT F_BAJA FROM Seccionestb WHERE ciSeCodigo = 5"))
+    End Sub
+
+    <Fact>
+    Public Sub Aceptar_ConElCodigoEnUsoAvisaYNoRecupera()
+        Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Bebidas', #2024-03-01#)",
+                 "INSERT INTO Seccionestb (ciSeCodigo, caSeNombre) VALUES (5, 'Refrescos')")
+        Dim avisos As Integer = 0
+        Dim r = Usar(Function() New Recuperar.Secciones().Recuperar(cn),
+                     Sub(f)
+                         Dim grid = Ctl(Of DataGridView)(f, "grid_resultado")
+                         grid.CurrentCell = grid.Rows(0).Cells("Codigo")
+                         Dim cerrarAviso As EventHandler = Nothing
+                         cerrarAviso = Sub()
+                                           Dim aviso = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x IsNot f)
+                                           If aviso Is Nothing Then Return
+                                           RemoveHandler Application.Idle, cerrarAviso
+                                           avisos += 1
+                                           aviso.Close()
+                                       End Sub
+                         AddHandler Application.Idle, cerrarAviso
+                         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+                         Ctl(Of Button)(f, "cmdCancelar").PerformClick()
+                     End Sub)
+        Assert.Equal(1, avisos)
+        Assert.Equal("", r)
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM Seccionestb WHERE F_BAJA IS NOT NULL")))
+    End Sub
+
+    <Fact(Skip:=SinUpdate)>
+    Public Sub Clientes_ListaSoloLosBorradosYDevuelveCodigoYNombre()
+        Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, F_BAJA) VALUES (1, 'Ana', #2024-01-10#)",
+                 "INSERT INTO CLIENTES (Codigo, Nombre) VALUES (2, 'Luis')")
+        Dim vistas As List(Of String) = Nothing
+        Dim r = Usar(Function() New Recuperar.Clientes().Recuperar(cn),
+                     Sub(f)
+                         vistas = Filas(f)
+                         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+                     End Sub)
+        Assert.Equal({"1 Ana"}, vistas)
+        Assert.Equal("1,Ana", r)
+        Assert.Equal(DBNull.Value, Leer("SELECT F_BAJA FROM CLIENTES WHERE Codigo = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub Cancelar_DevuelveElValorQueEsperaCadaLlamador()
+        Dim cancelar As Action(Of Form) = Sub(f) Ctl(Of Button)(f, "cmdCancelar").PerformClick()
+        Dim empleados As New Recuperar.Empleados
+        Assert.Equal(empleados.RecuperacionCancelada, Usar(Function() empleados.Recuperar(cn), cancelar))
+        Assert.Equal("@@@", Usar(Function() New Recuperar.FormasPago().Recuperar(cn), cancelar))
+        Assert.Equal("NO", Usar(Function() New Recuperar.Servicios().Recuperar(cn), cancelar))
+    End Sub
+
+    <Fact(Skip:=SinUpdate)>
+    Public Sub Empleados_YFormasPago_DevuelvenCodigoYNombreComoLosLeenSusLlamadores()
+        Ejecutar("INSERT INTO tbl_Empleados (codigoEmpleado, Nombre, F_BAJA) VALUES (7, 'Eva', #2024-02-02#)",
+                 "INSERT INTO Formas_Pago (Codigo, Cuenta, F_BAJA) VALUES (3, 'Tarjeta', #2024-02-02#)")
+        Dim aceptar As Action(Of Form) = Sub(f) Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+        Assert.Equal("7-Eva", Usar(Function() New Recuperar.Empleados().Recuperar(cn), aceptar))
+        Assert.Equal("3" & vbCrLf & "Tarjeta", Usar(Function() New Recuperar.FormasPago().Recuperar(cn), aceptar))
+    End Sub
+End Class
