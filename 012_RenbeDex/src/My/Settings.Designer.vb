@@ -17,10 +17,19 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        'La dirección del servidor de licencias de msCounter: esta máquina (su sustituto en stubs/ServidorLicencias).
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/")>  _
+        Public ReadOnly Property ServidorLicencias() As String
+            Get
+                Return CType(Me("ServidorLicencias"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
-Namespace AppHost
+Namespace My
     
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -2,13 +2,13 @@ Option Strict Off
 Imports System.Data.OleDb
 Namespace RenbeDex
 Public Class ComprobarActualizacion
-    Dim cn As ConexionNet
+    Dim cn As Utilidades.ConexionBD
     Dim CDISCO_NUM As String
     Dim pa As String
     Dim con As OleDbConnection
     Sub New(ByVal con As OleDb.OleDbConnection, ByVal disco_num As String, ByVal procAzure As String)
         Me.con = con
-        cn = New ConexionNet(con)
+        cn = New Utilidades.ConexionBD(con)
         CDISCO_NUM = disco_num
         pa = procAzure
     End Sub
@@ -33,14 +33,14 @@ Public Class ComprobarActualizacion
             ' tomorrow, and returns False.
             If VERSIONACTUAL = 90 Then
                 If INTENTOSACTUALIZCION < 3 Then
-                    Sql = "UPDATE USUAPP SET INTENTOSACTUALIZCION =" & INTENTOSACTUALIZCION + 1 & ";"
-                    cn.Update_BD_Local("USUAPP", Sql, "", False, , False, , , , -1)
+                    Sql = "UPDATE USUAPP SET INTENTOSACTUALIZCION =" & INTENTOSACTUALIZCION + 1
+                    cn.GrabacionBD(Sql)
                     resultado = True
                 Else
-                    Sql = "UPDATE USUAPP SET VERSIONACTUAL =" & 1 & ";"
-                    Sql = Sql & "UPDATE USUAPP SET FECHAACTUALIZACION ='" & Date.Now.AddDays(1).ToString("dd/MM/yyyy") & ";"
-                    Sql = Sql & "UPDATE USUAPP SET INTENTOSACTUALIZCION =" & 0 & ";"
-                    cn.Update_BD_Local("USUAPP", Sql, "", False, , False, , , , -1)
+                    Sql = "UPDATE USUAPP SET VERSIONACTUAL =" & 1 & ","
+                    Sql = Sql & "FECHAACTUALIZACION ='" & Date.Now.AddDays(1).ToString("dd/MM/yyyy") & "',"
+                    Sql = Sql & "INTENTOSACTUALIZCION =" & 0
+                    cn.GrabacionBD(Sql)
                 End If
 
             Else
@@ -48,9 +48,9 @@ Public Class ComprobarActualizacion
                 ' tomorrow, the counter rises at most once per day. Example: 89 becomes 90, and
                 ' the next matching run enters the attempt branch.
                 If FECHAACTUALIZACION = stringfechahoy Then
-                    Sql = "UPDATE USUAPP SET VERSIONACTUAL =" & VERSIONACTUAL + 1 & ";"
-                    Sql = Sql & "UPDATE USUAPP SET FECHAACTUALIZACION ='" & Date.Now.AddDays(1).ToString("dd/MM/yyyy") & ";"
-                    cn.Update_BD_Local("USUAPP", Sql, "", False, , False, , , , -1)
+                    Sql = "UPDATE USUAPP SET VERSIONACTUAL =" & VERSIONACTUAL + 1 & ","
+                    Sql = Sql & "FECHAACTUALIZACION ='" & Date.Now.AddDays(1).ToString("dd/MM/yyyy") & "'"
+                    cn.GrabacionBD(Sql)
                 End If
 
             End If

@@ -1,7 +1,7 @@
 Imports RenbeDex
 Namespace RenbeDex
 Public Class ComprobarPromocion
-    Private cnn As ConexionNet
+    Private cnn As Utilidades.ConexionBD
     Private pDiscoNum As String
     Private pProcAzure As String
     Private DuracionMinutosPromo As Long = 0
@@ -10,7 +10,7 @@ Public Class ComprobarPromocion
 
     Public Sub New(con As OleDb.OleDbConnection, disco_num As String, procAzure As String, codPromo As String)
         cnnSQL = con
-        cnn = New ConexionNet(con)
+        cnn = New Utilidades.ConexionBD(con)
         pDiscoNum = disco_num
         pProcAzure = procAzure
         pCodPromo = codPromo
@@ -24,9 +24,9 @@ Public Class ComprobarPromocion
     End Sub
     Public Sub BorrarPromocion()
         Dim Msg As Integer
-        Msg = cnn.GrabacionBD("delete from promo_clientes_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'")
-        Msg = cnn.GrabacionBD("delete from promo_pantallas_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'")
-        Msg = cnn.GrabacionBD("delete from promo_parametros_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'")
+        Msg = cnn.GrabacionBD("delete from promo_clientes_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'")
+        Msg = cnn.GrabacionBD("delete from promo_pantallas_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'")
+        Msg = cnn.GrabacionBD("delete from promo_parametros_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'")
     End Sub
     Public Function EsDiaPromocion(Fecha As Date) As Boolean
         Dim Resul As Boolean = False
@@ -50,11 +50,11 @@ Public Class ComprobarPromocion
             '----------------------------------------------------------------------------------
             '---------BORRAR PROMOCION-------------------------------------------------
             Dim Msg As Integer
-            Msg = cnn.GrabacionBD("delete from promo_clientes_new where DISCO_NUMERO=" + pDiscoNum +
+            Msg = cnn.GrabacionBD("delete from promo_clientes_new where DISCO_NUMERO='" + pDiscoNum +
                             pProcAzure + "'")
-            Msg = cnn.GrabacionBD("delete from promo_pantallas_new where DISCO_NUMERO=" + pDiscoNum +
+            Msg = cnn.GrabacionBD("delete from promo_pantallas_new where DISCO_NUMERO='" + pDiscoNum +
                             pProcAzure + "'")
-            Msg = cnn.GrabacionBD("delete from promo_parametros_new where DISCO_NUMERO=" + pDiscoNum +
+            Msg = cnn.GrabacionBD("delete from promo_parametros_new where DISCO_NUMERO='" + pDiscoNum +
                                 pProcAzure + "'")
             '--------------------------------------------------------------------------------
             '------INSERTAR PROMOCION-------------------------------------
@@ -62,22 +62,22 @@ Public Class ComprobarPromocion
             "desactivar_art_nuevos, DESCRIPCION, DISCO_NUMERO) values (" +
             CStr(IdPromocion) + "," +
             CStr(Prioridad) + ",0,'" +
-            HoraInicioPromo + "'," +
+            HoraInicioPromo + "','" +
             pDiscoNum +
             pProcAzure + "'" +
             ")")
             Msg = cnn.GrabacionBD("insert into promo_pantallas_new (ID_PROMO, PARAMETRO_NUM, " +
-                   " valores) values ('" +
-                   CStr(IdPromocion) + "'," +
+                   " DISCO_NUMERO) values ('" +
+                   CStr(IdPromocion) + "','" +
                    CStr(PorcenDescuento) +
-                   "'," +
+                   "','" +
                    pDiscoNum + pProcAzure +
                    "')")
             Msg = cnn.GrabacionBD("insert into promo_clientes_new (ID_PROMO, ID_CLIENTE, " +
                             "DISCO_NUMERO, DESCRIPCION) values ('" +
                             CStr(IdPromocion) + "','" +
                             HoraFinPromo +
-                            "'," + pDiscoNum + pProcAzure +
+                            "','" + pDiscoNum + pProcAzure +
                             "'," + CStr(DuracionMinutosPromo) + ")")
         End If
         Return Resul
@@ -91,13 +91,13 @@ Public Class ComprobarPromocion
         Dim PorcenDescuento As Double = 0
         Dim HoraFinPromoNum As Long = -1
         Dim Tipo As Long = 0
-        Dim Sql As String = "select * from promo_parametros_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'"
+        Dim Sql As String = "select * from promo_parametros_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'"
         Dim dtr As DataTableReader = cnn.ConsultaBD_DataTableReader(Sql)
         If dtr.Read = True Then
             Hay = True
             Valor = CStr(dtr.Item("id_promo"))
             FechaIni = CDate(dtr.Item("DESCRIPCION"))
-            Dim Msg1 As String = CStr(dtr.Item("valores"))
+            Dim Msg1 As String = CStr(dtr.Item("MINIMO_2_SESIONES"))
             Msg1 = Msg1.Replace(" ", "")
             Msg1 = Msg1.Replace(":", "")
             HoraFinPromoNum = CLng(Msg1)
@@ -105,15 +105,15 @@ Public Class ComprobarPromocion
         dtr.Close()
         If Hay = True Then
             Dim FechaIniPromo As Date = New Date(FechaIni.Year, FechaIni.Month, FechaIni.Day, 10, 0, 0)
-            Sql = "select * from promo_pantallas_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'"
+            Sql = "select * from promo_pantallas_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'"
             dtr = cnn.ConsultaBD_DataTableReader(Sql)
-            If dtr.Read = True Then PorcenDescuento = CDbl(dtr.Item("DESCRIPCION"))
+            If dtr.Read = True Then PorcenDescuento = CDbl(dtr.Item("PARAMETRO_NUM"))
             dtr.Close()
-            Sql = "select * from promo_clientes_new where DISCO_NUMERO=" + pDiscoNum + pProcAzure + "'"
+            Sql = "select * from promo_clientes_new where DISCO_NUMERO='" + pDiscoNum + pProcAzure + "'"
             dtr = cnn.ConsultaBD_DataTableReader(Sql)
             If dtr.Read = True Then
-                FechaFinPromo = CDate(dtr.Item("DESCRIPCION"))
-                DuracionMinutosPromo = CLng(dtr.Item("id_promo"))
+                FechaFinPromo = CDate(dtr.Item("ID_CLIENTE"))
+                DuracionMinutosPromo = CLng(dtr.Item("DESCRIPCION"))
             End If
             dtr.Close()
             If PorcenDescuento > 0 And (FechaIniPromo <= Date.Now) Then

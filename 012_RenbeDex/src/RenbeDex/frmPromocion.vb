@@ -7,7 +7,7 @@ Public Class frmPromocion
     Inherits System.Windows.Forms.Form
 
 #Region "Declaraciones"
-    Dim _Conexion As ConexionNet
+    Dim _Conexion As Utilidades.ConexionBD
     Private cP_Entidad As String, cP_BD As String, iHorasPromo As Long = 0
     Private dFechaCidColab As DateTime, PosicionInicial As Integer, PosicionArriba As Integer
     Private cnConexion As OleDbConnection
@@ -35,7 +35,7 @@ Public Class frmPromocion
 
         ' Add any initialization after the InitializeComponent() call.
         cnConexion = conexion
-        _Conexion = New ConexionNet(cnConexion)
+        _Conexion = New Utilidades.ConexionBD(cnConexion)
         Mitam = _tam
 
         cNomPromo = _promo
@@ -150,7 +150,7 @@ Public Class frmPromocion
                     sSQL = "SELECT MAX(Id_ExPromo) AS Id_Promocion FROM Cod_ExPromocion WHERE Entidad = '" & SqlTexto(cP_Entidad & cP_BD) & "'"
                     dtable_R = _Conexion.ConsultaBD_DataTableReader(sSQL)
                     If dtable_R.Read Then
-                        If Not IsDBNull(dtable_R("FranjaHoraria")) Then
+                        If Not IsDBNull(dtable_R("Id_Promocion")) Then
                             iId_ExPromo = CLng(dtable_R("Id_Promocion"))
                         End If
                     End If
@@ -209,10 +209,10 @@ Public Class frmPromocion
 
 #Region "Log Dorverel"
     Friend Sub MarkDiscountUsed(ByVal IdPromocion As Long)
-        _Conexion.Update_BD_Local("Cod_PromocionColaborador", "Imagen_Mostrada", "", False, "Id_Promocion = " & IdPromocion & " AND Entidad = '" & SqlTexto(cP_Entidad & cP_BD) & "'", False, "", "", "", -1)
+        _Conexion.GrabacionBD("UPDATE Cod_PromocionColaborador SET Imagen_Mostrada = True WHERE Id_Promocion = " & IdPromocion & " AND Entidad = '" & SqlTexto(cP_Entidad & cP_BD) & "'")
     End Sub
     Friend Sub MarkDiscountViewed(ByVal IdPromocion As Long)
-        _Conexion.Update_BD_Local("Cod_PromocionColaborador", "Imagen_Pulsada", "", False, "Id_Promocion = " & IdPromocion & " AND Entidad = '" & SqlTexto(cP_Entidad & cP_BD) & "'", False, "", "", "", -1)
+        _Conexion.GrabacionBD("UPDATE Cod_PromocionColaborador SET Imagen_Pulsada = True WHERE Id_Promocion = " & IdPromocion & " AND Entidad = '" & SqlTexto(cP_Entidad & cP_BD) & "'")
     End Sub
 #End Region
 

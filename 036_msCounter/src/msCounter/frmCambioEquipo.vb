@@ -136,7 +136,7 @@ Public Class frmCambioEquipo
 
         pais = RegionInfo.CurrentRegion.ToString()
 
-        Dim url As String = "http://servicios.example/cambioequipo.php?Dispositivo=" & sDisco &
+        Dim url As String = My.Settings.ServidorLicencias & "cambioequipo.php?Dispositivo=" & sDisco &
             "&Proceso=" & sProceso &
             "&ASESOR=" & ASESOR &
             "&Nom_ASESOR=" & ASESOR &

@@ -272,7 +272,7 @@ Public Class frmSolicitar
         ' locale.
         valoresW(10) = Date.Now.ToShortDateString
 
-        enviado = enviarViaWindows("Casillas2018.asp?QUIT=BIEN", camposW, valoresW, mens)
+        enviado = enviarViaWindows(My.Settings.ServidorLicencias & "Casillas2018.asp?QUIT=BIEN&", camposW, valoresW, mens)
 
         registrarEnvio()
 

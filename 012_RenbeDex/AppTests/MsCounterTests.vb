@@ -1,0 +1,26 @@
+Imports msCounter
+
+Public Class MsCounterTests
+    Private Shared Function Ventana(ByVal c As OleDb.OleDbConnection) As frmCambioEquipo
+        Dim bd As New Utilidades.ConexionBD(c)
+        Return New frmCambioEquipo(New Utilidades.Utilidades1(bd, "DISCO", "PROC", "BASEDATOS", ""), bd, "DISCO", "PROC", New Utilidades.Redimensionar(c, "DISCO", "PROC"))
+    End Function
+
+    <Fact>
+    Public Sub ElCambioDeEquipoNoEnviaNadaSinUnEmailValido()
+        Dim c = NuevaBase()
+        Ejecutar(c, "INSERT INTO Variable (Nombre, Texto) VALUES ('Asesor', 'Ana')")
+        Dim servidor = ServidorLicencias.Iniciar(Global.My.Settings.ServidorLicencias)
+        Try
+            Dim f = Ventana(c)
+            f.Show()
+            f.txtEmail.Text = "sin arroba"
+            Responder(DialogResult.OK)
+            f.cmdEnvio.PerformClick()
+            Assert.Empty(ServidorLicencias.Peticiones)
+            f.Close()
+        Finally
+            servidor.Stop()
+        End Try
+    End Sub
+End Class
