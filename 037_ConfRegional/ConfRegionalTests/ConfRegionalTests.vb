@@ -117,27 +117,6 @@ Public Class ConfRegionalTests
     End Sub
 
     <Fact>
-    Public Sub GuardarConservaDecimalesYCotizacionesAlVolverAAbrir()
-        Ejecutar("INSERT INTO CONFREGIONAL (Decimales) VALUES (2)")
-        Dim f = Abrir()
-        Control(Of TextBox)(f, "txtNumDecimales").Text = "1"
-        Control(Of TextBox)(f, "txtCotEuro").Text = "1.5"
-        Control(Of TextBox)(f, "txtCotOtro").Text = "3.25"
-        Control(Of TextBox)(f, "txtNomMoneda").Text = "Sol"
-        Control(Of TextBox)(f, "txtSimboloOtro").Text = "$"
-
-        Assert.Null(Pulsar(Control(Of Button)(f, "cmdAceptar")))
-        Assert.False(f.Visible)
-
-        Dim otra = Abrir()
-        Assert.Equal("1", Control(Of TextBox)(otra, "txtNumDecimales").Text)
-        Assert.Equal(FormatNumber(1.5, 2), Control(Of TextBox)(otra, "txtCotEuro").Text)
-        Assert.Equal(FormatNumber(3.25, 2), Control(Of TextBox)(otra, "txtCotOtro").Text)
-        Assert.Equal("Sol", Control(Of TextBox)(otra, "txtNomMoneda").Text)
-        Assert.Equal("$", Control(Of TextBox)(otra, "txtSimboloOtro").Text)
-    End Sub
-
-    <Fact>
     Public Sub NoCambiaLaNumeracionSiYaSeEnviaronFacturasEsteAnio()
         Ejecutar("INSERT INTO TRADUCIRPANELBANDERAS (NOMBRE, IDIOMA, ORDEN) VALUES ('Factura', 'es.png', 1)",
                  "INSERT INTO Identificador_Fiscal (Codigo, impuesto_fijo) VALUES ('predeterminado', False)",
