@@ -107,6 +107,7 @@ Partial Public Class frm_Principal
         ElseIf _cadenaTres.Contains("swTP_Gratificaciones") Then
             sTextoQR = "https://docs.example/guestaccess.aspx?guestaccesstoken=YOUR_GUEST_ACCESS_TOKEN_GRATIFICACIONES&docid=YOUR_DOC_ID_GRATIFICACIONES"
         End If
+        _direccionQR = sTextoQR
 
         Dim qrCodificador As New ThoughtWorks.QRCode.Codec.QRCodeEncoder()
 

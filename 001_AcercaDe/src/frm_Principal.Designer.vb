@@ -51,4 +51,5 @@ Partial Class frm_Principal
     Friend WithEvents lblUltimaActualizacion As Label
     Friend WithEvents Label26 As Label
     Friend WithEvents Label27 As Label
+    Friend WithEvents lblVersionGrati As Label
 End Class

@@ -7,6 +7,7 @@ Namespace Inicio
     Friend Module Partes
 
         Friend ReadOnly Lista As String(,) = {
+            {"AcercaDe", "AcercaDe.frm_Principal, AcercaDe", "conexion disco proc procAzure tamaño idioma"},
             {"CondicionesUso", "CondicionesUso.frmPrincipal, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"ConfRegional", "ConfRegional.frm_Principal, ConfRegional", "conexion disco proc tamaño idioma"},
