@@ -1,9 +1,9 @@
 Imports msCounter
 
 Public Class MsCounterTests
+    ''' <summary>La ventana como la abre el arranque (Inicio CambioEquipo).</summary>
     Private Shared Function Ventana(ByVal c As OleDb.OleDbConnection) As frmCambioEquipo
-        Dim bd As New Utilidades.ConexionBD(c)
-        Return New frmCambioEquipo(New Utilidades.Utilidades1(bd, "DISCO", "PROC", "BASEDATOS", ""), bd, "DISCO", "PROC", New Utilidades.Redimensionar(c, "DISCO", "PROC"))
+        Return CType(Inicio.Programa.AbrirParte("CambioEquipo", c), frmCambioEquipo)
     End Function
 
     <Fact>

@@ -11,7 +11,8 @@ Namespace Inicio
             {"CondicionesUso", "CondicionesUso.frmPrincipal, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"ConfRegional", "ConfRegional.frm_Principal, ConfRegional", "conexion disco proc tamaño idioma"},
-            {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"}
+            {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"},
+            {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
     End Module

@@ -68,7 +68,8 @@ Namespace Inicio
 
             Dim valores As New Dictionary(Of String, Object) From {
                 {"conexion", conexion}, {"disco", disco}, {"proc", proc}, {"procAzure", proc},
-                {"tamaño", New Utilidades.Redimensionar(conexion, disco, proc)}, {"idioma", idioma}}
+                {"tamaño", New Utilidades.Redimensionar(conexion, disco, proc)}, {"idioma", idioma}, {"bd", bd},
+                {"utilidades", New Utilidades.Utilidades1(bd, disco, proc, Path.GetFileNameWithoutExtension(conexion.DataSource), Application.StartupPath)}}
             Dim parametros As New List(Of Object)
             For Each argumento In argumentos
                 parametros.Add(valores(argumento))
