@@ -4,59 +4,15 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 Public Class BuscarTests
-    Implements IDisposable
-
-    ' Cada prueba trabaja sobre una base de datos nueva, que el sustituto de OleDb crea desde schema/.
-    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly cn As OleDbConnection
+    Inherits PruebaConBaseDatos
 
     Public Sub New()
-        Directory.CreateDirectory(carpeta)
-        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
-        cn.Open()
         Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, Apellido, Ruc, Telefono, Direccion) VALUES (1, 'Ana', 'Pérez', 'R1', '111', 'Calle 1')",
                  "INSERT INTO CLIENTES (Codigo, Nombre, Apellido, Ruc, Telefono, Direccion) VALUES (2, 'Luis', 'Gómez', 'R2', '222', 'Calle 2')",
                  "INSERT INTO CLIENTES (Codigo, Nombre, Apellido, Ruc, Telefono, Direccion) VALUES (3, 'Marta', 'Ruiz', 'R3', '333', 'Calle 3')",
                  "INSERT INTO FORMA_PAGO (id, Nombre) VALUES (1, 'Efectivo')",
                  "INSERT INTO FORMA_PAGO (id, Nombre) VALUES (2, 'Tarjeta')")
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        cn.Close()
-        Directory.Delete(carpeta, True)
-    End Sub
-
-    Private Sub Ejecutar(ParamArray sentencias As String())
-        For Each sentencia In sentencias
-            Using cmd As New OleDbCommand(sentencia, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
-    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
-        Return CType(f.Controls.Find(nombre, True)(0), T)
-    End Function
-
-    ' Llama a la fachada y, con el selector ya abierto, hace en él lo que haría el usuario.
-    Private Shared Function Usar(fachada As Func(Of String), usuario As Action(Of Form)) As String
-        Dim fallo As Exception = Nothing
-        Dim enSelector As EventHandler = Nothing
-        enSelector = Sub()
-                         RemoveHandler Application.Idle, enSelector
-                         Dim f = Application.OpenForms.Cast(Of Form)().First(Function(x) x.Name = "frm_Principal")
-                         Try
-                             usuario(f)
-                         Catch ex As Exception
-                             fallo = ex
-                             f.Close()
-                         End Try
-                     End Sub
-        AddHandler Application.Idle, enSelector
-        Dim resultado = fachada()
-        If fallo IsNot Nothing Then Throw New Exception("En el selector", fallo)
-        Return resultado
-    End Function
 
     Private Shared Sub DobleClic(grid As DataGridView, fila As Integer)
         GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).

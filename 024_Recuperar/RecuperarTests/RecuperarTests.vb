@@ -3,64 +3,11 @@ Imports System.IO
 Imports System.Windows.Forms
 
 Public Class RecuperarTests
-    Implements IDisposable
-
-    ' Cada prueba trabaja sobre una base de datos nueva, que el sustituto de OleDb crea desde schema/.
-    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly cn As OleDbConnection
-
-    Public Sub New()
-        Directory.CreateDirectory(carpeta)
-        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
-        cn.Open()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        cn.Close()
-        Directory.Delete(carpeta, True)
-    End Sub
-
-    Private Sub Ejecutar(ParamArray sentencias As String())
-        For Each sentencia In sentencias
-            Using cmd As New OleDbCommand(sentencia, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
-    Private Function Leer(consulta As String) As Object
-        Using cmd As New OleDbCommand(consulta, cn)
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
+    Inherits PruebaConBaseDatos
 
     ' Recuperar pasa por Utilidades.ConexionBD.Update_BD_Local, hecho de textos ocultos (Resources.StringResource):
     ' hoy lanza ArgumentException y no llega a la base de datos.
     Private Const SinUpdate As String = "Utilidades.ConexionBD.Update_BD_Local is built on hidden strings and throws"
-
-    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
-        Return CType(f.Controls.Find(nombre, True)(0), T)
-    End Function
-
-    ' Llama al envoltorio y, con el diálogo ya abierto, hace en él lo que haría el usuario.
-    Private Shared Function Usar(envoltorio As Func(Of String), usuario As Action(Of Form)) As String
-        Dim fallo As Exception = Nothing
-        Dim enDialogo As EventHandler = Nothing
-        enDialogo = Sub()
-                        RemoveHandler Application.Idle, enDialogo
-                        Dim f = Application.OpenForms.Cast(Of Form)().First(Function(x) x.Name = "frm_Principal")
-                        Try
-                            usuario(f)
-                        Catch ex As Exception
-                            fallo = ex
-                            f.Close()
-                        End Try
-                    End Sub
-        AddHandler Application.Idle, enDialogo
-        Dim resultado = envoltorio()
-        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
-        Return resultado
-    End Function
 
     Private Shared Function Filas(f As Form) As List(Of String)
         Return Ctl(Of DataGridView)(f, "grid_resultado").Rows.Cast(Of DataGridViewRow)().

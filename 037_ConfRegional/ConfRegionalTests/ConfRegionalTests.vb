@@ -4,35 +4,7 @@ Imports System.Windows.Forms
 Imports ConfRegional
 
 Public Class ConfRegionalTests
-    Implements IDisposable
-
-    ' Cada prueba trabaja sobre una base de datos nueva, que el sustituto de OleDb crea desde schema/.
-    Private ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly cn As OleDbConnection
-
-    Public Sub New()
-        Directory.CreateDirectory(carpeta)
-        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
-        cn.Open()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
-        Next
-        cn.Close()
-        Directory.Delete(carpeta, True)
-    End Sub
-
-    Private Sub Ejecutar(ParamArray sql() As String)
-        For Each s In sql
-            Call New OleDbCommand(s, cn).ExecuteNonQuery()
-        Next
-    End Sub
-
-    Private Function Leer(sql As String) As Object
-        Return New OleDbCommand(sql, cn).ExecuteScalar()
-    End Function
+    Inherits PruebaConBaseDatos
 
     ' La pantalla como la abren las otras partes y el inicio.
     Private Function Abrir() As frm_Principal
@@ -40,10 +12,6 @@ Public Class ConfRegionalTests
         f.Show()
         Application.DoEvents()
         Return f
-    End Function
-
-    Private Shared Function Control(Of T As Control)(f As Control, nombre As String) As T
-        Return CType(f.Controls.Find(nombre, True)(0), T)
     End Function
 
     ' Pulsa el botón cerrando las ventanas modales (avisos) que abra; devuelve el título de la última.
@@ -65,7 +33,7 @@ Public Class ConfRegionalTests
 
     ' Pulsa el recuadro de un formato del panel de banderas.
     Private Shared Sub PulsarFormato(f As frm_Principal, nombre As String)
-        Dim panel = Control(Of PanelTactil.PanelTactil)(f, "panelBanderas")
+        Dim panel = Ctl(Of PanelTactil.PanelTactil)(f, "panelBanderas")
         Dim recuadro = Todos(panel).OfType(Of PanelTactil.ObjetoPanel)().First(Function(o) o.TextoLabel = nombre)
         Dim imagen = Todos(recuadro).OfType(Of PictureBox)().First()
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(imagen, {EventArgs.Empty})
@@ -85,19 +53,19 @@ Public Class ConfRegionalTests
 
         Dim f = Abrir()
 
-        Assert.Equal("1", Control(Of TextBox)(f, "txtNumDecimales").Text)
-        Assert.Equal("120", Control(Of TextBox)(f, "txtFactInicial").Text)
-        Assert.Equal("IGV", Control(Of TextBox)(f, "txtNomImpuesto").Text)
-        Assert.Equal("B123", Control(Of TextBox)(f, "txtidFiscal").Text)
-        Assert.True(Control(Of RadioButton)(f, "optSi_SegundoImp").Checked)
-        Assert.True(Control(Of CheckBox)(f, "chkActivarFormatFactura").Checked)
-        Assert.True(Control(Of Panel)(f, "frBoleta").Visible)
-        Dim formatos = Todos(Control(Of PanelTactil.PanelTactil)(f, "panelBanderas")).OfType(Of PanelTactil.ObjetoPanel)().Select(Function(o) o.TextoLabel)
+        Assert.Equal("1", Ctl(Of TextBox)(f, "txtNumDecimales").Text)
+        Assert.Equal("120", Ctl(Of TextBox)(f, "txtFactInicial").Text)
+        Assert.Equal("IGV", Ctl(Of TextBox)(f, "txtNomImpuesto").Text)
+        Assert.Equal("B123", Ctl(Of TextBox)(f, "txtidFiscal").Text)
+        Assert.True(Ctl(Of RadioButton)(f, "optSi_SegundoImp").Checked)
+        Assert.True(Ctl(Of CheckBox)(f, "chkActivarFormatFactura").Checked)
+        Assert.True(Ctl(Of Panel)(f, "frBoleta").Visible)
+        Dim formatos = Todos(Ctl(Of PanelTactil.PanelTactil)(f, "panelBanderas")).OfType(Of PanelTactil.ObjetoPanel)().Select(Function(o) o.TextoLabel)
         Assert.Equal({"Factura", "Boleta"}, formatos.ToArray())
         Assert.Equal(3L, Leer("SELECT COUNT(*) FROM Divisas"))
-        Assert.Equal(FormatNumber(0.75, 2), FormatNumber(Control(Of TextBox)(f, "txtCotDolar").Text, 2))
-        Assert.Equal(Control(Of Label)(f, "Label9").Left - 15, Control(Of LocucionVoz.LocucionVozMini)(f, "LocucionVozMini1").Left)
-        Assert.False(Control(Of Panel)(f, "fm_boton").Visible)
+        Assert.Equal(FormatNumber(0.75, 2), FormatNumber(Ctl(Of TextBox)(f, "txtCotDolar").Text, 2))
+        Assert.Equal(Ctl(Of Label)(f, "Label9").Left - 15, Ctl(Of LocucionVoz.LocucionVozMini)(f, "LocucionVozMini1").Left)
+        Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
     End Sub
 
     <Fact>
@@ -105,15 +73,15 @@ Public Class ConfRegionalTests
         Ejecutar("INSERT INTO TRADUCIRPANELBANDERAS (NOMBRE, IDIOMA, ORDEN) VALUES ('Boleta Perú', 'pe.png', 1)",
                  "INSERT INTO TRADUCIRPANELBANDERAS (NOMBRE, IDIOMA, ORDEN) VALUES ('Factura', 'es.png', 2)")
         Dim f = Abrir()
-        Dim boleta = Control(Of Panel)(f, "frBoleta")
+        Dim boleta = Ctl(Of Panel)(f, "frBoleta")
 
         PulsarFormato(f, "Boleta Perú")
         Assert.True(boleta.Visible)
-        Assert.True(Control(Of Panel)(f, "fm_boton").Visible)
+        Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
 
         PulsarFormato(f, "Factura")
         Assert.False(boleta.Visible)
-        Assert.True(Control(Of TextBox)(f, "txtNumDecimales").Enabled)
+        Assert.True(Ctl(Of TextBox)(f, "txtNumDecimales").Enabled)
     End Sub
 
     <Fact>
@@ -123,9 +91,9 @@ Public Class ConfRegionalTests
                  "INSERT INTO TIENDA (ID, FECHAFACTURA) VALUES ('1', '" & Date.Today.ToString("yyyy-MM-dd") & "')")
         Dim f = Abrir()
         PulsarFormato(f, "Factura")
-        Control(Of TextBox)(f, "txtNumDecimales").Text = "1"
+        Ctl(Of TextBox)(f, "txtNumDecimales").Text = "1"
 
-        Assert.Equal("Aviso", Pulsar(Control(Of Button)(f, "cmdAceptar")))
+        Assert.Equal("Aviso", Pulsar(Ctl(Of Button)(f, "cmdAceptar")))
         Assert.True(f.Visible)
         Assert.Equal(0L, Leer("SELECT COUNT(*) FROM PARAMETROSTIENDA"))
     End Sub
@@ -135,17 +103,17 @@ Public Class ConfRegionalTests
         Ejecutar("INSERT INTO rep_dom (DESDE, NROFAC, PRIMERFAC, CANTIDADFAC, COD_FAC) VALUES ('B01', 42, 42, 100, 1)")
         Dim f As New frmParametrosRepDom(cn, "D1", "P1")
         f.Show()
-        Assert.Equal("00000042", Control(Of TextBox)(f, "txtNroInicial").Text)
-        Assert.Equal("100", Control(Of TextBox)(f, "txtCantidadFac").Text)
+        Assert.Equal("00000042", Ctl(Of TextBox)(f, "txtNroInicial").Text)
+        Assert.Equal("100", Ctl(Of TextBox)(f, "txtCantidadFac").Text)
 
-        Control(Of TextBox)(f, "txtCantidadFac").Text = ""
-        Control(Of TextBox)(f, "txtCodInicial2").Text = "B02"
-        Control(Of TextBox)(f, "txtNroInicial2").Text = "00000007"
-        Control(Of TextBox)(f, "txtCantidadFac2").Text = "50"
-        Control(Of Button)(f, "bt_aceptar").PerformClick()
+        Ctl(Of TextBox)(f, "txtCantidadFac").Text = ""
+        Ctl(Of TextBox)(f, "txtCodInicial2").Text = "B02"
+        Ctl(Of TextBox)(f, "txtNroInicial2").Text = "00000007"
+        Ctl(Of TextBox)(f, "txtCantidadFac2").Text = "50"
+        Ctl(Of Button)(f, "bt_aceptar").PerformClick()
 
         Assert.Equal(0L, Leer("SELECT COUNT(*) FROM rep_dom WHERE COD_FAC = 1"))
         Assert.Equal("B02", Leer("SELECT DESDE FROM rep_dom WHERE COD_FAC = 2 AND NROFAC = 7 AND CANTIDADFAC = 50"))
-        Assert.Equal("00000007", Control(Of TextBox)(f, "txtNroInicial2").Text)
+        Assert.Equal("00000007", Ctl(Of TextBox)(f, "txtNroInicial2").Text)
     End Sub
 End Class

@@ -1,0 +1,67 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>
+''' Lo que comparten las pruebas de las partes: cada prueba trabaja sobre una base de datos nueva, que el
+''' sustituto de OleDb crea desde schema/, y cierra al acabar las ventanas que abrió.
+''' </summary>
+Public MustInherit Class PruebaConBaseDatos
+    Implements IDisposable
+
+    Protected ReadOnly carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Protected ReadOnly cn As OleDbConnection
+
+    Protected Sub New()
+        Directory.CreateDirectory(carpeta)
+        cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
+        cn.Open()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        cn.Close()
+        Directory.Delete(carpeta, True)
+    End Sub
+
+    Protected Sub Ejecutar(ParamArray sentencias As String())
+        For Each sentencia In sentencias
+            Using cmd As New OleDbCommand(sentencia, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Protected Function Leer(consulta As String) As Object
+        Using cmd As New OleDbCommand(consulta, cn)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Protected Shared Function Ctl(Of T As Control)(f As Control, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    ''' <summary>Llama a quien abre el diálogo frm_Principal y, ya abierto, hace en él lo que haría el usuario.</summary>
+    Protected Shared Function Usar(llamada As Func(Of String), usuario As Action(Of Form)) As String
+        Dim fallo As Exception = Nothing
+        Dim enDialogo As EventHandler = Nothing
+        enDialogo = Sub()
+                        RemoveHandler Application.Idle, enDialogo
+                        Dim f = Application.OpenForms.Cast(Of Form)().First(Function(x) x.Name = "frm_Principal")
+                        Try
+                            usuario(f)
+                        Catch ex As Exception
+                            fallo = ex
+                            f.Close()
+                        End Try
+                    End Sub
+        AddHandler Application.Idle, enDialogo
+        Dim resultado = llamada()
+        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
+        Return resultado
+    End Function
+
+End Class
