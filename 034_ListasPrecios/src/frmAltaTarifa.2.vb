@@ -10,14 +10,14 @@ Partial Public Class frmAltaTarifa
 
         lanzarPrincipal()
         ' The constructor calls lanzarPrincipal before storing the tariff code, so nothing done
-        ' during setup can read EventNumber.
-        EventNumber = codTarifa
+        ' during setup can read it.
+        _idtarifamod = codTarifa
     End Sub
 
     Public Sub lanzarPrincipal()
         InitializeComponent()
 
-        Colorear = New Utilidades.Colorear(FrmAppWeb.conn_inicio, FrmAppWeb.Objget_Str, FrmAppWeb.conn_acceso, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + FrmAppWeb.objvariablesBBDD.get_str_path() + Me.GetType.ToString)
+        Colorear = New Utilidades.Colorear(FrmAppWeb.conn_inicio, FrmAppWeb.disco, FrmAppWeb.procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + FrmAppWeb.objvariablesBBDD.get_str_path() + Me.GetType.ToString)
         Colorear.ColorearFormulario(Me)
         FrmAppWeb.ObjCambiarTamaño.ObtenerDimensiones(ancho, alto)
         FrmAppWeb.ObjCambiarTamaño.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, If(FrmAppWeb.objvariablesBBDD.get_l_Usa_Touch() <> 0, True, False))

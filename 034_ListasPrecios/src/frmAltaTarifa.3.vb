@@ -43,8 +43,8 @@ Partial Public Class frmAltaTarifa
         mThreadCarga = New Threading.Thread(AddressOf CargaElementos)
         mThreadCarga.Start()
 
-        Dim oAppThread As New frmEspera(TITEL_FORMULARIO, Posicion, tamaño,
-                   MENSAJE, ENTRADA_FORM, FINAL_DE_FORM)
+        Dim oAppThread As New frmEspera(FrmAppWeb.conn_inicio, Posicion, tamaño,
+                   Colorear, FrmAppWeb.ObjCambiarTamaño, FrmAppWeb.str_IdiomaActual)
         oAppThread.Show()
 
         Dim hiloVivo As Boolean = True
@@ -56,7 +56,7 @@ Partial Public Class frmAltaTarifa
             If hiloVivo = False Then 'cuando el hilo secundario termine...
                 ' Runs once, on the pass that sees the thread finished; the loop then ends because
                 ' hiloVivo is False.
-                oAppThread.Cerrar_Espera()
+                oAppThread.salir()
             End If
         Loop While hiloVivo
 

@@ -179,14 +179,14 @@ Partial Public Class frmAltaTarifa
 
     Private Sub txtNombre_GotFocus(sender As Object, e As EventArgs) Handles txtNomTarifa.GotFocus, ct_buscar_n.GotFocus, ct_buscar_c.GotFocus
 
-        ' The sender is late-bound, so each handled control must expose a Color property.
-        sender.Color = colorFoco
+        ' The sender is late-bound, so each handled control must expose a BackColor property.
+        sender.BackColor = Colorear.ObtenerColor_Foco
 
     End Sub
 
     Private Sub txtNombre_LostFocus(sender As Object, e As EventArgs) Handles txtNomTarifa.LostFocus, ct_buscar_n.LostFocus, ct_buscar_c.LostFocus
 
-        sender.Color = Colores.ObtenercolorTextBox
+        sender.BackColor = Colorear.ObtenercolorTextBox
 
     End Sub
 

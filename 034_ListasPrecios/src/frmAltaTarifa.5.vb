@@ -145,7 +145,7 @@ Partial Public Class frmAltaTarifa
             If reader(Constantes.Campos.Proveedor.n_color).ToString().Length > Constantes.ObroRio.Datos.NumCero Then
                 ' The stored ARGB value keeps its colour, but its alpha is replaced by
                 ' MIS_PANELTACTIL_A.
-                color_ = Color.FromArgb(Constantes.MIS_PANELTACTIL_A, Color.FromArgb(reader(Constantes.Campos.Proveedor.n_color)))
+                color_ = System.Drawing.Color.FromArgb(Constantes.MIS_PANELTACTIL_A, System.Drawing.Color.FromArgb(reader(Constantes.Campos.Proveedor.n_color)))
             Else
                 col_ind = (num) Mod Constantes.MIS_PANELTACTIL_MAX_BTN_ROW
                 color_ = ColorSegunColumna(col_ind)
@@ -191,13 +191,13 @@ Partial Public Class frmAltaTarifa
 
         Select Case columna
             Case Constantes.MIS_PANELTACTIL_COLUMNA_1
-                Return Color.Aquamarine
+                Return System.Drawing.Color.Aquamarine
             Case Constantes.MIS_PANELTACTIL_COLUMNA_2
-                Return Color.Khaki
+                Return System.Drawing.Color.Khaki
             Case Constantes.MIS_PANELTACTIL_COLUMNA_3
-                Return Color.Coral
+                Return System.Drawing.Color.Coral
             Case Constantes.MIS_PANELTACTIL_COLUMNA_4
-                Return Color.Beige
+                Return System.Drawing.Color.Beige
             Case Else
         End Select
     End Function

@@ -47,7 +47,7 @@ Partial Public Class frmAltaTarifa
     Private Sub ct_buscar_c_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ct_buscar_c.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
             If ct_buscar_c.Text.Length > 0 Then
-                ct_buscar_c_Clic()
+                CargarDatos_ListaArticulosFiltrados()
 
             End If
         End If
@@ -68,13 +68,13 @@ Partial Public Class frmAltaTarifa
         lblCodProducto.Tag = e.RowIndex
         txtNuevoPrecio.Text = ""
         lblNomProducto.Text = registro.Cells("de_pro").Value
-        ' The product type travels in the Tag and is copied to the TIPO column on accept.
+        ' The product type travels in the Tag and is copied to the codSeleccionado column on accept.
         lblNomProducto.Tag = registro.Cells("co_tip").Value
         txtPrecioStandar.Text = registro.Cells("pv_pro").Value
         frNuevoProducto.Visible = True
 
         frTallas.Visible = False
-        ' Cleared on every click so the OTRO column does not inherit the colour number of a
+        ' Cleared on every click so the codhijoSeleccionado column does not inherit the colour number of a
         ' previously chosen product.
         frTallas.Tag = ""
         ' Size and colour are only offered when one of these types is in Lista_Tipos.
@@ -100,14 +100,14 @@ Partial Public Class frmAltaTarifa
         ' The new row is always added last, so RowCount - 1 is the row just added.
         Dim posicion As Integer = gridSeleccionados.Rows.Add
         Dim registro As DataGridViewRow = gridSeleccionados.Rows(gridSeleccionados.RowCount - 1)
-        registro.Cells("COD").Value = lblCodProducto.Text
-        registro.Cells("NOMBRE").Value = lblNomProducto.Text
-        registro.Cells("PRECIO").Value = txtNuevoPrecio.Text
-        registro.Cells("TIPO").Value = lblNomProducto.Tag
-        registro.Cells("TALLA").Value = lblTalla.Text
-        registro.Cells("COLOR").Value = lblColor.Text
-        registro.Cells("OTRO").Value = frTallas.Tag
-        gridProductos.Rows.Item(lblCodProducto.Tag).DefaultCellStyle.BackColor = cls_colores.ObtenerColor_Resalto
+        registro.Cells("codCliSeleccionado").Value = lblCodProducto.Text
+        registro.Cells("nombreSeleccionado").Value = lblNomProducto.Text
+        registro.Cells("precioSeleccionado").Value = txtNuevoPrecio.Text
+        registro.Cells("codSeleccionado").Value = lblNomProducto.Tag
+        registro.Cells("tallaSeleccionado").Value = lblTalla.Text
+        registro.Cells("ColorSeleccionado").Value = lblColor.Text
+        registro.Cells("codhijoSeleccionado").Value = frTallas.Tag
+        gridProductos.Rows.Item(lblCodProducto.Tag).DefaultCellStyle.BackColor = Colorear.ObtenerColor_Resalto
         frNuevoProducto.Visible = False
         ct_buscar_c.Focus()
     End Sub
@@ -143,7 +143,7 @@ Partial Public Class frmAltaTarifa
     End Sub
 
     Private Sub txtNuevoPrecio_GotFocus(sender As Object, e As EventArgs) Handles txtNuevoPrecio.GotFocus
-        sender.backcolor = cls_colores.ObtenerColor_Foco
+        sender.backcolor = Colorear.ObtenerColor_Foco
         sender.Focus()
     End Sub
 
@@ -153,8 +153,8 @@ Partial Public Class frmAltaTarifa
             cmdAceptarProducto_Click(sender, Nothing)
         Else
             Dim Comprobar As New Comprobaciones
-            ' Every other key goes through textoNumerico with the regional decimal separator.
-            e.KeyChar = Comprobar.textoNumerico(e.KeyChar, sender, Separador_decimal)
+            ' Every other key goes through textoNumerico, which takes the regional decimal separator.
+            e.KeyChar = Comprobar.textoNumerico(e.KeyChar, sender)
         End If
     End Sub
 
@@ -170,7 +170,7 @@ Partial Public Class frmAltaTarifa
     End Sub
 
     Private Sub txtNuevoPrecio_LostFocus(sender As Object, e As EventArgs) Handles txtNuevoPrecio.LostFocus
-        sender.backcolor = cls_colores.ObtenercolorTextBox
+        sender.backcolor = Colorear.ObtenercolorTextBox
     End Sub
 
     Private Sub frHijo_Paint(sender As Object, e As PaintEventArgs) Handles frHijo.Paint
@@ -181,7 +181,7 @@ Partial Public Class frmAltaTarifa
         ' The search runs by itself once exactly 13 characters are typed. Shorter codes need
         ' Enter.
         If ct_buscar_c.Text.Length = 13 Then
-            Buscar_DataGrid()
+            CargarDatos_ListaArticulosFiltrados()
         End If
     End Sub
 

@@ -141,7 +141,7 @@ Public Class frmPrincipal
             ' reloaded so the deleted row disappears.
             connBD.Delete_BD_Local("Descuentos", DiscoLocal, ProcesadorLocal, "idDescuento = " & gridPromosDescuentos.Rows(fila).Cells("identificador").Value)
             connBD.Delete_BD_Local("Publicacion_Ventas", DiscoLocal, ProcesadorLocal, "idDescuento = " & gridPromosDescuentos.Rows(fila).Cells("identificador").Value)
-            connBD.Delete_BD_Local("Condiciones", DiscoLocal, ProcesadorLocal, "where idDescuento = " & gridPromosDescuentos.Rows(fila).Cells("identificador").Value)
+            connBD.Delete_BD_Local("Condiciones", DiscoLocal, ProcesadorLocal, "idDescuento = " & gridPromosDescuentos.Rows(fila).Cells("identificador").Value)
             cargaListado()
         End If
 
@@ -212,6 +212,8 @@ Public Class frmPrincipal
         TamañoOriginal_Altura = Me.Height
 
         AplicarIdioma()
+        ' frmAltaTarifa works with this same connection, size and language.
+        FrmAppWeb.Recibir(conBD, miDisco, miProcesador, miTamaño, miIdiomaPorDefecto)
 
     End Sub
 

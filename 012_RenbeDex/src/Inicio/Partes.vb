@@ -12,6 +12,7 @@ Namespace Inicio
             {"CondicionesUsoTPV", "CondicionesUso.frmPrincipalTPV, CondicionesUso", "conexion disco proc tamaño idioma"},
             {"ConfRegional", "ConfRegional.frm_Principal, ConfRegional", "conexion disco proc tamaño idioma"},
             {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"},
+            {"ListasPrecios", "ListasPrecios.frmPrincipal, ListasPrecios", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 

@@ -1,0 +1,47 @@
+Imports System.Windows.Forms
+Imports ListasPrecios
+
+Public Class ListasPreciosTests
+    Inherits PruebaConBaseDatos
+
+    ' La pantalla como la abre el inicio.
+    Private Function Abrir() As frmPrincipal
+        Dim f = frmPrincipal.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "ES")
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ListaLasPromocionesConSusProductos()
+        Ejecutar("INSERT INTO Descuentos (idDescuento, nombre, FechaDesde, FechaHasta, IdRef) VALUES (7, 'Verano', #06/01/2024#, #08/31/2024#, 10)",
+                 "INSERT INTO Descuentos (idDescuento, nombre, FechaDesde, FechaHasta, IdRef) VALUES (7, 'Verano', #06/01/2024#, #08/31/2024#, 11)",
+                 "INSERT INTO Descuentos (idDescuento, nombre, FechaDesde, FechaHasta, IdRef) VALUES (7, 'Verano', #06/01/2024#, #08/31/2024#, NULL)",
+                 "INSERT INTO Descuentos (idDescuento, nombre, FechaDesde, FechaHasta, IdRef) VALUES (9, 'Invierno', #12/01/2024#, #02/28/2025#, 12)")
+        Dim f = Abrir()
+        Dim rejilla = Ctl(Of DataGridView)(f, "gridPromosDescuentos")
+
+        Dim filas = rejilla.Rows.Cast(Of DataGridViewRow)().OrderBy(Function(r) CInt(r.Cells("identificador").Value)).ToList()
+        Assert.Equal(2, filas.Count)
+        Assert.Equal("Verano", filas(0).Cells("nombrePromo").Value)
+        Assert.Equal("01/06/2024", filas(0).Cells("Desde").Value)
+        Assert.Equal("31/08/2024", filas(0).Cells("Hasta").Value)
+        Assert.Equal(2, CInt(filas(0).Cells("nProd").Value))
+        Assert.Equal(1, CInt(filas(1).Cells("nProd").Value))
+
+        ' Modificar y eliminar aparecen al elegir una promoción.
+        Assert.False(Ctl(Of Button)(f, "cmdEliminar").Visible)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(0, 1)})
+        Assert.True(Ctl(Of Button)(f, "cmdEliminar").Visible)
+        Assert.True(Ctl(Of Button)(f, "cmdModificar").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub UnaSolaVentanaHastaQueSeSale()
+        Dim f = Abrir()
+        Assert.Same(f, Abrir())
+
+        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
+        Assert.NotSame(f, Abrir())
+    End Sub
+End Class
