@@ -460,7 +460,7 @@ Public Class frm_Idiomas
     ''' <summary>
     ''' Runs on TextChanged, not on a click. Tile clicks, the reset after No and the delete path all
     ''' set lblIdioma.Text, so any text change asks for confirmation unless ValidaModificar is
-    ''' False.
+    ''' False, as the reset after No and the delete path set it.
     ''' </summary>
     Private Sub lblIdioma_MouseClick(sender As Object, e As EventArgs) Handles lblIdioma.TextChanged
         If ValidaModificar Then
@@ -505,8 +505,10 @@ Public Class frm_Idiomas
                     End If
                     frSeleccionado.Visible = False
                 Case Else
-                    ' After No, the label goes back to the saved language.
+                    ' After No, the label goes back to the saved language without asking again.
+                    ValidaModificar = False
                     lblIdioma.Text = DB_Usuario
+                    ValidaModificar = True
             End Select
         End If
 

@@ -265,7 +265,7 @@ Public Class frm_ModificarIdioma
         Call VisualizarSinTraducir()
 
         ' Cargo los botones que se encuentran en el panel táctil y asigno sus correspondientes procedimientos
-        A.ca087ced218dc7a583c3af793d821ab28.c200e24db7a665a1c88f87d56dd5b604a(_vbnet_BD, Frame4)
+        ObtenerImagenFondoIdioma_M02.ObtenerImagenFondoIdioma(_vbnet_BD, Frame4)
 
     End Sub
 

@@ -13,6 +13,7 @@ Namespace Inicio
             {"ConfRegional", "ConfRegional.frm_Principal, ConfRegional", "conexion disco proc tamaño idioma"},
             {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"},
             {"ListasPrecios", "ListasPrecios.frmPrincipal, ListasPrecios", "conexion disco proc tamaño idioma"},
+            {"CambioIdiomas", "CambioIdiomas.frm_Idiomas, CambioIdiomas", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
