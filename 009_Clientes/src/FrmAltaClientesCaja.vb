@@ -304,6 +304,7 @@ Public Class frmAltaClientesCaja
                             frmMod.ShowDialog()
                         Else
                             DataHelpers.InsertDetailRecord(oConexionBD, cnInformes, cod_cliente)
+#If FrmMostrarInforme Then
                             '----Cuadros de espera-----
                             Dim Location As Point = New Point(Me.Left + cmdAceptar.Left + 10, Me.Top + cmdAceptar.Top + 125)
                             Dim Tamaño As Size = New Size(frCabecera.Width, cmdAceptar.Height)
@@ -323,6 +324,7 @@ Public Class frmAltaClientesCaja
                             Dim frInforme As New frmMostrarInforme
                             frInforme.ReportViewer1.LocalReport.ReportEmbeddedResource = CadenaConection
                             frInforme.Show()
+#End If
                         End If
 
                     End If

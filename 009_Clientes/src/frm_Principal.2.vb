@@ -116,7 +116,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub OnExitClick(sender As Object, e As EventArgs) Handles cmd_Salir.Click
-        _instance = PrincipalFormHolder.Instance
+        _instance = Nothing
         Me.Close()
     End Sub
 

@@ -83,7 +83,7 @@ Partial Public Class frm_Principal
 #Region "Nuevo Cliente"
 
 
-    Private Sub OnNewClicked(sender As Object, e As EventArgs) Handles cmdNuevo.Click
+    Private Sub OnNewClicked(sender As Object, e As EventArgs) Handles _newButton2.Click
         ' Adding is allowed only while the licence limit for "CLIENTES" is not reached. Otherwise
         ' the limit notice is shown.
         Select Case _license.ComprobarLimiteItems("CLIENTES")

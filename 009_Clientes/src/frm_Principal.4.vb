@@ -81,6 +81,7 @@ Partial Public Class frm_Principal
                     DataHelpers.InsertDetailRecord(_database, _auxConnection, _clientId)
                     ' Screen coordinates of the button panel, so the wait dialog covers exactly
                     ' that panel.
+#If FrmMostrarInforme Then
                     Dim p As New Point(Me.Left + fr_botones.Left, Me.Top + fr_cabecera.Top + fr_botones.Top)
                     Dim sz As Size = fr_botones.Size
                     Dim espera As New frmEspera(_accessConnection, p, sz, _colorizer, _resizer, _alertText, False)
@@ -94,6 +95,7 @@ Partial Public Class frm_Principal
                     visor.ReportViewer1.LocalReport.ReportEmbeddedResource = informe
                     ' Show, not ShowDialog, so the report stays open beside this form.
                     visor.Show()
+#End If
                 End If
             End If
         End If
@@ -103,7 +105,7 @@ Partial Public Class frm_Principal
         Dim resultado As String
         Dim buscador As New Buscar.Clientes()
         resultado = buscador.Buscar(_accessConnection)
-        If resultado <> "" Then
+        If resultado <> "NINGUNO" Then
             If resultado = "" Then
                 _newButton2.PerformClick()
             Else

@@ -55,7 +55,7 @@ Partial Public Class frm_Principal
         If _license.ObtenerTipoLic = 2 Then
             Dim MFormCaduc As New Avisos.frmModCaducado(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText)
             MFormCaduc.ShowDialog()
-            _instance = PrincipalFormHolder.Instance
+            _instance = Nothing
             Me.Close()
             Exit Sub
         End If
@@ -211,9 +211,11 @@ Partial Public Class frm_Principal
 
         ' The history form is opened modeless, unlike the SMS and technical sheet modules, which
         ' are modal.
+#If Historial Then
         Dim fHistorial As New frmHistorial(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _bonosLocation, _bonosEnabled, _currentClientCode, _clientId)
 
         fHistorial.Show()
+#End If
     End Sub
 
     Private Sub ShowExpiredIfInvalid(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -222,7 +224,7 @@ Partial Public Class frm_Principal
         If IsLicenseValid() Then
             Dim MFormCaduc As New Avisos.frmModCaducado(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText)
             MFormCaduc.ShowDialog()
-            _instance = PrincipalFormHolder.Instance
+            _instance = Nothing
             Me.Close()
         End If
 
@@ -258,6 +260,7 @@ Partial Public Class frm_Principal
 
         ' The SMS form opens in both cases. Without a row it receives 0 instead of the current
         ' client.
+#If SMS Then
         If CuotaEnviada Then
             Dim fSmsPrincipal As SMS.frmPrincipal = SMS.frmPrincipal.Instance(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _clientId, "")
             fSmsPrincipal.ShowDialog()
@@ -267,18 +270,22 @@ Partial Public Class frm_Principal
             Dim fSmsPrincipal As SMS.frmPrincipal = SMS.frmPrincipal.Instance(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, 0, "")
             fSmsPrincipal.ShowDialog()
         End If
+#End If
 
     End Sub
 
     Private Sub OpenTechnicalSheet(sender As System.Object, e As System.EventArgs) Handles cmdFichaTecnica.Click
+#If FichaTecnica Then
         Dim fleta As FichaTecnica.frmPrincipal = FichaTecnica.frmPrincipal.Instance(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _clientId, _currentClientCode)
 
         Dim resp As DialogResult = fleta.ShowDialog()
+#End If
     End Sub
 
     Private Sub LaunchFromArguments(sender As System.Object, e As System.EventArgs) Handles cmdHistorialClinico.Click
         ' OPCION_2 and OPCION_3 are only considered when OPCION_1 is present. Without OPCION_1 the
         ' standard clinical history opens. _launchArgs must not be Nothing here.
+#If Navigation Then
         If _launchArgs.Contains("OPCION_1") Then
             If _launchArgs.Contains("OPCION_2") Or _launchArgs.Contains("OPCION_3") Then
                 Navigation.OpenSpecialClinicalHistory(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _clientId)
@@ -288,6 +295,7 @@ Partial Public Class frm_Principal
         Else
             Navigation.OpenClinicalHistory(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _clientId)
         End If
+#End If
     End Sub
 
 

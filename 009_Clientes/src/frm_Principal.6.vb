@@ -117,10 +117,12 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub OpenPetsForm(sender As Object, e As EventArgs) Handles cmdMascota.Click
+#If Mascotas Then
         Dim FrmMascota As Mascotas.frm_Principal = Mascotas.frm_Principal.Instance(
                                                         _accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _clientId, 0)
 
         FrmMascota.Show()
+#End If
 
     End Sub
 
@@ -129,6 +131,7 @@ Partial Public Class frm_Principal
     ''' Modal, so this form waits until the message window is closed.
     ''' </summary>
     Private Sub OpenSmsDialog(sender As Object, e As EventArgs) Handles imgWA.Click
+#If EnvioMensajes Then
         Dim frmMnsjes As New EnvioMensajes.frmMensaje(_accessConnection,
                                                       _discoName,
                                                       _licenseOwner,
@@ -138,6 +141,7 @@ Partial Public Class frm_Principal
                                                       "")
 
         frmMnsjes.ShowDialog()
+#End If
 
     End Sub
 
@@ -230,6 +234,7 @@ Partial Public Class frm_Principal
 #End Region
 
     Private Sub OpenMessageDialog(sender As Object, e As EventArgs) Handles cmdWhatsApp.Click
+#If EnvioMensajes Then
         Dim frmMnsjes As New EnvioMensajes.frmMensaje(_accessConnection,
                                                       _discoName,
                                                       _licenseOwner,
@@ -239,6 +244,7 @@ Partial Public Class frm_Principal
                                                       "")
 
         frmMnsjes.ShowDialog()
+#End If
 
     End Sub
 End Class

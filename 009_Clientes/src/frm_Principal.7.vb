@@ -19,6 +19,7 @@ Partial Public Class frm_Principal
       ' Mail counts as set up when the settings query returns at least one row. Only the first
       ' row is read, and its values are never checked.
       If lector.Read() Then configurado = True
+#If ServicioCorreos Then
       If configurado Then
          ' The send form gets the address typed in txtEmail at the moment of the click.
          Dim frmEnvio As New ServicioCorreos.FrmEnvioCorreo(_accessConnection, _currentBalance, _depositBalance, _discoName, _licenseOwner, txtEmail.Text)
@@ -30,11 +31,14 @@ Partial Public Class frm_Principal
          Dim frmConfiguracion As New ServicioCorreos.frmPrincipal(_accessConnection, _discoName, _licenseOwner, _alertText)
          Dim resultadoConfiguracion As DialogResult = frmConfiguracion.ShowDialog()
       End If
+#End If
    End Sub
 
    Private Sub OpenBonosClick(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBonos.Click
+#If Bonos Then
       Dim bonos As New frmBonos(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _bonosLocation, _bonosEnabled, _currentClientCode, _clientId, App.Reports.StringTable.GetString(6616))
       bonos.ShowDialog()
+#End If
    End Sub
 
    Private Sub EnableChangesOnEnter(ByVal sender As Object, ByVal e As EventArgs) Handles chkWA.CheckedChanged

@@ -80,44 +80,44 @@ Partial Public Class frm_Principal
     Friend WithEvents _labelsCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _infoLabel23 As System.Windows.Forms.Label
     Friend WithEvents _registrationDatePicker As System.Windows.Forms.DateTimePicker
-    Friend WithEvents _genderComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _birthdayPicker As System.Windows.Forms.DateTimePicker
-    Friend WithEvents _nifTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel22 As System.Windows.Forms.Label
+    Friend WithEvents cbSexo As System.Windows.Forms.ComboBox
+    Friend WithEvents dpCumpleaños As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtNIF As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents _lastVisitTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel20 As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel21 As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel18 As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel19 As System.Windows.Forms.Label
-    Friend WithEvents _cardTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel16 As System.Windows.Forms.Label
-    Friend WithEvents _attendedByTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel17 As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel9 As System.Windows.Forms.Label
-    Friend WithEvents _recommendedByTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel15 As System.Windows.Forms.Label
-    Friend WithEvents _landlinePhoneTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel13 As System.Windows.Forms.Label
-    Friend WithEvents _postalCodeTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel14 As System.Windows.Forms.Label
-    Friend WithEvents _provinceTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel11 As System.Windows.Forms.Label
-    Friend WithEvents _townTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel12 As System.Windows.Forms.Label
-    Friend WithEvents _addressTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel10 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtTarjeta As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtAtendidoPor As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtRecomendadoPor As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtTlfFijo As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtCP As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtProvincia As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtPoblacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtDireccion As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents _emailTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel8 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents _mobilePhoneTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel6 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents _detailPanel As System.Windows.Forms.Panel
     Friend WithEvents _surnamesTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _nameTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _infoLabel2 As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents _medicalHistoryButton As System.Windows.Forms.Button
     Friend WithEvents _technicalSheetButton As System.Windows.Forms.Button
-    Friend WithEvents _historyButton As System.Windows.Forms.Button
+    Friend WithEvents cmdHistorico As System.Windows.Forms.Button
     Friend WithEvents _smsButton As System.Windows.Forms.Button
     Friend WithEvents _depositButton As System.Windows.Forms.Button
     Friend WithEvents _infoLabel24 As System.Windows.Forms.Label

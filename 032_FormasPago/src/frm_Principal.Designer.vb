@@ -254,8 +254,8 @@ Partial Class frm_Principal
         Me.panelFormasPago.MovimientoActivado = False
         Me.panelFormasPago.MovimientoVisible = False
         Me.panelFormasPago.Name = "panelFormasPago"
-        Me.panelFormasPago.NumColumnasPanelInterno = 0
-        Me.panelFormasPago.NumFilasPanelInterno = 0
+        Me.panelFormasPago.NumColumnasPanelInterno = 1
+        Me.panelFormasPago.NumFilasPanelInterno = 1
         '
         'Label24
         '

@@ -475,6 +475,49 @@ Public Class frm_Principal
 
     End Function
 
+    ''' <summary>
+    ''' Shows the method at iRegistroActual and clears the pending mode. AccesoAnadir is cleared while
+    ''' the fields are filled, so their TextChanged does not enter change mode.
+    ''' </summary>
+    Private Sub MostrarFormaPago()
+        AccesoAnadir = False
+        If iRegistroActual >= 0 And iRegistroActual < DS.Tables("np").Rows.Count Then
+            With DS.Tables("np").Rows(CInt(iRegistroActual))
+                codigoleer = CLng(.Item("Codigo"))
+                nombreleer = .Item("Descripcion").ToString
+                imagenLeer = .Item("Imagen").ToString
+                colorLeer = .Item("Color").ToString
+            End With
+            txtcodigo.Text = CStr(codigoleer)
+            txtnombre.Text = nombreleer
+            picImagen.Tag = imagenLeer
+            picImagen.Image = Nothing
+            If imagenLeer.Length > 0 AndAlso System.IO.File.Exists(Application.StartupPath & "\" & imagenLeer) Then picImagen.Load(Application.StartupPath & "\" & imagenLeer)
+            cmdColor.Tag = colorLeer
+            cmdColor.BackColor = IIf(IsNumeric(colorLeer), ColorTranslator.FromOle(Val(colorLeer)), Color.Transparent)
+        End If
+        modo = ""
+        AccesoAnadir = True
+    End Sub
+
+    ''' <summary>
+    ''' Writes the method on screen: a new row for "ADD", the shown one (codigoleer) for "MOD". Then the
+    ''' tiles are rebuilt. False when the name is too short.
+    ''' </summary>
+    Private Function guardar_datos() As Boolean
+        If ComprobarCampos() = False Then Return False
+
+        Dim sentencia As String = "Codigo = '" & Replace(txtcodigo.Text, "'", "''") & "', Descripcion = '" & Replace(txtnombre.Text, "'", "''") & "', Imagen = '" & Replace(picImagen.Tag, "'", "''") & "', Color = '" & cmdColor.Tag & "'"
+
+        If modo = "ADD" Then
+            bs.Insert_BD_Local("Formas_Pago", sentencia, cadena_codigo, bControlAccesoFormulario)
+        Else
+            bs.Update_BD_Local("Formas_Pago", sentencia, cadena_codigo, bControlAccesoFormulario, "Codigo = '" & codigoleer & "'")
+        End If
+        CargarItems()
+        Return True
+    End Function
+
 #End Region
     Private Sub picImagen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picImagen.Click
         SeleccionarImagen()
@@ -525,13 +568,13 @@ Public Class frm_Principal
 
         Resultado = FPago.Buscar(conexion)
 
-        ' "@@@" is the value for which nothing is done. Otherwise the first line of the result is
-        ' the code to locate.
-        If Resultado <> "@@@" Then
+        ' "NINGUNO" (no choice) is the value for which nothing is done. Otherwise the result is
+        ' "code_name" and the code is located.
+        If Resultado <> "NINGUNO" Then
 
 
-            Dim a1 As String = Split(Resultado, vbCrLf)(0)
-            Dim b1 As String = Split(Resultado, vbCrLf)(1)
+            Dim a1 As String = Split(Resultado, "_")(0)
+            Dim b1 As String = Split(Resultado, "_")(1)
 
 
             BuscarEnTabla(a1)
@@ -605,7 +648,7 @@ Public Class frm_Principal
 
         '   Si no hay color, lo ponemos transparente
         If fp.color.Length > 0 Then
-            If fp.color.Substring(0, 10) = "System.Dra" Then
+            If fp.color.StartsWith("System.Dra") Then
                 'Estamos tratando con un color ARGB
                 a.ColorBoton = Color.FromArgb(fp.color)
             Else

@@ -136,6 +136,7 @@ Public Class frmPrincipal
 
     Public Sub PantallaInicial()
 
+        CargarDatosMigracion()
         MontoDinero()
 
 
@@ -449,11 +450,13 @@ Public Class frmPrincipal
 
         MontoDinero()
         Panel2.Visible = False
+        Panel1.Visible = True
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         txtNumMonedas.Text = ""
         Panel2.Visible = False
+        Panel1.Visible = True
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -669,7 +672,7 @@ Public Class frmPrincipal
             'pedir la caja inicial
             Dim frmcaja = New frmCajaInicial(conn, DiscoGlobal, ProcGlobal, _redimensionar, idiomaGlobal, EnteroGlobal)
             If frmcaja.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim importeInicial As Double = frmcaja.ImporteCajaInicial
+                Dim importeInicial As Double = frmcaja.cajaInicial
 
                 ' The closing row has to exist before the listing is printed, because CierredeCaja
                 ' receives its code. Nothing is recorded unless both the employee dialog and the

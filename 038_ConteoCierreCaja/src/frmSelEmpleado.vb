@@ -128,7 +128,7 @@ Public Class frmSelEmpleado
             objPanel_Empleado.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                                  Or System.Windows.Forms.AnchorStyles.Left) _
                                  Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-            Dim objeto As New CustomObj(rs("CodigoDependienta").ToString, rs("Nombre").ToString, rs("Apellidos").ToString, rs("imagen").ToString, rs("colorBoton").ToString, rs("Clave").ToString, rs("porcentortien").ToString)
+            Dim objeto As New CustomObj(rs("CodigoDependienta").ToString, rs("Nombre").ToString, rs("Apellidos").ToString, rs("imagen").ToString, rs("colorBoton").ToString, rs("porcentortien").ToString, rs("Clave").ToString)
             Me.objPanel_Empleado.Valor = objeto
             AddHandler objPanel_Empleado.ClickBoton, AddressOf boton_panel_Click
             miListaObjetos.Add(objPanel_Empleado)

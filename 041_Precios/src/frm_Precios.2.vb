@@ -18,7 +18,7 @@ Partial Public Class frm_Precios
     ''' names, these two fields hold the form size that ResizeForm and ResizeWhenMaximized use as
     ''' the baseline.
     ''' </summary>
-    Private Sub RememberFormSize(sender As System.Object, e As System.EventArgs)
+    Private Sub RememberFormSize(sender As System.Object, e As System.EventArgs) Handles Me.ResizeBegin
         _marginPercent = Me.Width
         _priceValue = Me.Height
 
@@ -27,7 +27,7 @@ Partial Public Class frm_Precios
     ''' Reads the size the form has now, puts the form back to the stored baseline, then has
     ''' CambiarTamaño rescale from the baseline to the size just read.
     ''' </summary>
-    Private Sub ResizeForm(sender As System.Object, e As System.EventArgs)
+    Private Sub ResizeForm(sender As System.Object, e As System.EventArgs) Handles Me.ResizeEnd
 
 
         Dim anteriorAncho As Double = Me.Width
@@ -35,7 +35,7 @@ Partial Public Class frm_Precios
         Me.Width = _marginPercent
         Me.Height = _priceValue
         ' The last argument is True whenever the value read is nonzero.
-        CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(616) <> 0)
+        _resizer.CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(616) <> 0)
         ' Reload the baseline from the form after CambiarTamaño, so the next resize starts from
         ' the size it produced rather than the size before the call.
         _marginPercent = Me.Width
@@ -45,20 +45,20 @@ Partial Public Class frm_Precios
     ''' Same rescale as ResizeForm, but only while maximized. In any other window state the stored
     ''' baseline is left unchanged.
     ''' </summary>
-    Private Sub ResizeWhenMaximized(sender As System.Object, e As System.EventArgs)
+    Private Sub ResizeWhenMaximized(sender As System.Object, e As System.EventArgs) Handles Me.Resize
 
         If Me.WindowState = FormWindowState.Maximized Then
             Dim anteriorAncho As Double = Me.Width
             Dim anteriorAlto As Double = Me.Height
             Me.Width = _marginPercent
             Me.Height = _priceValue
-            CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(624) <> 0)
+            _resizer.CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(624) <> 0)
             _marginPercent = Me.Width
             _priceValue = Me.Height
         End If
     End Sub
     Private Sub ReduceResolution(sender As System.Object, e As System.EventArgs) Handles fr_Zoom1.Click
-        ReducirResolucion(Me)
+        _resizer.ReducirResolucion(Me)
 
     End Sub
 

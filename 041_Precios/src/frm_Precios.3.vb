@@ -11,7 +11,7 @@ Partial Public Class frm_Precios
     Public Sub CargarDatosMigracion()
         _lastCode = ""
         _isChanged = NumericConstants.ReadInt32(676) <> 0
-        Dim dtReaderMigra As DataTableReader = DatabaseQuery.ConsultaBD_DataTableReader(StringConstants.GetString(2572))
+        Dim dtReaderMigra As DataTableReader = _database.ConsultaBD_DataTableReader(StringConstants.GetString(2572))
         ' Only the first row is read; any further rows are ignored.
         If dtReaderMigra.Read Then
             ' The null check comes before the string comparisons below, so those comparisons never
@@ -46,7 +46,7 @@ Partial Public Class frm_Precios
     Private Sub CancelarClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click, cmd_Salir.Click
         ' This is set before Close, so the value is already in place when the closing handlers
         ' run.
-        _activeInstance = DialogResults.Empty
+        _activeInstance = Nothing
 
         Me.Close()
     End Sub

@@ -1,7 +1,7 @@
 Partial Public Class frm_Precios
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         ' _database must exist before PantallaInicial, because all three loaders query through it.
         _database = New Utilidades.ConexionBD(_dbConnection)
         PantallaInicial()
@@ -242,12 +242,12 @@ Partial Public Class frm_Precios
 
     Private Sub CheckLicense(sender As Object, e As EventArgs) Handles cmdAceptar.Click
         Dim tipoY As New Utilidades.Utilidades1(_database, _licenseKey, _defaultLanguage, _selectedSupplier, Application.StartupPath)
-        ' An expired licence shows the notice modally, records licenciaCaducada and closes the
-        ' form whatever the dialog returns.
+        ' An expired licence shows the notice modally, clears the instance and closes the form
+        ' whatever the dialog returns.
         If tipoY.ObtenerTipoLic() = Constantes.TipoLicFF Then
             Dim frmAviso As New Avisos.frmModCaducado(_dbConnection, _licenseKey, _defaultLanguage, _resizer, _expirationInfo)
             Dim resultadoDialog As DialogResult = frmAviso.ShowDialog()
-            _activeInstance = Constantes.licenciaCaducada
+            _activeInstance = Nothing
             Me.Close()
         Else
             ' Both modes need Yes and then OK before Ejecutar_aumento runs. Any other _priceMode

@@ -24,20 +24,20 @@ Partial Public Class frm_Precios
         valorNuevo = Replace(valorNuevo, "'", "''")
         valorAnt = Replace(valorAnt, "'", "''")
 
-        caractersBd = _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
+        caractersBd = _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
         BarraCambio.Value = 15
         ' Which tables change depends on _selectedSupplier, and an empty value takes the first
         ' branch. Any value matching no branch leaves only the configuracion update above.
         If _selectedSupplier = "" Or _selectedSupplier.Contains("mdf") Or _selectedSupplier = ".sdf" Or _selectedSupplier = "laNueva" Or _selectedSupplier = "Microsoft.Jet.OLEDB.4.0" Then
-            caractersBd = caractersBd + _database.GrabacionBD("update PreciosEstable set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
+            caractersBd = caractersBd + _database.GrabacionBD("update PreciosEstable set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
             BarraCambio.Value = 40
-            caractersBd = caractersBd + _database.GrabacionBD("update precios set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
-            caractersBd = caractersBd + _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
+            caractersBd = caractersBd + _database.GrabacionBD("update precios set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
+            caractersBd = caractersBd + _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
             BarraCambio.Value = 70
         ElseIf _selectedSupplier.Contains("recycle") Or _selectedSupplier.Contains("txt") Then
-            caractersBd = caractersBd + _database.GrabacionBD("update __Vistaprecios set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
+            caractersBd = caractersBd + _database.GrabacionBD("update __Vistaprecios set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
             BarraCambio.Value = 70
-            caractersBd = caractersBd + _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt)
+            caractersBd = caractersBd + _database.GrabacionBD("update configuracion set Impuesto='" & valorNuevo & "' where Impuesto='" & valorAnt & "'")
             BarraCambio.Value = 70
         Else
         End If
@@ -134,7 +134,7 @@ Partial Public Class frm_Precios
     Private Sub ApplyTextBoxColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNuevo.LostFocus
         sender.BackColor = _colorizer.ObtenercolorTextBox
     End Sub
-    Private Sub CheckLicenseExpired(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckLicenseExpired(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
 
         ' IsLicenseValid returns True when the licence has expired. The notice is shown modally,
@@ -174,7 +174,7 @@ Partial Public Class frm_Precios
         Return caduca
     End Function
 
-    Private Sub ClearActiveInstance(sender As Object, e As FormClosingEventArgs)
+    Private Sub ClearActiveInstance(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         _activeInstance = Nothing
     End Sub
 

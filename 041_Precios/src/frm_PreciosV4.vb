@@ -91,7 +91,7 @@ Partial Public Class frm_Precios
             _database.Update_BD_Local(Precio, Cadena, _lastCode, _isChanged, StringConstants.GetString(4396) & rsArticulo(StringConstants.GetString(4415)), NumericConstants.ReadInt32(1076) <> 0, "", "", "", NumericConstants.ReadInt32(1080))
         End While
 
-        _activeInstance = DialogResults.Empty
+        _activeInstance = Nothing
 
         ' The form closes once every item has been written. A query that returns no items closes
         ' it without making any changes.
@@ -194,7 +194,7 @@ Partial Public Class frm_Precios
         If utl.ObtenerTipoLic() = 0 Then
             Dim alerta As New frmModCaducado(_dbConnection, _licenseKey, _defaultLanguage, _resizer, _expirationInfo)
             Dim result As DialogResult = alerta.ShowDialog()
-            _activeInstance = DialogResults.Empty
+            _activeInstance = Nothing
             Me.Close()
         Else
             'si la licencia no es demo caducada

@@ -86,8 +86,8 @@ Partial Public Class frm_Principal
         ' Cleared while the fields are filled so the lblPos.TextChanged handler does not put the
         ' form into change mode during loading. It is set again at the end.
         _isEditable = False
-        If _dataSet.Tables("_Secciones").Rows.Count > 0 Then
-            With _dataSet.Tables("_Secciones").Rows.Item(CInt(_currentRowIndex))
+        If _dataSet.Tables("Secciones").Rows.Count > 0 Then
+            With _dataSet.Tables("Secciones").Rows.Item(CInt(_currentRowIndex))
                 _currentRecordId = CLng(.Item("CODIGO"))
                 txtcodigo.Text = CStr(IIf(IsDBNull(.Item("Codigo")), "", .Item("Codigo")))
                 txtnombre.Text = CStr(IIf(IsDBNull(.Item("Nombre")), "", .Item("Nombre")))
@@ -162,15 +162,15 @@ Partial Public Class frm_Principal
         _currentRowIndex = _currentRowIndex + 1
         ' Clamps to the last row. With an empty table this gives -1, and MostrarSeccion then shows
         ' nothing.
-        If _currentRowIndex >= _dataSet.Tables("_Secciones").Rows.Count Then
-            _currentRowIndex = _dataSet.Tables("_Secciones").Rows.Count - 1
+        If _currentRowIndex >= _dataSet.Tables("Secciones").Rows.Count Then
+            _currentRowIndex = _dataSet.Tables("Secciones").Rows.Count - 1
         End If
         MostrarSeccion()
     End Sub
 
     Private Sub GoToLastItem(sender As Object, e As EventArgs) Handles cmdUltimo.Click
         ' An empty table gives -1, and MostrarSeccion skips the display.
-        _currentRowIndex = _dataSet.Tables("_Secciones").Rows.Count - 1
+        _currentRowIndex = _dataSet.Tables("Secciones").Rows.Count - 1
         MostrarSeccion()
     End Sub
 
@@ -195,10 +195,10 @@ Partial Public Class frm_Principal
             ' Set here so later position changes put the form into change mode.
             _canModify = True
             lblMensajeEliminar.Visible = False
-            LimpiarCampos()
-            RecuperarValor()
+            BorrarDatosFormulario()
+            BuscarCodSec()
             txtnombre.Focus()
-            _lastMessage = ""
+            _lastMessage = "Añadir"
         Else
             Dim frm As Avisos.frmAvisoLimite = New Avisos.frmAvisoLimite(_connection, _configFilePath, _licenseKey, _resizer, _translationLanguage, "FRANJAS")
             frm.ShowDialog()

@@ -232,7 +232,7 @@ Partial Public Class frm_Principal
         Dim instruccion As String = ""
         guardar_datos = False
 
-        If validad_datos() = True Then
+        If ComprobarNombreSeccion() = True Then
 
             instruccion = instruccion & "codigo = '" & _currentRecordId & "'"
             instruccion = instruccion & ", codContexto = '" & Replace(txtcodigo.Text, "'", "''") & "'"
@@ -252,7 +252,7 @@ Partial Public Class frm_Principal
             End If
 
             ' Reloading first lets BuscarEnTabla find the row just saved.
-            RecargarDatos()
+            CargarSecciones()
 
             Dim x As Boolean
             x = BuscarEnTabla(_currentRecordId)
@@ -288,7 +288,7 @@ Partial Public Class frm_Principal
 
         _database.Update_BD_Local("Secciones", tmp, _currentUser, _isNew, "codigo = " & _currentRecordId, False, 0, "", "", _logId)
 
-        RecargarDatos()
+        CargarSecciones()
         MostrarSeccion()
 
     End Sub
@@ -304,9 +304,9 @@ Partial Public Class frm_Principal
 
         ' When the search returns Nothing the current record stays shown.
         If resultadoBusqueda <> Nothing Then
-            ' The result is "code'name", so "12'Bebidas" gives code "12".
-            CodigoBusqueda = Split(resultadoBusqueda, "'")(0)
-            nombreBusqueda = Split(resultadoBusqueda, "'")(1)
+            ' The result is "code_name", so "12_Bebidas" gives code "12".
+            CodigoBusqueda = Split(resultadoBusqueda, "_")(0)
+            nombreBusqueda = Split(resultadoBusqueda, "_")(1)
 
             Dim x As Boolean
             x = BuscarEnTabla(CodigoBusqueda)

@@ -20,7 +20,7 @@ Partial Public Class frm_Principal
 		For Each fila As DataRow In Me._dataSet.Tables("SECCIONES").Rows
 			' IMPRESORA may be null, and then SIN_IMPRESORA is used in its place. The other
 			' columns are turned into text with ToString.
-			Dim elem As New Seccion(fila.Item("CODIGO").ToString, fila.Item("NOMBRE").ToString, fila.Item("COLOR").ToString, fila.Item("RUTAIMAGEN").ToString, fila.Item("PDV").ToString, IIf(IsDBNull(fila.Item("IMPRESORA")), Redimensionar.SIN_IMPRESORA, fila.Item("IMPRESORA").ToString))
+			Dim elem As New Seccion(fila.Item("CODIGO").ToString, fila.Item("NOMBRE").ToString, fila.Item("RUTAIMAGEN").ToString, fila.Item("PDV").ToString, fila.Item("COLOR").ToString, IIf(IsDBNull(fila.Item("IMPRESORA")), Redimensionar.SIN_IMPRESORA, fila.Item("IMPRESORA").ToString))
 			objpanel_Seccion = New ObjetoPanel
 			objpanel_Seccion = CrearObjetoPanel(elem, tamaño, Me._resizer.tamañoLetra)
 
@@ -31,6 +31,12 @@ Partial Public Class frm_Principal
 		Next
 
 		Me.panelSecciones.MostrarLista(lista)
+	End Sub
+
+	' Al abrir: los recuadros de las secciones y la primera de ellas.
+	Private Sub Posicionamiento()
+		CargarSecciones()
+		_currentRowIndex = 0
 	End Sub
 
 	Public Function CrearObjetoPanel(valor As Object, i As Integer, tamLetra As Integer) As ObjetoPanel

@@ -24,7 +24,7 @@ Partial Public Class frm_Principal
         ' form back to 800x600 and passes 800, 600, 1000, 750.
         Me.Width = _formWidth
         Me.Height = _formHeight
-        Call CambiarTamaño(Me, _formWidth, _formHeight, AnchoN, AltoN, EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1080) <> 0)
+        Call _resizer.CambiarTamaño(Me, _formWidth, _formHeight, AnchoN, AltoN, EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1080) <> 0)
 
         'Todo esto es por el redimensionado de la pantalla
         _formWidth = Me.Width
@@ -47,7 +47,7 @@ Partial Public Class frm_Principal
 
             Me.Width = _formWidth
             Me.Height = _formHeight
-            Call CambiarTamaño(Me, _formWidth, _formHeight, AnchoN, AltoN, EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1088) <> 0)
+            Call _resizer.CambiarTamaño(Me, _formWidth, _formHeight, AnchoN, AltoN, EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1088) <> 0)
 
             'Todo esto es por el redimensionado de la pantalla
             _formWidth = Me.Width
@@ -56,7 +56,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        Call ReducirResolucion(Me)
+        Call _resizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>

@@ -198,7 +198,7 @@ Partial Public Class frm_Principal
         ' As in the other constructor, the reports connection is opened before obtenerNombreBD
         ' runs.
         AbroConexionInformes()
-        CrearRutasVentanas()
+        CreoConexion()
         _applicationMode = obtenerNombreBD()
 
         'Creamos el nuevo Redimensionador

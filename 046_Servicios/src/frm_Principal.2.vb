@@ -215,7 +215,7 @@ Partial Public Class frm_Principal
 
     End Sub
 
-    Private Sub cmd_Ayuda_Principal_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmd_Ayuda_Principal_Click(sender As System.Object, e As System.EventArgs) Handles cmd_Ayuda.Click
 
         Dim strAyudaHelpProv As String = ""
 

@@ -108,9 +108,9 @@ Partial Public Class frm_Principal
         Dim Pos_Param_Buscar As Integer
         Dim ParamBuscar As String
         CadenaCampos = x.Buscar(_oleDbConnection)
-        ' "NO" is returned when the search dialog produced no record, and then nothing is filtered
+        ' "" is returned when the search dialog produced no record, and then nothing is filtered
         ' or selected.
-        If CadenaCampos <> "NO" Then
+        If CadenaCampos <> "" Then
             ' The filter is reset to the full list before searching, because BuscarEnGrid only
             ' looks at rows currently bound to the grid, and a section filter could hide the found
             ' record.

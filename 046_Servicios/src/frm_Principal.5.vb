@@ -294,7 +294,7 @@ Resultado:
         _activeInstance = Nothing
     End Sub
 
-    Private Sub HandleClearImageClick(sender As Object, e As EventArgs)
+    Private Sub HandleClearImageClick(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
         If _canModify Then
             If _isEditing2 Then
                 picImagenTPV.Image = Nothing

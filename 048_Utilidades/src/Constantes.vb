@@ -85,3 +85,9 @@ Public NotInheritable Class Utilidades
     ''' <summary>Principio de la cadena de conexión de una base de datos Access (sigue la ruta del archivo).</summary>
     Public Const ProveedorAccess As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source="
 End Class
+
+''' <summary>Proveedor y nombre de la base de datos del programa, en la carpeta del programa.</summary>
+Public NotInheritable Class ConexionConfig
+    Public Const Proveedor As String = "Microsoft.ACE.OLEDB.12.0"
+    Public Const NombreBBDD As String = "BaseDatos.accdb"
+End Class

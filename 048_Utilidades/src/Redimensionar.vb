@@ -15,6 +15,21 @@ Public Class Redimensionar
         _proc = proc
     End Sub
 
+    ' Cómo dibujan sus recuadros los paneles táctiles de los mantenimientos (045_Secciones): letra, etiqueta,
+    ' alineación, imagen y anclaje como los dibuja 041_Precios; SIN_IMPRESORA, la impresora de una sección
+    ' sin ella; el ancho y el umbral de color, sin valor conocido.
+    Public Const SIN_IMPRESORA As Integer = 0
+    Public ReadOnly Property oAnchoBoton As Integer = 0
+    Public ReadOnly Property tamañoLetra As Integer = 17
+    Public ReadOnly Property EstiloFuente As FontStyle = FontStyle.Regular
+    Public ReadOnly Property VisibleLabelBoton As Boolean = True
+    Public ReadOnly Property oAlineacionTextoBoton As ContentAlignment = ContentAlignment.MiddleCenter
+    Public ReadOnly Property modoTamañoImagen As PictureBoxSizeMode = PictureBoxSizeMode.Zoom
+    Public ReadOnly Property VisibleImagenBoton As Boolean = False
+    Public ReadOnly Property oAnchoFijoBoton As AnchorStyles = AnchorStyles.None
+    ''' <summary>Un color guardado de esta longitud o menos no está establecido.</summary>
+    Public ReadOnly Property colorSinEstablecer As Integer = 0
+
     ''' <summary>Devuelve el ancho y el alto del área de trabajo de la pantalla.</summary>
     Public Sub ObtenerDimensiones(ByRef ancho As Double, ByRef alto As Double)
         Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
@@ -46,6 +61,17 @@ Public Class Redimensionar
             End If
         Next
         form.ResumeLayout()
+    End Sub
+
+    ''' <summary>Escala la posición y el tamaño de cada control del formulario por fx y fy, y sus letras por fFuente.</summary>
+    Public Sub CambiarTamañoHijos(ByVal form As Form, ByVal fx As Double, ByVal fy As Double, ByVal fFuente As Double)
+        Dim limites As New List(Of KeyValuePair(Of Control, Rectangle))
+        TomarLimites(form, limites)
+        For Each par In limites
+            Dim r As Rectangle = par.Value
+            par.Key.SetBounds(CInt(r.Left * fx), CInt(r.Top * fy), CInt(r.Width * fx), CInt(r.Height * fy))
+            If fFuente > 0 Then par.Key.Font = New Font(par.Key.Font.FontFamily, CSng(par.Key.Font.Size * fFuente), par.Key.Font.Style)
+        Next
     End Sub
 
     Private Sub TomarLimites(ByVal contenedor As Control, ByVal limites As List(Of KeyValuePair(Of Control, Rectangle)))

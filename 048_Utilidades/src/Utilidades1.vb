@@ -25,6 +25,9 @@ Partial Public Class Utilidades1
         End Set
     End Property
 
+    ''' <summary>El tipo de la licencia básica (ObtenerTipoLic); su código no está en este repositorio.</summary>
+    Public Const S_BASICA As String = ""
+
     Private Const CodeSegmentA = "ZWTNMABCKL"
     Private Const CodeSegmentB = "NQPADSMT2B"
 

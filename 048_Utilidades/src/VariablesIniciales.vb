@@ -29,6 +29,12 @@ Public Class VariablesIniciales
         Return idioma
     End Function
 
+    ''' <summary>El idioma en que están escritos los formularios: con él no se traducen.</summary>
+    Public ReadOnly Property IdiomaTraductor As String = Comunes.COD_IDIOMA_DEFECTO
+    ''' <summary>Valores de arranque de la pantalla inicial: el marco de idiomas visible (1) y el primer botón de la interfaz de comunicación marcado (1).</summary>
+    Public ReadOnly Property PantInicial_CambioIdiomaVisible As Integer = 1
+    Public ReadOnly Property ValorBoton1Marcado_InterfazComunicacion As Integer = 1
+
     ''' <summary>El disco de la tabla Parametro.</summary>
     Public Function Codis() As String
         Dim disco As String = ""

@@ -14,7 +14,7 @@ CREATE TABLE IF NOT EXISTS Serviciostb (ciPsCodigo INTEGER, caPsNombre TEXT, caP
 CREATE TABLE IF NOT EXISTS Tallastb (ciTaCodigo INTEGER, caTaNombre TEXT, caTaObservaciones TEXT, F_BAJA DATETIME);
 CREATE TABLE IF NOT EXISTS Talleretb (ciTaCodigo INTEGER, caTaNombre TEXT, caTaObservaciones TEXT, F_BAJA DATETIME);
 CREATE TABLE IF NOT EXISTS Temporadastb (ciTeCodigo INTEGER, caTeNombre TEXT, caTeObservaciones TEXT, F_BAJA DATETIME);
-CREATE TABLE IF NOT EXISTS tbl_Empleados (codigoEmpleado INTEGER, Nombre TEXT, F_BAJA DATETIME);
-CREATE TABLE IF NOT EXISTS Formas_Pago (Codigo INTEGER, Cuenta TEXT, F_BAJA DATETIME);
-CREATE TABLE IF NOT EXISTS Personal (Personalnc TEXT, scp INTEGER);
+CREATE TABLE IF NOT EXISTS tbl_Empleados (codigoEmpleado INTEGER, Nombre TEXT, F_BAJA DATETIME, ID_Empleado TEXT);
+CREATE TABLE IF NOT EXISTS Formas_Pago (Codigo TEXT, Cuenta TEXT, F_BAJA DATETIME, Descripcion TEXT, Imagen TEXT, Color TEXT, idEmpresa TEXT, Tipo TEXT);
+CREATE TABLE IF NOT EXISTS Personal (Personalnc TEXT, scp INTEGER, codigo TEXT, Nombre TEXT);
 CREATE TABLE IF NOT EXISTS CTR_Migracion (SUA TEXT, Usuario TEXT);

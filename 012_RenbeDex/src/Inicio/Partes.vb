@@ -14,6 +14,12 @@ Namespace Inicio
             {"CopiaSeguridad", "CopiaSeguridad.frm_copiaSeguridad, CopiaSeguridad", "conexion disco proc tamaño idioma"},
             {"ListasPrecios", "ListasPrecios.frmPrincipal, ListasPrecios", "conexion disco proc tamaño idioma"},
             {"CambioIdiomas", "CambioIdiomas.frm_Idiomas, CambioIdiomas", "conexion disco proc tamaño idioma"},
+            {"FormasPago", "FormasPago.frm_Principal, FormasPago", "conexion disco proc tamaño idioma"},
+            {"ConteoCierreCaja", "ConteoCierreCaja.frmPrincipal, ConteoCierreCaja", "conexion disco proc tamaño idioma"},
+            {"Precios", "Precios.frm_Precios, Precios", "conexion disco proc tamaño idioma"},
+            {"Secciones", "Secciones.frm_Principal, Secciones", "conexion disco proc tamaño idioma"},
+            {"Servicios", "Servicios.frm_Principal, Servicios", "conexion disco proc tamaño idioma"},
+            {"Clientes", "Clientes.frm_Principal, Clientes", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 

@@ -193,7 +193,7 @@ Module DataHelpers
                     longitud = longitud + IntConstants.GetInt32(27968)
                 End If
                 fragmento = Replace(fragmento, StringTable.GetString(73523), "", IntConstants.GetInt32(27972), IntConstants.GetInt32(27976), CType(IntConstants.GetInt32(27980), CompareMethod))
-                If If(fragmento Is StringHolder.Instance, 1, 0) = IntConstants.GetInt32(27984) Then
+                If If(fragmento Is Nothing, 1, 0) = IntConstants.GetInt32(27984) Then
                     If fragmento.Length > IntConstants.GetInt32(27988) Then
                         If fragmento.Substring(IntConstants.GetInt32(27992), IntConstants.GetInt32(27996)) = StringTable.GetString(73526) Then fragmento = Mid(fragmento, IntConstants.GetInt32(28008))
                     End If

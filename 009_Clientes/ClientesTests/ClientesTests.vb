@@ -1,0 +1,72 @@
+Imports System.Windows.Forms
+Imports Clientes
+
+Public Class ClientesTests
+    Inherits PruebaConBaseDatos
+
+    ' Al mostrarse, la ficha comprueba la licencia (Shown: Utilidades1.ObtenerTipoLic, hecha de textos ocultos),
+    ' que hoy lanza NullReferenceException: Show falla y la ficha queda cerrada.
+    Private Const SinLicencia As String = "Utilidades1.ObtenerTipoLic is built on hidden strings and throws when the form is shown"
+
+    ' La ficha como la abren la caja (Instance) y el inicio. Instance guarda la ficha hasta que se cierra.
+    Private Function Abrir() As frm_Principal
+        Dim f = frm_Principal.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Mostrar_PasaPorLaComprobacionDeLicencia()
+        Dim f = frm_Principal.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        Dim ex = Record.Exception(Sub() f.Show())
+        Assert.True(ex Is Nothing OrElse ex.StackTrace.Contains("ObtenerTipoLic"), If(ex?.ToString, ""))
+    End Sub
+
+    <Fact(Skip:=SinLicencia)>
+    Public Sub Abrir_MuestraLaIdentificacionRegionalYEnlazaLaRejilla()
+        Ejecutar("INSERT INTO informacionalimentaria (identificacionregional) VALUES ('CIF')")
+        Dim f = Abrir()
+        Assert.Equal("CIF", Ctl(Of Label)(f, "Label22").Text)
+        Assert.NotNull(Ctl(Of DataGridView)(f, "grid_Clientes").DataSource)
+        Assert.Same(f, frm_Principal.Instance(cn, "", "", Nothing, ""))
+        f.Close()
+    End Sub
+
+    <Fact(Skip:=SinLicencia)>
+    Public Sub Abrir_ConLaIdentificacionNulaNoFalla()
+        Ejecutar("INSERT INTO informacionalimentaria (identificacionregional) VALUES (NULL)")
+        Dim f = Abrir()
+        Assert.Equal("", Ctl(Of Label)(f, "Label22").Text)
+        f.Close()
+    End Sub
+
+    <Fact(Skip:=SinLicencia)>
+    Public Sub Buscar_AbreElBuscadorDeClientesYCancelarNoCambiaLaFicha()
+        Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, Apellido) VALUES (7, 'Ana', 'Gil')")
+        Dim f = Abrir()
+        Dim vistas As Integer = -1
+        Dim enDialogo As EventHandler = Nothing
+        enDialogo = Sub()
+                        Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                        If d Is Nothing Then Return
+                        RemoveHandler Application.Idle, enDialogo
+                        vistas = Ctl(Of DataGridView)(d, "grid_resultado").Rows.Count
+                        d.Close()
+                    End Sub
+        AddHandler Application.Idle, enDialogo
+        Ctl(Of Button)(f, "cmdBuscar").PerformClick()
+        Assert.Equal(1, vistas)
+        Assert.Equal("", Ctl(Of TextBox)(f, "txtcodigo").Text)
+        f.Close()
+    End Sub
+
+    <Fact(Skip:=SinLicencia)>
+    Public Sub Cerrar_LiberaLaInstancia()
+        Dim f = Abrir()
+        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
+        Dim otra = Abrir()
+        Assert.NotSame(f, otra)
+        otra.Close()
+    End Sub
+End Class

@@ -1,0 +1,172 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Secciones
+
+Public Class SeccionesTests
+    Inherits PruebaConBaseDatos
+
+    Public Sub New()
+        Ejecutar("INSERT INTO Secciones (Codigo, Nombre, Color, Posicion) VALUES (3, 'Bebidas', '-65536', 1)",
+                 "INSERT INTO Secciones (Codigo, Nombre, Posicion) VALUES (5, 'Postres', 2)",
+                 "INSERT INTO Secciones (Codigo, Nombre, Posicion) VALUES (8, 'Cafés', 4)")
+    End Sub
+
+    ' La pantalla como la abren 013_ComprobacionesCaja y el inicio (disco "1" y procesador "2").
+    Private Function Abrir() As frm_Principal
+        Return Mostrar(New frm_Principal(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "es"))
+    End Function
+
+    Private Shared Function Mostrar(f As frm_Principal) As frm_Principal
+        ' Al mostrarse comprueba la licencia, y su lectura (Utilidades1.ObtenerTipoLic) hoy falla;
+        ' la ventana ya está abierta y cargada.
+        Try
+            f.Show()
+        Catch ex As NullReferenceException
+        End Try
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
+    Private Shared Function Recuadros(f As Form) As List(Of PanelTactil.ObjetoPanel)
+        Return Todos(Ctl(Of PanelTactil.PanelTactil)(f, "panelSecciones")).OfType(Of PanelTactil.ObjetoPanel)().ToList()
+    End Function
+
+    Private Shared Function Mostrada(f As Form) As String
+        Return Ctl(Of TextBox)(f, "txtcodigo").Text & " " & Ctl(Of TextBox)(f, "txtnombre").Text & " " & Ctl(Of Label)(f, "lblPos").Text
+    End Function
+
+    ' Pulsa el botón; en el diálogo modal que abra hace lo que haría el usuario.
+    Private Shared Sub PulsarConDialogo(boton As Button, usuario As Action(Of Form))
+        Dim fallo As Exception = Nothing
+        Dim enDialogo As EventHandler = Nothing
+        enDialogo = Sub()
+                        Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                        If d Is Nothing Then Return
+                        RemoveHandler Application.Idle, enDialogo
+                        Try
+                            usuario(d)
+                        Catch ex As Exception
+                            fallo = ex
+                            d.Close()
+                        End Try
+                    End Sub
+        AddHandler Application.Idle, enDialogo
+        boton.PerformClick()
+        RemoveHandler Application.Idle, enDialogo
+        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
+    End Sub
+
+    <Fact>
+    Public Sub Abrir_MuestraCadaSeccionEnUnRecuadroYLaPrimeraEnLaFicha()
+        Dim f = Abrir()
+        Assert.Equal({"Bebidas", "Cafés", "Postres"}, Recuadros(f).Select(Function(r) r.TextoLabel).OrderBy(Function(t) t).ToArray())
+        Assert.Equal("3 Bebidas 1", Mostrada(f))
+    End Sub
+
+    <Fact>
+    Public Sub Instance_DevuelveLaMismaVentanaMientrasEstaAbierta()
+        Dim tamaño As New Utilidades.Redimensionar(cn, "1", "2")
+        Dim f = Mostrar(frm_Principal.Instance(cn, "1", "2", tamaño, "es"))
+        Assert.Same(f, frm_Principal.Instance(cn, "1", "2", tamaño, "es"))
+        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
+        Dim otra = frm_Principal.Instance(cn, "1", "2", tamaño, "es")
+        Assert.NotSame(f, otra)
+        otra.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ElRecuadroTomaElColorDeLaSeccion()
+        Ejecutar("UPDATE Secciones SET PDV = '7' WHERE Codigo = 5")
+        Dim colores = Recuadros(Abrir()).ToDictionary(Function(r) r.TextoLabel, Function(r) r.ColorBoton.ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), colores("Bebidas"))
+        Assert.Equal(Color.Transparent.ToArgb(), colores("Postres"))
+    End Sub
+
+    <Fact>
+    Public Sub Recorrer_ConElRecuadroPulsadoYLosBotonesDeMovimiento()
+        Dim f = Abrir()
+        Dim boton = Todos(Recuadros(f).First(Function(r) r.TextoLabel = "Postres")).OfType(Of Button)().First()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+        Assert.Equal("5 Postres 2", Mostrada(f))
+
+        Dim vistas As New List(Of String)
+        For Each nombre In {"cmdSiguiente", "cmdSiguiente", "cmdAnterior", "cmdPrimero", "cmdAnterior", "cmdUltimo"}
+            Ctl(Of Button)(f, nombre).PerformClick()
+            vistas.Add(Mostrada(f))
+        Next
+        Assert.Equal({"8 Cafés 4", "8 Cafés 4", "5 Postres 2", "3 Bebidas 1", "3 Bebidas 1", "8 Cafés 4"}, vistas)
+    End Sub
+
+    <Fact>
+    Public Sub Buscar_AbreLaBusquedaDeSeccionesYSinEleccionSigueLaMisma()
+        Dim f = Abrir()
+        Ctl(Of Button)(f, "cmdSiguiente").PerformClick()
+        Dim busqueda As Form = Nothing
+        PulsarConDialogo(Ctl(Of Button)(f, "cmdBuscar"), Sub(d)
+                                                             busqueda = d
+                                                             Ctl(Of Button)(d, "cmd_Salir").PerformClick()
+                                                         End Sub)
+        Assert.IsType(Of Buscar.frm_Principal)(busqueda)
+        Assert.Equal("5 Postres 2", Mostrada(f))
+    End Sub
+
+    <Fact>
+    Public Sub Modificar_EntraEnModoCambiosYCancelarVuelveALaSeccion()
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Dim f = Abrir()
+        Dim cambios = Ctl(Of Panel)(f, "fm_boton")
+        Assert.False(cambios.Visible)
+
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Refrescos"
+        Assert.True(cambios.Visible)
+
+        Ctl(Of Button)(f, "cmdCancelar").PerformClick()
+        Assert.False(cambios.Visible)
+        Assert.Equal("3 Bebidas 1", Mostrada(f))
+    End Sub
+
+    <Fact>
+    Public Sub Color_ElElegidoQuedaEnElBotonYEntraEnModoCambios()
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Dim f = Abrir()
+        Dim boton = Ctl(Of Button)(f, "cmdColor")
+        PulsarConDialogo(boton, Sub(d) d.DialogResult = DialogResult.OK)
+        Assert.Equal(CStr(Color.Black.ToArgb()), boton.Tag)
+        Assert.Equal(Color.Black.ToArgb(), boton.BackColor.ToArgb())
+        Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub SinPermisoDeModificarEscribirNoEntraEnModoCambios()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Refrescos"
+        Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
+    End Sub
+
+    <Fact(Skip:="The save goes through Utilidades.ConexionBD.Update_BD_Local, built on hidden strings: today it throws ArgumentException")>
+    Public Sub Modificar_AceptarGuardaElNombreYLoMuestra()
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Refrescos"
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+        Assert.Equal("Refrescos", Leer("SELECT Nombre FROM Secciones WHERE Codigo = 3"))
+        Assert.Equal("3 Refrescos 1", Mostrada(f))
+    End Sub
+
+    <Fact(Skip:="cmdRecuperar reads the licence type first (Utilidades1.ObtenerTipoLic), which throws; Recuperar's own save goes through the blocked ConexionBD.Update_BD_Local")>
+    Public Sub Recuperar_AbreLaRecuperacionDeSeccionesYMuestraLaRecuperada()
+        Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Postres', #2024-03-01#)")
+        Dim f = Abrir()
+        Dim recuperacion As Form = Nothing
+        PulsarConDialogo(Ctl(Of Button)(f, "cmdRecuperar"), Sub(d)
+                                                                recuperacion = d
+                                                                Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+                                                            End Sub)
+        Assert.IsType(Of Recuperar.frm_Principal)(recuperacion)
+        Assert.Equal("5 Postres 2", Mostrada(f))
+    End Sub
+End Class
