@@ -5,21 +5,21 @@ Imports System.IO
 Partial Public Class frmEnvio
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmEnvio_Load(sender As Object, e As EventArgs)
-        mConsBD = New Utilidades.ConexionBD(mConsBuscarApp)
+    Private Sub frmEnvio_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        mConsBD = New Utilidades.ConexionBD(cnn)
         If Tiene_correo_usuario() = False Then
-            Dim frmConfig = New frmConfigEmail(mConsBuscarApp, mUsuarioApp, mUtiles, mAyuda, mInicio, False)
+            Dim frmConfig = New frmConfigEmail(cnn, carpBase, Procesador, tamañoForm, IdiomaTrad, False)
             If frmConfig.ShowDialog = Windows.Forms.DialogResult.OK Then
                 usuarioEspecifico = frmConfig.Usuario
                 contrasena = frmConfig.Contraseña
-                ServidorSMTP = frmConfig.Servidor
+                mServidor = frmConfig.Servidor
                 txtRemitente.Text = usuarioEspecifico
             Else
                 cmd_Salir_Click(cmd_Salir, EventArgs.Empty)
             End If
         End If
 
-        listaAdjuntos = New List(Of String) 'Vaciamos el contenedor de adjuntos
+        mListAdjuntos = New List(Of String) 'Vaciamos el contenedor de adjuntos
         If mUser.Contains("SAT") Then
             Label18.Text = Replace(Label18.Text, "Sra.", "Sr.")
             Label12.Text = Replace(Label12.Text, "Sra.", "Sr.")
@@ -36,7 +36,7 @@ Partial Public Class frmEnvio
         If mUser = "GARNELIA" Then
             subcarpeta = "\Econ"
         End If
-        mAyuda.AbrirAyuda(subcarpeta, Application.StartupPath & "\Emails_Ayuda" & LCase(Replace(lblTitulo.Text, "Envío de emails a ", "")) & ".pdf")
+        tamañoForm.AbrirAyuda(subcarpeta, Application.StartupPath & "\Emails_Ayuda" & LCase(Replace(lblTitulo.Text, "Envío de emails a ", "")) & ".pdf")
     End Sub
 
     Private Function Tiene_correo_usuario() As Boolean
@@ -68,16 +68,16 @@ Partial Public Class frmEnvio
                 Dim Valor As String = "Email_Usuario = " & "'" & Replace(txtUsuario.Text, "'", "''") & "'"
                 Valor &= ", " & "Contraseña_Usuario = " & "'" & Replace(txtContraseña.Text, "'", "''") & "'"
                 Dim Condicion As String = "Id_Usuario = 1"
-                mConsBD.Update_BD_Local("Tbl_datos_usuario", Valor, "", , Condicion, , "", "", "")
+                mConsBD.Update_BD_Local("Tbl_datos_usuario", Valor, "", False, Condicion, , "", "", "")
             Else
                 Dim resultado = mConsBD.GrabacionBD("insert into Tbl_datos_usuario (Email_Usuario, Contraseña_Usuario, Id_Usuario) values ('" & Replace(txtUsuario.Text, "'", "''") & "', '" & Replace(txtContraseña.Text, "'", "''") & "', 1)")
             End If
             usuarioEspecifico = txtUsuario.Text
             contrasena = txtContraseña.Text
             If usuarioEspecifico.Contains("@yahoo") Then
-                ServidorSMTP = "smtp.mail.yahoo.com"
+                mServidor = "smtp.mail.yahoo.com"
             ElseIf usuarioEspecifico.Contains("@prilanex") Then
-                ServidorSMTP = "smtp.ionos.es"
+                mServidor = "smtp.ionos.es"
             End If
             txtRemitente.Text = usuarioEspecifico
             frPedirUsuario.Visible = False
@@ -95,10 +95,10 @@ Partial Public Class frmEnvio
     End Sub
 
     Private Sub txtRemitente_GotFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.GotFocus, txtAsunto.GotFocus, txtDirecciones.GotFocus, txtContraseña.GotFocus, txtUsuario.GotFocus
-        sender.BackColor = mColores.ObtenerColor_Foco
+        sender.BackColor = objColorear.ObtenerColor_Foco
     End Sub
     Private Sub txtRemitente_LostFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.LostFocus, txtAsunto.LostFocus, txtDirecciones.LostFocus, txtContraseña.LostFocus, txtUsuario.LostFocus
-        sender.BackColor = mColores.ObtenercolorTextBox
+        sender.BackColor = objColorear.ObtenercolorTextBox
     End Sub
     Private Sub cmdConfigEmail_Click(sender As Object, e As EventArgs)
         txtAsunto.Focus()
@@ -117,7 +117,7 @@ Partial Public Class frmEnvio
         If OpenFileDialog1.FileName = "" Then Return
         Try
             Dim NomFich = OpenFileDialog1.FileName
-            listaAdjuntos.Add(NomFich)
+            mListAdjuntos.Add(NomFich)
             lblNomAdjuntos.Text = IIf(lblNomAdjuntos.Text.Length > 2, lblNomAdjuntos.Text & ", ", "") & Path.GetFileName(OpenFileDialog1.FileName)
             cmdBorrarArchivo.Visible = True
 
@@ -134,7 +134,7 @@ Partial Public Class frmEnvio
         frConfirmacionEnvio.Location = frHijo.Location
         frConfirmacionEnvio.Visible = True
         tmrAdvertencias.Enabled = True
-        lblNumEnvios.Text = listaFicerosEnviar.Count
+        lblNumEnvios.Text = mListDestinatarios.Count
         lblTiempoEspera.Text = dimeTiempo()
         cmdConfirmar.Visible = True
         lblFin.Visible = False
@@ -144,8 +144,8 @@ Partial Public Class frmEnvio
     Private Function dimeTiempo() As String
         Dim cTiempo As String = ""
         Dim tiem As Double = tmrEnvios.Interval / 1000 / 60
-        Dim indFin As Integer = listaFicerosEnviar.Count - indEnviados
-        Dim totTime As Double = (indFin / contFin * tiem)
+        Dim indFin As Integer = mListDestinatarios.Count - cuenta_procesados
+        Dim totTime As Double = (indFin / mCuentaEnvios * tiem)
         Dim miMinutos As Integer = Math.Round(totTime) \ 60
         Dim miSegundos As Integer = totTime Mod 60
         cTiempo = IIf(miMinutos.ToString.Length = 1, "0" & miMinutos, miMinutos) & ":" & IIf(miSegundos.ToString.Length = 1, "0" & miSegundos, miSegundos)

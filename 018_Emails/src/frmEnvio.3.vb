@@ -14,7 +14,8 @@ Partial Public Class frmEnvio
 
     Dim mListDestinatarios As List(Of String)
 
-    Dim mCuentaEnvios As Integer
+    ' Direcciones por tanda: nada lo da en este repositorio; 10 es la tanda del ejemplo de enviar_Nodo_actual.
+    Dim mCuentaEnvios As Integer = 10
     Dim cuenta_procesados As Integer
 
     Dim lo_envio As Envio
@@ -45,10 +46,10 @@ Partial Public Class frmEnvio
 
  
     Private Sub tmrAdvertencias_Tick(sender As Object, e As EventArgs) Handles tmrAdvertencias.Tick
-        If Me.frAdvertencias.BackColor = ObtenerColor_Foco Then
-            Me.frAdvertencias.BackColor = ObtenercolorNieto
+        If Me.frAdvertencias.BackColor = objColorear.ObtenerColor_Foco Then
+            Me.frAdvertencias.BackColor = objColorear.ObtenercolorNieto
         Else
-            Me.frAdvertencias.BackColor = ObtenerColor_Foco
+            Me.frAdvertencias.BackColor = objColorear.ObtenerColor_Foco
         End If
     End Sub
 
@@ -73,7 +74,7 @@ Partial Public Class frmEnvio
             ' When the whole list fits in one batch, the text box contents go in a single send
             ' without the batch timer.
             If (mListDestinatarios.Count > mCuentaEnvios) = False Then
-                enviar_mail(txtDirecciones.Text, False)
+                enviar_mail(txtDirecciones.Text, True)
             Else
                 Me.frEspera.Visible = True
                 Me.tmrEspera.Enabled = True
@@ -89,7 +90,7 @@ Partial Public Class frmEnvio
     ''' <param name="listaDestinatarios">Direcciones de destino separadas por ;</param>
     Private Sub enviar_mail(ByVal listaDestinatarios As String, Optional ByVal esNodo As Boolean = True)
 
-        lo_envio = New Envio(txtNomRemitente.Text, mRemitente, mCuenta, mServidor, txtAsunto.Text, txtMensaje.Text, listaDestinatarios, mListAdjuntos)
+        lo_envio = New Envio(txtNomRemitente.Text, usuarioEspecifico, contrasena, mServidor, txtAsunto.Text, txtMensaje.Text, listaDestinatarios, mListAdjuntos)
         ' Each call overwrites lo_envio and mThreadCarga, so only the most recent sending thread
         ' is referenced.
         mThreadCarga = New Threading.Thread(AddressOf lo_envio.Enviar)
@@ -156,7 +157,7 @@ Partial Public Class frmEnvio
         ' counts batches started.
         cuenta_procesados += n
         lblCuentaEnvios.Text = cuenta_procesados & " de " & mListDestinatarios.Count
-        lblTiempoEspera.Text = CalculoEspera()
+        lblTiempoEspera.Text = dimeTiempo()
     End Sub
 
 
@@ -176,7 +177,7 @@ Partial Public Class frmEnvio
 
         mServidor = ""
         Dim mCampoParametro As String = "<consulta_servidor>"
-        Dim l_datos As DataTableReader = Conexion.ConsultaBD_DataTableReader(mCampoParametro)
+        Dim l_datos As DataTableReader = mConsBD.ConsultaBD_DataTableReader(mCampoParametro)
         If l_datos.Read Then
             If IsDBNull(l_datos.Item("ren_nome")) = False Then
                 Me.mServidor = l_datos.Item("ren_nome")

@@ -51,14 +51,14 @@ Partial Public Class frmEnvio
         InitializeComponent()
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
-        objColorear = New Colorear(conex, UsuarioLogeado, BDLogeada, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.GetType().ToString())
+        objColorear = New Colorear(cnn, carpBase, Procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.GetType().ToString())
         objColorear.ColorearFormulario(Me)
 
         ' CambiarTamaño scales the form from the stored size to its current size. The width and
         ' height read after it are the scaled ones, so later resizes start from the size the form
         ' actually has.
-        objRedimensionar.ObtenerDimensiones(AnchoAnterior, AltoAnterior)
-        objRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, AnchoAnterior, AltoAnterior, False)
+        tamañoForm.ObtenerDimensiones(AnchoAnterior, AltoAnterior)
+        tamañoForm.CambiarTamaño(Me, Me.Width, Me.Height, AnchoAnterior, AltoAnterior, False)
         AnchoAnterior = Me.Width
         AltoAnterior = Me.Height
 
@@ -72,7 +72,7 @@ Partial Public Class frmEnvio
         colorBordeBoton = cmd_Salir.FlatAppearance.BorderColor
 
         'Pasar alguna dirección si viene algun email
-        listEmails = direcciones
+        mListDestinatarios = direcciones
 
         ' Joins the addresses with ";" and no trailing separator, e.g. {"a@x", "b@y"} gives
         ' "a@x;b@y". An empty list leaves the box as it is, and duplicates are kept.
@@ -84,9 +84,9 @@ Partial Public Class frmEnvio
 #Region "2CargarIdiomas"
     Private Sub CargarIdioma()
         ' Translates only when IDIOMA has a value; otherwise the designer texts stay.
-        If IDIOMA <> "" Then
+        If IdiomaTrad <> "" Then
             objIdiomas = New Idiomas
-            objIdiomas.TraducirFormulario(conex, Me)
+            objIdiomas.TraducirFormulario(cnn, Me)
         End If
     End Sub
 #End Region

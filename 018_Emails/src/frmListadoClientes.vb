@@ -16,10 +16,10 @@ Partial Public Class frmListadoClientes
         InitializeComponent()
 
         ' Inicializaciones
-        miColorear = New Colorear(cnnGestion, Idioma, Formularioid, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType().ToString())
+        miColorear = New Colorear(cnn, carpBase, Procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType().ToString())
         miColorear.ColorearFormulario(Me)
-        miRedim.ObtenerDimensiones(AnchoOriginal, AltoOriginal)
-        miRedim.CambiarTamaño(Me, Me.Width, Me.Height, AnchoOriginal, AltoOriginal, True)
+        tamañoForm.ObtenerDimensiones(AnchoOriginal, AltoOriginal)
+        tamañoForm.CambiarTamaño(Me, Me.Width, Me.Height, AnchoOriginal, AltoOriginal, True)
         ' From here on the original size is the size after CambiarTamaño.
         AnchoOriginal = Me.Width
         AltoOriginal = Me.Height
@@ -29,15 +29,15 @@ Partial Public Class frmListadoClientes
         ColorBorde = cmd_Salir.FlatAppearance.BorderColor
 
         Me.strsql = _sql
-        grid_Clientes.Columns("importe").Visible = importevisible
-        grid_Clientes.Columns("visitas").Visible = visitasvisible
+        grid_Clientes.Columns("Importe").Visible = importevisible
+        grid_Clientes.Columns("Visitas").Visible = visitasvisible
         Me.lblTitulo.Text = titulo
     End Sub
 
     Private Sub TraducirFormulario()
-        If IdiomaSistema <> "es-ES" Then
+        If IdiomaTrad <> "es-ES" Then
             miIdioma = New Idiomas()
-            miIdioma.TraducirFormulario(cnnGestion, Me)
+            miIdioma.TraducirFormulario(cnn, Me)
         End If
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class frmListadoClientes
     ''' <remarks></remarks>
     Public Sub cargarGridClientes()
 
-        Dim da As New OleDbDataAdapter(Me.strsql, cnnGestion)
+        Dim da As New OleDbDataAdapter(Me.strsql, cnn)
         ' Reset drops the old tables and schema, so "Listado" is rebuilt with the columns of the
         ' current query.
         ds.Reset()
@@ -84,7 +84,7 @@ Partial Public Class frmListadoClientes
         Dim x As String = "ValidEmail"
         Me.strsql = strsql.Replace(" and (ValidEmail = true)", x)
 
-        Dim da As New OleDbDataAdapter(Me.strsql, cnnGestion)
+        Dim da As New OleDbDataAdapter(Me.strsql, cnn)
         ds.Reset()
         da.Fill(ds, "Listado")
         Me.grid_Clientes.DataSource = ds.Tables("Listado")
@@ -116,8 +116,8 @@ Partial Public Class frmListadoClientes
         grid_Clientes.Columns("Nombre").DisplayIndex = 1
         grid_Clientes.Columns("Apellidos").DisplayIndex = 2
         grid_Clientes.Columns("Email").DisplayIndex = 3
-        grid_Clientes.Columns("importe").DisplayIndex = 4
-        grid_Clientes.Columns("visitas").DisplayIndex = 5
+        grid_Clientes.Columns("Importe").DisplayIndex = 4
+        grid_Clientes.Columns("Visitas").DisplayIndex = 5
         grid_Clientes.Columns("Enviar").DisplayIndex = 6
     End Sub
 
@@ -189,9 +189,9 @@ Partial Public Class frmListadoClientes
 
     Private Sub cmd_Ayuda_Click(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click
         Dim carpeta As String = ""
-        If IdiomaAplicacion = "es-ES" Then carpeta = "EN"
+        If IdiomaTrad = "es-ES" Then carpeta = "EN"
 
-        miRedim.AbrirAyuda(carpeta, Application.StartupPath & "\..\")
+        tamañoForm.AbrirAyuda(carpeta, Application.StartupPath & "\..\")
     End Sub
 
     Private Sub chkMarcarTodos_CheckedChanged(sender As Object, e As EventArgs) Handles chkMarcarTodos.CheckedChanged

@@ -383,7 +383,7 @@ Public Class frmPrincipal
 
         ' Takes the file name from the data source. For key or server drivers the database name is
         ' used instead. The result is upper-cased before comparison with "INFORMESPACK".
-        nombre = Split(Path.GetFileName(cnn.DataSource), "\")(0)
+        nombre = Split(Path.GetFileName(cnn.DataSource), ".")(0)
 
         If LCase(conex._conexion.ConnectionString).Contains(DRIVERLLAVE) Or LCase(conex._conexion.ConnectionString).Contains(DRIVERSERVIDOR) Then
 
