@@ -145,8 +145,9 @@ Public Class frmPrincipal
         Try
             Dim objVisor As New utVisor(puerto_serie)
 
-            ' Any exception from opening or writing to the display counts as a failed send.
-            rtn = objVisor.MostrarTexto(txtLinea1.Text, VelEnvio, DuracionTexto)
+            ' Any exception from opening or writing to the display counts as a failed send;
+            ' MostrarTexto answers False when the text was sent.
+            rtn = Not objVisor.MostrarTexto(txtLinea1.Text, VelEnvio, DuracionTexto)
         Catch ex As Exception
             rtn = False
         End Try

@@ -15,7 +15,7 @@ Public Class utVisor
         serial.WriteBufferSize = 1024
         serial.RtsEnable = False
         serial.DtrEnable = False
-        serial.DiscardNull = False
+        ' DiscardNull stays at its default, False: Mono's SerialPort throws NotImplementedException when it is set.
         serial.Handshake = IO.Ports.Handshake.None
         ' Opening and closing at once makes a missing or busy port fail here, in the constructor,
         ' not on the first display.
