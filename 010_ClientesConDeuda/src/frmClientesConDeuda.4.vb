@@ -15,7 +15,7 @@ Partial Public Class frmClientesConDeuda
     Public Sub CargarDatosIniciales()
         Dim drConsulta As DataTableReader
 
-        drConsulta = Utilidades.Varios.ConsultaBD_DataTableReader(Traducir("SELECT * FROM variables"))
+        drConsulta = Holders.AppState.Database2.ConsultaBD_DataTableReader(Traducir("SELECT * FROM variables"))
         ' Only the first row of the variables table is used. If the table is empty, DeudaLimiteVoz
         ' and vozDeudaActiva keep whatever values they already had.
         If drConsulta.Read Then

@@ -8,7 +8,6 @@ Imports Avisos
 Imports FacturacionElectronicaPV
 Imports Holders
 Imports Holders.AppState
-Imports Holders.AppState.Database2
 
 Partial Public Class frmCobro
     Inherits System.Windows.Forms.Form
@@ -83,7 +82,7 @@ Partial Public Class frmCobro
         Dim _letras As New List(Of Object)
         Dim idx As Integer
         Dim Consulta As String = ConsEmp
-        Dim Empleados As DataTableReader = ConsultaBD_DataTableReader(Consulta)
+        Dim Empleados As DataTableReader = Database2.ConsultaBD_DataTableReader(Consulta)
         Dim ColorFondo As Color
         Dim Emp As Employee
         Dim Obj As ObjetoPanel
@@ -128,7 +127,7 @@ Partial Public Class frmCobro
     Public Function ContarDetallesPago(ByVal numPago As Long) As Long
         ContarDetallesPago = 0
         Dim Consulta As String = "SELECT Count(NumeroDetallePago) as NumDetalles FROM DetallesPago where NumeroPago=" & numPago
-        Dim DT As DataTableReader = ConsultaBD_DataTableReader(Consulta)
+        Dim DT As DataTableReader = Database2.ConsultaBD_DataTableReader(Consulta)
         ' Returns 0 when no row comes back or the count is null.
         If DT.Read Then
             ContarDetallesPago = IIf(IsDBNull(DT("NumDetalles")), 0, DT("NumDetalles"))
@@ -140,7 +139,7 @@ Partial Public Class frmCobro
 
         ' This adds the invoice number onto the current ZFMAplica value instead of replacing it.
         Dim SQLStr As String = "ZFMAplica = ZFMAplica+" & NumeroFacturaReal & " where ZFNum=" & numTarjeta
-        Update_BD_Local("FONBOS", SQLStr, gUsuarioLZ, gPWDLZ, "IDEMP=" & numTarjeta, gUsarBDCentral, "", "", "", 0)
+        Database2.Update_BD_Local("FONBOS", SQLStr, gUsuarioLZ, gPWDLZ, "IDEMP=" & numTarjeta, gUsarBDCentral, "", "", "", 0)
 
     End Sub
 
@@ -155,7 +154,7 @@ Partial Public Class frmCobro
         If NumeroFacturaReal = 0 Then
             SQLStr += "ZFMBorrado = 1"
         End If
-        Update_BD_Local("FONBOS", SQLStr, gUsuarioLZ, gPWDLZ, Condicion, gUsarBDCentral, "", "", "", 0)
+        Database2.Update_BD_Local("FONBOS", SQLStr, gUsuarioLZ, gPWDLZ, Condicion, gUsarBDCentral, "", "", "", 0)
 
     End Sub
 
@@ -167,7 +166,7 @@ Partial Public Class frmCobro
 
         Dim strConsulta As String = "select * from cabFAC where AUTONUM=" & NumeroFacturaReal
         Dim Nombre As String
-        Dim tablaFac As DataTableReader = ConsultaBD_DataTableReader(strConsulta)
+        Dim tablaFac As DataTableReader = Database2.ConsultaBD_DataTableReader(strConsulta)
         If tablaFac.Read Then
             Nombre = tablaFac("NOMBRECLIENTE")
         Else
@@ -187,7 +186,7 @@ Partial Public Class frmCobro
         strSQL += "ZFMAplica=" & NumeroFacturaReal & ","
         ' Single quotes are doubled so the name stays inside the SQL string literal.
         strSQL += "ZFMCliente='" & Replace(Nombre, "'", "''") & "'"
-        Insert_BD_Local("FONBOSmovs", strSQL, gUsuarioLZ, gPWDLZ, "")
+        Database2.Insert_BD_Local("FONBOSmovs", strSQL, gUsuarioLZ, gPWDLZ, "")
     End Sub
 
 End Class

@@ -131,7 +131,7 @@ Partial Public Class frmCobro
                 colorBoton = cargarColorDefecto(indice)
             End If
 
-            objFPago = New ObjetoPanel(formaPago, formaPago.forma, IIf(IsDBNull(reader("TIPO")), "", reader("TIPO")), formaPago.activo, formaPago.consulta, colorBoton, "", IIf(formaPago.id = EfectivoOnline, hbtTrue, hbtFalse))
+            objFPago = Nuevo_Botones(formaPago, formaPago.forma, IIf(IsDBNull(reader("TIPO")), "", reader("TIPO")), ColorFuenteBoton, ColorFondoBoton, colorBoton, "", IIf(formaPago.id = EfectivoOnline, hbtTrue, hbtFalse))
 
             AddHandler objFPago.ClickBoton, AddressOf PaymentMethodClicked
             objListFP.Add(objFPago)

@@ -102,7 +102,7 @@ Partial Public Class frmCobro
     Public Sub lanzarPrincipal(ByVal tamaño As Size, ByVal posicion As Point)
 
         ' Controls must exist before they are coloured, resized or moved.
-        iniciarComponentes()
+        InitializeComponent()
 
         _colorizer.ColorearFormulario(Me)
 

@@ -10,7 +10,7 @@ Public Class frmEmpleados
 
         ' objColorear must exist before lanzarPrincipal, which colours the form and loads the list
         ' using it.
-        objColorear = New Utilidades.Colorear(Connection, ColorBoton, colorLetraBoton, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "\" + Me.GetType.ToString)
+        objColorear = New Utilidades.Colorear(Connection, Disco, Procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "\" + Me.GetType.ToString)
         lanzarPrincipal(tamaño, posicion)
 
         traducir()
@@ -18,7 +18,7 @@ Public Class frmEmpleados
     End Sub
     Public Sub New(ByVal posicion As Point, ByVal tamaño As Size, ByVal reducido As Boolean)
 
-        objColorear = New Utilidades.Colorear(Connection, ColorBoton, colorLetraBoton, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "\" + Me.GetType.ToString)
+        objColorear = New Utilidades.Colorear(Connection, Disco, Procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "\" + Me.GetType.ToString)
         lanzarPrincipal(tamaño, posicion)
 
         traducir()
@@ -54,7 +54,7 @@ Public Class frmEmpleados
             obj = New Employee(lector("Codigo").ToString, lector("IdEmpleado").ToString, lector("Nombre").ToString, lector("Imagen").ToString, lector("Padre").ToString, lector("Acceso").ToString, lector("activo").ToString, 0)
             ' The label is the id plus at most five characters of the name, then "..."; Math.Min
             ' keeps Substring from throwing on short names, so "Ana" gives "Ana...".
-            objpanel_Traduc = New PanelTactil.ObjetoPanel(obj, "", IIf(IsDBNull(lector("Imagen")), "", lector("Imagen")), ColorBoton, ColorFondoBoton, colorLetra, lector("IdEmpleado").ToString + " " + lector("Nombre").ToString.Substring(0, Math.Min(5, lector("Nombre").ToString.Length)) + "...", False)
+            objpanel_Traduc = Nuevo_Botones(obj, "", IIf(IsDBNull(lector("Imagen")), "", lector("Imagen")), ColorBoton, ColorFondoBoton, colorLetra, lector("IdEmpleado").ToString + " " + lector("Nombre").ToString.Substring(0, Math.Min(5, lector("Nombre").ToString.Length)) + "...", False)
             lstEmpleados.Add(objpanel_Traduc)
             cont += 4
         End While
@@ -129,7 +129,7 @@ Public Class frmEmpleados
 
     Private Sub FlechaChangedEventHandler(sender As Object, e As EventArgs) Handles panelEmpleados.ColorActivadoChanged
         ' Single quotes in the panel text are doubled so they stay inside the SQL string literal.
-        Dim orden As String = "UPDATE Botones_Panel SET ColorActivadoBotonPanel=" + CStr(panelEmpleados.ColorActivado) + " WHERE TextoPanel='" + Replace(CStr(panelEmpleados.TxtPanel), "'", "''") + "' And Codigo ='frmEmpleados'"
+        Dim orden As String = "UPDATE Botones_Panel SET ColorActivadoBotonPanel=" + CStr(panelEmpleados.ColorActivado) + " WHERE TextoPanel='" + Replace(CStr(panelEmpleados.Text), "'", "''") + "' And Codigo ='frmEmpleados'"
         Database2.Update_BD_Local("Botones_Panel", orden, PSoporte, Query, "", False, "", "", "", -1)
         ' The shared setting is updated so later panels open with the same colour choice.
         ActivarColorBoton = panelEmpleados.ColorActivado

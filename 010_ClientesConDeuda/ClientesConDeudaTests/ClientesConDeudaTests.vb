@@ -1,0 +1,86 @@
+Imports System.Windows.Forms
+Imports ClientesConDeuda
+
+Public Class ClientesConDeudaTests
+    Inherits PruebaConBaseDatos
+
+    ' La pantalla con el constructor que usa Instance, por el que la abre la caja (007): la conexión, el disco,
+    ' el procesador, el tamaño, el idioma y el cliente.
+    Private Function Abrir(cliente As Long) As frmClientesConDeuda
+        Ejecutar("INSERT INTO variables (LimiteVozDeudas, vozDeudaActiva) VALUES (45, True)")
+        Return New frmClientesConDeuda(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "", cliente)
+    End Function
+
+    ' Muestra la ventana y devuelve la excepción que su Load deje escapar.
+    Private Shared Function Mostrar(f As Form) As Exception
+        Dim fallo As Exception = Nothing
+        Dim manejador As Threading.ThreadExceptionEventHandler = Sub(o, a) fallo = a.Exception
+        AddHandler Application.ThreadException, manejador
+        Try
+            f.Show()
+            Application.DoEvents()
+        Catch ex As Exception
+            fallo = ex
+        Finally
+            RemoveHandler Application.ThreadException, manejador
+        End Try
+        Return fallo
+    End Function
+
+    ' El listado de deudas (LoadDebts) y la consulta de usuarios del Load están escritos para SQL Server
+    ' (dbo., CASE, DateDiff(DAY..), GETDATE, LIMIT): en Access no corren, la rejilla queda vacía y el Load se
+    ' detiene en la segunda, que no devuelve lector.
+    <Fact>
+    Public Sub AbrirLaListaDeDeudasSeDetieneEnSuSqlDeSqlServer()
+        Ejecutar("INSERT INTO variables (LimiteVozDeudas, vozDeudaActiva) VALUES (45, True)")
+        Dim f = frmClientesConDeuda.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "", 0)
+        Assert.Same(f, frmClientesConDeuda.Instance(Nothing, "", "", Nothing, "", 0))
+
+        Dim fallo = Mostrar(f)
+
+        Assert.IsType(Of NullReferenceException)(fallo)
+        Assert.Contains("OnFormLoad", fallo.StackTrace)
+    End Sub
+
+    ' Cobrar (cmdCobro): el diálogo de cobro muestra lo pendiente del pago: su consumo menos la parte con tarjeta de un pago mixto.
+    <Fact>
+    Public Sub CobrarMuestraLoPendienteYElCambio()
+        Ejecutar("INSERT INTO Pagos (idPago, PCONSUMO) VALUES (7, 50)", "INSERT INTO PagoMixto (idPago, PCONSUMO) VALUES (7, 20)")
+        Abrir(0)
+        Dim c As New frmCobro(New Drawing.Point(0, 0), New Drawing.Size(600, 500), 3, "Ana", 7, 0, 50)
+
+        Assert.Equal(30.0, CDbl(Ctl(Of TextBox)(c, "txtTotal").Text))
+        Assert.Equal("Ana", Ctl(Of Label)(c, "lblNomCliente").Text)
+        Ctl(Of TextBox)(c, "txtEntrega").Text = "45"
+        Assert.Equal(15.0, CDbl(Ctl(Of TextBox)(c, "txtCambio").Text))
+    End Sub
+
+    ' Con una entrega que no cubre lo pendiente no hay cambio (puede quedar fiado).
+    <Fact>
+    Public Sub UnaEntregaMenorNoDaCambio()
+        Ejecutar("INSERT INTO Pagos (idPago, PCONSUMO) VALUES (7, 50)")
+        Abrir(0)
+        Dim c As New frmCobro(New Drawing.Point(0, 0), New Drawing.Size(600, 500), 3, "Ana", 7, 0, 50)
+
+        Ctl(Of TextBox)(c, "txtEntrega").Text = "10"
+        Assert.Equal(0.0, CDbl(Ctl(Of TextBox)(c, "txtCambio").Text))
+        Assert.Equal(50.0, CDbl(Ctl(Of TextBox)(c, "txtTotal").Text))
+    End Sub
+
+    ' Pagar con tarjeta regalo: una tarjeta emitida y sin caducar se acepta; una caducada no.
+    <Fact>
+    Public Sub TarjetaRegaloValidaSeAceptaYCaducadaNo()
+        Ejecutar("INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (11, 25, '2099-01-01', 'i', 'Tarjeta Regalo')",
+                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (12, 25, '2001-01-01', 'i', 'Tarjeta Regalo')")
+        Abrir(0)
+        For Each caso In {New With {.num = "11", .ok = True}, New With {.num = "12", .ok = False}}
+            Dim t As New frmSelTarjetaRegalo(New Drawing.Point(0, 0), New Drawing.Size(500, 400))
+            Assert.Null(Mostrar(t))
+            Ctl(Of TextBox)(t, "txtnumVale").Text = caso.num
+            Ctl(Of Button)(t, "cmdAplicaTRegalo").PerformClick()
+            Assert.Equal(caso.ok, t.DialogResult = DialogResult.OK)
+            Assert.Equal(Not caso.ok, Ctl(Of Panel)(t, "frNoExisteVale").Visible)
+            t.Dispose()
+        Next
+    End Sub
+End Class

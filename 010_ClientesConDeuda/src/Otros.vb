@@ -1,0 +1,47 @@
+' Clases de otras partes que no están en este repositorio (Ticket, EnvioMensajes) y los ajustes de la
+' aplicación (My.Settings), con solo lo que esta parte usa.
+
+Namespace My
+    ''' <summary>Los ajustes que lee frmClientesConDeuda; sus valores no están en este repositorio.</summary>
+    Friend NotInheritable Class MySettings
+        Public Property Autorizacion_Cobro As String = ""
+        Public Property MostrarBotonTecladoTactil As Boolean
+        Public Property MostrarBotonTecladoTacti_Local As Boolean
+    End Class
+
+    Friend Module MySettingsProperty
+        Friend ReadOnly Settings As New MySettings
+    End Module
+End Namespace
+
+Namespace Global.Ticket
+    ''' <summary>Aviso de que el puesto no tiene impresora de tickets; se cierra sin configurar ninguna.</summary>
+    Public Class frmAvisoImpresora
+        Inherits Form
+        Public Sub New(conexion As OleDb.OleDbConnection, empresa As String, tienda As String, tamaño As Utilidades.Redimensionar, usuario As String)
+        End Sub
+    End Class
+
+    ''' <summary>La impresora de tickets: guarda en Impresos las líneas de cada ticket que imprime.</summary>
+    Public Class Imprimir
+        Public Shared ReadOnly Impresos As New List(Of String)
+        Public Sub New(bd As Utilidades.ConexionBD, empresa As String, decimales As Integer)
+        End Sub
+        Public Sub ImprimirTicketCobroDeuda(impresora As String, texto As String, cliente As Long, deuda As Double, pagado As String,
+                                            importePagado As String, pendiente As String, moneda As String, simbolo As String)
+            Impresos.Add(String.Join(vbTab, {impresora, texto, CStr(cliente), CStr(deuda), pagado, importePagado, pendiente, moneda, simbolo}))
+        End Sub
+    End Class
+End Namespace
+
+Namespace Global.EnvioMensajes
+    ''' <summary>El envío de un mensaje al cliente de una deuda: la ventana, con el título dado.</summary>
+    Public Class frmMensaje
+        Inherits Form
+        Public ReadOnly Cliente As Integer
+        Public Sub New(conexion As OleDb.OleDbConnection, usuario As String, contraseña As String, tamaño As Utilidades.Redimensionar, version As String, cliente As Integer, titulo As String)
+            Me.Cliente = cliente
+            Text = titulo
+        End Sub
+    End Class
+End Namespace
