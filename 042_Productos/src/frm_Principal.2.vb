@@ -231,8 +231,8 @@ Partial Public Class frm_Principal
             End If
 
             grid_Productos.ClearSelection()
-            ' Setting CurrentCell needs the cd_referencia column in the grid.
-            grid_Productos.CurrentCell = grid_Productos.Rows(ix).Cells("cd_referencia")
+            ' CurrentCell goes on the Codigo column, which the product list shows.
+            grid_Productos.CurrentCell = grid_Productos.Rows(ix).Cells("Codigo")
             grid_Productos.Refresh()
             Call MostrarProducto()
         End If
@@ -242,7 +242,7 @@ Partial Public Class frm_Principal
         If grid_Productos.RowCount > 1 Then
             ' Nos movemos por el grid de Productos (grid_Productos)
             grid_Productos.ClearSelection()
-            grid_Productos.CurrentCell = grid_Productos.Rows(grid_Productos.RowCount - 1).Cells("cd_referencia")
+            grid_Productos.CurrentCell = grid_Productos.Rows(grid_Productos.RowCount - 1).Cells("Codigo")
             grid_Productos.Refresh()
             Call MostrarProducto()
         End If

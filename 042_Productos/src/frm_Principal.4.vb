@@ -44,7 +44,7 @@ Partial Public Class frm_Principal
         Return codemp
     End Function
 
-    Private Sub OnPickColorClick(sender As Object, e As EventArgs) Handles picImagen.Click, picColorTPV.Click
+    Private Sub OnPickColorClick(sender As Object, e As EventArgs) Handles picImagen.Click, picColorTPV.Click, lblEjemploColor.Click, picImagenTPV.Click
         Dim DialogoColor As New ColorDialog
         Dim texto As String
         If DialogoColor.ShowDialog = IntConstants.GetInt32(2240) Then

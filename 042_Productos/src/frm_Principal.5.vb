@@ -179,7 +179,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnFieldChanged(sender As Object, e As EventArgs) Handles cbProveedor.SelectedIndexChanged
+    Private Sub OnFieldChanged(sender As Object, e As EventArgs) Handles cbProveedor.SelectedIndexChanged, cmbUnidad.SelectedIndexChanged, cmbCodImpCR.TextChanged, cmbCodTarifaImpuesto.TextChanged, cmbTipoProdCR.TextChanged, txtCodCabys.TextChanged
         If _canModify Then
             If _changeMode Then
                 ModoCambios()
@@ -223,7 +223,7 @@ Partial Public Class frm_Principal
         e.KeyChar = com.textoSoloNumeros(e.KeyChar)
     End Sub
 
-    Private Sub OnNoOpEvent(sender As Object, e As EventArgs)
+    Private Sub OnNoOpEvent(sender As Object, e As EventArgs) Handles Label35.Click, Me.Shown
     End Sub
 
     Private Sub OnEntryChanged(sender As Object, e As EventArgs) Handles optA.CheckedChanged, optI.CheckedChanged, optV.CheckedChanged

@@ -745,8 +745,8 @@ Partial Class frm_Principal
         Me.panelSecciones.MovimientoActivado = True
         Me.panelSecciones.MovimientoVisible = True
         Me.panelSecciones.Name = "panelSecciones"
-        Me.panelSecciones.NumColumnasPanelInterno = 0
-        Me.panelSecciones.NumFilasPanelInterno = 0
+        Me.panelSecciones.NumColumnasPanelInterno = 1
+        Me.panelSecciones.NumFilasPanelInterno = 1
         '
         'panelProveedores
         '
@@ -760,8 +760,8 @@ Partial Class frm_Principal
         Me.panelProveedores.MovimientoActivado = True
         Me.panelProveedores.MovimientoVisible = True
         Me.panelProveedores.Name = "panelProveedores"
-        Me.panelProveedores.NumColumnasPanelInterno = 0
-        Me.panelProveedores.NumFilasPanelInterno = 0
+        Me.panelProveedores.NumColumnasPanelInterno = 1
+        Me.panelProveedores.NumFilasPanelInterno = 1
         '
         'Label1
         '

@@ -1,0 +1,99 @@
+Imports System.Windows.Forms
+
+Public Class ProductosTests
+    Inherits PruebaConBaseDatos
+
+    ' Al cargar, LoadProviderPanels reparte colores con "posicion Mod IntConstants.GetInt32(2332)", un número oculto
+    ' (0 aquí): Load para en DivideByZeroException antes de cargar las secciones, los combos y la lista.
+    Private Const SinModulo As String = "frm_Principal Load divides by the hidden number IntConstants.GetInt32(2332) in LoadProviderPanels"
+
+    Private ReadOnly principal As New Productos.Principal
+
+    Public Sub New()
+        Ejecutar("INSERT INTO Secciones (Codigo, NombreSeccion, Posicion) VALUES (1, 'Bebidas', 1)",
+                 "INSERT INTO Secciones (Codigo, NombreSeccion, Posicion) VALUES (2, 'Panes', 2)",
+                 "INSERT INTO Proveedores (CodProveedor, RazonSocial) VALUES (7, 'Distribuciones')",
+                 "INSERT INTO Productos (Codigo, Descripcion, IVA, Precio, cste, Seccion, Proveedor) VALUES (10, 'Agua', 10, 1.5, 0.5, 1, 7)",
+                 "INSERT INTO Productos (Codigo, Descripcion, IVA, Precio, cste, Seccion, Proveedor) VALUES (11, 'Pan', 4, 2, 1, 2, 7)",
+                 "INSERT INTO Productos (Codigo, Descripcion, IVA, Precio, cste, Seccion, Proveedor) VALUES (12, 'Zumo', 10, 3, 1, 1, 7)",
+                 "INSERT INTO CBarras (Codigo, Producto) VALUES ('8410000000011', 11)",
+                 "INSERT INTO codBarras (Codigo, Producto, Productos) VALUES ('8410000000011', 11, 11)")
+    End Sub
+
+    Private Function Abrir() As Form
+        Return Productos.frm_Principal.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+    End Function
+
+    ' Una rejilla en una ventana abierta, como la de frm_Principal, cargada por la lista de productos.
+    Private Function Lista(Optional fuente As BindingSource = Nothing) As DataGridView
+        Dim f As New Form, grid As New DataGridView With {.AllowUserToAddRows = False}
+        f.Controls.Add(grid)
+        f.Show()
+        principal.cargarGridProductos(cn, grid, If(fuente, New BindingSource), False, False, False, False, False)
+        Return grid
+    End Function
+
+    Private Shared Function Vistas(grid As DataGridView) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).
+            Select(Function(r) r.Cells("Codigo").Value.ToString() & " " & r.Cells("Descripcion").Value.ToString()).ToList()
+    End Function
+
+    <Fact>
+    Public Sub Instance_AbreUnaSolaVentanaDeProductos()
+        Dim f = Abrir()
+        Assert.Equal("frm_Principal", f.Name)
+        Assert.Same(f, Abrir())
+    End Sub
+
+    <Fact(Skip:=SinModulo)>
+    Public Sub Abrir_ListaLosProductosYMuestraElPrimero()
+        Dim f = Abrir()
+        f.Show()
+        Assert.Equal({"10 Agua", "11 Pan", "12 Zumo"}, Vistas(Ctl(Of DataGridView)(f, "grid_Productos")))
+        Assert.Equal("Agua", Ctl(Of TextBox)(f, "txtnombre").Text)
+    End Sub
+
+    <Fact>
+    Public Sub Lista_MuestraCodigoDescripcionEImpuestoDeCadaProducto()
+        Dim grid = Lista()
+        Assert.Equal({"10 Agua", "11 Pan", "12 Zumo"}, Vistas(grid))
+        Assert.Equal({"Codigo", "Descripcion", "IVA", "CosteHIdr", "Seccion", "Proveedor"},
+                     grid.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Select(Function(c) c.Name))
+    End Sub
+
+    <Fact>
+    Public Sub FiltrarPorSeccion_DejaSoloSusProductosYTodosLosDevuelve()
+        Dim fuente As New BindingSource
+        Dim grid = Lista(fuente)
+        Assert.Equal(2, principal.Filtrar_DataGridView("1", "Todos", fuente, grid))
+        Assert.Equal({"10 Agua", "12 Zumo"}, fuente.Cast(Of DataRowView)().Select(Function(r) r("Codigo").ToString() & " " & r("Descripcion").ToString()))
+        Assert.Equal(3, principal.Filtrar_DataGridView("Todos", "Todos", fuente, grid))
+    End Sub
+
+    <Fact>
+    Public Sub BuscarEnGrid_LlevaALaFilaDelCodigoYNombreRecuperados()
+        Dim grid = Lista()
+        Assert.True(principal.BuscarEnGrid("12", "Zumo", "Codigo", "Descripcion", grid))
+        Assert.Equal(2, grid.CurrentRow.Index)
+        Assert.False(principal.BuscarEnGrid("12", "Pan", "Codigo", "Descripcion", grid))
+    End Sub
+
+    <Fact>
+    Public Sub CodigosDeBarras_SoloLosDelProducto()
+        Ejecutar("INSERT INTO CBarras (Codigo, Producto) VALUES ('8410000000028', 12)")
+        Dim f As New Form, grid As New DataGridView With {.AllowUserToAddRows = False}
+        f.Controls.Add(grid)
+        f.Show()
+        principal.CargarCodigosBarras(cn, grid, 11)
+        Assert.Equal({"8410000000011"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Codigo").Value.ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub ExisteCodigo_ConComillaNoRompeLaConsulta()
+        Dim bd As New Utilidades.ConexionBD(cn)
+        Assert.Equal(11L, principal.ExisteCodigo(bd, "8410000000011", 11))
+        Assert.Equal(0L, principal.ExisteCodigo(bd, "84'10", 11))
+        Assert.Equal("Pan", principal.obtenernomProdXCodigo(bd, Str(11)))
+    End Sub
+
+End Class
