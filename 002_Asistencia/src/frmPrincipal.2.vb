@@ -5,25 +5,25 @@ Partial Public Class frmPrincipal
 
 
 #Region "Funcionalidad Azure"
-    Private Sub optAveria_Enter(sender As Object, e As EventArgs)
+    Private Sub optAveria_Enter(sender As Object, e As EventArgs) Handles optAveria.Enter
         ' The sender is late-bound, so this compiles only with Option Strict Off.
-        sender.BackColor = Utilidades.ObtenerColor_Foco
+        sender.BackColor = objColorear.ObtenerColor_Foco
     End Sub
 
-    Private Sub optAveria_Leave(sender As Object, e As EventArgs)
-        sender.BackColor = Utilidades.ObtenercolorTextBox
+    Private Sub optAveria_Leave(sender As Object, e As EventArgs) Handles optAveria.Leave
+        sender.BackColor = objColorear.ObtenercolorTextBox
     End Sub
 
-    Private Sub optConsulta_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub optConsulta_CheckedChanged(sender As Object, e As EventArgs) Handles optConsulta.CheckedChanged, optAveria.CheckedChanged
         ' This handler only shows Panel2 and never hides it.
         If optConsulta.Checked Or optAveria.Checked Then
             Panel2.Visible = True
         End If
     End Sub
 
-    Private Sub txtEmail_Leave(sender As Object, e As EventArgs)
+    Private Sub txtEmail_Leave(sender As Object, e As EventArgs) Handles txtEmail.Leave
         If IsValidEmail(txtEmail.Text) Then
-            cmdEnviar_Click()
+            cmdEnviar_Click(cmdEnviar, EventArgs.Empty)
         Else
             lblEmailNoValido.Visible = True
         End If
@@ -34,7 +34,7 @@ Partial Public Class frmPrincipal
         ' here.
         If email = String.Empty Then Return False
         ' create a new Instance of the Regex class
-        Dim re As New Regex("^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]{2,}$")
+        Dim re As New Regex("^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$")
         ' Use the match method to match "strExpression" with the expression in re
         Dim m As Match = re.Match(email)
         ' store the results in Count
@@ -43,7 +43,7 @@ Partial Public Class frmPrincipal
         Return count > 0
     End Function
 
-    Private Sub txtConsulta_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtConsulta_TextChanged(sender As Object, e As EventArgs) Handles txtConsulta.TextChanged
         ' The extra panel appears once the text reaches 16 characters.
         If txtConsulta.Text.Length > 15 Then
             Panel3.Visible = True
@@ -95,10 +95,10 @@ Partial Public Class frmPrincipal
         Try
             ' An exception at any point skips the rest of the assignments, leaving those controls
             ' with their previous colours.
-            Dim colorFondoControl As Color = Utilidades.ObtenercolorHijo
-            Dim colorFondoInputs As Color = Utilidades.ObtenercolorTextBox
-            Dim colorFoco As Color = Utilidades.ObtenerColor_Foco
-            Dim colorTextos As Color = Utilidades.Obtenercolorletra
+            Dim colorFondoControl As Color = objColorear.ObtenercolorHijo
+            Dim colorFondoInputs As Color = objColorear.ObtenercolorTextBox
+            Dim colorFoco As Color = objColorear.ObtenerColor_Foco
+            Dim colorTextos As Color = objColorear.Obtenercolorletra
 
             ' Paneles 
             pnlNuevaConsultaAzure.BackColor = colorFondoControl
@@ -154,7 +154,7 @@ Partial Public Class frmPrincipal
         colConsultaAzure.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
 
-    Private Sub btnActualizar_Click(sender As Object, e As EventArgs)
+    Private Sub btnActualizar_Click(sender As Object, e As EventArgs) Handles btnActualizarAzure.Click
         ActualizarDatosAzure(False)
     End Sub
 

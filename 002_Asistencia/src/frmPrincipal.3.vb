@@ -13,7 +13,6 @@ Partial Public Class frmPrincipal
     Dim CRM As OleDbConnection
     Dim cn_Asistencia As OleDbConnection
     Dim dimensionado As Redimensionar
-    Dim Utilidades As Colorear
     Dim _SERVER As String
     Dim _BD As String
     Dim ancho As Double
@@ -38,7 +37,7 @@ Partial Public Class frmPrincipal
     End Function
 
     Private Sub seleccionarFilaGridConsultas(ByVal idIncidencia As Long)
-        If dgvConsultasAzure Is Nothing OrElse dgvConsultasAzure.Rows.Count = 1 Then
+        If dgvConsultasAzure Is Nothing OrElse dgvConsultasAzure.Rows.Count = 0 Then
             Exit Sub
         End If
         Dim fila As DataGridViewRow = Nothing
@@ -54,7 +53,7 @@ Partial Public Class frmPrincipal
             fila = dgvConsultasAzure.Rows(0)
         End If
         fila.Selected = True
-        Me.dgvConsultasAzure.CurrentCell = fila.Cells("Asunto")
+        Me.dgvConsultasAzure.CurrentCell = fila.Cells("Consulta")
         ' The handler is called directly so the selection logic runs once here whether or not
         ' setting the selection raised the event.
         dgvConsultasAzure_SelectionChanged(dgvConsultasAzure, EventArgs.Empty)
@@ -144,11 +143,11 @@ Partial Public Class frmPrincipal
         Return resultado
     End Function
 
-    Private Sub txtEmail_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtEmail_TextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
         lblEmailNoValido.Visible = False
     End Sub
 
-    Private Sub panel1_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
     End Sub
 
     Private Sub PanelTransparente_Paint(sender As Object, e As PaintEventArgs)
@@ -165,19 +164,19 @@ Partial Public Class frmPrincipal
         Me.Close()
     End Sub
 
-    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs)
+    Private Sub lblWhatsApp_Click(sender As Object, e As EventArgs) Handles lblWhatsApp.Click, Label9.Click, PictureBox2.Click
         Dim mensaje As String = "Lo siento pero no ha sido posible terminar la comunicación"
         Dim telefono As String = "600000001"
         ' Contains is case-sensitive, and the first match wins over the default number.
-        If nombreEmpresa.Contains("SYVALIX") Then
+        If strNombreBD.Contains("SYVALIX") Then
             telefono = "600000002"
-        ElseIf nombreEmpresa.Contains("CALTEFEN") Then
+        ElseIf strNombreBD.Contains("CALTEFEN") Then
             telefono = "600000003"
         End If
         EnvioMensaje("+34", telefono, mensaje)
     End Sub
 
-    Private Sub frmPrincipal_Load(sender As Object, e As EventArgs)
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         Me.lblDll.Text = Assembly.GetExecutingAssembly().GetName().Name
         lblDll.Visible = True
     End Sub
@@ -196,15 +195,16 @@ Partial Public Class frmPrincipal
     End Property
 
     Public Sub lanzarPrincipal()
+        InitializeComponent()
         FormatoDataGrid()
-        Utilidades.ColorearFormulario(Me)
-        dimensionado.ObtenerDimensiones(ancho, alto)
-        dimensionado.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto)
+        objColorear.ColorearFormulario(Me)
+        objRedimensionar.ObtenerDimensiones(ancho, alto)
+        objRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto)
         ' The size after resizing becomes the stored width and height.
         ancho = Me.Width
         alto = Me.Height
         EstablezcoIdioma()
-        colorLetraBoton = Utilidades.Obtenercolorletra
+        colorLetraBoton = objColorear.Obtenercolorletra
         colorBordeBoton = cmd_Salir.FlatAppearance.BorderColor
     End Sub
 
@@ -212,9 +212,9 @@ Partial Public Class frmPrincipal
         ' The exact text "ADMIN" keeps untranslated captions; others are translated once per form.
         If usuario <> "ADMIN" Then
             'Establezco el idioma
-            If idiomas Is Nothing Then
-                idiomas = New Idiomas
-                idiomas.TraducirFormulario(CRM, Me)
+            If objIdiomas Is Nothing Then
+                objIdiomas = New Idiomas
+                objIdiomas.TraducirFormulario(cnn, Me)
             End If
         End If
     End Sub
@@ -258,11 +258,11 @@ Partial Public Class frmPrincipal
     Public Function obtenerNombreBD() As String
         Dim _basedatos As String = ""
         ' The file name alone is kept, e.g. ...\Datos.accdb gives DATOS.ACCDB.
-        _basedatos = Split(IO.Path.GetFileName(CRM.DataSource), "\")(0)
+        _basedatos = Split(IO.Path.GetFileName(cnn.DataSource), "\")(0)
         ' Connection strings containing "hrs" or "drivergeneral" in any case use the connection's
         ' Database name instead.
-        If LCase(BD._conexion.ConnectionString).Contains("hrs") Or LCase(BD._conexion.ConnectionString).Contains("drivergeneral") Then
-            _basedatos = CRM.Database
+        If LCase(conBD._conexion.ConnectionString).Contains("hrs") Or LCase(conBD._conexion.ConnectionString).Contains("drivergeneral") Then
+            _basedatos = cnn.Database
         End If
         Return UCase(_basedatos)
     End Function

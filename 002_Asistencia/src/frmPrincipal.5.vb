@@ -1,7 +1,7 @@
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Async Sub dgvConsultasAzure_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Async Sub dgvConsultasAzure_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvConsultasAzure.CellDoubleClick
 
         ' Clicks on the header row or row header give an index of -1, which would make the Columns
         ' lookup throw.

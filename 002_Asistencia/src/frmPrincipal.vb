@@ -123,7 +123,7 @@ Partial Class frmPrincipal
         lanzarPrincipal()
     End Sub
 
-    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         ' Clearing the shared reference before closing keeps it from pointing at a closed form.
         instancia = Nothing
         Close()

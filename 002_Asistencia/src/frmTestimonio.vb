@@ -165,7 +165,7 @@ Partial Public Class frmTestimonio
         Return UCase(nombrebbdd)
     End Function
 
-    Public Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
+    Public Shared Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
         ' Both outputs start empty, so they stay empty when Empresas has no rows.
         disco = ""
         procesador = ""

@@ -725,9 +725,9 @@ Partial Class frm_Principal
         '
         'CodigoCliente
         '
-        Me.CodigoCliente.DataPropertyName = "CodigoCliente"
+        Me.CodigoCliente.DataPropertyName = "IdEmpleado"
         resources.ApplyResources(Me.CodigoCliente, "CodigoCliente")
-        Me.CodigoCliente.Name = "CodigoCliente"
+        Me.CodigoCliente.Name = "IdEmpleado"
         Me.CodigoCliente.ReadOnly = True
         '
         'Nombre

@@ -128,11 +128,11 @@ Partial Public Class frm_Principal
         'nos vamos a   recuperar todos los datos del formulario correspondiente
 
 
-        'Recuperamos nuestro usuario activo
+        'Recuperamos nuestro usuario activo: el de este equipo (disco y procesador, _helpText)
         _licenseSerial = "es-es"
 
         'Declaramos el datatablereader en el que recuperamos directores con ese usuario
-        Dim dr As DataTableReader = conex.ConsultaBD_DataTableReader("Select * from usuarios where usuarios.codigo_usuario = ")
+        Dim dr As DataTableReader = conex.ConsultaBD_DataTableReader("Select * from usuarios where usuarios.codigo_usuario = '" & Replace(_helpText, "'", "''") & "'")
         If dr.Read Then 'Si encuentra su registro le asignamos su idioma
             ' A NULL idioma keeps Spanish, so translation is skipped for that user.
             _licenseSerial = IIf(IsDBNull(dr!idioma), "es-es", dr!idioma)

@@ -36,6 +36,7 @@ Partial Public Class frmPrincipal
     Dim conRibbontroll As Utilidades.ConexionBD
 
     Public Sub New(conexion As System.Data.OleDb.OleDbConnection, disco As String, proc As String, tamaño As Utilidades.Redimensionar, idiomaTrad As String, codigocliente As Long, codigoEmpleado As Long)
+        InitializeComponent()
         conex = conexion
         conRibbontroll = New ConexionBD(conex)
         disco_g = disco
@@ -61,6 +62,7 @@ Partial Public Class frmPrincipal
     End Sub 'New
     Public Sub New()
         Dim dta As DataTableReader
+        InitializeComponent()
 
         ObtenerDisco_Procesador(disco_g, proc_g)
         conRibbontroll = ConexionBD.AbrirConexion()

@@ -10,7 +10,7 @@ Partial Public Class frmPrincipal
     Dim baseDeDatos As ConexionBD
     Dim bd_remota As Boolean
     Dim serial As String
-    Dim ultimoBotonZona As Integer
+    Dim ultimoBotonZona As String
     Dim conn As OleDbConnection
     Dim redimens As Redimensionar
     Dim colores As Colorear
@@ -26,11 +26,11 @@ Partial Public Class frmPrincipal
             Dim fila = gridCaracteristicas.Rows.Add()
             With gridCaracteristicas.Rows(gridCaracteristicas.Rows.Count - 1)
 
-                .Cells("FechaHora").Value = Date.Now
+                .Cells("fecha").Value = Date.Now
 
                 .Cells("Textura").Value = IIf(cbTextura.Text.Length > 0, cbTextura.Text, "")
                 .Cells("Caracteristicas").Value = IIf(cbCaracteristicas.Text.Length > 0, cbCaracteristicas.Text, "")
-                .Cells("Patologias").Value = IIf(cbPatologia.Text.Length > 0, cbPatologia.Text, "")
+                .Cells("Patologia").Value = IIf(cbPatologia.Text.Length > 0, cbPatologia.Text, "")
                 .Cells("Color").Value = IIf(cbColor.Text.Length > 0, cbColor.Text, "")
             End With
             GrabarCarac()
@@ -84,11 +84,11 @@ Partial Public Class frmPrincipal
 
             Dim fila = gridCaracteristicas.Rows.Add()
             With gridCaracteristicas.Rows(gridCaracteristicas.Rows.Count - 1)
-                .Cells("id").Value = reader("id")
-                .Cells("FechaHora").Value = reader("FechaHora")
+                .Cells("codigoCarac").Value = reader("id")
+                .Cells("fecha").Value = reader("FechaHora")
                 .Cells("Textura").Value = reader("Textura")
                 .Cells("Caracteristicas").Value = reader("Caracteristicas")
-                .Cells("Patologias").Value = reader("Patologias")
+                .Cells("Patologia").Value = reader("Patologias")
                 .Cells("Color").Value = reader("Color")
             End With
 
@@ -172,7 +172,7 @@ Partial Public Class frmPrincipal
         If caducadaPrueba() = True Then
             Dim frmPrueba = New Avisos.frmModCaducado(conn, serv, BDConfig, redimens, dirImagen)
             Dim resultado = frmPrueba.ShowDialog()
-            instancia = Nothing
+            instanciaPrincipal = Nothing
             Me.Close()
             Return
         Else
@@ -228,10 +228,10 @@ Partial Public Class frmPrincipal
 
 
     Private Sub gridCaracteristicas_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridCaracteristicas.CellClick
-        If (e.RowIndex > 0) Then
+        If (e.RowIndex > -1) Then
 
             Dim row = gridCaracteristicas.Rows(e.RowIndex)
-            baseDeDatos.Delete_BD_Local("OrdenesCaracteristicas", serial, bd_remota, "id=" & row.Cells("id").Value)
+            baseDeDatos.Delete_BD_Local("OrdenesCaracteristicas", serial, bd_remota, "id=" & row.Cells("codigoCarac").Value)
 
             gridCaracteristicas.Rows.RemoveAt(e.RowIndex)
 

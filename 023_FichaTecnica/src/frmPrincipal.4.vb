@@ -6,7 +6,7 @@ Partial Public Class frmPrincipal
             Dim codigo As Integer = gridMoldeados.Rows.Add
             With gridMoldeados.Rows(gridMoldeados.Rows.Count - 1)
                 .Cells(Columnas.FechaHora).Value = Date.Now
-                .Cells(Columnas.Tipo).Value = obtenerTipo(TipoMoldeado)
+                .Cells(Columnas.Tipo).Value = obtenerTipo(ultimoBotonZona)
                 .Cells(Columnas.TipoMolde).Value = txtTipoMolde.Text
                 .Cells(Columnas.TiempoExposicion).Value = txtTiempoExposicion.Text
                 .Cells(Columnas.Calor).Value = IIf(chkCalor.Checked, cMas, cMenos)
@@ -55,22 +55,22 @@ Partial Public Class frmPrincipal
         Dim insert As String = ""
         insert = insert & cmpCodigoLinea & "=" & CodigoMoldeado & "," 'codigo
         insert = insert & cmpCodigoFicha & "=" & CodigoFicha & "," 'ficha
-        insert = insert & cmpTipoMoldeado & "=" & TipoMoldeado & "," 'tipo
+        insert = insert & cmpTipoMoldeado & "=" & ultimoBotonZona & "," 'tipo
         insert = insert & cmpTipoMolde & "=" & txtTipoMolde.Text & "," 'tipo molde
         insert = insert & cmpTiempoExposicion & "=" & txtTiempoExposicion.Text & "," 'tiempo exposicion
         insert = insert & cmpCalor & "=" & chkCalor.Checked & "," 'calor
         insert = insert & cmpTiempoCalor & "=" & txtTiempoCalor.Text & "," 'tiempo calor
         insert = insert & cmpTipoCalor & "=" & txtTipoCalor.Text & "," 'tipo calor
         insert = insert & cmpObservacionesMolde & "=" & txtObservacionesMolde.Text & "," 'observaciones
-        insert = insert & cmpCodigoUsuario & "=" & CodigoUsuario & "," 'usuario
+        insert = insert & cmpCodigoUsuario & "=" & codUsuario & "," 'usuario
         insert = insert & cmpFechaHora & "=" & Date.Now.ToShortDateString & "," 'fecha
-        Insert_BD_Local(nombreTablaMoldeados, insert, maquina_Local, ipPuestoMaquina, "")
+        baseDeDatos.Insert_BD_Local(nombreTablaMoldeados, insert, serial, bd_remota, "")
     End Sub
 
     Public Function obtenerCodigo(ByVal tabla As String) As Long
         Dim Codigo As Long = 0
         Dim Rs As DataTableReader
-        Rs = ConsultaBD_DataTableReader(iTFuncionObtenerCod & tabla)
+        Rs = baseDeDatos.ConsultaBD_DataTableReader(iTFuncionObtenerCod & tabla)
         If Rs.Read Then
             If IsDBNull(Rs.Item(iTCampoObtenerCod)) = False Then
                 Codigo = Rs.Item(iTCampoObtenerCod) + 1
@@ -110,7 +110,7 @@ Partial Public Class frmPrincipal
 
     Private Sub CargaMoldeados()
         Dim SQL As String = "Select * from " & nombreVistaMoldeados & " Where " & cmpCodigoFicha & " = " & CodigoFicha & iTFuncionCargaVistas
-        Dim RsMolde As DataTableReader = ConsultaBD_DataTableReader(SQL)
+        Dim RsMolde As DataTableReader = baseDeDatos.ConsultaBD_DataTableReader(SQL)
         gridMoldeados.Rows.Clear()
         While RsMolde.Read
             gridMoldeados.Rows.Add()
@@ -130,7 +130,7 @@ Partial Public Class frmPrincipal
 
     Private Sub cmdEliminar_Click(sender As Object, e As EventArgs) Handles cmdEliminar.Click
         If cmdEliminar.Tag > -1 Then
-            Delete_BD_Local(nombreVistaMoldeados, maquina_Local, ipPuestoMaquina, cmpCodigoLinea & "=" & CodigoModificado)
+            baseDeDatos.Delete_BD_Local(nombreVistaMoldeados, serial, bd_remota, cmpCodigoLinea & "=" & CodigoModificado)
             gridMoldeados.Rows.RemoveAt(cmdEliminar.Tag)
             cmdEliminar.Tag = -1
             cmdTrabajosMoldeados_Click(cmdTrabajosMoldeados, e)
@@ -139,7 +139,7 @@ Partial Public Class frmPrincipal
 
     Private Sub CargaColor()
         Dim SQL As String = "Select * from " & nombreVistaColor & " Where " & cmpCodigoFicha & " = " & CodigoFicha & iTFuncionCargaVistas
-        Dim rsColor As DataTableReader = ConsultaBD_DataTableReader(SQL)
+        Dim rsColor As DataTableReader = baseDeDatos.ConsultaBD_DataTableReader(SQL)
         gridColor.Rows.Clear()
         While rsColor.Read
             gridColor.Rows.Add()
@@ -173,7 +173,7 @@ Partial Public Class frmPrincipal
                 .Cells(ColumnasColor.Observaciones).Value = txtObservacionesColor.Text
                 GrabarColor()
                 CargaColor()
-                LimpiaColor()
+                LimpiarColor()
             End With
         End If
     End Sub

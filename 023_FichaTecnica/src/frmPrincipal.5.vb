@@ -2,15 +2,8 @@ Imports System.Data.OleDb
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private c77949b6433da01d9687799601ba551bc As Utilidades.ConexionBD
-    Private c4ffbdd2c46f2d820de87952dd49d3a7b As Boolean
-    Private c6a0fdd978a7d26c65dc5cf01c5b068f2 As String
     Private cb438dca9a3feca076a4c25ce6517fdd4 As Long
     Private c9aaf3945922345d3a011e13d4d4db755 As Long
-    Private c7ded48e0dd64183c762fd81463c6f8c4 As OleDbConnection
-    Private c4d1a7b2d158dda2f28c85f03de529994 As Utilidades.Colorear
-    Private cc93d7a2c114af106b22f642bec663f0a As Long
-    Private cf1b489b85a670e1107b7017aa125f93a As Long
 
     Public Sub GrabarColor()
         Dim ultimo As Long
@@ -25,7 +18,7 @@ Partial Public Class frmPrincipal
 
         consulta = ""
         consulta = consulta & "FT_COD_COLOR_DETALLE=" & ultimo & ","
-        consulta = consulta & "FT_COD_FICHA=" & cc93d7a2c114af106b22f642bec663f0a & ","
+        consulta = consulta & "FT_COD_FICHA=" & codCliente & ","
         consulta = consulta & "FT_PROD=" & txtProducto.Text & ","
         consulta = consulta & "FT_CANT=" & txtCantidad.Text & ","
         consulta = consulta & "FT_RAIZ=" & txtRaiz.Text & ","
@@ -35,11 +28,11 @@ Partial Public Class frmPrincipal
         consulta = consulta & "FT_TIPO_CALOR=" & txtTipoCalorColor.Text & ","
         consulta = consulta & "FT_OBSERVACIONES=" & obser & ","
 
-        consulta = consulta & "FT_USER=" & cf1b489b85a670e1107b7017aa125f93a & ","
-        consulta = consulta & "FT_FECHA='" & DateTime.Now.ToShortDateString & ","
+        consulta = consulta & "FT_USER=" & codUsuario & ","
+        consulta = consulta & "FT_FECHA=" & DateTime.Now.ToShortDateString & ","
 
 
-        c77949b6433da01d9687799601ba551bc.Insert_BD_Local(cTablaDetalleColor, consulta, c6a0fdd978a7d26c65dc5cf01c5b068f2, c4ffbdd2c46f2d820de87952dd49d3a7b, "")
+        baseDeDatos.Insert_BD_Local(cTablaDetalleColor, consulta, serial, bd_remota, "")
 
     End Sub
 
@@ -102,7 +95,7 @@ Partial Public Class frmPrincipal
     Private Sub cmdEliminarColor_Click(sender As Object, e As System.EventArgs) Handles cmdEliminarColor.Click
 
         If Me.cmdEliminarColor.Tag > -1 Then
-            c77949b6433da01d9687799601ba551bc.Delete_BD_Local(cTablaDetalleColor, c6a0fdd978a7d26c65dc5cf01c5b068f2, c4ffbdd2c46f2d820de87952dd49d3a7b, "FT_COD_COLOR_DETALLE=" & cb438dca9a3feca076a4c25ce6517fdd4)
+            baseDeDatos.Delete_BD_Local(cTablaDetalleColor, serial, bd_remota, "FT_COD_COLOR_DETALLE=" & cb438dca9a3feca076a4c25ce6517fdd4)
 
 
             Me.gridColor.Rows.RemoveAt(Me.cmdEliminarColor.Tag)
@@ -115,13 +108,13 @@ Partial Public Class frmPrincipal
 
     Private Sub txtPuntas_GotFocus(sender As Object, e As System.EventArgs) Handles txtPuntas.GotFocus, txtRaiz.GotFocus, txtMedio.GotFocus, txtProducto.GotFocus, txtCantidad.GotFocus, txtObservacionesColor.GotFocus, txtTipoCalorColor.GotFocus, txtTiempoCalorColor.GotFocus
 
-        sender.color = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+        sender.BackColor = colores.ObtenerColor_Foco
         sender.SelectAll()
 
     End Sub
     Private Sub txtPuntas_LostFocus(sender As Object, e As System.EventArgs) Handles txtPuntas.LostFocus, txtRaiz.LostFocus, txtMedio.LostFocus, txtProducto.LostFocus, txtCantidad.LostFocus, txtObservacionesColor.LostFocus, txtTipoCalorColor.LostFocus, txtTiempoCalorColor.LostFocus
 
-        sender.color = c4d1a7b2d158dda2f28c85f03de529994.ObtenercolorTextBox
+        sender.BackColor = colores.ObtenercolorTextBox
 
     End Sub
 
@@ -131,7 +124,7 @@ Partial Public Class frmPrincipal
         Dim codigo As String
         Dim descripcion As String
 
-        dev = prod.Buscar(c7ded48e0dd64183c762fd81463c6f8c4)
+        dev = prod.Buscar(conn)
         If dev <> "-1" Then
             codigo = Split(dev, ",")(0)
             descripcion = Split(dev, ",")(1)
@@ -142,7 +135,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub Carga_Producto(ByVal codigoProducto As String)
-        Dim dt As DataTableReader = c77949b6433da01d9687799601ba551bc.ConsultaBD_DataTableReader(sConsulta & codigoProducto)
+        Dim dt As DataTableReader = baseDeDatos.ConsultaBD_DataTableReader(sConsulta & codigoProducto)
         If dt.Read Then
             Me.txtProducto.Text = dt("PR_DESCRIPCION")
         End If

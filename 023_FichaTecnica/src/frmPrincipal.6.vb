@@ -2,11 +2,7 @@ Imports Utilidades
 Partial Public Class frmPrincipal
     Inherits Form
 
-    Private ceb4774d946d2289b3a8619f713d75ce3 As Redimensionar
 
-    Private cea73276f6260f2693dd85a9e7256aecd As String
-    Private cccfedd58c4dc6e2f006ff1dc4e14488f As String
-    Private ca2883b718951ee1f17ee67d1e1d42752 As String
 
     Public Sub cargarObservacionesCli()
         Dim codObservaciones As Long = 0
@@ -22,23 +18,23 @@ Partial Public Class frmPrincipal
         Dim CadenaCliente As String = ""
 
         ' When this flag is set, the query also filters by COD_CTRL, which is bound below.
-        If c4ffbdd2c46f2d820de87952dd49d3a7b = True Then
+        If bd_remota = True Then
             consulta = "SELECT CODIGO,EMPLEADO,SWNUEVAVISITA,FECHAREALIZACION,DESCRIPCION " &
-                           "FROM OBSERVACIONES WHERE EMPLEADO = '" & cc93d7a2c114af106b22f642bec663f0a &
+                           "FROM OBSERVACIONES WHERE EMPLEADO = '" & codCliente &
                            "' AND COD_CTRL = ?"
         Else
             consulta = "SELECT CODIGO,EMPLEADO,SWNUEVAVISITA,FECHAREALIZACION,DESCRIPCION " &
-                           "FROM OBSERVACIONES WHERE EMPLEADO = '" & cc93d7a2c114af106b22f642bec663f0a & "'"
+                           "FROM OBSERVACIONES WHERE EMPLEADO = '" & codCliente & "'"
         End If
         ' Grouping below only merges adjacent rows, so this ordering keeps each date's
         ' observations together, newest first.
         consulta += " ORDER BY FECHAREALIZACION DESC,CODIGO DESC"
 
-        daVisitas = New OleDb.OleDbDataAdapter(consulta, c7ded48e0dd64183c762fd81463c6f8c4)
-        If c4ffbdd2c46f2d820de87952dd49d3a7b = True Then
+        daVisitas = New OleDb.OleDbDataAdapter(consulta, conn)
+        If bd_remota = True Then
             ' OLE DB binds parameters by position, so the "?" name is ignored. A Nothing value is
             ' sent as an empty string.
-            daVisitas.SelectCommand.Parameters.AddWithValue("?", If(c6a0fdd978a7d26c65dc5cf01c5b068f2, ""))
+            daVisitas.SelectCommand.Parameters.AddWithValue("?", If(serial, ""))
         End If
         DsVisitas.Reset()
         daVisitas.Fill(DsVisitas, "OBSERVACIONES")
@@ -201,14 +197,14 @@ Partial Public Class frmPrincipal
             Dim ptoForm As New Point(Me.Left + Me.frHijo.Left + Me.frOpciones.Left + Me.frObservaciones.Left + 194, Me.Top + Me.frHijo.Top + Me.frOpciones.Top + Me.frObservaciones.Top + 77)
             Dim sizeForm As Size = Me.frObservaciones.Size
 
-            Dim P As New frmEmpleados(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, ptoForm, sizeForm, ceb4774d946d2289b3a8619f713d75ce3, ca2883b718951ee1f17ee67d1e1d42752, False)
+            Dim P As New frmEmpleados(conn, disco_g, proc_g, ptoForm, sizeForm, redimens, idiomaTraduccion, False)
             Select Case P.ShowDialog()
                 Case Windows.Forms.DialogResult.OK
-                    Me.cf1b489b85a670e1107b7017aa125f93a = P.Valor
+                    Me.codUsuario = P.Valor
                     Me.cmdNuevaObservacion.Text = "Guardar Observación de " & Me.lblNomCliente.Text
                     ' The observation is saved with the current date and time, then the grid is
                     ' reloaded so the new entry appears in its date group.
-                    GuardarObservacion(Me.cf1b489b85a670e1107b7017aa125f93a, Me.txtObservaciones.Text, Me.cc93d7a2c114af106b22f642bec663f0a, Date.Now())
+                    GuardarObservacion(Me.codUsuario, Me.txtObservaciones.Text, Me.codCliente, Date.Now())
                     cargarObservacionesCli()
                     Me.lb_Observaciones.Visible = True
                     Me.txtObservaciones.Visible = True
@@ -216,16 +212,16 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
-    Private Sub txtObservaciones_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.txtObservaciones.BackColor = Me.c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+    Private Sub txtObservaciones_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtObservaciones.GotFocus
+        Me.txtObservaciones.BackColor = Me.colores.ObtenerColor_Foco
         ' Selecting the whole text on focus lets typing replace the previous contents.
         Me.txtObservaciones.SelectionStart = 0
         Me.txtObservaciones.SelectionLength = Len(Me.txtObservaciones.Text)
     End Sub
 
 
-    Private Sub txtObservaciones_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.txtObservaciones.BackColor = Me.c4d1a7b2d158dda2f28c85f03de529994.ObtenercolorTextBox
+    Private Sub txtObservaciones_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtObservaciones.LostFocus
+        Me.txtObservaciones.BackColor = Me.colores.ObtenercolorTextBox
     End Sub
 
 #End Region

@@ -17,13 +17,12 @@ Partial Public Class frmPrincipal
     Private c45dbb5a17da5e768d8747942cc459865 As String
     Private cd72479bf823529de55c25e42e9ea98f6 As Integer
     Private c33dce359690f5a4d929c09e245a8f778 As OleDbConnection
-    Private c6e52a312a868d6baa249fae9e1ae6ff1 As Double
-    Private c14da08241db52446ee5084e6231c1624 As Double
+    Private AnchoAnterior As Double
+    Private AltoAnterior As Double
     Private c949564c40ffa4dce331df24a1660dd44 As String
     Private cd97c9029a4a65d47e17565ed7817bfac As Idiomas
     Private c7f657f9cd15c3a407d8b6037961f1a2b As System.Drawing.Color
     Private c7dc9bb7d37b874d358926e5d58c64a01 As System.Drawing.Color
-    Private Shared c5957625d8d7a34166d48ba6fa005ef4e As frmPrincipal
 
     Public Sub GuardarObservacion(ByVal empleado As String, ByVal cadena As String, ByVal codCliente As String, FECHA As DateTime)
         Dim numVueltas As Integer
@@ -61,7 +60,7 @@ Partial Public Class frmPrincipal
             ' codObservacion.
             sSql = sSql + CStr(i + 1) & ","
             sSql = sSql + CStr(codObservacion) & ")"
-            c77949b6433da01d9687799601ba551bc.Insert_BD_Local("Observaciones", sSql, c6a0fdd978a7d26c65dc5cf01c5b068f2, c4ffbdd2c46f2d820de87952dd49d3a7b)
+            baseDeDatos.Insert_BD_Local("Observaciones", sSql, serial, bd_remota)
 
         Next i
 
@@ -81,7 +80,7 @@ Partial Public Class frmPrincipal
 
         consultasqlservidor = "select MAX(FIJO) as cant  from Observaciones Where CodCliente = " & codNumerico
 
-        rs = c77949b6433da01d9687799601ba551bc.ConsultaBD_DataTableReader(consultasqlservidor)
+        rs = baseDeDatos.ConsultaBD_DataTableReader(consultasqlservidor)
 
         ' When the client has no rows, MAX gives DBNull and the result stays 1; otherwise it is
         ' the maximum plus one, so a maximum of 4 gives 5.
@@ -109,8 +108,8 @@ Partial Public Class frmPrincipal
                     ' The edit panel is placed over the grid's top-left corner.
                     frModObsCaja.Top = lb_Observaciones.Top
                     frModObsCaja.Left = lb_Observaciones.Left
-                    frModObsCaja.BackColor = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
-                    frModObs.BackColor = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+                    frModObsCaja.BackColor = colores.ObtenerColor_Foco
+                    frModObs.BackColor = colores.ObtenerColor_Foco
                     frModObsCaja.Visible = True
                     frModObs.Visible = True
                     txtobs.Text = cod
@@ -162,25 +161,25 @@ Partial Public Class frmPrincipal
         End If
 
     End Sub
-    Private Sub tmrResaltoMoldeado_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrResaltoMoldeado_Tick(sender As Object, e As EventArgs) Handles tmrResaltoMoldeado.Tick
         ' Each tick swaps the colour between cmd_Salir's colour and the focus colour, which makes
         ' the button blink.
         If cmdAceptarMoldeados.BackColor = cmd_Salir.BackColor Then
-            cmdAceptarMoldeados.BackColor() = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColor_Foco
+            cmdAceptarMoldeados.BackColor() = colores.ObtenerColor_Foco
         Else
             cmdAceptarMoldeados.BackColor = cmd_Salir.BackColor
         End If
     End Sub
 
-    Private Sub RecargarTrabajosMoldeados(sender As System.Object, e As System.EventArgs)
+    Private Sub RecargarTrabajosMoldeados(sender As System.Object, e As System.EventArgs) Handles cmdNuevoMoldeado.Click
         Call cmdTrabajosMoldeados_Click(Me.cmdTrabajosMoldeados, e)
     End Sub
     Private Sub ImprimirFicha_Click(sender As System.Object, e As System.EventArgs)
         If cdef09bceb589145ce5f4727df21b5b61.Length > 0 Then
-            Dim imp As New Imprimir(c77949b6433da01d9687799601ba551bc, c949564c40ffa4dce331df24a1660dd44)
+            Dim imp As New Imprimir(baseDeDatos, c949564c40ffa4dce331df24a1660dd44)
             imp.ImprimirFichaTecnica(CStr(cdef09bceb589145ce5f4727df21b5b61), cd72479bf823529de55c25e42e9ea98f6, c9aaf3945922345d3a011e13d4d4db755, c3e68d256603bc9aee2138251d6f75cb3, c45dbb5a17da5e768d8747942cc459865)
         Else
-            Dim b As frmAvisoImpresora = frmAvisoImpresora.Instance(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, ceb4774d946d2289b3a8619f713d75ce3, ca2883b718951ee1f17ee67d1e1d42752)
+            Dim b As frmAvisoImpresora = frmAvisoImpresora.Instance(conn, disco_g, proc_g, redimens, idiomaTraduccion)
             b.Show()
         End If
     End Sub
@@ -194,7 +193,7 @@ Partial Public Class frmPrincipal
 
     Private Sub frmPrincipal_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Clearing the shared instance makes the next Instance call build a new form.
-        c5957625d8d7a34166d48ba6fa005ef4e = Nothing
+        instanciaPrincipal = Nothing
     End Sub
     Private Sub ImagenTitulo_Click(sender As System.Object, e As System.EventArgs) Handles ImagenTitulo.Click
 
@@ -207,12 +206,12 @@ Partial Public Class frmPrincipal
         Get
             ' The arguments are used only when the form is first created; later calls ignore them
             ' and just activate the existing form.
-            If c5957625d8d7a34166d48ba6fa005ef4e Is Nothing Then
-                c5957625d8d7a34166d48ba6fa005ef4e = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad, codigocliente, codigoEmpleado)
+            If instanciaPrincipal Is Nothing Then
+                instanciaPrincipal = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad, codigocliente, codigoEmpleado)
             Else
-                c5957625d8d7a34166d48ba6fa005ef4e.Activate()
+                instanciaPrincipal.Activate()
             End If
-            Return c5957625d8d7a34166d48ba6fa005ef4e
+            Return instanciaPrincipal
         End Get
     End Property
     ''' <summary>
@@ -222,24 +221,24 @@ Partial Public Class frmPrincipal
         PasarParametrosArrancada()
         ' Colorear has to exist before CoordinarFuente and the colour reads below, which all
         ' depend on it.
-        c4d1a7b2d158dda2f28c85f03de529994 = New Colorear(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".c4d1a7b2d158dda2f28c85f03de529994" & Me.GetType.ToString)
-        c4d1a7b2d158dda2f28c85f03de529994.ColorearFormulario(Me)
+        colores = New Colorear(conn, disco_g, proc_g, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".colores" & Me.GetType.ToString)
+        colores.ColorearFormulario(Me)
         CoordinarFuente()
-        ceb4774d946d2289b3a8619f713d75ce3.ObtenerDimensiones(c6e52a312a868d6baa249fae9e1ae6ff1, c14da08241db52446ee5084e6231c1624)
-        ceb4774d946d2289b3a8619f713d75ce3.CambiarTamaño(Me, Width, Height, c6e52a312a868d6baa249fae9e1ae6ff1, c14da08241db52446ee5084e6231c1624)
+        redimens.ObtenerDimensiones(AnchoAnterior, AltoAnterior)
+        redimens.CambiarTamaño(Me, Width, Height, AnchoAnterior, AltoAnterior)
         ' After the resize, the current size replaces the values from ObtenerDimensiones.
-        c6e52a312a868d6baa249fae9e1ae6ff1 = Width
-        c14da08241db52446ee5084e6231c1624 = Height
+        AnchoAnterior = Width
+        AltoAnterior = Height
         IdiomaPorDefecto()
         ' These colours are read after the form has been coloured, so they reflect the scheme that
         ' was applied.
-        c7dc9bb7d37b874d358926e5d58c64a01 = c4d1a7b2d158dda2f28c85f03de529994.Obtenercolorletra
+        c7dc9bb7d37b874d358926e5d58c64a01 = colores.Obtenercolorletra
         c7f657f9cd15c3a407d8b6037961f1a2b = cmd_Salir.FlatAppearance.BorderColor
 
     End Sub
     Private Sub CoordinarFuente()
         'para que todos los elementos colgados del panel tengan el mismo color
-        frMolde.BackColor() = c4d1a7b2d158dda2f28c85f03de529994.ObtenerColorPadre
+        frMolde.BackColor() = colores.ObtenerColorPadre
         ' The panels copy frMolde's colour, so frMolde must be set first.
         Panel2.BackColor() = frMolde.BackColor
         Panel3.BackColor() = frMolde.BackColor
@@ -249,9 +248,9 @@ Partial Public Class frmPrincipal
 
     Private Sub IdiomaPorDefecto()
         ' Translation only runs when a language string has been given.
-        If ca2883b718951ee1f17ee67d1e1d42752 <> "" Then
+        If idiomaTraduccion <> "" Then
             cd97c9029a4a65d47e17565ed7817bfac = New Idiomas
-            cd97c9029a4a65d47e17565ed7817bfac.TraducirFormulario(c7ded48e0dd64183c762fd81463c6f8c4, Me)
+            cd97c9029a4a65d47e17565ed7817bfac.TraducirFormulario(conn, Me)
         End If
     End Sub
     Public Sub AbroConexionInformes()
@@ -263,14 +262,14 @@ Partial Public Class frmPrincipal
     End Sub
     Function obtenerNombreBD() As String
         obtenerNombreBD = ""
-        Dim nombre As String = System.IO.Path.GetFileName(c7ded48e0dd64183c762fd81463c6f8c4.DataSource)
+        Dim nombre As String = System.IO.Path.GetFileName(conex.DataSource)
         ' The name is taken up to the first "DB" (case-sensitive); for example, "TiendaDB.mdb"
         ' gives "Tienda", and a name without "DB" keeps its extension.
         obtenerNombreBD = Split(nombre, ("DB"))(0)
         ' When the connection string contains "origen", the connection's Database name is used
         ' instead.
-        If LCase(c77949b6433da01d9687799601ba551bc._conexion.ConnectionString).Contains("origen") Or LCase(c77949b6433da01d9687799601ba551bc._conexion.ConnectionString).Contains("ORIGEN") Then
-            obtenerNombreBD = c7ded48e0dd64183c762fd81463c6f8c4.Database
+        If LCase(conRibbontroll._conexion.ConnectionString).Contains("origen") Or LCase(conRibbontroll._conexion.ConnectionString).Contains("ORIGEN") Then
+            obtenerNombreBD = conex.Database
         End If
 
         obtenerNombreBD = UCase(obtenerNombreBD)

@@ -20,7 +20,7 @@ Partial Public Class frmPrincipal
         Dim AltoNuevo As Double = Me.Height
         Me.Width = CInt(AnchoAnterior)
         Me.Height = CInt(AltoAnterior)
-        Redimensionar.CambiarTamaño(Me, AnchoAnterior, AltoAnterior, AnchoNuevo, AltoNuevo, True)
+        redimens.CambiarTamaño(Me, AnchoAnterior, AltoAnterior, AnchoNuevo, AltoNuevo, True)
         ' The size after scaling becomes the baseline for the next drag or maximize, so the next
         ' scaling starts from this size and not from the one before.
         AnchoAnterior = Me.Width
@@ -37,14 +37,14 @@ Partial Public Class frmPrincipal
             Dim AltoNuevo As Double = Me.Height
             Me.Width = CInt(AnchoAnterior)
             Me.Height = CInt(AltoAnterior)
-            Redimensionar.CambiarTamaño(Me, AnchoAnterior, AltoAnterior, AnchoNuevo, AltoNuevo, True)
+            redimens.CambiarTamaño(Me, AnchoAnterior, AltoAnterior, AnchoNuevo, AltoNuevo, True)
             AnchoAnterior = Me.Width
             AltoAnterior = Me.Height
         End If
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        Redimensionar.ReducirResolucion(Me)
+        redimens.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>

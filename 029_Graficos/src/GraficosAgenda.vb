@@ -71,7 +71,7 @@ Public Class GraficosAgenda
             Application.DoEvents()
             If estadoHilo = False Then
                 'DESBLOQUEO BOTON X
-                fes.NoCerrable()
+                fes.salir()
             End If
         Loop
         fes = New frmEspera(conectBase, punto, tamaño, color, redisenar, idioma)

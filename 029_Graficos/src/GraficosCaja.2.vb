@@ -26,7 +26,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
             ' The waiting window is closed only after the worker has finished.
             If (Trabajando = False) Then
-                FrmEspera.cerrar_frmEspera()
+                FrmEspera.salir()
             End If
 
         Loop

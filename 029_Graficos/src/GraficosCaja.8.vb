@@ -108,7 +108,7 @@ Partial Public Class GraficosCaja
         Do
             bVivo = HiloReporte.IsAlive
             Application.DoEvents()
-            If bVivo = False Then frmEsp.CerrarEspera()
+            If bVivo = False Then frmEsp.salir()
         Loop While bVivo
 
         frmEsp = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)

@@ -121,7 +121,7 @@ Partial Public Class GraficosCaja
             vivo = HiloReporte.IsAlive
             Application.DoEvents()
             If vivo = CBool(Reporting.NumberTable.Value(14512)) Then
-                frm.FinServicio()
+                frm.salir()
             End If
         Loop While vivo
 
@@ -178,7 +178,7 @@ Partial Public Class GraficosCaja
             Application.DoEvents()
 
             If vivo = CBool(Reporting.NumberTable.Value(14544)) Then
-                frm.FinServicio()
+                frm.salir()
             End If
 
         Loop While vivo
@@ -230,7 +230,7 @@ Partial Public Class GraficosCaja
             vivo = HiloReporte.IsAlive
             Application.DoEvents()
             If vivo = CBool(Reporting.NumberTable.Value(14580)) Then
-                frm.FinServicio()
+                frm.salir()
             End If
         Loop While vivo
 
@@ -273,7 +273,7 @@ Partial Public Class GraficosCaja
             vivo = HiloReporte.IsAlive
             Application.DoEvents()
             If vivo = CBool(Reporting.NumberTable.Value(14604)) Then
-                frm.FinServicio()
+                frm.salir()
             End If
         Loop While vivo
 

@@ -105,7 +105,7 @@ Partial Public Class GraficosVentasEmpleados
             estadoHilo = HiloCarga.IsAlive
             Application.DoEvents()
             If estadoHilo = False Then
-                VentanaEspera.Cerrar()
+                VentanaEspera.salir()
             End If
         Loop While estadoHilo
 
@@ -152,7 +152,7 @@ Partial Public Class GraficosVentasEmpleados
             estadoHilo = HiloCarga.IsAlive
             Application.DoEvents()
             If estadoHilo = False Then
-                VentanaEspera.Cerrar()
+                VentanaEspera.salir()
             End If
         Loop While estadoHilo
 

@@ -143,7 +143,7 @@ Public Class GraficosVentasSecciones
             ' Runs once, in the pass that sees the thread has finished, right before the loop
             ' exits.
             If _tipo = 0 Then
-                frm2.NoResponder()
+                frm2.salir()
             End If
         Loop Until _tipo = 0
 

@@ -116,7 +116,7 @@ Public Class GraficosVentasXFormaPago
             ' wait screen is therefore closed exactly once, on the last pass, just before the loop
             ' ends.
             If w = 0 Then
-                registro_Espera.pro_Close()
+                registro_Espera.salir()
             End If
         Loop While w
 
@@ -502,7 +502,7 @@ Public Class GraficosVentasXFormaPago
                     row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
-                row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
+                row("DOS_VALORES") = FormatNumber(dr("sumaIHTE"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
@@ -535,7 +535,7 @@ Public Class GraficosVentasXFormaPago
                         row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
-                    row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
+                    row("DOS_VALORES") = FormatNumber(dr("sumaIHTE"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then

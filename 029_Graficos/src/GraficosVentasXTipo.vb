@@ -74,7 +74,7 @@ Public Class GraficosVentasXTipo
             _continua = _Thread.IsAlive
             Application.DoEvents()
             If _continua = False Then
-                _esperar.CerrarVentana()
+                _esperar.salir()
             End If
         End While
         _esperar = New frmEspera(conDWbisBD, _PosEspera, _TamEspera, _Colorear, _Redimens, _Idioma)

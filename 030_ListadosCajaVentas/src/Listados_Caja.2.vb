@@ -7,7 +7,7 @@ Partial Public Class Listados_Caja
 #Region "Listado Caja Diaria"
 
 
-    Private Sub CrearListadoCajaDiariaGeneralTotalizadoClientes()
+    Private Overloads Sub CrearListadoCajaDiariaGeneralTotalizadoClientes()
 
         ' honra y gloria a Dios
         Dim SQL As String = ""

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 Imports Utilidades
 Imports Listados_Caja_Ventas_Tpv
 Partial Public Class Listados_Caja
@@ -169,10 +169,4 @@ Partial Public Class Listados_Caja
         End If
     End Sub
 
-    ''' <summary>
-    ''' Doubles single quotes for SQL text literals; Nothing and DBNull both become "".
-    ''' </summary>
-    Private Function TextoSQL(ByVal valor As Object) As String
-        Return Convert.ToString(valor).Replace("'", "''")
-    End Function
 End Class

@@ -39,7 +39,7 @@ Partial Public Class Listados_Caja
 
         ' ListadoTextoPlano is read only after the thread has ended. impTicket and secuenciacorte
         ' come from this instance.
-        Dim form As New utilidades.frmTicketPantalla(mCargarDatos.ListadoTextoPlano, impTicket, secuenciacorte)
+        Dim form As New frmTicketPantalla(mCargarDatos.ListadoTextoPlano, impTicket, secuenciacorte)
 
         Dim dr As DialogResult = form.ShowDialog()
     End Sub

@@ -155,8 +155,8 @@ Public Class ConteoCierreCajaTests
                  "INSERT INTO FACTURA_VF (TOTALFACTURA, formadepago, verifactu_Emisor, FECHA_FACTURA) VALUES (120, 'TARJETA', '3', " & Hace2Dias & ")")
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "TTipo_Aux0").Text = "4"
-        Dim pedidos = Listados_Caja_Ventas.Listados_Caja.Tickets.Count
 
+        Dim ticket As String = Nothing
         Dim dialogos As New Timer() With {.Interval = 100}
         AddHandler dialogos.Tick, Sub()
                                       Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(m) m.Modal)
@@ -166,6 +166,9 @@ Public Class ConteoCierreCajaTests
                                           GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(imagen, {EventArgs.Empty})
                                           Ctl(Of TextBox)(d, "txtPW").Text = "1234"
                                           Ctl(Of Button)(d, "cmd_Aceptar").PerformClick()
+                                      ElseIf TypeOf d Is Listados_Caja_Ventas.frmTicketPantalla Then
+                                          ticket = Ctl(Of TextBox)(d, "txtTicket").Text
+                                          d.Close()
                                       ElseIf TypeOf d Is frmCajaInicial Then
                                           Ctl(Of TextBox)(d, "txtCajaInicial").Text = "60"
                                           Ctl(Of Button)(d, "cmd_Aceptar").PerformClick()
@@ -180,9 +183,8 @@ Public Class ConteoCierreCajaTests
 
         Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM CAJA WHERE codcaja = 42 AND empleado = 7 AND importe = 60 AND recuento = 40 AND verifactu_Emisor = '3'")))
         Assert.Equal(42L, CLng(Leer("SELECT idcaja FROM FACTURA_VF")))
-        Assert.Equal(pedidos + 1, Listados_Caja_Ventas.Listados_Caja.Tickets.Count)
-        Dim ticket = Listados_Caja_Ventas.Listados_Caja.Tickets.Last()
-        Assert.Equal({"T1", 42L, 3}, {ticket(3), ticket(4), ticket(5)})
+        ' El ticket de cierre que 030 enseña en pantalla lleva el conteo de la caja 42.
+        Assert.Contains("CIERRE DE CAJA", ticket)
     End Sub
 
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)

@@ -138,7 +138,7 @@ Partial Public Class frm_Retiradas
 
         ' Plain concatenation with no separator, e.g. disco "C" and proc "01" give "C01".
         sGrupoTerminal = disco & proc
-        sBaseDat = obtenerNombreBD()
+        sBaseDat = dbPlanConta.obtenerNombreBD()
 
         ' Called before the connection-string check below, so any use of bDecimales or sIdiomaCod
         ' inside it sees the values from parameters 1472 and 7655, not the override.

@@ -117,7 +117,7 @@ Partial Public Class frmStockBase
             ' A stored colour is used with a fixed alpha; CInt throws if it isn't numeric. Empty
             ' falls back to the cycling colour.
             If drt(StringPool.GetString(5376)).ToString.Length > 0 Then
-                objpanel_Prov.ColorBoton = Color.FromArgb(EmbeddedResourceReader.ReadInt32(13164), Color.FromArgb(CInt(drt(StringPool.GetString(5376)))))
+                objpanel_Prov.ColorBoton = System.Drawing.Color.FromArgb(EmbeddedResourceReader.ReadInt32(13164), System.Drawing.Color.FromArgb(CInt(drt(StringPool.GetString(5376)))))
             Else
                 x = cNumCol Mod EmbeddedResourceReader.ReadInt32(13168)
                 objpanel_Prov.ColorBoton = GetButtonColor(x)

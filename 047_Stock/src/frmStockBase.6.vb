@@ -64,7 +64,7 @@ Partial Public Class frmStockBase
             ' alpha. Any other family falls back to the palette colour chosen from the running
             ' count.
             If Reader_Familia.Item(StringPool.GetString(5376)).ToString.Length > EmbeddedResourceReader.ReadInt32(13236) Then
-                objpanel_Secc.ColorBoton = Color.FromArgb(EmbeddedResourceReader.ReadInt32(13240), Color.FromArgb(Reader_Familia.Item(StringPool.GetString(5376))))
+                objpanel_Secc.ColorBoton = System.Drawing.Color.FromArgb(EmbeddedResourceReader.ReadInt32(13240), System.Drawing.Color.FromArgb(Reader_Familia.Item(StringPool.GetString(5376))))
             Else
                 colorIndex = max_Botones Mod EmbeddedResourceReader.ReadInt32(13244)
                 objpanel_Secc.ColorBoton = GetButtonColor(colorIndex)

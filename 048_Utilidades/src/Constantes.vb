@@ -91,3 +91,9 @@ Public NotInheritable Class ConexionConfig
     Public Const Proveedor As String = "Microsoft.ACE.OLEDB.12.0"
     Public Const NombreBBDD As String = "BaseDatos.accdb"
 End Class
+
+''' <summary>La comilla simple y su forma doblada, para guardar un texto dentro de un literal SQL.</summary>
+Public NotInheritable Class Caracteres
+    Public Const sigIndividual As String = "'"
+    Public Const sigDoble As String = "''"
+End Class

@@ -65,4 +65,30 @@ Public Class VariablesIniciales
         End Using
     End Sub
 
+    ' Los que lee EnvioMensajes. VI y esp: el idioma en que están escritos los formularios; con: el principio de una
+    ' cadena de conexión Access; nombreTabla: la tabla del nombre del servicio (columna Servicio) y ConsultaFe su
+    ' consulta; formatoFecha: la fecha de un literal #...#; PT72: el proceso del asistente PT72H_GraSof_Act.exe.
+    ' Los demás (consultas de deudas y tarjetas, campos de Conexion.accdb, marca de la nube...) no están en este repositorio.
+    Public ReadOnly VI As String = Comunes.COD_IDIOMA_DEFECTO, esp As String = Comunes.COD_IDIOMA_DEFECTO
+    Public ReadOnly con As String = Utilidades.ProveedorAccess
+    Public ReadOnly nombreTabla As String = "Servicio"
+    Public ReadOnly ConsultaFe As String = "select * from " & nombreTabla
+    Public ReadOnly formatoFecha As String = "yyyy-MM-dd"
+    Public ReadOnly PT72 As String = "PT72H_GraSof_Act"
+    Public ReadOnly campoIdiomaConex As String = "", campoBD As String = "", campoProc As String = "", strConex As String = "",
+        SQLNubeCNstr2 As String = "", ConsultaSQLDeudas As String = "", ConsultaSQLTarjetasPrepago As String = "", hasta As String = "",
+        db As String = "", nombreFormularioFechas As String = ""
+
+End Class
+
+''' <summary>Consultas de uso común.</summary>
+Public NotInheritable Class ConsultaSQL
+    ''' <summary>Todos los clientes, en la tabla Clientes del DataSet.</summary>
+    Public Shared Function CargarTodosClientes(ByVal conexion As OleDbConnection) As DataSet
+        Dim ds As New DataSet
+        Using adp As New OleDbDataAdapter("SELECT * FROM Clientes", conexion)
+            adp.Fill(ds, "Clientes")
+        End Using
+        Return ds
+    End Function
 End Class

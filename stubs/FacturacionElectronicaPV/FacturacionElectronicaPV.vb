@@ -26,6 +26,12 @@ Public Class FuncionesComunes
         Return filas.Count > 0 AndAlso filas(0)("Valor").ToString() = "SI"
     End Function
 
+    ' TicketBAI activado: la marca TicketBai de Configuracion, la que muestra la pantalla de opciones (015).
+    Public Shared Function TieneActivadoTicketbai(bd As ConexionNet) As Boolean
+        Dim filas = bd.Leer("SELECT TicketBai FROM Configuracion").Rows
+        Return filas.Count > 0 AndAlso Not IsDBNull(filas(0)("TicketBai")) AndAlso CBool(filas(0)("TicketBai"))
+    End Function
+
     Public Shared Function VeriFactuModoOnline(bd As ConexionNet) As Boolean
         Return False
     End Function
@@ -53,4 +59,27 @@ Public Class ServicioEventosVF
         Eventos.Add(New Object() {_emisor, descripcion, fecha, tipo, numRegistros, importe, cuota, anomalias})
         Return True
     End Function
+End Class
+
+' Alta de TicketBAI: la da de alta el servicio de la hacienda foral, que aquí no hay; el alta no se confirma nunca.
+Public Class frmActivarTB
+    Inherits System.Windows.Forms.Form
+    Public ReadOnly Property ActivarTicketbai As Boolean = False
+
+    Public Sub New(conexion As OleDbConnection, disco As String, proc As String, clave As String, posicion As System.Drawing.Point, tamaño As System.Drawing.Size)
+        StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Location = posicion
+        Size = tamaño
+    End Sub
+End Class
+
+' Aviso al quitar VeriFactu: solo se muestra.
+Public Class frmAvisoQuitarVF
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New(conexion As OleDbConnection, disco As String, proc As String, clave As String, posicion As System.Drawing.Point, tamaño As System.Drawing.Size)
+        StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Location = posicion
+        Size = tamaño
+    End Sub
 End Class

@@ -17,9 +17,17 @@ Namespace Inicio
             {"FormasPago", "FormasPago.frm_Principal, FormasPago", "conexion disco proc tamaño idioma"},
             {"ConteoCierreCaja", "ConteoCierreCaja.frmPrincipal, ConteoCierreCaja", "conexion disco proc tamaño idioma"},
             {"Precios", "Precios.frm_Precios, Precios", "conexion disco proc tamaño idioma"},
+            {"Retiradas", "Retiradas.frm_Retiradas, Retiradas", "conexion disco proc tamaño idioma"},
             {"Secciones", "Secciones.frm_Principal, Secciones", "conexion disco proc tamaño idioma"},
             {"Servicios", "Servicios.frm_Principal, Servicios", "conexion disco proc tamaño idioma"},
             {"Clientes", "Clientes.frm_Principal, Clientes", "conexion disco proc tamaño idioma"},
+            {"Emails", "Emails.frmPrincipal, Emails", "conexion disco proc tamaño idioma"},
+            {"Visor", "Visor.frmPrincipal, Visor", "conexion disco proc tamaño idioma"},
+            {"Productos", "Productos.frm_Principal, Productos", "conexion disco proc tamaño idioma"},
+            {"Asistencia", "Asistencia.frmPrincipal, Asistencia", "conexion disco proc tamaño idioma"},
+            {"Testimonio", "Asistencia.frmTestimonio, Asistencia", "conexion disco proc tamaño idioma"},
+            {"Stock", "Stock.frmPrincipal, Stock", "conexion disco proc tamaño idioma"},
+            {"Empleados", "Empleados.frm_Principal, Empleados", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 

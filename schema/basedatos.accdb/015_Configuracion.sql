@@ -1,0 +1,9 @@
+CREATE TABLE IF NOT EXISTS Otros (Empresa TEXT, NumFacInicial TEXT, animacion BOOLEAN, PuertoEsClaveMasSecuencial INTEGER, PesajeBasculasSerie INTEGER);
+CREATE TABLE IF NOT EXISTS terminales (Codigo INTEGER, NumeroTerminal TEXT);
+CREATE TABLE IF NOT EXISTS BASE_CONTROL_BOLETA (ID_TPV_CONTROL_BOLETA INTEGER);
+CREATE TABLE IF NOT EXISTS ConfiguracionBBDD (ByteBalanza TEXT);
+CREATE TABLE IF NOT EXISTS variablesBota_visual (variable TEXT, valor TEXT);
+CREATE TABLE IF NOT EXISTS FazLibroRegFac (FazLibroRegFactura BOOLEAN);
+CREATE TABLE IF NOT EXISTS LINEASCOLORES (codigo INTEGER, valor TEXT);
+CREATE TABLE IF NOT EXISTS CajaDiariaPermisos (EstadoPermiso TEXT);
+CREATE TABLE IF NOT EXISTS tbEmpresas (Password_Cierre TEXT);

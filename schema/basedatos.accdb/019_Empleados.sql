@@ -1,0 +1,2 @@
+-- 019_Empleados: the employees its grid lists and its form shows (M2_empleado is read as text on load).
+CREATE TABLE IF NOT EXISTS Empleados (IdEmpleado INTEGER, Codigo INTEGER, Nombre TEXT, Apellidos TEXT, TlfMovil TEXT, Direccion TEXT, Poblacion TEXT, Provincia TEXT, CP TEXT, TlfFijo TEXT, NIF TEXT, SS TEXT, Categoria TEXT, Observaciones TEXT, FechaNacimiento DATETIME, FechaAlta DATETIME, FechaBaja DATETIME, Sexo INTEGER, Agenda BOOLEAN, Comercial BOOLEAN, Caja BOOLEAN, ControlHorario BOOLEAN, NivelAcceso BOOLEAN, Foto TEXT, Color TEXT, M2_empleado TEXT);
