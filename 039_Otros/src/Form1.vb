@@ -258,6 +258,8 @@ Public Class Form1
     ''' Button3, the "Nº" button beside this one, runs the same handler.
     ''' </summary>
     Private Sub btnCompactar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCompactar.Click, Button3.Click
+        ' The names below add ".mdb" themselves, and the field already ends in it.
+        Dim nombreEmpresaBD As String = Path.GetFileNameWithoutExtension(Me.nombreEmpresaBD)
         Try
             If nombreEmpresaBD.Length > 0 Then
                 Label3.Text = "Renombrando antes de compactar..."
@@ -567,7 +569,7 @@ Public Class Form1
             Dim f As New frmFechas
             Dim resultado As DialogResult = f.ShowDialog
             If resultado = Windows.Forms.DialogResult.OK Then
-                ComprbarIntegridad(f.FechaDesde, f.FechaHasta)
+                ComprbarIntegridad(f.dDesde, f.dHasta)
             End If
         End If
     End Sub

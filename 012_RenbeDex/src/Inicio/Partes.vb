@@ -28,6 +28,7 @@ Namespace Inicio
             {"Testimonio", "Asistencia.frmTestimonio, Asistencia", "conexion disco proc tamaño idioma"},
             {"Stock", "Stock.frmPrincipal, Stock", "conexion disco proc tamaño idioma"},
             {"Empleados", "Empleados.frm_Principal, Empleados", "conexion disco proc tamaño idioma"},
+            {"Otros", "Otros.Form1, Otros", ""},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 

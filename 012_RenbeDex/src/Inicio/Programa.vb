@@ -42,7 +42,7 @@ Namespace Inicio
             For i = 0 To Partes.Lista.GetUpperBound(0)
                 If String.Equals(Partes.Lista(i, 0), nombre, StringComparison.OrdinalIgnoreCase) Then
                     If conexion Is Nothing Then conexion = AbrirBaseDatos(Path.Combine(Application.StartupPath, BASE_DATOS))
-                    Return CrearFormulario(Type.GetType(Partes.Lista(i, 1), True), Partes.Lista(i, 2).Split(" "c), conexion)
+                    Return CrearFormulario(Type.GetType(Partes.Lista(i, 1), True), Partes.Lista(i, 2).Split({" "c}, StringSplitOptions.RemoveEmptyEntries), conexion)
                 End If
             Next
             Return Nothing
