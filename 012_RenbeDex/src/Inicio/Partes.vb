@@ -29,6 +29,7 @@ Namespace Inicio
             {"Stock", "Stock.frmPrincipal, Stock", "conexion disco proc tamaño idioma"},
             {"Empleados", "Empleados.frm_Principal, Empleados", "conexion disco proc tamaño idioma"},
             {"Otros", "Otros.Form1, Otros", ""},
+            {"ControlGastos", "ControlGastos.frmPrincipal, ControlGastos", ""},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
