@@ -81,7 +81,7 @@ Public Class Listados_Agenda_Bonos
         frmA.ShowDialog()
 
         If HayDatos(bdInformes) Then
-            Dim frm As New frmGrafico
+            Dim frm As New frmGrafico(conexionInformes)
             frm.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             frm.Show()
         Else
@@ -544,7 +544,7 @@ Public Class Listados_Agenda_Bonos
                 CerrarEsperaWpfListados(ventanaEspera)
             End If
 
-            Dim frm As New frmGrafico
+            Dim frm As New frmGrafico(conexionInformes)
             frm.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             frm.Show()
         Else

@@ -297,7 +297,7 @@ Partial Public Class Listados_Estadisticas
         ' still filling bdInformes, the result could be wrong.
         If Principal.HayDatos(bdInformes) Then
             If ventanaEspera IsNot Nothing Then CerrarEsperaWpfListados(ventanaEspera)
-            Dim frmReport As New frmGrafico
+            Dim frmReport As New frmGrafico(conexionInformes)
             ' The name must be the namespace-qualified name of the embedded .rdlc resource,
             ' exactly as the callers pass it.
             frmReport.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt

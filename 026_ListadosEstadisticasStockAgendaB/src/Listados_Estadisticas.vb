@@ -115,7 +115,7 @@ Partial Public Class Listados_Estadisticas
         ' ShowDialog blocks until this window closes, so HayDatos runs only after it.
         frm.ShowDialog()
         If HayDatos(bdInformes) Then
-            Dim frmRep As New frmGrafico
+            Dim frmRep As New frmGrafico(conexionInformes)
 
             Dim ruta As String
             ruta = rpt

@@ -711,7 +711,7 @@ Public Class Listados_Stock
         nuevaEspera.ShowDialog()
         If Principal.HayDatos(bdInformes) Then
             'si hay datos llamamos al formulario que muestra los datos
-            Dim NuevoformListadoEstadistico As New frmGrafico
+            Dim NuevoformListadoEstadistico As New frmGrafico(conexionInformes)
             ' rpt must be the full embedded resource name, qualified by its namespace.
             NuevoformListadoEstadistico.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             'muestro el informe
@@ -851,7 +851,7 @@ Public Class Listados_Stock
                 CerrarEsperaWpfListados(ventanaEspera)
             End If
             'si hay datos llamamos al formulario que muestra los datos
-            Dim NuevoformListadoEstadistico As New frmGrafico
+            Dim NuevoformListadoEstadistico As New frmGrafico(conexionInformes)
             NuevoformListadoEstadistico.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             'muestro el informe
             NuevoformListadoEstadistico.Show()

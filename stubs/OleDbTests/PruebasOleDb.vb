@@ -48,7 +48,7 @@ Public Class PruebasOleDb
             Assert.Equal({"usr1#C:\datos\app"}, r.Rows.Cast(Of DataRow).Select(Function(f) f("ruta")).ToArray())
             Dim otro As New Colorear(conexion, "C:\", "Ventas", "usr1#C:\datos\app")
             Assert.Equal(1, bd.ConsultaBD_DataTable("SELECT ruta FROM Rutas").Rows.Count)
-            Assert.Equal(1, bd.GrabacionBD("DELETE FROM Rutas WHERE ruta='usr1#C:\datos\app'"))
+            Assert.Equal(1, bd.GrabacionBD("DELETE * FROM Rutas WHERE ruta='usr1#C:\datos\app'"))
             Assert.Equal(0, bd.ConsultaBD_DataTable("SELECT ruta FROM Rutas").Rows.Count)
 
             ' AumentarIndicecol lee el índice y cuenta la paleta con un adaptador y lo guarda con UPDATE: 3 de 3 vuelve a 1.

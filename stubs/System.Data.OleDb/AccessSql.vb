@@ -57,6 +57,9 @@ Namespace System.Data.OleDb
                     Case s = ";"
                         If sig <> "" Then Throw New OleDbException("Characters found after end of SQL statement.")
                         s = ""
+                    Case s = "*" AndAlso previo = "DELETE"
+                        ' DELETE * FROM: Access names what it deletes; SQLite deletes whole rows.
+                        s = ""
                     Case u = "TRUE"
                         s = "-1"
                     Case u = "FALSE"
