@@ -122,7 +122,7 @@ Public Class FrmMenu
         End If
         Return UCase(bd)
     End Function
-    Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
+    Shared Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
         disco = ""
         procesador = ""
 

@@ -31,7 +31,7 @@ Public Class frmEspera
     Private Sub Traducir(c2con As Object)
 
         ' Hay que traducir
-        If Idioma <> AppParam.Idioma.SPANISH Then
+        If Idioma <> Comunes.COD_IDIOMA_DEFECTO Then
             ' Creamos objeto idioma
             Dim objIdioma As New Idiomas
             objIdioma.TraducirFormulario(CType(c2con, OleDbConnection), Me)

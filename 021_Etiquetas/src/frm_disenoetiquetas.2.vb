@@ -57,7 +57,7 @@ Partial Public Class frm_disenoetiquetas
 
     Public Sub New()
 
-        ObtenerDisco_Procesador(_diskName, _paperSize)
+        FrmMenu.ObtenerDisco_Procesador(_diskName, _paperSize)
         _languageCode = _diskName + _paperSize
 
         AbroConexionInformes()
@@ -122,7 +122,7 @@ Partial Public Class frm_disenoetiquetas
     ''' Nothing is written to the database here. The shared reference and the name box are cleared,
     ''' and the form closes returning OK.
     ''' </summary>
-    Private Sub AcceptAndClose(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AcceptAndClose(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Salir.Click
         'salimos sin guardar cambios
         _instance = Nothing
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -375,8 +375,8 @@ Partial Public Class frm_disenoetiquetas
             End If
 
 
-            ' The shown text is the _impresoraPpal prefix followed by the stored printer name.
-            lb_impresora.Text = _impresoraPpal + dr.Item(Stringsbd.ImpresoraElegida)
+            ' The shown text is the Idiomas.Traducir._sts prefix followed by the stored printer name.
+            lb_impresora.Text = Idiomas.Traducir._sts + dr.Item(Stringsbd.ImpresoraElegida)
             ' txt_a to txt_f hold, in order: top, margin_bottom, margin_left, margin_right,
             ' separacion and numcharcol.
             txt_a.Text = dr.Item(StringsBD.top)

@@ -11,8 +11,8 @@ Partial Public Class frm_disenoetiquetas
         _objetoPanel = e
         Dim _Impresora As PrinterOption = _objetoPanel.Valor
 
-        lb_impresora.Text = Idiomas.Traducir._sts + _Impresora.Nombre
-        _printerName = _Impresora.Nombre
+        lb_impresora.Text = Idiomas.Traducir._sts + _Impresora.impresora
+        _printerName = _Impresora.impresora
 
         ' The size, margin, save and test controls appear only after a printer is chosen.
         Group_tamano.Visible = True
@@ -186,7 +186,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Function
 
-    Private Sub UpdateNameLineVisibility()
+    Private Sub UpdateNameLineVisibility() Handles bt_on_nombre.CambiaValor
         If bt_on_nombre.Valor = True Then
             txtLinea_nombre.Visible = True
             ' Each call with the line switched on adds one row and the line's height; nothing in
@@ -210,7 +210,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub UpdateSizeLineVisibility()
+    Private Sub UpdateSizeLineVisibility() Handles bt_on_talla.CambiaValor
         If bt_on_talla.Valor = True Then
             txtLinea_talla.Visible = True
             _rowIndex = _rowIndex + 1
@@ -235,7 +235,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub UpdateColorLineVisibility()
+    Private Sub UpdateColorLineVisibility() Handles bt_on_color.CambiaValor
 
         If bt_on_color.Valor = True Then
             txtLinea_color.Visible = True
@@ -259,7 +259,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub UpdateBarcodeLineVisibility()
+    Private Sub UpdateBarcodeLineVisibility() Handles bt_on_codigobarras.CambiaValor
         If bt_on_codigobarras.Valor = True Then
             txtCodBarras.Visible = True
             ' The barcode line adds a row but no height to the running total.
@@ -277,7 +277,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub UpdatePvpLineVisibility()
+    Private Sub UpdatePvpLineVisibility() Handles bt_on_pvp.CambiaValor
 
         If bt_on_pvp.Valor = True Then
             txtLinea_pvp.Visible = True
@@ -298,7 +298,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub ToggleNameBold(sender As Object, e As EventArgs)
+    Private Sub ToggleNameBold(sender As Object, e As EventArgs) Handles check_nombre_neg.CheckedChanged
         If check_nombre_neg.Checked = True Then
             ' Building the font from a single style replaces the whole style, so toggling bold
             ' also drops italic or underline.
@@ -312,7 +312,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub AlignNameText(sender As Object, e As EventArgs)
+    Private Sub AlignNameText(sender As Object, e As EventArgs) Handles check_nombre_cen.CheckedChanged
         If check_nombre_cen.Checked = True Then
             txtLinea_nombre.TextAlign = HorizontalAlignment.Center
         Else
@@ -324,7 +324,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub ToggleSizeBold(sender As Object, e As EventArgs)
+    Private Sub ToggleSizeBold(sender As Object, e As EventArgs) Handles check_talla_neg.CheckedChanged
         If check_talla_neg.Checked = True Then
             txtLinea_talla.Font = New Font(txtLinea_talla.Font, System.Drawing.FontStyle.Bold)
         Else
@@ -337,7 +337,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub ToggleColorBold(sender As Object, e As EventArgs)
+    Private Sub ToggleColorBold(sender As Object, e As EventArgs) Handles check_color_neg.CheckedChanged
         If check_color_neg.Checked = True Then
             txtLinea_color.Font = New Font(txtLinea_color.Font, System.Drawing.FontStyle.Bold)
         Else
@@ -349,7 +349,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub TogglePvpBold(sender As Object, e As EventArgs)
+    Private Sub TogglePvpBold(sender As Object, e As EventArgs) Handles check_pvp_neg.CheckedChanged
         If check_pvp_neg.Checked = True Then
             txtLinea_pvp.Font = New Font(txtLinea_pvp.Font, System.Drawing.FontStyle.Bold)
         Else
@@ -361,7 +361,7 @@ Partial Public Class frm_disenoetiquetas
         End If
     End Sub
 
-    Private Sub ToggleBarcodeBold(sender As Object, e As EventArgs)
+    Private Sub ToggleBarcodeBold(sender As Object, e As EventArgs) Handles check_codigo_neg.CheckedChanged
         If check_codigo_neg.Checked = True Then
             txtCodBarras.Font = New Font(txtCodBarras.Font, System.Drawing.FontStyle.Bold)
         Else
@@ -374,7 +374,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub AlignSizeText(sender As Object, e As EventArgs)
+    Private Sub AlignSizeText(sender As Object, e As EventArgs) Handles check_talla_cen.CheckedChanged
         If check_talla_cen.Checked = True Then
             txtLinea_talla.TextAlign = HorizontalAlignment.Center
         Else
@@ -386,7 +386,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub AlignColorText(sender As Object, e As EventArgs)
+    Private Sub AlignColorText(sender As Object, e As EventArgs) Handles check_color_cen.CheckedChanged
         If check_color_cen.Checked = True Then
             txtLinea_color.TextAlign = HorizontalAlignment.Center
         Else
@@ -398,7 +398,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub AlignPvpText(sender As Object, e As EventArgs)
+    Private Sub AlignPvpText(sender As Object, e As EventArgs) Handles check_pvp_cen.CheckedChanged
         If check_pvp_cen.Checked = True Then
             txtLinea_pvp.TextAlign = HorizontalAlignment.Center
         Else
@@ -414,7 +414,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub AlignBarcodeText(sender As Object, e As EventArgs)
+    Private Sub AlignBarcodeText(sender As Object, e As EventArgs) Handles check_codigo_cen.CheckedChanged
         If check_codigo_cen.Checked = True Then
             txtCodBarras.TextAlign = HorizontalAlignment.Center
         Else
@@ -424,7 +424,7 @@ Partial Public Class frm_disenoetiquetas
 
     End Sub
 
-    Private Sub OnSaveClicked(sender As Object, e As EventArgs)
+    Private Sub OnSaveClicked(sender As Object, e As EventArgs) Handles cmdGuardarDiseño.Click
         ' DialogResult is OK before and after saving, so a caller waiting on ShowDialog sees OK
         ' even though the design is saved in between.
         Me.DialogResult = DialogResult.OK

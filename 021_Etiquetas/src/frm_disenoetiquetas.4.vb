@@ -49,7 +49,7 @@ Partial Public Class frm_disenoetiquetas
         'Para añadir una plantilla de etiquetas
         RDB_CadSQL = "SELECT MAX(Cod_Etiq_Diseño) AS MAXCOD FROM ETIQUETAS_DISEÑO"
 
-        RDBSQL = ConsultaBD(RDB_CadSQL)
+        RDBSQL = _database.ConsultaBD(RDB_CadSQL)
 
         ' On an empty table MAX gives one row holding NULL, so the IsDBNull check is what turns it
         ' into 0 and makes the first code 1.
@@ -73,7 +73,7 @@ Partial Public Class frm_disenoetiquetas
             objdataset1 = New DataTable
             ' The command builder writes the INSERT from this SELECT, so the table and key column
             ' named here decide where the new row goes.
-            objadapter1 = New OleDbDataAdapter("SELECT c_cod_etiq_diseño, c_nombreEtiq FROM ETIQUETAS_DISEÑO", _conexion)
+            objadapter1 = New OleDbDataAdapter("SELECT c_cod_etiq_diseño, c_nombreEtiq FROM ETIQUETAS_DISEÑO", _database._conexion)
 
             objcb1 = New OleDbCommandBuilder(objadapter1)
 
@@ -206,7 +206,7 @@ Partial Public Class frm_disenoetiquetas
             objadapter1.Dispose()
 
 
-            Dim RETO As Integer = GrabacionBD("UPDATE ARTICULOS_TIENDA SET Can_Exist=Can_Exist WHERE Can_Exist='1044780'")
+            Dim RETO As Integer = _database.GrabacionBD("UPDATE ARTICULOS_TIENDA SET Can_Exist=Can_Exist WHERE Can_Exist='1044780'")
 
             cmdGuardarDiseño.Visible = False
             bt_probar.Visible = False
@@ -317,7 +317,7 @@ Partial Public Class frm_disenoetiquetas
 
                 ' The row to change is picked by the code shown in lb_codigoetiqueta, not by the
                 ' computed codigoDiseño.
-                Update_BD_Local("DISEÑO", SQLCadSQL, "", False,
+                _database.Update_BD_Local("DISEÑO", SQLCadSQL, "", False,
                                  "Cod_Etiq_Diseño=" & Val(lb_codigoetiqueta.Text) & "DISEÑO DEFECTO", False, "", "", "", -1)
 
             End If

@@ -53,7 +53,7 @@ Partial Public Class frm_disenoetiquetas
         Next
         PadCode = result
     End Function
-    Private Sub PrintLabelsToPrinter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintLabelsToPrinter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_probar.Click
         Dim documento As New PrintDocument()
         documento.PrinterSettings.PrinterName = _printerName
         AddHandler documento.PrintPage, AddressOf DrawLabelPage
@@ -278,7 +278,7 @@ Partial Public Class frm_disenoetiquetas
         cmdGuardarDiseño.Visible = True
     End Sub
 
-    Private Sub ModifyDesign(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ModifyDesign(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_modificar.Click
         EnableControls()
         cmd_modificar.Visible = False
         Me.cmdGuardarDiseño.Visible = True

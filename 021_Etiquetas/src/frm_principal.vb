@@ -214,7 +214,7 @@ Public Class frm_principal
             codigo = dato.Item("Codigo")
             nombre = dato.Item("Nombre")
             varFecha = dato.Item("Fecha")
-            varFecha = Format(varFecha.ToString("dd/MM/yyyy"))
+            varFecha = varFecha.Date
 
             ' With AllowUserToAddRows off there is no placeholder row, so the count taken before
             ' Rows.Add equals the index that Add returns.

@@ -35,4 +35,9 @@ Partial Public Class Idiomas
         End If
     End Sub
 
+    ' Textos del diseñador de etiquetas (021): sus valores no están en este repositorio.
+    Public NotInheritable Class Traducir
+        Public Shared ReadOnly _sts As String = String.Empty, _diseno As String = String.Empty
+    End Class
+
 End Class

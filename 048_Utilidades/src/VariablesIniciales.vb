@@ -79,6 +79,17 @@ Public Class VariablesIniciales
         SQLNubeCNstr2 As String = "", ConsultaSQLDeudas As String = "", ConsultaSQLTarjetasPrepago As String = "", hasta As String = "",
         db As String = "", nombreFormularioFechas As String = ""
 
+    ' Textos y valores por número que leen las etiquetas (021): sus valores no están en este repositorio.
+    Public Function obtenerMensajeAdvertencia(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
+    Public Function DevuelveValorAsociado(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
+    Public Function Idioma(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
+
 End Class
 
 ''' <summary>Consultas de uso común.</summary>

@@ -30,6 +30,7 @@ Namespace Inicio
             {"Empleados", "Empleados.frm_Principal, Empleados", "conexion disco proc tamaño idioma"},
             {"Otros", "Otros.Form1, Otros", ""},
             {"ControlGastos", "ControlGastos.frmPrincipal, ControlGastos", ""},
+            {"Etiquetas", "Etiquetas.FrmMenu, Etiquetas", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 

@@ -1,0 +1,1 @@
+CREATE TABLE IF NOT EXISTS Etiquetas (Codigo INTEGER, Nombre TEXT, Fecha DATETIME, TipoEtiqueta TEXT);
