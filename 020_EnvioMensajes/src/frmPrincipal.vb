@@ -346,7 +346,7 @@ Public Class frmPrincipal
         ' The statistics window opens only when the date range is confirmed, using the two dates
         ' chosen there.
         If frmF.ShowDialog = DialogResult.OK Then
-            Dim frmCE As New frmEstadisticas(cn, DiscoRemoto, ProcRemota, RE, IdiomaActual, frmF.fe1, frmF.fe2)
+            Dim frmCE As New frmEstadisticas(cn, DiscoRemoto, ProcRemota, RE, IdiomaActual, frmF.fecha1, frmF.fecha2)
             frmCE.Show()
         End If
     End Sub

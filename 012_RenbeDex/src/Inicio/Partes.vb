@@ -31,6 +31,7 @@ Namespace Inicio
             {"Otros", "Otros.Form1, Otros", ""},
             {"ControlGastos", "ControlGastos.frmPrincipal, ControlGastos", ""},
             {"Etiquetas", "Etiquetas.FrmMenu, Etiquetas", "conexion disco proc tamaño idioma"},
+            {"EnvioMensajes", "EnvioMensajes.frmPrincipal, EnvioMensajes", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
