@@ -59,12 +59,12 @@ Partial Public Class frm_Principal
             End If
             If rsConfiguracion("modoCopiaGRupoSeccion") = True Then
                 optIncluido.Checked = True
-                ' Setting Checked does not raise Click, so opt_Click is called directly to run the
+                ' Setting Checked does not raise Click, so its CheckedChanged handler is called directly to run the
                 ' same handling a user click would.
-                opt_Click(optIncluido, New System.EventArgs)
+                OnAddressChanged(optIncluido, New System.EventArgs)
             Else
                 optNoIncluido.Checked = True
-                opt_Click(optNoIncluido, New System.EventArgs)
+                OnTaxIdChanged(optNoIncluido, New System.EventArgs)
             End If
             chkContraseñas.Checked = rsConfiguracion("bContraseña")
             DynamicDepositCheckBox.Checked = rsConfiguracion("EspDinDep")

@@ -242,7 +242,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnCurrencyChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkVariosPrecios.CheckedChanged, chkPrivacidad.CheckedChanged, chkEspDinDep.CheckedChanged, chkContraseñas.CheckedChanged, chkBloqueoSinStock.CheckedChanged
+    Private Sub OnCurrencyChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkVariosPrecios.CheckedChanged, chkPrivacidad.CheckedChanged, DynamicDepositCheckBox.CheckedChanged, chkContraseñas.CheckedChanged, chkBloqueoSinStock.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If

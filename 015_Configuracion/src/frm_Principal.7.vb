@@ -288,7 +288,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub OpenBarcodeDesigner(sender As Object, e As EventArgs) Handles cmdEtiqueta.Click
-        Dim RedimensionarEtiqueta As New CodigoBarras.Redimensionar(Me._connection, Me._diskPath, Me._companyCode)
+        Dim RedimensionarEtiqueta As New Utilidades.Redimensionar(Me._connection, Me._diskPath, Me._companyCode)
         Dim fModRedimensionar As New CodigoBarras.frm_principal(Me._connection, Me._diskPath, Me._companyCode, RedimensionarEtiqueta, Me._applicationPath)
 
         Dim rtdo As DialogResult = fModRedimensionar.ShowDialog
