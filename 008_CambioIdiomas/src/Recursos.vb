@@ -1,12 +1,6 @@
-' Lookup classes of the hidden strings and numbers of frm_ModificarIdioma. Their values are not in
-' this repository: every member answers the empty value of its type.
+' Lookup class of the hidden numbers of frm_ModificarIdioma (its strings go through 048's lookup of the same
+' namespace). Its values are not in this repository: every member answers 0.
 Namespace Global.A
-    Friend NotInheritable Class c3bf6db56e1f1171fa7c8e5c94441e032
-        Friend Shared Function c66c9eee658244878be2a5997a234f30d(ByVal id As Integer) As String
-            Return String.Empty
-        End Function
-    End Class
-
     Friend NotInheritable Class cb6b0561d8f93d78c264a925f7d5f7138
         Friend Shared Function c436e23e632df4be7bb944aba621bcdbb(ByVal id As Integer) As Integer
             Return 0

@@ -13,3 +13,12 @@ Namespace Global.Resources
         End Function
     End Class
 End Namespace
+
+' The same kind of lookup, which several parts (002, 008, 011, 022) call under this name.
+Namespace Global.A
+    Public NotInheritable Class c3bf6db56e1f1171fa7c8e5c94441e032
+        Public Shared Function c66c9eee658244878be2a5997a234f30d(ByVal id As Integer) As String
+            Return String.Empty
+        End Function
+    End Class
+End Namespace

@@ -45,13 +45,3 @@ Namespace My
     End Module
 
 End Namespace
-
-' Clase de búsqueda de los textos ocultos de frmPrincipal (la misma que usa 008_CambioIdiomas, allí Friend
-' de su ensamblado). Sus valores no están en este repositorio: cada uno vale String.Empty.
-Namespace Global.A
-    Friend NotInheritable Class c3bf6db56e1f1171fa7c8e5c94441e032
-        Friend Shared Function c66c9eee658244878be2a5997a234f30d(ByVal id As Integer) As String
-            Return String.Empty
-        End Function
-    End Class
-End Namespace
