@@ -2,7 +2,8 @@ Imports System.Data.OleDb
 Imports Utilidades
 Imports Microsoft.Reporting.WinForms
 
-''' <summary>Ventana de espera mientras el hilo prepara el listado; Cerrar la quita (la llaman al acabar el hilo).</summary>
+''' <summary>Ventana de espera mientras el hilo prepara el listado (de estos listados y de los de caja, 030); Cerrar la quita
+''' (la llaman al acabar el hilo).</summary>
 Public Class frmEspera
     Inherits Form
     Private WithEvents tmrEspera As New Timer With {.Interval = 10, .Enabled = True}
@@ -31,7 +32,7 @@ Public Class frmEspera
         End If
     End Sub
 
-    Friend Sub Cerrar()
+    Public Sub Cerrar()
         tmrEspera.Enabled = False
         Close()
     End Sub
