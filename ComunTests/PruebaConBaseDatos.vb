@@ -44,13 +44,14 @@ Public MustInherit Class PruebaConBaseDatos
         Return CType(f.Controls.Find(nombre, True)(0), T)
     End Function
 
-    ''' <summary>Llama a quien abre el diálogo frm_Principal y, ya abierto, hace en él lo que haría el usuario.</summary>
+    ''' <summary>Llama a quien abre un diálogo modal y, ya abierto, hace en él lo que haría el usuario.</summary>
     Protected Shared Function Usar(llamada As Func(Of String), usuario As Action(Of Form)) As String
         Dim fallo As Exception = Nothing
         Dim enDialogo As EventHandler = Nothing
         enDialogo = Sub()
+                        Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal)
+                        If f Is Nothing Then Return
                         RemoveHandler Application.Idle, enDialogo
-                        Dim f = Application.OpenForms.Cast(Of Form)().First(Function(x) x.Name = "frm_Principal")
                         Try
                             usuario(f)
                         Catch ex As Exception
@@ -59,9 +60,22 @@ Public MustInherit Class PruebaConBaseDatos
                         End Try
                     End Sub
         AddHandler Application.Idle, enDialogo
-        Dim resultado = llamada()
+        Dim resultado As String
+        Try
+            resultado = llamada()
+        Finally
+            RemoveHandler Application.Idle, enDialogo
+        End Try
         If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
         Return resultado
     End Function
+
+    ''' <summary>Lo mismo para una acción que no devuelve nada (la pulsación de un botón).</summary>
+    Protected Shared Sub Usar(accion As Action, usuario As Action(Of Form))
+        Usar(Function()
+                 accion()
+                 Return ""
+             End Function, usuario)
+    End Sub
 
 End Class

@@ -46,16 +46,11 @@ Public Class ClientesTests
         Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, Apellido) VALUES (7, 'Ana', 'Gil')")
         Dim f = Abrir()
         Dim vistas As Integer = -1
-        Dim enDialogo As EventHandler = Nothing
-        enDialogo = Sub()
-                        Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                        If d Is Nothing Then Return
-                        RemoveHandler Application.Idle, enDialogo
-                        vistas = Ctl(Of DataGridView)(d, "grid_resultado").Rows.Count
-                        d.Close()
-                    End Sub
-        AddHandler Application.Idle, enDialogo
-        Ctl(Of Button)(f, "cmdBuscar").PerformClick()
+        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(),
+             Sub(d)
+                 vistas = Ctl(Of DataGridView)(d, "grid_resultado").Rows.Count
+                 d.Close()
+             End Sub)
         Assert.Equal(1, vistas)
         Assert.Equal("", Ctl(Of TextBox)(f, "txtcodigo").Text)
         f.Close()

@@ -32,30 +32,6 @@ Public Class EmpleadosTests
         Return Ctl(Of TextBox)(f, nombre).Text
     End Function
 
-    ' Hace la acción y, cuando abre su ventana modal, hace en ella lo que haría el usuario.
-    Private Shared Sub EnDialogo(accion As Action, usuario As Action(Of Form))
-        Dim fallo As Exception = Nothing
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim m = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal)
-                               If m Is Nothing Then Return
-                               t.Stop()
-                               Try
-                                   usuario(m)
-                               Catch ex As Exception
-                                   fallo = ex
-                                   m.Close()
-                               End Try
-                           End Sub
-        t.Start()
-        Try
-            accion()
-        Finally
-            t.Stop()
-        End Try
-        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
-    End Sub
-
     <Fact>
     Public Sub Instance_AbreLaListaDeEmpleadosYMuestraElPrimero()
         Ejecutar("INSERT INTO Empresa (IDENTIFICACIONREGIONAL) VALUES ('C.P.')")
@@ -94,7 +70,7 @@ Public Class EmpleadosTests
     Public Sub Buscar_ElEmpleadoElegidoQuedaSeleccionadoYEnLaFicha()
         Dim f = Abrir()
         Dim vistas As Integer = 0
-        EnDialogo(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(),
+        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(),
                   Sub(b)
                       Dim lista = Ctl(Of DataGridView)(b, "grid_resultado")
                       vistas = lista.Rows.Count
@@ -144,7 +120,7 @@ Public Class EmpleadosTests
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "txtcodigo").Text = "2"
         Dim aviso As String = Nothing
-        EnDialogo(Sub() Ctl(Of Button)(f, "cmdAceptar").PerformClick(),
+        Usar(Sub() Ctl(Of Button)(f, "cmdAceptar").PerformClick(),
                   Sub(m)
                       aviso = m.Text
                       m.Close()

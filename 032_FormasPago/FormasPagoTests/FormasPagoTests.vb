@@ -44,27 +44,6 @@ Public Class FormasPagoTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ' Con el diálogo de tipo T abierto por la pulsación, hace en él lo que haría el usuario.
-    Private Shared Sub EnDialogo(Of T As Form)(boton As Button, usuario As Action(Of T))
-        Dim fallo As Exception = Nothing
-        Dim enDialogo As EventHandler = Nothing
-        enDialogo = Sub()
-                        Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                        If d Is Nothing Then Return
-                        RemoveHandler Application.Idle, enDialogo
-                        Try
-                            usuario(d)
-                        Catch ex As Exception
-                            fallo = ex
-                            d.Close()
-                        End Try
-                    End Sub
-        AddHandler Application.Idle, enDialogo
-        boton.PerformClick()
-        RemoveHandler Application.Idle, enDialogo
-        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
-    End Sub
-
     Private Shared Function Nombre(f As Form) As String
         Return Ctl(Of TextBox)(f, "txtcodigo").Text & " " & Ctl(Of TextBox)(f, "txtnombre").Text
     End Function
@@ -105,7 +84,7 @@ Public Class FormasPagoTests
     Public Sub Buscar_MuestraLaFormaDePagoElegida()
         Ejecutar("INSERT INTO FORMA_PAGO (id, Nombre) VALUES (1, 'Efectivo')", "INSERT INTO FORMA_PAGO (id, Nombre) VALUES (2, 'Tarjeta')")
         Dim f = Abrir()
-        EnDialogo(Of Buscar.frm_Principal)(Ctl(Of Button)(f, "cmdBuscar"),
+        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(),
             Sub(d)
                 Dim grid = Ctl(Of DataGridView)(d, "grid_resultado")
                 GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).
@@ -120,7 +99,7 @@ Public Class FormasPagoTests
     Public Sub Buscar_SinElegirDejaLaFormaDePagoQueHabia()
         Dim f = Abrir()
         Ctl(Of Button)(f, "cmdSiguiente").PerformClick()
-        EnDialogo(Of Buscar.frm_Principal)(Ctl(Of Button)(f, "cmdBuscar"), Sub(d) Ctl(Of Button)(d, "cmd_Salir").PerformClick())
+        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(), Sub(d) Ctl(Of Button)(d, "cmd_Salir").PerformClick())
         Assert.Equal("2 Tarjeta", Nombre(f))
         Cerrar(f)
     End Sub
@@ -129,7 +108,7 @@ Public Class FormasPagoTests
     Public Sub Recuperar_MuestraLaFormaDePagoRecuperada()
         Ejecutar("UPDATE Formas_Pago SET F_BAJA = #2024-02-02# WHERE Codigo = '3'")
         Dim f = Abrir()
-        EnDialogo(Of Recuperar.frm_Principal)(Ctl(Of Button)(f, "cmdRecuperar"), Sub(d) Ctl(Of Button)(d, "cmdAceptar").PerformClick())
+        Usar(Sub() Ctl(Of Button)(f, "cmdRecuperar").PerformClick(), Sub(d) Ctl(Of Button)(d, "cmdAceptar").PerformClick())
         Assert.Equal(DBNull.Value, Leer("SELECT F_BAJA FROM Formas_Pago WHERE Codigo = '3'"))
         Assert.Equal("3 Cheque", Nombre(f))
         Cerrar(f)

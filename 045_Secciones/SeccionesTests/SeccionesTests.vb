@@ -39,27 +39,6 @@ Public Class SeccionesTests
         Return Ctl(Of TextBox)(f, "txtcodigo").Text & " " & Ctl(Of TextBox)(f, "txtnombre").Text & " " & Ctl(Of Label)(f, "lblPos").Text
     End Function
 
-    ' Pulsa el botón; en el diálogo modal que abra hace lo que haría el usuario.
-    Private Shared Sub PulsarConDialogo(boton As Button, usuario As Action(Of Form))
-        Dim fallo As Exception = Nothing
-        Dim enDialogo As EventHandler = Nothing
-        enDialogo = Sub()
-                        Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                        If d Is Nothing Then Return
-                        RemoveHandler Application.Idle, enDialogo
-                        Try
-                            usuario(d)
-                        Catch ex As Exception
-                            fallo = ex
-                            d.Close()
-                        End Try
-                    End Sub
-        AddHandler Application.Idle, enDialogo
-        boton.PerformClick()
-        RemoveHandler Application.Idle, enDialogo
-        If fallo IsNot Nothing Then Throw New Exception("En el diálogo", fallo)
-    End Sub
-
     <Fact>
     Public Sub Abrir_MuestraCadaSeccionEnUnRecuadroYLaPrimeraEnLaFicha()
         Dim f = Abrir()
@@ -106,7 +85,7 @@ Public Class SeccionesTests
         Dim f = Abrir()
         Ctl(Of Button)(f, "cmdSiguiente").PerformClick()
         Dim busqueda As Form = Nothing
-        PulsarConDialogo(Ctl(Of Button)(f, "cmdBuscar"), Sub(d)
+        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(), Sub(d)
                                                              busqueda = d
                                                              Ctl(Of Button)(d, "cmd_Salir").PerformClick()
                                                          End Sub)
@@ -134,7 +113,7 @@ Public Class SeccionesTests
         Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
         Dim f = Abrir()
         Dim boton = Ctl(Of Button)(f, "cmdColor")
-        PulsarConDialogo(boton, Sub(d) d.DialogResult = DialogResult.OK)
+        Usar(Sub() boton.PerformClick(), Sub(d) d.DialogResult = DialogResult.OK)
         Assert.Equal(CStr(Color.Black.ToArgb()), boton.Tag)
         Assert.Equal(Color.Black.ToArgb(), boton.BackColor.ToArgb())
         Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
@@ -162,7 +141,7 @@ Public Class SeccionesTests
         Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Postres', #2024-03-01#)")
         Dim f = Abrir()
         Dim recuperacion As Form = Nothing
-        PulsarConDialogo(Ctl(Of Button)(f, "cmdRecuperar"), Sub(d)
+        Usar(Sub() Ctl(Of Button)(f, "cmdRecuperar").PerformClick(), Sub(d)
                                                                 recuperacion = d
                                                                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
                                                             End Sub)

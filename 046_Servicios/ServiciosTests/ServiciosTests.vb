@@ -32,16 +32,6 @@ Public Class ServiciosTests
     End Sub
 
     ' Pulsa el botón que abre un diálogo (para Usar).
-    Private Shared Function Abre(boton As Button) As String
-        Pulsar(boton)
-        Return ""
-    End Function
-
-    ' El diálogo abierto (también se llama frm_Principal).
-    Private Shared Function Dialogo() As Form
-        Return Application.OpenForms.Cast(Of Form)().Last(Function(x) x.Modal)
-    End Function
-
     <Fact>
     Public Sub Abrir_MuestraLosServiciosYElPrimeroSinLasColumnasInternas()
         Dim f = Abrir()
@@ -69,7 +59,7 @@ Public Class ServiciosTests
     <Fact>
     Public Sub Buscar_SinElegirNadaDejaLaPantallaComoEstaba()
         Dim f = Abrir()
-        Usar(Function() Abre(Ctl(Of Button)(f, "cmdBuscar")), Sub(d) Ctl(Of Button)(Dialogo(), "cmd_Salir").PerformClick())
+        Usar(Sub() Pulsar(Ctl(Of Button)(f, "cmdBuscar")), Sub(d) Ctl(Of Button)(d, "cmd_Salir").PerformClick())
         Assert.Equal(2, Ctl(Of DataGridView)(f, "grid_Servicios").Rows.Count)
         Assert.Equal("Corte", Ctl(Of TextBox)(f, "txtnombre").Text)
     End Sub
@@ -82,10 +72,10 @@ Public Class ServiciosTests
         Dim f = Abrir()
         Dim vistos As New List(Of String)
         Try
-            Usar(Function() Abre(Ctl(Of Button)(f, "cmdRecuperar")),
+            Usar(Sub() Pulsar(Ctl(Of Button)(f, "cmdRecuperar")),
                  Sub(d)
-                     vistos = Ctl(Of DataGridView)(Dialogo(), "grid_resultado").Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Descripcion").Value.ToString()).ToList()
-                     Ctl(Of Button)(Dialogo(), "cmdCancelar").PerformClick()
+                     vistos = Ctl(Of DataGridView)(d, "grid_resultado").Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Descripcion").Value.ToString()).ToList()
+                     Ctl(Of Button)(d, "cmdCancelar").PerformClick()
                  End Sub)
         Finally
             If Not habia Then File.Delete(bd)
