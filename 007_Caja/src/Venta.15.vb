@@ -2,7 +2,6 @@ Imports Utilidades
 Imports App
 
 Partial Public Class Venta
-    Inherits PanelTactil.PanelTactil
 
     ''' <summary>
     ''' Deletes the account lines and the account linked to sale NumVenta, logging an incident for

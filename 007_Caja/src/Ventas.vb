@@ -4,7 +4,6 @@ Imports Botones.BotonAyuda
 Imports LocucionVoz
 Imports FacturacionElectronicaPV
 Imports Caja.ConteoCierreCaja
-Imports PanelTactil = PanelControl.PanelTactil
 Imports App
 
 Partial Public Class Venta

@@ -2,8 +2,6 @@ Imports App
 Partial Public Class frmInfoConsumos
     Inherits System.Windows.Forms.Form
 
-    Public Property Valor As Long
-
 
     ''' <summary>
     ''' Fills gridPack as groups: one header row per idBono, followed by one row per query row of
