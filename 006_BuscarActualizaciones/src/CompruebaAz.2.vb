@@ -7,10 +7,10 @@ Partial Public Class CompruebaAz
         Return String.Empty
     End Function
 
-    ' Hay conexión cuando responde la dirección del servicio de actualizaciones (la misma que usan los canales).
+    ' Hay conexión cuando responde el servidor de licencias, en la dirección del ajuste ServidorLicencias (esta máquina).
     Private Function TieneConexionAInternet() As Boolean
         Try
-            Dim respuesta As System.Net.WebResponse = System.Net.WebRequest.Create(msj("{3DCE079D-EB14-4519-A920-C7CCEA3E3D07}")).GetResponse()
+            Dim respuesta As System.Net.WebResponse = System.Net.WebRequest.Create(My.Settings.ServidorLicencias).GetResponse()
             respuesta.Close()
             Return True
         Catch ex As Exception

@@ -2,6 +2,13 @@ Partial Public Class CompruebaAz
 
     Public DescuentoAz As Double = 0
     Dim BajadaOpcional As Boolean = False
+
+    ''' <summary>El servicio contestó con una versión nueva que se puede bajar.</summary>
+    Public ReadOnly Property VersionNueva As Boolean
+        Get
+            Return BajadaOpcional
+        End Get
+    End Property
     Dim _Util As Utilidades.Utilidades1
     Dim bd As Utilidades.ConexionBD
 

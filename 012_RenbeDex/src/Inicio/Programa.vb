@@ -16,7 +16,11 @@ Namespace Inicio
         <STAThread>
         Public Function Main(args As String()) As Integer
             Dim formulario As Form = Nothing
-            If args.Length > 0 Then formulario = AbrirParte(args(0), Nothing)
+            If args.Length > 0 AndAlso NombresPartes().Contains(args(0), StringComparer.OrdinalIgnoreCase) Then
+                Dim conexion As OleDbConnection = AbrirBaseDatos(Path.Combine(Application.StartupPath, BASE_DATOS))
+                ComprobacionesDeInicio(conexion)
+                formulario = AbrirParte(args(0), conexion)
+            End If
             If formulario Is Nothing Then
                 Console.Error.WriteLine("Partes: " & String.Join(", ", NombresPartes()))
                 Return 2
@@ -54,16 +58,55 @@ Namespace Inicio
             Return conexion
         End Function
 
-        Private Function CrearFormulario(tipo As Type, argumentos As String(), conexion As OleDbConnection) As Form
-            Dim disco As String = "", proc As String = ""
+        ''' <summary>
+        ''' Lo que el programa comprueba al arrancar, antes de abrir la parte: la licencia, las versiones y
+        ''' los mensajes contra el servicio de actualizaciones (006, en segundo plano, con su propia conexión),
+        ''' el aviso del día de actualización y la promoción activa (012). El aviso de versión nueva (027) se
+        ''' crea solo si la comprobación la encontró.
+        ''' </summary>
+        Public Function ComprobacionesDeInicio(conexion As OleDbConnection) As Threading.Thread
             Dim bd As New Utilidades.ConexionBD(conexion)
+            Dim disco As String = "", proc As String = ""
+            LeerEquipo(bd, disco, proc)
+            Dim ruta As String = conexion.DataSource
+            Dim comprobacion As New Threading.Thread(
+                Sub()
+                    Dim bdAz As New Utilidades.ConexionBD(AbrirBaseDatos(ruta))
+                    Dim util As New Utilidades.Utilidades1(bdAz, disco, proc, Path.GetFileNameWithoutExtension(ruta), Application.StartupPath)
+                    Dim az As New Buscar_Actualizaciones.CompruebaAz(bdAz, util, "")
+                    If az.VersionNueva Then AvisarVersionNueva(bdAz._conexion, disco, proc)
+                End Sub) With {.IsBackground = True}
+            comprobacion.Start()
+
+            Dim actualizacion As New RenbeDex.ComprobarActualizacion(conexion, disco, proc)
+            If actualizacion.EsDiaDeActualizacion() Then actualizacion.MostrarActualizcion(Point.Empty, Size.Empty)
+            Dim promocion As New RenbeDex.ComprobarPromocion(conexion, disco, proc, "")
+            If promocion.HayPromocionActiva() Then promocion.MostrarPromocion(Point.Empty, Size.Empty)
+            Return comprobacion
+        End Function
+
+        ''' <summary>El aviso de versión nueva de 027, en el hilo de la primera ventana abierta del programa.</summary>
+        Private Sub AvisarVersionNueva(conexion As OleDbConnection, disco As String, proc As String)
+            Dim ventana As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault()
+            If ventana Is Nothing Then Return
+            ventana.BeginInvoke(Sub() Actualizaciones.frmAviso.Instance(conexion, disco, proc, New Utilidades.Redimensionar(conexion, disco, proc), Point.Empty, Size.Empty, "").Show())
+        End Sub
+
+        ''' <summary>El disco y el procesador del equipo, de la fila de Parametro.</summary>
+        Private Sub LeerEquipo(bd As Utilidades.ConexionBD, ByRef disco As String, ByRef proc As String)
             Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("Select * from Parametro ")
             If rs IsNot Nothing AndAlso rs.Read Then
                 disco = rs.Item("disco").ToString
                 proc = rs.Item("procesador").ToString
             End If
+        End Sub
+
+        Private Function CrearFormulario(tipo As Type, argumentos As String(), conexion As OleDbConnection) As Form
+            Dim disco As String = "", proc As String = ""
+            Dim bd As New Utilidades.ConexionBD(conexion)
+            LeerEquipo(bd, disco, proc)
             Dim idioma As String = "castellano"
-            rs = bd.ConsultaBD_DataTableReader("select * from parconfgeneral")
+            Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("select * from parconfgeneral")
             If rs IsNot Nothing AndAlso rs.Read AndAlso Not IsDBNull(rs("IdiomaPorDefecto")) Then idioma = rs("IdiomaPorDefecto")
 
             Dim valores As New Dictionary(Of String, Object) From {
