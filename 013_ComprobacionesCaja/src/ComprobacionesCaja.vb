@@ -59,7 +59,8 @@ Public Class ComprobacionesCaja
             sSQL &= ""
         End If
 
-        Dim datareader As DataTableReader = c.ConsultaBD_DataTableReader(sSQL)
+        ' The catalogue holds the names without the brackets that the callers write.
+        Dim datareader As DataTableReader = c.ConsultaBD_DataTableReader(Replace(Replace(sSQL, "[", ""), "]", ""))
 
         If datareader.Read Then
             ' COUNT returns a single row, and any value above zero means a match.
@@ -113,7 +114,7 @@ Public Class ComprobacionesCaja
             ComprobarCaracteristicasRed = True
             listaTablas.Add("[SECCIONES]")
         End If
-        Select Case tipo_programa
+        Select Case LCase(tipo_programa)
             Case "motelero", "zenmenix7", "zenmenix7_bc", "zapateria", "zenmenix7_esc"
                 If TableExists(c, "[PRODUCTOS DE TPV]") Then
                     ComprobarCaracteristicasRed = True

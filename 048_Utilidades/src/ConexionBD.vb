@@ -6,6 +6,13 @@ Partial Public Class ConexionBD
     Dim ConsultaBD_Multiusuario As Boolean
     Dim nombreBD_str As String
 
+    ''' <summary>El nombre de la base de datos, que 043 antepone a sus tablas (nombre.dbo.tabla).</summary>
+    Public ReadOnly Property sTabla1 As String
+        Get
+            Return nombreBD_str
+        End Get
+    End Property
+
 #Region "C.R.U.D."
 
     Public Sub New(ByVal Conexion As OleDb.OleDbConnection)

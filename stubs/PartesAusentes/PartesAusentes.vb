@@ -90,3 +90,21 @@ Namespace CodigoBarras
         End Sub
     End Class
 End Namespace
+
+' The product screens for textile shops and bakeries that 013's menu opens by the database's name (042 holds
+' only the general one).
+Namespace Productos
+    Public Class frm_PrincipalTextil
+        Inherits PantallaAusente
+        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalTextil
+            Return New frm_PrincipalTextil()
+        End Function
+    End Class
+
+    Public Class frm_PrincipalPanaderia
+        Inherits PantallaAusente
+        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalPanaderia
+            Return New frm_PrincipalPanaderia()
+        End Function
+    End Class
+End Namespace

@@ -25,7 +25,7 @@ Namespace System.Data.OleDb
             limite = -1
             Dim t As New List(Of String)
             Dim tops As New List(Of Integer())
-            Dim prof = 0, previo = "", quitarNumero = False, quitarTexto = False
+            Dim prof = 0, previo = "", quitarNumero = False, quitarTexto = False, saltar = 0
             Dim ddl = Regex.IsMatch(If(sql, ""), "^\s*(CREATE|ALTER)\s", RegexOptions.IgnoreCase)
             Dim ms = Piezas.Matches(If(sql, ""))
             For k = 0 To ms.Count - 1
@@ -37,6 +37,7 @@ Namespace System.Data.OleDb
                 If s.Trim() = "" Then t.Add(s) : Continue For
                 If quitarNumero AndAlso Char.IsDigit(s(0)) Then quitarNumero = False : t.Add("") : Continue For
                 If quitarTexto Then quitarTexto = False : t.Add("") : Continue For
+                If saltar > 0 Then saltar -= 1 : t.Add("") : Continue For
                 Select Case True
                     Case s(0) = """"c
                         s = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
@@ -68,6 +69,10 @@ Namespace System.Data.OleDb
                         ' tabla IN 'archivo': the external-database clause, naming the connection's own file.
                         s = ""
                         quitarTexto = True
+                    Case u = "INFORMATION_SCHEMA" AndAlso sig = "."
+                        ' SQL Server's catalogue view information_schema.TABLES: the tables of the file, named without regard to case.
+                        s = "(SELECT name COLLATE NOCASE AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM sqlite_master WHERE type = 'table')"
+                        saltar = 2
                     Case u = "DISTINCTROW"
                         s = ""
                     Case u = "TOP" AndAlso sig <> "" AndAlso Char.IsDigit(sig(0)) AndAlso {"SELECT", "DISTINCT", "ALL", "DISTINCTROW"}.Contains(previo)

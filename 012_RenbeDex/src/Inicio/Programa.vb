@@ -118,7 +118,13 @@ Namespace Inicio
                 parametros.Add(valores(argumento))
             Next
             For Each constructor In tipo.GetConstructors()
-                If constructor.GetParameters().Length = parametros.Count Then Return CType(constructor.Invoke(parametros.ToArray()), Form)
+                If constructor.GetParameters().Length = parametros.Count Then
+                    Dim parte As Object = constructor.Invoke(parametros.ToArray())
+                    If TypeOf parte Is Form Then Return CType(parte, Form)
+                    ' Una parte que no es una ventana (ComprobacionesCaja) abre la suya al comprobar.
+                    CallByName(parte, "Comprobar", CallType.Method)
+                    Return Application.OpenForms(Application.OpenForms.Count - 1)
+                End If
             Next
             Throw New MissingMethodException(tipo.FullName, ".ctor")
         End Function
