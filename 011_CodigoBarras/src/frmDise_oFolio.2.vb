@@ -126,7 +126,7 @@ Partial Public Class frmDiseñoFolio
         ' The flag is kept False while controls are set up and the colour settings are built, then
         ' set back to True.
         Me.cd565c76b43ac110406895bfff5fa7f50 = False
-        c402d7edc069d05156813d119c14577a2()
+        InitializeComponent()
         ' Colour settings are keyed by the assembly name, a separator and this form's full type
         ' name.
         c4d1a7b2d158dda2f28c85f03de529994 = New Colorear(c7ded48e0dd64183c762fd81463c6f8c4, cea73276f6260f2693dd85a9e7256aecd, cccfedd58c4dc6e2f006ff1dc4e14488f, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(1402) & Me.GetType().ToString())

@@ -71,9 +71,9 @@ Partial Public Class frmDiseñoFolio
 
     Private Sub frmDiseñoFolio_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'variable para la bd
-        Consulta = New ConexionBD(TG_NOMBRECONEXIONBD)
+        Consulta = New ConexionBD(TG_NOMBRECONEXIONBD) : conexion = Consulta
 
-        fr_horizontal.BackColor = ObtenerColor_Barras
+        fr_horizontal.BackColor = colores.ObtenerColor_Barras
 
         CargarDatosIniciales()
 

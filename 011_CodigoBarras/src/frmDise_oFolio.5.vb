@@ -297,7 +297,7 @@ Partial Public Class frmDiseñoFolio
             ' Setting DialogResult on a modal form makes it close when this handler returns, with
             ' OK as the result.
             DialogResult = DialogResult.OK
-            GuardarFormato()
+            GuardarDiseño()
             cmd_modificar.Visible = True
             ' Clears the shared instance reference so it no longer points at this closing form.
             frmDiseñoF = Nothing

@@ -44,7 +44,7 @@ Partial Public Class frmDiseñoFolio
         Dim FormatoSQLAI As String = Cadenas.Almacen.Obtener(19849)
 
         Dim lin_ACT As System.Data.DataTableReader
-        lin_ACT = ConsultaBD_DataTableReader(FormatoSQLAI)
+        lin_ACT = Consulta.ConsultaBD_DataTableReader(FormatoSQLAI)
 
 
         ' Only the first row is read. A missing row and a null value both give 0, so the new code
@@ -73,7 +73,7 @@ Partial Public Class frmDiseñoFolio
             ' Inicializar informacion
             dtbDatos = New DataTable
             sConsultaBD = Cadenas.Almacen.Obtener(20010)
-            dtaFolio = New OleDbDataAdapter(sConsultaBD, _conexion)
+            dtaFolio = New OleDbDataAdapter(sConsultaBD, Consulta._conexion)
             dtcFolio = New OleDbCommandBuilder(dtaFolio)
             ' The command builder takes the INSERT from the columns of the select in sConsultaBD.
             ' Every column name set on rowFolio must therefore be one of that query's columns.
@@ -211,7 +211,7 @@ Partial Public Class frmDiseñoFolio
             dtbDatos.Dispose()
             dtcFolio.Dispose()
             dtaFolio.Dispose()
-            Dim ErroresAI As Integer = GrabacionBD(Cadenas.Almacen.Obtener(20393))
+            Dim ErroresAI As Integer = Consulta.GrabacionBD(Cadenas.Almacen.Obtener(20393))
             cmdGuardarDiseño.Visible = False
         ElseIf DisenoElegido = Cadenas.Almacen.Obtener(19378) Then
 
@@ -348,14 +348,14 @@ Partial Public Class frmDiseñoFolio
 
             ' The row to update is picked by Val of the label text, so a non-numeric label selects
             ' code 0. The centred options are written only by the insert branch.
-            Update_BD_Local(Cadenas.Almacen.Obtener(20903), ar, "", False, Cadenas.Almacen.Obtener(20922) & Val(lb_codigoetiqueta.Text) & Cadenas.Almacen.Obtener(2888), False, "", "", "", -1)
+            Consulta.Update_BD_Local(Cadenas.Almacen.Obtener(20903), ar, "", False, Cadenas.Almacen.Obtener(20922) & Val(lb_codigoetiqueta.Text) & Cadenas.Almacen.Obtener(2888), False, "", "", "", -1)
 
         End If
         ' Both branches reach this point, so the buttons are reset the same way whichever branch
         ' ran.
         cmdGuardarDiseño.Visible = False
         cmd_modificar.Visible = True
-        oForm = Nothing
+        c5957625d8d7a34166d48ba6fa005ef4e = Nothing
         ' Setting DialogResult lets a caller that used ShowDialog see OK.
         DialogResult = DialogResult.OK
         txt_nombreetiqueta.Text = ""

@@ -298,7 +298,7 @@ Partial Public Class frmDiseñoFolio
     ''' </summary>
     Private Sub cmd_modificar_Click(sender As Object, e As EventArgs) Handles cmd_modificar.Click
 
-        cargar_dato_Diseño()
+        Controles()
         cmd_modificar.Visible = False
         cmdGuardarDiseño.Visible = True
         modo_guardar = "modificar"

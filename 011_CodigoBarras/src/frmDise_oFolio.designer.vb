@@ -81,7 +81,7 @@ Partial Class frmDiseñoFolio
         Me.cmd33 = New System.Windows.Forms.Button()
         Me.cmd44 = New System.Windows.Forms.Button()
         Me.cmd27 = New System.Windows.Forms.Button()
-        Me.panel_impresoras = New CodigoBarras.PanelTactil()
+        Me.panel_impresoras = New Global.PanelTactil.PanelTactil()
         Me.GroupNumEtiquetas = New System.Windows.Forms.GroupBox()
         Me.cmd40 = New System.Windows.Forms.Button()
         Me.cmd60 = New System.Windows.Forms.Button()

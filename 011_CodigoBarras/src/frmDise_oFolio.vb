@@ -83,7 +83,7 @@ Partial Public Class frmDiseñoFolio
     Friend WithEvents cmd40 As System.Windows.Forms.Button
     Friend WithEvents cmd60 As System.Windows.Forms.Button
     Friend WithEvents cmd80 As System.Windows.Forms.Button
-    Friend WithEvents panel_impresoras As PanelTactil
+    Friend WithEvents panel_impresoras As Global.PanelTactil.PanelTactil
     Friend WithEvents LocucionVoz1 As LocucionVoz.LocucionVoz
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents cmd33 As System.Windows.Forms.Button

@@ -25,7 +25,7 @@ Partial Class frmDiseñoGondola
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDiseñoGondola))
         Me.txt_nombreetiqueta = New System.Windows.Forms.TextBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.panelImpresoras = New CodigoBarras.PanelTactil()
+        Me.panelImpresoras = New Global.PanelTactil.PanelTactil()
         Me.fr_horizontal = New System.Windows.Forms.Panel()
         Me.lb_nombreetiqueta = New System.Windows.Forms.Label()
         Me.Group_datos = New System.Windows.Forms.GroupBox()
@@ -567,7 +567,7 @@ Partial Class frmDiseñoGondola
 
     Friend WithEvents txt_nombreetiqueta As TextBox
     Friend WithEvents Panel2 As Panel
-    Friend WithEvents panelImpresoras As PanelTactil
+    Friend WithEvents panelImpresoras As Global.PanelTactil.PanelTactil
     Friend WithEvents fr_horizontal As Panel
     Friend WithEvents lb_nombreetiqueta As Label
     Friend WithEvents Group_datos As GroupBox

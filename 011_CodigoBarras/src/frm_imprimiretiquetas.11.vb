@@ -403,7 +403,7 @@ Partial Public Class frm_imprimiretiquetas
             ' objImprimir must be assigned before printing starts. Otherwise reading Impresora
             ' throws NullReferenceException.
             doc2.PrinterSettings.PrinterName = objImprimir.Impresora
-            AddHandler doc2.PrintPage, AddressOf Pr_ImprimirEtiquetasB
+            AddHandler doc2.PrintPage, AddressOf printDocument2_PrintPage
             doc2.Print()
             ' Clearing the Shared img affects every instance of this form, because a Shared field
             ' exists once, not once per form.

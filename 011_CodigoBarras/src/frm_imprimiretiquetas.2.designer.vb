@@ -30,7 +30,7 @@ Partial Class frm_imprimiretiquetas
     Friend WithEvents Color As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents PVP As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CodigoInterno As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents panelEtiquetas As PanelTactil
+    Friend WithEvents panelEtiquetas As Global.PanelTactil.PanelTactil
     Friend WithEvents lblNomEtiqueta As System.Windows.Forms.Label
     Friend WithEvents frImprimirAPartir As System.Windows.Forms.Panel
     Friend WithEvents txt_empezar As System.Windows.Forms.TextBox

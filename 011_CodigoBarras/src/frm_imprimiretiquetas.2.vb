@@ -72,9 +72,11 @@ Partial Public Class frm_imprimiretiquetas
 	End Property
 
 	Public Sub lanzarPrincipal()
+		Me.InitializeComponent()
 		Me.controlCargando = False
 		traduccionMsgboxes()
 		Me.colorearForm = New Colorear(Me.conexion, miDisco, miProc, System.Reflection.Assembly.GetExecutingAssembly.GetName().Name & Cadenas.Obtener(1402) & Me.GetType.ToString)
+		Me.ConBd = New ConexionBD(Me.conexion) : Me.BD = Me.ConBd : Me.CLS_Conexion = Me.ConBd : Me.Co = Me.colorearForm : Me.OBJ_Colorear = Me.colorearForm
 		Me.controlCargando = True
 		Me.colorearForm.ColorearFormulario(Me)
 		Me.tamaño.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height, True)

@@ -12,7 +12,7 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub frm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Every query on this screen goes through this connection, so it must exist before
         ' pantallainicial runs.
-        ConBd = New ConexionBD(cadenaconprovider)
+        ConBd = New ConexionBD(conexion)
         ' Widths are percentages of the grid width at load and are not recomputed when the grid
         ' resizes. For a grid 1000 wide, column 1 gets CInt(1000 * 39.9 / 100) = 399.
         grid_productos.Columns(0).Width = CInt(grid_productos.Width * 20 / 100)

@@ -24,7 +24,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim encontrado As Boolean
         ' Single quotes are doubled so the code stays inside the SQL string literal, e.g. 12'A
         ' becomes 12''A.
-        Dim codigo_sql As String = Replace(codigo_barras, "'", "''")
+        Dim codigo_sql As String = Replace(TextoBoxcodigoproductoImprimir, "'", "''")
 
         ' Only the first lookup sets encontrado. The second sets concatearcodbarras instead. The
         ' third is skipped if either flag is True.

@@ -2,7 +2,7 @@ Partial Public Class frm_imprimiretiquetas
     Inherits System.Windows.Forms.Form
 
     Dim Co As Colorear
-    Dim filtinombre As String
+    Dim filtinombre As String = ""
     Dim BD As ConexionBD
     Dim filtro As String
     Dim codigobuscar As Long
@@ -324,7 +324,7 @@ Partial Public Class frm_imprimiretiquetas
             codigoproductoseleccionado = grid_productos.Rows(filagrid).Cells(0).Value.ToString()
             nombreproductoseleccionado = grid_productos.Rows(filagrid).Cells(2).Value.ToString()
             precioproductoseleccionado = grid_productos.Rows(filagrid).Cells(3).Value.ToString()
-            filagrid = grid_productos.CurrentRow.Index
+            Indice_Grid_Producto = filagrid
             lb_nombreproducto.Text = grid_productos.Rows(filagrid).Cells(1).Value.ToString()
             Dim foco_elegido = txt_cantidadetiquetas.Focus
 
@@ -358,7 +358,7 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub bt_confirmarcantidad_Click(sender As Object, e As EventArgs) Handles bt_confirmarcantidad.Click
         ' Any non-empty text is taken as the quantity and kept as a string.
         If txt_cantidadetiquetas.Text.Length > 0 Then
-            cantidadetiqueta = txt_cantidadetiquetas.Text
+            Cantidad_Etiquetas = txt_cantidadetiquetas.Text
             ' This call runs before the fields below are cleared, so it still sees the selected
             ' product and quantity.
             cargaretiquetasseleccionada()

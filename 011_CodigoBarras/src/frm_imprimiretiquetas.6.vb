@@ -2,7 +2,7 @@ Partial Public Class frm_imprimiretiquetas
     Inherits System.Windows.Forms.Form
 
     Private OBJ_Colorear As Colorear
-    Private Img_prodcuto As String
+    Private Img_prodcuto As String = ""
     Private CLS_Conexion As ConexionBD
     Private Indice_Grid_Producto As Integer
     Private Cantidad_Etiquetas As String

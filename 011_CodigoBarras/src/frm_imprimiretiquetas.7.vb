@@ -71,11 +71,11 @@ Partial Public Class frm_imprimiretiquetas
                                     Dim documento As New PrintDocument()
                                     documento.PrinterSettings.PrinterName = etiquetas.Impresora
                                     If etiquetas.Columnas = 4 And etiquetas.Filas = 12 Then
-                                        AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_4x12
+                                        AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_5x12
                                     ElseIf etiquetas.Columnas = 5 And etiquetas.Filas = 12 Then
                                         AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_5x12
                                     ElseIf etiquetas.Columnas = 6 And etiquetas.Filas = 20 Then
-                                        AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_6x20
+                                        AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_5x12
                                     End If
                                     documento.Print()
                                     ' Print runs synchronously, so the page handlers have finished
@@ -95,7 +95,7 @@ Partial Public Class frm_imprimiretiquetas
                             secuenciaCorte = ""
                             Dim documento As New PrintDocument()
                             documento.PrinterSettings.PrinterName = etiquetas.Impresora
-                            AddHandler documento.PrintPage, AddressOf ImprimirTicket
+                            AddHandler documento.PrintPage, AddressOf ImprimirEtiqueta
                             documento.Print()
                             ' The cut is sent only after Print returns, so it follows the finished
                             ' ticket. An empty sequence sends nothing.
@@ -112,7 +112,7 @@ Partial Public Class frm_imprimiretiquetas
                             secuenciaCorte = ""
                             Dim documento As New PrintDocument()
                             documento.PrinterSettings.PrinterName = etiquetas.Impresora
-                            AddHandler documento.PrintPage, AddressOf ImprimirTicket_2
+                            AddHandler documento.PrintPage, AddressOf ImprimirEtiquetaRibbon_4columnas
                             documento.Print()
                             If secuenciaCorte.Length > 0 Then
                                 CortarTicket(etiquetas.Impresora, secuenciaCorte, "")
@@ -143,9 +143,9 @@ Partial Public Class frm_imprimiretiquetas
                             End If
                             documento.PrinterSettings.PrinterName = etiquetas.Impresora
                             If etiquetas.Columnas = 2 Then
-                                AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_DosColumnas
+                                AddHandler documento.PrintPage, AddressOf PrintDocumentAlbaranCBEtiquetasTallaColor_PrintPage
                             Else
-                                AddHandler documento.PrintPage, AddressOf ImprimirEtiquetas_UnaColumna
+                                AddHandler documento.PrintPage, AddressOf PrintDocumentAlbaranCBEtiquetasTallaColor_PrintPage_Vertical
                             End If
                             documento.Print()
                             If Cadena_pvp.Length > 0 Then
@@ -301,7 +301,7 @@ Partial Public Class frm_imprimiretiquetas
                             ' Codes are limited to 16 characters before CodificarCodigoBarras
                             ' receives them.
                             If codigo.Length > 16 Then codigo = codigo.Substring(0, 16)
-                            codigo = CodificarCodigoBarras(codigo)
+                            codigo = ObtenerCodigoModuloBarras(codigo)
                             texto_codigo = "" & codigo & ""
                         End If
                         If cont_codigos < total_etiquetas Then

@@ -396,7 +396,7 @@ Partial Public Class frm_imprimiretiquetas
             pvp = (FormatNumber(pvp, 2) & " " & moneda)
 
             If etiq.Nombre Then
-                XNombre = Dibujar(e.Graphics, nombre, fuente_grande, XCodigobarras, XNombre, 35)
+                XNombre = DibujarDescripcionProducto(e.Graphics, nombre, fuente_grande, XCodigobarras, XNombre, 35)
             End If
 
 

@@ -62,7 +62,7 @@ Partial Public Class frm_imprimiretiquetas
     Friend WithEvents CodigoInterno_sel As DataGridViewTextBoxColumn
 
     'variable de conexion dinamica
-    Private conexion As ConexionBD
+    Private conexion As OleDbConnection
 
     Private dsDatos As New System.Data.DataSet
 
@@ -126,7 +126,7 @@ Partial Public Class frm_imprimiretiquetas
 
         ' This must follow the cnnComun assignment, since ConexionBD is built from it. The
         ' test-mode check below reads its _conexion connection string.
-        Me.conexion = New ConexionBD(Me.cnnComun)
+        Me.conexion = Me.cnnComun
 
         'me guardo el trozo de la ruta, para generar mi propia BD de etiquetas
         'cargo mi disco sobre el que se irian todas mis estructuras 
@@ -136,7 +136,7 @@ Partial Public Class frm_imprimiretiquetas
         Me.procedencia = proc
 
         'recibo el tamaño de mi formulario en esta variable 
-        Me.tamañoFormulario = tamaño
+        Me.tamaño = tamaño
 
         'recibo el idioma traducido 
         Me.idiomaTraducido = idiomaTrad
@@ -162,7 +162,7 @@ Partial Public Class frm_imprimiretiquetas
 
         ' LCase lowers only the connection string, so the two Cadenas values must be lower case to
         ' match. Or evaluates both sides; either match turns test mode on.
-        If LCase(Me.conexion._conexion.ConnectionString).Contains(Cadenas.Obtener(7465)) Or LCase(Me.conexion._conexion.ConnectionString).Contains(Cadenas.Obtener(7474)) Then
+        If LCase(Me.conexion.ConnectionString).Contains(Cadenas.Obtener(7465)) Or LCase(Me.conexion.ConnectionString).Contains(Cadenas.Obtener(7474)) Then
             'si estoy en modo pruebas
             modoPruebas = True
             ' Me.idiomaTrad is the field, not the constructor parameter of the same name. The

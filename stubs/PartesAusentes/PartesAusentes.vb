@@ -1,6 +1,5 @@
 ' Stand-in for screens of parts of the program that are not in this repository: Ticket (printers, ticket
-' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR; and for 011 CodigoBarras,
-' which is in the tree but not yet in the build (drop the CodigoBarras namespace here when 011 builds).
+' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR.
 ' Each screen is a plain empty window, opened the way the callers open it; nothing is read or saved.
 Imports System.Data.OleDb
 Imports System.Windows.Forms
@@ -80,13 +79,5 @@ Namespace CodigoQR
         Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, idioma As String) As frmPrincipal
             Return New frmPrincipal()
         End Function
-    End Class
-End Namespace
-
-Namespace CodigoBarras
-    Public Class frm_principal
-        Inherits PantallaAusente
-        Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
-        End Sub
     End Class
 End Namespace

@@ -1,0 +1,58 @@
+' What the A4 sheet designer uses and no file of the part held: mostly the fields of its constructor
+' under the names the rest of the form reads them by.
+Partial Public Class frmDiseñoFolio
+
+    Private Consulta As ConexionBD
+    Private Migración_Impresora As String
+    Private Migracion_Imprimir As Boolean
+    Private nombre_imp_analizada As String
+    Private numerodiseno As Object
+    Private impresora As Object
+    Private tipofuente As Integer
+    Private cImpresoraFormulario As String
+    Private cnombre_formulario As String
+    ' The user who saves the design: this screen is given none.
+    Private UsuarioActual As String = ""
+
+    Private ReadOnly Property TG_NOMBRECONEXIONBD As OleDb.OleDbConnection
+        Get
+            Return c7ded48e0dd64183c762fd81463c6f8c4
+        End Get
+    End Property
+
+    Private ReadOnly Property colores As Colorear
+        Get
+            Return c4d1a7b2d158dda2f28c85f03de529994
+        End Get
+    End Property
+
+    ' Disk and processor joined: the prefix of the company's own tables.
+    Private ReadOnly Property tabla_empresa As String
+        Get
+            Return c949564c40ffa4dce331df24a1660dd44
+        End Get
+    End Property
+
+    Private ReadOnly Property codigo_etiqueta As Integer
+        Get
+            Return cda3e04aafab4945e359c87cc47afbc0a
+        End Get
+    End Property
+
+    Private ReadOnly Property DisenoElegido As String
+        Get
+            Return c5c3f04d1c3169150af9a5e8de2d548b7
+        End Get
+    End Property
+
+    ''' <summary>What a printer button carries: the design's printer setting and the printer's name.</summary>
+    Private Class ValorPanel
+        Public ReadOnly impresora As Object
+        Public ReadOnly nombre As String
+
+        Public Sub New(impresora As Object, nombre As String)
+            Me.impresora = impresora
+            Me.nombre = nombre
+        End Sub
+    End Class
+End Class
