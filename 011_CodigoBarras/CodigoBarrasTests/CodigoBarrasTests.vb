@@ -1,3 +1,4 @@
+Imports System.Net
 Imports System.Windows.Forms
 Imports CodigoBarras
 
@@ -103,5 +104,32 @@ Public Class CodigoBarrasTests
     ' comparan con textos vaciados (Cadena_pvp = "", Cells("")): no llega a la impresora.
     <Fact(Skip:="frm_imprimiretiquetas: the style buttons come from a hidden query and the print branches test emptied literals")>
     Public Sub ImprimirDosProductosLlegaALaImpresora()
+    End Sub
+
+    ' Trabajo 4 (nada del programa abre el menú de ayuda, ni por él el árbol, ni el asistente): el asistente manda
+    ' la pregunta al servicio de la dirección de los ajustes y muestra la respuesta.
+    <Fact>
+    Public Sub ElAsistenteMuestraLaRespuestaDelServicio()
+        Dim servicio As New HttpListener()
+        servicio.Prefixes.Add("http://127.0.0.1:8767/asistente/")
+        servicio.Start()
+        Dim pedido As String = Nothing
+        servicio.BeginGetContext(Sub(r)
+                                     Dim ctx = servicio.EndGetContext(r)
+                                     pedido = ctx.Request.Url.AbsolutePath & " " & New IO.StreamReader(ctx.Request.InputStream).ReadToEnd()
+                                     Dim datos = Text.Encoding.UTF8.GetBytes("{""choices"":[{""text"":""Pulse Nuevo""}]}")
+                                     ctx.Response.OutputStream.Write(datos, 0, datos.Length)
+                                     ctx.Response.Close()
+                                 End Sub, Nothing)
+        Try
+            Dim f As New frmAsistente(cn, "1", "1", Tamaño(), "es")
+            f.Show()
+            Ctl(Of TextBox)(f, "txtBuscar").Text = "etiquetas"
+            Clic(f, "cmdBuscar")
+            Assert.Equal("/asistente/completions {""prompt"":""etiquetas"",""max_tokens"":100}", pedido)
+            Assert.Contains("IA: Pulse Nuevo", Ctl(Of RichTextBox)(f, "txtRespuestaTexto").Text)
+        Finally
+            servicio.Close()
+        End Try
     End Sub
 End Class

@@ -45,3 +45,15 @@ Public Module TextosOcultos
         Return String.Empty
     End Function
 End Module
+
+' The help tree's SQL pieces, column names and texts.
+Friend Module TextosArbol
+    Friend Const MSG1117 As String = "", MSG11374 As String = "", MSG1154 As String = "", MSG1172 As String = "",
+                 MSG1455 As String = "", MSG1610 As String = "", MSG1799 As String = "", MSG18139 As String = "",
+                 MSG1899 As String = "", MSG2484 As String = "", MSG2490 As String = "", MSG2844 As String = "",
+                 MSG2975 As String = "", MSG3039 As String = "", MSG3095 As String = "", MSG3171 As String = "",
+                 MSG3188 As String = "", MSG3280 As String = "", MSG3374 As String = "", MSG3563 As String = "",
+                 MSG4216 As String = "", MSG4229 As String = "", MSG4270 As String = "", MSG4367 As String = "",
+                 MSG5327 As String = "", MSG5947 As String = "", MSG6740 As String = "", MSG6909 As String = "",
+                 MSG8365 As String = "", TeclasF2 As String = "", TeclasCerrar As String = ""
+End Module

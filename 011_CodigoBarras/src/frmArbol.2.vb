@@ -31,9 +31,9 @@ Partial Public Class frmArbol
     End Property
 #End Region
     Public Sub lanzarPrincipal()
-        InicializarComponentes()
-        colorForm.ColorearFormulario(Me)
-        tamaño.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height, True)
+        InitializeComponent()
+        _Colorear.ColorearFormulario(Me)
+        _Redimensionar.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height, True)
     End Sub
     ' Método que obtiene el disco y el procesador de la BD
     Public Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
@@ -62,12 +62,12 @@ Partial Public Class frmArbol
         Dim bd As String = ""
         ' Keeps the file name up to its first dot, e.g. "C:\datos\bd_BarFCT.mdb" gives
         ' "bd_BarFCT".
-        bd = Split(Path.GetFileName(conexion.DataSource), ".")(0)
+        bd = Split(Path.GetFileName(_conexion.DataSource), ".")(0)
 
         ' For SQL Server providers the data source is the server, so the database name is taken
         ' from Database instead.
-        If LCase(conexion.ConnectionString).Contains("sqlserver") Or LCase(conexion.ConnectionString).Contains("sqlncli11") Then
-            bd = conexion.Database
+        If LCase(_conexion.ConnectionString).Contains("sqlserver") Or LCase(_conexion.ConnectionString).Contains("sqlncli11") Then
+            bd = _conexion.Database
         End If
         Return UCase(bd)
     End Function

@@ -33,7 +33,7 @@ Partial Class frmArbol
             intTipoArbol = 1
         End If
         ' Loads the tree before showing node 0.
-        CargarArbol()
-        MostrarNodo(0, Nothing)
+        CrearArbol()
+        RellenarArbol(0, Nothing)
     End Sub
 End Class

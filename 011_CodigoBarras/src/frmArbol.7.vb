@@ -249,8 +249,10 @@ Partial Public Class frmArbol
         Me.LimpiarControles()
         txtBuscar.Text = MSG1610
         trvEnlaces.Nodes.Clear()
+#If Evranex_VB6 Then
         Me.IniciarEscucha()
         Me.MostrarColeccionPalabra2010(Evranex_VB6.InLenguage.English, Nothing)
+#End If
     End Sub
 
 
@@ -321,7 +323,7 @@ Partial Public Class frmArbol
         Me.tmrLectura.Interval = TrackBar1.Value
     End Sub
 
-    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click, Button25.Click, Button26.Click, Button27.Click, Button28.Click, Button32.Click, Button33.Click, Button11.Click, Button13.Click, Button10.Click, Button14.Click, Button9.Click, Button15.Click, Button16.Click, Button17.Click, Button21.Click, Button22.Click, Button34.Click, Button35.Click, Button36.Click, Button23.Click, Button29.Click, Button30.Click, Button31.Click, Button12.Click, Button8.Click, Button7.Click, Button19.Click, Button20.Click, Button37.Click
+    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click, Button25.Click, Button26.Click, Button27.Click, Button28.Click, Button32.Click, Button33.Click, Button11.Click, Button13.Click, Button10.Click, Button14.Click, Button9.Click, Button15.Click, Button16.Click, Button17.Click, Button21.Click, Button22.Click, Button34.Click, Button35.Click, Button36.Click, Button23.Click, Button29.Click, Button30.Click, Button31.Click, Button12.Click, Button8.Click, Button7.Click, Button19.Click, Button20.Click, Button37.Click, Button18.Click
         EscribirTeclado(sender)
     End Sub
 

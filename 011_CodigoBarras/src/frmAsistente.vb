@@ -294,10 +294,10 @@ Public Class frmAsistente
         Dim jsonRequestBody As String = JsonConvert.SerializeObject(requestBody)
         Dim contenido As New StringContent(jsonRequestBody, Encoding.UTF8, "application/json")
 
-        Dim response As HttpResponseMessage = Await client.PostAsync("completions", contenido)
+        Dim response As HttpResponseMessage = Await client.PostAsync("completions", contenido).ConfigureAwait(False)
 
         If response.IsSuccessStatusCode Then
-            Dim responseContent As String = Await response.Content.ReadAsStringAsync()
+            Dim responseContent As String = Await response.Content.ReadAsStringAsync().ConfigureAwait(False)
 
             Dim playAux = JsonConvert.DeserializeObject(Of PlayMensaje)(responseContent)
 
@@ -322,7 +322,7 @@ Public Class frmAsistente
     ''' client exists only after Load has run, and obtenerRespuestaDeLaAPI depends on it.
     ''' </summary>
     Private Sub frmAsistente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        client = New HttpClient()
+        client = New HttpClient() With {.BaseAddress = New Uri(My.Settings.ServicioAsistente)}
 
     End Sub
 
