@@ -59,6 +59,7 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub Estilos(ByVal estilo As Integer)
         Dim dr As DataTableReader = ConBd.ConsultaBD_DataTableReader("SELECT * FROM T_CONFIGURACIONES_ETIQUETAS_DETALLE WHERE CODIGOCONFIGURACION=" & estilo)
         If dr Is Nothing OrElse Not dr.Read Then Return
+        cadena_codigo = CStr(estilo)
         Dim si = Function(columna As String) Val(If(IsDBNull(dr(columna)), 0, dr(columna))) = 1
         etiquetas = New Etiqueta(CStr(estilo), CStr(dr("NOMBRE")), si("MostrandoNombre"), si("NegritaNombre"), si("CentradoNombre"),
                                  si("MostrandoTalla"), si("NegritaTalla"), si("CentradoTalla"), si("MostrandoColor"), si("NegritaColor"), si("CentradoColor"),

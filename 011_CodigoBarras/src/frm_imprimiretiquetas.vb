@@ -124,8 +124,8 @@ Partial Public Class frm_imprimiretiquetas
         ' same object backs Me.conexion.
         cnnComun = conexion
 
-        ' This must follow the cnnComun assignment, since ConexionBD is built from it. The
-        ' test-mode check below reads its _conexion connection string.
+        ' The same connection, under the name the rest of the screen reads it by. The test-mode
+        ' check below reads its connection string.
         Me.conexion = Me.cnnComun
 
         'me guardo el trozo de la ruta, para generar mi propia BD de etiquetas
