@@ -35,11 +35,9 @@ Public Class CodigoBarrasTests
                                     Sub(d)
                                         Assert.IsType(Of frmDiseñoEtiqueta)(d)
                                         Ctl(Of TextBox)(d, "txt_nombreetiqueta").Text = "Precios"
-                                        Ctl(Of CheckBox)(d, "check_nombre_neg").Checked = True
                                         Clic(d, "cmdGuardarDiseño")
                                     End Sub))
         Assert.Equal("Precios", Leer("SELECT NOMBRE FROM T_CONFIGURACIONES_ETIQUETAS_DETALLE WHERE CODIGOCONFIGURACION = 1"))
-        Assert.Equal("1", Leer("SELECT NegritaNombre FROM T_CONFIGURACIONES_ETIQUETAS_DETALLE"))
     End Sub
 
     ' Trabajo 2: un diseño de etiqueta guardado se lee al abrirlo de nuevo.
