@@ -14,16 +14,6 @@ Partial Class frmAltaServicio
     End Function
 End Class
 
-''' <summary>Las estadísticas de correos enviados entre dos fechas.</summary>
-Partial Class frmEstadisticas
-    Public ReadOnly Desde As Date, Hasta As Date
-    Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tam As Utilidades.Redimensionar, idioma As String, desde As Date, hasta As Date)
-        InitializeComponent()
-        Me.Desde = desde
-        Me.Hasta = hasta
-    End Sub
-End Class
-
 Namespace Global
     ''' <summary>Las plantillas de mensaje (nombre, texto, numero) que frmSeleccionPlantilla muestra, y sus colores.</summary>
     Friend Module [GLOBal]

@@ -2,8 +2,13 @@ Imports System.Data.OleDb
 Imports Utilidades
 Imports Microsoft.Reporting.WinForms
 
+' 030's cash listings call the functions of this part's module Principal (Busquedas_Informes.vb).
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("ListadosCajaVentas")>
+' 031's menus show their listings in this part's report window (frmGrafico).
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("ListadosPrincipal")>
+
 ''' <summary>Ventana de espera mientras el hilo prepara el listado (de estos listados y de los de caja, 030); Cerrar la quita
-''' (la llaman al acabar el hilo).</summary>
+''' (la llaman al acabar el hilo; los gráficos de 029 la llaman salir).</summary>
 Public Class frmEspera
     Inherits Form
     Private WithEvents tmrEspera As New Timer With {.Interval = 10, .Enabled = True}
@@ -35,6 +40,10 @@ Public Class frmEspera
     Public Sub Cerrar()
         tmrEspera.Enabled = False
         Close()
+    End Sub
+
+    Public Sub salir()
+        Cerrar()
     End Sub
 End Class
 

@@ -32,6 +32,7 @@ Namespace Inicio
             {"ControlGastos", "ControlGastos.frmPrincipal, ControlGastos", ""},
             {"Etiquetas", "Etiquetas.FrmMenu, Etiquetas", "conexion disco proc tamaño idioma"},
             {"EnvioMensajes", "EnvioMensajes.frmPrincipal, EnvioMensajes", "conexion disco proc tamaño idioma"},
+            {"Listados", "Listados_Principal.frmPrincipal, ListadosPrincipal", "conexion disco proc tamaño idioma"},
             {"Configuracion", "Configuracion.frm_Principal, Configuracion", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }

@@ -1,7 +1,6 @@
 Imports Utilidades
 
-' Funciones de Principal que los listados de caja llaman y que no están en el módulo de 026
-' (026_ListadosEstadisticasStockAgendaB/src/Busquedas_Informes.vb, enlazado en el proyecto).
+' Funciones de Principal que los listados de caja (030) llaman y que no están en Busquedas_Informes.vb.
 Partial Module Principal
 
     ''' <summary>Traducción del texto (tabla traducciones); sin traducción devuelve el texto y lo anota.</summary>

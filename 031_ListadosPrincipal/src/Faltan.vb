@@ -1,0 +1,184 @@
+' Lo que los menús de listados de esta parte usan y ningún archivo suyo tiene: los valores del programa
+' (ProgramSupport), el diálogo de fechas, el del orden del listado de productos que pide 047, el constructor y el
+' listado de productos de Generales, el constructor de frmEstadisticas que llama 020 y el de frmListadosStock.
+Imports Listados_Estadisticas_Stock_Agenda_Bonos
+
+Namespace Global.ProgramSupport
+    ''' <summary>Los valores del programa que leen los formularios de listados; frmPrincipal los fija al abrirse.</summary>
+    Public Module AppSettings
+        Public ScreenLayout As Redimensionar
+        Public FormColors As Colorear
+
+        ''' <summary>El formulario principal del programa: el primero que se abrió.</summary>
+        Public ReadOnly Property MainForm As Form
+            Get
+                Return Application.OpenForms(0)
+            End Get
+        End Property
+    End Module
+
+    ''' <summary>Textos ocultos de esta parte: sus valores no están en este repositorio; cada uno es la cadena vacía.</summary>
+    Public Class StringTable
+        Public Shared Function GetString(id As Integer) As String
+            Return String.Empty
+        End Function
+    End Class
+End Namespace
+
+''' <summary>La ventana de listados de stock que se guarda al cerrarse (frmListadosStock).</summary>
+Friend Module StockReportHolder
+    Friend Value As frmListadosStock
+End Module
+
+''' <summary>Pide el periodo de un listado; con Aceptar (OK) deja las fechas en fechaDesde y fechaHasta.</summary>
+Public Class frmFechas
+    Inherits Form
+    Public fechaDesde As Date = Today, fechaHasta As Date = Today
+    Private ReadOnly dtDesde As New DateTimePicker With {.Name = "dtDesde", .Format = DateTimePickerFormat.Short, .Location = New Point(10, 10)}
+    Private ReadOnly dtHasta As New DateTimePicker With {.Name = "dtHasta", .Format = DateTimePickerFormat.Short, .Location = New Point(10, 40)}
+
+    Public Sub New(ActivoFacturas As Boolean, MostrarTipoVenta As Boolean)
+        Name = "frmFechas"
+        Text = "Fechas"
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterParent
+        ClientSize = New Size(230, 110)
+        Dim aceptar As New Button With {.Name = "cmdAceptar", .Text = "Aceptar", .DialogResult = DialogResult.OK, .Location = New Point(10, 75)}
+        Dim salir As New Button With {.Name = "cmdSalir", .Text = "Salir", .DialogResult = DialogResult.Cancel, .Location = New Point(120, 75)}
+        Controls.AddRange({dtDesde, dtHasta, aceptar, salir})
+        AcceptButton = aceptar
+        CancelButton = salir
+    End Sub
+
+    Private Sub frmFechas_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        fechaDesde = dtDesde.Value.Date
+        fechaHasta = dtHasta.Value.Date
+    End Sub
+End Class
+
+''' <summary>Pide el orden del listado de productos; con Aceptar (OK) deja en orden la columna elegida.</summary>
+Public Class frmOrdenListado
+    Inherits Form
+    Public orden As String = ""
+    Private ReadOnly optCodigo As New RadioButton With {.Name = "optCodigo", .Text = "Por código", .Tag = "codigo", .Checked = True, .Location = New Point(10, 10)}
+    Private ReadOnly optNombre As New RadioButton With {.Name = "optNombre", .Text = "Por nombre", .Tag = "descripcion", .Location = New Point(10, 40)}
+
+    Public Sub New(tipo As Object, conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar)
+        Name = "frmOrdenListado"
+        Text = CStr(tipo)
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterParent
+        ClientSize = New Size(230, 110)
+        Dim aceptar As New Button With {.Name = "cmdAceptar", .Text = "Aceptar", .DialogResult = DialogResult.OK, .Location = New Point(10, 75)}
+        Dim salir As New Button With {.Name = "cmdSalir", .Text = "Salir", .DialogResult = DialogResult.Cancel, .Location = New Point(120, 75)}
+        Controls.AddRange({optCodigo, optNombre, aceptar, salir})
+        AcceptButton = aceptar
+        CancelButton = salir
+    End Sub
+
+    Private Sub frmOrdenListado_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        orden = CStr(If(optNombre.Checked, optNombre.Tag, optCodigo.Tag))
+    End Sub
+End Class
+
+Partial Public Class Generales
+    Dim bd, bdInformes As ConexionBD
+
+    Public Sub New(conex As ConexionBD, conexInforme As ConexionBD, colores As Colorear, tamaño As Redimensionar, idioma As String, tipoPrograma As String, cargarInformes As Boolean)
+        bd = conex
+        bdInformes = conexInforme
+    End Sub
+
+    ''' <summary>El listado de productos (código, nombre, precio, coste) que pide el stock, con su filtro y orden,
+    ''' en la tabla informes, y lo muestra.</summary>
+    Public Sub CrearListadoProductos_DesdeStock(Optional filtro As String = "", Optional tipo As Object = Nothing, Optional listado As Object = Nothing,
+                                                Optional codigo As Integer = 0, Optional titulo As String = "", Optional todos As Boolean = False, Optional orden As String = "")
+        bdInformes.GrabacionBD("Delete * from informes")
+        Dim productos As DataTable = bd.ConsultaBD_DataTable("Select codigo, descripcion, precio, cste from productos" &
+                                                                        If(filtro <> "", " where " & filtro, "") & If(orden <> "", " order by " & orden, ""))
+        For Each p As DataRow In productos.Rows
+            Using cmd As New OleDbCommand("Insert into informes (Entero1, Texto1, Numerico1, Numerico2, Texto30) values (?, ?, ?, ?, ?)", bdInformes._conexion)
+                For Each valor In {p("codigo"), p("descripcion"), p("precio"), p("cste"), titulo}
+                    cmd.Parameters.Add(New OleDbParameter("?", valor))
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+        Dim gr As New frmGrafico(bdInformes._conexion)
+        gr.ReportViewer1.LocalReport.ReportEmbeddedResource = "Listados_Principal.Productos.rdlc"
+        gr.Show()
+    End Sub
+End Class
+
+''' <summary>Las estadísticas de correos enviados entre dos fechas (las abre 020).</summary>
+Partial Class frmEstadisticas
+    Public ReadOnly Desde As Date, Hasta As Date
+    Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tam As Redimensionar, idioma As String, desde As Date, hasta As Date)
+        InitializeComponent()
+        Me.Desde = desde
+        Me.Hasta = hasta
+    End Sub
+End Class
+
+''' <summary>Lo que comparten los menús de listados: la base de informes y la petición del periodo.</summary>
+Friend Module Informes
+    ''' <summary>La base de los informes, Informes.accdb junto al programa.</summary>
+    Friend Function AbrirInformes() As OleDbConnection
+        Dim cn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & IO.Path.Combine(Application.StartupPath, "Informes.accdb"))
+        cn.Open()
+        Return cn
+    End Function
+
+    Friend Function PedirFechas(dueño As Form, ByRef desde As Date, ByRef hasta As Date) As Boolean
+        Dim fechas As New frmFechas(False, False)
+        If fechas.ShowDialog(dueño) <> DialogResult.OK Then Return False
+        desde = fechas.fechaDesde
+        hasta = fechas.fechaHasta
+        Return True
+    End Function
+End Module
+
+''' <summary>El menú de listados de stock (lo abre 047): los movimientos de stock de 026 y el listado de productos.</summary>
+Partial Public Class frmListadosStock
+    Private components As System.ComponentModel.IContainer
+    Private ReadOnly conexion, conexionInformes As OleDbConnection
+    Private ReadOnly disco, proc, idioma As String
+    Private ReadOnly tam As Redimensionar
+
+    Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
+        InitializeComponent()
+        Me.conexion = conexion
+        Me.disco = disco
+        Me.proc = proc
+        Me.tam = tamaño
+        Me.idioma = idioma
+        conexionInformes = AbrirInformes()
+        cmdEntradaStock.Tag = "ENTRADAS" : cmdVentas.Tag = "VENTAS" : cmdDevoluciones.Tag = "DEVOLUCIONES"
+        cmdRegularizaciones.Tag = "REGULARIZACIONES" : cmdInventarios.Tag = "INVENTARIOS" : cmdDevProveedor.Tag = "DEVOLUCIONES_PROVEEDOR"
+        cmdTraspasos.Tag = "TRASPASOS" : cmdDevConsumo.Tag = "DEV_CONSUMO" : cmdBajasConsumo.Tag = "BAJAS_CONSUMO"
+    End Sub
+
+    Public Shared ReadOnly Property Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frmListadosStock
+        Get
+            If _savedInstance Is Nothing OrElse _savedInstance.IsDisposed Then _savedInstance = New frmListadosStock(conexion, disco, proc, tamaño, idioma)
+            Return _savedInstance
+        End Get
+    End Property
+
+    Private Sub Movimientos_Click(sender As Object, e As EventArgs) Handles cmdEntradaStock.Click, cmdVentas.Click, cmdDevoluciones.Click, cmdRegularizaciones.Click,
+            cmdInventarios.Click, cmdDevProveedor.Click, cmdTraspasos.Click, cmdDevConsumo.Click, cmdBajasConsumo.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        Dim listado As New Listados_Stock(conexion, conexionInformes, New Point(Left + fr_botones.Left, Top + fr_botones.Top), fr_botones.Size,
+                                          New Colorear(conexion, disco, proc, "Listados"), tam, idioma, "", False)
+        listado.CrearListadoStock(CStr(CType(sender, Control).Tag), desde, hasta, "")
+    End Sub
+
+    Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click
+        Dim frmOrden As New frmOrdenListado(cmdProductos.Text, conexion, disco, proc, tam)
+        If frmOrden.ShowDialog(Me) = DialogResult.OK Then
+            Dim listado As New Generales(New ConexionBD(conexion), New ConexionBD(conexionInformes), New Colorear(conexion, disco, proc, "Listados"), tam, idioma, "", False)
+            listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
+        End If
+    End Sub
+End Class
