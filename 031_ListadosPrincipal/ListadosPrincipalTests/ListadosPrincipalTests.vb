@@ -1,0 +1,93 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Microsoft.Reporting.WinForms
+Imports Utilidades
+Imports Listados_Principal
+
+Public Class ListadosPrincipalTests
+    Inherits PruebaConBaseDatos
+
+    Public Sub New()
+        ' Los menús abren Informes.accdb junto al programa (aquí, el anfitrión de pruebas): cada prueba empieza sin él.
+        File.Delete(Path.Combine(Application.StartupPath, "Informes.accdb"))
+    End Sub
+
+    Private Function Menu() As frmPrincipal
+        Dim f As New frmPrincipal(cn, "D1", "P1", New Redimensionar(cn, "D1", "P1"), "ESPAÑOL")
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Function Fechas(desde As Date, hasta As Date) As Action(Of Form)
+        Return Sub(d)
+                   Ctl(Of DateTimePicker)(d, "dtDesde").Value = desde
+                   Ctl(Of DateTimePicker)(d, "dtHasta").Value = hasta
+                   Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>La tabla del informe que se acaba de mostrar, el único desde antes.</summary>
+    Private Shared Function Informe(antes As Integer) As DataTable
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+        Return CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "DataSet1").Value, DataTable)
+    End Function
+
+    <Fact>
+    Public Sub Menu_EntradaDeStockListaLasEntradasDelPeriodo()
+        ' La consulta de 026 lee de productos y proveedores columnas (nombre, coste, codigo...) que el esquema de 042 no tiene.
+        Ejecutar("ALTER TABLE Productos ADD COLUMN nombre TEXT", "ALTER TABLE Productos ADD COLUMN CodigoBarras TEXT",
+                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT",
+                 "ALTER TABLE Proveedores ADD COLUMN codigo INTEGER", "ALTER TABLE Proveedores ADD COLUMN nombre TEXT",
+                 "INSERT INTO Proveedores (codigo, nombre) VALUES (3, 'Cosmeticos SA')",
+                 "INSERT INTO Productos (codigo, nombre, CodigoBarras, coste, proveedor) VALUES (10, 'Champu', '8400001', 2.5, 3)",
+                 "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #03/05/2024#, 1, 12, 2.5)",
+                 "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #03/06/2024#, 2, 1, 2.5)",
+                 "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #04/05/2024#, 1, 5, 2.5)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdEntradaStock").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Estadisticas_Stock_Agenda_Bonos.EntradaStock.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("8400001", t.Rows(0)("Texto6"))
+        Assert.Equal(12.0, CDbl(t.Rows(0)("Numerico1")))
+        Assert.Equal("Entradas de Productos", t.Rows(0)("Texto30"))
+        Assert.Equal("Cosmeticos SA", t.Rows(0)("Texto23"))
+    End Sub
+
+    <Fact>
+    Public Sub Menu_GastosMuestraLosGastosDelPeriodo()
+        Ejecutar("INSERT INTO empleados (codigo, nombre, apellidos) VALUES (7, 'Ana', 'Perez')",
+                 "INSERT INTO gastos (fecha, empleado, motivo, importe) VALUES (#03/05/2024#, 7, 'Luz', 40.5)",
+                 "INSERT INTO gastos (fecha, empleado, motivo, importe) VALUES (#04/20/2024#, 7, 'Agua', 12)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdEstadisticasGastos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Assert.Equal({"Luz"}, Informe(antes).Rows.Cast(Of DataRow).Select(Function(r) r("Texto1")))
+        Assert.Equal("Listados_Estadisticas_Stock_Agenda_Bonos.Gastos.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+    End Sub
+
+    <Fact>
+    Public Sub ListadosStock_ProductosPorNombreEnLaBaseDeInformes()
+        Ejecutar("INSERT INTO Productos (codigo, descripcion, precio, cste) VALUES (1, 'Tinte', 9, 4)",
+                 "INSERT INTO Productos (codigo, descripcion, precio, cste) VALUES (2, 'Champu', 5, 2)")
+        Dim f = frmListadosStock.Instance(cn, "D1", "P1", New Redimensionar(cn, "D1", "P1"), "ESPAÑOL")
+        Assert.Same(f, frmListadosStock.Instance(cn, "D1", "P1", Nothing, "ESPAÑOL"))
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdProductos").PerformClick(),
+             Sub(d)
+                 Ctl(Of RadioButton)(d, "optNombre").Checked = True
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+             End Sub)
+
+        Dim t = Informe(antes)
+        Assert.Equal({"Champu", "Tinte"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1")))
+        Assert.Equal({5.0, 9.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico1"))))
+    End Sub
+End Class
