@@ -227,6 +227,24 @@ Partial Public Class frmPrincipal
         If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoBeneficiosServicios(desde, hasta, "")
     End Sub
 
+    ''' <summary>Los beneficios y los envíos a talleres, de todos los proveedores, secciones, marcas, autores o talleres (-1).</summary>
+    Private Sub Beneficios_Click(sender As Object, e As EventArgs) Handles cmdBeneficios.Click, cmdBeneficiosXSeccion.Click, cmdBeneficiosXMarca.Click,
+            cmdBeneficiosAutor.Click, cmdEnviosATalleres.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        If sender Is cmdBeneficios Then
+            Estadisticas().CrearListadoBeneficios(desde, hasta, -1, "")
+        ElseIf sender Is cmdBeneficiosXSeccion Then
+            Estadisticas().CrearListadoBeneficiosXSeccion(desde, hasta, -1, "")
+        ElseIf sender Is cmdBeneficiosXMarca Then
+            Estadisticas().CrearListadoBeneficiosXMarca(desde, hasta, -1, "")
+        ElseIf sender Is cmdBeneficiosAutor Then
+            Estadisticas().CrearListadoBeneficiosAutores(desde, hasta, -1, "")
+        Else
+            Estadisticas().CrearListadoArreglos(desde, hasta, -1, "")
+        End If
+    End Sub
+
     Private Sub cmdCajaDiariaFormatoTicket_Click(sender As Object, e As EventArgs) Handles cmdCajaDiariaFormatoTicket.Click
         Dim desde, hasta As Date
         If PedirFechas(Me, desde, hasta) Then Caja().CrearListadoCajaDiariaGeneralFormatoTicket(desde, hasta, True, "")
