@@ -12,8 +12,10 @@ Public Class ListadosPrincipalTests
         File.Delete(Path.Combine(Application.StartupPath, "Informes.accdb"))
     End Sub
 
-    Private Function Menu() As frmPrincipal
-        Dim f As New frmPrincipal(cn, "D1", "P1", New Redimensionar(cn, "D1", "P1"), "ESPAÑOL")
+    ''' <summary>El menú como lo abre el inicio (Inicio Listados).</summary>
+    Private Function Menu() As Form
+        Dim f = Inicio.Programa.AbrirParte("Listados", cn)
+        Assert.IsType(Of frmPrincipal)(f)
         f.Show()
         Return f
     End Function
