@@ -36,11 +36,8 @@ Public Class ListadosPrincipalTests
 
     <Fact>
     Public Sub Menu_EntradaDeStockListaLasEntradasDelPeriodo()
-        ' La consulta de 026 lee de productos y proveedores columnas (nombre, coste, codigo...) que el esquema de 042 no tiene.
-        Ejecutar("ALTER TABLE Productos ADD COLUMN nombre TEXT", "ALTER TABLE Productos ADD COLUMN CodigoBarras TEXT",
-                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT",
-                 "ALTER TABLE Proveedores ADD COLUMN codigo INTEGER", "ALTER TABLE Proveedores ADD COLUMN nombre TEXT",
-                 "INSERT INTO Proveedores (codigo, nombre) VALUES (3, 'Cosmeticos SA')",
+        ColumnasDe026()
+        Ejecutar("INSERT INTO Proveedores (codigo, nombre) VALUES (3, 'Cosmeticos SA')",
                  "INSERT INTO Productos (codigo, nombre, CodigoBarras, coste, proveedor) VALUES (10, 'Champu', '8400001', 2.5, 3)",
                  "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #03/05/2024#, 1, 12, 2.5)",
                  "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #03/06/2024#, 2, 1, 2.5)",
@@ -57,6 +54,34 @@ Public Class ListadosPrincipalTests
         Assert.Equal(12.0, CDbl(t.Rows(0)("Numerico1")))
         Assert.Equal("Entradas de Productos", t.Rows(0)("Texto30"))
         Assert.Equal("Cosmeticos SA", t.Rows(0)("Texto23"))
+    End Sub
+
+    ''' <summary>Las columnas de productos y proveedores que leen los listados de 026 (nombre, coste, codigo...) y el
+    ''' esquema de 042 no tiene.</summary>
+    Private Sub ColumnasDe026()
+        Ejecutar("ALTER TABLE Productos ADD COLUMN nombre TEXT", "ALTER TABLE Productos ADD COLUMN CodigoBarras TEXT",
+                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT",
+                 "ALTER TABLE Proveedores ADD COLUMN codigo INTEGER", "ALTER TABLE Proveedores ADD COLUMN nombre TEXT")
+    End Sub
+
+    <Fact>
+    Public Sub Menu_VisitasPorSeccionListaLasVentasDelPeriodoConSuSeccion()
+        ColumnasDe026()
+        Ejecutar("INSERT INTO seccion VALUES (4, 'Cosmetica')", "INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
+                 "INSERT INTO Productos (codigo, nombre, precio, coste, seccion) VALUES (10, 'Champu', 5, 2, 4)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, empleado) VALUES (1, #03/05/2024#, 0, 1, 7)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, impuesto_2, nombreempleado, tipo_venta) VALUES (1, 10, 'Champu', 2, 10, 1.5, 0, 'Ana', 'P')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, empleado) VALUES (2, #04/05/2024#, 0, 1, 7)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, impuesto_2, nombreempleado, tipo_venta) VALUES (2, 10, 'Champu', 1, 5, 0.8, 0, 'Ana', 'P')")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVisitasXSeccion").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Estadisticas_Stock_Agenda_Bonos.VisitasXSeccion.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"Champu", "Cosmetica", "Efectivo", "Ana"}, {t.Rows(0)("Texto3"), t.Rows(0)("Texto23"), t.Rows(0)("Texto4"), t.Rows(0)("Texto7")})
     End Sub
 
     <Fact>
