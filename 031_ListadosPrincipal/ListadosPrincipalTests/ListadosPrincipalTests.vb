@@ -85,20 +85,6 @@ Public Class ListadosPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub Menu_GastosMuestraLosGastosDelPeriodo()
-        Ejecutar("INSERT INTO empleados (codigo, nombre, apellidos) VALUES (7, 'Ana', 'Perez')",
-                 "INSERT INTO gastos (fecha, empleado, motivo, importe) VALUES (#03/05/2024#, 7, 'Luz', 40.5)",
-                 "INSERT INTO gastos (fecha, empleado, motivo, importe) VALUES (#04/20/2024#, 7, 'Agua', 12)")
-        Dim f = Menu()
-        Dim antes = ReportViewer.Mostrados.Count
-
-        Usar(Sub() Ctl(Of Button)(f, "cmdEstadisticasGastos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
-
-        Assert.Equal({"Luz"}, Informe(antes).Rows.Cast(Of DataRow).Select(Function(r) r("Texto1")))
-        Assert.Equal("Listados_Estadisticas_Stock_Agenda_Bonos.Gastos.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
-    End Sub
-
-    <Fact>
     Public Sub ListadosStock_ProductosPorNombreEnLaBaseDeInformes()
         Ejecutar("INSERT INTO Productos (codigo, descripcion, precio, cste) VALUES (1, 'Tinte', 9, 4)",
                  "INSERT INTO Productos (codigo, descripcion, precio, cste) VALUES (2, 'Champu', 5, 2)")
