@@ -72,6 +72,21 @@ Public Class PruebasOleDb
         End Using
     End Sub
 
+    ' <bd>.dbo.tabla, .dbo.tabla y dbo.tabla, como los toma SQL Server (009 lee así la empresa): la tabla de esta base.
+    <Fact>
+    Public Sub NombreConBaseYEsquemaDbo_EsLaTablaDeEstaBase()
+        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
+        File.WriteAllBytes(ruta, New Byte() {})
+        Using conexion = Abrir(ruta)
+            Dim bd As New ConexionBD(conexion)
+            bd.GrabacionBD("CREATE TABLE empresa (CodigoCliente INTEGER)")
+            bd.GrabacionBD("INSERT INTO empresa VALUES (7)")
+            For Each nombre In {"VENTAS.dbo.empresa", ".dbo.empresa", "dbo.empresa"}
+                Assert.Equal(7L, bd.ConsultaBD_DataTable("select CodigoCliente from  " & nombre).Rows(0)(0))
+            Next
+        End Using
+    End Sub
+
     ' La consulta de 031 GraficosCaja (los 20 clientes que más compran): fechas #mes/día/año#, & y TOP 20, que en Access
     ' trae también los empatados con el vigésimo.
     <Fact>

@@ -20,7 +20,8 @@ Namespace System.Data.OleDb
 
         ' Access SQL -> SQLite: #m/d/y# dates, "text", & joining (and + next to a text), True/False, ? and @name markers (positional, one per
         ' distinct name: marcas gets one entry per value to bind, as @P1..@Pn), DISTINCTROW, TOP n (returned in limite
-        ' with its ties when it heads the statement's ORDER BY, else LIMIT n), and what Access could not run fails.
+        ' with its ties when it heads the statement's ORDER BY, else LIMIT n), <bd>.dbo.tabla as tabla, and what Access could not
+        ' run fails.
         Friend Function Traducir(sql As String, marcas As List(Of String), ByRef limite As Integer) As String
             limite = -1
             Dim t As New List(Of String)
@@ -60,6 +61,15 @@ Namespace System.Data.OleDb
                     Case s = "*" AndAlso previo = "DELETE"
                         ' DELETE * FROM: Access names what it deletes; SQLite deletes whole rows.
                         s = ""
+                    Case u = "DBO" AndAlso sig = "."
+                        ' <bd>.dbo.tabla, .dbo.tabla or dbo.tabla: a table of this database as SQL Server names it.
+                        Dim j = t.Count - 1
+                        If j >= 0 AndAlso t(j) = "." Then
+                            t(j) = ""
+                            If j > 0 AndAlso Regex.IsMatch(t(j - 1), "^[\p{L}_][\p{L}\p{N}_]*$") Then t(j - 1) = ""
+                        End If
+                        s = ""
+                        quitarTexto = True
                     Case u = "TRUE"
                         s = "-1"
                     Case u = "FALSE"
