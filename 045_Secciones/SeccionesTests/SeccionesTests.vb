@@ -46,6 +46,13 @@ Public Class SeccionesTests
         Assert.Equal("3 Bebidas 1", Mostrada(f))
     End Sub
 
+    ' El inicio le da el disco y el procesador de la fila de Parametro que trae una base nueva.
+    <Fact>
+    Public Sub Abrir_ConElDiscoYElProcesadorDeUnaBaseNueva()
+        Dim disco = CStr(Leer("SELECT disco FROM Parametro")), proc = CStr(Leer("SELECT procesador FROM Parametro"))
+        Assert.Equal("3 Bebidas 1", Mostrada(Mostrar(New frm_Principal(cn, disco, proc, New Utilidades.Redimensionar(cn, disco, proc), "es"))))
+    End Sub
+
     <Fact>
     Public Sub Instance_DevuelveLaMismaVentanaMientrasEstaAbierta()
         Dim tamaño As New Utilidades.Redimensionar(cn, "1", "2")
