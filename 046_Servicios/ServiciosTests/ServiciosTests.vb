@@ -44,6 +44,13 @@ Public Class ServiciosTests
         Assert.Equal("3", Ctl(Of Label)(f, "lblSeccionSeleccionada").Tag)
     End Sub
 
+    ' En una base nueva Tarifas no tiene filas: Max(Itm) da Null, y la carga sigue.
+    <Fact>
+    Public Sub Abrir_SinTarifasComoEnUnaBaseNueva()
+        Ejecutar("DELETE FROM Tarifas")
+        Assert.Equal(2, Ctl(Of DataGridView)(Abrir(), "grid_Servicios").Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub Seleccionar_UnaFilaLaMuestraYSiguienteSeQuedaEnLaUltima()
         Dim f = Abrir()

@@ -177,7 +177,7 @@ Partial Public Class frm_Principal
 
         If dra.Read() = True Then
 
-            _currentRecordId = dra.Item("MaxItm")
+            _currentRecordId = IIf(IsDBNull(dra.Item("MaxItm")), 0, dra.Item("MaxItm"))
 
         End If
 
