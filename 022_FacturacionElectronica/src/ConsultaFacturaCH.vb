@@ -8,6 +8,7 @@ Public Class ConsultaFacturaCH
     Dim numeroConseutivo As String
     Dim usuarioHacienda As String = ""
     Dim claveHacienda As String = ""
+    Dim Conexion As Utilidades.ConexionBD, ConexionSQL As OleDb.OleDbConnection, TipoProgramaActual As String = MDIPrincipal.gtipoPrograma
 
     ''' <summary>
     ''' The folder name is fixed when the object is built, and the month has no leading zero, so

@@ -10,6 +10,7 @@ Public Class ConsultaFacturaEC
 	Private _clave, _numeroConseutivo, _carpeta As String
 	Private _logPara_TOKEN_APIS_ATV As String = ""
 	Private _passwordLogPara_TOKEN_APIS_ATV As String = ""
+	Private _conexion As Utilidades.ConexionBD, _Conectar As OleDb.OleDbConnection, _tipoPrograma As String = MDIPrincipal.gtipoPrograma
 
     Public Sub New(ByVal _clave As String, ByVal _numeroConseutivo As String)
 

@@ -48,6 +48,7 @@ Public Class EnviarFacturaCR
     Private nombreCarpetaFacturas As String
 
     Private esboleta As Boolean
+    Private Conexion As ConexionBD, con As OleDb.OleDbConnection, TipoPrograma As String = MDIPrincipal.gtipoPrograma
 
     Public Sub New(ByVal numero As String, ByVal _esboleta As Boolean)
         consecutivo = fD.getFinalInicioFactura(8538)

@@ -21,7 +21,8 @@ Public Class TokenHaciendaCH
 
             Dim clientID As String = "api-prod"
 
-            Dim url_ = "https://idp.comprobanteselectronicos.go.cr/auth/realms/rut/protocol/openid-connect/token"
+            ' The identity service of the tax authority, at the address of the setting ServicioHacienda.
+            Dim url_ = My.Settings.ServicioHacienda & "token"
 
             Dim client = New HttpClient()
             Dim dict = New List(Of KeyValuePair(Of String, String))

@@ -18,6 +18,10 @@ Namespace Inicio
             Dim formulario As Form = Nothing
             If args.Length > 0 AndAlso NombresPartes().Contains(args(0), StringComparer.OrdinalIgnoreCase) Then
                 Dim conexion As OleDbConnection = AbrirBaseDatos(Path.Combine(Application.StartupPath, BASE_DATOS))
+                ' La base abierta y el tipo de programa, que la facturación electrónica (022) lee de la ventana principal.
+                FacturacionElectronica.MDIPrincipal.Conexion = conexion
+                FacturacionElectronica.MDIPrincipal.BD = New Utilidades.ConexionBD(conexion)
+                FacturacionElectronica.MDIPrincipal.gtipoPrograma = BASE_DATOS
                 ComprobacionesDeInicio(conexion)
                 formulario = AbrirParte(args(0), conexion)
             End If

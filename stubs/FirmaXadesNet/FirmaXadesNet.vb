@@ -1,0 +1,84 @@
+' Stand-in for FirmaXadesNet, the XAdES signing library that 022's FirmaCH and FirmaEC call, which is not served
+' here. It signs with the framework's SignedXml (XML-DSig, RSA-SHA1, the certificate in KeyInfo): ENVELOPED appends
+' the signature to the document, ENVELOPING puts the document inside the signature as its Object "Documento".
+' The signature policy is only kept in the parameters: no XAdES qualifying properties are written.
+Imports System.IO
+Imports System.Security.Cryptography.X509Certificates
+Imports System.Security.Cryptography.Xml
+Imports System.Xml
+Imports FirmaXadesNet.Signature
+Imports FirmaXadesNet.Signature.Parameters
+
+Namespace FirmaXadesNet
+    Public Class XadesService
+        Public Function Sign(entrada As Stream, parametros As SignatureParameters) As SignatureDocument
+            Dim documento As New XmlDocument() With {.PreserveWhitespace = True}
+            documento.Load(entrada)
+            Dim cert As X509Certificate2 = parametros.Signer.Certificate
+            Dim firma As New SignedXml(documento) With {.SigningKey = cert.PrivateKey}
+            Dim referencia As Reference
+            If parametros.SignaturePackaging = SignaturePackaging.ENVELOPING Then
+                firma.AddObject(New DataObject() With {.Id = "Documento", .Data = documento.SelectNodes("/*")})
+                referencia = New Reference("#Documento")
+            Else
+                referencia = New Reference("")
+                referencia.AddTransform(New XmlDsigEnvelopedSignatureTransform())
+            End If
+            firma.AddReference(referencia)
+            firma.KeyInfo = New KeyInfo()
+            firma.KeyInfo.AddClause(New KeyInfoX509Data(cert))
+            firma.ComputeSignature()
+
+            Dim resultado As New XmlDocument() With {.PreserveWhitespace = True}
+            If parametros.SignaturePackaging = SignaturePackaging.ENVELOPING Then
+                resultado.AppendChild(resultado.ImportNode(firma.GetXml(), True))
+            Else
+                resultado = documento
+                resultado.DocumentElement.AppendChild(resultado.ImportNode(firma.GetXml(), True))
+            End If
+            Return New SignatureDocument With {.Document = resultado}
+        End Function
+    End Class
+End Namespace
+
+Namespace FirmaXadesNet.Crypto
+    Public Class Signer
+        Public ReadOnly Property Certificate As X509Certificate2
+
+        Public Sub New(certificado As X509Certificate2)
+            Certificate = certificado
+        End Sub
+    End Class
+End Namespace
+
+Namespace FirmaXadesNet.Signature
+    Public Class SignatureDocument
+        Public Property Document As XmlDocument
+
+        Public Sub Save(ruta As String)
+            Document.Save(ruta)
+        End Sub
+    End Class
+End Namespace
+
+Namespace FirmaXadesNet.Signature.Parameters
+    Public Enum SignaturePackaging
+        ENVELOPED
+        ENVELOPING
+    End Enum
+
+    Public Class SignaturePolicyInfo
+        Public Property PolicyIdentifier As String
+        Public Property PolicyHash As String
+    End Class
+
+    Public Class DataFormat
+    End Class
+
+    Public Class SignatureParameters
+        Public Property SignaturePolicyInfo As SignaturePolicyInfo
+        Public Property SignaturePackaging As SignaturePackaging
+        Public Property DataFormat As DataFormat
+        Public Property Signer As Crypto.Signer
+    End Class
+End Namespace
