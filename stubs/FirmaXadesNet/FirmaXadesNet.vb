@@ -15,28 +15,34 @@ Namespace FirmaXadesNet
             Dim documento As New XmlDocument() With {.PreserveWhitespace = True}
             documento.Load(entrada)
             Dim cert As X509Certificate2 = parametros.Signer.Certificate
-            Dim firma As New SignedXml(documento) With {.SigningKey = cert.PrivateKey}
-            Dim referencia As Reference
+            Dim referencia As New Reference("")
+            Dim firmado As XmlDocument = documento
+            Dim objeto As XmlElement = Nothing
             If parametros.SignaturePackaging = SignaturePackaging.ENVELOPING Then
-                firma.AddObject(New DataObject() With {.Id = "Documento", .Data = documento.SelectNodes("/*")})
-                referencia = New Reference("#Documento")
+                ' The signature is built around the document first, so that the Object is digested where it stays.
+                firmado = New XmlDocument() With {.PreserveWhitespace = True}
+                Dim raiz = firmado.AppendChild(firmado.CreateElement("Signature", SignedXml.XmlDsigNamespaceUrl))
+                objeto = CType(raiz.AppendChild(firmado.CreateElement("Object", SignedXml.XmlDsigNamespaceUrl)), XmlElement)
+                objeto.SetAttribute("Id", "Documento")
+                objeto.AppendChild(firmado.ImportNode(documento.DocumentElement, True))
+                referencia.Uri = "#Documento"
             Else
-                referencia = New Reference("")
                 referencia.AddTransform(New XmlDsigEnvelopedSignatureTransform())
             End If
+            Dim firma As New SignedXml(firmado) With {.SigningKey = cert.PrivateKey}
             firma.AddReference(referencia)
             firma.KeyInfo = New KeyInfo()
             firma.KeyInfo.AddClause(New KeyInfoX509Data(cert))
             firma.ComputeSignature()
 
-            Dim resultado As New XmlDocument() With {.PreserveWhitespace = True}
-            If parametros.SignaturePackaging = SignaturePackaging.ENVELOPING Then
-                resultado.AppendChild(resultado.ImportNode(firma.GetXml(), True))
+            If objeto Is Nothing Then
+                firmado.DocumentElement.AppendChild(firmado.ImportNode(firma.GetXml(), True))
             Else
-                resultado = documento
-                resultado.DocumentElement.AppendChild(resultado.ImportNode(firma.GetXml(), True))
+                For Each nodo As XmlNode In firma.GetXml().ChildNodes
+                    objeto.ParentNode.InsertBefore(firmado.ImportNode(nodo, True), objeto)
+                Next
             End If
-            Return New SignatureDocument With {.Document = resultado}
+            Return New SignatureDocument With {.Document = firmado}
         End Function
     End Class
 End Namespace

@@ -83,7 +83,7 @@ Public Module ServicioHacienda
             Dim xml As New XmlDocument() With {.PreserveWhitespace = True}
             xml.LoadXml(Encoding.UTF8.GetString(Convert.FromBase64String(CStr(recibido("comprobanteXml")))))
             Dim estado As String = If(FirmaValida(xml), "aceptado", "rechazado")
-            Dim mensaje As New XElement("MensajeHacienda", New XElement("Clave", recibido("clave")), New XElement("Mensaje", estado))
+            Dim mensaje As New XElement("MensajeHacienda", New XElement("Clave", CStr(recibido("clave"))), New XElement("Mensaje", estado))
             respuesta = New JObject From {{"clave", recibido("clave")}, {"fecha", recibido("fecha")}, {"ind-estado", estado},
                 {"respuesta-xml", Convert.ToBase64String(Encoding.UTF8.GetBytes(mensaje.ToString()))}}.ToString()
             Return 200

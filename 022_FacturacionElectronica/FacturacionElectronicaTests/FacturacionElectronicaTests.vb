@@ -1,0 +1,148 @@
+Imports System.IO
+Imports System.Security.Cryptography
+Imports System.Security.Cryptography.Xml
+Imports System.Xml
+Imports FacturacionElectronica
+
+Public Class FacturacionElectronicaTests
+    Inherits PruebaConBaseDatos
+
+    Private Const CONSECUTIVO As String = "00100001010000000045"
+    Private Shared ReadOnly CLAVE As String = C_Factura.getClave("506", "15", "12", "26", "003101123456", CONSECUTIVO, "1", "12345678")
+
+    <Fact>
+    Public Sub LaClaveYElConsecutivoSeArmanConSusPartes()
+        Assert.Equal(CONSECUTIVO, C_Factura.getConsecutivo("001", "00001", "01", "45"))
+        Assert.Equal("506151226003101123456" & CONSECUTIVO & "112345678", CLAVE)
+        ' El dígito de control módulo 11 (el módulo no es público).
+        Assert.Equal("123456785", GetType(C_Factura).Assembly.GetType("A.ModIdentificadores").GetMethod("ObtenerConDigitoVerificador").Invoke(Nothing, {"12345678"}))
+        Assert.ThrowsAny(Of Exception)(Function() C_Factura.getClave("50", "15", "12", "26", "003101123456", CONSECUTIVO, "1", "12345678"))
+    End Sub
+
+    <Fact>
+    Public Sub LaFacturaYElTiqueteLlevanLaClaveLasLineasYLosTotales()
+        Dim fe = XDocument.Parse(Factura().OuterXml)
+        Assert.Equal("https://tribunet.hacienda.go.cr/docs/esquemas/2016/v4.2/facturaElectronica", fe.Root.Name.NamespaceName)
+        Assert.Equal(CLAVE, Valor(fe, "Clave"))
+        Assert.Equal("Café", Valor(fe, "Detalle"))
+        Assert.Equal("3000.5", Valor(fe, "MontoTotal"))
+        Assert.Empty(fe.Descendants().Where(Function(e) e.Name.LocalName = "Descuento"))
+        Assert.Equal("3390.57", Valor(fe, "TotalComprobante"))
+
+        Dim tiquete = XDocument.Parse(New TiqueteElectronicoCR(CONSECUTIVO, CLAVE, Emisor(), "01", "", "01", Lineas(), "CRC", 1D,
+            0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.Equal("TiqueteElectronico", tiquete.Root.Name.LocalName)
+        Assert.Equal(CLAVE, Valor(tiquete, "Clave"))
+        Assert.Equal("1", tiquete.Descendants().Where(Function(e) e.Name.LocalName = "LineaDetalle").Count().ToString())
+    End Sub
+
+    <Fact>
+    Public Sub LaFirmaCubreElDocumento()
+        Dim firmado = Firmar()
+        Assert.True(FirmaValida(firmado))
+        firmado.GetElementsByTagName("Clave")(0).InnerText = "otra"
+        Assert.False(FirmaValida(firmado))
+
+        ' FirmaEC envuelve el documento en la firma.
+        Dim ruta As String = Path.Combine(carpeta, "E")
+        File.WriteAllText(ruta & "Documento.xml", Factura().OuterXml)
+        Call New FirmaEC().FirmaXML_Xades(ruta, Certificado(), False, "1234")
+        Dim envuelto As New XmlDocument()
+        envuelto.Load(ruta & "DocumentoFirmado.xml")
+        Assert.Equal("Signature", envuelto.DocumentElement.LocalName)
+        Assert.True(FirmaValida(envuelto))
+    End Sub
+
+    <Fact>
+    Public Sub ElComprobanteFirmadoSeEnviaYSuEstadoSeConsulta()
+        Dim servidor = ServicioHacienda.Iniciar("http://127.0.0.1:8768/hacienda/")
+        Try
+            Dim token As New TokenHaciendaCH()
+            token.GetTokenHacienda("usuario", "clave")
+            Dim envio As New Comunicacion()
+            envio.EnvioDatos(token.accessToken, New RecepcionEC With {.clave = CLAVE, .fecha = "2026-12-15T08:00:00",
+                .emisor = New EmisorECJS With {.TipoIdentificacion = "02", .numeroIdentificacion = "3101123456"},
+                .receptor = New ReceptorECJS With {.sinReceptor = True}, .comprobanteXml = FuncionesCH.EncodeStrToBase64(Firmar().OuterXml)})
+            Assert.Equal("202 Accepted", envio.mensajeRespuesta)
+            Assert.Contains("""sinReceptor"":true", envio.jsonEnvio)
+
+            Dim consulta As New Comunicacion()
+            consulta.ConsultaEstatus(token.accessToken, CLAVE)
+            Assert.Equal("aceptado", consulta.mensajeRespuesta)
+            Assert.Equal(CLAVE, consulta.xmlRespuesta.SelectSingleNode("//Clave").InnerText)
+
+            Assert.ThrowsAny(Of Exception)(Sub() token.GetTokenHacienda("usuario", ""))
+            Assert.Equal("", token.accessToken)
+        Finally
+            servidor.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LaSemillaFirmadaDaElToken()
+        Dim semilla As New TokenHaciendaCH()
+        semilla.ObtenerSemilla()
+        Dim firma As New FirmarSemillaCH()
+        Assert.Equal("", firma.FirmarSemilla(semilla.accessToken, Certificado(), False, "otro pin"))
+        firma.EnviarSemilla(firma.FirmarSemilla(semilla.accessToken, Certificado(), False, "1234"))
+        Assert.NotEqual("", firma.accessSeed)
+    End Sub
+
+    Private Shared Function Valor(documento As XDocument, nombre As String) As String
+        Return documento.Descendants().First(Function(e) e.Name.LocalName = nombre).Value
+    End Function
+
+    Private Shared Function Emisor() As EmisorCR
+        Return New EmisorCR("Tienda", "02", "3101123456", "1", "01", "01", "01", "Centro", "506", "22223333", "tienda@example.com")
+    End Function
+
+    ''' <summary>Una línea de venta con las columnas que leen la factura y el tiquete.</summary>
+    Private Shared Function Lineas() As DataSet
+        Dim tabla As New DataTable("DetalleServicio")
+        For Each columna In {"NumeroLinea", "CodigoCABYS", "TipoCodigoComercial", "CodigoComercial", "Codigo", "UnidadMedida", "UnidadMedidaComercial",
+                             "NaturalezaDesc", "NaturalezaDescuento", "CodigoImpuesto", "CodigoTarifa", "Tarifa", "Cantidad", "Detalle", "PrecioUnitario",
+                             "MontoTotal", "MontoDescuento", "SubTotal", "BaseImponible", "MontoImpuesto", "Monto", "ImpuestoNeto", "MontoTotalLinea"}
+            tabla.Columns.Add(columna)
+        Next
+        tabla.Rows.Add("1", "2345", "04", "7", "7", "Unid", "Unid", "", "", "01", "08", "13", "2", "Café", "1500.25",
+                       "3000.5", "0", "3000.5", "3000.5", "390.07", "390.07", "390.07", "3390.57")
+        Dim ds As New DataSet()
+        ds.Tables.Add(tabla)
+        Return ds
+    End Function
+
+    Private Shared Function Factura() As XmlDocument
+        Return New FacturaElectronicaCR(CONSECUTIVO, CLAVE, Emisor(), New ReceptorCR("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", Lineas(),
+            "CRC", 1D, 0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "DGT-R-48-2016", "07-10-2016").CreaXMLFacturaElectronica()
+    End Function
+
+    ''' <summary>La factura, guardada como documento.xml, firmada por FirmaCH con el certificado del archivo y leída como la lee EnviarFacturaCR.</summary>
+    Private Function Firmar() As XmlDocument
+        Dim ruta As String = Path.Combine(carpeta, "F")
+        File.WriteAllText(ruta & "documento.xml", Factura().OuterXml)
+        Call New FirmaCH().FirmaXML_Xades(ruta, Certificado(), False, "1234")
+        Dim firmado As New XmlDocument()
+        firmado.Load(ruta & "documentoFirmadoXades.xml")
+        Return firmado
+    End Function
+
+    Private Shared Function FirmaValida(documento As XmlDocument) As Boolean
+        Dim firma As New SignedXml(documento)
+        firma.LoadXml(CType(documento.GetElementsByTagName("Signature", SignedXml.XmlDsigNamespaceUrl)(0), XmlElement))
+        Return firma.CheckSignature()
+    End Function
+
+    ''' <summary>Un certificado de prueba con su clave, en un .p12 con el pin 1234.</summary>
+    Private Function Certificado() As String
+        Dim ruta As String = Path.Combine(carpeta, "prueba.p12")
+        If File.Exists(ruta) Then Return ruta
+        Dim clave As New RSACryptoServiceProvider(2048)
+        Dim constructor As New Mono.Security.X509.X509CertificateBuilder(3) With {.SerialNumber = {1, 2, 3}, .IssuerName = "CN=Prueba", .SubjectName = "CN=Prueba",
+            .NotBefore = Date.Now.AddDays(-1), .NotAfter = Date.Now.AddDays(1), .SubjectPublicKey = clave, .Hash = "SHA256"}
+        Dim p12 As New Mono.Security.X509.PKCS12() With {.Password = "1234"}
+        p12.AddCertificate(New Mono.Security.X509.X509Certificate(constructor.Sign(clave)))
+        p12.AddPkcs8ShroudedKeyBag(clave)
+        File.WriteAllBytes(ruta, p12.GetBytes())
+        Return ruta
+    End Function
+End Class
