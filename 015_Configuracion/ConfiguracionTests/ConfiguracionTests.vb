@@ -43,7 +43,7 @@ Public Class ConfiguracionTests
     End Sub
 
     ' Con TicketBAI activado no se borran los datos de prueba: avisa y vuelve a los botones.
-    <Fact(Skip:="Unfinished: the click throws here; not yet diagnosed")>
+    <Fact(Skip:="The screen's connection (_database) is set in its Load, which stops at the licence read")>
     Public Sub EliminarDatosPrueba_ConTicketBaiActivado_NoBorra()
         Ejecutar("INSERT INTO Configuracion (idEmpresa, TicketBai, VeriFactu) VALUES (0, -1, 0)")
         Dim f = Abrir()
