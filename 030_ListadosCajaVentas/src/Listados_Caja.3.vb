@@ -65,6 +65,13 @@ Public Sub CrearListadoCajaDiariaGeneral(ByVal desde As Date, ByVal hasta As Dat
 
     End Sub
 
+    ' El trabajo de la caja diaria general, que ningún fichero de esta parte tiene: el de 033 (el único que hay), con el
+    ' periodo, la tienda y el terminal de este listado.
+    Private Sub CrearListadoCajaDiariaGeneral()
+        Dim listado As New Listados_Caja_Ventas_Tpv.Listados_Caja(conexion, conexionInformes, idiomaTrad, tipo_Programa, migracion, Desde, Hasta, List_Completo, tiendaSel, Resumido, Terminal, "", -1, TerminalListado)
+        If listado.continuar Then listado.CrearListadoCajaDiariaGeneral()
+    End Sub
+
     Public Sub CrearListadoEmisionValesDescuento(ByVal desde As Date, ByVal hasta As Date, ByVal tiendaSel As String, ByVal tipoVale As Integer)
 
         Me.Desde = desde

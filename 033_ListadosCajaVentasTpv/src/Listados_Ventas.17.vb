@@ -224,13 +224,4 @@ Partial Public Class Listados_Ventas
 
     End Sub
 
-    ''' <summary>
-    ''' Parses the store code as a Long and prints it back with the invariant culture, so only an
-    ''' optionally signed integer reaches the SQL. For example, " 12 " becomes "12". Non-numeric
-    ''' text throws FormatException and an out-of-range value throws OverflowException, both before
-    ''' the query runs.
-    ''' </summary>
-    Private Function TiendaSql() As String
-        Return Long.Parse(tiendaSel, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 End Class

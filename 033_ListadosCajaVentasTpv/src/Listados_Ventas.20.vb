@@ -5,6 +5,10 @@ Imports Resources
 
 Partial Public Class Listados_Ventas
 
+    ' The reports table of the accounting summary, which no file names (030's summary reads EncabFacSinListar,
+    ' whose columns are not these): left empty, so this summary stops at its first statement.
+    Private ReadOnly TablaInformesConta As String = String.Empty
+
     ''' <summary>
     ''' Fills the accounting summary table in two passes over the same tariff groups. The first pass
     ''' takes only lines with Bonificada=Yes, and the second takes every line. Bonified lines

@@ -1,6 +1,5 @@
-' TextoCentro, textoDerecha, TextoDetalle, CorteTexto y CortarTextoLargo de Listados_Caja.17.vb (líneas 19-182), que
-' queda fuera de la compilación porque también lleva CrearListadoAlbaran, cuyo trabajo (Listados_Caja.18.vb) necesita la parte 033.
-' Cuando 033 compile: vuelva Listados_Caja.17.vb a la compilación y bórrese este fichero.
+' TextoCentro, textoDerecha, TextoDetalle, CorteTexto y CortarTextoLargo, los del ticket de 030 (Listados_Caja.17.vb),
+' que el ticket de cierre de esta parte (Listados_Caja.6-.10.vb) usa y ningún fichero suyo tiene.
 Partial Public Class Listados_Caja
     ''' <summary>
     ''' Establece un texto para poder generar el ticket, centrado con la longitud 
@@ -93,7 +92,7 @@ Partial Public Class Listados_Caja
         If cierreCiegoParam Then
             cadena = cadena & textoDerecha(" ", pos)
         Else
-            cadena = cadena & textoDerecha(FormatNumber(importe, numdecimales), pos)
+            cadena = cadena & textoDerecha(FormatNumber(importe, Precision), pos)
         End If
         Return cadena
 
