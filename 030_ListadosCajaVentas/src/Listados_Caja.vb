@@ -198,7 +198,7 @@ Partial Public Class Listados_Caja
         ' HayDatos checks the report connection, which the worker thread filled, not the main
         ' database.
         If HayDatos(bdInformes) Then
-            Dim frmRpDetallado As New frmGrafico
+            Dim frmRpDetallado As New frmGrafico(conexionInformes)
             frmRpDetallado.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             ' An empty printer name keeps the viewer's default printer.
             If impresora.Length > 0 Then

@@ -1,6 +1,6 @@
 ' Lo que frmPrincipal no tiene (solo sus campos están en el repositorio): su diseño, su constructor, el que abre
-' Inicio, y los botones unidos a los listados que ya hay (026 stock, estadísticas, agenda y bonos; 030 caja;
-' Generales de esta parte). README dice qué botones no tienen listado en el programa.
+' Inicio, y los botones unidos a los listados que ya hay (026 stock, estadísticas, agenda y bonos; 030 caja y
+' ventas; Generales de esta parte). README dice qué botones no tienen listado en el programa.
 Imports Listados_Estadisticas_Stock_Agenda_Bonos
 Imports Listados_Caja_Ventas
 
@@ -165,6 +165,11 @@ Partial Public Class frmPrincipal
         Return _listadoCaja
     End Function
 
+    Private Function Ventas() As Listados_Ventas
+        If _listadoVentas Is Nothing Then _listadoVentas = New Listados_Ventas(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
+        Return _listadoVentas
+    End Function
+
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         Close()
     End Sub
@@ -258,5 +263,53 @@ Partial Public Class frmPrincipal
     Private Sub cmdventaseliminadas_Click(sender As Object, e As EventArgs) Handles cmdventaseliminadas.Click
         Dim desde, hasta As Date
         If PedirFechas(Me, desde, hasta) Then Caja().ListadoDetallesBorrados(desde, hasta, True, "", False, -1)
+    End Sub
+    ''' <summary>Los listados de caja y de ventas de 030 que piden solo el periodo (de todas las tiendas, completos).</summary>
+    Private Sub CajaYVentas_Click(sender As Object, e As EventArgs) Handles cmdValesDescuento.Click, cmdTarjetasRegalo.Click, cmdAbonos.Click,
+            cmdCajaGeneralXEmpleados.Click, cmdAlbaranes.Click, cmdVentasXFormasPago.Click, cmdFPagoXDias.Click, cmdVentasXSecciones.Click,
+            cmdConsumoBonos.Click, cmdPendientesPago.Click, cmdVentasXHoras.Click, cmdProductosVendidos.Click, cmdCajaTotalesDia.Click,
+            cmdResumenContable.Click, cmdResumenContableRD.Click, cmdRepDominicana.Click, cmdModFacturas.Click, cmdVentasXPackServicios.Click,
+            cmdVentasXServicios.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        If sender Is cmdValesDescuento Then
+            Caja().CrearListadoEmisionValesDescuento(desde, hasta, "", 0)
+        ElseIf sender Is cmdTarjetasRegalo Then
+            Caja().CrearListadoTarjetaRegalo(desde, hasta, "")
+        ElseIf sender Is cmdAbonos Then
+            Caja().CrearListadoAbonos(desde, hasta, "")
+        ElseIf sender Is cmdCajaGeneralXEmpleados Then
+            Caja().CrearListadoCajaDiariaGeneralxEmpleados(desde, hasta, True, "", "", -1)
+        ElseIf sender Is cmdAlbaranes Then
+            Caja().CrearListadoAlbaran(desde, hasta, True, "")
+        ElseIf sender Is cmdVentasXFormasPago Then
+            Ventas().CrearListadoVentasXFormasPago(desde, hasta, True, "")
+        ElseIf sender Is cmdFPagoXDias Then
+            Ventas().CrearListadoVentasXFormasPagoXDias(desde, hasta, True, "")
+        ElseIf sender Is cmdVentasXSecciones Then
+            Ventas().CrearListadoVentasXSecciones(desde, hasta, True, "")
+        ElseIf sender Is cmdConsumoBonos Then
+            Ventas().CrearListadoConsumoBonos(desde, hasta, True, "", -1, "", False)
+        ElseIf sender Is cmdPendientesPago Then
+            Ventas().CrearListadoPendientesPago("", desde, hasta)
+        ElseIf sender Is cmdVentasXHoras Then
+            Ventas().CrearListadoVentasXHoras(desde, hasta, True, "")
+        ElseIf sender Is cmdProductosVendidos Then
+            Ventas().CrearListadoProductosVendidos(desde, hasta, True, "", -1, "", -1)
+        ElseIf sender Is cmdCajaTotalesDia Then
+            Ventas().CrearListadoVentasTotalesxDia(desde, hasta, True, "")
+        ElseIf sender Is cmdResumenContable Then
+            Ventas().CrearInformeResumenContable(desde, hasta, "")
+        ElseIf sender Is cmdResumenContableRD Then
+            Ventas().CrearInformeResumenContableTotalizado_RD(desde, hasta, "")
+        ElseIf sender Is cmdRepDominicana Then
+            Ventas().crearInformeResumenVentasRepDominicana(desde, hasta)
+        ElseIf sender Is cmdModFacturas Then
+            Ventas().CrearListadoModificaciones(desde, hasta, "Facturas")
+        ElseIf sender Is cmdVentasXPackServicios Then
+            Ventas().CrearListadoVentasxPackSpa(desde, hasta, True, "", "")
+        Else
+            Ventas().CrearListadoVentasxServicios(desde, hasta, True, "", "")
+        End If
     End Sub
 End Class

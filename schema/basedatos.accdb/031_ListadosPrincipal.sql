@@ -1,7 +1,7 @@
 -- 031_ListadosPrincipal: the stock movements and the sales (invoices, cancelled invoices, credit notes, debts) that
 -- the listings its menu opens (026's Listados_Stock and Listados_Estadisticas) read.
 CREATE TABLE IF NOT EXISTS historicoStock (codigo INTEGER, nombre TEXT, fecha DATETIME, tipo INTEGER, Cantidad REAL, coste REAL, ticket TEXT, pedido INTEGER, empleado INTEGER, ObservacionR TEXT, Cantidad_anterior REAL, Coste_anterior REAL);
-CREATE TABLE IF NOT EXISTS cabecera_factura (numero INTEGER, fechaventa DATETIME, cliente INTEGER, pago INTEGER, empleado INTEGER, total REAL, tienda TEXT);
+CREATE TABLE IF NOT EXISTS cabecera_factura (numero INTEGER, fechaventa DATETIME, cliente INTEGER, pago INTEGER, empleado INTEGER, total REAL, tienda TEXT, pagoValeDescuento REAL, terminal TEXT);
 CREATE TABLE IF NOT EXISTS detalle_factura (num_factura INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, impuesto_2 REAL, tipoimpuesto TEXT, codempleado INTEGER, nombreempleado TEXT, tipo_venta TEXT, codproductotextil TEXT, tienda TEXT);
 CREATE TABLE IF NOT EXISTS cabecera_factura_1 (numero INTEGER, fechaventa DATETIME, cliente INTEGER, pago INTEGER, empleado INTEGER, total REAL, tienda TEXT);
 CREATE TABLE IF NOT EXISTS detalle_factura_1 (num_factura INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, impuesto_2 REAL, tipoimpuesto TEXT, codempleado INTEGER, nombreempleado TEXT, tipo_venta TEXT, codproductotextil TEXT, tienda TEXT);

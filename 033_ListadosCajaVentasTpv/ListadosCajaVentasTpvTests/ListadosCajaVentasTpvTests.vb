@@ -1,0 +1,61 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Microsoft.Reporting.WinForms
+
+Public Class ListadosCajaVentasTpvTests
+    Inherits PruebaConBaseDatos
+
+    Public Sub New()
+        ' Los listados abren Informes.accdb y Datos.accdb junto al programa (aquí, el anfitrión de pruebas).
+        File.Delete(Path.Combine(Application.StartupPath, "Informes.accdb"))
+        ' Unas ventas de marzo (y una de abril, fuera del periodo); el idioma del programa es el de los listados.
+        Ejecutar("INSERT INTO parconfgeneral (IdiomaPorDefecto) VALUES ('Español')",
+                 "INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
+                 "INSERT INTO F_Facturas (Cod_Clientes, Cod_Empresa, N_Factura, Tipo_Venta, Tipo_factura, Fecha_Venta, cod_forma_pago, Efec_Devuelto, Subtotal_Civa) VALUES (0, 'T1', 7, 'F', 'F', #03/05/2024#, 1, 121, 100)",
+                 "INSERT INTO F_Facturas (Cod_Clientes, Cod_Empresa, N_Factura, Tipo_Venta, Tipo_factura, Fecha_Venta, cod_forma_pago, Efec_Devuelto, Subtotal_Civa) VALUES (0, 'T1', 9, 'F', 'F', #04/05/2024#, 1, 50, 40)",
+                 "INSERT INTO facturac (codigo, fecha, tipoventa, Facturav, FacturaNv, VTotal, CobroVales) VALUES (1, #03/05/2024#, 1, 'S', 0, 242, 0)",
+                 "INSERT INTO facturac (codigo, fecha, tipoventa, Facturav, FacturaNv, VTotal, CobroVales) VALUES (2, #03/06/2024#, 1, 'S', 0, 121, 0)",
+                 "INSERT INTO Facturas_ABONO (CODIGO, Serie, Importe, Cliente, Empleado, Codigo_Forma_Pago, TIPO_PAGO, Importe_Cupon, Fecha, Hora, NUM_ABONO) VALUES (3, 'A', 20, 'Ana', 'Luis', 1, 0, 0, #03/07/2024#, '10:00', 3)",
+                 "INSERT INTO Lineas_Facturas_Abono (Serie, CODIGO, CODIGO_Articulo, importe, CantidadAbonada, Importe_Cupon, FormaPago) VALUES ('A', 3, 'Champu', 20, -2, 0, 'EFECTIVO')")
+    End Sub
+
+    Private Shared Function Tabla(nombre As String) As DataTable
+        Return CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = nombre).Value, DataTable)
+    End Function
+
+    Private Sub Pulsar(f As Form, boton As String)
+        Dim antes = ReportViewer.Mostrados.Count
+        Usar(Sub() Ctl(Of Button)(f, boton).PerformClick(),
+             Sub(d)
+                 Ctl(Of DateTimePicker)(d, "dtDesde").Value = #3/1/2024#
+                 Ctl(Of DateTimePicker)(d, "dtHasta").Value = #3/31/2024#
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+             End Sub)
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+    End Sub
+
+    <Fact>
+    Public Sub MenuListados_DosDeVentasYUnoDeCajaMuestranLasVentasDelPeriodo()
+        Dim f = Inicio.Programa.AbrirParte("Listados", cn)
+        f.Show()
+        ' Los visores de 030 se abren si la tabla informes tiene filas (HayDatos de 026): las de un listado anterior.
+        Using inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Application.StartupPath, "Informes.accdb"))
+            inf.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
+        End Using
+
+        Pulsar(f, "cmdResumenContable")
+        Dim resumen = Tabla("EncabFacSinListar")
+        Assert.Equal(1, resumen.Rows.Count)
+        Assert.Equal({"Cliente Generico", "Efectivo", "100", "121"}, {resumen.Rows(0)("Nom_Prv"), resumen.Rows(0)("cod_Forma_Pago"), CStr(resumen.Rows(0)("Base_Imponible")), CStr(resumen.Rows(0)("Cuota_Iva"))})
+
+        Pulsar(f, "cmdCajaTotalesDia")
+        Dim totales = Tabla("Auxiliar")
+        Assert.Equal(300.0, CDbl(totales.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("Concepto")) = "Ventas contado")("Importe")), 6)
+
+        Pulsar(f, "cmdAbonos")
+        Dim abonos = Tabla("Lis_Caja_Abonos")
+        Assert.Equal(1, abonos.Rows.Count)
+        Assert.Equal({"Champu", "Efectivo", "-20"}, {abonos.Rows(0)("CODIGO_Articulo"), abonos.Rows(0)("TipoPago"), CStr(abonos.Rows(0)("Precio_CREDITO"))})
+    End Sub
+End Class
