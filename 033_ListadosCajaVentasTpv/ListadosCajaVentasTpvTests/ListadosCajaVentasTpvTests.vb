@@ -58,4 +58,28 @@ Public Class ListadosCajaVentasTpvTests
         Assert.Equal(1, abonos.Rows.Count)
         Assert.Equal({"Champu", "Efectivo", "-20"}, {abonos.Rows(0)("CODIGO_Articulo"), abonos.Rows(0)("TipoPago"), CStr(abonos.Rows(0)("Precio_CREDITO"))})
     End Sub
+    <Fact>
+    Public Sub ResumenContable_TiendaMigrada_PasaPorElListadoDeAntesYListaSusFacturas()
+        ' La fecha de migración cae en el periodo: el listado crea antes el de 033, que lee la tienda y el equipo (la fila
+        ' que escribe la instalación en Datos.mdb) y, sin la base de antes de la migración junto al programa, no sigue
+        ' (continuar); el resumen lista las facturas de la base.
+        Ejecutar("INSERT INTO configuracion_caja_2 (Cnf_Caj_Fecha_migracion) VALUES ('2024/03/15')")
+        Dim datos = Path.Combine(Application.StartupPath, "Datos.mdb")
+        Using equipo As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & datos)
+            equipo.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO Datos_equipo (Nombre_equipo, procesador) VALUES ('1234', '5678')", equipo).ExecuteNonQuery()
+        End Using
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "mindtrip", False)
+        listado.CrearInformeResumenContable(#3/1/2024#, #3/31/2024#, "")
+
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+        inf.Close()
+        File.Delete(datos)
+        Assert.Equal({"100"}, Tabla("EncabFacSinListar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Base_Imponible"))))
+    End Sub
 End Class

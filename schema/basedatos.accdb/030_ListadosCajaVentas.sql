@@ -26,3 +26,8 @@ CREATE TABLE IF NOT EXISTS cobrostarjetasregalo (Fecha DATETIME, importe REAL);
 CREATE TABLE IF NOT EXISTS cobrosdinerodeposito (Fecha DATETIME, importe REAL);
 CREATE TABLE IF NOT EXISTS Facturas_TarjetaRegalo (Numero INTEGER, Fecha DATETIME, Importe REAL, codFormaPago INTEGER);
 CREATE TABLE IF NOT EXISTS Facturas_DineroDeposito (Numero INTEGER, Fecha DATETIME, Importe REAL, codFormaPago INTEGER);
+-- What 033's sales loaders read first (the shop, its printers, numbering), before they look for the database from
+-- before the migration.
+CREATE TABLE IF NOT EXISTS tiendas (EMP_NOMBRE TEXT, EMP_DIR TEXT, EMP_CIF TEXT, IMPUESTOINCLUIDO BOOLEAN, Facturastickets TEXT, SerieTicket TEXT);
+CREATE TABLE IF NOT EXISTS empresas_ps (Disco TEXT, tienda TEXT, ImpTicket TEXT, ImpListado TEXT);
+CREATE TABLE IF NOT EXISTS TIPOVENTA (TIPOTICKET TEXT);
