@@ -29,14 +29,14 @@ Friend Module ValoresOcultos
     Friend Function traducirTexto(bd As ConexionBD, origen As String) As String
         Return Principal.traducirTexto(bd, origen)
     End Function
-    ' El texto en la lengua del listado; sin tabla de traducciones a mano, el texto tal cual.
+    ' The text in the listing's language; with no translation table at hand, the text as it is.
     Friend Function traducir(texto As String, idioma As String) As String
         Return texto
     End Function
 End Module
 
-' El tipo de programa que guarda su fecha de migración (configuracion_caja_2), el mismo que los listados de caja
-' comprueban (Listados_Caja.vb, MM_Migracion).
+' The program type whose migration date is kept (configuracion_caja_2): the one the cash listings check
+' (Listados_Caja.vb, MM_Migracion).
 Friend Module Inicio
     Friend Const CiaMicrocaja As String = "mindtrip"
 End Module
