@@ -72,4 +72,46 @@ Partial Module Principal
     Public Function ObtenerTotalConsumoDineroDeposito(bd As ConexionBD, desde As Date, hasta As Date, terminal As Integer, tiendaSel As String) As Double
         Return SumaPeriodo(bd, "cobrosdinerodeposito", "importe", desde, hasta)
     End Function
+
+    ''' <summary>Talla y color del artículo textil codhijo del producto codpadre ("talla / color"), y sus códigos.</summary>
+    Public Function ObtenerDescTallaColor(bd As ConexionBD, codpadre As Long, codhijo As String, ByRef talla As Integer, ByRef color As Integer) As String
+        Dim descripcion As String = ""
+        Dim dr As DataTableReader = bd.ConsultaBD_DataTableReader("Select productostextil.talla, productostextil.color, tallas.descripcioncorta, colorestextil.nombre " &
+                                "  from (productostextil inner join tallas on productostextil.talla = tallas.codigo) " &
+                                "      inner join colorestextil on productostextil.color = colorestextil.codigo" &
+                                " where productostextil.codigopadre = " & codpadre &
+                                "   and productostextil.codigohijo = '" & Replace(codhijo, "'", "''") & "'")
+        If dr.Read Then
+            descripcion = dr.Item("descripcioncorta") & " / " & dr.Item("nombre")
+            talla = dr.Item("talla")
+            color = dr.Item("color")
+        End If
+        dr.Close()
+        Return descripcion
+    End Function
+
+    ''' <summary>Marca del producto de la línea (marcas, como los beneficios por marca).</summary>
+    Public Function ObtenerMarcaxItem(bd As ConexionBD, codigo As Long, tipoLinea As String) As String
+        Return NombreXProducto(bd, "marcas", "nombre", "codigo", "marca", codigo)
+    End Function
+
+    ''' <summary>Editorial del libro vendido (la tabla Editorial de las fichas de productos).</summary>
+    Public Function ObtenerEditorialxItem(bd As ConexionBD, codigo As Long, tipoLinea As String) As String
+        Return NombreXProducto(bd, "Editorial", "Editorial", "Id", "editorial", codigo)
+    End Function
+
+    ''' <summary>Temporada del artículo vendido (la tabla Temporadas de las fichas de productos).</summary>
+    Public Function ObtenerTemporadaxItem(bd As ConexionBD, item As Long, concepto As String) As String
+        Return NombreXProducto(bd, "Temporadas", "Temporada", "Codigo", "temporada", item)
+    End Function
+
+    ''' <summary>El nombre que la tabla de códigos da al valor de una columna del producto.</summary>
+    Private Function NombreXProducto(bd As ConexionBD, tabla As String, nombre As String, clave As String, columna As String, codigo As Long) As String
+        Dim res As String = ""
+        Dim dr As DataTableReader = bd.ConsultaBD_DataTableReader("Select " & tabla & "." & nombre & " as nombre from " & tabla &
+                                " inner join productos on productos." & columna & " = " & tabla & "." & clave & " where productos.codigo = " & codigo)
+        If dr.Read AndAlso Not IsDBNull(dr.Item("nombre")) Then res = dr.Item("nombre")
+        dr.Close()
+        Return res
+    End Function
 End Module

@@ -283,5 +283,9 @@ Namespace My.Resources
         Friend ReadOnly Property Upd_Etiqueta_20 As String = String.Empty
         Friend ReadOnly Property Upd_Etiqueta_21 As String = String.Empty
         Friend ReadOnly Property Upd_Etiqueta_22 As String = String.Empty
+        ' De los listados de ventas (Listados_Ventas.23, .25, .36).
+        Friend ReadOnly Property SQLAuxiliar_SelTodos As String = String.Empty
+        Friend ReadOnly Property DT_Trabajo As String = String.Empty
+        Friend ReadOnly Property Listados As String = String.Empty
     End Module
 End Namespace

@@ -33,6 +33,40 @@ Friend Module ValoresOcultos
     Friend Function traducir(texto As String, idioma As String) As String
         Return texto
     End Function
+    ' Constants the sales listings name and no file holds (program types, sale concepts, movement types,
+    ' deposit kinds, language codes, captions): their values are not in this repository.
+    Friend ReadOnly Property TEXTIL As String = String.Empty
+    Friend ReadOnly Property TPV_TXT As String = String.Empty
+    Friend ReadOnly Property CONFITERIA As String = String.Empty
+    Friend ReadOnly Property ZAPATERIAS As String = String.Empty
+    Friend ReadOnly Property PagoBono As String = String.Empty
+    Friend ReadOnly Property ALQUILER As String = String.Empty
+    Friend ReadOnly Property MOV_VENTAS As Integer = 0
+    Friend ReadOnly Property MOV_BONO As Integer = 0
+    Friend ReadOnly Property MOV_FACTURAS As Integer = 0
+    Friend ReadOnly Property MOV_ARQCLIENTE As Integer = 0
+    Friend ReadOnly Property MOV_DEVCLI As Integer = 0
+    Friend ReadOnly Property MOV_ARQPROVE As Integer = 0
+    Friend ReadOnly Property MOV_SENA_CLIENTES As Integer = 0
+    Friend ReadOnly Property MOV_GASTOS_GRALES As Integer = 0
+    Friend ReadOnly Property MOV_QUIEBRE_CLIENTE As Integer = 0
+    Friend ReadOnly Property ARQPRO As Integer = 0
+    Friend ReadOnly Property ARRPRO As Integer = 0
+    Friend ReadOnly Property TXT_CONCEPTO_17 As String = String.Empty
+    Friend ReadOnly Property TXT_CONCEPTO_18 As String = String.Empty
+    Friend ReadOnly Property Entrada_Senya As String = String.Empty
+    Friend ReadOnly Property SalidaSenya As String = String.Empty
+    Friend ReadOnly Property holder3 As String = String.Empty
+    Friend ReadOnly Property Idioma_alterno As String = String.Empty
+    Friend ReadOnly Property cat As String = String.Empty
+    Friend ReadOnly Property DEPOSITO_ABONOS As Integer = 0
+    Friend ReadOnly Property DEPOSITO_PUNTOS As Integer = 0
+    Friend ReadOnly Property Escribir As String = String.Empty
+    Friend Function leerIdioma(texto As WDI, idioma As String) As String
+        Return String.Empty
+    End Function
+    ' The line break of the plain-text cash ticket (Listados_Caja.16).
+    Friend Const enter As Char = ControlChars.Lf
 End Module
 
 ' The program type whose migration date is kept (configuracion_caja_2): the one the cash listings check
@@ -40,6 +74,28 @@ End Module
 Friend Module Inicio
     Friend Const CiaMicrocaja As String = "mindtrip"
 End Module
+
+' The report texts leerIdioma reads, by listing.
+Friend Enum WDI
+    Listados_Ventas
+End Enum
+
+' The tax types of the sales lines (CodTipoIVA); their codes are not in this repository.
+Friend NotInheritable Class campos
+    Friend Enum ItemIVATipo
+        cPropio = 0
+        cPropio_Int1 = 0
+        cPropio_Int2 = 0
+        cSuperreducido = 0
+        cNoSujeto = 0
+        cNoSujeto_Art2 = 0
+        cNoSujeto_Art7 = 0
+        cReducido = 0
+        cGeneral = 0
+        cEspeciales = 0
+        cIntracomunitarias = 0
+    End Enum
+End Class
 
 Friend NotInheritable Class Cadenas
     Friend Shared Function Leer(ByVal id As Integer) As String
