@@ -313,3 +313,18 @@ Friend NotInheritable Class Traduccion
         Friend Shared ReadOnly Property y As String = String.Empty
     End Class
 End Class
+
+' The column names of the typed data set InformesDataSet (its pieces ask two lookups for them).
+Friend NotInheritable Class StringTable
+    Friend Shared Function GetString(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
+End Class
+
+Namespace Global.Protection
+    Friend NotInheritable Class StringDecoder
+        Friend Shared Function GetString(ByVal id As Integer) As String
+            Return String.Empty
+        End Function
+    End Class
+End Namespace
