@@ -100,9 +100,14 @@ Partial Module Principal
         Return NombreXProducto(bd, "Editorial", "Editorial", "Id", "editorial", codigo)
     End Function
 
-    ''' <summary>Temporada del artículo vendido (la tabla Temporadas de las fichas de productos).</summary>
+    ''' <summary>Temporada del artículo vendido: su código de temporada (articulos.Cod_Temporada, el que lee el listado
+    ''' por temporadas) en la tabla Temporadas de las fichas de productos.</summary>
     Public Function ObtenerTemporadaxItem(bd As ConexionBD, item As Long, concepto As String) As String
-        Return NombreXProducto(bd, "Temporadas", "Temporada", "Codigo", "temporada", item)
+        Dim res As String = ""
+        Dim dr As DataTableReader = bd.ConsultaBD_DataTableReader("Select Temporadas.Temporada from Temporadas inner join articulos on articulos.Cod_Temporada = Temporadas.Codigo where articulos.IdArticulo = " & item)
+        If dr.Read AndAlso Not IsDBNull(dr.Item("Temporada")) Then res = dr.Item("Temporada")
+        dr.Close()
+        Return res
     End Function
 
     ''' <summary>El nombre que la tabla de códigos da al valor de una columna del producto.</summary>

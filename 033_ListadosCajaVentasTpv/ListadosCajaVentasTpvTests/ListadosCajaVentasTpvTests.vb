@@ -82,4 +82,31 @@ Public Class ListadosCajaVentasTpvTests
         File.Delete(datos)
         Assert.Equal({"100"}, Tabla("EncabFacSinListar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Base_Imponible"))))
     End Sub
+    <Fact>
+    Public Sub VentasXTemporadas_ListaLasVentasDelPeriodoConLaTemporadaDeSuArticulo()
+        Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",
+                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (1, 50, 0, 1, 0, 0, 'Camisa', #03/05/2024#, '13')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (1, 2, 'C1')",
+                 "INSERT INTO Temporadas (Codigo, Temporada) VALUES (2, 'Verano')")
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoVentasXTemporadas(#3/1/2024#, #3/31/2024#, False, "")
+
+        inf.Close()
+        ' Una fila por cada pasada del listado (el proceso y los movimientos del día).
+        Assert.Equal({"DEV. Camisa Verano"}, Tabla("listadosVentas").Rows.Cast(Of DataRow).Select(Function(r) r("descripcion") & " " & r("temporada")).Distinct())
+    End Sub
+    <Fact>
+    Public Sub InformesDataSet_LeeLasFilasQueLosListadosDejanEnInformes()
+        Using inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+            inf.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1, Numerico1) VALUES ('Ana', 30)", inf).ExecuteNonQuery()
+            Dim ds As New Listados_Estadisticas_Stock_Agenda_Bonos.InformesDataSet
+            Call New OleDb.OleDbDataAdapter("SELECT * FROM informes", inf).Fill(ds.Informes)
+            Assert.Equal({"Ana 30"}, ds.Informes.Select(Function(r) r.Texto1 & " " & r.Numerico1))
+        End Using
+    End Sub
 End Class

@@ -31,3 +31,9 @@ CREATE TABLE IF NOT EXISTS Facturas_DineroDeposito (Numero INTEGER, Fecha DATETI
 CREATE TABLE IF NOT EXISTS tiendas (EMP_NOMBRE TEXT, EMP_DIR TEXT, EMP_CIF TEXT, IMPUESTOINCLUIDO BOOLEAN, Facturastickets TEXT, SerieTicket TEXT);
 CREATE TABLE IF NOT EXISTS empresas_ps (Disco TEXT, tienda TEXT, ImpTicket TEXT, ImpListado TEXT);
 CREATE TABLE IF NOT EXISTS TIPOVENTA (TIPOTICKET TEXT);
+-- The sales by season listing: the shop's movements, their sale lines, and the articles' season (Temporadas).
+CREATE TABLE IF NOT EXISTS movimientosTpv (Fecha DATETIME, tipo INTEGER, item INTEGER, id_articulo TEXT, id_proveedor TEXT, Kilos REAL, sentido TEXT, importe REAL, Tienda TEXT, TiendaCaja TEXT, TiendaVenta TEXT);
+CREATE TABLE IF NOT EXISTS Ventas (item INTEGER, precio REAL, Kilos REAL, cantidad REAL, iva REAL, recargo REAL, descripcion TEXT, fecha_hora_Ent TEXT, fecha DATETIME, id_concepto TEXT, tienda TEXT);
+ALTER TABLE ARTICULOS ADD COLUMN Cod_Temporada INTEGER;
+ALTER TABLE ARTICULOS ADD COLUMN Cod_Coleccion TEXT;
+CREATE TABLE IF NOT EXISTS Temporadas (Codigo INTEGER, Temporada TEXT);
