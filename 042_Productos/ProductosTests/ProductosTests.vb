@@ -96,4 +96,20 @@ Public Class ProductosTests
         Assert.Equal("Pan", principal.obtenernomProdXCodigo(bd, Str(11)))
     End Sub
 
+    ' La ficha de elaborados lista solo los elaborados (TipoSuma 'E') al cargar. Después Load para: en MostrarProducto,
+    ' que lee columnas (Def_Producto, PrecioMayorista...) que la consulta de la lista no trae, o, sin productos, en la
+    ' lectura de licencia (ObtenerTipoLic, hecha de textos ocultos). Mono cierra entonces la ficha.
+    <Fact>
+    Public Sub Elaborados_UnaSolaFichaQueListaSoloLosElaborados()
+        Ejecutar("INSERT INTO ProductosPanaderia (Codigo, DescripcionPa, Precio, Seccion, TipoSuma) VALUES (5, 'Tarta', 12, 2, 'E')",
+                 "INSERT INTO ProductosPanaderia (Codigo, DescripcionPa, Precio, Seccion, TipoSuma) VALUES (6, 'Harina', 1, 2, 'G')")
+        Dim f = Productos.frm_ProdElaborado.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Assert.Same(f, Productos.frm_ProdElaborado.Instance(cn, "1", "2", Nothing, "castellano"))
+        Dim grid = Ctl(Of DataGridView)(f, "grid_Productos"), secciones = Ctl(Of ComboBox)(f, "cbSeccion"), lista As DataTable = Nothing
+        AddHandler grid.DataSourceChanged, Sub() lista = CType(grid.DataSource, DataTable)
+        Record.Exception(Sub() f.Show())
+        Assert.Equal({5}, lista.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Codigo"))))
+        Assert.Contains("Panes", secciones.Items.Cast(Of DataRowView)().Select(Function(r) r("Seccion").ToString()))
+    End Sub
+
 End Class

@@ -1,0 +1,44 @@
+Imports System.Data.OleDb
+
+' Constantes y piezas que usan las fichas de producto por sector (elaborados, libros, textil) y que
+' ningún archivo define. Sus valores salen de cómo los usan esas fichas.
+Friend Module ConstantesSectores
+
+    ' Tabla de artículos de los elaborados, separador de los pares campo='valor' y valores por defecto.
+    Friend Const c_Tabla_Productos As String = "Articulos"
+    Friend Const c_SeparadorSQL As String = ","
+    Friend Const txtTituloStockMin As String = "0"
+    Friend Const valorPorDefecto As Integer = 0
+    Friend Const c_ACTUAL As Integer = 0
+    Friend Const c_VACIO As Integer = 0
+    ' Sin base central ni incidencias: la grabación es solo local.
+    Friend Const ConexionModoCentral As Boolean = False
+    Friend Const rutaEmpresaComun As String = ""
+    Friend Const c_BD_COMUN As String = ""
+    ' guardar_datos devuelve modoUPDATE cuando ha grabado.
+    Friend Const modoINSERT As Boolean = False
+    Friend Const modoUPDATE As Boolean = True
+    ' Tipo de licencia Multi-TPV: su valor no está en este repositorio.
+    Friend Const tipoLicenciaCometaMultiTPV As Integer = 0
+
+    ''' <summary>Un par campo='valor' seguido del separador, como los demás trozos del SET.</summary>
+    Friend Function campo(ByVal nombre As String, ByVal valor As Object) As String
+        Return nombre & "='" & Replace(CStr(valor), "'", "''") & "'" & c_SeparadorSQL
+    End Function
+
+End Module
+
+Namespace Global.TypeAccess
+
+    ''' <summary>La ficha vacía (Nothing) que queda como instancia al cerrar.</summary>
+    Friend NotInheritable Class ElaboratedProductFormHolder
+        Public Shared ReadOnly Property ElaboratedProductForm As Productos.frm_ProdElaborado = Nothing
+    End Class
+
+End Namespace
+
+''' <summary>Cómo se vende un producto: por unidades o por peso (columna Tipo).</summary>
+Friend Enum TiposProductos
+    Unidades = 0
+    Peso = 1
+End Enum
