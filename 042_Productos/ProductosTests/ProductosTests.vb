@@ -96,20 +96,45 @@ Public Class ProductosTests
         Assert.Equal("Pan", principal.obtenernomProdXCodigo(bd, Str(11)))
     End Sub
 
-    ' La ficha de elaborados lista solo los elaborados (TipoSuma 'E') al cargar. Después Load para: en MostrarProducto,
-    ' que lee columnas (Def_Producto, PrecioMayorista...) que la consulta de la lista no trae, o, sin productos, en la
-    ' lectura de licencia (ObtenerTipoLic, hecha de textos ocultos). Mono cierra entonces la ficha.
+    ' Muestra una ficha por sector y devuelve la lista que cargó su Load. Después Load para en la lectura de licencia
+    ' (Utilidades1.ObtenerTipoLic, hecha de textos ocultos), y Mono cierra la ficha: el alta y la modificación quedan
+    ' detrás de esa comprobación.
+    Private Shared Function ListaAlMostrar(f As Form) As DataTable
+        Dim grid = Ctl(Of DataGridView)(f, "grid_Productos"), lista As DataTable = Nothing
+        AddHandler grid.DataSourceChanged, Sub() lista = CType(grid.DataSource, DataTable)
+        Record.Exception(Sub() f.Show())
+        Return lista
+    End Function
+
+    Private Shared Function Codigos(lista As DataTable) As IEnumerable(Of Integer)
+        Return lista.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Codigo")))
+    End Function
+
+    ' La ficha de elaborados lista solo los elaborados (TipoSuma 'E'). Con uno en la lista Load para antes, en
+    ' MostrarProducto, que lee columnas (Def_Producto, PrecioMayorista...) que la consulta de la lista no trae.
     <Fact>
     Public Sub Elaborados_UnaSolaFichaQueListaSoloLosElaborados()
         Ejecutar("INSERT INTO ProductosPanaderia (Codigo, DescripcionPa, Precio, Seccion, TipoSuma) VALUES (5, 'Tarta', 12, 2, 'E')",
                  "INSERT INTO ProductosPanaderia (Codigo, DescripcionPa, Precio, Seccion, TipoSuma) VALUES (6, 'Harina', 1, 2, 'G')")
         Dim f = Productos.frm_ProdElaborado.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
         Assert.Same(f, Productos.frm_ProdElaborado.Instance(cn, "1", "2", Nothing, "castellano"))
-        Dim grid = Ctl(Of DataGridView)(f, "grid_Productos"), secciones = Ctl(Of ComboBox)(f, "cbSeccion"), lista As DataTable = Nothing
-        AddHandler grid.DataSourceChanged, Sub() lista = CType(grid.DataSource, DataTable)
-        Record.Exception(Sub() f.Show())
-        Assert.Equal({5}, lista.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Codigo"))))
+        Dim secciones = Ctl(Of ComboBox)(f, "cbSeccion")
+        Assert.Equal({5}, Codigos(ListaAlMostrar(f)))
         Assert.Contains("Panes", secciones.Items.Cast(Of DataRowView)().Select(Function(r) r("Seccion").ToString()))
+    End Sub
+
+    ' La ficha de libros carga sus combos (autores, editoriales...) y la lista, y muestra el primero con sus datos de libro.
+    <Fact>
+    Public Sub Libros_MuestraElPrimeroConSuAutorYSuIsbn()
+        Ejecutar("UPDATE Proveedores SET Codigo = 7, Nombre = 'Distribuciones'", "INSERT INTO Autor (Id, Autor) VALUES (3, 'Cervantes')", "INSERT INTO Editorial (Id, Editorial) VALUES (4, 'Austral')",
+                 "INSERT INTO Temporadas (Codigo, Temporada) VALUES (1, 'Verano')", "INSERT INTO Genero (Id, Genero) VALUES (1, 'Novela')", "INSERT INTO Lengua (Id, Lengua) VALUES (1, 'Castellano')",
+                 "INSERT INTO PvpProductosPapeleria (Codigo, DescLibro, Codautor, Editorial, Isbn, EsLibro) VALUES (10, 'Agua', 3, 4, '978-84', True)")
+        Dim f = Productos.frm_ProductoLibro.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim autor = Ctl(Of ComboBox)(f, "cbAutor"), isbn = Ctl(Of TextBox)(f, "txtIsbn"), nombre = Ctl(Of TextBox)(f, "txtnombre")
+        Assert.Equal({10, 11, 12}, Codigos(ListaAlMostrar(f)))
+        Assert.Equal("Agua", nombre.Text)
+        Assert.Equal(3, CInt(autor.SelectedValue))
+        Assert.Equal("978-84", isbn.Text)
     End Sub
 
 End Class

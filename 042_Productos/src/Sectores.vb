@@ -21,6 +21,16 @@ Friend Module ConstantesSectores
     ' Tipo de licencia Multi-TPV: su valor no está en este repositorio.
     Friend Const tipoLicenciaCometaMultiTPV As Integer = 0
 
+    ' Libros: "todos" en los filtros, la carpeta y extensión de los manuales, el estado de edición.
+    Friend Const CodigoTodas As String = "Todos"
+    Friend Const RUTA_MANUALES As String = "\Ayuda\"
+    Friend Const REFERENCIA_MANUAL_USUARIO As String = ".pdf"
+    Friend Const LibroTemporal As String = "MODIFICAR"
+    ' Al borrar un libro se recarga la lista de Productos: sin ninguno de estos tipos.
+    Friend Const ActualizarCoste As Boolean = False
+    Friend Const ActualizarPVP As Boolean = False
+    Friend Const ActualizarStock As Boolean = False
+
     ''' <summary>Un par campo='valor' seguido del separador, como los demás trozos del SET.</summary>
     Friend Function campo(ByVal nombre As String, ByVal valor As Object) As String
         Return nombre & "='" & Replace(CStr(valor), "'", "''") & "'" & c_SeparadorSQL
@@ -28,11 +38,29 @@ Friend Module ConstantesSectores
 
 End Module
 
+''' <summary>Los estados de edición de una ficha; SaveProduct graba según ellos.</summary>
+Friend NotInheritable Class Estados
+    Public Const Cambiando As String = "MODIFICAR"
+End Class
+
+''' <summary>Colores de los botones de los paneles táctiles (ObtenerColorPorValor).</summary>
+Friend Enum Colores
+    Azul_Pastel
+    Crudo
+    CrudoOscuro
+    Naranja
+    Rosa_Palo
+End Enum
+
 Namespace Global.TypeAccess
 
     ''' <summary>La ficha vacía (Nothing) que queda como instancia al cerrar.</summary>
     Friend NotInheritable Class ElaboratedProductFormHolder
         Public Shared ReadOnly Property ElaboratedProductForm As Productos.frm_ProdElaborado = Nothing
+    End Class
+
+    Friend NotInheritable Class BookProductFormHolder
+        Public Shared ReadOnly Property BookProductForm As Productos.frm_ProductoLibro = Nothing
     End Class
 
 End Namespace

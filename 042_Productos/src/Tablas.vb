@@ -15,6 +15,15 @@ Namespace Global.TypeAccess
         Public Shared Function GetSingle(ByVal id As Integer) As Single
             Return 0
         End Function
+        Public Shared Function GetValue(ByVal id As Integer) As Integer
+            Return 0
+        End Function
+        Public Shared Function GetInteger(ByVal id As Integer) As Integer
+            Return 0
+        End Function
+        Public Shared Function GetInt(ByVal id As Integer) As Integer
+            Return 0
+        End Function
     End Class
 
     Friend NotInheritable Class StringTable

@@ -9,8 +9,8 @@ Partial Class frm_ProdElaborado
         Me.lblProducto = New Label With {.Name = "lblProducto"}
         Me.cmdCancelarCod = New Button With {.Name = "cmdCancelarCod"}
         Me.grid_Codigos = New DataGridView With {.Name = "grid_Codigos", .AllowUserToAddRows = False}
-        Me.codbarras = New DataGridViewTextBoxColumn With {.Name = "codbarras", .HeaderText = "codbarras"}
-        Me.fechacodbarras = New DataGridViewTextBoxColumn With {.Name = "fechacodbarras", .HeaderText = "fechacodbarras"}
+        Me.codbarras = New DataGridViewTextBoxColumn With {.Name = "codbarras", .HeaderText = "codbarras", .DataPropertyName = "codbarras"}
+        Me.fechacodbarras = New DataGridViewTextBoxColumn With {.Name = "fechacodbarras", .HeaderText = "fechacodbarras", .DataPropertyName = "fechacodbarras"}
         Me.Label26 = New Label With {.Name = "Label26"}
         Me.Label25 = New Label With {.Name = "Label25"}
         Me.txtNuevoCodigo = New TextBox With {.Name = "txtNuevoCodigo"}
@@ -94,9 +94,9 @@ Partial Class frm_ProdElaborado
         Me.Button1 = New Button With {.Name = "Button1"}
         Me.gridIngredientes = New DataGridView With {.Name = "gridIngredientes", .AllowUserToAddRows = False}
         Me.grid_Productos = New DataGridView With {.Name = "grid_Productos", .AllowUserToAddRows = False}
-        Me.CodigoCliente = New DataGridViewTextBoxColumn With {.Name = "CodigoCliente", .HeaderText = "CodigoCliente"}
-        Me.Nombre = New DataGridViewTextBoxColumn With {.Name = "Nombre", .HeaderText = "Nombre"}
-        Me.Precio = New DataGridViewTextBoxColumn With {.Name = "Precio", .HeaderText = "Precio"}
+        Me.CodigoCliente = New DataGridViewTextBoxColumn With {.Name = "CodigoCliente", .HeaderText = "CodigoCliente", .DataPropertyName = "CodigoCliente"}
+        Me.Nombre = New DataGridViewTextBoxColumn With {.Name = "Nombre", .HeaderText = "Nombre", .DataPropertyName = "Nombre"}
+        Me.Precio = New DataGridViewTextBoxColumn With {.Name = "Precio", .HeaderText = "Precio", .DataPropertyName = "Precio"}
         Me.Label24 = New Label With {.Name = "Label24"}
         Me.txtnombre = New TextBox With {.Name = "txtnombre"}
         Me.Label2 = New Label With {.Name = "Label2"}
@@ -112,16 +112,16 @@ Partial Class frm_ProdElaborado
         Me.Label30 = New Label With {.Name = "Label30"}
         Me.gridIngDisponibles = New DataGridView With {.Name = "gridIngDisponibles", .AllowUserToAddRows = False}
         Me.lblTitIngDisponibles = New Label With {.Name = "lblTitIngDisponibles"}
-        Me.codclienteIngrediente = New DataGridViewTextBoxColumn With {.Name = "codclienteIngrediente", .HeaderText = "codclienteIngrediente"}
-        Me.nombreIngrediente = New DataGridViewTextBoxColumn With {.Name = "nombreIngrediente", .HeaderText = "nombreIngrediente"}
-        Me.codingrediente = New DataGridViewTextBoxColumn With {.Name = "codingrediente", .HeaderText = "codingrediente"}
-        Me.unidadmedida = New DataGridViewTextBoxColumn With {.Name = "unidadmedida", .HeaderText = "unidadmedida"}
+        Me.codclienteIngrediente = New DataGridViewTextBoxColumn With {.Name = "codclienteIngrediente", .HeaderText = "codclienteIngrediente", .DataPropertyName = "codclienteIngrediente"}
+        Me.nombreIngrediente = New DataGridViewTextBoxColumn With {.Name = "nombreIngrediente", .HeaderText = "nombreIngrediente", .DataPropertyName = "nombreIngrediente"}
+        Me.codingrediente = New DataGridViewTextBoxColumn With {.Name = "codingrediente", .HeaderText = "codingrediente", .DataPropertyName = "codingrediente"}
+        Me.unidadmedida = New DataGridViewTextBoxColumn With {.Name = "unidadmedida", .HeaderText = "unidadmedida", .DataPropertyName = "unidadmedida"}
         Me.frIngredientes = New Panel With {.Name = "frIngredientes"}
         Me.Label31 = New Label With {.Name = "Label31"}
-        Me.codclienteIng = New DataGridViewTextBoxColumn With {.Name = "codclienteIng", .HeaderText = "codclienteIng"}
-        Me.NombreIng = New DataGridViewTextBoxColumn With {.Name = "NombreIng", .HeaderText = "NombreIng"}
-        Me.CantidadIng = New DataGridViewTextBoxColumn With {.Name = "CantidadIng", .HeaderText = "CantidadIng"}
-        Me.codigoIngrediente = New DataGridViewTextBoxColumn With {.Name = "codigoIngrediente", .HeaderText = "codigoIngrediente"}
+        Me.codclienteIng = New DataGridViewTextBoxColumn With {.Name = "codclienteIng", .HeaderText = "codclienteIng", .DataPropertyName = "codclienteIng"}
+        Me.NombreIng = New DataGridViewTextBoxColumn With {.Name = "NombreIng", .HeaderText = "NombreIng", .DataPropertyName = "NombreIng"}
+        Me.CantidadIng = New DataGridViewTextBoxColumn With {.Name = "CantidadIng", .HeaderText = "CantidadIng", .DataPropertyName = "CantidadIng"}
+        Me.codigoIngrediente = New DataGridViewTextBoxColumn With {.Name = "codigoIngrediente", .HeaderText = "codigoIngrediente", .DataPropertyName = "codigoIngrediente"}
         Me.Label27 = New Label With {.Name = "Label27"}
         Me.txtStock = New Label With {.Name = "txtStock"}
         Me.txtSalida = New Label With {.Name = "txtSalida"}

@@ -34,7 +34,7 @@ Partial Public Class frm_ProductoLibro
     Public Sub CargarProveedores()
         Dim Top As Integer = 15
         Dim VarPanelesProveedores As List(Of Object) = New List(Of Object)
-        Dim DR As DataTableReader = DatabaseHelper.ConsultaBD_DataTableReader("SELECT Codigo, Nombre, Titular, Direccion, Telefono FROM Proveedores ORDER BY Nombre")
+        Dim DR As DataTableReader = DatabaseHelper.ConsultaBD_DataTableReader("SELECT Codigo, Nombre, Titular, Direccion, Telefono, Color FROM Proveedores ORDER BY Nombre")
         Dim varColorFondo As Color
 
 

@@ -15,7 +15,7 @@ Partial Public Class frm_ProductoLibro
         Dim v_Click As Boolean = DatabaseHelper.TieneTransacciones
         ' The grid is reloaded before MostrarProducto so the product is shown again from the saved
         ' data.
-        MainForm.cargarGridProductos(Connection, grid_Productos, ProductBindings, False, v_Click, ActualizarCoste, ActualizarPVP, ActualizarStock, ActualizarOferta)
+        MainForm.cargarGridProductos(Connection, grid_Productos, ProductBindings, False, v_Click, ActualizarCoste, ActualizarPVP, ActualizarStock)
         MostrarProducto()
     End Sub
     Private Sub OnColorButtonClick(sender As Object, e As EventArgs) Handles lblEjemploColor.Click, picColor.Click

@@ -12,3 +12,11 @@ CREATE TABLE IF NOT EXISTS Cajas (Identificador TEXT, CodEmpleadoAbierto INTEGER
 CREATE TABLE IF NOT EXISTS ProductosPanaderia (Codigo INTEGER, DescripcionPa TEXT, descripcion TEXT, Precio REAL, Iva REAL, CodigoIdeal TEXT, Costeproductobonificacion REAL, cCoste REAL, Seccion INTEGER, Proveedor INTEGER, cMerma REAL, cingredientes REAL, cCambiando REAL, cCongelado REAL, cCongelador REAL, cPreparar REAL, TipoSuma TEXT);
 CREATE TABLE IF NOT EXISTS PR_Ingredientes (Def_PR_Ingredientes INTEGER, Def_PR_Ingredientes_PR_Producto INTEGER, Codigo TEXT, Nombre TEXT, descripcion TEXT, Precio REAL, Unidad TEXT);
 CREATE TABLE IF NOT EXISTS Ingredientes (CodigoPadre INTEGER, CodigoHijo INTEGER, Cantidad REAL);
+-- Books (frm_ProductoLibro): seasons, authors, genres, languages, the publishers' touch panel, and the book data.
+CREATE TABLE IF NOT EXISTS Temporadas (Codigo INTEGER, Temporada TEXT);
+CREATE TABLE IF NOT EXISTS Autor (Id INTEGER, Autor TEXT);
+CREATE TABLE IF NOT EXISTS Genero (Id INTEGER, Genero TEXT);
+CREATE TABLE IF NOT EXISTS Lengua (Id INTEGER, Lengua TEXT);
+CREATE TABLE IF NOT EXISTS Editoriales (Codigo INTEGER, Nombre TEXT, Color TEXT);
+CREATE TABLE IF NOT EXISTS PvpProductosPapeleria (Codigo INTEGER, DescLibro TEXT, DescLibro2 TEXT, Codautor INTEGER, Editorial INTEGER, Isbn TEXT, IdIVA INTEGER, PvP REAL, Coste REAL, Seccion INTEGER, Proveedor INTEGER, TallaColor TEXT, CodigoBase TEXT, EsLibro BOOLEAN);
+CREATE TABLE IF NOT EXISTS IVAProductosPapeleriaTPV (Id INTEGER, IVA REAL);

@@ -16,6 +16,10 @@ Namespace My.Resources
         Friend ReadOnly Property idAyudaProductos As String = ""
         Friend ReadOnly Property rutaimagenesBotonesPrincipal As String = ""
         Friend ReadOnly Property lblTituloDev As String = ""
+        ' Imágenes de las fichas de libros y textil: marcadores en blanco.
+        Friend ReadOnly Property Libro_Imagen As System.Drawing.Bitmap = New System.Drawing.Bitmap(1, 1)
+        Friend ReadOnly Property Imagen_general As System.Drawing.Bitmap = New System.Drawing.Bitmap(1, 1)
+        Friend ReadOnly Property PVBarraProductosTextBriletro As System.Drawing.Bitmap = New System.Drawing.Bitmap(1, 1)
     End Module
 
 End Namespace
