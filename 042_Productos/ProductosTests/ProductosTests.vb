@@ -137,4 +137,15 @@ Public Class ProductosTests
         Assert.Equal("978-84", isbn.Text)
     End Sub
 
+    ' La ficha de textil genérico lista los productos de PvpProductosPapeleria con su impuesto y muestra el primero.
+    <Fact>
+    Public Sub TextilGenerico_MuestraElPrimeroConSuPrecio()
+        Ejecutar("INSERT INTO IVAProductosPapeleriaTPV (Id, IVA) VALUES (1, 21)", "INSERT INTO Marcas (Id, Marca) VALUES (1, 'Propia')", "INSERT INTO Autor (Id, Autor) VALUES (3, 'Taller')",
+                 "INSERT INTO PvpProductosPapeleria (Codigo, DescLibro, Codautor, IdIVA, PvP, EsLibro) VALUES (20, 'Camiseta', 3, 1, 15, False)")
+        Dim f = Productos.frm_ProductoTexGenerico.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim nombre = Ctl(Of TextBox)(f, "txtnombre"), precio = Ctl(Of TextBox)(f, "txtPrecio"), impuesto = Ctl(Of TextBox)(f, "txtImpuesto")
+        Assert.Equal({20}, Codigos(ListaAlMostrar(f)))
+        Assert.Equal({"Camiseta", "15", "21"}, {nombre.Text, precio.Text, impuesto.Text})
+    End Sub
+
 End Class

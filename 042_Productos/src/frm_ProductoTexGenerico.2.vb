@@ -125,7 +125,7 @@ Partial Public Class frm_ProductoTexGenerico
     ''' The flag is cleared before Close so it is already false while the form is closing.
     ''' </summary>
     Private Sub ExitAndClose(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_Salir.Click
-        _activeInstance = False
+        _activeInstance = Nothing
         Me.Close()
     End Sub
 
