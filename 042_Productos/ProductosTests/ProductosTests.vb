@@ -148,4 +148,14 @@ Public Class ProductosTests
         Assert.Equal({"Camiseta", "15", "21"}, {nombre.Text, precio.Text, impuesto.Text})
     End Sub
 
+    ' La ficha de talla y color lista los productos y muestra el primero. Su Load para antes, en el primer botón del
+    ' panel de proveedores, cuya alineación es un número oculto (0 aquí, que no es un ContentAlignment).
+    <Fact(Skip:="CargarProveedores sets the button alignment from the hidden number IntConstants.GetInteger(32216)")>
+    Public Sub TallaColor_MuestraElPrimero()
+        Dim f = Productos.frm_ProductoTexTallaColor.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim nombre = Ctl(Of TextBox)(f, "txtnombre")
+        Assert.Equal({10, 11, 12}, Codigos(ListaAlMostrar(f)))
+        Assert.Equal("Agua", nombre.Text)
+    End Sub
+
 End Class

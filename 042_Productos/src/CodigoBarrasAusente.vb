@@ -14,7 +14,7 @@ Namespace Global.CodigoBarras
     Friend Class frmImprimirProductos
         Inherits Form
         Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String,
-                       posicion As Point, medida As Size, producto As Integer)
+                       posicion As Point, medida As Size, producto As Integer, Optional unaEtiqueta As Boolean = False)
             Name = "frmImprimirProductos"
         End Sub
     End Class

@@ -63,6 +63,10 @@ Namespace Global.TypeAccess
         Public Shared ReadOnly Property BookProductForm As Productos.frm_ProductoLibro = Nothing
     End Class
 
+    Friend NotInheritable Class ImageHolder
+        Public Shared ReadOnly Property Image As System.Drawing.Image = Nothing
+    End Class
+
 End Namespace
 
 ''' <summary>Cómo se vende un producto: por unidades o por peso (columna Tipo).</summary>

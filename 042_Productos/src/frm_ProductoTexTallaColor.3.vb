@@ -27,7 +27,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim objListColores As New List(Of Object)
         Dim objdr As DataTableReader = _database.ConsultaBD_DataTableReader("SELECT COD_COLOR, DESCRIPCION FROM PRODUCTOS_ESTILISMO_DISEÑO_COLOR")
         While objdr.Read
-            CrearObjetoPanel(objpanel_Color, objdr("COD_PROD_TEXTIL"), objdr("NOMBRE"), "", objdr("COD_TALLA"))
+            CrearObjetoPanel(objpanel_Color, "", objdr("DESCRIPCION"), "", objdr("COD_COLOR"))
             AddHandler objpanel_Color.ClickBoton, AddressOf Me.AddAssignedColor
             objListColores.Add(objpanel_Color)
         End While
@@ -41,7 +41,7 @@ Partial Public Class frm_ProductoTexTallaColor
         _assignedSizes.Clear()
         Dim objdr As DataTableReader = _database.ConsultaBD_DataTableReader("SELECT P.COD_PROD_TEXTIL,P.NOMBRE, T.COD_TALLA, T.DESCRIPCION FROM PRODUCTOS_TEXTIL_TALLA T INNER JOIN PRODUCTOS_TEXTIL P ON T.COD_PROD_TEXTIL=P.COD_PROD_TEXTIL WHERE T.COD_PROD_TEXTIL = " & _productId & " ORDER BY T.DESCRIPCION ASC")
         While objdr.Read
-            CrearObjetoPanel(objpanel_TallaAsignada, "", objdr("DESCRIPCION"), "", objdr("COD_COLOR"))
+            CrearObjetoPanel(objpanel_TallaAsignada, "", objdr("DESCRIPCION"), "", objdr("COD_TALLA"))
             AddHandler objpanel_TallaAsignada.ClickBoton, AddressOf Me.RemoveAssignedSize
             _assignedSizes.Add(objpanel_TallaAsignada)
         End While
@@ -60,10 +60,10 @@ Partial Public Class frm_ProductoTexTallaColor
 
 
     ''' <summary>
-    ''' Maps a colour name to a drawing colour. Any name not listed returns the default Color, which
+    ''' Maps a colour name to a drawing colour. Any other value (the callers pass numbers) returns the default Color, which
     ''' is Color.Empty.
     ''' </summary>
-    Private Function GetColorForValue(ByVal pCodigoColor) As System.Drawing.Color
+    Private Function GetColorForValue(ByVal pCodigoColor As String) As System.Drawing.Color
         Select Case pCodigoColor
             Case "Aguamarina"
                 GetColorForValue = Color.Aquamarine
