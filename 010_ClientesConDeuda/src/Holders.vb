@@ -99,6 +99,32 @@ Namespace Global.Holders
                 Return Idioma
             End Get
         End Property
+        ' Los nombres con que los lee frmFechas: el idioma, el traductor, el disco y el procesador del coloreado.
+        Public ReadOnly Property Idioma_Sistema As String
+            Get
+                Return Idioma
+            End Get
+        End Property
+        Public Property Idiomas As Utilidades.Idiomas
+            Get
+                Return Traductor
+            End Get
+            Set(value As Utilidades.Idiomas)
+                Traductor = value
+            End Set
+        End Property
+        Public ReadOnly Property ConsultaBD As String
+            Get
+                Return Disco
+            End Get
+        End Property
+        Public ReadOnly Property bd_Config As String
+            Get
+                Return Procesador
+            End Get
+        End Property
+        ' Colores que frmFechas guarda para las demás pantallas.
+        Public colorletrafirma, colornormalbotones As Color
         Public Property Translator As Utilidades.Idiomas
             Get
                 Return Traductor
