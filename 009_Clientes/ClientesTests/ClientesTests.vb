@@ -64,4 +64,25 @@ Public Class ClientesTests
         Assert.NotSame(f, otra)
         otra.Close()
     End Sub
+    ' El visor de informes (frmGrafico) entrega al informe las filas de la tabla informes de Informes.accdb, en la
+    ' carpeta del programa.
+    <Fact>
+    Public Sub Grafico_EntregaAlInformeLasFilasDeInformes()
+        Dim ruta = IO.Path.Combine(Application.StartupPath, "Informes.accdb")
+        Try
+            Using inf As New OleDb.OleDbConnection("Data Source=" & ruta)
+                inf.Open()
+                Using cmd As New OleDb.OleDbCommand("INSERT INTO informes (Texto1, Numerico1) VALUES ('Ana', 30)", inf)
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+            Dim f As New Clientes.frmGrafico
+            f.Show()
+            Dim datos = Ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(f, "ReportViewer1").LocalReport.DataSources.Single(Function(d) d.Name = "Informes")
+            Assert.Equal({"Ana 30"}, CType(datos.Value, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("Texto1") & " " & r("Numerico1")))
+        Finally
+            IO.File.Delete(ruta)
+        End Try
+    End Sub
+
 End Class
