@@ -56,4 +56,15 @@ Public Class StockTests
         Ctl(Of Button)(menu, "cmdMovimientos").PerformClick()
         Assert.NotSame(f, Application.OpenForms.OfType(Of frmMovimientos)().Single())
     End Sub
+    ' El menú de stock del TPV: una sola ventana, que al cargar hace un botón por caja. No se puede construir: su Resize
+    ' compara WindowState con un número oculto (0 aquí, Normal) y vuelve a cambiar el tamaño, sin fin.
+    <Fact(Skip:="frmPrincipalTPV's Resize handler compares WindowState with the hidden number EmbeddedResourceReader.ReadInt32(6808) and resizes again: endless recursion")>
+    Public Sub MenuTPV_UnaSolaVentanaConUnBotonPorCaja()
+        Ejecutar("INSERT INTO cajas (Id_Caja, Caja, TextoLabel, TextoBoton, Color) VALUES (1, 'Caja', 'Tienda', 'Caja 1', '')")
+        Dim f = frmPrincipalTPV.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "es")
+        Assert.Same(f, frmPrincipalTPV.Instance(Nothing, "", "", Nothing, ""))
+        f.Show()
+        Assert.Equal({"Caja 1"}, f.CargarListaEmpleados().Cast(Of PanelTactil.ObjetoPanel)().Select(Function(b) b.TextoBoton))
+    End Sub
+
 End Class

@@ -7,7 +7,7 @@ CREATE TABLE IF NOT EXISTS CBarras (Codigo TEXT, FechaA DATETIME, Producto INTEG
 CREATE TABLE IF NOT EXISTS codBarras (Numero INTEGER, Codigo TEXT, FechaA DATETIME, Producto INTEGER, Productos INTEGER);
 CREATE TABLE IF NOT EXISTS DatosPrincipales (NomTienda TEXT, Tipo_Programa TEXT);
 CREATE TABLE IF NOT EXISTS DatosEmpresa (NumeroDecimales INTEGER, SegundoIvaVisible BOOLEAN, NomPrimerImpuesto TEXT);
-CREATE TABLE IF NOT EXISTS Cajas (Identificador TEXT, CodEmpleadoAbierto INTEGER);
+CREATE TABLE IF NOT EXISTS Cajas (Identificador TEXT, CodEmpleadoAbierto INTEGER, Id_Caja INTEGER, Caja TEXT, TextoLabel TEXT, TextoBoton TEXT, imagen TEXT, cColorFondoBoton TEXT, cColorMargenBoton TEXT, Color TEXT);
 -- The bakery's prepared products and their ingredients (frm_ProdElaborado).
 CREATE TABLE IF NOT EXISTS ProductosPanaderia (Codigo INTEGER, DescripcionPa TEXT, descripcion TEXT, Precio REAL, Iva REAL, CodigoIdeal TEXT, Costeproductobonificacion REAL, cCoste REAL, Seccion INTEGER, Proveedor INTEGER, cMerma REAL, cingredientes REAL, cCambiando REAL, cCongelado REAL, cCongelador REAL, cPreparar REAL, TipoSuma TEXT);
 CREATE TABLE IF NOT EXISTS PR_Ingredientes (Def_PR_Ingredientes INTEGER, Def_PR_Ingredientes_PR_Producto INTEGER, Codigo TEXT, Nombre TEXT, descripcion TEXT, Precio REAL, Unidad TEXT);
