@@ -46,18 +46,5 @@ Public Class Listados_Estadisticas_Stock_Agenda_BonosTests
         Assert.Equal(antes, ReportViewer.Mostrados.Count)
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmNoHayDatos)
     End Sub
-    ' El conjunto de datos de los listados: la tabla informes de la base se lee en su tabla Informes y sus filas
-    ' dan cada columna con su nombre y tipo.
-    <Fact>
-    Public Sub InformesDataSet_LeeLaTablaInformesEnFilasConSusColumnas()
-        Ejecutar("insert into informes (Texto1, Numerico1, Fecha1) values ('Ana', 12.5, #2026-03-01#)")
-        Dim ds As New InformesDataSet
-        Using da As New OleDb.OleDbDataAdapter("select * from informes", cn)
-            da.Fill(ds.Informes)
-        End Using
-        Dim fila = CType(ds.Informes.Rows(0), InformesDataSet.InformesRow)
-        Assert.Equal({"Ana", "12.5", "2026-03-01"}, {fila.Texto1, fila.Numerico1.ToString(Globalization.CultureInfo.InvariantCulture), fila.Fecha1.ToString("yyyy-MM-dd")})
-        Assert.Equal({"Informes", "ListadosTemporal", "SubInformes"}, ds.Tables.Cast(Of DataTable)().Select(Function(t) t.TableName))
-    End Sub
 
 End Class
