@@ -167,6 +167,18 @@ Public Class frmLupa
         Dim myComprobaciones As New Utilidades.Comprobaciones
         e.KeyChar = myComprobaciones.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
     End Sub
+    ''' <summary>Una tecla del teclado en pantalla: su Tag se escribe en la caja con el foco; "←" borra el último carácter.</summary>
+    Private Sub EscribirTeclado(tecla As Object)
+        If txtFoco Is Nothing Then Exit Sub
+        Dim texto As String = CType(tecla, Button).Tag.ToString
+        If txtFoco.SelectionLength = txtFoco.Text.Length Then txtFoco.Text = ""
+        If texto = "←" Then
+            If txtFoco.Text.Length > 0 Then txtFoco.Text = txtFoco.Text.Substring(0, txtFoco.Text.Length - 1)
+        Else
+            txtFoco.Text &= texto
+        End If
+        txtFoco.SelectionStart = txtFoco.Text.Length
+    End Sub
     Private Sub Teclado_Click(sender As Object, e As EventArgs) Handles Button12.Click, Button9.Click, Button10.Click, Button11.Click, Button6.Click, Button7.Click, Button8.Click, Button5.Click, Button4.Click, Button3.Click, Button13.Click, Button14.Click
         EscribirTeclado(sender)
     End Sub
@@ -311,7 +323,7 @@ Public Class frmLupa
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
                 sql = sql & " ,introducidoPorHost_item=" & FilaGridSelecionada.Cells("introducidoPorHost_item").Value & " " & vbCrLf
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.Database & "' AND num_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND num_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
                                          "", "", "", 0)
             End If
         Else
@@ -328,7 +340,7 @@ Public Class frmLupa
                 ' Here the number is matched against serie_factura_ventas, where the other branch
                 ' uses num_factura_ventas.
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.Database & "' AND serie_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND serie_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
                                          "", "", "", 0)
             End If
         End If

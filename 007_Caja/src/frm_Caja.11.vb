@@ -109,7 +109,7 @@ Partial Public Class frm_Caja
 
 
     Private Sub GridItemsCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridItems.CellClick
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             Dim Item As AppGlobals.BoundsRecord
             If AppGlobals.ReceiptFooter = LC_Presupuesto Then
                 With gridItems.Rows(e.RowIndex)

@@ -163,9 +163,9 @@ Partial Public Class frm_Caja
     Private Sub PaintTransparentSections(sender As Object, e As PaintEventArgs) Handles fr_ItemsTactil.Paint, Panel1.Paint, panelSecciones.Paint
         ' sender is typed Object, so BackColor and Name are resolved late-bound at run time. Every
         ' control wired here has both properties.
-        sender.BackColor = Color.Transparent
+        sender.BackColor = Drawing.Color.Transparent
         If sender.Name = "fr_ItemsTactil" Then
-            Me.panelSecciones.BackColor = Color.Transparent
+            Me.panelSecciones.BackColor = Drawing.Color.Transparent
         End If
     End Sub
 

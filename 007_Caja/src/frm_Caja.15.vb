@@ -170,15 +170,15 @@ Partial Public Class frm_Caja
 
     Private Sub MakeCustomerInfoTransparent(sender As Object, e As PaintEventArgs) Handles lblTopInfoClientes.Paint
         ' Reapplied on every paint, so a colour set elsewhere is replaced at the next repaint.
-        lblTopInfoClientes.BackColor = Color.Transparent
+        lblTopInfoClientes.BackColor = Drawing.Color.Transparent
     End Sub
 
     Private Sub MakeServiceInfoTransparent(sender As Object, e As PaintEventArgs) Handles lblTopInfoServ.Paint
-        lblTopInfoServ.BackColor = Color.Transparent
+        lblTopInfoServ.BackColor = Drawing.Color.Transparent
     End Sub
 
     Private Sub MakeProductInfoTransparent(sender As Object, e As PaintEventArgs) Handles lblTopInfoProductos.Paint
-        lblTopInfoProductos.BackColor = Color.Transparent
+        lblTopInfoProductos.BackColor = Drawing.Color.Transparent
     End Sub
 
     Private Sub ReprintTicket(sender As Object, e As EventArgs) Handles cmdReimprimir.Click

@@ -170,7 +170,7 @@ Partial Public Class frm_Caja
     Private Sub OpenMainForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bandera.Click
 
 
-        Dim frmIdioma = ConfRegional.frm_Principal.Instance(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.Database, AppGlobals.FormResizer, AppGlobals.DocumentPrefix)
+        Dim frmIdioma = ConfRegional.frm_Principal.Instance(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.FormResizer, AppGlobals.DocumentPrefix)
 
         frmIdioma.Show()
 

@@ -157,7 +157,7 @@ Partial Public Class frm_Caja
             ' colour with alpha forced to 255. CInt throws if the value is not numeric.
             If Tabla.Item(6).ToString.Length > 1 Then
                 'CARGAR ANTES LO MODIFICADO EN EL MASTER
-                colorUsar = Color.FromArgb(255, Color.FromArgb(CInt(Tabla.Item(6))))
+                colorUsar = Drawing.Color.FromArgb(255, Drawing.Color.FromArgb(CInt(Tabla.Item(6))))
             Else
                 'CARGAR COLOR NORMAL
                 IntColor = cod Mod 2
@@ -196,7 +196,7 @@ Partial Public Class frm_Caja
     End Sub
     Private Sub clickBoton(sender As Object, e As ObjetoPanel)
 
-        Dim color As Color = Color.White
+        Dim color As Color = Drawing.Color.White
         Dim objBoton As New ObjetoPanel
         objBoton = e
 
@@ -216,7 +216,7 @@ Partial Public Class frm_Caja
             ' A Region longer than one character is parsed as an integer colour with full alpha.
             ' CInt throws if it is not numeric. Otherwise the child gets white.
             If objprods_.Region.Length > 1 Then
-                color = Color.FromArgb(255, Color.FromArgb(CInt(objprods_.Region)))
+                color = Drawing.Color.FromArgb(255, Drawing.Color.FromArgb(CInt(objprods_.Region)))
             End If
 
             Me.lblInfoSeccion.Text = objprods_.Name
@@ -247,7 +247,7 @@ Partial Public Class frm_Caja
         Me.frDindep.BackColor = _colorizer.ObtenerColor_Resalto
         ' frCliente copies ChildPanel's current colour, so ChildPanel must already be coloured.
         Me.frCliente.BackColor = ChildPanel.BackColor
-        Me.frDeuda.BackColor = Color.FromArgb(255, 128, 128)
+        Me.frDeuda.BackColor = Drawing.Color.FromArgb(255, 128, 128)
         ' frDescuento copies frDeuda, so it must be set after frDeuda.
         Me.frDescuento.BackColor = Me.frDeuda.BackColor
         Me.Panel4.BackColor = _colorizer.ObtenerColor_MarcoBoton

@@ -33,7 +33,7 @@ Partial Public Class frm_Caja
         MostrarGrupo()
 
         ' White stays when there is no row or its Region is empty or DBNull.
-        Dim ColorCategoria As Color = Color.White
+        Dim ColorCategoria As Color = Drawing.Color.White
 
         If Not (_categoryRow Is Nothing) Then
             If Not _categoryRow.Region Is Nothing Then
@@ -42,7 +42,7 @@ Partial Public Class frm_Caja
                         ' Alpha is forced to 255 so a stored integer without alpha bits still
                         ' gives an opaque colour: "16711680" (0x00FF0000) becomes opaque red, not
                         ' transparent.
-                        ColorCategoria = Color.FromArgb(255, Color.FromArgb(CInt(_categoryRow.Region)))
+                        ColorCategoria = Drawing.Color.FromArgb(255, Drawing.Color.FromArgb(CInt(_categoryRow.Region)))
                     End If
                 End If
             End If

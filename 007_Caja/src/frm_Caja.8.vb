@@ -88,13 +88,13 @@ Partial Public Class frm_Caja
         For Each row As DataGridViewRow In gridConsumo.Rows
             If row.Cells("importe_recibido").Value.ToString.Length > 3 Then
                 If row.Cells("importe_recibido").Value > 0 Then
-                    row.DefaultCellStyle.BackColor = Color.Yellow
+                    row.DefaultCellStyle.BackColor = Drawing.Color.Yellow
                 End If
             End If
             If row.Cells("hz_tpv").Value.ToString.Length > 3 Then
                 ' This runs after the yellow check, so a row matching both rules ends up green.
                 If row.Cells("hz_tpv").Value.ToString.Contains("si") Then
-                    row.DefaultCellStyle.BackColor = Color.LightGreen
+                    row.DefaultCellStyle.BackColor = Drawing.Color.LightGreen
                 End If
             End If
         Next
