@@ -203,7 +203,7 @@ Partial Public Class ConexionBD
 
     End Function
 
-    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "")
+    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional ByVal Migracion As Boolean = False, Optional ByVal condicion As String = "")
         Dim consulta2 As String = StringResource.ReadString(5343)
         Dim DatosDesglosados() As String
         Dim Campos_Orig() As String
@@ -253,7 +253,7 @@ Partial Public Class ConexionBD
         End If
     End Sub
 
-    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "", Optional ByVal GeneraIncidencia As Boolean = False, Optional ByVal CodIncidencia As String = "", Optional ByVal DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
+    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional ByVal Migracion As Boolean = False, Optional ByVal condicion As String = "", Optional ByVal GeneraIncidencia As Boolean = False, Optional ByVal CodIncidencia As String = "", Optional ByVal DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
         Dim consulta2 As String = StringResource.ReadString(5343)
         Dim DatosDesglosados() As String
         Dim Campos_Orig() As String

@@ -1,5 +1,5 @@
 ''' <summary>Constantes que comparten las partes.</summary>
-Public NotInheritable Class Constantes
+Partial Public NotInheritable Class Constantes
 
     ' Nombres cortos de los programas (el nombre de su base de datos).
     Public Const COMARE_TPV As String = "COMARE_TPV"

@@ -20,7 +20,7 @@ Public Class ConexionNet
     End Function
 End Class
 
-Public Class FuncionesComunes
+Partial Public Class FuncionesComunes
     Public Shared Function TieneActivadoVeriFactu(bd As ConexionNet) As Boolean
         Dim filas = bd.Leer("SELECT Valor FROM varios_param WHERE Param='PreferenciasVeriFactu'").Rows
         Return filas.Count > 0 AndAlso filas(0)("Valor").ToString() = "SI"

@@ -39,7 +39,7 @@ Namespace My
     End Class
 End Namespace
 
-Namespace Global.App
+Namespace My
     
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
