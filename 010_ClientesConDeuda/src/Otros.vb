@@ -1,4 +1,5 @@
-' Clases de otras partes que no están en este repositorio (Ticket, EnvioMensajes) y los ajustes de la
+' Clases de otras partes que no están en este repositorio (Ticket, EnvioMensajes; la impresora Ticket.Imprimir
+' está en stubs/PartesAusentes) y los ajustes de la
 ' aplicación (My.Settings), con solo lo que esta parte usa.
 
 Namespace My
@@ -22,16 +23,6 @@ Namespace Global.Ticket
         End Sub
     End Class
 
-    ''' <summary>La impresora de tickets: guarda en Impresos las líneas de cada ticket que imprime.</summary>
-    Public Class Imprimir
-        Public Shared ReadOnly Impresos As New List(Of String)
-        Public Sub New(bd As Utilidades.ConexionBD, empresa As String, decimales As Integer)
-        End Sub
-        Public Sub ImprimirTicketCobroDeuda(impresora As String, texto As String, cliente As Long, deuda As Double, pagado As String,
-                                            importePagado As String, pendiente As String, moneda As String, simbolo As String)
-            Impresos.Add(String.Join(vbTab, {impresora, texto, CStr(cliente), CStr(deuda), pagado, importePagado, pendiente, moneda, simbolo}))
-        End Sub
-    End Class
 End Namespace
 
 Namespace Global.EnvioMensajes
