@@ -6,9 +6,6 @@ Public Class frmPedirClave
     Private Shared _Instance As frmPedirClave
     'CONTROL DE INTENTOS DE ENTRADA
     Private Intentos As Integer = 0
-    ' El idioma del formulario tal como está diseñado y el de partida del programa (español).
-    Private ReadOnly LCID_Actual As Integer = Globalization.CultureInfo.CurrentUICulture.LCID
-    Private Const LCID_Defecto As Integer = 3082
 
     Public Sub New(posicion As Point, tamaño As Size, Optional ClaveDireccion As Boolean = False)
         MyBase.New()

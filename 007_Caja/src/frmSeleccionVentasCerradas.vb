@@ -1,8 +1,8 @@
 Imports App
 
 ''' <summary>
-''' Las ventas ya cerradas, para modificar o abonar la que se elige: Valor es su número y tipoVenta su tipo
-''' (Boleta o Factura).
+''' Las ventas ya cerradas, para modificar o abonar la que se elige: Valor es su número, tipoVenta su tipo
+''' (Boleta o Factura) y esBoleta si es una boleta.
 ''' </summary>
 Public Class frmSeleccionVentasCerradas
     Inherits System.Windows.Forms.Form
@@ -13,6 +13,12 @@ Public Class frmSeleccionVentasCerradas
 
     Public Property Valor As Long = 0
     Public Property tipoVenta As String = ""
+
+    Public ReadOnly Property esBoleta As Boolean
+        Get
+            Return tipoVenta = "Boleta"
+        End Get
+    End Property
 
     Public Sub New(posicion As Point, tamaño As Size, titulo As String)
         StartPosition = FormStartPosition.Manual

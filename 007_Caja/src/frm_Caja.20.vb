@@ -5,18 +5,14 @@ Imports PanelTactil
 
 ' Lo que el código de frm_Caja llama y ningún fichero tenía: el arranque del formulario (lanzarPrincipal,
 ' AbroConexionInformes, obtenerNombreBD, CargarDatosIniciales), el empleado y el cliente de la venta, los
-' grupos de artículos y sus botones táctiles, la configuración de la caja y los textos de sus avisos.
+' grupos de artículos y sus botones táctiles, la configuración de la caja y los textos de sus avisos. Las
+' constantes que aquí valen lo que dice el código que las usa tapan las vacías de Constantes/ConstantesPantallas.
 Partial Public Class frm_Caja
     Inherits System.Windows.Forms.Form
 
 #Region "Búsqueda de clientes (005): columnas de la fila elegida unidas por ""_"", """" pide un cliente nuevo"
 
     Private Const gSeparadorTagCliente As String = "_"
-
-    Private Enum gTagCliente
-        id_cliente = 0
-        codigo = 0
-    End Enum
 
     Private NotInheritable Class rutaSiguiente
         Public Const Nuevo As String = ""
@@ -31,40 +27,18 @@ Partial Public Class frm_Caja
 
 #Region "Valores de la caja"
 
-    ' Vista de los artículos: 0 la táctil (AppGlobals.RetryCount, leído de la configuración).
-    Private Enum TipoItem
-        SERVICIO = 0
-        CLASICA = 1
-    End Enum
-
     ' Tipos de licencia que da Utilidades1.ObtenerTipoLic.
     Private NotInheritable Class TipoLicencia
         Public Const activacion_provisional As String = "2"
     End Class
 
-    ' Lo que frm_Caja.S pide por número: sus valores no están en este repositorio.
-    Private Shared Function S(numero As Integer) As String
-        Return String.Empty
-    End Function
-
-    Private Const GC_Si As String = "S"
-    Private Const VERDADERO As String = "verdadero"
-    Private Const gEstadoCerrada As String = "cerrada"
-    Private Const LC_Presupuesto As String = "PRESUPUESTO"
     Private Const ModificacionPresupuestos As String = "PRESUPUESTOS"
-    Private Const ClientePrivado As String = "0"
-    Private Const gEmpresaNombre As String = "EMPRESA"
-    Private Const CLIENTE_MOSTRADOR As Long = 0
-    Private Const ID_NO_VALIDO As Long = -1
-    Private Const BORDE_FORMULARIO As Integer = 4
-    Private Const BAJADA_DE_PANELES As Integer = 10
+    ' Separa el código, el texto y la importancia de una observación (AppGlobals.UpdateObservation).
     Private Const codigoSeparador As String = "|"
+    ' La parte de la sentencia de las secciones táctiles que da su color de fondo: ninguno.
+    Private Const ColorFondoEstandar As String = "''"
     Private Const ventaFiscal As Boolean = True
     Private Const ImprimirTicketFinVenta As Boolean = True
-    Private Const ColorFondoEstandar As String = "''"
-    Private Const FORMA_PAGO As String = "Forma de pago: "
-    Private Const FORMA_PAGO_DEFECTO As String = "Forma de pago: EFECTIVO"
-    Private Const Caja_Nombre_Formulario As String = "Caja"
     Private Const SQLClientesSelectCod As String = "SELECT Codigo AS pc_codigo, Nombre AS pc_nombre, Apellido AS pc_apellidos, Ruc AS pc_campo_cliente, 0 AS pc_tienedeposito, 0 AS pn_descuento, 0 AS porcdescuentofichcliente FROM CLIENTES WHERE Codigo = "
 
     ' Moneda de la venta: la de la configuración regional.
@@ -84,35 +58,17 @@ Partial Public Class frm_Caja
         End Get
     End Property
 
-    ' Tipos de consumo de frmInfoConsumos y el grupo con el que se vende cada uno.
-    Private Const Consumo As String = "Consumo"
-    Private Const Ingreso As String = "Ingreso"
-    Private Const Consumos_propios As String = "S"
-    Private Const Obsequios_recibidos As String = "PV"
-    Private Const Todo As String = "S"
-    Private Const Bono As String = "PV"
+    ' Lo que frmInfoConsumos deja en TipoBono.
+    Private Const Consumo As String = "Servicio"
+    Private Const Ingreso As String = "Familiar"
 
-    Private NotInheritable Class MensajesVarios
-        Public Const Consumos_Bonos As String = "Consumo de bonos"
-        Public Const Dar_Consumo_PackSpa As String = "Consumo de packs spa"
-        Public Const Dar_Consumo_Bono As String = "Consumo de packs de servicios"
-    End Class
-
-    Private NotInheritable Class ACCS
-        Public Shared ReadOnly Property SimboloMoneda As String
-            Get
-                Return Globalization.RegionInfo.CurrentRegion.CurrencySymbol
-            End Get
-        End Property
-    End Class
-
-    ' Tipos de los listados "Top" (AppGlobals.LoadReportGrid).
+    ' Los listados "Top", en el orden de los de AppGlobals.LoadReportGrid.
     Private NotInheritable Class ProductosSqlSvr
         Public NotInheritable Class TipoDato
-            Public Const SERVICIOS As String = "SERVICIOS"
-            Public Const PRODUCTOS As String = "PRODUCTOS"
-            Public Const PACKS As String = "PACKS"
-            Public Const CLIENTES As String = "CLIENTES"
+            Public Const SERVICIOS As String = "Rubro"
+            Public Const PRODUCTOS As String = "Local"
+            Public Const PACKS As String = "Vendedor"
+            Public Const CLIENTES As String = "Cliente"
         End Class
     End Class
 
@@ -128,10 +84,6 @@ Partial Public Class frm_Caja
 
     Private Const ModificandoVentaRealizada As String = "No se puede hacer mientras se modifica una venta cerrada."
     Private Const IngresoDatos As String = "Caja"
-    Private Const SIN_PERMISO_DE_ACCION As String = "No se puede hacer mientras se modifica una venta cerrada."
-    Private Const NO_VALIDO_CLIENTE_EMPLEADO As String = "El cliente no es válido."
-    Private Const gAVISO_NO_PERMITIDO_EN_CAJAS_CERRADAS As String = "No se puede hacer mientras se modifica una venta cerrada."
-    Private Const gTextoAdvertencia As String = "Advertencia"
 
     Private NotInheritable Class Principal
         Public Shared ReadOnly Property nomEmpresa As String
@@ -139,11 +91,6 @@ Partial Public Class frm_Caja
                 Return AppGlobals.BusinessName
             End Get
         End Property
-    End Class
-
-    Private NotInheritable Class Idioma
-        Public Const msg_NoModVtaCerrada As String = "No se puede hacer mientras se modifica una venta cerrada."
-        Public Const msg_AttencionTitulo As String = "Atención"
     End Class
 
     Private NotInheritable Class _FRPrincipal
@@ -157,7 +104,7 @@ Partial Public Class frm_Caja
         End Class
     End Class
 
-    ' Traducción de un texto suelto: la de TRADUCIDO cuando el idioma no es el de partida.
+    ' Un texto suelto en el idioma de la caja: los textos están escritos en el de partida (español).
     Private NotInheritable Class Diccionario
         Public Shared Function Traduccion_Literal(texto As String) As String
             Return texto
@@ -282,10 +229,9 @@ Partial Public Class frm_Caja
         Return UCase(nombre)
     End Function
 
-    ''' <summary>Tras elegir empleado: la configuración de la caja, la vista de artículos y las secciones táctiles.</summary>
+    ''' <summary>Tras elegir empleado: la configuración de la caja y el número de ventas activas.</summary>
     Public Sub CargarDatosIniciales()
         AppGlobals.LoadBillingSettings(AppGlobals.Database, AppGlobals.DeviceId)
-        CargarPanelesSecciones()
         cmd_VentasActivas.Text = cmd_VentasActivas.Text.Substring(0, cmd_VentasActivas.Text.IndexOf("(") + 1) & AppGlobals.CurrentSale.ObtenerCantidadVentasActivas(AppGlobals.Database) & ")"
     End Sub
 
@@ -358,9 +304,9 @@ Partial Public Class frm_Caja
         MostrarTarifa(color)
     End Sub
 
-    ''' <summary>Tras cambiar los colores: los botones de las secciones, con los colores nuevos.</summary>
+    ''' <summary>Tras cambiar los colores: los botones de los artículos, con los colores nuevos.</summary>
     Private Sub RefreshPendingItems()
-        CargarPanelesSecciones()
+        MostrarTarifa(Drawing.Color.White)
     End Sub
 
     ''' <summary>El tiempo transcurrido de la promoción en la etiqueta.</summary>
