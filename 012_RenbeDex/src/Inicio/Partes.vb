@@ -33,6 +33,7 @@ Namespace Inicio
             {"Etiquetas", "Etiquetas.FrmMenu, Etiquetas", "conexion disco proc tamaño idioma"},
             {"EnvioMensajes", "EnvioMensajes.frmPrincipal, EnvioMensajes", "conexion disco proc tamaño idioma"},
             {"Configuracion", "Configuracion.frm_Principal, Configuracion", "conexion disco proc tamaño idioma"},
+            {"Caja", "Caja.frm_Caja, Caja", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
