@@ -709,6 +709,10 @@ Partial Public Class frm_Caja
         Me.grid_Detalles.AllowUserToAddRows = False
         Me.grid_Detalles.RowHeadersVisible = False
         Me.grid_Detalles.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.nombre_item, Me.precio_unit_item, Me.unidades_item, Me.nomempleado_item, Me.Precio, Me.descuento_item, Me.recargo_item, Me.borrar_item, Me.Num_Factura, Me.ProductoDeMenu, Me.Menu_item, Me.CodMenu_item, Me.impuesto_item, Me.servido, Me.tipoimpuesto_item, Me.codempleado_item, Me.tipo_venta_item, Me.codfamilia_item, Me.tienda, Me.impuesto_2_item, Me.tipoimpuesto_2_item, Me.presupuesto_item, Me.indice_item, Me.NumFacturaPack_Consumo, Me.Coste_item, Me.MargenComercial_Item, Me.codigo_item})
+        ' Las columnas que la venta (Venta) y la lupa (frmLupa) leen y escriben por su nombre en las líneas.
+        For Each nombre As String In New String() {"A_PagarProd", "ArticulosId", "cant", "Cantidad", "CantidadADescontar", "ClaveProdSAT", "ClaveSAT", "cod_empleado", "cod_o_serie", "CodArticulo", "CodigoServicio", "Concepto", "CP", "DatagridviewTxtcodprod", "DatagridviewTxtDescripcion", "DatagridviewTxtNumFila", "DatagridviewTxtTotal", "Dato4", "descripcion", "DescripcionPromocion", "Donativo", "Estatus", "factor_iva_item", "factor_recargo_item", "Grupo", "id", "ID_Detalle", "IdCliente", "IdTipoPromocion", "IdTipoServicio", "Importe", "ImporteDescuento", "IntroducidoPorHost_item", "ISR", "IVAImporte", "linea", "Marca", "Nombre", "NumVenta", "PorcDescuento", "PorcIVA", "PrecioUnitario", "PVP_item", "PVPConImpuestos_item", "PVPConImpuestos_item_plano", "Tipo", "TipoServicio", "UnidadMed"}
+            Me.grid_Detalles.Columns.Add(nombre, nombre)
+        Next
         Me.grid_Detalles.Location = New System.Drawing.Point(0, 106)
         Me.grid_Detalles.Size = New System.Drawing.Size(620, 290)
         Me.Panel2.Name = "Panel2"
