@@ -1,0 +1,78 @@
+Imports System.Runtime.Serialization
+Imports System.Windows.Forms
+Imports App
+
+''' <summary>
+''' La venta (Caja.Venta) sobre una base de datos nueva. New Venta lee primero el ajuste del sorteo semanal con
+''' una consulta cuyo texto no está en el repositorio (vacía), y ahí se para; las pruebas empiezan detrás de ese
+''' paso, con una Venta sin constructor, y llaman a los métodos que la caja y 004 le piden.
+''' </summary>
+Public Class VentaTests
+    Inherits PruebaConBaseDatos
+
+    Private ReadOnly bd As Utilidades.ConexionBD
+    Private ReadOnly venta As Caja.Venta = CType(FormatterServices.GetUninitializedObject(GetType(Caja.Venta)), Caja.Venta)
+
+    Public Sub New()
+        bd = New Utilidades.ConexionBD(cn)
+        AppGlobals.Database = bd
+        AppGlobals.Connection = cn
+    End Sub
+
+    <Fact>
+    Public Sub CuentaSoloLasVentasActivasDeUnaCajaYDeUnCliente()
+        Ejecutar("INSERT INTO cajaVentasEnc VALUES (1, 'Activo', 1, 5)", "INSERT INTO cajaVentasEnc VALUES (2, 'Activo', 0, 5)",
+                 "INSERT INTO cajaVentasEnc VALUES (3, 'Activo', 1, 1)", "INSERT INTO cajaVentasEnc VALUES (4, 'Cerrado', 1, 5)")
+        Assert.Equal(1, venta.ObtenerCantidadVentasActivas(bd))
+    End Sub
+
+    <Fact>
+    Public Sub QuitarUnaLineaBorraSusComisionesYCancelarLaVentaBorraElResto()
+        Ejecutar("INSERT INTO Detalle_Factura_Temp VALUES (7, 10, 'Servicio', 3, 1)", "INSERT INTO Detalle_Factura_Temp VALUES (7, 11, 'Producto', 3, 2)",
+                 "INSERT INTO Detalle_Factura_Temp VALUES (8, 10, 'Servicio', 3, 1)",
+                 "INSERT INTO Ventas_Compartidas_temp VALUES (7, 10, 0, 'Servicio', 0)", "INSERT INTO Ventas_Compartidas_temp VALUES (7, 11, 0, 'Producto', 0)",
+                 "INSERT INTO Ventas_Compartidas_temp VALUES (7, 10, 1, 'Servicio', 0)")
+        venta.BorrarDetalle_Factura_Temp(bd, 7, 10, "Servicio", 3, 1)
+        Assert.Equal(11L, CLng(Leer("SELECT Codigo FROM Detalle_Factura_Temp WHERE Num_Venta = 7")))
+        Assert.Equal(2L, CLng(Leer("SELECT COUNT(*) FROM Ventas_Compartidas_temp WHERE Num_Venta = 7")))
+
+        venta.BorrarDetalle_Factura_Temp(bd, 7)
+        venta.BorrarCabecera_Factura_Temp(bd, 7)
+        Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Detalle_Factura_Temp WHERE Num_Venta = 7")))
+        Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Ventas_Compartidas_temp WHERE Num_Venta = 7")))
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM Detalle_Factura_Temp WHERE Num_Venta = 8")))
+    End Sub
+
+    <Fact>
+    Public Sub AbreElCajonConElDesgloseDeLaVentaAlReves()
+        AppGlobals.SupportEmail = "31"
+        Ejecutar("INSERT INTO tblVentas (nVenta, DesgloseCajetin, SaldoPrevistoEnCaja, CajetinMonedas) VALUES ('31', '10,5,2', '150', 'COM3')",
+                 "INSERT INTO tblVentas (nVenta, CajetinMonedas) VALUES ('32', 'COM4')")
+        Dim abiertas = Ticket.CajonMonedas.Aperturas.Count
+        venta.AbrirCajetin(bd, cn)
+        Assert.Equal({"COM3", "150", "", "", "2", "5", "10"}, Ticket.CajonMonedas.Aperturas.Last())
+        Assert.Equal(1, Application.OpenForms.Count)
+
+        AppGlobals.SupportEmail = "32"
+        venta.AbrirCajetin(bd, cn)
+        Assert.Equal(abiertas + 1, Ticket.CajonMonedas.Aperturas.Count)
+    End Sub
+
+    <Fact>
+    Public Sub UnaVentaConAlgunaCabeceraCerradaEsBoletaYSuFechaSeBuscaPorBoletaOFactura()
+        Ejecutar("INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (5, 50, 500, #03/02/2024#, False)",
+                 "INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (5, 51, 501, #04/02/2024#, True)",
+                 "INSERT INTO Caja_Cabecera (Num_Venta, Esta_cerrada) VALUES (6, False)")
+        Assert.True(venta.VentaYaCerradaEsBoleta(bd, 5))
+        Assert.False(venta.VentaYaCerradaEsBoleta(bd, 6))
+        Assert.Equal(#4/2/2024#, venta.obtenerFechaVentaYaCerrada(bd, 501, True))
+        Assert.Equal(#3/2/2024#, venta.obtenerFechaVentaYaCerrada(bd, 50, False))
+        Assert.Equal(Date.Now.Date, venta.obtenerFechaVentaYaCerrada(bd, 501, False))
+    End Sub
+
+    <Fact>
+    Public Sub ElImpuestoDeUnaLineaSeSacaOSeSumaYSeTruncaADosDecimales()
+        Assert.Equal(1.73, venta.ObtenerValorImpuesto(True, 10, 21))
+        Assert.Equal(21.0, venta.ObtenerValorImpuesto(False, 100, 21))
+    End Sub
+End Class
