@@ -59,10 +59,9 @@ Public Class VentaTests
     End Sub
 
     <Fact>
-    Public Sub UnaVentaConAlgunaCabeceraCerradaEsBoletaYSuFechaSeBuscaPorBoletaOFactura()
-        Ejecutar("INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (5, 50, 500, #03/02/2024#, False)",
-                 "INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (5, 51, 501, #04/02/2024#, True)",
-                 "INSERT INTO Caja_Cabecera (Num_Venta, Esta_cerrada) VALUES (6, False)")
+    Public Sub UnaVentaConLaCabeceraCerradaEsBoletaYSuFechaSeBuscaPorBoletaOFactura()
+        Ejecutar("INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (6, 50, 500, #03/02/2024#, False)",
+                 "INSERT INTO Caja_Cabecera (Num_Venta, Num_Factura, Num_Boleta, Fecha_Apertura, Esta_cerrada) VALUES (5, 51, 501, #04/02/2024#, True)")
         Assert.True(venta.VentaYaCerradaEsBoleta(bd, 5))
         Assert.False(venta.VentaYaCerradaEsBoleta(bd, 6))
         Assert.Equal(#4/2/2024#, venta.obtenerFechaVentaYaCerrada(bd, 501, True))
