@@ -130,7 +130,7 @@ Partial Public Class frmCobrar_Estetica
     Private Sub OnGiftCardPaymentClick(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPagoTarjetaRegalo.Click
         Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
         Dim tamano As New Size(Me.Width - posicion.X, Me.Height - fr_SeparacionH1.Height)
-        Dim frmSeleccion As New frmSelTarjetaRegalo(posicion, tamano)
+        Dim frmSeleccion As New ClientesConDeuda.frmSelTarjetaRegalo(posicion, tamano)
 
         If CInt(frmSeleccion.ShowDialog()) = EmbeddedData.ReadInt32(20412) Then
             _clientId = frmSeleccion.IdCliente

@@ -18,7 +18,13 @@ Partial Public Class frmCobrar_Estetica
 #Region "Declaraciones"
 
 #Region "Enumeraciones"
-
+    ' Códigos de Tb_Forma_Pago que el cobro trata aparte (los de SeleccionFPago).
+    Private Enum FormaPagoTipo
+        btnPagoMixtoV = 3
+    End Enum
+    Private Enum BotonOpcionesVentaTipo
+        btnPagaraVisaVenta = 2
+    End Enum
 #End Region
 
 #End Region
@@ -55,11 +61,11 @@ Partial Public Class frmCobrar_Estetica
 
                 Else
                     'Se debe comprobar primero si es modo estética
-                    If _cachedCustomer.DestacarPoliticaEfectivo And _cachedCustomer.sumDeudaCobrar > 0 Then
+                    If _cachedCustomer.IsEnabled And _cachedCustomer.Amount > 0 Then
                         frInfoDinDep.Top = Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height
                         frInfoDinDep.Left = Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width
-                        txtDinDep.Text = FormatNumber(_cachedCustomer.sumDeudaCobrar, AppGlobals.NumberFormat, TriState.True, TriState.False, TriState.True)
-                        lblNomclienteDindep.Text = _cachedCustomer.nomcliente & " " & _cachedCustomer.apellidosCliente
+                        txtDinDep.Text = FormatNumber(_cachedCustomer.Amount, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
+                        lblNomclienteDindep.Text = _cachedCustomer.Title & " " & _cachedCustomer.Description
                         frInfoDinDep.Visible = True
                         ' While the pending debt is shown, the amount handed over cannot be typed.
                         Me.txtEntrega.ReadOnly = True
@@ -153,7 +159,7 @@ Partial Public Class frmCobrar_Estetica
                 ' Difference between the two invoice amounts, shown as the total. For example, 50
                 ' - 80 gives -30.
                 ImporteDeLaFecuraRabaCoDC = dblFacRabas - lFacRabas
-                Me.txtTotal.Text = FormatNumber(ImporteDeLaFecuraRabaCoDC, AppGlobals.NumberFormat, TriState.True, TriState.False, TriState.True)
+                Me.txtTotal.Text = FormatNumber(ImporteDeLaFecuraRabaCoDC, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
                 ' With a negative total, the cash-entry and change fields are hidden and only the
                 ' finish button is left.
                 If ImporteDeLaFecuraRabaCoDC < 0 Then
@@ -221,7 +227,7 @@ Partial Public Class frmCobrar_Estetica
         If codigo = 3 Then
             Me.frPagoMixto.Top = Me.Label2.Top
             Me.frPagoMixto.Visible = True
-            Me.txtEntrega.Text = FormatNumber(0, AppGlobals.NumberFormat, TriState.True, TriState.False, TriState.True)
+            Me.txtEntrega.Text = FormatNumber(0, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
 
             txtMixtoTarjeta.Focus()
 
@@ -269,7 +275,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub HandleEntregaKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEntrega.KeyPress, txtMixtoEfectivo.KeyPress, txtMixtoTarjeta.KeyPress
         ' Enter acts only when the text length equals _longitudCodigosTEXT. Any other key goes
-        ' through textoNumerico, which filters the characters allowed for AppGlobals.NumberFormat.
+        ' through textoNumerico, which filters the characters allowed for AppGlobals.SessionTimeout.
         If (CBool(sender.TextLength = _longitudCodigosTEXT) And (e.KeyChar = Convert.ToChar(Keys.Return))) Then
             If Me.cmdTerminarVenta.Visible Then
                 cmdTerminarVenta_Click(cmdTerminarVenta, EventArgs.Empty)
@@ -289,7 +295,7 @@ Partial Public Class frmCobrar_Estetica
         Else
             If txtEntrega.SelectionLength = Len(txtEntrega.Text) Then txtEntrega.Text = ""
             Dim comprobar As New Utilidades.Comprobaciones
-            e.KeyChar = comprobar.textoNumerico(e.KeyChar, sender, AppGlobals.NumberFormat)
+            e.KeyChar = comprobar.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
         End If
 
     End Sub

@@ -65,14 +65,14 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub cmdTerminarVenta_Click(sender As System.Object, e As System.EventArgs) Handles cmdTerminarVenta.Click
         Dim realizarCobro As Boolean = True
-        ' Gift-card and deposit sales close with Yes without the invoice checks below.
+        ' Gift-card and deposit sales close with OK without the invoice checks below.
         If _hasLoyaltyCard Then
             FinalizarTarjetaRegalo()
-            DialogResult = Windows.Forms.DialogResult.Yes
+            DialogResult = Windows.Forms.DialogResult.OK
             Close()
         ElseIf _isClosing Then
             FinalizarDineroDeposito()
-            DialogResult = Windows.Forms.DialogResult.Yes
+            DialogResult = Windows.Forms.DialogResult.OK
             Close()
         Else
             If AppGlobals.RoundTotals Or AppGlobals.UseCompactLayout Then
@@ -99,7 +99,7 @@ Partial Public Class frmCobrar_Estetica
                 ' sale.
                 cmdTerminarVenta.Visible = False
                 FinalizarVenta()
-                DialogResult = Windows.Forms.DialogResult.Yes
+                DialogResult = Windows.Forms.DialogResult.OK
                 Close()
             Else
                 MsgBox("No hay una deuda pendiente", MsgBoxStyle.Critical, "Error")
@@ -117,11 +117,11 @@ Partial Public Class frmCobrar_Estetica
         Dim montoPendiente As Double = obtenerValorPendiente()
         Dim frD As New frmInfoDeuda(pPoint, pSize, _amountDue, _clientFullName, montoPendiente)
         Dim resp = frD.ShowDialog
-        If resp = Windows.Forms.DialogResult.Yes Then
+        If resp = Windows.Forms.DialogResult.OK Then
             ' This flag is set before FinalizarVenta runs.
             _autoClose = CBool(EmbeddedData.ReadInt32(15016))
             FinalizarVenta()
-            DialogResult = Windows.Forms.DialogResult.Yes
+            DialogResult = Windows.Forms.DialogResult.OK
             Close()
         End If
     End Sub

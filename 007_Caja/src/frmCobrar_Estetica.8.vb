@@ -147,7 +147,7 @@ Partial Public Class frmCobrar_Estetica
             Dim entidad As New ReportData(Connection, Database, dt("ID"), dt("NIF"), dt("NOMBRECOMERCIAL"), dt("RAZONSOCIAL"), dt("Esta_activo"), IIf(IsDBNull(dt("IMPTE_DEUDA")), 0, dt("IMPTE_DEUDA")), IIf(IsDBNull(dt("IMPTE_ACUMULADO")), 0, dt("IMPTE_ACUMULADO")))
             ' The sale header is assigned to the customer only when LicenseLimit equals
             ' _sinDefinir.
-            If LicenseLimit = AppGlobals.Value._sinDefinir Then
+            If LicenseLimit = True Then
                 CurrentSale.AsignarClienteCabeceraFactura(Database, LicenseLimit, entidad.Id)
             End If
 

@@ -86,7 +86,7 @@ Partial Public Class frmCobrar_Estetica
                     " Where numvale=" & CLng(Val(numvale))
 
 
-        Dim dtLocal = ConsultaBD_DataTableReader(strSQL)
+        Dim dtLocal = AppGlobals.Database.ConsultaBD_DataTableReader(strSQL)
 
         'Ahora ya tengo montado el sql y recorro los datos
         If dtLocal.Read() Then
@@ -137,7 +137,7 @@ Partial Public Class frmCobrar_Estetica
                 " AND v.noCobrar = 0"
 
 
-        Dim dtLocal = ConsultaBD_DataTableReader(strSQL)
+        Dim dtLocal = AppGlobals.Database.ConsultaBD_DataTableReader(strSQL)
 
         'Ahora ya tengo montado el sql y recorro los datos
         If dtLocal.Read() Then
@@ -195,7 +195,7 @@ Partial Public Class frmCobrar_Estetica
                                 " FROM facturas f" &
                                 " WHERE f.numFactura=" & numFacturaAplicada
 
-                    dtLocal = ConsultaBD_DataTableReader(strSQL)
+                    dtLocal = AppGlobals.Database.ConsultaBD_DataTableReader(strSQL)
 
                     If dtLocal.Read Then
                         fechaFacturaAplicada = dtLocal!ffactura & " " & dtLocal!horaFactura
@@ -225,7 +225,7 @@ Partial Public Class frmCobrar_Estetica
             tSQL += " From vales v"
             tSQL += " Where v.numvale = " & numvale
 
-            Dim dtLocal = ConsultaBD_DataTableReader(tSQL)
+            Dim dtLocal = AppGlobals.Database.ConsultaBD_DataTableReader(tSQL)
 
             If (dtLocal.Read) Then
                 If (IsDBNull(dtLocal!importe) = False) Then
@@ -253,7 +253,7 @@ Partial Public Class frmCobrar_Estetica
         If importeVale > 0 Then porcentajeVale = importePago / importeVale * 100
 
         Dim strSQL As String = "" & tabla & "" & numVale
-        Dim dtLocal = ConsultaBD_DataTableReader(strSQL)
+        Dim dtLocal = AppGlobals.Database.ConsultaBD_DataTableReader(strSQL)
         Dim campos As String
 
         While dtLocal.Read()
@@ -274,7 +274,7 @@ Partial Public Class frmCobrar_Estetica
             campos = campos & "" & redondeo & ""
             campos = campos & "" & coste & ""
 
-            Update_BD_Local(tabla, campos, "", False, "" & numVale & "" & dtLocal(""), False, "", "", "", 0)
+            AppGlobals.Database.Update_BD_Local(tabla, campos, "", False, "" & numVale & "" & dtLocal(""), False, "", "", "", 0)
         End While
 
         dtLocal.Close()

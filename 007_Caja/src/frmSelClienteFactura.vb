@@ -11,6 +11,8 @@ Public Class frmSelClienteFactura
     Private c_Empleado As AppGlobals.MeasurementRecord
     Friend _selectedClient As AppGlobals.ReportData
     Public resultado As Long
+    ' Separador de los campos del resultado del buscador de clientes (005).
+    Private Const c_Separador As String = "_"
 
     Public Sub New(posicion As Drawing.Point, tamaño As Drawing.Size, _empleado As Object)
         c_Empleado = _empleado
@@ -69,9 +71,9 @@ Public Class frmSelClienteFactura
         Dim Resp As String
         Dim bus As New Buscar.Clientes()
         Resp = bus.Buscar(AppGlobals.Connection)
-        ' "0" means the search chose nothing; otherwise the first field before c_Separador is the
+        ' "NINGUNO" means the search chose nothing; otherwise the first field before c_Separador is the
         ' client code.
-        If Resp <> "0" Then
+        If Resp <> "NINGUNO" Then
             Dim cod As String = Split(Resp, c_Separador)(0)
             Dim cla As String = Split(Resp, c_Separador)(1)
             AsignarCliente(CLng(cod))
