@@ -62,8 +62,9 @@ Public Class ImprimirFacturaVF_T
     Public Sub CrearTicket(numero As Long)
         Impresos.Add(numero)
         If _ruta <> "" Then
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(_ruta))
-            IO.File.WriteAllText(_ruta, "Ticket " & numero)
+            Dim ruta As String = _ruta.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(ruta))
+            IO.File.WriteAllText(ruta, "Ticket " & numero)
         End If
     End Sub
 End Class

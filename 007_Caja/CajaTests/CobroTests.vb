@@ -1,0 +1,107 @@
+Imports System.Windows.Forms
+Imports Caja
+
+' El cobro de la caja (frmCobrar_Estetica) sobre una base nueva, con lo que la caja deja en AppGlobals al abrirse.
+Public Class CobroTests
+    Inherits PruebaConBaseDatos
+
+    Private Sub Preparar()
+        App.AppGlobals.Connection = cn
+        App.AppGlobals.Database = New Utilidades.ConexionBD(cn)
+        App.AppGlobals.FormResizer = New Utilidades.Redimensionar(cn, "D1", "P1")
+        App.AppGlobals.BusinessName = "D1"
+        App.AppGlobals.BusinessCode = "P1"
+        App.AppGlobals.DocumentPrefix = ""
+        App.AppGlobals.CurrentSale = New Venta(App.AppGlobals.Database)
+    End Sub
+
+    Private Function Cobro(total As Double) As frmCobrar_Estetica
+        Preparar()
+        Ejecutar("INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (1, 'Efectivo', 1)",
+                 "INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (2, 'Tarjeta', 2)",
+                 "INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (3, 'Mixto', 3)")
+        Dim f As New frmCobrar_Estetica(New Drawing.Point(0, 0), New Drawing.Size(900, 600), total, Nothing, False, Date.Today, Nothing)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' J9 Cobrar en efectivo: la entrega que cubre el total da el cambio y muestra terminar; terminar cierra con OK,
+    ' lo que espera la caja para mostrar la última venta.
+    <Fact>
+    Public Sub CobrarEnEfectivoDaElCambioYCierraConOK()
+        Dim f = Cobro(30)
+        Ctl(Of TextBox)(f, "txtEntrega").Text = "50"
+        Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
+        Assert.True(Ctl(Of Button)(f, "cmdTerminarVenta").Visible)
+
+        Ctl(Of Button)(f, "cmdTerminarVenta").PerformClick()
+
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        Assert.Equal(50.0, f.Entrega)
+        Assert.Equal(20.0, f.Devolucion)
+        Assert.Equal("Efectivo", f.FormaPago)
+    End Sub
+
+    ' Pago mixto: lo entregado es la suma de tarjeta y efectivo; una entrega corta no da cambio.
+    <Fact>
+    Public Sub PagoMixtoSumaTarjetaYEfectivo()
+        Dim f = Cobro(30)
+        f.SeleccionFPago(3, "Mixto")
+        Assert.True(Ctl(Of Panel)(f, "frPagoMixto").Visible)
+        Ctl(Of TextBox)(f, "txtMixtoTarjeta").Text = "20"
+        Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text = "5"
+        Assert.Equal(0.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
+        Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text = "15"
+        Assert.Equal(5.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
+    End Sub
+
+    ' J10 Pagar con un vale descuento: un vale vigente sin usar rebaja el total en su importe.
+    <Fact>
+    Public Sub UnValeVigenteRebajaElTotal()
+        Ejecutar("INSERT INTO Vales (numvale, importe, caducidad, conPago, noCobrar) VALUES (5, 10, '2099-12-31', 0, 0)")
+        Dim f = Cobro(30)
+        Ctl(Of Button)(f, "cmdapliVale").PerformClick()
+        Ctl(Of TextBox)(f, "txtnumVale").Text = "5"
+        Ctl(Of Button)(f, "cmdAplicaVale").PerformClick()
+
+        Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtTotal").Text))
+        Assert.False(Ctl(Of Panel)(f, "frPideVale").Visible)
+    End Sub
+
+    ' J11 Enviar el ticket por correo: se escribe el ticket en la carpeta de tickets y se entrega al servicio de
+    ' correo con la dirección del cliente.
+    <Fact>
+    Public Sub EnviarElTicketPorCorreo()
+        Dim f = Cobro(30)
+        App.AppGlobals.SecondaryConnection = New OleDb.OleDbConnection(cn.ConnectionString)
+        App.AppGlobals.UseCompactLayout = True
+        Dim carpeta = IO.Path.Combine(Application.StartupPath, "Tickets")
+        Try
+            f.EnviarEmail(7, "ana@correo.es")
+
+            Dim enviado = ServicioCorreos.EnviarCorreo.Enviados.Last()
+            Assert.Equal("ana@correo.es", enviado(0))
+            Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "Ticket_7.PDF")))
+        Finally
+            App.AppGlobals.UseCompactLayout = False
+            If IO.Directory.Exists(carpeta) Then IO.Directory.Delete(carpeta, True)
+        End Try
+    End Sub
+
+    ' J13 Texto final de las tarjetas regalo: se guarda una sola nota por tipo, con sus apóstrofos.
+    <Fact>
+    Public Sub ElTextoFinalDeLasTarjetasRegaloSeGuarda()
+        Preparar()
+        For Each texto In {"Válida un año", "Válida hasta fin d'año"}
+            Dim o As New frmObsFinalesVales_TarjetasRegalo(False, New Drawing.Point(0, 0), New Drawing.Size(400, 300))
+            o.Show()
+            Ctl(Of TextBox)(o, "txtObsFinales").Text = texto
+            Ctl(Of Button)(o, "cmdAceptar").PerformClick()
+        Next
+
+        Assert.Equal(1, CInt(Leer("SELECT COUNT(*) FROM obs_finales_vales")))
+        Assert.Equal("Válida hasta fin d'año", Leer("SELECT OB_OBSERVACIONES_FINALES FROM obs_finales_vales"))
+    End Sub
+
+End Class
