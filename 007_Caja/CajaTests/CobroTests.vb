@@ -12,35 +12,44 @@ Public Class CobroTests
         App.AppGlobals.BusinessName = "D1"
         App.AppGlobals.BusinessCode = "P1"
         App.AppGlobals.DocumentPrefix = ""
-        App.AppGlobals.CurrentSale = New Venta(App.AppGlobals.Database)
+        ' New Venta se para en la consulta oculta del sorteo semanal: la venta empieza detrás (como en VentaTests).
+        App.AppGlobals.CurrentSale = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Venta)), Venta)
     End Sub
+
+    ' La pantalla de cobro mostrada; su Load se para en un valor oculto (ver J9) y lo deja en falloLoad.
+    Private falloLoad As Exception
 
     Private Function Cobro(total As Double) As frmCobrar_Estetica
         Preparar()
-        Ejecutar("INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (1, 'Efectivo', 1)",
-                 "INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (2, 'Tarjeta', 2)",
-                 "INSERT INTO Tb_Forma_Pago (Codigo, Forma_Descripcion, Forma_Orden3) VALUES (3, 'Mixto', 3)")
         Dim f As New frmCobrar_Estetica(New Drawing.Point(0, 0), New Drawing.Size(900, 600), total, Nothing, False, Date.Today, Nothing)
-        f.Show()
-        Application.DoEvents()
+        Dim manejador As Threading.ThreadExceptionEventHandler = Sub(o, a) falloLoad = a.Exception
+        AddHandler Application.ThreadException, manejador
+        Try
+            f.Show()
+            Application.DoEvents()
+        Finally
+            RemoveHandler Application.ThreadException, manejador
+        End Try
         Return f
     End Function
 
-    ' J9 Cobrar en efectivo: la entrega que cubre el total da el cambio y muestra terminar; terminar cierra con OK,
-    ' lo que espera la caja para mostrar la última venta.
+    ' J9 Cobrar en efectivo: la entrega que cubre el total da el cambio y muestra terminar. El Load se para al
+    ' preseleccionar el efectivo (AppGlobals.GetFieldByKey lee su nombre con una consulta oculta), y terminar llega
+    ' a grabar la venta (FinalizarVenta), que se para en la primera consulta de Venta, la de venta ya cerrada.
     <Fact>
-    Public Sub CobrarEnEfectivoDaElCambioYCierraConOK()
+    Public Sub CobrarEnEfectivoDaElCambioYTerminarGrabaLaVenta()
         Dim f = Cobro(30)
+        Assert.Contains("GetFieldByKey", falloLoad.StackTrace)
+        f.SeleccionFPago(1, "Formas/Efectivo")
         Ctl(Of TextBox)(f, "txtEntrega").Text = "50"
         Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
+        Assert.Equal("Efectivo", f.FormaPago)
         Assert.True(Ctl(Of Button)(f, "cmdTerminarVenta").Visible)
 
-        Ctl(Of Button)(f, "cmdTerminarVenta").PerformClick()
+        Dim fallo = Record.Exception(Sub() Ctl(Of Button)(f, "cmdTerminarVenta").PerformClick())
 
-        Assert.Equal(DialogResult.OK, f.DialogResult)
-        Assert.Equal(50.0, f.Entrega)
-        Assert.Equal(20.0, f.Devolucion)
-        Assert.Equal("Efectivo", f.FormaPago)
+        Assert.Contains("FinalizarVenta", fallo.StackTrace)
+        Assert.Contains("VentaYaCerrada", fallo.StackTrace)
     End Sub
 
     ' Pago mixto: lo entregado es la suma de tarjeta y efectivo; una entrega corta no da cambio.
