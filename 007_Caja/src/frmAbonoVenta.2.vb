@@ -54,6 +54,11 @@ Partial Public Class frmAbonoVenta
 		End If
 	End Sub
 
+	' El título de la ventana es el del formulario (lblTitulo), que después se traduce con los demás textos.
+	Private Sub TraducirCaption()
+		Me.Text = lblTitulo.Text
+	End Sub
+
 ''' <summary>
 ''' Prepares the form before showing it: caption, colours, scaling to tamaño, placement at posicion,
 ''' then translation in basic-sales mode only.

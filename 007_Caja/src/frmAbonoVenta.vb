@@ -33,6 +33,11 @@ Partial Public Class frmAbonoVenta
     ''' The constructor does not set this; it stays Nothing until a caller assigns the sale.
     ''' </summary>
     Public obj_Venta As Venta
+    ' Tablas de artículos y tipos de línea que lee ObtenerDatosDetalle.
+    Private Const tabla_productos As String = "Productos"
+    Private Const tabla_productos_caja As String = "Productos_Caja"
+    Private Const tipo_venta_producto_empleado As String = "Empleado"
+    Private Const tipo_venta_producto_servicio As String = "Servicio"
     Private CustomerId As Long
     ''' <summary>
     ''' These four values are loaded when the form is created, before the constructor body runs, so
@@ -53,6 +58,7 @@ Partial Public Class frmAbonoVenta
         '-------------------- Cambiar modo Color --------------------
         _colorizer = New Utilidades.Colorear(Global.App.AppGlobals.Connection, Global.App.AppGlobals.BusinessName, Global.App.AppGlobals.BusinessCode, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & Global.App.StringTable.GetString(7617) & Me.GetType.ToString)
         '------------------------------------------------------------
+        InitializeComponent()
 
         lanzarPrincipal(tamaño, posicion)
         ' lanzarPrincipal and ApplyLanguage run before the employee and receipt type are stored.

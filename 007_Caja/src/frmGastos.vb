@@ -99,7 +99,7 @@ Public Class frmGastos
         sql += "Concepto='" & Replace(txtNuevoConcepto.Text, "'", "''") & "', "
         sql += "Dia='" & AppGlobals.SupportEmail & "', "
 
-        AppGlobals.Database.Insert_BD_Local("Gastos", sql, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
+        AppGlobals.Database.Insert_BD_Local("Caja_Gastos", sql, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
     End Sub
     Private Sub actualizarVistaGasto()
         ' WHERE false returns no rows, so this only binds an empty table; Button2 loads all rows.
@@ -128,7 +128,7 @@ Public Class frmGastos
             AppGlobals.Database.Delete_BD_Local("Caja_Gastos",
                     AppGlobals.CurrentUser,
                     AppGlobals.InsertFlag,
-                  String.Concat(llamada) & Replace(Convert.ToString(Me.gridGastos.Rows(e.RowIndex).Cells("Motivo").Value), "'", "''") & "' AND Cantidad = " & Replace(CStr(Me.gridGastos.Rows(e.RowIndex).Cells("Cantidad").Value), ".", ","))
+                  String.Concat(llamada) & Replace(Convert.ToString(Me.gridGastos.Rows(e.RowIndex).Cells("Concepto").Value), "'", "''") & "' AND Cantidad = " & Replace(CStr(Me.gridGastos.Rows(e.RowIndex).Cells("Cantidad").Value), ".", ","))
 
             ' The form closes after a delete, so the grid is never refreshed.
             Me.Close()

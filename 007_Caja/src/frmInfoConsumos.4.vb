@@ -124,6 +124,12 @@ Partial Public Class frmInfoConsumos
         End If
     End Sub
 
+    ' Prepara la rejilla de paquetes: la vacía y la llena con los paquetes de la consulta.
+    Private Sub iniciar_gridPack()
+        gridPack.Rows.Clear()
+        ConsultarPaquetesPromocionales()
+    End Sub
+
     Private Sub gridPack_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridPack.CellClick
         If e.RowIndex > -1 Then
             If e.ColumnIndex = gridPack.Columns("img").Index Then

@@ -17,7 +17,7 @@ Partial Public Class frmInfoConsumos
     ''' The name is the assembly name, a looked-up separator and the runtime type's full name. A
     ''' derived form therefore gets its own name.
     ''' </summary>
-    Private _colorizer As Colorear = New Colorear(App.ColorSettings.color_normal, App.ColorSettings.color_sobrebotones, App.ColorSettings.color_textoboton, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.TextLookup.GetString(7617) & Me.GetType().ToString())
+    Private _colorizer As Colorear = New Colorear(App.AppGlobals.Connection, App.AppGlobals.BusinessName, App.AppGlobals.BusinessCode, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.TextLookup.GetString(7617) & Me.GetType().ToString())
 
     Friend WithEvents Empleado As DataGridViewTextBoxColumn
     Friend WithEvents ConsumidoPack As DataGridViewTextBoxColumn
@@ -27,6 +27,7 @@ Partial Public Class frmInfoConsumos
     Friend WithEvents Panel1 As Panel
 
     Public Sub New(posicion As Point, tamaño As Size, titulo As String, codigoCliente As Long, nomcliente As String, tipo As String, grid As DataGridView, cajatotal As TextBox)
+        InitializeComponent()
         lanzarPrincipal(tamaño, posicion)
 
         ApplyTranslation()
@@ -62,7 +63,7 @@ Partial Public Class frmInfoConsumos
         ' Both checks use LCase, so any casing of either name in the connection string matches.
         ' The check runs after the panels have loaded, so loading used the initial _isFlagged and
         ' _dateFormat values and only later code sees these overrides.
-        If LCase(App.ColorSettings.DatabaseAccess._conexion.ConnectionString).Contains("franquiciamafe") = True Or LCase(App.ColorSettings.DatabaseAccess._conexion.ConnectionString).Contains("cydaren") Then
+        If LCase(App.AppGlobals.Database._conexion.ConnectionString).Contains("franquiciamafe") = True Or LCase(App.AppGlobals.Database._conexion.ConnectionString).Contains("cydaren") Then
             _isFlagged = App.NumberLookup.ReadInt32(26236) <> 0
             _dateFormat = "S/F"
         End If

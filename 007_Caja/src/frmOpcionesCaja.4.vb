@@ -178,6 +178,15 @@ Partial Public Class frmOpcionesCaja
         End If
     End Sub
 
+    ' Borrar: como Modificación, se elige una venta cerrada y se borra con el borrado de la venta, que la anula y
+    ' registra la incidencia de la eliminación.
+    Private Sub DeleteSale(sender As Object, e As EventArgs) Handles cmdBorrar.Click
+        Dim frmFiltrarVentas As New frmSeleccionVentasCerradas(Me.Location, Me.Size, CType(sender, Button).Text)
+        If frmFiltrarVentas.ShowDialog() = DialogResult.OK Then
+            AppGlobals.CurrentSale.BorrarVentaTemporal(AppGlobals.Database, frmFiltrarVentas.Valor, AppGlobals.BusinessName, frmFiltrarVentas.tipoVenta = "Boleta")
+        End If
+    End Sub
+
     Private Sub SelectSaleForReturn(sender As Object, e As EventArgs) Handles cmdDevolucion.Click
         Dim Boton As Button = CType(sender, Button)
         Dim posForm As New Point(Me.Location)

@@ -1,0 +1,109 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Caja
+
+' Las opciones de la caja y sus ventanas sobre una base nueva, con los datos que la caja deja en App.AppGlobals al
+' abrirse (la conexión, el centro C1, el redimensionado y la venta).
+Public Class OpcionesTests
+    Inherits PruebaConBaseDatos
+
+    Private Shared ReadOnly Globales As Type = GetType(frmGastos).Assembly.GetType("App.AppGlobals")
+
+    Public Sub New()
+        Dim bd As New Utilidades.ConexionBD(cn)
+        Dim valores As New Dictionary(Of String, Object) From {{"Connection", cn}, {"Database", bd}, {"BusinessName", "D1"}, {"BusinessCode", "P1"},
+            {"FormResizer", New Utilidades.Redimensionar(cn, "D1", "P1")}, {"DocumentPrefix", ""}, {"LanguageCode", ""}, {"SupportEmail", "C1"},
+            {"CurrentSale", New Venta(bd)}}
+        For Each v In valores
+            Globales.GetField(v.Key).SetValue(Nothing, v.Value)
+        Next
+    End Sub
+
+    ' El empleado 3, Ana Gil, como lo entrega la petición de clave.
+    Private Shared Function Empleado() As Object
+        Return Activator.CreateInstance(Globales.GetNestedType("MeasurementRecord"), "3", "Ana", "Gil", "", "", "", "", 0.0)
+    End Function
+
+    ' Lo que hace el control cuando el usuario lo usa (la ventana aún no se ha mostrado).
+    Private Shared Sub Disparar(c As Control, metodo As String)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub Opciones_LaCaducidadDeLasTarjetasRegaloSeGuardaEnLaConfiguracion()
+        Ejecutar("INSERT INTO Configuracion_BD (Configuracion_BD_ID) VALUES (1)")
+        Dim f As New frmOpcionesCaja(Point.Empty, New Size(800, 600), Empleado())
+        Dim barra = Ctl(Of TrackBar)(f, "slCadTarjetaRegalo")
+        barra.Value = 5
+        Disparar(barra, "OnScroll")
+        Assert.Equal(90L, CLng(Leer("SELECT DiasValidez_TarjetaRegalo FROM Configuracion_BD")))
+        Assert.Equal("90 dias", Ctl(Of Label)(f, "lblDiasTarjetaRegalo").Text)
+        barra.Value = 2
+        Disparar(barra, "OnScroll")
+        Assert.Equal(-1L, CLng(Leer("SELECT DiasValidez_TarjetaRegalo FROM Configuracion_BD")))
+    End Sub
+
+    <Fact>
+    Public Sub Opciones_ConteoAbreElConteoYCierreDeCaja()
+        Ejecutar("INSERT INTO Personal (codigo, Nombre) VALUES ('D1P1', '3')")
+        Dim datos = Path.Combine(Application.StartupPath, "Datos")
+        Directory.CreateDirectory(datos)
+        Try
+            Disparar(Ctl(Of Button)(New frmOpcionesCaja(Point.Empty, New Size(800, 600), Empleado()), "cmdConteo"), "OnClick")
+            Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(x) x.GetType().FullName = "ConteoCierreCaja.frmPrincipal" AndAlso x.Visible)
+        Finally
+            Directory.Delete(datos, True)
+        End Try
+    End Sub
+
+    <Fact(Skip:="Modificar lee antes el tipo de licencia (Utilidades1.ObtenerTipoLic), hecho de textos ocultos: lanza")>
+    Public Sub Opciones_ModificarUnaVentaCerrada()
+    End Sub
+
+    <Fact>
+    Public Sub Observaciones_MuestraLasNotasDeHoyDeEstaCaja()
+        Dim hoy = "#" & Format(Date.Now.Date, "dd/MM/yyyy") & "#"
+        Ejecutar("INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (" & hoy & ", 'A 9:30', 'Falta cambio', 3, 1, 'C1')",
+                 "INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (" & hoy & ", 'A 9:45', 'Otra caja', 3, 1, 'C2')",
+                 "INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (#2020-01-02#, 'A 9:50', 'Antigua', 3, 1, 'C1')")
+        Dim f As New frmObservacionesCaja(Point.Empty, New Size(800, 600))
+        f.Show()
+        Dim notas = Ctl(Of DataGridView)(f, "lbObservaciones")
+        Assert.Equal({"3 9:30:Falta cambio"}, notas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub Gastos_ElHistoricoMuestraLosGastosAnotadosYSusConceptos()
+        Ejecutar("INSERT INTO Caja_Gastos (Dia, Fecha, Hora, Empleado, Cantidad, Concepto) VALUES ('C1', #2026-12-01#, '10:00', '3', 12.5, 'Cafe')",
+                 "INSERT INTO Caja_GastosPre (Concepto) VALUES ('Cafeteria')", "INSERT INTO Caja_GastosPre (Concepto) VALUES ('Limpieza')")
+        Dim f As New frmGastos(Point.Empty, New Size(800, 600), Empleado())
+        Disparar(Ctl(Of Button)(f, "Button2"), "OnClick")
+        Dim g = Ctl(Of DataGridView)(f, "gridGastos")
+        Assert.Equal({"Cafe"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Concepto").Value)))
+        Ctl(Of TextBox)(f, "txtNuevoConcepto").Text = "caf"
+        Assert.Equal({"Cafeteria"}, CType(Ctl(Of ListBox)(f, "lbConcepto").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Concepto"))))
+    End Sub
+
+    <Fact(Skip:="La ventana de la caja inicial no se puede crear: las fuentes de su diseño tienen tamaños ocultos (EmbeddedData.ReadSingle), 0")>
+    Public Sub CajaInicial_AnotaElImporteDeApertura()
+    End Sub
+
+    <Fact(Skip:="La devolución para en su Load: la consulta de las líneas (ObtenerDatosDetalle) usa concat, que Access no tiene")>
+    Public Sub Devolucion_MuestraLasLineasDeLaVenta()
+    End Sub
+
+    <Fact>
+    Public Sub Consumos_MuestraLosBonosVigentesDelClienteYLasSesionesQueLeQuedan()
+        Ejecutar("INSERT INTO ConSesiones (codServicio, Descripcion, Sesiones, Consumido, fechaCaducidad, cliente) VALUES (8, 'Masaje', 10, 3, '9999-12-31', 21)",
+                 "INSERT INTO ConSesiones (codServicio, Descripcion, Sesiones, Consumido, fechaCaducidad, cliente) VALUES (9, 'Sauna', 5, 0, '9999-12-31', 22)")
+        Dim f As New frmInfoConsumos(Point.Empty, New Size(900, 600), "Bonos", 21, "Ana Gil", "bonos", New DataGridView(), New TextBox())
+        f.Show()
+        Dim bonos = Ctl(Of DataGridView)(f, "gridBonosServ")
+        Assert.Equal(1, bonos.Rows.Count)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bonos, {New DataGridViewCellEventArgs(0, 0)})
+        Assert.Equal({"Masaje", "10", "3", "7"}, {"lblBonoSeleccionado", "lblSesiones", "lblUtilizadas", "lblDisponibles"}.Select(Function(n) Ctl(Of Label)(f, n).Text))
+        Assert.Equal("Servicio", f.TipoBono)
+    End Sub
+
+End Class

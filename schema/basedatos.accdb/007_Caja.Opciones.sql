@@ -1,0 +1,7 @@
+-- 007 Caja, till options: the settings row (expiry days of gift cards, vouchers and refunds, password on employee
+-- change), the till notes, the expenses and their concepts, and the customers' bonus sessions.
+CREATE TABLE IF NOT EXISTS Configuracion_BD (Configuracion_BD_ID INTEGER PRIMARY KEY, DiasValidez_TarjetaRegalo INTEGER, DiasValidez_ValeDescuento INTEGER, DiasValidez_Devoluciones INTEGER, PwdCambioEmp TEXT);
+CREATE TABLE IF NOT EXISTS ObservacionesCaja (FechaHistorico DATETIME, FechaHoraFinal TEXT, Automatica TEXT, Observacion TEXT, Empleado INTEGER, Estado INTEGER, CodigoCentro TEXT);
+CREATE TABLE IF NOT EXISTS Caja_Gastos (Dia TEXT, Fecha DATETIME, Hora TEXT, Empleado TEXT, Cantidad REAL, Concepto TEXT);
+CREATE TABLE IF NOT EXISTS Caja_GastosPre (Concepto TEXT);
+CREATE TABLE IF NOT EXISTS ConSesiones (idBono INTEGER, codServicio INTEGER, servicio INTEGER, Descripcion TEXT, Sesiones INTEGER, Consumido INTEGER, fechaCaducidad TEXT, cliente INTEGER, company TEXT);
