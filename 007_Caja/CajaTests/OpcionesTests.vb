@@ -14,7 +14,7 @@ Public Class OpcionesTests
         Dim bd As New Utilidades.ConexionBD(cn)
         Dim valores As New Dictionary(Of String, Object) From {{"Connection", cn}, {"Database", bd}, {"BusinessName", "D1"}, {"BusinessCode", "P1"},
             {"FormResizer", New Utilidades.Redimensionar(cn, "D1", "P1")}, {"DocumentPrefix", ""}, {"LanguageCode", ""}, {"SupportEmail", "C1"},
-            {"CurrentSale", New Venta(bd)}}
+            {"CurrentSale", New Venta(bd)}, {"Languages", New Utilidades.Idiomas()}}
         For Each v In valores
             Globales.GetField(v.Key).SetValue(Nothing, v.Value)
         Next
@@ -67,10 +67,13 @@ Public Class OpcionesTests
         Ejecutar("INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (" & hoy & ", 'A 9:30', 'Falta cambio', 3, 1, 'C1')",
                  "INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (" & hoy & ", 'A 9:45', 'Otra caja', 3, 1, 'C2')",
                  "INSERT INTO ObservacionesCaja (FechaHistorico, Automatica, Observacion, Empleado, Estado, CodigoCentro) VALUES (#2020-01-02#, 'A 9:50', 'Antigua', 3, 1, 'C1')")
-        Dim f As New frmObservacionesCaja(Point.Empty, New Size(800, 600))
-        f.Show()
-        Dim notas = Ctl(Of DataGridView)(f, "lbObservaciones")
-        Assert.Equal({"3 9:30:Falta cambio"}, notas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Dim notas As String() = Nothing
+        Usar(Sub() Disparar(Ctl(Of Button)(New frmOpcionesCaja(Point.Empty, New Size(800, 600), Empleado()), "cmdObservaciones"), "OnClick"),
+             Sub(d)
+                 notas = Ctl(Of DataGridView)(d, "lbObservaciones").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
+                 d.Close()
+             End Sub)
+        Assert.Equal({"3 9:30:Falta cambio"}, notas)
     End Sub
 
     <Fact>
