@@ -4,25 +4,25 @@ Imports System.Windows.Forms
 Imports Caja
 
 ' Las opciones de la caja y sus ventanas sobre una base nueva, con los datos que la caja deja en App.AppGlobals al
-' abrirse (la conexión, el centro C1, el redimensionado y la venta).
+' abrirse (la conexión, el centro C1, el redimensionado y el idioma).
 Public Class OpcionesTests
     Inherits PruebaConBaseDatos
 
-    Private Shared ReadOnly Globales As Type = GetType(frmGastos).Assembly.GetType("App.AppGlobals")
-
     Public Sub New()
-        Dim bd As New Utilidades.ConexionBD(cn)
-        Dim valores As New Dictionary(Of String, Object) From {{"Connection", cn}, {"Database", bd}, {"BusinessName", "D1"}, {"BusinessCode", "P1"},
-            {"FormResizer", New Utilidades.Redimensionar(cn, "D1", "P1")}, {"DocumentPrefix", ""}, {"LanguageCode", ""}, {"SupportEmail", "C1"},
-            {"CurrentSale", New Venta(bd)}, {"Languages", New Utilidades.Idiomas()}}
-        For Each v In valores
-            Globales.GetField(v.Key).SetValue(Nothing, v.Value)
-        Next
+        App.AppGlobals.Connection = cn
+        App.AppGlobals.Database = New Utilidades.ConexionBD(cn)
+        App.AppGlobals.FormResizer = New Utilidades.Redimensionar(cn, "D1", "P1")
+        App.AppGlobals.BusinessName = "D1"
+        App.AppGlobals.BusinessCode = "P1"
+        App.AppGlobals.DocumentPrefix = ""
+        App.AppGlobals.LanguageCode = ""
+        App.AppGlobals.SupportEmail = "C1"
+        App.AppGlobals.Languages = New Utilidades.Idiomas()
     End Sub
 
     ' El empleado 3, Ana Gil, como lo entrega la petición de clave.
     Private Shared Function Empleado() As Object
-        Return Activator.CreateInstance(Globales.GetNestedType("MeasurementRecord"), "3", "Ana", "Gil", "", "", "", "", 0.0)
+        Return New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)
     End Function
 
     ' Lo que hace el control cuando el usuario lo usa (la ventana aún no se ha mostrado).
@@ -83,7 +83,7 @@ Public Class OpcionesTests
         Dim f As New frmGastos(Point.Empty, New Size(800, 600), Empleado())
         Disparar(Ctl(Of Button)(f, "Button2"), "OnClick")
         Dim g = Ctl(Of DataGridView)(f, "gridGastos")
-        Assert.Equal({"Cafe"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Concepto").Value)))
+        Assert.Equal({"Cafe"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Motivo").Value)))
         Ctl(Of TextBox)(f, "txtNuevoConcepto").Text = "caf"
         Assert.Equal({"Cafeteria"}, CType(Ctl(Of ListBox)(f, "lbConcepto").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Concepto"))))
     End Sub
@@ -92,7 +92,7 @@ Public Class OpcionesTests
     Public Sub CajaInicial_AnotaElImporteDeApertura()
     End Sub
 
-    <Fact(Skip:="La devolución para en su Load: la consulta de las líneas (ObtenerDatosDetalle) usa concat, que Access no tiene")>
+    <Fact(Skip:="La devolución: las opciones comparan la venta elegida con un código de respuesta oculto (0) y no la devuelven; la ventana de devolución para en su Load en New Venta, que lee con una consulta oculta")>
     Public Sub Devolucion_MuestraLasLineasDeLaVenta()
     End Sub
 

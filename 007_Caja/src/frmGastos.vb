@@ -128,7 +128,7 @@ Public Class frmGastos
             AppGlobals.Database.Delete_BD_Local("Caja_Gastos",
                     AppGlobals.CurrentUser,
                     AppGlobals.InsertFlag,
-                  String.Concat(llamada) & Replace(Convert.ToString(Me.gridGastos.Rows(e.RowIndex).Cells("Concepto").Value), "'", "''") & "' AND Cantidad = " & Replace(CStr(Me.gridGastos.Rows(e.RowIndex).Cells("Cantidad").Value), ".", ","))
+                  String.Concat(llamada) & Replace(Convert.ToString(Me.gridGastos.Rows(e.RowIndex).Cells("Motivo").Value), "'", "''") & "' AND Cantidad = " & Replace(CStr(Me.gridGastos.Rows(e.RowIndex).Cells("Importe").Value), ".", ","))
 
             ' The form closes after a delete, so the grid is never refreshed.
             Me.Close()
