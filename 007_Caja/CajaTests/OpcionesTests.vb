@@ -14,6 +14,7 @@ Public Class OpcionesTests
         App.AppGlobals.FormResizer = New Utilidades.Redimensionar(cn, "D1", "P1")
         App.AppGlobals.BusinessName = "D1"
         App.AppGlobals.BusinessCode = "P1"
+        App.AppGlobals.DeviceId = "D1P1"
         App.AppGlobals.DocumentPrefix = ""
         App.AppGlobals.LanguageCode = ""
         App.AppGlobals.SupportEmail = "C1"
@@ -31,7 +32,7 @@ Public Class OpcionesTests
     End Sub
 
     <Fact>
-    Public Sub Opciones_LaCaducidadDeLasTarjetasRegaloSeGuardaEnLaConfiguracion()
+    Public Sub Opciones_LaCaducidadDeLasTarjetasRegaloYLaLineaPorProductoSeGuardan()
         Ejecutar("INSERT INTO Configuracion_BD (Configuracion_BD_ID) VALUES (1)")
         Dim f As New frmOpcionesCaja(Point.Empty, New Size(800, 600), Empleado())
         Dim barra = Ctl(Of TrackBar)(f, "slCadTarjetaRegalo")
@@ -42,6 +43,12 @@ Public Class OpcionesTests
         barra.Value = 2
         Disparar(barra, "OnScroll")
         Assert.Equal(-1L, CLng(Leer("SELECT DiasValidez_TarjetaRegalo FROM Configuracion_BD")))
+        ' Pedir la cantidad al vender el artículo de este terminal.
+        Ejecutar("INSERT INTO Articulos (Codigo) VALUES ('D1P1')", "INSERT INTO Articulos (Codigo) VALUES ('OTRO')")
+        Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = True
+        Assert.True(App.AppGlobals.ShowCustomerDetails)
+        Assert.Equal("Si", Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'D1P1'"))
+        Assert.Equal(DBNull.Value, Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'OTRO'"))
     End Sub
 
     <Fact>
