@@ -43,12 +43,17 @@ Public Class OpcionesTests
         barra.Value = 2
         Disparar(barra, "OnScroll")
         Assert.Equal(-1L, CLng(Leer("SELECT DiasValidez_TarjetaRegalo FROM Configuracion_BD")))
+        barra.Value = 1
+        Disparar(barra, "OnScroll")
+        Assert.Equal(0, App.AppGlobals.ReorderLevel)
         ' Pedir la cantidad al vender el artículo de este terminal.
         Ejecutar("INSERT INTO Articulos (Codigo) VALUES ('D1P1')", "INSERT INTO Articulos (Codigo) VALUES ('OTRO')")
         Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = True
         Assert.True(App.AppGlobals.ShowCustomerDetails)
         Assert.Equal("Si", Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'D1P1'"))
         Assert.Equal(DBNull.Value, Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'OTRO'"))
+        Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = False
+        Assert.Equal("No", Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'D1P1'"))
     End Sub
 
     <Fact>
