@@ -5,8 +5,8 @@
 Public Class frmAvisoTicketbai
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents lblAviso As New Label
-    Friend WithEvents cmdAceptar As New Button
+    Friend WithEvents lblAviso As New Label With {.Name = "lblAviso"}
+    Friend WithEvents cmdAceptar As New Button With {.Name = "cmdAceptar"}
 
     Public Sub New(posicion As Point, tamaño As Size)
         StartPosition = FormStartPosition.Manual

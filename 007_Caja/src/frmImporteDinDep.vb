@@ -7,9 +7,9 @@ Imports App
 Public Class frmImporteDinDep
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtImporte As New TextBox
-    Friend WithEvents cmdAceptar As New Button
-    Friend WithEvents cmdCancelar As New Button
+    Friend WithEvents txtImporte As New TextBox With {.Name = "txtImporte"}
+    Friend WithEvents cmdAceptar As New Button With {.Name = "cmdAceptar"}
+    Friend WithEvents cmdCancelar As New Button With {.Name = "cmdCancelar"}
 
     Private ReadOnly _decimales As Integer
 

@@ -6,9 +6,9 @@ Imports App
 Public Class frmPresupuestos
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents gridVentas As New DataGridView
-    Friend WithEvents cmdAceptar As New Button
-    Friend WithEvents cmdCancelar As New Button
+    Friend WithEvents gridVentas As New DataGridView With {.Name = "gridVentas"}
+    Friend WithEvents cmdAceptar As New Button With {.Name = "cmdAceptar"}
+    Friend WithEvents cmdCancelar As New Button With {.Name = "cmdCancelar"}
 
     Public Property Valor As Long = 0
 

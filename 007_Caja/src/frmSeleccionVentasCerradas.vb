@@ -1,24 +1,18 @@
 Imports App
 
 ''' <summary>
-''' Las ventas ya cerradas, para modificar o abonar la que se elige: Valor es su número, tipoVenta su tipo
-''' (Boleta o Factura) y esBoleta si es una boleta.
+''' Las ventas ya cerradas, para modificar o abonar la que se elige: Valor es su número y tipoVenta su tipo
+''' (Boleta o Factura).
 ''' </summary>
 Public Class frmSeleccionVentasCerradas
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents gridVentas As New DataGridView
-    Friend WithEvents cmdAceptar As New Button
-    Friend WithEvents cmdCancelar As New Button
+    Friend WithEvents gridVentas As New DataGridView With {.Name = "gridVentas"}
+    Friend WithEvents cmdAceptar As New Button With {.Name = "cmdAceptar"}
+    Friend WithEvents cmdCancelar As New Button With {.Name = "cmdCancelar"}
 
     Public Property Valor As Long = 0
     Public Property tipoVenta As String = ""
-
-    Public ReadOnly Property esBoleta As Boolean
-        Get
-            Return tipoVenta = "Boleta"
-        End Get
-    End Property
 
     Public Sub New(posicion As Point, tamaño As Size, titulo As String)
         StartPosition = FormStartPosition.Manual

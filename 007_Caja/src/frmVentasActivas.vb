@@ -6,13 +6,13 @@ Imports App
 Public Class frmVentasActivas
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents gridVentas As New DataGridView
-    Friend WithEvents cmdAceptar As New Button
-    Friend WithEvents cmdCancelar As New Button
+    Friend WithEvents gridVentas As New DataGridView With {.Name = "gridVentas"}
+    Friend WithEvents cmdAceptar As New Button With {.Name = "cmdAceptar"}
+    Friend WithEvents cmdCancelar As New Button With {.Name = "cmdCancelar"}
 
     Public Property Valor As Long = 0
 
-    Friend Sub New(posicion As Point, tamaño As Size, empleado As AppGlobals.MeasurementRecord)
+    Public Sub New(posicion As Point, tamaño As Size, empleado As Object)
         StartPosition = FormStartPosition.Manual
         Location = posicion
         Size = tamaño
