@@ -63,6 +63,24 @@ Public Class CajaTests
         Assert.Equal(DialogResult.Abort, f.DialogResult)
     End Sub
 
+    ' J2 Entrar como empleado: la lista de empleados (lista_productos_reposicion) se lee, y sus botones se paran al
+    ' alinear su etiqueta, un valor oculto (EmbeddedData 48580 en AppGlobals.CreateTouchButton).
+    <Fact>
+    Public Sub LosBotonesDeLosEmpleadosSeParanEnLaAlineacionOculta()
+        Ejecutar("INSERT INTO lista_productos_reposicion (id, producto, precio, categoria) VALUES (3, 'Ana', '12,00 EUR', '77')")
+        Preparar()
+        Dim fallo As Exception = Nothing
+        Dim manejador As Threading.ThreadExceptionEventHandler = Sub(o, a) fallo = a.Exception
+        AddHandler Application.ThreadException, manejador
+        Try
+            Mostrar(New frmPedirClave(New Drawing.Point(0, 0), New Drawing.Size(600, 400), False))
+        Finally
+            RemoveHandler Application.ThreadException, manejador
+        End Try
+        Assert.Contains("CreateTouchButton", fallo.StackTrace)
+        Assert.Contains("LoadPanelItems", fallo.StackTrace)
+    End Sub
+
     ' J4 Editar una línea: la lupa muestra el descuento de la línea en %, y el teclado en pantalla cambia las unidades.
     <Fact>
     Public Sub LaLupaMuestraElDescuentoYElTecladoCambiaLasUnidades()
