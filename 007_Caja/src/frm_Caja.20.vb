@@ -118,11 +118,19 @@ Partial Public Class frm_Caja
     Private Const gc_borderBoton_Default As String = "borderBoton_Default"
     Private Const gc_Texto_TT_Caja As String = "Texto_TT_Caja"
     Private Const gc_label_info As String = "label_info"
-    Private Const gc_Hora_UltimaTicket_ms As String = "Hora_UltimaTicket_ms"
-    Private Const gc_ConfirmarTodasVentas As String = "ConfirmarTodasVentas"
+    ' La venta en curso al abrir la caja: ninguna.
+    Private Const gc_Hora_UltimaTicket_ms As Long = 0
     Private Const gc_rutaVideosAyudas As String = "\Ayuda\Videos"
     Private Const gc_rutaVideosAyudasWEB As String = ""
 
+    ' Si cada venta pide el empleado que la hace (ajuste ConfirmarTodasVentas).
+    Private ReadOnly Property gc_ConfirmarTodasVentas As String
+        Get
+            Return FN_Configuracion("ConfirmarTodasVentas")
+        End Get
+    End Property
+
+    ' Lo que la pantalla muestra de entrada: la ayuda y la tarjeta regalo, sin gráficos, cuenta ni ayuda HTML.
     Private gb_GraficoActivado As Boolean
     Private gbMostrar_RealizarCuenta As Boolean
     Private gbMostrar_AyudaHtml As Boolean
