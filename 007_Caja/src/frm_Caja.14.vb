@@ -169,7 +169,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub HandleEmptyPaint(sender As Object, e As PaintEventArgs) Handles ChildPanel.Paint
+    Private Sub HandleEmptyPaint(sender As Object, e As PaintEventArgs) Handles ChildPanel.Paint, fr_Hijo.Paint
 
     End Sub
 

@@ -336,13 +336,6 @@ Partial Public Class frm_Caja
         lbl_Vista.Text = If(tactil, "CLASICA", "TACTIL")
     End Sub
 
-    ''' <summary>El marco de la ventana, del color del marco de los botones.</summary>
-    Private Sub PintarMarcoHijo(sender As Object, e As PaintEventArgs) Handles fr_Hijo.Paint
-        Using lapiz As New Pen(_colorizer.ObtenerColor_MarcoBoton)
-            e.Graphics.DrawRectangle(lapiz, 0, 0, fr_Hijo.Width - 1, fr_Hijo.Height - 1)
-        End Using
-    End Sub
-
     ''' <summary>El aviso de los datos de TicketBAI que faltan.</summary>
     Private Sub MostrarAvisoTicketbai(sender As Object, e As EventArgs) Handles picInfoTB.Click
         Dim aviso As New frmAvisoTicketbai(New Point(Me.Left + picInfoTB.Left, Me.Top + picInfoTB.Bottom), New Size(400, 200))
