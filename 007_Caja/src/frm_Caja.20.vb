@@ -348,9 +348,9 @@ Partial Public Class frm_Caja
         tmr_Promo_1.Enabled = False
     End Sub
 
-    ''' <summary>El asistente, si su programa está junto al de la caja.</summary>
+    ''' <summary>El asistente (el programa PT72 de VariablesIniciales), si está junto al de la caja.</summary>
     Private Sub AbrirAsistente(sender As Object, e As EventArgs) Handles cmdAsistenteIA.Click
-        Dim programa As String = IO.Path.Combine(Application.StartupPath, "AsistenteIA.exe")
+        Dim programa As String = IO.Path.Combine(Application.StartupPath, AppGlobals.InitialVariables.PT72 & ".exe")
         If IO.File.Exists(programa) Then Process.Start(programa)
     End Sub
 
