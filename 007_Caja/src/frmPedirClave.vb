@@ -7,7 +7,7 @@ Public Class frmPedirClave
     'CONTROL DE INTENTOS DE ENTRADA
     Private Intentos As Integer = 0
 
-    Public Sub New(posicion As Point, tamaño As Size, ClaveDireccion As Boolean)
+    Public Sub New(posicion As Point, tamaño As Size, Optional ClaveDireccion As Boolean = False)
         MyBase.New()
         InitializeComponent()
         colores = New Utilidades.Colorear(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode,

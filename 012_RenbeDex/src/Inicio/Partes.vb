@@ -35,6 +35,7 @@ Namespace Inicio
             {"Listados", "Listados_Principal.frmPrincipal, ListadosPrincipal", "conexion disco proc tamaño idioma"},
             {"Configuracion", "Configuracion.frm_Principal, Configuracion", "conexion disco proc tamaño idioma"},
             {"Comprobaciones", "ComprobacionesCaja.ComprobacionesCaja, ComprobacionesCaja", "conexion disco proc tamaño idioma"},
+            {"Caja", "Caja.frm_Caja, Caja", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
