@@ -78,6 +78,7 @@ Public Class ClientesTests
     <Fact>
     Public Sub Grafico_EntregaAlInformeLasFilasDeInformes()
         Dim ruta = IO.Path.Combine(Application.StartupPath, "Informes.accdb")
+        IO.File.Delete(ruta)
         Try
             Using inf As New OleDb.OleDbConnection("Data Source=" & ruta)
                 inf.Open()

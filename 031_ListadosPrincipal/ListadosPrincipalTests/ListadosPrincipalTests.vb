@@ -60,8 +60,7 @@ Public Class ListadosPrincipalTests
     ''' esquema de 042 no tiene.</summary>
     Private Sub ColumnasDe026()
         Ejecutar("ALTER TABLE Productos ADD COLUMN nombre TEXT", "ALTER TABLE Productos ADD COLUMN CodigoBarras TEXT",
-                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT",
-                 "ALTER TABLE Proveedores ADD COLUMN codigo INTEGER", "ALTER TABLE Proveedores ADD COLUMN nombre TEXT")
+                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT")
     End Sub
 
     <Fact>
