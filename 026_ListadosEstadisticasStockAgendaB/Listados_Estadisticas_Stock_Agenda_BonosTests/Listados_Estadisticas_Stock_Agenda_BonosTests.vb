@@ -46,4 +46,5 @@ Public Class Listados_Estadisticas_Stock_Agenda_BonosTests
         Assert.Equal(antes, ReportViewer.Mostrados.Count)
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmNoHayDatos)
     End Sub
+
 End Class

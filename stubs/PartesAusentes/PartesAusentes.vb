@@ -1,6 +1,5 @@
 ' Stand-in for screens of parts of the program that are not in this repository: Ticket (printers, ticket
-' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR; and for 011 CodigoBarras,
-' which is in the tree but not yet in the build (drop the CodigoBarras namespace here when 011 builds).
+' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR; and 042's textile and bakery screens.
 ' Each screen is a plain empty window, opened the way the callers open it; nothing is read or saved.
 Imports System.Data.OleDb
 Imports System.Windows.Forms
@@ -83,10 +82,20 @@ Namespace CodigoQR
     End Class
 End Namespace
 
-Namespace CodigoBarras
-    Public Class frm_principal
+' The product screens for textile shops and bakeries that 013's menu opens by the database's name (042 holds
+' only the general one).
+Namespace Productos
+    Public Class frm_PrincipalTextil
         Inherits PantallaAusente
-        Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
-        End Sub
+        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalTextil
+            Return New frm_PrincipalTextil()
+        End Function
+    End Class
+
+    Public Class frm_PrincipalPanaderia
+        Inherits PantallaAusente
+        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalPanaderia
+            Return New frm_PrincipalPanaderia()
+        End Function
     End Class
 End Namespace

@@ -20,12 +20,13 @@ Namespace System.Data.OleDb
 
         ' Access SQL -> SQLite: #m/d/y# dates, "text", & joining (and + next to a text), True/False, ? and @name markers (positional, one per
         ' distinct name: marcas gets one entry per value to bind, as @P1..@Pn), DISTINCTROW, TOP n (returned in limite
-        ' with its ties when it heads the statement's ORDER BY, else LIMIT n), and what Access could not run fails.
+        ' with its ties when it heads the statement's ORDER BY, else LIMIT n), <bd>.dbo.tabla as tabla, and what Access could not
+        ' run fails.
         Friend Function Traducir(sql As String, marcas As List(Of String), ByRef limite As Integer) As String
             limite = -1
             Dim t As New List(Of String)
             Dim tops As New List(Of Integer())
-            Dim prof = 0, previo = "", quitarNumero = False, quitarTexto = False
+            Dim prof = 0, previo = "", quitarNumero = False, quitarTexto = False, saltar = 0
             Dim ddl = Regex.IsMatch(If(sql, ""), "^\s*(CREATE|ALTER)\s", RegexOptions.IgnoreCase)
             Dim ms = Piezas.Matches(If(sql, ""))
             For k = 0 To ms.Count - 1
@@ -37,6 +38,7 @@ Namespace System.Data.OleDb
                 If s.Trim() = "" Then t.Add(s) : Continue For
                 If quitarNumero AndAlso Char.IsDigit(s(0)) Then quitarNumero = False : t.Add("") : Continue For
                 If quitarTexto Then quitarTexto = False : t.Add("") : Continue For
+                If saltar > 0 Then saltar -= 1 : t.Add("") : Continue For
                 Select Case True
                     Case s(0) = """"c
                         s = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
@@ -60,6 +62,15 @@ Namespace System.Data.OleDb
                     Case s = "*" AndAlso previo = "DELETE"
                         ' DELETE * FROM: Access names what it deletes; SQLite deletes whole rows.
                         s = ""
+                    Case u = "DBO" AndAlso sig = "."
+                        ' <bd>.dbo.tabla, .dbo.tabla or dbo.tabla: a table of this database as SQL Server names it.
+                        Dim j = t.Count - 1
+                        If j >= 0 AndAlso t(j) = "." Then
+                            t(j) = ""
+                            If j > 0 AndAlso Regex.IsMatch(t(j - 1), "^[\p{L}_][\p{L}\p{N}_]*$") Then t(j - 1) = ""
+                        End If
+                        s = ""
+                        quitarTexto = True
                     Case u = "TRUE"
                         s = "-1"
                     Case u = "FALSE"
@@ -68,6 +79,10 @@ Namespace System.Data.OleDb
                         ' tabla IN 'archivo': the external-database clause, naming the connection's own file.
                         s = ""
                         quitarTexto = True
+                    Case u = "INFORMATION_SCHEMA" AndAlso sig = "."
+                        ' SQL Server's catalogue view information_schema.TABLES: the tables of the file, named without regard to case.
+                        s = "(SELECT name COLLATE NOCASE AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM sqlite_master WHERE type = 'table')"
+                        saltar = 2
                     Case u = "DISTINCTROW"
                         s = ""
                     Case u = "TOP" AndAlso sig <> "" AndAlso Char.IsDigit(sig(0)) AndAlso {"SELECT", "DISTINCT", "ALL", "DISTINCTROW"}.Contains(previo)
