@@ -1,4 +1,3 @@
-Imports Utilidades.Cadenas
 Imports Utilidades.Idiomas
 Imports Utilidades.Sudoku
 Imports Utilidades.Impresion
