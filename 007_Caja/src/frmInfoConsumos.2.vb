@@ -1,3 +1,4 @@
+Imports Utilidades.Cadenas
 Imports Utilidades.Idiomas
 Imports Utilidades.Sudoku
 Imports Utilidades.Impresion
