@@ -1,4 +1,6 @@
 Imports Reporting
+' 031's statistics menu reads these selectors' choices under its own names (see its Selectores029.vb).
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("ListadosPrincipal")>
 
 Public Class FrmSeleccion
 

@@ -8,6 +8,9 @@ Namespace Global.ProgramSupport
     Public Module AppSettings
         Public ScreenLayout As Redimensionar
         Public FormColors As Colorear
+        ' La base, el equipo (disco y procesador, y los dos juntos), el idioma y el nombre de la base que fija frmListadosGenerales.
+        Public bd_pst As OleDbConnection
+        Public nom_disco, nom_procesador, ruta, idiomaTraducir, nom_bd As String
 
         ''' <summary>El formulario principal del programa: el primero que se abrió.</summary>
         Public ReadOnly Property MainForm As Form
@@ -20,6 +23,10 @@ Namespace Global.ProgramSupport
     ''' <summary>Textos ocultos de esta parte: sus valores no están en este repositorio; cada uno es la cadena vacía.</summary>
     Public Class StringTable
         Public Shared Function GetString(id As Integer) As String
+            Return String.Empty
+        End Function
+
+        Public Shared Function Traducir(id As Integer) As String
             Return String.Empty
         End Function
     End Class

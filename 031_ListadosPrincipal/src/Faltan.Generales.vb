@@ -1,0 +1,52 @@
+' Lo que el menú de listados generales (frmListadosGenerales) llama y no tiene: su arranque, la base de informes, el
+' nombre de la base y el equipo, la llamada de frmOpciones sin tamaño, y los botones con listado en el programa
+' (productos; etiquetas). README dice qué botones no tienen listado en ningún archivo.
+Imports ProgramSupport
+
+Partial Public Class frmListadosGenerales
+    Public Shared ReadOnly Property Instance(conexion As OleDbConnection, disco As String, proc As String, idiomaTrad As String) As frmListadosGenerales
+        Get
+            Return Instance(conexion, disco, proc, New Redimensionar(conexion, disco, proc), idiomaTrad)
+        End Get
+    End Property
+
+    Private Sub lanzarPrincipal()
+        InitializeComponent()
+        AppSettings.FormColors = New Colorear(AppSettings.bd_pst, AppSettings.nom_disco, AppSettings.nom_procesador, "Listados")
+        AppSettings.FormColors.ColorearFormulario(Me)
+    End Sub
+
+    Private Sub AbroConexionInformes()
+        _secondaryDbConnection = New ConexionBD(AbrirInformes())
+    End Sub
+
+    Private Function obtenerNombreBD() As String
+        Return _dbConnection.obtenerNombreBD()
+    End Function
+
+    ''' <summary>El equipo, de la primera fila de listadostemporal de la base de informes (list2 el disco, list1 el procesador).</summary>
+    Private Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
+        disco = ""
+        procesador = ""
+        Using cn = AbrirInformes()
+            Dim r As DataTableReader = New ConexionBD(cn).ConsultaBD_DataTableReader("select * from listadostemporal")
+            If r.Read Then
+                disco = r("list2")
+                procesador = r("list1")
+            End If
+        End Using
+    End Sub
+
+    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
+        _instance = Nothing
+        Close()
+    End Sub
+
+    Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click, lblProductos.Click
+        Dim frmOrden As New frmOrdenListado(cmdProductos.Text, AppSettings.bd_pst, AppSettings.nom_disco, AppSettings.nom_procesador, AppSettings.ScreenLayout)
+        If frmOrden.ShowDialog(Me) = DialogResult.OK Then
+            Dim listado As New Generales(_dbConnection, _secondaryDbConnection, AppSettings.FormColors, AppSettings.ScreenLayout, AppSettings.idiomaTraducir, AppSettings.nom_bd, False)
+            listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,42 @@
+' Los selectores de 029 (FrmSeleccion, FrmSelVentasXDias, frmSeleccionEmpleados) guardan la elección bajo otros
+' nombres que los que lee el menú de estadísticas: aquí cada nombre que lee es el campo de 029 que la guarda.
+' FrmSelVentasXDias no tiene vista mensual: da su periodo (fechaDesde, fechaHasta) y su formato de gráfico.
+Imports System.Runtime.CompilerServices
+
+Friend Module Selectores029
+    <Extension> Friend Function tipoVista(s As FrmSeleccion) As String
+        Return s.SelectedView
+    End Function
+    <Extension> Friend Function mes1(s As FrmSeleccion) As Integer
+        Return s.MonthFrom
+    End Function
+    <Extension> Friend Function AÑO1(s As FrmSeleccion) As Integer
+        Return s.YearFrom
+    End Function
+    <Extension> Friend Function formato(s As FrmSeleccion) As String
+        Return s.ChoiceResult
+    End Function
+
+    <Extension> Friend Function tipoVista(s As FrmSelVentasXDias) As String
+        Return ""
+    End Function
+    <Extension> Friend Function mes1(s As FrmSelVentasXDias) As Integer
+        Return s._startDate.Month
+    End Function
+    <Extension> Friend Function AÑO1(s As FrmSelVentasXDias) As Integer
+        Return s._startDate.Year
+    End Function
+    <Extension> Friend Function formato(s As FrmSelVentasXDias) As String
+        Return s._resultKey
+    End Function
+    <Extension> Friend Function fechaDesde(s As FrmSelVentasXDias) As Date
+        Return s._startDate
+    End Function
+    <Extension> Friend Function fechaHasta(s As FrmSelVentasXDias) As Date
+        Return s._endDate
+    End Function
+
+    <Extension> Friend Function emp(s As frmSeleccionEmpleados) As Empleado
+        Return s.SelectedEmployee
+    End Function
+End Module
