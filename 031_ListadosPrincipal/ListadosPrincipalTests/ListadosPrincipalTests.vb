@@ -103,4 +103,33 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"Champu", "Tinte"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1")))
         Assert.Equal({5.0, 9.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico1"))))
     End Sub
+    ''' <summary>Lo que el menú de estadísticas lee de la empresa (opciones) y el esquema de 045 no tiene.</summary>
+    Private Sub OpcionesDeEstadisticas()
+        Ejecutar("ALTER TABLE Opciones ADD COLUMN simbolo TEXT", "ALTER TABLE Opciones ADD COLUMN NumDecimales INTEGER",
+                 "INSERT INTO Opciones (nombre, direccion, simbolo, modulofacturas, NumDecimales) VALUES ('Peluqueria', 'Mayor 1', 'EUR', False, 2)")
+    End Sub
+
+    <Fact>
+    Public Sub Estadisticas_ProductosMasVendidosSumaLasVentasDelPeriodo()
+        ColumnasDe026()
+        OpcionesDeEstadisticas()
+        Ejecutar("INSERT INTO Productos (codigo, nombre, precio, coste) VALUES (10, 'Champu', 5, 2)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0, 5, False, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #03/20/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (2, 10, 'Champu', 3, 15, 2.6, 0, 0, 5, False, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (3, #04/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0, 5, False, False)")
+        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdProductosMasVendidos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Principal.productosmasvendidos.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"Champu", "Productos"}, {t.Rows(0)("Texto5"), t.Rows(0)("Texto21")})
+        Assert.Equal({5.0, 25.0, 2.0}, {CDbl(t.Rows(0)("Numerico3")), CDbl(t.Rows(0)("Numerico10")), CDbl(t.Rows(0)("Numerico1"))})
+    End Sub
 End Class

@@ -5,6 +5,10 @@ Namespace Global.LineaHorizontal
         Inherits Control
         Public Property ColorLinea As Color = Color.Black
 
+        Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Using lapiz As New Pen(ColorLinea)
                 e.Graphics.DrawLine(lapiz, 0, 0, Math.Max(Width - 1, 0), Math.Max(Height - 1, 0))
