@@ -20,6 +20,11 @@ Public Class ListadosPrincipalTests
         Return f
     End Function
 
+    ''' <summary>Pulsa un botón que el formulario aún está sacando con una animación.</summary>
+    Private Shared Sub Pulsar(b As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Fechas(desde As Date, hasta As Date) As Action(Of Form)
         Return Sub(d)
                    Ctl(Of DateTimePicker)(d, "dtDesde").Value = desde
@@ -31,7 +36,7 @@ Public Class ListadosPrincipalTests
     ''' <summary>La tabla del informe que se acaba de mostrar, el único desde antes.</summary>
     Private Shared Function Informe(antes As Integer) As DataTable
         Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
-        Return CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "DataSet1").Value, DataTable)
+        Return CType(ReportViewer.Mostrados.Last().DataSources.Last(Function(d) d.Name = "DataSet1").Value, DataTable)
     End Function
 
     <Fact>
@@ -125,11 +130,38 @@ Public Class ListadosPrincipalTests
         Dim antes = ReportViewer.Mostrados.Count
 
         Usar(Sub() Ctl(Of Button)(f, "cmdProductosMasVendidos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
 
         Dim t = Informe(antes)
         Assert.Equal("Listados_Principal.productosmasvendidos.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal({"Champu", "Productos"}, {t.Rows(0)("Texto5"), t.Rows(0)("Texto21")})
         Assert.Equal({5.0, 25.0, 2.0}, {CDbl(t.Rows(0)("Numerico3")), CDbl(t.Rows(0)("Numerico10")), CDbl(t.Rows(0)("Numerico1"))})
+    End Sub
+    <Fact>
+    Public Sub Estadisticas_CajaPorMesesDelAñoElegidoEnElSelectorDe029()
+        OpcionesDeEstadisticas()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #03/20/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (2, 10, 'Champu', 3, 15, 2.6, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (3, #03/05/2023#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0)")
+        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdCajaxDias").PerformClick(),
+             Sub(d)
+                 Ctl(Of Button)(d, "cmdAnual").PerformClick()
+                 Ctl(Of ComboBox)(d, "cbanyoDesde").SelectedItem = 2024
+                 Pulsar(Ctl(Of Button)(d, "cmdBarras"))
+             End Sub)
+        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
+
+        Dim t = Informe(antes)
+        Dim marzo = t.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("Texto4")) = Format(#3/1/2024#, "MMMM") AndAlso CDbl(r("Numerico2")) <> 0).
+            Select(Function(r) (CStr(r("Texto5")), CDbl(r("Numerico2")))).ToList()
+        Assert.Equal({("2024", 25.0)}, marzo)
     End Sub
 End Class

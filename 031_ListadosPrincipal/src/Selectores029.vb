@@ -40,3 +40,16 @@ Friend Module Selectores029
         Return s.SelectedEmployee
     End Function
 End Module
+
+''' <summary>Los selectores de 029 leen la conexión, el equipo, el idioma y el tamaño de su módulo ReportQueries, que
+''' solo su propio menú llena: el menú de estadísticas les pasa los suyos al abrirse.</summary>
+Partial Public Class frmVentasEstadisticas
+    Private Sub PasarA029(sender As Object, e As EventArgs) Handles MyBase.Load
+        Reporting.ReportQueries.PrimaryConnection = con
+        Reporting.ReportQueries.SecondaryConnection = conexionInformes
+        Reporting.ReportQueries.SettingText1 = disco_num
+        Reporting.ReportQueries.SettingText2 = procesador
+        Reporting.ReportQueries.SettingText3 = idioma
+        Reporting.ReportQueries.Resizer = tam
+    End Sub
+End Class
