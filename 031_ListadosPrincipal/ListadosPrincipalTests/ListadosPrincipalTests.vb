@@ -164,4 +164,32 @@ Public Class ListadosPrincipalTests
             Select(Function(r) (CStr(r("Texto5")), CDbl(r("Numerico2")))).ToList()
         Assert.Equal({("2024", 25.0)}, marzo)
     End Sub
+    <Fact>
+    Public Sub Menu_EtiquetasDeLosProductosElegidosConSuPrecio()
+        ColumnasDe026()
+        OpcionesDeEstadisticas()
+        Ejecutar("ALTER TABLE Productos ADD COLUMN Borrar BOOLEAN",
+                 "INSERT INTO Productos (codigo, nombre, precio, codigocliente, Borrar) VALUES (10, 'Champu', 5.5, 'CH10', False)",
+                 "INSERT INTO detalle_precio (identificador, producto, precio) VALUES (0, 10, 4.95)")
+        Dim f = Menu()
+        Ctl(Of Button)(f, "cmdEtiquetas").PerformClick()
+        Dim e = Application.OpenForms.OfType(Of frmImprimirEtiquetas)().Single()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Ctl(Of TextBox)(e, "txt_nombreproducto").Text = "Champ"
+        Ctl(Of Button)(e, "bt_buscarcodigo").PerformClick()
+        Dim productos = Ctl(Of DataGridView)(e, "grid_productos")
+        productos.CurrentCell = productos.Rows(0).Cells("codigo")
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(0, 0)})
+        Dim cantidad = Ctl(Of TextBox)(e, "txt_cantidadetiquetas")
+        cantidad.Text = "2"
+        GetType(TextBox).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cantidad, {New KeyEventArgs(Keys.Enter)})
+        Pulsar(Ctl(Of Button)(e, "Button2"))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Etiquetas.r01270.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal({"*CH10*", "Champu", "Peluqueria", "EUR"}, {t.Rows(0)("Texto1"), t.Rows(0)("Texto2"), t.Rows(0)("Texto20"), t.Rows(0)("Texto21")})
+        Assert.Equal(4.95, CDbl(t.Rows(1)("Numerico1")), 3)
+    End Sub
 End Class

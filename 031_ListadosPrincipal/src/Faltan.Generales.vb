@@ -42,6 +42,10 @@ Partial Public Class frmListadosGenerales
         Close()
     End Sub
 
+    Private Sub cmdEtiquetas_Click(sender As Object, e As EventArgs) Handles cmdEtiquetas.Click, lblEtiquetas.Click
+        AbrirEtiquetas(AppSettings.bd_pst, _secondaryDbConnection._conexion, AppSettings.nom_disco, AppSettings.nom_procesador, AppSettings.idiomaTraducir)
+    End Sub
+
     Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click, lblProductos.Click
         Dim frmOrden As New frmOrdenListado(cmdProductos.Text, AppSettings.bd_pst, AppSettings.nom_disco, AppSettings.nom_procesador, AppSettings.ScreenLayout)
         If frmOrden.ShowDialog(Me) = DialogResult.OK Then

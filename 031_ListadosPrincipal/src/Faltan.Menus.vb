@@ -1,7 +1,7 @@
 ' Lo que abren los menús de listados y ningún archivo tiene: los menús de listados de ticket, contables, folio y
 ' empleados que abre frmOpciones (ventanas vacías: su contenido no está en el repositorio), el gráfico de gastos del
 ' menú de estadísticas (el listado de gastos del periodo de 026) y el selector de proveedor y tipo de producto de
-' los beneficios.
+' los beneficios; la apertura de la impresión de etiquetas desde los menús.
 Imports Listados_Estadisticas_Stock_Agenda_Bonos
 
 ''' <summary>Un menú de listados que abre frmOpciones y que no está en el repositorio: una ventana vacía.</summary>
@@ -101,3 +101,18 @@ Public Class frmSeleccionProveedores
         Tipo = cbTipo.SelectedIndex - 1
     End Sub
 End Class
+
+Friend Module AbrirListadosDePrincipal
+    ''' <summary>La impresión de etiquetas trabaja con los valores del módulo Principal: los menús que la abren se los dan.</summary>
+    Friend Sub AbrirEtiquetas(conexion As OleDbConnection, conexionInformes As OleDbConnection, disco As String, proc As String, idioma As String)
+        Principal.con = conexion
+        Principal.conexionInformes = conexionInformes
+        Principal.disco_num = disco
+        Principal.procesador = proc
+        Principal.Idterminal = disco & proc
+        Principal.idioma = idioma
+        Principal.tam = New UtilidadesNet.RedimensionarNet(conexion, disco, proc)
+        Dim etiquetas As New frmImprimirEtiquetas
+        etiquetas.Show()
+    End Sub
+End Module

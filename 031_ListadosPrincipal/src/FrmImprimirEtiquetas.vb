@@ -27,6 +27,8 @@ Public Class frmImprimirEtiquetas
 
     Sub lanzarPrincipal()
         Call InitializeComponent()
+        bd = New ConexionNet(con)
+        bdInformes = New ConexionNet(conexionInformes)
         ' Must follow InitializeComponent, because colouring, resizing and translation all work on
         ' the controls it creates.
         col = New ColorearNet(con, disco_num, procesador, Reflection.Assembly.GetExecutingAssembly().GetName().Name & "-" & Me.GetType.ToString)

@@ -5,12 +5,14 @@ Imports Listados_Estadisticas_Stock_Agenda_Bonos
 Imports Listados_Caja_Ventas
 
 Partial Public Class frmPrincipal
-    Private _idioma As String
+    Private _idioma, _disco, _proc As String
 
     Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
         InitializeComponent()
         _instance = Me
         _idioma = idioma
+        _disco = disco
+        _proc = proc
         _conexionPrincipal = New ConexionBD(conexion)
         _conexionAuxiliar = New ConexionBD(AbrirInformes())
         ProgramSupport.AppSettings.ScreenLayout = tamaño
@@ -186,6 +188,10 @@ Partial Public Class frmPrincipal
             Dim listado As New Generales(_conexionPrincipal, _conexionAuxiliar, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
             listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
         End If
+    End Sub
+
+    Private Sub cmdEtiquetas_Click(sender As Object, e As EventArgs) Handles cmdEtiquetas.Click
+        AbrirEtiquetas(Conexion, ConexionInformes, _disco, _proc, _idioma)
     End Sub
 
     Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click

@@ -17,3 +17,7 @@ CREATE TABLE IF NOT EXISTS detalle_pago (fecha DATETIME, importe REAL, tienda TE
 CREATE TABLE IF NOT EXISTS formapago (codigo INTEGER, nombre TEXT, tienda TEXT);
 CREATE TABLE IF NOT EXISTS seccion (codigo INTEGER, nombre TEXT);
 CREATE TABLE IF NOT EXISTS caja_inicial (fecha DATETIME, empleado INTEGER, importe REAL, tienda TEXT);
+-- The printers of each terminal and the price-list prices that the labels screen reads.
+CREATE TABLE IF NOT EXISTS impresoras (terminal TEXT, tipo TEXT, impresora TEXT, secuencia_corte TEXT, puerto TEXT, numcaracteres INTEGER);
+CREATE TABLE IF NOT EXISTS opciones_terminal (terminal TEXT, identificador TEXT);
+CREATE TABLE IF NOT EXISTS detalle_precio (identificador INTEGER, producto INTEGER, precio REAL);
