@@ -192,4 +192,21 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"*CH10*", "Champu", "Peluqueria", "EUR"}, {t.Rows(0)("Texto1"), t.Rows(0)("Texto2"), t.Rows(0)("Texto20"), t.Rows(0)("Texto21")})
         Assert.Equal(4.95, CDbl(t.Rows(1)("Numerico1")), 3)
     End Sub
+    <Fact>
+    Public Sub ComprobarFacturas_ListaSoloLasQueNoCuadranConSusLineas()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (1, #03/05/2024#, True, 12.1, 2.1)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (1, 12.1, 2.1, 0, 0, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (2, #03/06/2024#, True, 30, 5.2)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (2, 20, 3.47, 0, 0, False)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (2, 50, 8.68, 0, 0, True)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (3, #04/06/2024#, True, 99, 0)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (3, 1, 0, 0, 0, False)")
+
+        Dim f = frmCombrobarDiferenciasFactura.Instance(cn, "D1", "P1", "Castellano", #3/1/2024#, #3/31/2024#)
+        f.Show()
+
+        Dim filas = Ctl(Of DataGridView)(f, "gridDetalles").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+        Assert.Equal({"2"}, filas.Select(Function(r) CStr(r.Cells("numfactura").Value)))
+        Assert.Equal({20D, 30D}, {CDec(filas(0).Cells("total").Value), CDec(filas(0).Cells("total_cab").Value)})
+    End Sub
 End Class
