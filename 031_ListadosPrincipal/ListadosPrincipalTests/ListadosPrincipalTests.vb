@@ -209,4 +209,33 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"2"}, filas.Select(Function(r) CStr(r.Cells("numfactura").Value)))
         Assert.Equal({20D, 30D}, {CDec(filas(0).Cells("total").Value), CDec(filas(0).Cells("total_cab").Value)})
     End Sub
+    <Fact>
+    Public Sub Menu_HistoricoDeClienteBuscaElClienteEntreLosQueNoEstanBorrados()
+        Ejecutar("ALTER TABLE clientes ADD COLUMN movil TEXT", "ALTER TABLE clientes ADD COLUMN cif TEXT", "ALTER TABLE clientes ADD COLUMN poblacion TEXT",
+                 "ALTER TABLE clientes ADD COLUMN provincia TEXT", "ALTER TABLE clientes ADD COLUMN E_Mail TEXT", "ALTER TABLE clientes ADD COLUMN codigo_postal TEXT",
+                 "ALTER TABLE clientes ADD COLUMN Borrar BOOLEAN",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (1, 'Anabel', 'Ruiz', '600111222', False)",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (2, 'Andres', 'Gil', '600333444', False)",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (3, 'Anabel', 'Sanz', '600555666', True)")
+        Dim f = Menu()
+        Dim encontrados As List(Of String) = Nothing
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdHistXClientes").PerformClick(),
+             Sub(d)
+                 Dim periodo = Fechas(#3/1/2024#, #3/31/2024#)
+                 Dim buscar As EventHandler = Nothing
+                 buscar = Sub()
+                              Dim b = Application.OpenForms.OfType(Of frmBuscarCliente)().FirstOrDefault()
+                              If b Is Nothing Then Return
+                              RemoveHandler Application.Idle, buscar
+                              Ctl(Of TextBox)(b, "txtNombre").Text = "Anab"
+                              encontrados = Ctl(Of DataGridView)(b, "grid_Clientes").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nomCli").Value)).ToList()
+                              Ctl(Of Button)(b, "btnSalir").PerformClick()
+                          End Sub
+                 AddHandler Application.Idle, buscar
+                 periodo(d)
+             End Sub)
+
+        Assert.Equal({"Anabel Ruiz"}, encontrados)
+    End Sub
 End Class

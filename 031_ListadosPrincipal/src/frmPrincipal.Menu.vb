@@ -194,6 +194,15 @@ Partial Public Class frmPrincipal
         AbrirEtiquetas(Conexion, ConexionInformes, _disco, _proc, _idioma)
     End Sub
 
+    ''' <summary>El histórico de un cliente: el periodo, y el cliente en la búsqueda de clientes.</summary>
+    Private Sub cmdHistXClientes_Click(sender As Object, e As EventArgs) Handles cmdHistXClientes.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
+        Dim buscar As New frmBuscarCliente
+        If buscar.ShowDialog(Me) = DialogResult.OK Then Ventas().CrearListadoHistoricoXClientes(desde, hasta, True, "", buscar.Valor, "", "")
+    End Sub
+
     Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click
         Dim desde, hasta As Date
         If PedirFechas(Me, desde, hasta) Then AgendaBonos().CrearListadoCitas(CStr(CType(sender, Control).Tag), desde, hasta, "")
