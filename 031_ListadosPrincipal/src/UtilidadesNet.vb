@@ -9,6 +9,12 @@ Namespace Global.UtilidadesNet
             MyBase.New(conexion)
         End Sub
 
+        ''' <summary>La de 048 (pide el tipo de programa y abre su base), como ConexionNet.</summary>
+        Public Shared Shadows Function AbrirConexion() As ConexionNet
+            Dim abierta = Utilidades.ConexionBD.AbrirConexion()
+            Return If(abierta Is Nothing, Nothing, New ConexionNet(abierta._conexion))
+        End Function
+
         ''' <summary>Si la tabla tiene alguna fila con el campo de fecha entre desde y hasta.</summary>
         Public Function hayDatos(conexion As OleDbConnection, tabla As String, campoFecha As String, desde As Date, hasta As Date) As Boolean
             Using cmd As New OleDbCommand("Select count(*) from " & tabla & " where " & campoFecha & " between ? and ?", conexion)
