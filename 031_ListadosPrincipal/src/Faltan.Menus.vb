@@ -1,7 +1,7 @@
 ' Lo que abren los menús de listados y ningún archivo tiene: los menús de listados de ticket, contables, folio y
 ' empleados que abre frmOpciones (ventanas vacías: su contenido no está en el repositorio), el gráfico de gastos del
 ' menú de estadísticas (el listado de gastos del periodo de 026) y el selector de proveedor y tipo de producto de
-' los beneficios; la apertura de la impresión de etiquetas y de la búsqueda de clientes desde los menús.
+' los beneficios; la apertura desde los menús de lo que trabaja con el módulo Principal.
 Imports Listados_Estadisticas_Stock_Agenda_Bonos
 
 ''' <summary>Un menú de listados que abre frmOpciones y que no está en el repositorio: una ventana vacía.</summary>
@@ -103,8 +103,8 @@ Public Class frmSeleccionProveedores
 End Class
 
 Friend Module AbrirListadosDePrincipal
-    ''' <summary>La impresión de etiquetas y la búsqueda de clientes trabajan con los valores del módulo Principal: los
-    ''' menús que las abren se los dan.</summary>
+    ''' <summary>La impresión de etiquetas, la búsqueda de clientes y los gráficos trabajan con los valores del módulo
+    ''' Principal: los menús que los abren se los dan.</summary>
     Friend Sub PasarAPrincipal(conexion As OleDbConnection, conexionInformes As OleDbConnection, disco As String, proc As String, idioma As String)
         Principal.con = conexion
         Principal.conexionInformes = conexionInformes
@@ -113,6 +113,7 @@ Friend Module AbrirListadosDePrincipal
         Principal.Idterminal = disco & proc
         Principal.idioma = idioma
         Principal.tam = New UtilidadesNet.RedimensionarNet(conexion, disco, proc)
+        Principal.col = New UtilidadesNet.ColorearNet(conexion, disco, proc, "Listados")
     End Sub
 
     Friend Sub AbrirEtiquetas(conexion As OleDbConnection, conexionInformes As OleDbConnection, disco As String, proc As String, idioma As String)

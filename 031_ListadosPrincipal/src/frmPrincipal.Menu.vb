@@ -203,6 +203,15 @@ Partial Public Class frmPrincipal
         If buscar.ShowDialog(Me) = DialogResult.OK Then Ventas().CrearListadoHistoricoXClientes(desde, hasta, True, "", buscar.Valor, "", "")
     End Sub
 
+    ''' <summary>Las retiradas de caja del periodo, día a día (el gráfico de retiradas del menú de estadísticas).</summary>
+    Private Sub cmdRetiradas_Click(sender As Object, e As EventArgs) Handles cmdRetiradas.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
+        Dim retiradas As New GraficosRetiradas(PosicionEspera, frHijo.Size, _idioma, False)
+        retiradas.MostrarRetiradas(cmdRetiradas.Text, desde, hasta, True, "", "", False)
+    End Sub
+
     Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click
         Dim desde, hasta As Date
         If PedirFechas(Me, desde, hasta) Then AgendaBonos().CrearListadoCitas(CStr(CType(sender, Control).Tag), desde, hasta, "")
