@@ -20,6 +20,11 @@ Public Class ListadosPrincipalTests
         Return f
     End Function
 
+    ''' <summary>Pulsa un botón que el formulario aún está sacando con una animación.</summary>
+    Private Shared Sub Pulsar(b As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Fechas(desde As Date, hasta As Date) As Action(Of Form)
         Return Sub(d)
                    Ctl(Of DateTimePicker)(d, "dtDesde").Value = desde
@@ -31,7 +36,7 @@ Public Class ListadosPrincipalTests
     ''' <summary>La tabla del informe que se acaba de mostrar, el único desde antes.</summary>
     Private Shared Function Informe(antes As Integer) As DataTable
         Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
-        Return CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "DataSet1").Value, DataTable)
+        Return CType(ReportViewer.Mostrados.Last().DataSources.Last(Function(d) d.Name = "DataSet1").Value, DataTable)
     End Function
 
     <Fact>
@@ -101,5 +106,135 @@ Public Class ListadosPrincipalTests
         Dim t = Informe(antes)
         Assert.Equal({"Champu", "Tinte"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1")))
         Assert.Equal({5.0, 9.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico1"))))
+    End Sub
+    ''' <summary>Lo que el menú de estadísticas lee de la empresa (opciones) y el esquema de 045 no tiene.</summary>
+    Private Sub OpcionesDeEstadisticas()
+        Ejecutar("ALTER TABLE Opciones ADD COLUMN simbolo TEXT", "ALTER TABLE Opciones ADD COLUMN NumDecimales INTEGER",
+                 "INSERT INTO Opciones (nombre, direccion, simbolo, modulofacturas, NumDecimales) VALUES ('Peluqueria', 'Mayor 1', 'EUR', False, 2)")
+    End Sub
+
+    <Fact>
+    Public Sub Estadisticas_ProductosMasVendidosSumaLasVentasDelPeriodo()
+        ColumnasDe026()
+        OpcionesDeEstadisticas()
+        Ejecutar("INSERT INTO Productos (codigo, nombre, precio, coste) VALUES (10, 'Champu', 5, 2)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0, 5, False, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #03/20/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (2, 10, 'Champu', 3, 15, 2.6, 0, 0, 5, False, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (3, #04/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo, precio_unit, ProductoDeMenu, Menu) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0, 5, False, False)")
+        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdProductosMasVendidos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Principal.productosmasvendidos.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"Champu", "Productos"}, {t.Rows(0)("Texto5"), t.Rows(0)("Texto21")})
+        Assert.Equal({5.0, 25.0, 2.0}, {CDbl(t.Rows(0)("Numerico3")), CDbl(t.Rows(0)("Numerico10")), CDbl(t.Rows(0)("Numerico1"))})
+    End Sub
+    <Fact>
+    Public Sub Estadisticas_CajaPorMesesDelAñoElegidoEnElSelectorDe029()
+        OpcionesDeEstadisticas()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #03/20/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (2, 10, 'Champu', 3, 15, 2.6, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (3, #03/05/2023#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0)")
+        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdCajaxDias").PerformClick(),
+             Sub(d)
+                 Ctl(Of Button)(d, "cmdAnual").PerformClick()
+                 Ctl(Of ComboBox)(d, "cbanyoDesde").SelectedItem = 2024
+                 Pulsar(Ctl(Of Button)(d, "cmdBarras"))
+             End Sub)
+        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
+
+        Dim t = Informe(antes)
+        Dim marzo = t.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("Texto4")) = Format(#3/1/2024#, "MMMM") AndAlso CDbl(r("Numerico2")) <> 0).
+            Select(Function(r) (CStr(r("Texto5")), CDbl(r("Numerico2")))).ToList()
+        Assert.Equal({("2024", 25.0)}, marzo)
+    End Sub
+    <Fact>
+    Public Sub Menu_EtiquetasDeLosProductosElegidosConSuPrecio()
+        ColumnasDe026()
+        OpcionesDeEstadisticas()
+        Ejecutar("ALTER TABLE Productos ADD COLUMN Borrar BOOLEAN",
+                 "INSERT INTO Productos (codigo, nombre, precio, codigocliente, Borrar) VALUES (10, 'Champu', 5.5, 'CH10', False)",
+                 "INSERT INTO detalle_precio (identificador, producto, precio) VALUES (0, 10, 4.95)")
+        Dim f = Menu()
+        Ctl(Of Button)(f, "cmdEtiquetas").PerformClick()
+        Dim e = Application.OpenForms.OfType(Of frmImprimirEtiquetas)().Single()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Ctl(Of TextBox)(e, "txt_nombreproducto").Text = "Champ"
+        Ctl(Of Button)(e, "bt_buscarcodigo").PerformClick()
+        Dim productos = Ctl(Of DataGridView)(e, "grid_productos")
+        productos.CurrentCell = productos.Rows(0).Cells("codigo")
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(productos, {New DataGridViewCellEventArgs(0, 0)})
+        Dim cantidad = Ctl(Of TextBox)(e, "txt_cantidadetiquetas")
+        cantidad.Text = "2"
+        GetType(TextBox).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cantidad, {New KeyEventArgs(Keys.Enter)})
+        Pulsar(Ctl(Of Button)(e, "Button2"))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Etiquetas.r01270.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal({"*CH10*", "Champu", "Peluqueria", "EUR"}, {t.Rows(0)("Texto1"), t.Rows(0)("Texto2"), t.Rows(0)("Texto20"), t.Rows(0)("Texto21")})
+        Assert.Equal(4.95, CDbl(t.Rows(1)("Numerico1")), 3)
+    End Sub
+    <Fact>
+    Public Sub ComprobarFacturas_ListaSoloLasQueNoCuadranConSusLineas()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (1, #03/05/2024#, True, 12.1, 2.1)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (1, 12.1, 2.1, 0, 0, False)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (2, #03/06/2024#, True, 30, 5.2)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (2, 20, 3.47, 0, 0, False)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (2, 50, 8.68, 0, 0, True)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (3, #04/06/2024#, True, 99, 0)",
+                 "INSERT INTO detalle_factura (num_factura, precio, impuesto, descuento, recargo, borrar) VALUES (3, 1, 0, 0, 0, False)")
+
+        Dim f = frmCombrobarDiferenciasFactura.Instance(cn, "D1", "P1", "Castellano", #3/1/2024#, #3/31/2024#)
+        f.Show()
+
+        Dim filas = Ctl(Of DataGridView)(f, "gridDetalles").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+        Assert.Equal({"2"}, filas.Select(Function(r) CStr(r.Cells("numfactura").Value)))
+        Assert.Equal({20D, 30D}, {CDec(filas(0).Cells("total").Value), CDec(filas(0).Cells("total_cab").Value)})
+    End Sub
+    <Fact>
+    Public Sub Menu_HistoricoDeClienteBuscaElClienteEntreLosQueNoEstanBorrados()
+        Ejecutar("ALTER TABLE clientes ADD COLUMN movil TEXT", "ALTER TABLE clientes ADD COLUMN cif TEXT", "ALTER TABLE clientes ADD COLUMN poblacion TEXT",
+                 "ALTER TABLE clientes ADD COLUMN provincia TEXT", "ALTER TABLE clientes ADD COLUMN E_Mail TEXT", "ALTER TABLE clientes ADD COLUMN codigo_postal TEXT",
+                 "ALTER TABLE clientes ADD COLUMN Borrar BOOLEAN",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (1, 'Anabel', 'Ruiz', '600111222', False)",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (2, 'Andres', 'Gil', '600333444', False)",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (3, 'Anabel', 'Sanz', '600555666', True)")
+        Dim f = Menu()
+        Dim encontrados As List(Of String) = Nothing
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdHistXClientes").PerformClick(),
+             Sub(d)
+                 Dim periodo = Fechas(#3/1/2024#, #3/31/2024#)
+                 Dim buscar As EventHandler = Nothing
+                 buscar = Sub()
+                              Dim b = Application.OpenForms.OfType(Of frmBuscarCliente)().FirstOrDefault()
+                              If b Is Nothing Then Return
+                              RemoveHandler Application.Idle, buscar
+                              Ctl(Of TextBox)(b, "txtNombre").Text = "Anab"
+                              encontrados = Ctl(Of DataGridView)(b, "grid_Clientes").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nomCli").Value)).ToList()
+                              Ctl(Of Button)(b, "btnSalir").PerformClick()
+                          End Sub
+                 AddHandler Application.Idle, buscar
+                 periodo(d)
+             End Sub)
+
+        Assert.Equal({"Anabel Ruiz"}, encontrados)
     End Sub
 End Class

@@ -5,12 +5,14 @@ Imports Listados_Estadisticas_Stock_Agenda_Bonos
 Imports Listados_Caja_Ventas
 
 Partial Public Class frmPrincipal
-    Private _idioma As String
+    Private _idioma, _disco, _proc As String
 
     Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
         InitializeComponent()
         _instance = Me
         _idioma = idioma
+        _disco = disco
+        _proc = proc
         _conexionPrincipal = New ConexionBD(conexion)
         _conexionAuxiliar = New ConexionBD(AbrirInformes())
         ProgramSupport.AppSettings.ScreenLayout = tamaño
@@ -186,6 +188,28 @@ Partial Public Class frmPrincipal
             Dim listado As New Generales(_conexionPrincipal, _conexionAuxiliar, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
             listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
         End If
+    End Sub
+
+    Private Sub cmdEtiquetas_Click(sender As Object, e As EventArgs) Handles cmdEtiquetas.Click
+        AbrirEtiquetas(Conexion, ConexionInformes, _disco, _proc, _idioma)
+    End Sub
+
+    ''' <summary>El histórico de un cliente: el periodo, y el cliente en la búsqueda de clientes.</summary>
+    Private Sub cmdHistXClientes_Click(sender As Object, e As EventArgs) Handles cmdHistXClientes.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
+        Dim buscar As New frmBuscarCliente
+        If buscar.ShowDialog(Me) = DialogResult.OK Then Ventas().CrearListadoHistoricoXClientes(desde, hasta, True, "", buscar.Valor, "", "")
+    End Sub
+
+    ''' <summary>Las retiradas de caja del periodo, día a día (el gráfico de retiradas del menú de estadísticas).</summary>
+    Private Sub cmdRetiradas_Click(sender As Object, e As EventArgs) Handles cmdRetiradas.Click
+        Dim desde, hasta As Date
+        If Not PedirFechas(Me, desde, hasta) Then Return
+        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
+        Dim retiradas As New GraficosRetiradas(PosicionEspera, frHijo.Size, _idioma, False)
+        retiradas.MostrarRetiradas(cmdRetiradas.Text, desde, hasta, True, "", "", False)
     End Sub
 
     Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click
