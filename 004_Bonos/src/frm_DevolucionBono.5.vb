@@ -67,7 +67,7 @@ Partial Public Class frm_DevolucionBono
                         FacturacionElectronicaPV.FuncionesComunes.claveCertificadoVeriFactu.Length > 0 And
                         FacturacionElectronicaPV.FuncionesComunes.NombrecertificadoVeriFactu.Length > 0 Then
 
-                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaVF_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._bonoCount, verifactu_activo, Me._printEnabled)
+                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaVF_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._bonoCount, FacturacionElectronicaPV.FuncionesComunes.verifactu_activo, Me._printEnabled)
                         facturaElectronica.Enviar()
                     Else
                         FacturacionElectronicaPV.FuncionesComunes.PonerEstadoPendiente(conn)

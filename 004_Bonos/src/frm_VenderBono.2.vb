@@ -166,7 +166,7 @@ Partial Public Class frm_VenderBono
     Private Sub OnDescriptionKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDesc.KeyPress
 
         Dim objComprobaciones As New Comprobaciones()
-        e.KeyChar = objComprobaciones.textoNumericoDosDecimales(e.KeyChar, txtDesc)
+        e.KeyChar = objComprobaciones.textoNumerico(e.KeyChar, txtDesc)
 
     End Sub
 
@@ -255,7 +255,7 @@ Partial Public Class frm_VenderBono
                                                            , False)
             ' The BonoOption stored in Valor carries the row's payment data with the button.
             objFPago.Valor = claseBotonesEspeciales
-            AddHandler objFPago.ClickBoton, AddressOf ClicFormaPago
+            AddHandler objFPago.ClickBoton, AddressOf cargarFormaPago
 
             lista.Add(objFPago)
             Posicion += clng1

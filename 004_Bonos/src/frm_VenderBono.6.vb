@@ -114,8 +114,8 @@ Partial Public Class frm_VenderBono
         frEmpleados.Visible = True
     End Sub
 
-    Private Sub SaveChangesClick(sender As Object, e As EventArgs)
-        cc2783985c22e684d2707ea5b1eff6f7c()
+    Private Sub SaveChangesClick(sender As Object, e As EventArgs) Handles cmdAceptarCambios.Click
+        SaveBonoChanges()
     End Sub
 
     Private Sub SaveBonoChanges()

@@ -9,7 +9,7 @@ Partial Public Class frm_VenderBono
 
     ' parametros para ajustar el tamaño del formulario a una resolucion distinta
 
-    Private Sub OnGiftCardButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGiftCardButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPagoTarjetaRegalo.Click
         ' Se selecciona la tarjeta regalo a utilizar
         ' Se indica un importe que se descontara del precio del bono a vender,
         ' el restante sera pagado en efectivo
@@ -20,13 +20,13 @@ Partial Public Class frm_VenderBono
 
         Dim p As New Point(fr_cabecera.Left + 10, fr_botones.Height - 5)
         Dim tam As New Size(Panel1.Width + 5, frHijo.Height + fr_botones.Height)
-        Dim tarj As New frmSelTarjetaRegalo(p, tam)
+        Dim tarj As New ClientesConDeuda.frmSelTarjetaRegalo(p, tam)
         If tarj.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' idfpago de tarjeta regalo
-            _idFactura = tarj._voucherResult
+            _idFactura = tarj.IdCliente
             ' An empty price box counts as 0.
             Dim importe As String = CDbl(IIf(txtPrecio.Text.Length > 0, txtPrecio.Text, "0"))
-            _giftCardAmount = tarj._balance
+            _giftCardAmount = tarj.ImporteTarjeta
             ' Keeps the full card balance before it is capped to the price below.
             _amountBeforeCard = _giftCardAmount
             ' When the balance covers the price, the card pays only the price and the rest becomes
@@ -64,7 +64,7 @@ Partial Public Class frm_VenderBono
         End If
     End Sub
 
-    Private Sub OnVoucherButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnVoucherButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPagoValeDescuento.Click
         ' Se selecciona el valor del descuento a aplicar del vale
         ' el restante sera pagado en efectivo
         ' si el importe del vale es mayor que el importe del bono acabaria con el precio
@@ -221,7 +221,7 @@ Partial Public Class frm_VenderBono
 
         ' Redimensionar
 
-        Frm_Principal_Resolucion()
+        InitializeComponent()
 
         '***************************************************************************************
         'Poner en Azul
