@@ -160,10 +160,12 @@ Friend Module Constantes
     Friend Const gc_seNumBonoDevuelto As String = ""
     Friend Const ActividadNoIva As String = ""
 
-    Friend Enum Secuencias
-        Alta
-        Editar
-    End Enum
+    ' The voucher types the workspace is opened with: the services button hands in "ALTA BONOS" (frm_Principal),
+    ' which the code compares with Alta; the other list's name is not in this repository.
+    Friend NotInheritable Class Secuencias
+        Friend Const Alta As String = "ALTA BONOS"
+        Friend Const Editar As String = ""
+    End Class
 
     Friend Enum enumIdiomas
         Castellano

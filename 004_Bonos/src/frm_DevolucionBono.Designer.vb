@@ -75,7 +75,9 @@ Partial Public Class frm_DevolucionBono
         Me.tmrResalto = New Timer(Me._components) With {.Interval = 500}
 
         Me.fr_cabecera.Controls.AddRange(New Control() {Me.frEmpleados, Me.lblTitulo, Me.ImagenTitulo, Me.Bandera, Me.lblInfo_bandera, Me.Frame4, Me.LblInfo_Zoom1, Me.LblInfo_Zoom2, Me.LblInfo_Zoom3, Me.LblInfo_Zoom4, Me.fr_botones, Me.frHijo})
-        Me.ClientSize = New Size(1000, 700)
+        ' No size is set here: the form's Resize handler rescales from a base size that lanzarPrincipal sets
+        ' afterwards (as in the other screens, whose sizes were in their lost .resx); it scrolls to what it holds.
+        Me.AutoScroll = True
         Me.Controls.Add(Me.fr_cabecera)
         Me.Name = "frm_DevolucionBono"
         Me.Text = "Devolución de bono"

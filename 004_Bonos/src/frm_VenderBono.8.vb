@@ -20,6 +20,9 @@ Partial Public Class frm_VenderBono
 
         Dim p As New Point(fr_cabecera.Left + 10, fr_botones.Height - 5)
         Dim tam As New Size(Panel1.Width + 5, frHijo.Height + fr_botones.Height)
+        ' The picker is 010's: it reads the connection and the resizer from that part's shared state.
+        Holders.AppState.Connection = AppServices.Conexion
+        Holders.AppState.FormResizer = AppServices.FormLayout
         Dim tarj As New ClientesConDeuda.frmSelTarjetaRegalo(p, tam)
         If tarj.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' idfpago de tarjeta regalo

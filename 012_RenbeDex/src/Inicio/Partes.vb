@@ -34,6 +34,8 @@ Namespace Inicio
             {"EnvioMensajes", "EnvioMensajes.frmPrincipal, EnvioMensajes", "conexion disco proc tamaño idioma"},
             {"Configuracion", "Configuracion.frm_Principal, Configuracion", "conexion disco proc tamaño idioma"},
             {"Caja", "Caja.frm_Caja, Caja", "conexion disco proc tamaño idioma"},
+            {"Bonos", "Bonos.frm_Principal, Bonos", "conexion disco proc tamaño idioma"},
+            {"BonosTPV", "Bonos.frm_PrincipalTPV, Bonos", "conexion disco proc tamaño idioma"},
             {"CambioEquipo", "msCounter.frmCambioEquipo, Inicio", "utilidades bd disco proc tamaño"}
         }
 
