@@ -82,12 +82,12 @@ Partial Public Class frm_AltaBono
     Private Sub DeleteSelectedBono(sender As Object, e As EventArgs) Handles cmdEliminar.Click
 
         ' The bono to delete is the ID of the row holding the current cell; the list is reloaded
-        ' only when the dialog returns OK.
+        ' when the dialog returns Yes, which it does once the cancellation ran.
         Dim frmElimBono As New frm_EliminacionBono(Me._bonoType, Me.gridBonos.Rows(Me.gridBonos.CurrentCell.RowIndex).Cells("ID").Value)
         Dim oResult As DialogResult
 
         oResult = frmElimBono.ShowDialog
-        If oResult = Windows.Forms.DialogResult.OK Then
+        If oResult = Windows.Forms.DialogResult.Yes Then
             'Refrescar...
             Me.RefreshBonos()
         End If

@@ -247,7 +247,7 @@ Partial Public Class frm_AltaBono
         Dim nombre As String = "Publico Generico"
         Dim reader As DataTableReader = Me._database.ConsultaBD_DataTableReader("SElect Nombre1,Apellido1 From tbClientes  Where codigo=" & codigo)
         If reader.Read Then
-            nombre = reader("Descripcion") & " " & reader("Apellido1")
+            nombre = reader("Nombre1") & " " & reader("Apellido1")
         End If
         obtenernombreCliente = nombre
     End Function

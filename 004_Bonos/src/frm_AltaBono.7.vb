@@ -49,7 +49,7 @@ Partial Public Class frm_AltaBono
 #Region "Click de GridBonos"
 
     Private Sub OnGridBonosRowChanged(sender As Object, e As DataGridViewCellEventArgs) Handles gridBonos.CellClick
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             If gridBonos.Rows(e.RowIndex).Cells(BON_NUMERO_BONO).Value.ToString().Length > 0 Then
 
                 'Habilitar Botones de GridBono
@@ -237,7 +237,7 @@ Partial Public Class frm_AltaBono
 
     Private Sub OnConsumosCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridConsumos.CellClick
         Dim resp As MsgBoxResult
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             If e.ColumnIndex = gridConsumos.Columns("Eliminar").Index Then
                 resp = MsgBox("Va a eliminar una consumición ya realizada. Esto conlleva la vuelta al inventario/stock del consumo facturado" _
                                  , MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation _
