@@ -188,8 +188,8 @@ Namespace Global.App
             Return False
         End Function
 
-        ' Layout touches (resize, rounding, dark buttons, full width) and the listings button's SQL setting:
-        ' the sizes and settings they apply are not in this repository; the forms keep their designer layout.
+        ' Layout touches (resize, register, rounding, dark buttons, full width) and the listings button's setting: their
+        ' callers tell nothing of what they apply, so they change nothing; the forms keep their designer layout.
         Friend Shared Sub Redimensionar(formulario As Form)
         End Sub
         Friend Shared Sub Auto_Ajustable(formulario As Form)
