@@ -95,7 +95,8 @@ Public Class BonosTests
         Usar(Sub() Ctl(Of Button)(f, "cmdPagoValeDescuento").PerformClick(), cerrar)
         Assert.Equal({"ClientesConDeuda.frmSelTarjetaRegalo", "Bonos.frmSelValeDescuento"}, abiertas)
 
-        GetType(Bonos.frm_VenderBono).GetMethod("ShowReport", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {"sqlListadoFactura.xml"})
+        Mostrar(Sub() GetType(Bonos.frm_VenderBono).GetMethod("ShowReport", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {"sqlListadoFactura.xml"}))
+        Assert.Null(fallo)
         Assert.True(Application.OpenForms.OfType(Of Bonos.frmGrafico).Single().Visible)
 
         Dim tpv = Record.Exception(Function() New Bonos.frm_PrincipalTPV(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), ""))
