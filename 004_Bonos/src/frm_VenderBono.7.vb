@@ -13,7 +13,7 @@ Partial Public Class frm_VenderBono
         Dim nr As Integer = GrabarConfiguracion("DELETE FROM Configuracion WHERE Clave=?", "Imprimir" & AppServices.usuarioActual & AppServices.nombrePuesto)
         GrabarConfiguracion("INSERT INTO Configuracion (Clave, Valor) VALUES (?, ?)", "Imprimir" & AppServices.usuarioActual & AppServices.nombrePuesto, pagoCajetin)
     End Sub
-    Private Sub SaveCajetinOrder(sender As System.Object, e As System.EventArgs)
+    Private Sub SaveCajetinOrder(sender As System.Object, e As System.EventArgs) Handles chkCajetin.CheckedChanged
         Dim pagoCajetin As String = IIf(chkCajetin.Checked, "1", "0")
         GrabarConfiguracion("DELETE FROM Configuracion WHERE Clave=?", "PagoCajetin" & AppServices.usuarioActual & AppServices.nombrePuesto)
         Dim nr As Integer = GrabarConfiguracion("INSERT INTO Configuracion (Clave, Valor) VALUES (?, ?)", "PagoCajetin" & AppServices.usuarioActual & AppServices.nombrePuesto, pagoCajetin)
