@@ -56,7 +56,6 @@ Friend Module Constantes
     Friend Const CampoCodigo As String = ""
     Friend Const DEUDA_TIPO_VENTA As String = ""
     Friend Const FORMA_PAGO_MIXTO As String = ""
-    Friend Const IDIOMA_CASTELLANO As String = ""
     Friend Const ID_ENTERPRISE_PATH As String = ""
     Friend Const ID_FORMA_PAGO_EFECTIVO As String = ""
     Friend Const IdentificadorConfClientes As String = ""
@@ -167,9 +166,12 @@ Friend Module Constantes
         Friend Const Editar As String = ""
     End Class
 
-    Friend Enum enumIdiomas
-        Castellano
-    End Enum
+    ' The language names, as the screens compare them with the language chosen at start (048's default is "Castellano").
+    Friend Const IDIOMA_CASTELLANO As String = "Castellano"
+
+    Friend NotInheritable Class enumIdiomas
+        Friend Const Castellano As String = "Castellano"
+    End Class
 
     Friend Enum enumTipoVenta
         Rectificativa
