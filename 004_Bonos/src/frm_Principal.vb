@@ -342,7 +342,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub cmdListados_Click(sender As Object, e As EventArgs) Handles cmdListados.Click
-        Dim listados As Listados_Principal.frmOpcionesListado = Listados_Principal.frmOpcionesListado.Instance(ConexionActiva, DiscoInstalacion, ProcesadorInstalacion, FormLayout, IdiomaTraduccion)
+        Dim listados As Listados_Principal.frmOpciones = Listados_Principal.frmOpciones.Instance(ConexionActiva, DiscoInstalacion, ProcesadorInstalacion, IdiomaTraduccion)
         listados.Show()
     End Sub
 

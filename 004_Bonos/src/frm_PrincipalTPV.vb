@@ -219,7 +219,7 @@ Public Class frm_PrincipalTPV
 
 
     Private Sub cmdListados_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles cmdListados.Click
-        Dim Chivato As Listados_Principal.frmOpcionesListado = Listados_Principal.frmOpcionesListado.Instance(AppServices.Conexion, AppServices.Disco, AppServices.Procesador, AppServices.FormLayout, AppServices.IdiomaTrad)
+        Dim Chivato As Listados_Principal.frmOpciones = Listados_Principal.frmOpciones.Instance(AppServices.Conexion, AppServices.Disco, AppServices.Procesador, AppServices.IdiomaTrad)
         Chivato.Show()
     End Sub
 
