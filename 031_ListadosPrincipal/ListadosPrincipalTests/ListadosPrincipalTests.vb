@@ -237,4 +237,29 @@ Public Class ListadosPrincipalTests
 
         Assert.Equal({"Anabel Ruiz"}, encontrados)
     End Sub
+    <Fact>
+    Public Sub Menu_ReimpresionMandaElTicketLaFacturaYElAbonoElegidosALaImpresora()
+        Ejecutar("INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')", "INSERT INTO clientes (Codigo, Nombre, Apellidos) VALUES (1, 'Ana', 'Ruiz')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, total, descuento, recargo, impuesto, impuestoincluido) VALUES (7, #03/05/2024#, 1, 1, 20, 0, 0, 3.5, True)",
+                 "INSERT INTO cabecera_abono (numero, fechaventa, cliente, pago, total, descuento, recargo, impuesto, impuestoincluido) VALUES (3, #03/06/2024#, 0, 1, 10, 0, 0, 1.7, True)")
+        Dim f = Menu()
+        Dim tickets = Ticket.Imprimir.Impresos.Count, facturas = Ticket.ImprimirFactura.Impresos.Count
+        Dim listadas As List(Of String) = Nothing
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdReImpresion").PerformClick(),
+             Sub(d)
+                 listadas = Ctl(Of DataGridView)(d, "grid_ventas").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("nomcliente").Value)).ToList()
+                 Ctl(Of TextBox)(d, "txtNumFactura").Text = "7"
+                 Ctl(Of RadioButton)(d, "Rb_a4").Checked = True
+                 Ctl(Of Button)(d, "CmdAceptar").PerformClick()
+                 Ctl(Of Button)(d, "Button3").PerformClick()
+                 Ctl(Of TextBox)(d, "txtNumFactura").Text = "3"
+                 Ctl(Of Button)(d, "CmdAceptar").PerformClick()
+                 Ctl(Of Button)(d, "cmd_salir").PerformClick()
+             End Sub)
+
+        Assert.Equal({"Ana Ruiz"}, listadas)
+        Assert.Equal({"Ticket" & vbTab & "7" & vbTab, "Ticket" & vbTab & "3" & vbTab}, Ticket.Imprimir.Impresos.Skip(tickets))
+        Assert.Equal({"Factura" & vbTab & "7", "Abono" & vbTab & "3" & vbTab & "A4"}, Ticket.ImprimirFactura.Impresos.Skip(facturas))
+    End Sub
 End Class

@@ -212,6 +212,13 @@ Partial Public Class frmPrincipal
         retiradas.MostrarRetiradas(cmdRetiradas.Text, desde, hasta, True, "", "", False)
     End Sub
 
+    ''' <summary>La reimpresión de un ticket, una factura o un abono, elegido en su pantalla.</summary>
+    Private Sub cmdReImpresion_Click(sender As Object, e As EventArgs) Handles cmdReImpresion.Click
+        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
+        Dim reimpresion As New ReimpresionTicket
+        reimpresion.ShowDialog(Me)
+    End Sub
+
     Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click
         Dim desde, hasta As Date
         If PedirFechas(Me, desde, hasta) Then AgendaBonos().CrearListadoCitas(CStr(CType(sender, Control).Tag), desde, hasta, "")

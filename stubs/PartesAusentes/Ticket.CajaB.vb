@@ -14,7 +14,7 @@ Namespace Ticket
         End Sub
     End Class
 
-    Public Class Imprimir
+    Partial Public Class Imprimir
         Public Shared ReadOnly Impresos As New List(Of String)
 
         Public Sub New(bd As ConexionBD, puesto As String, decimales As Integer)
