@@ -87,6 +87,19 @@ Public Class PruebasOleDb
         End Using
     End Sub
 
+    ' Access une con & tomando Null como texto vacío (SQLite da Null con ||): un nombre con su tabla, una llamada.
+    <Fact>
+    Public Sub UnirConAmpersand_TomaNullComoTextoVacio()
+        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
+        File.WriteAllBytes(ruta, New Byte() {})
+        Using conexion = Abrir(ruta)
+            Dim bd As New ConexionBD(conexion)
+            bd.GrabacionBD("CREATE TABLE clientes (nombre TEXT, apellido TEXT)")
+            bd.GrabacionBD("INSERT INTO clientes (nombre) VALUES ('Ana')")
+            Assert.Equal("Ana -x", bd.ConsultaBD_DataTable("SELECT c.nombre & ' ' & c.apellido & '-' & UCase(apellido) & 'x' FROM clientes c").Rows(0)(0))
+        End Using
+    End Sub
+
     ' La consulta de 031 GraficosCaja (los 20 clientes que más compran): fechas #mes/día/año#, & y TOP 20, que en Access
     ' trae también los empatados con el vigésimo.
     <Fact>

@@ -44,7 +44,9 @@ Namespace System.Data.OleDb
                         s = "'" & s.Substring(1, s.Length - 2).Replace("""""", """").Replace("'", "''") & "'"
                     Case s(0) = "#"c
                         s = "'" & FechaLiteral(s.Trim("#"c)) & "'"
-                    Case s = "&" OrElse (s = "+" AndAlso (previo.StartsWith("'") OrElse sig.StartsWith("'") OrElse sig.StartsWith("""")))
+                    Case s = "&"
+                        s = ConcatenarNulos
+                    Case s = "+" AndAlso (previo.StartsWith("'") OrElse sig.StartsWith("'") OrElse sig.StartsWith(""""))
                         s = "||"
                     Case s = "?"
                         marcas.Add(s)
@@ -118,8 +120,61 @@ Namespace System.Data.OleDb
                     t.Insert(fin, " LIMIT " & tops(n)(1) & " ")
                 End If
             Next
+            ConNulosComoTexto(t)
             Dim salida = String.Concat(t)
             Return If(ddl, SinMayusculas(salida), salida)
+        End Function
+
+        ' Access's & takes Null as empty text, where SQLite's || gives Null: each operand of & becomes ifnull(operand, '').
+        Private Const ConcatenarNulos As String = "&"
+
+        Private Sub ConNulosComoTexto(t As List(Of String))
+            Dim i = t.IndexOf(ConcatenarNulos)
+            While i >= 0
+                t(i) = "||"
+                Dim fin = Operando(t, i, 1)
+                t.InsertRange(fin + 1, {",", "''", ")"})
+                t.InsertRange(i + 1, {"ifnull", "("})
+                Dim inicio = Operando(t, i, -1)
+                t.InsertRange(i, {",", "''", ")"})
+                t.InsertRange(inicio, {"ifnull", "("})
+                i = t.IndexOf(ConcatenarNulos)
+            End While
+        End Sub
+
+        ' Where the operand beside position i ends, on the side paso (1 right, -1 left): one token, a bracketed group,
+        ' a function call or a dotted name.
+        Private Function Operando(t As List(Of String), i As Integer, paso As Integer) As Integer
+            Dim nombre As New Regex("^[\p{L}_][\p{L}\p{N}_]*$")
+            Dim k = Siguiente(t, i, paso)
+            If k < 0 Then Return i
+            Do
+                If t(k) = If(paso > 0, "(", ")") Then
+                    Dim prof = 0
+                    Do
+                        If t(k) = "(" Then prof += paso
+                        If t(k) = ")" Then prof -= paso
+                        If prof = 0 OrElse k + paso < 0 OrElse k + paso >= t.Count Then Exit Do
+                        k += paso
+                    Loop
+                End If
+                Dim j = Siguiente(t, k, paso)
+                If j < 0 Then Return k
+                Dim unido = t(j) = "." OrElse t(k) = "." OrElse
+                            (paso < 0 AndAlso t(k) = "(" AndAlso nombre.IsMatch(t(j))) OrElse
+                            (paso > 0 AndAlso t(j) = "(" AndAlso nombre.IsMatch(t(k)))
+                If Not unido Then Return k
+                k = j
+            Loop
+        End Function
+
+        ' The next token that is not blank from position i on the side paso, or -1.
+        Private Function Siguiente(t As List(Of String), i As Integer, paso As Integer) As Integer
+            Dim k = i + paso
+            While k >= 0 AndAlso k < t.Count AndAlso t(k).Trim() = ""
+                k += paso
+            End While
+            Return If(k >= 0 AndAlso k < t.Count, k, -1)
         End Function
 
         ' Access compares and sorts text without regard to case: text columns get COLLATE NOCASE when created.
