@@ -70,6 +70,23 @@ Public MustInherit Class PruebaConBaseDatos
         Return resultado
     End Function
 
+    ''' <summary>Pulsa el botón cerrando las ventanas modales (avisos) que abra; devuelve sus títulos, en orden.</summary>
+    Protected Shared Function PulsarCerrandoAvisos(boton As Button) As List(Of String)
+        Dim titulos As New List(Of String)
+        Dim cerrar As New Timer() With {.Interval = 100}
+        AddHandler cerrar.Tick, Sub()
+                                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(m) m.Modal)
+                                    If modal IsNot Nothing Then titulos.Add(modal.Text) : modal.Close()
+                                End Sub
+        cerrar.Start()
+        Try
+            boton.PerformClick()
+        Finally
+            cerrar.Stop()
+        End Try
+        Return titulos
+    End Function
+
     ''' <summary>Lo mismo para una acción que no devuelve nada (la pulsación de un botón).</summary>
     Protected Shared Sub Usar(accion As Action, usuario As Action(Of Form))
         Usar(Function()

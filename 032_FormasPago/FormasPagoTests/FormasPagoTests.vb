@@ -142,16 +142,7 @@ Public Class FormasPagoTests
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "txtnombre").Text = "Efe"
         Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
-        Dim titulo As String = Nothing
-        Dim cierre As New Timer() With {.Interval = 100}
-        AddHandler cierre.Tick, Sub()
-                                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(m) m.Modal)
-                                    If modal IsNot Nothing Then titulo = modal.Text : modal.Close()
-                                End Sub
-        cierre.Start()
-        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
-        cierre.Stop()
-        Assert.Equal("Grabar", titulo)
+        Assert.Equal("Grabar", PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")).Last())
         Assert.True(Ctl(Of Panel)(f, "fm_boton").Visible)
         Assert.Equal("Efectivo", Leer("SELECT Descripcion FROM Formas_Pago WHERE Codigo = '1'"))
         Cerrar(f)

@@ -14,23 +14,6 @@ Public Class ConfRegionalTests
         Return f
     End Function
 
-    ' Pulsa el botón cerrando las ventanas modales (avisos) que abra; devuelve el título de la última.
-    Private Shared Function Pulsar(boton As Button) As String
-        Dim titulo As String = Nothing
-        Dim cerrar As New Timer() With {.Interval = 100}
-        AddHandler cerrar.Tick, Sub()
-                                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(m) m.Modal)
-                                    If modal IsNot Nothing Then titulo = modal.Text : modal.Close()
-                                End Sub
-        cerrar.Start()
-        Try
-            boton.PerformClick()
-        Finally
-            cerrar.Stop()
-        End Try
-        Return titulo
-    End Function
-
     ' Pulsa el recuadro de un formato del panel de banderas.
     Private Shared Sub PulsarFormato(f As frm_Principal, nombre As String)
         Dim panel = Ctl(Of PanelTactil.PanelTactil)(f, "panelBanderas")
@@ -93,7 +76,7 @@ Public Class ConfRegionalTests
         PulsarFormato(f, "Factura")
         Ctl(Of TextBox)(f, "txtNumDecimales").Text = "1"
 
-        Assert.Equal("Aviso", Pulsar(Ctl(Of Button)(f, "cmdAceptar")))
+        Assert.Equal("Aviso", PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")).Last())
         Assert.True(f.Visible)
         Assert.Equal(0L, Leer("SELECT COUNT(*) FROM PARAMETROSTIENDA"))
     End Sub

@@ -27,23 +27,6 @@ Public Class ConteoCierreCajaTests
         Return Ctl(Of Control)(f, nombre).Text
     End Function
 
-    ' Pulsa el botón cerrando los avisos modales que abra; devuelve cuántos hubo.
-    Private Shared Function Pulsar(boton As Button) As Integer
-        Dim avisos As Integer = 0
-        Dim cerrar As New Timer() With {.Interval = 100}
-        AddHandler cerrar.Tick, Sub()
-                                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(m) m.Modal)
-                                    If modal IsNot Nothing Then avisos += 1 : modal.Close()
-                                End Sub
-        cerrar.Start()
-        Try
-            boton.PerformClick()
-        Finally
-            cerrar.Stop()
-        End Try
-        Return avisos
-    End Function
-
     <Fact>
     Public Sub Abrir_MuestraLaPlantillaLaCajaInicialYLasVentasDeLaCaja()
         Ejecutar("INSERT INTO monedasentrada (valor) VALUES (0.5)", "INSERT INTO monedasentrada (valor) VALUES (20)",
@@ -117,7 +100,7 @@ Public Class ConteoCierreCajaTests
         Ctl(Of TextBox)(f, "txtNumMonedas").Text = "2"
         Ctl(Of TextBox)(f, "val_Aux0").Text = "1"
 
-        Assert.Equal(1, Pulsar(Ctl(Of Button)(f, "Button4")))
+        Assert.Single(PulsarCerrandoAvisos(Ctl(Of Button)(f, "Button4")))
 
         Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM monedasentrada")))
         Assert.True(Ctl(Of Panel)(f, "Panel2").Visible)

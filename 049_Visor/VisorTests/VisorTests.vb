@@ -55,23 +55,6 @@ Public Class VisorTests
         Return f
     End Function
 
-    ' Pulsa el botón cerrando los mensajes que abra; devuelve el título del último.
-    Private Shared Function Pulsar(boton As Button) As String
-        Dim titulo As String = Nothing
-        Dim cerrar As New Timer() With {.Interval = 100}
-        AddHandler cerrar.Tick, Sub()
-                                    Dim modal = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(m) m.Modal)
-                                    If modal IsNot Nothing Then titulo = modal.Text : modal.Close()
-                                End Sub
-        cerrar.Start()
-        Try
-            boton.PerformClick()
-        Finally
-            cerrar.Stop()
-        End Try
-        Return titulo
-    End Function
-
     <Fact>
     Public Sub ElVisorMuestraLasDosLineas()
         Dim visor As New utVisor(puerto.Esclavo)
@@ -106,7 +89,7 @@ Public Class VisorTests
             Assert.Equal(Space(6) & "TIENDA" & Space(6), Ctl(Of TextBox)(f, "txtLinea1").Text)
             Ctl(Of RadioButton)(f, "opt_Com2").Checked = True
 
-            Assert.Null(Pulsar(Ctl(Of Button)(f, "cmdAceptar")))
+            Assert.Empty(PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")))
 
             Assert.Equal(INICIO & Space(7) & "TIENDA" & Space(6) & vbCrLf & Space(20), puerto.Leer())
             Assert.Equal("COM2", Leer("SELECT Con1_2 FROM T_PANEL_HMI WHERE Disco = 'D1' AND Procesador = 'P1' AND Con1_1 = '      TIENDA      '"))
@@ -120,7 +103,7 @@ Public Class VisorTests
         Environment.CurrentDirectory = carpeta
         Try
             Dim f = Abrir()
-            Assert.Equal("error", Pulsar(Ctl(Of Button)(f, "cmdAceptar")))
+            Assert.Equal("error", PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")).Last())
             Assert.Equal(0L, Leer("SELECT COUNT(*) FROM T_PANEL_HMI"))
         Finally
             Environment.CurrentDirectory = carpetaInicial
