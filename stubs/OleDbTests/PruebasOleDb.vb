@@ -20,6 +20,13 @@ Public Class PruebasOleDb
         Return conexion
     End Function
 
+    ' Una base Ventas.accdb que existe y está vacía (sin tablas de schema/).
+    Private Shared Function AbrirVacia() As OleDbConnection
+        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
+        File.WriteAllBytes(ruta, New Byte() {})
+        Return Abrir(ruta)
+    End Function
+
     <Fact>
     Public Sub BaseQueFalta_SeCreaDesdeSchemaYSinSchemaNoAbre()
         Dim carpeta = CarpetaNueva()
@@ -75,9 +82,7 @@ Public Class PruebasOleDb
     ' <bd>.dbo.tabla, .dbo.tabla y dbo.tabla, como los toma SQL Server (009 lee así la empresa): la tabla de esta base.
     <Fact>
     Public Sub NombreConBaseYEsquemaDbo_EsLaTablaDeEstaBase()
-        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
-        File.WriteAllBytes(ruta, New Byte() {})
-        Using conexion = Abrir(ruta)
+        Using conexion = AbrirVacia()
             Dim bd As New ConexionBD(conexion)
             bd.GrabacionBD("CREATE TABLE empresa (CodigoCliente INTEGER)")
             bd.GrabacionBD("INSERT INTO empresa VALUES (7)")
@@ -90,9 +95,7 @@ Public Class PruebasOleDb
     ' Access une con & tomando Null como texto vacío (SQLite da Null con ||): un nombre con su tabla, una llamada.
     <Fact>
     Public Sub UnirConAmpersand_TomaNullComoTextoVacio()
-        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
-        File.WriteAllBytes(ruta, New Byte() {})
-        Using conexion = Abrir(ruta)
+        Using conexion = AbrirVacia()
             Dim bd As New ConexionBD(conexion)
             bd.GrabacionBD("CREATE TABLE clientes (nombre TEXT, apellido TEXT)")
             bd.GrabacionBD("INSERT INTO clientes (nombre) VALUES ('Ana')")
@@ -104,9 +107,7 @@ Public Class PruebasOleDb
     ' trae también los empatados con el vigésimo.
     <Fact>
     Public Sub ConsultaConFechasUnionYTop_DevuelveLasFilasDeAccess()
-        Dim ruta = Path.Combine(CarpetaNueva(), "Ventas.accdb")
-        File.WriteAllBytes(ruta, New Byte() {})
-        Using conexion = Abrir(ruta)
+        Using conexion = AbrirVacia()
             Dim bd As New ConexionBD(conexion)
             bd.GrabacionBD("CREATE TABLE clientes (codigo INTEGER, nombre TEXT, apellidos TEXT)")
             bd.GrabacionBD("CREATE TABLE cabecera_Factura (numero INTEGER, cliente INTEGER, fechaventa DATETIME)")
