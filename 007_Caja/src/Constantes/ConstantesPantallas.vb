@@ -2,16 +2,6 @@
 ' nombres de tablas y columnas, tipos de línea y de consumo. Sus valores no están en este repositorio: cada una
 ' vale el valor vacío de su tipo; las enumeraciones van numeradas en el orden en que aparecen.
 
-''' <summary>Los listados del panel de los más vendidos.</summary>
-Public NotInheritable Class ProductosSqlSvr
-    Public Enum TipoDato
-        CLIENTES
-        PACKS
-        PRODUCTOS
-        SERVICIOS
-    End Enum
-End Class
-
 ''' <summary>Las partes del Tag de un cliente (separadas por gSeparadorTagCliente).</summary>
 Public Enum gTagCliente
     id_cliente
@@ -38,11 +28,6 @@ Public NotInheritable Class MensajesVarios
     Public Const Dar_Consumo_Bono As String = ""
 End Class
 
-Public NotInheritable Class Valores
-    Public Const Cancelado As String = ""
-    Public Const NuevoCliente As String = ""
-End Class
-
 Public NotInheritable Class TipoItem
     Public Const SERVICIO As Integer = 0
 End Class
@@ -56,8 +41,6 @@ Public NotInheritable Class BotonOpcionesVentaTipo
 End Class
 
 Public Module ConstantesPantallas
-    Public Const gSeparadorTagCliente As String = ""
-    Public Const codigoSeparador As String = ""
     Public Const c_Separador As String = ""
     Public Const tipo_venta_producto_servicio As String = ""
     Public Const tipo_venta_producto_empleado As String = ""
@@ -81,8 +64,6 @@ Public Module ConstantesPantallas
     Public Const VERDADERO As String = ""
     Public Const Todo As String = ""
     Public Const Bono As String = ""
-    Public Const Consumo As String = ""
-    Public Const Ingreso As String = ""
     Public Const Consumos_propios As String = ""
     Public Const Obsequios_recibidos As String = ""
     Public Const LC_Presupuesto As String = ""
@@ -99,7 +80,6 @@ Public Module ConstantesPantallas
     Public Const FORMA_PAGO As String = ""
     Public Const Caja_Nombre_Formulario As String = ""
     Public Const GC_Si As String = ""
-    Public Const ColorFondoEstandar As String = ""
     Public Const MODULO As String = ""
     Public Const IDIOMA_DEFECTO As String = ""
     Public Const CONF_IDIOMA As String = ""
