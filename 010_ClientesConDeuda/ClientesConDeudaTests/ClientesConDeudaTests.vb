@@ -83,21 +83,5 @@ Public Class ClientesConDeudaTests
             t.Dispose()
         Next
     End Sub
-    ' El diálogo de fechas (frmFechas, como lo abren los listados de 031): devuelve OK con el intervalo elegido en sus
-    ' dos calendarios.
-    <Fact>
-    Public Sub FechasDevuelveElIntervaloElegido()
-        Abrir(0)
-        Dim f As New frmFechas(False, False)
-        Dim resultado = Usar(Function() f.ShowDialog().ToString(),
-                             Sub(d)
-                                 Ctl(Of MonthCalendar)(d, "mcDesde").SetDate(New Date(2026, 3, 1))
-                                 Ctl(Of MonthCalendar)(d, "mcHasta").SetDate(New Date(2026, 3, 31))
-                                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
-                             End Sub)
-        Assert.Equal("OK", resultado)
-        Assert.Equal({New Date(2026, 3, 1).ToShortDateString, New Date(2026, 3, 31).ToShortDateString},
-                     {Ctl(Of Label)(f, "lblDesde").Text, Ctl(Of Label)(f, "lblHasta").Text})
-    End Sub
 
 End Class

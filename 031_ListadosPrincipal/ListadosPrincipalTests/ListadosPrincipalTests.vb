@@ -25,10 +25,12 @@ Public Class ListadosPrincipalTests
         GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Elige el periodo en el diálogo de fechas de 010 (frmFechas), que abren los listados.</summary>
     Private Shared Function Fechas(desde As Date, hasta As Date) As Action(Of Form)
         Return Sub(d)
-                   Ctl(Of DateTimePicker)(d, "dtDesde").Value = desde
-                   Ctl(Of DateTimePicker)(d, "dtHasta").Value = hasta
+                   Assert.IsType(Of ClientesConDeuda.frmFechas)(d)
+                   Ctl(Of MonthCalendar)(d, "mcDesde").SetDate(desde)
+                   Ctl(Of MonthCalendar)(d, "mcHasta").SetDate(hasta)
                    Ctl(Of Button)(d, "cmdAceptar").PerformClick()
                End Sub
     End Function

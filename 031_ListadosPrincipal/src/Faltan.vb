@@ -1,5 +1,5 @@
 ' Lo que los menús de listados de esta parte usan y ningún archivo suyo tiene: los valores del programa
-' (ProgramSupport), el diálogo de fechas, el del orden del listado de productos que pide 047, el constructor y el
+' (ProgramSupport), el diálogo del orden del listado de productos que pide 047, el constructor y el
 ' listado de productos de Generales, el constructor de frmEstadisticas que llama 020 y el de frmListadosStock.
 Imports Listados_Estadisticas_Stock_Agenda_Bonos
 
@@ -36,32 +36,6 @@ End Namespace
 Friend Module StockReportHolder
     Friend Value As frmListadosStock
 End Module
-
-''' <summary>Pide el periodo de un listado; con Aceptar (OK) deja las fechas en fechaDesde y fechaHasta.</summary>
-Public Class frmFechas
-    Inherits Form
-    Public fechaDesde As Date = Today, fechaHasta As Date = Today
-    Private ReadOnly dtDesde As New DateTimePicker With {.Name = "dtDesde", .Format = DateTimePickerFormat.Short, .Location = New Point(10, 10)}
-    Private ReadOnly dtHasta As New DateTimePicker With {.Name = "dtHasta", .Format = DateTimePickerFormat.Short, .Location = New Point(10, 40)}
-
-    Public Sub New(ActivoFacturas As Boolean, MostrarTipoVenta As Boolean)
-        Name = "frmFechas"
-        Text = "Fechas"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(230, 110)
-        Dim aceptar As New Button With {.Name = "cmdAceptar", .Text = "Aceptar", .DialogResult = DialogResult.OK, .Location = New Point(10, 75)}
-        Dim salir As New Button With {.Name = "cmdSalir", .Text = "Salir", .DialogResult = DialogResult.Cancel, .Location = New Point(120, 75)}
-        Controls.AddRange({dtDesde, dtHasta, aceptar, salir})
-        AcceptButton = aceptar
-        CancelButton = salir
-    End Sub
-
-    Private Sub frmFechas_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        fechaDesde = dtDesde.Value.Date
-        fechaHasta = dtHasta.Value.Date
-    End Sub
-End Class
 
 ''' <summary>Pide el orden del listado de productos; con Aceptar (OK) deja en orden la columna elegida.</summary>
 Public Class frmOrdenListado
@@ -136,6 +110,16 @@ Friend Module Informes
         Return cn
     End Function
 
+    ''' <summary>El diálogo de fechas es el de 010 (frmFechas), que lee la conexión, el equipo, el tamaño y el idioma
+    ''' de Holders.AppState, que solo la pantalla de deudas de 010 llena: los menús que lo abren le pasan los suyos.</summary>
+    Friend Sub PasarA010(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
+        Holders.AppState.Connection = conexion
+        Holders.AppState.Disco = disco
+        Holders.AppState.Procesador = proc
+        Holders.AppState.FormResizer = tamaño
+        Holders.AppState.Idioma = idioma
+    End Sub
+
     Friend Function PedirFechas(dueño As Form, ByRef desde As Date, ByRef hasta As Date) As Boolean
         Dim fechas As New frmFechas(False, False)
         If fechas.ShowDialog(dueño) <> DialogResult.OK Then Return False
@@ -160,6 +144,7 @@ Partial Public Class frmListadosStock
         Me.tam = tamaño
         Me.idioma = idioma
         conexionInformes = AbrirInformes()
+        PasarA010(conexion, disco, proc, tamaño, idioma)
         cmdEntradaStock.Tag = "ENTRADAS" : cmdVentas.Tag = "VENTAS" : cmdDevoluciones.Tag = "DEVOLUCIONES"
         cmdRegularizaciones.Tag = "REGULARIZACIONES" : cmdInventarios.Tag = "INVENTARIOS" : cmdDevProveedor.Tag = "DEVOLUCIONES_PROVEEDOR"
         cmdTraspasos.Tag = "TRASPASOS" : cmdDevConsumo.Tag = "DEV_CONSUMO" : cmdBajasConsumo.Tag = "BAJAS_CONSUMO"

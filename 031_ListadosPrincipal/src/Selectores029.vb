@@ -42,7 +42,7 @@ Friend Module Selectores029
 End Module
 
 ''' <summary>Los selectores de 029 leen la conexión, el equipo, el idioma y el tamaño de su módulo ReportQueries, que
-''' solo su propio menú llena: el menú de estadísticas les pasa los suyos al abrirse.</summary>
+''' solo su propio menú llena: el menú de estadísticas les pasa los suyos al abrirse (y al diálogo de fechas de 010).</summary>
 Partial Public Class frmVentasEstadisticas
     Private Sub PasarA029(sender As Object, e As EventArgs) Handles MyBase.Load
         Reporting.ReportQueries.PrimaryConnection = con
@@ -51,5 +51,6 @@ Partial Public Class frmVentasEstadisticas
         Reporting.ReportQueries.SettingText2 = procesador
         Reporting.ReportQueries.SettingText3 = idioma
         Reporting.ReportQueries.Resizer = tam
+        PasarA010(con, disco_num, procesador, tam, idioma)
     End Sub
 End Class

@@ -18,6 +18,7 @@ Partial Public Class frmPrincipal
         ProgramSupport.AppSettings.ScreenLayout = tamaño
         ProgramSupport.AppSettings.FormColors = New Colorear(conexion, disco, proc, "Listados")
         RememberSize(Me, EventArgs.Empty)
+        PasarA010(conexion, disco, proc, tamaño, idioma)
     End Sub
 
     Private Sub InitializeComponent()

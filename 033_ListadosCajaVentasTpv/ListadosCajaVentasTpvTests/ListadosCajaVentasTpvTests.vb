@@ -27,8 +27,8 @@ Public Class ListadosCajaVentasTpvTests
         Dim antes = ReportViewer.Mostrados.Count
         Usar(Sub() Ctl(Of Button)(f, boton).PerformClick(),
              Sub(d)
-                 Ctl(Of DateTimePicker)(d, "dtDesde").Value = #3/1/2024#
-                 Ctl(Of DateTimePicker)(d, "dtHasta").Value = #3/31/2024#
+                 Ctl(Of MonthCalendar)(d, "mcDesde").SetDate(#3/1/2024#)
+                 Ctl(Of MonthCalendar)(d, "mcHasta").SetDate(#3/31/2024#)
                  Ctl(Of Button)(d, "cmdAceptar").PerformClick()
              End Sub)
         Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
