@@ -166,6 +166,30 @@ Public Class ListadosPrincipalTests
         Assert.Equal({("2024", 25.0)}, marzo)
     End Sub
     <Fact>
+    Public Sub Estadisticas_CajaPorDiasDelMesElegidoEnBarras()
+        OpcionesDeEstadisticas()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #04/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (2, 10, 'Champu', 7, 35, 6, 0, 0)")
+        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdCajaxDias").PerformClick(),
+             Sub(d)
+                 Ctl(Of Button)(d, "cmdMensual").PerformClick()
+                 Ctl(Of ComboBox)(d, "cbanyoDesde").SelectedItem = 2024
+                 Ctl(Of ComboBox)(d, "cbmesDesde").SelectedIndex = 2
+                 Pulsar(Ctl(Of Button)(d, "cmdBarras"))
+             End Sub)
+        f.Close()
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Principal.GraficoXDiasBarras.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal({10.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico2"))).Where(Function(v) v <> 0))
+    End Sub
+    <Fact>
     Public Sub Menu_EtiquetasDeLosProductosElegidosConSuPrecio()
         ColumnasDe026()
         OpcionesDeEstadisticas()

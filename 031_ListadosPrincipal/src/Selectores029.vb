@@ -1,11 +1,12 @@
 ' Los selectores de 029 (FrmSeleccion, FrmSelVentasXDias, frmSeleccionEmpleados) guardan la elección bajo otros
-' nombres que los que lee el menú de estadísticas: aquí cada nombre que lee es el campo de 029 que la guarda.
+' nombres que los que lee el menú de estadísticas: aquí cada nombre que lee es el campo de 029 que la guarda, con
+' los valores que compara (la vista "Meses" es "MES"; las barras "B" y los puntos "P", "BARRAS" y "PUNTOS").
 ' FrmSelVentasXDias no tiene vista mensual: da su periodo (fechaDesde, fechaHasta) y su formato de gráfico.
 Imports System.Runtime.CompilerServices
 
 Friend Module Selectores029
     <Extension> Friend Function tipoVista(s As FrmSeleccion) As String
-        Return s.SelectedView
+        Return If(s.SelectedView = "Meses", "MES", s.SelectedView)
     End Function
     <Extension> Friend Function mes1(s As FrmSeleccion) As Integer
         Return s.MonthFrom
@@ -14,7 +15,7 @@ Friend Module Selectores029
         Return s.YearFrom
     End Function
     <Extension> Friend Function formato(s As FrmSeleccion) As String
-        Return s.ChoiceResult
+        Return If(s.ChoiceResult = "B", "BARRAS", If(s.ChoiceResult = "P", "PUNTOS", s.ChoiceResult))
     End Function
 
     <Extension> Friend Function tipoVista(s As FrmSelVentasXDias) As String
