@@ -36,4 +36,25 @@ Public Class ComprobacionesCajaTests
         ' Al mostrarse, la ventana pasa por la lectura de la licencia, que se para igual que en las demás partes.
         Assert.Contains("ObtenerTipoLic", licencia.StackTrace)
     End Sub
+
+    ''' <summary>
+    ''' Su botón de productos abre la ficha de textil por talla y color de 042 (el menú compara el nombre de la base con
+    ''' textos ocultos, vacíos, así que corre la rama de textil) y se cierra. La carga de la ficha se para en la
+    ''' alineación oculta de los botones de proveedores.
+    ''' </summary>
+    <Fact>
+    Public Sub SuBotonDeProductosAbreLaFichaDeTallaYColor()
+        Dim menu As Form = Inicio.Programa.AbrirParte("Comprobaciones", cn)
+        Dim fallo As Exception = Nothing
+        Dim alFallar As Threading.ThreadExceptionEventHandler = Sub(s, e) fallo = e.Exception
+        AddHandler Application.ThreadException, alFallar
+        Try
+            CType(Miembro(menu, "cmdProducto"), Button).PerformClick()
+        Finally
+            RemoveHandler Application.ThreadException, alFallar
+        End Try
+        Assert.True(Application.OpenForms.OfType(Of Productos.frm_ProductoTexTallaColor)().Single().Visible)
+        Assert.True(menu.IsDisposed)
+        Assert.Contains("CargarProveedores", fallo.StackTrace)
+    End Sub
 End Class

@@ -192,12 +192,12 @@ Public Class frmComprobacionesCaja
         ' nombreBD is always upper case, so these comparisons pick the product window that matches
         ' the database. Any other name falls back to the general Productos window.
         If nombreBD.Contains(StringResources.ReadString(286)) Or nombreBD = StringResources.ReadString(307) Then
-            Dim miFormMeson As Productos.frm_PrincipalTextil
-            miFormMeson = Productos.frm_PrincipalTextil.Instance(miConexion, Raiz, cCarpetaProc, MiRedim, idioma)
+            Dim miFormMeson As Productos.frm_ProductoTexTallaColor
+            miFormMeson = Productos.frm_ProductoTexTallaColor.Instance(miConexion, Raiz, cCarpetaProc, MiRedim, idioma)
             miFormMeson.Show()
         ElseIf nombreBD = StringResources.ReadString(326) Then
-            Dim miFormMeson As Productos.frm_PrincipalPanaderia
-            miFormMeson = Productos.frm_PrincipalPanaderia.Instance(miConexion, Raiz, cCarpetaProc, MiRedim, idioma)
+            Dim miFormMeson As Productos.frm_ProdElaborado
+            miFormMeson = Productos.frm_ProdElaborado.Instance(miConexion, Raiz, cCarpetaProc, MiRedim, idioma)
             miFormMeson.Show()
         Else
             Dim miFormMeson As Productos.frm_Principal

@@ -1,5 +1,5 @@
 ' Stand-in for screens of parts of the program that are not in this repository: Ticket (printers, ticket
-' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR; and 042's textile and bakery screens.
+' layout, cash-drawer box), Incidencias, Facturas, PermisosUsuarios and CodigoQR.
 ' Each screen is a plain empty window, opened the way the callers open it; nothing is read or saved.
 Imports System.Data.OleDb
 Imports System.Windows.Forms
@@ -78,24 +78,6 @@ Namespace CodigoQR
         Inherits PantallaAusente
         Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, idioma As String) As frmPrincipal
             Return New frmPrincipal()
-        End Function
-    End Class
-End Namespace
-
-' The product screens for textile shops and bakeries that 013's menu opens by the database's name (042 holds
-' only the general one).
-Namespace Productos
-    Public Class frm_PrincipalTextil
-        Inherits PantallaAusente
-        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalTextil
-            Return New frm_PrincipalTextil()
-        End Function
-    End Class
-
-    Public Class frm_PrincipalPanaderia
-        Inherits PantallaAusente
-        Public Shared Function Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String) As frm_PrincipalPanaderia
-            Return New frm_PrincipalPanaderia()
         End Function
     End Class
 End Namespace
