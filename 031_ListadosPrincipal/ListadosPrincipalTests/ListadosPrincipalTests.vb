@@ -139,43 +139,33 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"Champu", "Productos"}, {t.Rows(0)("Texto5"), t.Rows(0)("Texto21")})
         Assert.Equal({5.0, 25.0, 2.0}, {CDbl(t.Rows(0)("Numerico3")), CDbl(t.Rows(0)("Numerico10")), CDbl(t.Rows(0)("Numerico1"))})
     End Sub
+    ' La caja del selector de 029: por meses del año elegido, y por días del mes elegido (vista "Meses", en barras).
     <Fact>
-    Public Sub Estadisticas_CajaPorMesesDelAñoElegidoEnElSelectorDe029()
+    Public Sub Estadisticas_CajaPorMesesDelAñoYPorDiasDelMesElegidosEnElSelectorDe029()
         OpcionesDeEstadisticas()
         Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
                  "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0)",
                  "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #03/20/2024#, True)",
                  "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (2, 10, 'Champu', 3, 15, 2.6, 0, 0)",
                  "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (3, #03/05/2023#, True)",
-                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0)")
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (3, 10, 'Champu', 7, 35, 6, 0, 0)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (4, #04/05/2024#, True)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (4, 10, 'Champu', 7, 35, 6, 0, 0)")
         Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
         f.Show()
         Dim antes = ReportViewer.Mostrados.Count
-
         Usar(Sub() Ctl(Of Button)(f, "cmdCajaxDias").PerformClick(),
              Sub(d)
                  Ctl(Of Button)(d, "cmdAnual").PerformClick()
                  Ctl(Of ComboBox)(d, "cbanyoDesde").SelectedItem = 2024
                  Pulsar(Ctl(Of Button)(d, "cmdBarras"))
              End Sub)
-        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
-
         Dim t = Informe(antes)
         Dim marzo = t.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("Texto4")) = Format(#3/1/2024#, "MMMM") AndAlso CDbl(r("Numerico2")) <> 0).
             Select(Function(r) (CStr(r("Texto5")), CDbl(r("Numerico2")))).ToList()
         Assert.Equal({("2024", 25.0)}, marzo)
-    End Sub
-    <Fact>
-    Public Sub Estadisticas_CajaPorDiasDelMesElegidoEnBarras()
-        OpcionesDeEstadisticas()
-        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
-                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (1, 10, 'Champu', 2, 10, 1.7, 0, 0)",
-                 "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (2, #04/05/2024#, True)",
-                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, descuento, recargo) VALUES (2, 10, 'Champu', 7, 35, 6, 0, 0)")
-        Dim f = frmVentasEstadisticas.Instance(cn, "D1", "P1", "Castellano")
-        f.Show()
-        Dim antes = ReportViewer.Mostrados.Count
 
+        antes = ReportViewer.Mostrados.Count
         Usar(Sub() Ctl(Of Button)(f, "cmdCajaxDias").PerformClick(),
              Sub(d)
                  Ctl(Of Button)(d, "cmdMensual").PerformClick()
@@ -183,11 +173,10 @@ Public Class ListadosPrincipalTests
                  Ctl(Of ComboBox)(d, "cbmesDesde").SelectedIndex = 2
                  Pulsar(Ctl(Of Button)(d, "cmdBarras"))
              End Sub)
-        f.Close()
-
-        Dim t = Informe(antes)
+        f.Close() ' Instance da el menú hasta que se cierra; el Dispose de la prueba no lo cierra.
+        t = Informe(antes)
         Assert.Equal("Listados_Principal.GraficoXDiasBarras.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
-        Assert.Equal({10.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico2"))).Where(Function(v) v <> 0))
+        Assert.Equal({10.0, 15.0}, t.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Numerico2"))).Where(Function(v) v <> 0))
     End Sub
     <Fact>
     Public Sub Menu_EtiquetasDeLosProductosElegidosConSuPrecio()
