@@ -206,6 +206,19 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"*CH10*", "Champu", "Peluqueria", "EUR"}, {t.Rows(0)("Texto1"), t.Rows(0)("Texto2"), t.Rows(0)("Texto20"), t.Rows(0)("Texto21")})
         Assert.Equal(4.95, CDbl(t.Rows(1)("Numerico1")), 3)
     End Sub
+    ' El aviso de copia se pinta con la paleta del equipo que fijó el menú de listados generales; Aceptar lo cierra.
+    <Fact>
+    Public Sub AvisoCopia_SePintaConLaPaletaDelEquipoDelMenuYAceptarLoCierra()
+        Ejecutar("INSERT INTO Paleta (Id, padre_rgb, col_barras_rgb) VALUES (2, '10;20;30', '40;50;60')",
+                 "INSERT INTO ConteoColFormulario (nombre_formulario, ConteoCol) VALUES ('D1P1', 2)")
+        Dim menu As New frmListadosGenerales(cn, "D1", "P1", New Redimensionar(cn, "D1", "P1"), "Castellano")
+        Dim f As New frmAvisoCopia()
+        f.Show()
+
+        Assert.Equal({Drawing.Color.FromArgb(40, 50, 60), Drawing.Color.FromArgb(10, 20, 30)}, {f.BackColor, Ctl(Of Panel)(f, "Panel1").BackColor})
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+        Assert.True(f.IsDisposed)
+    End Sub
     <Fact>
     Public Sub ComprobarFacturas_ListaSoloLasQueNoCuadranConSusLineas()
         Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido, total, impuesto) VALUES (1, #03/05/2024#, True, 12.1, 2.1)",

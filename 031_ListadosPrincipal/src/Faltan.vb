@@ -11,6 +11,39 @@ Namespace Global.ProgramSupport
         ' La base, el equipo (disco y procesador, y los dos juntos), el idioma y el nombre de la base que fija frmListadosGenerales.
         Public bd_pst As OleDbConnection
         Public nom_disco, nom_procesador, ruta, idiomaTraducir, nom_bd As String
+        ' Lo que deja frmAvisoCopia: su traductor y el color de letra de su paleta.
+        Public TraductorLanguage As Idiomas, ColorLetra As Color
+
+        ' Los mismos valores con los nombres que lee frmAvisoCopia: la base, el equipo (lo que Colorear pide
+        ' tras la conexión), el idioma y el coloreador, que el aviso cambia por el suyo.
+        Public ReadOnly Property ConexionTrabajo As OleDbConnection
+            Get
+                Return bd_pst
+            End Get
+        End Property
+        Public ReadOnly Property Usuario As String
+            Get
+                Return nom_disco
+            End Get
+        End Property
+        Public ReadOnly Property cPerfilUsuario As String
+            Get
+                Return nom_procesador
+            End Get
+        End Property
+        Public ReadOnly Property Idioma As String
+            Get
+                Return idiomaTraducir
+            End Get
+        End Property
+        Public Property Colorear As Colorear
+            Get
+                Return FormColors
+            End Get
+            Set(value As Colorear)
+                FormColors = value
+            End Set
+        End Property
 
         ''' <summary>El formulario principal del programa: el primero que se abrió.</summary>
         Public ReadOnly Property MainForm As Form
