@@ -27,7 +27,7 @@ Public Class frmAvisoBono
     End Sub
     Private Sub TraducirControles()
         ' With the default language the translator is never created.
-        If RecuperaValor(configuracion, CONF_IDIOMA) <> IDIOMA_DEFECTO Then
+        If DocumentPrefix <> IDIOMA_DEFECTO Then
             Languages = New Utilidades.Idiomas
             Languages.TraducirFormulario(Connection, Me)
         End If

@@ -7,4 +7,7 @@ CREATE TABLE IF NOT EXISTS Cajas (Identificador TEXT, CodEmpleadoAbierto INTEGER
 CREATE TABLE IF NOT EXISTS Vales (numvale INTEGER, importe REAL, caducidad DATETIME, conPago INTEGER, noCobrar INTEGER, Devolucion INTEGER);
 CREATE TABLE IF NOT EXISTS FACTURAS (NUMFACTURA TEXT, TIPO TEXT, ffactura TEXT, horaFactura TEXT, empTicket TEXT);
 CREATE TABLE IF NOT EXISTS obs_finales_vales (OB_OBSERVACIONES_FINALES TEXT, ob_cod_vale TEXT);
-CREATE TABLE IF NOT EXISTS cliente (cod_cliente INTEGER, correo TEXT);
+-- The e-mail search (frmBuscarEmail) finds customers by e-mail, name or phone with their category, and reads the sender.
+CREATE TABLE IF NOT EXISTS cliente (cod_cliente INTEGER, correo TEXT, nombre_cliente TEXT, telefono_movil TEXT, telefono_adicional TEXT, cod_categoria_cliente INTEGER);
+CREATE TABLE IF NOT EXISTS categoria_cliente (cod_categoria INTEGER, descripcion_cat TEXT);
+CREATE TABLE IF NOT EXISTS jefe_extras (numserie TEXT, mail_remitente TEXT);

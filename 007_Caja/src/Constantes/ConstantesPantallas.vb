@@ -82,7 +82,6 @@ Public Module ConstantesPantallas
     Public Const GC_Si As String = ""
     Public Const MODULO As String = ""
     Public Const IDIOMA_DEFECTO As String = ""
-    Public Const CONF_IDIOMA As String = ""
     Public Const LCID_Defecto As Integer = 0
     Public Const LCID_Actual As Integer = 0
 
