@@ -98,6 +98,30 @@ Public Class CobroTests
         End Try
     End Sub
 
+    ' Buscar el correo de un cliente (frmBuscarEmail): lo escrito en el nombre lo encuentra en la rejilla; al elegirlo,
+    ' sus datos llenan las cajas, y Aceptar cierra el diálogo (fuera del alta, con Cancel) y deja su dirección.
+    <Fact>
+    Public Sub BuscarElCorreoDeUnClientePorSuNombre()
+        Preparar()
+        Ejecutar("INSERT INTO categoria_cliente VALUES (1, 'General')", "INSERT INTO jefe_extras VALUES ('n', 'caja@correo.es')",
+                 "INSERT INTO cliente (cod_cliente, correo, nombre_cliente, telefono_movil, cod_categoria_cliente) VALUES (7, 'ana@correo.es', 'Ana Pérez', '600111222', 1)")
+        Dim f As New frmBuscarEmail(New Drawing.Point(0, 0), New Drawing.Size(900, 600), Nothing)
+        Dim resultado As DialogResult
+        Usar(Sub() resultado = f.ShowDialog(),
+             Sub(d)
+                 Ctl(Of TextBox)(d, "txtNombre").Text = "Ana"
+                 Dim rejilla = Ctl(Of DataGridView)(d, "grid_Clientes")
+                 Assert.Equal(1, rejilla.Rows.Count)
+                 GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rejilla, {New DataGridViewCellEventArgs(0, 0)})
+                 Ctl(Of Button)(d, "btnAceptar").PerformClick()
+             End Sub)
+
+        Assert.Equal(DialogResult.Cancel, resultado)
+        Assert.Equal("ana@correo.es", f.Destinatario)
+        Assert.Equal("Ana Pérez", f.NomCliente)
+        Assert.Equal("caja@correo.es", f.RemitenteCorreo)
+    End Sub
+
     ' J13 Texto final de las tarjetas regalo: se guarda una sola nota por tipo, con sus apóstrofos.
     <Fact>
     Public Sub ElTextoFinalDeLasTarjetasRegaloSeGuarda()
