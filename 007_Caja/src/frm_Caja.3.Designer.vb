@@ -1221,6 +1221,7 @@ Partial Public Class frm_Caja
         Me.frModObsCaja.Controls.AddRange(New System.Windows.Forms.Control() {Me.frModObs})
         Me.frModObs.Controls.AddRange(New System.Windows.Forms.Control() {Me.cmdCancelarMod, Me.cmdAceptarMod, Me.Label14, Me.txtobs, Me.Label15})
         Me.frPromoAzure.Controls.AddRange(New System.Windows.Forms.Control() {Me.cmdComprarPromo, Me.lblHoras, Me.lblDescPromoAzure, Me.Label33, Me.PictureBox2, Me.Label34, Me.Label36, Me.Label37, Me.lblCodPromo})
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.ClientSize = New System.Drawing.Size(1270, 760)
         Me.Controls.Add(Me.ChildPanel)
         Me.Controls.Add(Me.fr_Hijo)
