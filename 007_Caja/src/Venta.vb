@@ -52,9 +52,9 @@ Partial Public Class Venta
             ' 41 and leaves 42 in the parameter for the next call.
             NFaReal = dtr("NFaReal")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
+                               "Valor=" & NFaReal + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoFaReal_sin_ese_tipo(FaTipo), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
                         U_True, "", "", "", _
                          NFaReal + 1)
         Else
@@ -94,9 +94,9 @@ Partial Public Class Venta
         If dtr.Read Then
             NumVenta = dtr("NumVenta")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumVenta) & "'", _
+                               "Valor=" & NumVenta + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoNVenta(U_Igual), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumVenta) & "'", _
                         U_True, "", "", "", _
                          NumVenta + 1)
         End If
@@ -113,9 +113,9 @@ Partial Public Class Venta
         If dtr.Read Then
             NFaReal = dtr("NFaReal")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
+                               "Valor=" & NFaReal + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoFaReal(FaTipo), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
                         U_True, "", "", "", _
                          NFaReal + 1)
         Else
@@ -140,9 +140,9 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroConsumoBono = dtr("NumeroConsumoBono")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroConsumoBono) & "'", _
+                               "Valor=" & NumeroConsumoBono + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoNumeroConsumoBono(Estado), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroConsumoBono) & "'", _
                         U_True, "", "", "", _
                          NumeroConsumoBono + 1)
         Else
@@ -169,9 +169,9 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroTarjetaRegalo = dtr("NumeroTarjetaRegalo")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroTarjetaRegalo) & "'", _
+                               "Valor=" & NumeroTarjetaRegalo + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoNumeroActivacionesTRAumentado(Estado), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroTarjetaRegalo) & "'", _
                         U_True, "", "", "", _
                          NumeroTarjetaRegalo + 1)
         Else
@@ -201,9 +201,9 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroDineroDeposito = dtr("NumeroDineroDeposito")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroDineroDeposito) & "'", _
+                               "Valor=" & NumeroDineroDeposito + 1 & ",", _
                                 "", U_True, _
-                    _ConsultaBD_UltimoNumeroDineroDepositoAumentado(), _
+                    "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroDineroDeposito) & "'", _
                         U_True, "", "", "", _
                         NumeroDineroDeposito + 1)
         Else

@@ -97,31 +97,34 @@ Public Enum _ParamatrosBD
     NumeroDineroDeposito
 End Enum
 
+''' <summary>La tabla de parámetros de la venta, donde están sus contadores.</summary>
 Public NotInheritable Class _Tablas
-    Public Const parametros As String = ""
+    Public Const parametros As String = "ParametrosBD"
 End Class
 
+''' <summary>Sus columnas: el nombre del parámetro (ValorParBD), su descripción y su valor.</summary>
 Public NotInheritable Class _Columnas
-    Public Const ValorParBD As String = ""
-    Public Const DescrParBD As String = ""
+    Public Const ValorParBD As String = "ValorParBD"
+    Public Const DescrParBD As String = "DescrParBD"
+    Public Const Valor As String = "Valor"
 End Class
 
 Public NotInheritable Class _FaTipo
-    Public Const Realizada As String = ""
-    Public Const Contrato As String = ""
+    Public Const Realizada As String = "Realizada"
+    Public Const Contrato As String = "Contrato"
 End Class
 
 Public NotInheritable Class _Estados_Bonos_Temporada
-    Public Const Consumido As String = ""
+    Public Const Consumido As String = "Consumido"
 End Class
 
 Public NotInheritable Class _Estados_activaciones_TR
-    Public Const Activada As String = ""
+    Public Const Activada As String = "Activada"
 End Class
 
 Public NotInheritable Class _ConstantesSorteoSemanal_TiposSorteos
-    Public Const Dados_Semana As String = ""
-    Public Const Web As String = ""
+    Public Const Dados_Semana As String = "Dados_Semana"
+    Public Const Web As String = "Web"
 End Class
 
 Public NotInheritable Class ModuloNombresBBDD_a_Minusculas
@@ -194,9 +197,8 @@ End Enum
 ''' <summary>Los sueltos: tablas, índices de columnas, tipos de línea, precios y separadores.</summary>
 Public Module ConstantesCaja
     Public Const U_True As Boolean = True
-    Public Const U_Siguiente As Integer = 0
+    Public Const U_Siguiente As Integer = 1
     Public Const U_Array As Integer = 0
-    Public Const U_Igual As String = ""
     Public Const NUMERO_POR_DEFECTO_CAMPOS_NUMERICOS_ENTEROS As Integer = 0
     Public Const UTILERIAS_NO_VALIDO As Integer = 0
     Public Const AUTONUMERO_NO_VALIDO As Integer = 0
@@ -214,18 +216,19 @@ Public Module ConstantesCaja
     Public Const NombreTabla_DocumentosVentaDetalle As String = ""
     Public Const Tabla_Ticket_Actual_Cabecera As String = ""
     Public Const Tabla_Ticket_Actual_Detalles As String = ""
-    Public Const COMMON_CONTADORES As String = ""
-    Public Const CAJA_DEUDASCLIENTES As String = ""
-    Public Const CAJA_ABONOSCLIENTES As String = ""
-    Public Const CAJA_CONTADORBONOS As String = ""
-    Public Const CAJA_CONTADORABONOS As String = ""
-    Public Const CAJA_CONTADORPAGOSCUENTA As String = ""
-    Public Const CAJA_TARJETASREGALO As String = ""
-    Public Const CAJA_DINEROCUENTADEPOSITO As String = ""
-    Public Const CAJA_JORNADACAJA As String = ""
-    Public Const CAJA_EMPRESAS As String = ""
-    Public Const CAJA_BOLETAS As String = ""
-    Public Const CAJA_FACTURAS As String = ""
+    ' Los contadores de bonos, abonos y pagos a cuenta son columnas de una sola fila de Contadores.
+    Public Const COMMON_CONTADORES As String = "Contadores"
+    Public Const CAJA_CONTADORBONOS As String = COMMON_CONTADORES
+    Public Const CAJA_CONTADORABONOS As String = COMMON_CONTADORES
+    Public Const CAJA_CONTADORPAGOSCUENTA As String = COMMON_CONTADORES
+    Public Const CAJA_DEUDASCLIENTES As String = "DeudasClientes"
+    Public Const CAJA_ABONOSCLIENTES As String = "AbonosClientes"
+    Public Const CAJA_TARJETASREGALO As String = "TarjetasRegalo"
+    Public Const CAJA_DINEROCUENTADEPOSITO As String = "DineroCuentaDeposito"
+    Public Const CAJA_JORNADACAJA As String = "JornadaCaja"
+    Public Const CAJA_EMPRESAS As String = "empresas"
+    Public Const CAJA_BOLETAS As String = "Boletas"
+    Public Const CAJA_FACTURAS As String = "Facturas"
 
     Public Const NumeroTextoBoleta As String = ""
     Public Const cModificacionVenta As String = ""
@@ -280,9 +283,9 @@ Public Module ConstantesCaja
     Public Const CINDEX_DESCUENTOIMP As Integer = 0
     Public Const CINDEX_CODIGO_PACK_CONSUMOBONO As Integer = 0
 
-    ''' <summary>El nombre de cada contador en la tabla de parámetros.</summary>
+    ''' <summary>El nombre de cada contador en la tabla de parámetros: el de su valor en la enumeración.</summary>
     Public Function _ParBDs(parametro As _ParamatrosBD) As String
-        Return String.Empty
+        Return parametro.ToString()
     End Function
 
     ''' <summary>Una fecha y hora escritas como texto para la base de datos (año-mes-día horas:minutos:segundos).</summary>
@@ -290,29 +293,35 @@ Public Module ConstantesCaja
         Return fecha.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
     End Function
 
-    ' Las consultas de los contadores y del sorteo semanal.
+    ' El ajuste del sorteo semanal y las consultas de los contadores: cada una lee el valor (el próximo número) del
+    ' contador que dice su nombre en la tabla de parámetros, con el nombre de columna que lee su llamador.
     Public Function _ConsultaBD_SorteoSemanal() As String
-        Return String.Empty
+        Return "SELECT TipoSorteo, Url FROM SorteoSemanal"
     End Function
+    Private Function ConsultaContador(parametro As _ParamatrosBD, columna As String) As String
+        Return "SELECT " & _Columnas.Valor & " AS " & columna & " FROM " & _Tablas.parametros & " WHERE " & _Columnas.ValorParBD & " = '" & _ParBDs(parametro) & "'"
+    End Function
+    ' El tipo de factura solo va en la descripción del contador: las facturas de todos los tipos comparten el número.
     Public Function _ConsultaBD_UltimoFaReal(tipo As String) As String
-        Return String.Empty
+        Return ConsultaContador(_ParamatrosBD.NumUltimaFactura, "NFaReal")
     End Function
     Public Function _ConsultaBD_UltimoFaReal_sin_ese_tipo(tipo As String) As String
-        Return String.Empty
+        Return ConsultaContador(_ParamatrosBD.NumUltimaFactura, "NFaReal")
     End Function
+    ''' <summary>La última factura hecha: la anterior a la que da el contador.</summary>
     Public Function _ConsultaBD_UltimoNFaReal() As String
-        Return String.Empty
+        Return "SELECT MAX(NFaReal) FROM (SELECT " & _Columnas.Valor & " - 1 AS NFaReal FROM " & _Tablas.parametros & " WHERE " & _Columnas.ValorParBD & " = '" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "')"
     End Function
-    Public Function _ConsultaBD_UltimoNVenta(Optional comparacion As String = "") As String
-        Return String.Empty
+    Public Function _ConsultaBD_UltimoNVenta() As String
+        Return ConsultaContador(_ParamatrosBD.NumVenta, "NumVenta")
     End Function
     Public Function _ConsultaBD_UltimoNumeroConsumoBono(estado As String) As String
-        Return String.Empty
+        Return ConsultaContador(_ParamatrosBD.NumeroConsumoBono, "NumeroConsumoBono")
     End Function
     Public Function _ConsultaBD_UltimoNumeroActivacionesTRAumentado(estado As String) As String
-        Return String.Empty
+        Return ConsultaContador(_ParamatrosBD.NumeroTarjetaRegalo, "NumeroTarjetaRegalo")
     End Function
     Public Function _ConsultaBD_UltimoNumeroDineroDepositoAumentado() As String
-        Return String.Empty
+        Return ConsultaContador(_ParamatrosBD.NumeroDineroDeposito, "NumeroDineroDeposito")
     End Function
 End Module
