@@ -24,23 +24,25 @@ Public Class CajaTests
         Return f
     End Function
 
-    ' J1 Abrir la caja: "Inicio Caja" construye la ventana, y el primer cambio de tamaño entra en ResizeWhenMaximized,
-    ' que compara WindowState con un valor oculto (EmbeddedData 46492, 0 = Normal): cada cambio vuelve a cambiar el
-    ' tamaño y el programa acaba sin pila. Se prueba en otro proceso, que es el que se para.
+    ' J1 Abrir la caja: "Inicio Caja" abre la ventana maximizada sobre una base nueva y su Load la prepara (New Venta, la
+    ' pantalla inicial); al mostrarse comprueba la licencia, que sigue en vigor: la lectura del tipo de licencia
+    ' (Utilidades1.ObtenerTipoLic) no da ninguno y el programa acaba ahí. Se prueba en otro proceso, que es el que se para.
     <Fact>
-    Public Sub InicioCajaSeParaEnElCambioDeTamañoOculto()
+    Public Sub InicioCajaAbreLaVentanaHastaLaComprobacionDeLicencia()
         Dim raiz As String = AppDomain.CurrentDomain.BaseDirectory
         While Not File.Exists(Path.Combine(raiz, "PuntoVenta.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
         End While
         Dim inicio As New ProcessStartInfo("mono", Path.Combine(raiz, "bin", "Inicio.exe") & " Caja") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        inicio.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(inicio)
             Dim salida = p.StandardOutput.ReadToEndAsync()
             Dim errores As String = p.StandardError.ReadToEnd()
             Assert.True(p.WaitForExit(60000))
             Assert.NotEqual(0, p.ExitCode)
-            Assert.Contains("ResizeWhenMaximized", errores & salida.Result)
+            Assert.Contains("at Caja.frm_Caja.CheckLicense", errores & salida.Result)
+            Assert.DoesNotContain("ResizeWhenMaximized", errores & salida.Result)
         End Using
     End Sub
 

@@ -121,7 +121,7 @@ Partial Public Class frm_Caja
     ' La venta en curso al abrir la caja: ninguna.
     Private Const gc_Hora_UltimaTicket_ms As Long = 0
     Private Const gc_rutaVideosAyudas As String = "\Ayuda\Videos"
-    Private Const gc_rutaVideosAyudasWEB As String = ""
+    Private Const gc_rutaVideosAyudasWEB As String = "Web"
 
     ' Si cada venta pide el empleado que la hace (ajuste ConfirmarTodasVentas).
     Private ReadOnly Property gc_ConfirmarTodasVentas As String

@@ -1,6 +1,6 @@
 ' Los encargos (pedidos de un cliente que se recogen en una tienda), que la anulación de una línea de venta
-' restaura. El módulo de encargos no está en este repositorio: la clase guarda los datos del cliente que se le
-' cargan; cómo van escritos (y así la tienda y el número del encargo) no está aquí, y esos campos quedan vacíos.
+' restaura. Los datos del encargo de una línea (Facturas_Clientes_Temp.strDatosClienteEncargo) llevan su número y
+' su tienda delante, separados como los textos de la venta (ConstSQL.txtPalo).
 Public Class Encargo
     Public Enum tipo
         encargo2
@@ -10,12 +10,12 @@ Public Class Encargo
         RIOJA
     End Enum
 
-    ''' <summary>Los nombres de las tiendas (no están en este repositorio).</summary>
-    Public Shared ReadOnly nomTdas As String() = {String.Empty}
+    ''' <summary>Los nombres de las tiendas, en el orden de Tiendas.</summary>
+    Public Shared ReadOnly nomTdas As String() = {ConstSQL.cTiendaRioja}
 
     Public ReadOnly TipoEncargo As tipo
-    Public DatosCliente As String = ""
-    Public nombreTienda As String = ""
+    Public DatosCliente As String
+    Public nombreTienda As String
     Public Id As Long
 
     Public Sub New(tipoEncargo As tipo)
@@ -24,10 +24,13 @@ Public Class Encargo
 
     Public Sub cargar_DatosCliente(datos As String)
         DatosCliente = datos
+        Dim partes As String() = Split(datos, ConstSQL.txtPalo)
+        Id = CLng(Val(partes(0)))
+        nombreTienda = If(partes.Length > 1, partes(1), "")
     End Sub
 End Class
 
-' Los códigos de incidencia de la anulación de productos de ventas cerradas (no están en este repositorio).
+' Los códigos de incidencia de la anulación de productos de ventas cerradas.
 Public Class ManejoProductos
     Public Enum Incidencia
         Ventas_cerradas_venta
