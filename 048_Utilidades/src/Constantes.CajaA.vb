@@ -1,5 +1,6 @@
-' Los miembros de Constantes que lee la caja (007). Los que dicen su valor en el nombre lo tienen (Cero, Uno,
-' CeroMenosUno, True, False, Null); los demás no están en este repositorio y valen String.Empty.
+' Los miembros de Constantes que lee la caja (007): los que dicen su valor en el nombre (Cero, Uno, CeroMenosUno,
+' True, False, Null), los tipos de artículo de una línea, el modo de ventas básicas, si al redimensionar cambian
+' también las fuentes, y los modos de venta (AppGlobals.ReceiptFooter) que pone un ingreso de dinero depósito.
 Partial Public NotInheritable Class Constantes
     Public Const Cero As Integer = 0
     Public Const Uno As Integer = 1
@@ -7,14 +8,14 @@ Partial Public NotInheritable Class Constantes
     Public Const [True] As Boolean = True
     Public Const [False] As Boolean = False
     Public Const Null As String = "Null"
-    Public Const PRODUCTO As String = ""
-    Public Const SERVICIO As String = ""
-    Public Const CURSO As String = ""
-    Public Const PENSION As String = ""
-    Public Const K_NOMBRE_OPERACION_VENTAS_BASICAS As String = ""
-    Public Const K_REDIMENCIONAR_ACTIVADO As Boolean = False
-    Public Const Gastos_fijos As String = ""
-    Public Const Ventas_Propias As String = ""
+    Public Const PRODUCTO As String = "Producto"
+    Public Const SERVICIO As String = "Servicio"
+    Public Const CURSO As String = "Curso"
+    Public Const PENSION As String = "Pension"
+    Public Const K_NOMBRE_OPERACION_VENTAS_BASICAS As String = "VentasBasicas"
+    Public Const K_REDIMENCIONAR_ACTIVADO As Boolean = True
+    Public Const Gastos_fijos As String = "Gastos fijos"
+    Public Const Ventas_Propias As String = "Ventas propias"
 End Class
 
 ''' <summary>Identificadores nuevos.</summary>
