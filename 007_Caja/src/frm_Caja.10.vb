@@ -82,7 +82,7 @@ Partial Public Class frm_Caja
                             AppGlobals.CurrentSale.AbrirNuevaVenta(AppGlobals.Database, CLng(txtnomCliente.Tag), lbl_Empleado.Text, DatosClienteEmpleado.Code)
 
                         End If
-                        AppGlobals.CurrentSale.VentaItem(AppGlobals.Database, valor, ListaModificadores, Cantidad, grid_Detalles, CajaText_Pago, FormaPago, MonedaCode, MonedaCambio, MonedaSimbolo, ImprimirTicketFinVenta)
+                        AppGlobals.CurrentSale.VentaItem(AppGlobals.Database, valor, ListaModificadores, Cantidad, grid_Detalles, CajaText_Pago, FormaPago)
 
                         If AppGlobals.ConfirmDelete Then
                             Dim itemVenta As AppGlobals.BoundsRecord = CType(valor, AppGlobals.BoundsRecord)

@@ -38,25 +38,7 @@ Partial Public Class frm_Caja
     ' La parte de la sentencia de las secciones táctiles que da su color de fondo: ninguno.
     Private Const ColorFondoEstandar As String = "''"
     Private Const ventaFiscal As Boolean = True
-    Private Const ImprimirTicketFinVenta As Boolean = True
     Private Const SQLClientesSelectCod As String = "SELECT Codigo AS pc_codigo, Nombre AS pc_nombre, Apellido AS pc_apellidos, Ruc AS pc_campo_cliente, 0 AS pc_tienedeposito, 0 AS pn_descuento, 0 AS porcdescuentofichcliente FROM CLIENTES WHERE Codigo = "
-
-    ' Moneda de la venta: la de la configuración regional.
-    Private ReadOnly Property MonedaCode As String
-        Get
-            Return Globalization.RegionInfo.CurrentRegion.ISOCurrencySymbol
-        End Get
-    End Property
-    Private ReadOnly Property MonedaCambio As Double
-        Get
-            Return 1
-        End Get
-    End Property
-    Private ReadOnly Property MonedaSimbolo As String
-        Get
-            Return Globalization.RegionInfo.CurrentRegion.CurrencySymbol
-        End Get
-    End Property
 
     ' Lo que frmInfoConsumos deja en TipoBono.
     Private Const Consumo As String = "Servicio"
