@@ -158,4 +158,29 @@ Public Class ProductosTests
         Assert.Equal("Agua", nombre.Text)
     End Sub
 
+    ' Al abrirse, CambiosPrograma deja sin precios, impuestos ni TPV (y con la imagen arriba a la izquierda) solo la
+    ' ficha de las bases de los programas que nombran sus recursos (obtenerNombreBD: el fichero, sin proveedor Access).
+    ' Load para después, en LoadProviderPanels (arriba), y Mono cierra la ficha.
+    <Fact>
+    Public Sub Abrir_SoloLaBaseDeUnProgramaConNombreOcultaPreciosImpuestosYTPV()
+        Dim imagenAlCerrar = Function(f As Form) As Point
+                                 Dim imagen = Ctl(Of Control)(f, "picImagen")
+                                 f.Show()
+                                 Return imagen.Location
+                             End Function
+        Dim tienda = imagenAlCerrar(Abrir())
+        Assert.NotEqual(New Point(6, 1), tienda)
+
+        cn.Close()
+        IO.File.Copy(IO.Path.Combine(carpeta, "BaseDatos.accdb"), IO.Path.Combine(carpeta, "Lorritro.accdb"))
+        cn.Open()
+        Dim lorritro As New OleDb.OleDbConnection("Data Source=" & IO.Path.Combine(carpeta, "Lorritro.accdb"))
+        lorritro.Open()
+        Try
+            Assert.Equal(New Point(6, 1), imagenAlCerrar(New Productos.frm_Principal(lorritro, "1", "2", New Utilidades.Redimensionar(lorritro, "1", "2"), "castellano")))
+        Finally
+            lorritro.Close()
+        End Try
+    End Sub
+
 End Class

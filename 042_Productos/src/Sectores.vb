@@ -11,22 +11,25 @@ Friend Module ConstantesSectores
     Friend Const valorPorDefecto As Integer = 0
     Friend Const c_ACTUAL As Integer = 0
     Friend Const c_VACIO As Integer = 0
-    ' Sin base central ni incidencias: la grabación es solo local.
+    ' Sin base central ni incidencias: la grabación es solo local. La base común de las empresas, que solo
+    ' se nombra en modo central, es Comun.accdb en la carpeta Empresa.
     Friend Const ConexionModoCentral As Boolean = False
-    Friend Const rutaEmpresaComun As String = ""
-    Friend Const c_BD_COMUN As String = ""
+    Friend Const rutaEmpresaComun As String = "Empresa\"
+    Friend Const c_BD_COMUN As String = "Comun.accdb"
     ' guardar_datos devuelve modoUPDATE cuando ha grabado.
     Friend Const modoINSERT As Boolean = False
     Friend Const modoUPDATE As Boolean = True
-    ' Tipo de licencia Multi-TPV: su valor no está en este repositorio.
-    Friend Const tipoLicenciaCometaMultiTPV As Integer = 0
+    ' Tipo de licencia Multi-TPV: la de pago, que se comprueba por fechas; es el tipo 1, el que la ficha de
+    ' talla y color comprueba por fechas y el único con el que deja borrar.
+    Friend Const tipoLicenciaCometaMultiTPV As Integer = 1
 
     ' Libros: "todos" en los filtros, la carpeta y extensión de los manuales, el estado de edición.
     Friend Const CodigoTodas As String = "Todos"
     Friend Const RUTA_MANUALES As String = "\Ayuda\"
     Friend Const REFERENCIA_MANUAL_USUARIO As String = ".pdf"
     Friend Const LibroTemporal As String = "MODIFICAR"
-    ' Al borrar un libro se recarga la lista de Productos: sin ninguno de estos tipos.
+    ' Al borrar un libro se recarga la lista de Productos, la misma que cargan Load y guardar_datos: estos
+    ' tres ocupan los indicadores de panadería, papelería y libro de cargarGridProductos, que van apagados.
     Friend Const ActualizarCoste As Boolean = False
     Friend Const ActualizarPVP As Boolean = False
     Friend Const ActualizarStock As Boolean = False

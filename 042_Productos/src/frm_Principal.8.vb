@@ -19,10 +19,11 @@ Partial Public Class frm_Principal
     ' Recuperar.Productos devuelve "código - nombre".
     Private Const Csep As String = " - "
     Private Const buscador1 As String = "Descripcion"
-    ' El texto y la fuente del botón "todos" se perdieron.
-    Private Const buscador As String = ""
-    ' El tipo de licencia con el que se avisa de licencia caducada se perdió.
-    Private Const TipoLic_Full As String = ""
+    ' El texto del botón "todos", que también nombra su fuente (no hay tal fuente: se usa la de por defecto).
+    Private Const buscador As String = Todos
+    ' El tipo de licencia con el que recuperar avisa de licencia caducada: 0, el que da ObtenerTipoLic sin
+    ' licencia instalada (como en la ficha de talla y color, solo el tipo 1 pasa).
+    Private Const TipoLic_Full As String = "0"
     ' El mismo aviso que da Principal.AñadirCodigoBarras.
     Private Const msg_cod_prod_exist As String = "El código ya existe en el producto: "
     ' Posición del botón en el TPV: de uno en uno, como en frm_ProdElaborado.

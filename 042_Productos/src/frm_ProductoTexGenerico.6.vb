@@ -21,8 +21,8 @@ Partial Public Class frm_ProductoTexGenerico
     Private Const TemporadaVerano As String = "VERANO"
     Private Const TemporadaOtonno As String = "OTOÑO"
     Private Const TemporadaInvierno As String = "INVIERNO"
-    ' La licencia de prueba, la única que se comprueba por fechas (tipo 0, como en la ficha de libros).
-    Private Const TIPOLIC_TRIAL As Integer = 0
+    ' La licencia que se comprueba por fechas: el tipo 1, como en la ficha de talla y color, la otra de textil.
+    Private Const TIPOLIC_TRIAL As Integer = 1
 
     ''' <summary>La ficha de textil genérico, con la conexión y los datos que se dan a frm_Principal.</summary>
     Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String,
