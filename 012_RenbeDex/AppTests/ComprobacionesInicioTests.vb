@@ -20,4 +20,23 @@ Public Class ComprobacionesInicioTests
             End While
         End Try
     End Sub
+
+    ''' <summary>En un día de actualización (el contador en 90) el arranque muestra el aviso con la dirección de la web.</summary>
+    <Fact>
+    Public Sub EnUnDiaDeActualizacionSeAvisaConLaDireccionDeLaWeb()
+        Ejecutar("INSERT INTO USUAPP (VERSIONACTUAL, INTENTOSACTUALIZCION) VALUES (90, 0)")
+        Dim web As String = Nothing
+        AlAbrir(Of RenbeDex.frmActualizacion)(Sub(f) web = f.lblWeb.Text)
+        Dim servidor = ServidorLicencias.Iniciar(Global.My.Settings.ServidorLicencias)
+        Try
+            Assert.True(Inicio.Programa.ComprobacionesDeInicio(cn).Join(20000))
+        Finally
+            servidor.Stop()
+            Dim peticion As String = Nothing
+            While ServidorLicencias.Peticiones.TryDequeue(peticion)
+            End While
+        End Try
+        Assert.Equal("https://www.codice.com", web)
+        Assert.Equal(1L, CLng(Leer("SELECT INTENTOSACTUALIZCION FROM USUAPP")))
+    End Sub
 End Class
