@@ -44,4 +44,30 @@ Public Class ListasPreciosTests
         Ctl(Of Button)(f, "cmd_Salir").PerformClick()
         Assert.NotSame(f, Abrir())
     End Sub
+    Private Shared Sub Pulsar(Of T)(control As Control, metodo As String, argumentos As T)
+        control.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(T)}, Nothing).Invoke(control, {argumentos})
+    End Sub
+
+    ' Nueva: se nombra la tarifa, se busca un artículo por su nombre y se le pone precio. (Grabar la tarifa pasa por Insert_BD_Local, hecho
+    ' de textos ocultos.)
+    <Fact>
+    Public Sub NuevaTarifa_ConUnProductoYSuPrecio()
+        Ejecutar("INSERT INTO Articulos (cd_pro, de_pro, pv_pro, co_tip) VALUES ('10', 'Agua', 1.5, 1)",
+                 "INSERT INTO Articulos (cd_pro, de_pro, pv_pro, co_tip) VALUES ('11', 'Pan', 2, 1)")
+        Dim f = Abrir()
+        Usar(Sub() Ctl(Of Button)(f, "cmdNueva").PerformClick(),
+             Sub(d)
+                 Ctl(Of TextBox)(d, "txtNomTarifa").Text = "Otoño"
+                 Ctl(Of Button)(d, "cmdAceptarNombre").PerformClick()
+                 Dim buscar = Ctl(Of TextBox)(d, "ct_buscar_c"), productos = Ctl(Of DataGridView)(d, "gridProductos")
+                 buscar.Text = "Agu"
+                 Pulsar(buscar, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+                 Assert.Equal({"Agua"}, productos.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("de_pro").Value))
+                 Pulsar(productos, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                 Ctl(Of TextBox)(d, "txtNuevoPrecio").Text = "1"
+                 Ctl(Of Button)(d, "cmdAceptarProducto").PerformClick()
+                 Dim elegido = Ctl(Of DataGridView)(d, "gridSeleccionados").Rows(0)
+                 Assert.Equal({"10", "Agua", "1"}, {elegido.Cells("codCliSeleccionado").Value, elegido.Cells("nombreSeleccionado").Value, elegido.Cells("precioSeleccionado").Value})
+             End Sub)
+    End Sub
 End Class

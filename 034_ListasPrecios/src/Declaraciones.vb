@@ -45,14 +45,15 @@ End Class
 ''' <summary>
 ''' Tablas y columnas de la lista de artículos. Las columnas de artículos llevan los nombres con los que
 ''' frmAltaTarifa las lee de la rejilla (cd_pro, de_pro, pv_pro, co_tip); las demás, su propio nombre. Los
-''' valores que no dicen su nombre (módulos, longitudes, colores del panel) no están en este repositorio.
+''' módulos de venta en línea se nombran a sí mismos; el código de un artículo tiene 13 cifras, las que lanzan
+''' solas la búsqueda; el panel de proveedores reparte sus botones en cuatro columnas de colores, opacos.
 ''' </summary>
 Friend Module Constantes
     Friend NotInheritable Class Modulos
-        Friend Const VentaOn1 As String = ""
-        Friend Const VentaOn2 As String = ""
-        Friend Const VentaOn3 As String = ""
-        Friend Const VentaOn4 As String = ""
+        Friend Const VentaOn1 As String = "VentaOn1"
+        Friend Const VentaOn2 As String = "VentaOn2"
+        Friend Const VentaOn3 As String = "VentaOn3"
+        Friend Const VentaOn4 As String = "VentaOn4"
     End Class
     Friend NotInheritable Class Tablas
         Friend Const Articulos As String = "Articulos"
@@ -89,20 +90,20 @@ Friend Module Constantes
             Friend Const NumCero As Integer = 0
         End Class
         Friend NotInheritable Class Longitudes
-            Friend Const Articulo_Parametro4_Caracteres As Integer = 0
+            Friend Const Articulo_Parametro4_Caracteres As Integer = 13
         End Class
         Friend NotInheritable Class Fonts
             Friend Const Arial As String = "Arial"
         End Class
     End Class
-    Friend Const MIS_PANELTACTIL_MAX_BTN_ROW As Integer = 0
+    Friend Const MIS_PANELTACTIL_MAX_BTN_ROW As Integer = 4
     Friend Const MIS_PANELTACTIL_COLUMNA_1 As Integer = 0
-    Friend Const MIS_PANELTACTIL_COLUMNA_2 As Integer = 0
-    Friend Const MIS_PANELTACTIL_COLUMNA_3 As Integer = 0
-    Friend Const MIS_PANELTACTIL_COLUMNA_4 As Integer = 0
-    Friend Const MIS_PANELTACTIL_A As Integer = 0
-    Friend Const titulo_general_panel_prov As String = ""
-    Friend Const codigo_todos_proveedores As String = ""
+    Friend Const MIS_PANELTACTIL_COLUMNA_2 As Integer = 1
+    Friend Const MIS_PANELTACTIL_COLUMNA_3 As Integer = 2
+    Friend Const MIS_PANELTACTIL_COLUMNA_4 As Integer = 3
+    Friend Const MIS_PANELTACTIL_A As Integer = 255
+    Friend Const titulo_general_panel_prov As String = "Todos"
+    Friend Const codigo_todos_proveedores As String = "Todos"
     ''' <summary>El valor del botón "todos" del panel de proveedores; el clic lo reconoce con Is.</summary>
     Friend ReadOnly traspasoTodosFamilias As New Object
 End Module
@@ -132,9 +133,11 @@ Partial Public Class frmPrincipal
 End Class
 
 ''' <summary>
-''' Lo que frmAltaTarifa usa del programa en que se escribió. Los textos, las consultas y los nombres de las
-''' tablas y columnas de tarifas, y los números que no dicen su valor, no están en este repositorio: quedan
-''' vacíos. Los ajustes y listas globales de aquel programa no los fija nadie aquí: quedan en su valor inicial.
+''' Lo que frmAltaTarifa usa del programa en que se escribió. Una tarifa es una promoción de frmPrincipal, que la
+''' lista, la abre por su idDescuento y la borra: su cabecera es una fila de Descuentos sin producto (IdRef) y sus
+''' productos, con su precio, son filas de Condiciones. Las líneas de Insert_BD_Local son pares campo=valor
+''' separados por comas. Esta parte es la de listas de precios: guarda el precio de cada producto. Los ajustes y
+''' listas globales de aquel programa no los fija nadie aquí: quedan en su valor inicial.
 ''' </summary>
 Partial Public Class frmAltaTarifa
     Private Colorear As Utilidades.Colorear
@@ -163,65 +166,65 @@ Partial Public Class frmAltaTarifa
     Private Const VK_TAB As Integer = Keys.Tab
     Private Const VK_CONTROL As Integer = Keys.ControlKey
     Private Const VK_INICIO As Integer = Keys.Home
-    Private Const dias_predeterminados As Integer = 0
+    Private Const dias_predeterminados As Integer = 30
 
-    Private Const TARIFASINNOMBRE As String = ""
-    Private Const TITULOFORMULARIO As String = ""
-    Private Const Separador As String = ""
-    Private Const TABLATARIFAS As String = ""
-    Private Const TABLATARIFAPRODUCTOS As String = ""
-    Private Const CAMPOIDTARIFA As String = ""
-    Private Const CAMPONOMBRETARIFA As String = ""
-    Private Const CAMPOFECHAALTA As String = ""
-    Private Const CAMPOFECHADESDE As String = ""
-    Private Const CAMPOFECHAHASTA As String = ""
-    Private Const CAMPOIDPRODUCTO As String = ""
-    Private Const CAMPOCODIGO As String = ""
-    Private Const CAMPOPRECIO As String = ""
-    Private Const CAMPOIDPROD As String = ""
-    Private Const CAMPOMAXIDTARIFA As String = ""
-    Private Const COLCODIGO As String = ""
-    Private Const COLPVP As String = ""
-    Private Const TARIFAPRECIOS As String = ""
-    Private Const TARIFAPRODUCTOS As String = ""
-    Private Const ASIGNATARIFA As String = ""
-    Private Const VENTAS As String = ""
-    Private Const strCargaTarifa As String = ""
-    Private Const strCargaGridSeleccionados As String = ""
-    Private Const strCargaGridSeleccionadosPVP As String = ""
-    Private Const strCargaPrecio As String = ""
-    Private Const strCargaProducto As String = ""
-    Private Const strMaxIdTarifa As String = ""
-    Private Const strConsultaValorTexto As String = ""
-    Private Const strAndColCodigo As String = ""
-    Private Const strPrice As String = ""
-    Private Const strWhere As String = ""
-    Private Const strColPrincipal As String = ""
-    Private Const myAnd As String = ""
-    Private Const myandstring As String = ""
-    Private Const igual As String = ""
-    Private Const Apostrofe As String = ""
-    Private Const Consulta_ListaArticulos As String = ""
-    Private Const Consulta_ListaArticulosVentaOn As String = ""
-    Private Const Consulta_ListaArticulosSinVentaOn As String = ""
-    Private Const Consulta_ListaArticulosFiltro As String = ""
-    Private Const Consulta_ListaArticulosOrden As String = ""
-    Private Const Consulta_ProveedorEnPanel As String = ""
-    Private Const cosColorTal As String = ""
-    Private Const cosProveedor As String = ""
-    Private Const cosHijoTal As String = ""
-    Private Const cosProveedor2 As String = ""
+    Private Const TARIFASINNOMBRE As String = "Escriba el nombre de la tarifa"
+    Private Const TITULOFORMULARIO As String = "Listas de precios"
+    Private Const Separador As String = ","
+    Private Const TABLATARIFAS As String = "Descuentos"
+    Private Const TABLATARIFAPRODUCTOS As String = "Condiciones"
+    Private Const CAMPOIDTARIFA As String = "idDescuento="
+    Private Const CAMPONOMBRETARIFA As String = "nombre="
+    Private Const CAMPOFECHAALTA As String = "FechaAlta="
+    Private Const CAMPOFECHADESDE As String = "FechaDesde="
+    Private Const CAMPOFECHAHASTA As String = "FechaHasta="
+    Private Const CAMPOIDPRODUCTO As String = "IdProducto="
+    Private Const CAMPOCODIGO As String = "Codigo="
+    Private Const CAMPOPRECIO As String = "Precio="
+    Private Const CAMPOIDPROD As String = "IdProducto"
+    Private Const CAMPOMAXIDTARIFA As String = "MaxId"
+    Private Const COLCODIGO As String = "codCliSeleccionado"
+    Private Const COLPVP As String = "precioSeleccionado"
+    Private Const TARIFAPRECIOS As String = "TARIFAPRECIOS"
+    Private Const TARIFAPRODUCTOS As String = "TARIFAPRODUCTOS"
+    Private Const ASIGNATARIFA As String = "ASIGNATARIFA"
+    Private Const VENTAS As String = "VENTAS"
+    Private Const strCargaTarifa As String = "SELECT nombre AS nombretarifa, FechaDesde AS d_f_desde, FechaHasta AS d_f_hasta FROM Descuentos WHERE idDescuento = "
+    Private Const strCargaGridSeleccionados As String = "SELECT c.IdProducto AS idprod, c.Codigo AS codigo, a.de_pro AS producto, c.IdProducto AS codrelacionado FROM Condiciones AS c LEFT JOIN Articulos AS a ON a.cd_pro = c.Codigo WHERE c.idDescuento = "
+    Private Const strCargaGridSeleccionadosPVP As String = "SELECT c.IdProducto AS idprod, c.Codigo AS codigo, a.de_pro AS producto, c.IdProducto AS codrelacionado, c.Codigo AS principal FROM Condiciones AS c LEFT JOIN Articulos AS a ON a.cd_pro = c.Codigo WHERE c.idDescuento = "
+    Private Const strCargaPrecio As String = "SELECT Precio AS precio, 0 AS consumido FROM Condiciones WHERE Codigo <> '"
+    Private Const strCargaProducto As String = "SELECT Codigo AS codigo FROM Condiciones WHERE idDescuento = "
+    Private Const strMaxIdTarifa As String = "SELECT MAX(idDescuento) AS MaxId FROM Descuentos"
+    Private Const strConsultaValorTexto As String = "SELECT Precio AS valor FROM Condiciones WHERE idDescuento = "
+    Private Const strAndColCodigo As String = " AND Codigo = '"
+    Private Const strPrice As String = "Precio >= '0"
+    Private Const strWhere As String = "Precio Is Not Null AND "
+    Private Const strColPrincipal As String = "Codigo"
+    Private Const myAnd As String = "' AND "
+    Private Const myandstring As String = " AND nombre Is Not Null"
+    Private Const igual As String = " = '"
+    Private Const Apostrofe As String = "'"
+    Private Const Consulta_ListaArticulos As String = "SELECT cd_pro, de_pro, pv_pro, 0 AS IMPORTE, co_tip, cd_pro AS codigo, '' AS TABLA, CODARTICULO AS referencia, DESCRIP AS nombre, CODARTICULO AS codigo_web FROM Articulos WHERE de_pro Is Not Null ORDER BY de_pro"
+    Private Const Consulta_ListaArticulosVentaOn As String = "SELECT cd_pro, de_pro, pv_pro, 0 AS IMPORTE, co_tip, cd_pro AS codigo, 'VentaOn' AS TABLA, CODARTICULO AS referencia, DESCRIP AS nombre, CODARTICULO AS codigo_web FROM Articulos WHERE CODARTICULO Is Not Null"
+    Private Const Consulta_ListaArticulosSinVentaOn As String = "SELECT cd_pro, de_pro, pv_pro, 0 AS IMPORTE, co_tip FROM Articulos WHERE de_pro Is Not Null ORDER BY de_pro"
+    Private Const Consulta_ListaArticulosFiltro As String = "SELECT cd_pro, de_pro, pv_pro, 0 AS IMPORTE, co_tip, cd_pro AS codigo, '' AS TABLA, CODARTICULO AS referencia, DESCRIP AS nombre, CODARTICULO AS codigo_web FROM Articulos WHERE de_pro like '*"
+    Private Const Consulta_ListaArticulosOrden As String = "*' ORDER BY de_pro"
+    Private Const Consulta_ProveedorEnPanel As String = "SELECT Codigo AS codigo, Nombre AS descripcion, Nombre AS nombre_corto, Color AS color, Color AS n_color, Codigo AS cd_pro FROM Proveedores ORDER BY Nombre"
+    Private Const cosColorTal As String = "color"
+    Private Const cosProveedor As String = "Proveedor"
+    Private Const cosHijoTal As String = "codhijoSeleccionado"
+    Private Const cosProveedor2 As String = "ColorSeleccionado"
 
     Private NotInheritable Class Sql
-        Friend Const tipos_IVA As String = ""
+        Friend Const tipos_IVA As String = "SELECT Tipo AS iva5 FROM TipoIVA"
     End Class
     Private NotInheritable Class DEFECTO
         Friend Const CAMPO_VACIO As Integer = 0
         Friend Const DECISION As Boolean = False
     End Class
     Private NotInheritable Class PANEL_AJUSTES
-        Friend Const CAPTION As Integer = 0
-        Friend Const MARGIN As Integer = 0
+        Friend Const CAPTION As Integer = 2
+        Friend Const MARGIN As Integer = 140
     End Class
     Private NotInheritable Class GLOBALES
         Friend Shared ReadOnly g_q As New List(Of String)
@@ -237,7 +240,7 @@ Partial Public Class frmAltaTarifa
         End Class
     End Class
 
-    Private StrAplicacion As String = ""
+    Private StrAplicacion As String = TARIFAPRECIOS
     Private ReadOnly modulos_activos As New List(Of String)
     Private ReadOnly Lista_Tipos As New List(Of String)
     Private g_csColumn As Integer

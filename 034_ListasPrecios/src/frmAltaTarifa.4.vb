@@ -131,8 +131,8 @@ Partial Public Class frmAltaTarifa
         For Each fila As DataGridViewRow In gridSeleccionados.Rows
 
             Linea = CAMPOIDTARIFA & _idtarifamod & Separador
-            ' The product id is saved from "codrelacionado", not from "idprod".
-            Linea = Linea & CAMPOIDPRODUCTO & fila.Cells("codrelacionado").Value & Separador
+            ' The product id is the product's code: the selected grid has no "codrelacionado" column.
+            Linea = Linea & CAMPOIDPRODUCTO & fila.Cells(COLCODIGO).Value & Separador
             Linea = Linea & CAMPOCODIGO & fila.Cells(COLCODIGO).Value & Separador
 
             If StrAplicacion.Contains(TARIFAPRECIOS) Or StrAplicacion.Contains(TARIFAPRODUCTOS) Or StrAplicacion.Contains(ASIGNATARIFA) Or StrAplicacion.Contains(VENTAS) Then
@@ -170,8 +170,9 @@ Partial Public Class frmAltaTarifa
             lblDesde.Text = dtpDesde.Value.ToShortDateString
             lblHasta.Text = dtpHasta.Value.ToShortDateString
 
+            ' The name panel gives way to the products panel, which sits in its place.
             frHijo.Visible = FALSO
-            frProductos.Visible = FALSO
+            frProductos.Visible = True
         End If
 
     End Sub
