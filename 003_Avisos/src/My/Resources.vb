@@ -5,7 +5,7 @@ Namespace My.Resources
     ''' su uso: origen (0, 0) de la posición inicial y de los degradados, pasos de 5 píxeles al abrir
     ''' y cerrar los avisos desde alto 0. Separador, idioma, conexiones, consulta y tabla de
     ''' frmAvisoError son los que usa frmAviso en los mismos sitios; el fichero de configuración, el de
-    ''' frmAvisoCaducidadTPV. SQLIdiomaPredeterminado se perdió con él y queda vacío.
+    ''' frmAvisoCaducidadTPV. El idioma predeterminado es el de parconfgeneral, el que lee el arranque.
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleName()>
     Friend Module Resources
@@ -25,7 +25,7 @@ Namespace My.Resources
         Friend ReadOnly Property consulta_conf_bd As String = "select disco,proc from Configuracion"
         Friend ReadOnly Property datos_bd_servidor As String = "disco"
         Friend ReadOnly Property datos_bd_disco As String = "proc"
-        Friend ReadOnly Property SQLIdiomaPredeterminado As String = ""
+        Friend ReadOnly Property SQLIdiomaPredeterminado As String = "SELECT IdiomaPorDefecto AS CodLanguage, 'Avisos' AS CodAplicacion FROM parconfgeneral"
     End Module
 
 End Namespace
