@@ -28,7 +28,8 @@ End Class
 
 Namespace Lang
     Public NotInheritable Class Dictionary
-        Public Shared ReadOnly Property Cell_ns_cantidad As String = String.Empty
+        ' The quantity column of the print screen's selection grid.
+        Public Shared ReadOnly Property Cell_ns_cantidad As String = "cantidad_sel"
     End Class
 End Namespace
 
@@ -46,7 +47,9 @@ Public Module TextosOcultos
     End Function
 End Module
 
-' The help tree's SQL pieces, column names and texts.
+' The help tree's SQL pieces, column names and texts, named by their number in the literal pool they were taken to
+' (one number may stand in two places that no one text fits, as MSG2490 ends a LIKE pattern and begins an INSERT):
+' their values are not in this repository. The keyboard button's two captions are named.
 Friend Module TextosArbol
     Friend Const MSG1117 As String = "", MSG11374 As String = "", MSG1154 As String = "", MSG1172 As String = "",
                  MSG1455 As String = "", MSG1610 As String = "", MSG1799 As String = "", MSG18139 As String = "",
@@ -55,5 +58,6 @@ Friend Module TextosArbol
                  MSG3188 As String = "", MSG3280 As String = "", MSG3374 As String = "", MSG3563 As String = "",
                  MSG4216 As String = "", MSG4229 As String = "", MSG4270 As String = "", MSG4367 As String = "",
                  MSG5327 As String = "", MSG5947 As String = "", MSG6740 As String = "", MSG6909 As String = "",
-                 MSG8365 As String = "", TeclasF2 As String = "", TeclasCerrar As String = ""
+                 MSG8365 As String = ""
+    Friend Const TeclasF2 As String = "Teclado (F2)", TeclasCerrar As String = "Cerrar teclado"
 End Module

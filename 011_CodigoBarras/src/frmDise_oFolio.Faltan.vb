@@ -11,8 +11,8 @@ Partial Public Class frmDiseñoFolio
     Private tipofuente As Integer
     Private cImpresoraFormulario As String
     Private cnombre_formulario As String
-    ' The user who saves the design: this screen is given none.
-    Private UsuarioActual As String = ""
+    ' The user who saves the design: this screen is given none, so it is the one the single-label designer writes.
+    Private UsuarioActual As String = "EXTERIOR"
 
     Private ReadOnly Property TG_NOMBRECONEXIONBD As OleDb.OleDbConnection
         Get

@@ -31,10 +31,18 @@ Partial Public Class frm_imprimiretiquetas
         End Get
     End Property
 
-    ' The master-table group of the products (cm_nom), which no setting of this program holds.
-    Private GB_REFERENCIAPRODUCTO As String = String.Empty
+    ' The master-table group of the products (cm_nom).
+    Private GB_REFERENCIAPRODUCTO As String = "PRODUCTO"
     Private idproducto As Object
-    Private TextoBoxcodigoproductoImprimir As String = String.Empty
+    ' The code searched for: the search button keeps it under this name, Enter in the code box as filtro.
+    Private Property TextoBoxcodigoproductoImprimir As String
+        Get
+            Return filtro
+        End Get
+        Set(value As String)
+            filtro = value
+        End Set
+    End Property
     Private codigoproductoboton As Long
     Private simbolomoneda As String
     Private nomestilo As Integer
