@@ -8,18 +8,19 @@ Namespace Global.A
     End Class
 End Namespace
 
-' The translation scripts that fill Traducciones (the built-in languages, the default entry and the
-' base translation a new language starts from). Their contents are not in this repository: every
-' script is empty.
+' The translation scripts that fill Traducciones, as frm_Idiomas hands them to Insert_BD_Local: field=value pairs,
+' each followed by a comma. The built-in language is Spanish (Trad_Español, the language the forms are written in, the
+' one its tile chooses), and it is the default entry's value; a new language is a row of its own code (<Codigo>, the
+' name typed) with the base translation, Spanish.
 Friend Module CreaTraducciones_MO1
-    Friend ReadOnly TablaTraducciones As String = String.Empty
-    Friend ReadOnly InsertarTraducciones As String = String.Empty
-    Friend ReadOnly TablaTraducciones_Defecto As String = String.Empty
-    Friend ReadOnly InsertarTraducciones_Defecto As String = String.Empty
+    Friend ReadOnly TablaTraducciones As String = "Codigo=Trad_Español,"
+    Friend ReadOnly InsertarTraducciones As String = "Valor=Trad_Español,"
+    Friend ReadOnly TablaTraducciones_Defecto As String = "Codigo=Trad_Por_Defecto,"
+    Friend ReadOnly InsertarTraducciones_Defecto As String = "Valor=Trad_Español,"
 End Module
 
 Namespace Idiomas_Esp
     Friend Module traduccionEsp_MO1
-        Friend ReadOnly TraduccionBase As String = String.Empty
+        Friend ReadOnly TraduccionBase As String = "Codigo=<Codigo>,Valor=Trad_Español,"
     End Module
 End Namespace

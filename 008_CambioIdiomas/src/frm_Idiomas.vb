@@ -574,7 +574,7 @@ Public Class frm_Idiomas
     Private Sub cmdAceptarTraduccion_Click(sender As Object, e As EventArgs) Handles cmdAceptarTraduccion.Click
         If txtNuevoIdioma.Text.Length > 0 Then
             Dim sql As String = Idiomas_Esp.traduccionEsp_MO1.TraduccionBase
-            sql = sql & "<Codigo>" & Replace(txtNuevoIdioma.Text, "'", "''") & "'"
+            sql = Replace(sql, "<Codigo>", Replace(txtNuevoIdioma.Text, "'", "''"))
             conexion_BD.Delete_BD_Local("Traducciones", "", True, "Where codigo='" & Replace(txtNuevoIdioma.Text, "'", "''") & "'")
             conexion_BD.Insert_BD_Local("Traducciones", sql, "", True, "")
             If File.Exists(Application.StartupPath & "\bin\Idiomas\" & txtNuevoIdioma.Text & ".xml") = False Then
