@@ -84,4 +84,26 @@ Public Class ClientesConDeudaTests
         Next
     End Sub
 
+    ' Clientes con deudas pagadas: pide el periodo (frmFechas) y la rejilla de deudas lista las pagadas en él.
+    <Fact>
+    Public Sub HistoricoDeDeudasPagadasListaLasPagadasDelPeriodo()
+        Ejecutar("INSERT INTO Sujetos (Suc_num_sujeto, Origen, numero, razon_social, site_id) VALUES (1, 'C', '10', 'Ana Ruiz', 10)",
+                 "INSERT INTO Sujetos (Suc_num_sujeto, Origen, numero, razon_social, site_id) VALUES (1, 'C', '11', 'Luis Gil', 11)",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (1, 'VEN', 'F1', 30, True, #03/05/2024#, 1, 'C10')",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (2, 'VEN', 'F2', 20, False, #03/06/2024#, 1, 'C11')",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (3, 'DEV', 'F3', 15, True, #04/02/2024#, 1, 'C11')")
+        Dim f = Abrir(0)
+        Mostrar(f)
+
+        Usar(Sub() Ctl(Of Button)(f, "CmdHistoritoDeudasPagadas").PerformClick(),
+             Sub(d)
+                 Ctl(Of MonthCalendar)(d, "mcDesde").SetDate(#3/1/2024#)
+                 Ctl(Of MonthCalendar)(d, "mcHasta").SetDate(#3/31/2024#)
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+             End Sub)
+
+        Dim deudas = Ctl(Of DataGridView)(f, "grid_Deudas").Rows.Cast(Of DataGridViewRow)
+        Assert.Equal({"Ana Ruiz 30"}, deudas.Select(Function(r) r.Cells("Cliente").Value & " " & r.Cells("Total").Value))
+    End Sub
+
 End Class
