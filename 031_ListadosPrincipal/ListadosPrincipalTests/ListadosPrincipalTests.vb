@@ -290,4 +290,108 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"Ticket" & vbTab & "7" & vbTab, "Ticket" & vbTab & "3" & vbTab}, Ticket.Imprimir.Impresos.Skip(tickets))
         Assert.Equal({"Factura" & vbTab & "7", "Abono" & vbTab & "3" & vbTab & "A4"}, Ticket.ImprimirFactura.Impresos.Skip(facturas))
     End Sub
+    ''' <summary>Una base con dos días de ventas de marzo (y una de abril), tres clientes y tres productos.</summary>
+    Private Sub DosDiasDeVentasYTresClientes()
+        Ejecutar("INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono) VALUES (1, 'Ana', 'Ruiz', '600111222')",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono) VALUES (2, 'Luis', 'Gil', '600333444')",
+                 "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono) VALUES (3, 'Eva', 'Sanz', '600555666')",
+                 "INSERT INTO Productos (Codigo, Descripcion, Precio) VALUES (10, 'Champu', 5)",
+                 "INSERT INTO Productos (Codigo, Descripcion, Precio) VALUES (11, 'Tinte', 9)",
+                 "INSERT INTO Productos (Codigo, Descripcion, Precio) VALUES (12, 'Laca', 4)",
+                 "INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, total, impuestoincluido, impuesto, descuento, recargo) VALUES (1, #03/05/2024#, 1, 1, 10, True, 1.7, 0, 0)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, tipo_venta) VALUES (1, 10, 'Champu', 2, 10, 1.7, 'P')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, total, impuestoincluido, impuesto, descuento, recargo) VALUES (2, #03/06/2024#, 2, 1, 9, True, 1.6, 0, 0)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, tipo_venta) VALUES (2, 11, 'Tinte', 1, 9, 1.6, 'P')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, total, impuestoincluido, impuesto, descuento, recargo) VALUES (3, #04/02/2024#, 3, 1, 4, True, 0.7, 0, 0)",
+                 "INSERT INTO detalle_factura (num_factura, codigo, producto, unidades, precio, impuesto, tipo_venta) VALUES (3, 12, 'Laca', 1, 4, 0.7, 'P')")
+    End Sub
+
+    ' Los listados generales son consultas de Generales: Clientes lista los clientes de la base, por nombre.
+    <Fact>
+    Public Sub Menu_ClientesListaLosTresClientes()
+        DosDiasDeVentasYTresClientes()
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Ctl(Of Button)(f, "cmdGenClientes").PerformClick()
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Principal.GenClientes.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal({"Ana Ruiz 600111222 Clientes", "Eva Sanz 600555666 Clientes", "Luis Gil 600333444 Clientes"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1") & " " & r("Texto2") & " " & r("Texto3") & " " & r("Texto30")))
+        Assert.Equal({1L, 3L, 2L}, t.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("Entero1"))))
+    End Sub
+
+    ' La caja diaria general (030) hace su trabajo con el Listados_Caja de 033, cuyo constructor se detiene en su
+    ' consulta oculta de la empresa (StringPool.DecodeString(82227)); las ventas por productos (030), en su tabla de
+    ' informe, que no existe (TempInforme), y sus filas tienen vacíos los nombres de columna. Sus hilos se detienen (bajo
+    ' Inicio el programa acaba ahí) y los listados muestran el aviso de que no hay datos, sin informe.
+    <Fact>
+    Public Sub Menu_CajaDiariaGeneralYVentasPorProductosSeDetienenEnSusTrabajadores()
+        DosDiasDeVentasYTresClientes()
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        For Each boton In {"cmdCajaDiariaGeneral", "cmdVentasXProductos"}
+            Usar(Sub() Ctl(Of Button)(f, boton).PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+        Next
+
+        Assert.Equal(antes, ReportViewer.Mostrados.Count)
+        Assert.Equal(2, Application.OpenForms.OfType(Of Listados_Estadisticas_Stock_Agenda_Bonos.frmNoHayDatos)().Count())
+    End Sub
+
+    ' Reimpresión de cierres: los cierres de caja del periodo (Ventas de esta parte), con lo que descuadran.
+    <Fact>
+    Public Sub Menu_ReimpresionDeCierresListaLosCierresDelPeriodo()
+        Ejecutar("INSERT INTO cierre_caja (fecha, hora, numcierrecaja, nom_empleado, recuento, tarjeta, caja) VALUES (#03/05/2024#, #03/05/2024 21:30:00#, 7, 'Ana', 500, 200, 650)",
+                 "INSERT INTO cierre_caja (fecha, hora, numcierrecaja, nom_empleado, recuento, tarjeta, caja) VALUES (#04/05/2024#, #04/05/2024 21:00:00#, 8, 'Luis', 100, 0, 100)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdReimpCierres").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal("Listados_Principal.cierredecaja2.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal({"7 Ana"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto4") & " " & r("Texto3")))
+        Assert.Equal(50.0, CDbl(t.Rows(0)("Doble1")))
+    End Sub
+
+    ' Ventas por temporadas (030) desde el menú: las ventas del periodo con la temporada de su artículo.
+    <Fact>
+    Public Sub Menu_VentasPorTemporadasListaLasVentasDelPeriodo()
+        Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",
+                 "INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#04/05/2024#, 13, 1, 'A1', 'P1', 0)",
+                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (1, 50, 0, 1, 0, 0, 'Camisa', #03/05/2024#, '13')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (1, 2, 'C1')",
+                 "INSERT INTO Temporadas (Codigo, Temporada) VALUES (2, 'Verano')")
+        Dim f = Menu()
+        ' Los visores de 030 se abren si la tabla informes tiene filas (HayDatos de 026): las de un listado anterior.
+        Using inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Application.StartupPath, "Informes.accdb"))
+            inf.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
+        End Using
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+        Dim ventas = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "listadosVentas").Value, DataTable)
+        Assert.Equal({"DEV. Camisa Verano 05/03/2024"}, ventas.Rows.Cast(Of DataRow).Select(Function(r) r("descripcion") & " " & r("temporada") & " " & CDate(r("fecha")).ToString("dd/MM/yyyy")).Distinct())
+    End Sub
+
+    ' El menú de stock (el que abre 047): los productos sin ventas en el periodo, aunque se vendan fuera de él.
+    <Fact>
+    Public Sub ListadosStock_ProductosNoVendidosEnElPeriodo()
+        DosDiasDeVentasYTresClientes()
+        Dim f = frmListadosStock.Instance(cn, "D1", "P1", New Redimensionar(cn, "D1", "P1"), "ESPAÑOL")
+        f.Show()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdProductosNoVendidos").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal({"Laca Productos no vendidos"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1") & " " & r("Texto30")))
+        Assert.Equal(4.0, CDbl(t.Rows(0)("Numerico1")))
+    End Sub
 End Class

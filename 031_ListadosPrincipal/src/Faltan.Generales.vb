@@ -1,6 +1,6 @@
 ' Lo que el menú de listados generales (frmListadosGenerales) llama y no tiene: su arranque, la base de informes, el
-' nombre de la base y el equipo, la llamada de frmOpciones sin tamaño, y los botones con listado en el programa
-' (productos; etiquetas). README dice qué botones no tienen listado en ningún archivo.
+' nombre de la base y el equipo, la llamada de frmOpciones sin tamaño, y sus botones, que hacen lo que los de los
+' demás menús de listados (BotonesListados).
 Imports ProgramSupport
 
 Partial Public Class frmListadosGenerales
@@ -42,15 +42,15 @@ Partial Public Class frmListadosGenerales
         Close()
     End Sub
 
-    Private Sub cmdEtiquetas_Click(sender As Object, e As EventArgs) Handles cmdEtiquetas.Click, lblEtiquetas.Click
-        AbrirEtiquetas(AppSettings.bd_pst, _secondaryDbConnection._conexion, AppSettings.nom_disco, AppSettings.nom_procesador, AppSettings.idiomaTraducir)
-    End Sub
+    Private _botones As BotonesListados
 
-    Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click, lblProductos.Click
-        Dim frmOrden As New frmOrdenListado(cmdProductos.Text, AppSettings.bd_pst, AppSettings.nom_disco, AppSettings.nom_procesador, AppSettings.ScreenLayout)
-        If frmOrden.ShowDialog(Me) = DialogResult.OK Then
-            Dim listado As New Generales(_dbConnection, _secondaryDbConnection, AppSettings.FormColors, AppSettings.ScreenLayout, AppSettings.idiomaTraducir, AppSettings.nom_bd, False)
-            listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
-        End If
+    Private Sub Boton_Click(sender As Object, e As EventArgs) Handles Bandera.Click, cmd_Ayuda.Click, cmdGenClientes.Click, cmdEmpleados.Click,
+            cmdServicios.Click, cmdFormasPago.Click, cmdSecciones.Click, cmdProveedores.Click, cmdCumpleaños.Click, cmdPackServicios.Click,
+            cmdObservacionesClientes.Click, cmdProductosXFechaAlta.Click, cmdEtiquetas.Click, cmdCarteles.Click, cmdcontrolhorario.Click,
+            cmdBajoMinimo.Click, cmdProductos.Click, lblBajoMinimo.Click, lblEtiquetas.Click, lblObservacionesClientes.Click, lblProductos.Click,
+            lblProductosXFechaAlta.Click, lblProveedores.Click, lblSecciones.Click, lblServicios.Click
+        If _botones Is Nothing Then _botones = New BotonesListados(Me, frHijo, AppSettings.bd_pst, _secondaryDbConnection._conexion, AppSettings.nom_disco,
+                                                                   AppSettings.nom_procesador, AppSettings.ScreenLayout, AppSettings.idiomaTraducir)
+        _botones.Pulsar(CType(sender, Control))
     End Sub
 End Class

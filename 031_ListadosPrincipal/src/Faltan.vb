@@ -103,24 +103,45 @@ Partial Public Class Generales
         bdInformes = conexInforme
     End Sub
 
-    ''' <summary>El listado de productos (código, nombre, precio, coste) que pide el stock, con su filtro y orden,
-    ''' en la tabla informes, y lo muestra.</summary>
+    ''' <summary>El listado de productos (código, nombre, precio, coste) que pide el stock, con su filtro y orden.</summary>
     Public Sub CrearListadoProductos_DesdeStock(Optional filtro As String = "", Optional tipo As Object = Nothing, Optional listado As Object = Nothing,
                                                 Optional codigo As Integer = 0, Optional titulo As String = "", Optional todos As Boolean = False, Optional orden As String = "")
+        CrearListado("Productos", titulo, "Select codigo, descripcion, precio, cste from productos" & If(filtro <> "", " where " & filtro, "") & If(orden <> "", " order by " & orden, ""))
+    End Sub
+
+    ''' <summary>Un listado general: las filas de la consulta (con sus valores) en la tabla informes, cada columna en la
+    ''' primera libre de su tipo (Texto, Entero, Numerico, Fecha) y el título en Texto30; lo muestra el informe del
+    ''' nombre, o el aviso de que no hay datos.</summary>
+    Friend Sub CrearListado(informe As String, titulo As String, consulta As String, ParamArray valores As Object())
         bdInformes.GrabacionBD("Delete * from informes")
-        Dim productos As DataTable = bd.ConsultaBD_DataTable("Select codigo, descripcion, precio, cste from productos" &
-                                                                        If(filtro <> "", " where " & filtro, "") & If(orden <> "", " order by " & orden, ""))
-        For Each p As DataRow In productos.Rows
-            Using cmd As New OleDbCommand("Insert into informes (Entero1, Texto1, Numerico1, Numerico2, Texto30) values (?, ?, ?, ?, ?)", bdInformes._conexion)
-                For Each valor In {p("codigo"), p("descripcion"), p("precio"), p("cste"), titulo}
+        Dim filas As New DataTable
+        Using cmd As New OleDbCommand(consulta, bd._conexion)
+            For Each valor In valores
+                cmd.Parameters.AddWithValue("?", valor)
+            Next
+            Call New OleDbDataAdapter(cmd).Fill(filas)
+        End Using
+        Dim columnas As New List(Of String)
+        Dim usadas As New Dictionary(Of String, Integer)
+        For Each c As DataColumn In filas.Columns
+            Dim tipo As String = "Numerico"
+            Select Case Type.GetTypeCode(c.DataType)
+                Case TypeCode.String : tipo = "Texto"
+                Case TypeCode.DateTime : tipo = "Fecha"
+                Case TypeCode.Int16, TypeCode.Int32, TypeCode.Int64 : tipo = "Entero"
+            End Select
+            usadas(tipo) = If(usadas.ContainsKey(tipo), usadas(tipo), 0) + 1
+            columnas.Add(tipo & usadas(tipo))
+        Next
+        For Each fila As DataRow In filas.Rows
+            Using cmd As New OleDbCommand("Insert into informes (" & String.Join(", ", columnas) & ", Texto30) values (" & String.Join(", ", columnas.Select(Function(x) "?")) & ", ?)", bdInformes._conexion)
+                For Each valor In fila.ItemArray.Concat({titulo})
                     cmd.Parameters.Add(New OleDbParameter("?", valor))
                 Next
                 cmd.ExecuteNonQuery()
             End Using
         Next
-        Dim gr As New frmGrafico(bdInformes._conexion)
-        gr.ReportViewer1.LocalReport.ReportEmbeddedResource = "Listados_Principal.Productos.rdlc"
-        gr.Show()
+        MostrarInforme(bdInformes._conexion, "Listados_Principal." & informe & ".rdlc")
     End Sub
 End Class
 
@@ -153,6 +174,17 @@ Friend Module Informes
         Holders.AppState.Idioma = idioma
     End Sub
 
+    ''' <summary>La ventana de informe del listado que ha llenado la tabla informes, o el aviso de que no hay datos (026).</summary>
+    Friend Sub MostrarInforme(conexionInformes As OleDbConnection, informe As String)
+        If CLng(New ConexionBD(conexionInformes).ConsultaBD_DataTable("Select count(*) from informes").Rows(0)(0)) > 0 Then
+            Dim gr As New frmGrafico(conexionInformes)
+            gr.ReportViewer1.LocalReport.ReportEmbeddedResource = informe
+            gr.Show()
+        Else
+            Call New frmNoHayDatos().Show()
+        End If
+    End Sub
+
     Friend Function PedirFechas(dueño As Form, ByRef desde As Date, ByRef hasta As Date) As Boolean
         Dim fechas As New frmFechas(False, False)
         If fechas.ShowDialog(dueño) <> DialogResult.OK Then Return False
@@ -177,7 +209,6 @@ Partial Public Class frmListadosStock
         Me.tam = tamaño
         Me.idioma = idioma
         conexionInformes = AbrirInformes()
-        PasarA010(conexion, disco, proc, tamaño, idioma)
         cmdEntradaStock.Tag = "ENTRADAS" : cmdVentas.Tag = "VENTAS" : cmdDevoluciones.Tag = "DEVOLUCIONES"
         cmdRegularizaciones.Tag = "REGULARIZACIONES" : cmdInventarios.Tag = "INVENTARIOS" : cmdDevProveedor.Tag = "DEVOLUCIONES_PROVEEDOR"
         cmdTraspasos.Tag = "TRASPASOS" : cmdDevConsumo.Tag = "DEV_CONSUMO" : cmdBajasConsumo.Tag = "BAJAS_CONSUMO"
@@ -190,20 +221,12 @@ Partial Public Class frmListadosStock
         End Get
     End Property
 
-    Private Sub Movimientos_Click(sender As Object, e As EventArgs) Handles cmdEntradaStock.Click, cmdVentas.Click, cmdDevoluciones.Click, cmdRegularizaciones.Click,
-            cmdInventarios.Click, cmdDevProveedor.Click, cmdTraspasos.Click, cmdDevConsumo.Click, cmdBajasConsumo.Click
-        Dim desde, hasta As Date
-        If Not PedirFechas(Me, desde, hasta) Then Return
-        Dim listado As New Listados_Stock(conexion, conexionInformes, New Point(Left + fr_botones.Left, Top + fr_botones.Top), fr_botones.Size,
-                                          New Colorear(conexion, disco, proc, "Listados"), tam, idioma, "", False)
-        listado.CrearListadoStock(CStr(CType(sender, Control).Tag), desde, hasta, "")
-    End Sub
+    Private _botones As BotonesListados
 
-    Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click
-        Dim frmOrden As New frmOrdenListado(cmdProductos.Text, conexion, disco, proc, tam)
-        If frmOrden.ShowDialog(Me) = DialogResult.OK Then
-            Dim listado As New Generales(New ConexionBD(conexion), New ConexionBD(conexionInformes), New Colorear(conexion, disco, proc, "Listados"), tam, idioma, "", False)
-            listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
-        End If
+    Private Sub Boton_Click(sender As Object, e As EventArgs) Handles cmdEntradaStock.Click, cmdVentas.Click, cmdDevoluciones.Click, cmdRegularizaciones.Click,
+            cmdInventarios.Click, cmdDevProveedor.Click, cmdTraspasos.Click, cmdDevConsumo.Click, cmdBajasConsumo.Click, cmdProductos.Click,
+            cmdBajoMinimo.Click, cmdProductosNoVendidos.Click, cmdProductosBajaRotacion.Click, cmdReImpresionPed.Click, cmd_Ayuda.Click, Bandera.Click
+        If _botones Is Nothing Then _botones = New BotonesListados(Me, fr_botones, conexion, conexionInformes, disco, proc, tam, idioma)
+        _botones.Pulsar(CType(sender, Control))
     End Sub
 End Class

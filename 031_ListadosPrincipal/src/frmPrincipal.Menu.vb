@@ -1,24 +1,18 @@
 ' Lo que frmPrincipal no tiene (solo sus campos están en el repositorio): su diseño, su constructor, el que abre
-' Inicio, y los botones unidos a los listados que ya hay (026 stock, estadísticas, agenda y bonos; 030 caja y
-' ventas; Generales de esta parte). README dice qué botones no tienen listado en el programa.
-Imports Listados_Estadisticas_Stock_Agenda_Bonos
-Imports Listados_Caja_Ventas
+' Inicio, y sus botones, que hacen lo que los de los demás menús de listados (BotonesListados).
 
 Partial Public Class frmPrincipal
-    Private _idioma, _disco, _proc As String
+    Private _botones As BotonesListados
 
     Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idioma As String)
         InitializeComponent()
         _instance = Me
-        _idioma = idioma
-        _disco = disco
-        _proc = proc
         _conexionPrincipal = New ConexionBD(conexion)
         _conexionAuxiliar = New ConexionBD(AbrirInformes())
+        _botones = New BotonesListados(Me, frHijo, conexion, _conexionAuxiliar._conexion, disco, proc, tamaño, idioma)
         ProgramSupport.AppSettings.ScreenLayout = tamaño
         ProgramSupport.AppSettings.FormColors = New Colorear(conexion, disco, proc, "Listados")
         RememberSize(Me, EventArgs.Empty)
-        PasarA010(conexion, disco, proc, tamaño, idioma)
     End Sub
 
     Private Sub InitializeComponent()
@@ -130,218 +124,34 @@ Partial Public Class frmPrincipal
         x += panel.Width + 5
     End Sub
 
-    Private ReadOnly Property Conexion As OleDbConnection
-        Get
-            Return _conexionPrincipal._conexion
-        End Get
-    End Property
-
-    Private ReadOnly Property ConexionInformes As OleDbConnection
-        Get
-            Return _conexionAuxiliar._conexion
-        End Get
-    End Property
-
-    Private ReadOnly Property PosicionEspera As Point
-        Get
-            Return New Point(Left + frHijo.Left, Top + frHijo.Top)
-        End Get
-    End Property
-
-    Private Function Estadisticas() As Listados_Estadisticas
-        If _listadoEstadisticas Is Nothing Then _listadoEstadisticas = New Listados_Estadisticas(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-        Return _listadoEstadisticas
-    End Function
-
-    Private Function Stock() As Listados_Stock
-        If _listadoStock Is Nothing Then _listadoStock = New Listados_Stock(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-        Return _listadoStock
-    End Function
-
-    Private Function AgendaBonos() As Listados_Agenda_Bonos
-        If _listadoAgendaBonos Is Nothing Then _listadoAgendaBonos = New Listados_Agenda_Bonos(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-        Return _listadoAgendaBonos
-    End Function
-
-    Private Function Caja() As Listados_Caja
-        If _listadoCaja Is Nothing Then _listadoCaja = New Listados_Caja(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-        Return _listadoCaja
-    End Function
-
-    Private Function Ventas() As Listados_Ventas
-        If _listadoVentas Is Nothing Then _listadoVentas = New Listados_Ventas(Conexion, ConexionInformes, PosicionEspera, frHijo.Size, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-        Return _listadoVentas
-    End Function
-
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         Close()
     End Sub
 
-    Private Sub Stock_Click(sender As Object, e As EventArgs) Handles cmdEntradaStock.Click, cmdVentas.Click, cmdDevoluciones.Click, cmdRegularizaciones.Click,
-            cmdInventarios.Click, cmdDevProveedor.Click, cmdTraspasos.Click, cmdDevConsumo.Click, cmdBajasConsumo.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Stock().CrearListadoStock(CStr(CType(sender, Control).Tag), desde, hasta, "")
+    Private Sub Boton_Click(sender As Object, e As EventArgs) Handles Bandera.Click, cmd_Ayuda.Click, cmdAsistenteIA.Click,
+            cmdGenClientes.Click, cmdProductos.Click, cmdEmpleados.Click, cmdServicios.Click, cmdFormasPago.Click, cmdSecciones.Click,
+            cmdProveedores.Click, cmdCumpleaños.Click, cmdPackServicios.Click, cmdObservacionesClientes.Click, cmdProductosXFechaAlta.Click,
+            cmdEtiquetas.Click, cmdCarteles.Click, cmdcontrolhorario.Click, cmdClientesConDeposito.Click,
+            cmdCajaDiariaGeneral.Click, cmdDiariaResumido.Click, cmdCajaDiariaFormatoTicket.Click, cmdCajaGeneralXEmpleados.Click,
+            cmdCajaTotalesDia.Click, cmdReImpresion.Click, cmdReimpCierres.Click, cmdcajainicial.Click, cmdRetiradas.Click,
+            cmdventaseliminadas.Click, cmdModFacturas.Click, cmdAbonos.Click, cmdAlbaranes.Click, cmdResumenContable.Click,
+            cmdResumenContableRD.Click, cmdRepDominicana.Click,
+            cmdProductosVendidos.Click, cmdVentasXHoras.Click, cmdPendientesPago.Click, cmdHistoricoXEmpleados.Click, cmdHistXClientes.Click,
+            cmdVentasXImpuestos.Click, cmdVentasXSecciones.Click, cmdVentasXFormasPago.Click, cmdVentasXPackServicios.Click,
+            cmdVentasXProductos.Click, cmdVentasXServicios.Click, cmdVentasUnProducto.Click, cmdVentasUnServicio.Click,
+            cmdVentasXEditoriales.Click, cmdVentasXMarcas.Click, cmdVentasXTemporadas.Click, cmdFPagoXDias.Click, cmdStockXDia.Click,
+            cmdValesDescuento.Click, cmdTarjetasRegalo.Click, cmdConsumoBonos.Click,
+            cmdEntradaStock.Click, cmdVentas.Click, cmdDevoluciones.Click, cmdRegularizaciones.Click, cmdInventarios.Click,
+            cmdDevProveedor.Click, cmdTraspasos.Click, cmdDevConsumo.Click, cmdBajasConsumo.Click, cmdBajoMinimo.Click,
+            cmdProductosNoVendidos.Click, cmdProductosBajaRotacion.Click, cmdReImpresionPed.Click,
+            cmdEstadisticasGastos.Click, cmdDescuentosRealizados.Click, cmdClientesPerdidos.Click, cmdOcupacionXHoras.Click,
+            cmdVisitasXSeccion.Click, cmdRankingVisitas.Click, cmdRankingXFacturacion.Click, cmdBeneficios.Click, cmdBeneficiosXMarca.Click,
+            cmdBeneficiosAutor.Click, cmdBeneficiosXSeccion.Click, cmdBeneficiosXServicios.Click, cmdEnviosATalleres.Click,
+            cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click, cmdBonosActivos.Click, cmdBonosCaducados.Click
+        _botones.Pulsar(CType(sender, Control))
     End Sub
 
-    Private Sub cmdProductos_Click(sender As Object, e As EventArgs) Handles cmdProductos.Click
-        Dim frmOrden As New frmOrdenListado(cmdProductos.Text, Conexion, "", "", ProgramSupport.AppSettings.ScreenLayout)
-        If frmOrden.ShowDialog(Me) = DialogResult.OK Then
-            Dim listado As New Generales(_conexionPrincipal, _conexionAuxiliar, ProgramSupport.AppSettings.FormColors, ProgramSupport.AppSettings.ScreenLayout, _idioma, "", False)
-            listado.CrearListadoProductos_DesdeStock("", cmdProductos.Text, Nothing, 0, cmdProductos.Text, True, frmOrden.orden)
-        End If
-    End Sub
-
-    Private Sub cmdEtiquetas_Click(sender As Object, e As EventArgs) Handles cmdEtiquetas.Click
-        AbrirEtiquetas(Conexion, ConexionInformes, _disco, _proc, _idioma)
-    End Sub
-
-    ''' <summary>El histórico de un cliente: el periodo, y el cliente en la búsqueda de clientes.</summary>
-    Private Sub cmdHistXClientes_Click(sender As Object, e As EventArgs) Handles cmdHistXClientes.Click
-        Dim desde, hasta As Date
-        If Not PedirFechas(Me, desde, hasta) Then Return
-        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
-        Dim buscar As New frmBuscarCliente
-        If buscar.ShowDialog(Me) = DialogResult.OK Then Ventas().CrearListadoHistoricoXClientes(desde, hasta, True, "", buscar.Valor, "", "")
-    End Sub
-
-    ''' <summary>Las retiradas de caja del periodo, día a día (el gráfico de retiradas del menú de estadísticas).</summary>
-    Private Sub cmdRetiradas_Click(sender As Object, e As EventArgs) Handles cmdRetiradas.Click
-        Dim desde, hasta As Date
-        If Not PedirFechas(Me, desde, hasta) Then Return
-        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
-        Dim retiradas As New GraficosRetiradas(PosicionEspera, frHijo.Size, _idioma, False)
-        retiradas.MostrarRetiradas(cmdRetiradas.Text, desde, hasta, True, "", "", False)
-    End Sub
-
-    ''' <summary>La reimpresión de un ticket, una factura o un abono, elegido en su pantalla.</summary>
-    Private Sub cmdReImpresion_Click(sender As Object, e As EventArgs) Handles cmdReImpresion.Click
-        PasarAPrincipal(Conexion, ConexionInformes, _disco, _proc, _idioma)
-        Dim reimpresion As New ReimpresionTicket
-        reimpresion.ShowDialog(Me)
-    End Sub
-
-    Private Sub Citas_Click(sender As Object, e As EventArgs) Handles cmdCitasDia.Click, cmdCitasPendientes.Click, cmdCitasAnuladas.Click, cmdCitasAusentes.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then AgendaBonos().CrearListadoCitas(CStr(CType(sender, Control).Tag), desde, hasta, "")
-    End Sub
-
-    Private Sub Bonos_Click(sender As Object, e As EventArgs) Handles cmdBonosActivos.Click, cmdBonosCaducados.Click
-        AgendaBonos().CrearListadoBonos(sender Is cmdBonosActivos, "")
-    End Sub
-
-    Private Sub cmdEstadisticasGastos_Click(sender As Object, e As EventArgs) Handles cmdEstadisticasGastos.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoGastos(desde, hasta, "")
-    End Sub
-
-    Private Sub cmdDescuentosRealizados_Click(sender As Object, e As EventArgs) Handles cmdDescuentosRealizados.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoDescuentosRealizados(desde, hasta, True, "")
-    End Sub
-
-    Private Sub cmdOcupacionXHoras_Click(sender As Object, e As EventArgs) Handles cmdOcupacionXHoras.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoOcupacionXHoras(desde, hasta, True, "")
-    End Sub
-
-    Private Sub cmdClientesPerdidos_Click(sender As Object, e As EventArgs) Handles cmdClientesPerdidos.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoClientesPerdidos(desde, "")
-    End Sub
-
-    Private Sub Ranking_Click(sender As Object, e As EventArgs) Handles cmdRankingXFacturacion.Click, cmdRankingVisitas.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoRankingFacturacion(desde, hasta, True, "", sender Is cmdRankingVisitas)
-    End Sub
-
-    Private Sub cmdVisitasXSeccion_Click(sender As Object, e As EventArgs) Handles cmdVisitasXSeccion.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoVentasXSecciones(desde, hasta, True, "")
-    End Sub
-
-    Private Sub cmdBeneficiosXServicios_Click(sender As Object, e As EventArgs) Handles cmdBeneficiosXServicios.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Estadisticas().CrearListadoBeneficiosServicios(desde, hasta, "")
-    End Sub
-
-    ''' <summary>Los beneficios y los envíos a talleres, de todos los proveedores, secciones, marcas, autores o talleres (-1).</summary>
-    Private Sub Beneficios_Click(sender As Object, e As EventArgs) Handles cmdBeneficios.Click, cmdBeneficiosXSeccion.Click, cmdBeneficiosXMarca.Click,
-            cmdBeneficiosAutor.Click, cmdEnviosATalleres.Click
-        Dim desde, hasta As Date
-        If Not PedirFechas(Me, desde, hasta) Then Return
-        If sender Is cmdBeneficios Then
-            Estadisticas().CrearListadoBeneficios(desde, hasta, -1, "")
-        ElseIf sender Is cmdBeneficiosXSeccion Then
-            Estadisticas().CrearListadoBeneficiosXSeccion(desde, hasta, -1, "")
-        ElseIf sender Is cmdBeneficiosXMarca Then
-            Estadisticas().CrearListadoBeneficiosXMarca(desde, hasta, -1, "")
-        ElseIf sender Is cmdBeneficiosAutor Then
-            Estadisticas().CrearListadoBeneficiosAutores(desde, hasta, -1, "")
-        Else
-            Estadisticas().CrearListadoArreglos(desde, hasta, -1, "")
-        End If
-    End Sub
-
-    Private Sub cmdCajaDiariaFormatoTicket_Click(sender As Object, e As EventArgs) Handles cmdCajaDiariaFormatoTicket.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Caja().CrearListadoCajaDiariaGeneralFormatoTicket(desde, hasta, True, "")
-    End Sub
-
-    Private Sub cmdDiariaResumido_Click(sender As Object, e As EventArgs) Handles cmdDiariaResumido.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Caja().CrearListadoCajaDiariaGeneralTotalizadoClientes(desde, hasta, True, "", True, -1)
-    End Sub
-
-    Private Sub cmdventaseliminadas_Click(sender As Object, e As EventArgs) Handles cmdventaseliminadas.Click
-        Dim desde, hasta As Date
-        If PedirFechas(Me, desde, hasta) Then Caja().ListadoDetallesBorrados(desde, hasta, True, "", False, -1)
-    End Sub
-    ''' <summary>Los listados de caja y de ventas de 030 que piden solo el periodo (de todas las tiendas, completos).</summary>
-    Private Sub CajaYVentas_Click(sender As Object, e As EventArgs) Handles cmdValesDescuento.Click, cmdTarjetasRegalo.Click, cmdAbonos.Click,
-            cmdCajaGeneralXEmpleados.Click, cmdAlbaranes.Click, cmdVentasXFormasPago.Click, cmdFPagoXDias.Click, cmdVentasXSecciones.Click,
-            cmdConsumoBonos.Click, cmdPendientesPago.Click, cmdVentasXHoras.Click, cmdProductosVendidos.Click, cmdCajaTotalesDia.Click,
-            cmdResumenContable.Click, cmdResumenContableRD.Click, cmdRepDominicana.Click, cmdModFacturas.Click, cmdVentasXPackServicios.Click,
-            cmdVentasXServicios.Click
-        Dim desde, hasta As Date
-        If Not PedirFechas(Me, desde, hasta) Then Return
-        If sender Is cmdValesDescuento Then
-            Caja().CrearListadoEmisionValesDescuento(desde, hasta, "", 0)
-        ElseIf sender Is cmdTarjetasRegalo Then
-            Caja().CrearListadoTarjetaRegalo(desde, hasta, "")
-        ElseIf sender Is cmdAbonos Then
-            Caja().CrearListadoAbonos(desde, hasta, "")
-        ElseIf sender Is cmdCajaGeneralXEmpleados Then
-            Caja().CrearListadoCajaDiariaGeneralxEmpleados(desde, hasta, True, "", "", -1)
-        ElseIf sender Is cmdAlbaranes Then
-            Caja().CrearListadoAlbaran(desde, hasta, True, "")
-        ElseIf sender Is cmdVentasXFormasPago Then
-            Ventas().CrearListadoVentasXFormasPago(desde, hasta, True, "")
-        ElseIf sender Is cmdFPagoXDias Then
-            Ventas().CrearListadoVentasXFormasPagoXDias(desde, hasta, True, "")
-        ElseIf sender Is cmdVentasXSecciones Then
-            Ventas().CrearListadoVentasXSecciones(desde, hasta, True, "")
-        ElseIf sender Is cmdConsumoBonos Then
-            Ventas().CrearListadoConsumoBonos(desde, hasta, True, "", -1, "", False)
-        ElseIf sender Is cmdPendientesPago Then
-            Ventas().CrearListadoPendientesPago("", desde, hasta)
-        ElseIf sender Is cmdVentasXHoras Then
-            Ventas().CrearListadoVentasXHoras(desde, hasta, True, "")
-        ElseIf sender Is cmdProductosVendidos Then
-            Ventas().CrearListadoProductosVendidos(desde, hasta, True, "", -1, "", -1)
-        ElseIf sender Is cmdCajaTotalesDia Then
-            Ventas().CrearListadoVentasTotalesxDia(desde, hasta, True, "")
-        ElseIf sender Is cmdResumenContable Then
-            Ventas().CrearInformeResumenContable(desde, hasta, "")
-        ElseIf sender Is cmdResumenContableRD Then
-            Ventas().CrearInformeResumenContableTotalizado_RD(desde, hasta, "")
-        ElseIf sender Is cmdRepDominicana Then
-            Ventas().crearInformeResumenVentasRepDominicana(desde, hasta)
-        ElseIf sender Is cmdModFacturas Then
-            Ventas().CrearListadoModificaciones(desde, hasta, "Facturas")
-        ElseIf sender Is cmdVentasXPackServicios Then
-            Ventas().CrearListadoVentasxPackSpa(desde, hasta, True, "", "")
-        Else
-            Ventas().CrearListadoVentasxServicios(desde, hasta, True, "", "")
-        End If
+    ''' <summary>El título del grupo de estadísticas no hace nada al pulsarlo (como los títulos de las demás pantallas).</summary>
+    Private Sub Label8_Click(sender As Object, e As EventArgs) Handles Label8.Click
     End Sub
 End Class

@@ -24,3 +24,7 @@ CREATE TABLE IF NOT EXISTS impresoraterminal (codigo INTEGER, zonaimpresion INTE
 CREATE TABLE IF NOT EXISTS varios_param (param TEXT, valor TEXT);
 CREATE TABLE IF NOT EXISTS opciones_terminal (terminal TEXT, identificador TEXT);
 CREATE TABLE IF NOT EXISTS detalle_precio (identificador INTEGER, producto INTEGER, precio REAL);
+-- The cash closings that the closings reprint lists, and the supplier orders and their lines that the orders reprint lists.
+CREATE TABLE IF NOT EXISTS cierre_caja (fecha DATETIME, hora DATETIME, numcierrecaja INTEGER, nom_empleado TEXT, recuento REAL, tarjeta REAL, caja REAL);
+CREATE TABLE IF NOT EXISTS pedidos (cod INTEGER, fecha DATETIME, Proveedor INTEGER);
+CREATE TABLE IF NOT EXISTS PedidosDet (pedido INTEGER, producto INTEGER, coste REAL, unidades REAL);

@@ -1,6 +1,6 @@
 -- 042_Productos: the product list and its barcodes, and what the products screen reads on load
 -- (program kind, decimals and taxes, the employee who opened this till).
-CREATE TABLE IF NOT EXISTS Productos (Codigo INTEGER, IdProducto INTEGER, Descripcion TEXT, IVA REAL, Precio REAL, cste REAL, Seccion INTEGER, Proveedor INTEGER, CodigoX TEXT, CodProductoTextil INTEGER);
+CREATE TABLE IF NOT EXISTS Productos (Codigo INTEGER, IdProducto INTEGER, Descripcion TEXT, IVA REAL, Precio REAL, cste REAL, Seccion INTEGER, Proveedor INTEGER, CodigoX TEXT, CodProductoTextil INTEGER, Stock REAL, StockMinimo REAL, FechaAlta DATETIME);
 -- The code lists a product's barcodes from CBarras but checks, adds and removes them in codBarras (Productos in
 -- one query, Producto in the others): both as the given SQL names them.
 CREATE TABLE IF NOT EXISTS CBarras (Codigo TEXT, FechaA DATETIME, Producto INTEGER);
