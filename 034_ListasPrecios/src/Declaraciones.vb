@@ -122,8 +122,9 @@ Partial Public Class frmPrincipal
     ''' <summary>Cambiar también las fuentes al escalar: no.</summary>
     Private miMinZoom As Boolean
     Private Const LibreriaRef As String = Utilidades.Constantes.Comunes.PATH_SEPARATOR
-    ''' <summary>Tienda y migración de Delete_BD_Local: esta parte no deja consultas pendientes de migrar.</summary>
-    Private DiscoLocal As String
+    ''' <summary>Tienda y migración de Delete_BD_Local: las filas de esta base no llevan tienda, y esta parte no deja
+    ''' consultas pendientes de migrar.</summary>
+    Private Const DiscoLocal As String = ""
     Private ProcesadorLocal As Boolean
 
     ''' <summary>Da al marco el color de las barras de la paleta.</summary>
@@ -245,8 +246,9 @@ Partial Public Class frmAltaTarifa
     Private ReadOnly Lista_Tipos As New List(Of String)
     Private g_csColumn As Integer
     Private iva5 As Integer
-    ''' <summary>Tienda y migración de Insert/Delete_BD_Local: esta parte no deja consultas pendientes de migrar.</summary>
-    Private RutaBDLocal As String
+    ''' <summary>Tienda y migración de Insert/Delete_BD_Local: las filas de esta base no llevan tienda, y esta parte
+    ''' no deja consultas pendientes de migrar.</summary>
+    Private Const RutaBDLocal As String = ""
     Private ClaveBDLocal As Boolean
     ''' <summary>Casillas del formulario del otro programa; este no las tiene.</summary>
     Private ReadOnly CheckBox1 As New CheckBox
