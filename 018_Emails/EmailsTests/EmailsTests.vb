@@ -12,8 +12,7 @@ Public Class EmailsTests
         Return New frmPrincipal(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
     End Function
 
-    ' La lista de clientes que frmPrincipal abre. Su consulta (STR_LISTADO_*) no está en el repositorio:
-    ' la prueba la da con las columnas que la rejilla enlaza.
+    ' La lista de clientes sola, con una consulta de la prueba que da las columnas que la rejilla enlaza.
     Private Function Listado() As frmListadoClientes
         Principal()
         Ejecutar("CREATE TABLE ListaPrueba (codigocliente INTEGER, Nombre TEXT, Apellidos TEXT, Email TEXT, importe REAL, visitas INTEGER)",
@@ -79,6 +78,81 @@ Public Class EmailsTests
         Dim f = Principal()
         Dim ex = Assert.ThrowsAny(Of Exception)(Sub() f.Show())
         Assert.Contains("ObtenerTipoLic", ex.StackTrace)
+    End Sub
+
+    Private Shared Sub Pulsar(boton As Button)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(boton, {EventArgs.Empty})
+    End Sub
+
+    ' Abre la pantalla como el inicio (se para al mostrarse, en la lectura de la licencia), elige el filtro y
+    ' acepta: devuelve el título de la lista que abre y sus filas (código|importe|visitas).
+    Private Function Filtrar(opcion As String, preparar As Action(Of Form)) As String()
+        Ejecutar("INSERT INTO PROPIETARIOS (codigocliente, Nombre, Apellidos, Email, CODPOSTAL, FechaNacimiento, F_BAJA) VALUES (1, 'Ana', 'Gil', 'ana@x.es', '28001', #1990-03-15#, NULL)",
+                 "INSERT INTO PROPIETARIOS (codigocliente, Nombre, Apellidos, Email, CODPOSTAL, FechaNacimiento, F_BAJA) VALUES (2, 'Luis', 'Paz', 'luis@x.es', '28002', #1985-04-15#, NULL)",
+                 "INSERT INTO PROPIETARIOS (codigocliente, Nombre, Apellidos, Email, CODPOSTAL, FechaNacimiento, F_BAJA) VALUES (3, 'Eva', 'Sol', 'eva@x.es', '28001', #1990-03-15#, #2020-01-01#)",
+                 "INSERT INTO cabecera_factura (numero, cliente, total) VALUES (1, 1, 60)", "INSERT INTO cabecera_factura (numero, cliente, total) VALUES (2, 1, 50.5)",
+                 "INSERT INTO cabecera_factura (numero, cliente, total) VALUES (3, 2, 30)", "INSERT INTO cabecera_factura (numero, cliente, total) VALUES (4, 3, 500)")
+        Dim f = Principal()
+        Assert.ThrowsAny(Of Exception)(Sub() f.Show())
+        Ctl(Of RadioButton)(f, opcion).Checked = True
+        preparar(f)
+        Dim filas As New List(Of String)
+        ' Al cerrarse la lista, la pantalla se vuelve a mostrar y en Mono vuelve a leer la licencia.
+        Dim ex = Record.Exception(Sub() Usar(Sub() Pulsar(Ctl(Of Button)(f, "cmdAceptarSeccion")),
+                                             Sub(l)
+                                                 filas.Add(Ctl(Of Label)(l, "lblTitulo").Text)
+                                                 For Each r As DataGridViewRow In Ctl(Of DataGridView)(l, "grid_Clientes").Rows
+                                                     filas.Add(r.Cells("codigocliente").Value & "|" & r.Cells("Importe").Value & "|" & r.Cells("Visitas").Value)
+                                                 Next
+                                                 l.Close()
+                                             End Sub))
+        If ex IsNot Nothing Then Assert.Contains("ObtenerTipoLic", ex.ToString())
+        Return filas.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Filtrar_PorCodigoPostal_ListaLosClientesDeAltaDeEseCodigo()
+        Assert.Equal({"Clientes del código postal 28001", "1|0|0"}, Filtrar("optCP", Sub(f) Ctl(Of TextBox)(f, "txtCP").Text = "28001"))
+    End Sub
+
+    <Fact>
+    Public Sub Filtrar_PorConsumo_SumaLasVentasDeCadaCliente()
+        Assert.Equal({"Clientes con un consumo de al menos 100", "1|110.5|0"},
+                     Filtrar("optConsumo", Sub(f)
+                                               Ctl(Of TextBox)(f, "txtConsumo").Text = "100"
+                                               Ctl(Of RadioButton)(f, "optConsumoMayor").Checked = True
+                                           End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Filtrar_PorVisitas_CuentaLasVentasDeCadaCliente()
+        Assert.Equal({"Clientes con como mucho 1 visitas", "2|0|1"},
+                     Filtrar("optVisitas", Sub(f)
+                                               Ctl(Of TextBox)(f, "txtVisitas").Text = "1"
+                                               Ctl(Of RadioButton)(f, "optVisitasMenor").Checked = True
+                                           End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub Filtrar_PorCumpleaños_TomaLosMesesYDiasDelPeriodo()
+        Dim filas = Filtrar("optCumple", Sub(f)
+                                             Ctl(Of DateTimePicker)(f, "dtpDesde").Value = #3/14/2024#
+                                             Ctl(Of DateTimePicker)(f, "dtpHasta").Value = #3/16/2024#
+                                         End Sub)
+        Assert.Equal("1|0|0", filas.Single(Function(x) Not x.StartsWith("Cumpleaños")))
+    End Sub
+
+    <Fact>
+    Public Sub Consumo_AdmiteLasCifrasDecimalesDeLaConfiguracionRegional()
+        Ejecutar("INSERT INTO CONFREGIONAL (Decimales) VALUES (2)")
+        Dim f = Principal()
+        Assert.ThrowsAny(Of Exception)(Sub() f.Show())
+        Dim caja = Ctl(Of TextBox)(f, "txtConsumo")
+        caja.Text = "5" & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & "2"
+        caja.SelectionStart = caja.Text.Length
+        Dim tecla As New KeyPressEventArgs("3"c)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caja, {tecla})
+        Assert.Equal("3"c, tecla.KeyChar)
     End Sub
 
     <Fact>

@@ -25,57 +25,65 @@ Friend Module Globales
 End Module
 
 ''' <summary>
-''' Las consultas, columnas, textos, rutas y códigos que frmPrincipal nombra. Sus valores no están en este
-''' repositorio: cada uno vale el vacío de su tipo.
+''' Las consultas, columnas, textos, rutas y códigos que frmPrincipal nombra. Los clientes son PROPIETARIOS (los
+''' de baja tienen F_BAJA); su consumo y sus visitas salen de sus ventas (cabecera_factura): CONSUMOS y VISITAS.
 ''' </summary>
 Friend Module Constantes
-    Friend Const STR_LISTADO_CLIENTES As String = ""
-    Friend Const STR_LISTADO_CLIENTES_CONSUMO As String = ""
-    Friend Const STR_LISTADO_CONSUMO_FIN As String = ""
-    Friend Const STR_LISTADO_CLIENTES_VISITAS As String = ""
-    Friend Const STR_LISTADO_CUMPLE As String = ""
-    Friend Const STR_LISTADO_CUMPLE_DIAS As String = ""
-    Friend Const STR_LISTADO_VISITAS_MAYOR As String = ""
-    Friend Const STR_LISTADO_VISITAS_MENOR As String = ""
-    Friend Const STR_LISTADO_VISITAS_MESES As String = ""
-    Friend Const STR_LISTADO_VISITAS_DIA As String = ""
-    Friend Const STR_CIERRE As String = ""
-    Friend Const CONSUMIDORES_SINBAJA As String = ""
-    Friend Const SELECTNumDecimalesImporte As String = ""
-    Friend Const SELECTPROCESAIDCAMPOSPARTICULARES As String = ""
-    Friend Const CAMPODISCO As String = ""
-    Friend Const CAMPOPROCESADOR As String = ""
-    Friend Const CAMPONUMDECIMALESIMPORTE As String = ""
-    Friend Const CAMPONUMDECIMALESPRECIO As String = ""
-    Friend Const FILTRO_CP As String = ""
-    Friend Const FILTRO_CONSUMO_MAYOR As String = ""
-    Friend Const FILTRO_CONSUMO_MENOR As String = ""
-    Friend Const FILTRO_CUMPLE_DESDE As String = ""
-    Friend Const FILTRO_CUMPLE_HASTA As String = ""
-    Friend Const FILTRO_VISITAS_MAYOR As String = ""
-    Friend Const FILTRO_VISITAS_MENOR As String = ""
-    Friend Const FALTA_VALOR As String = ""
-    Friend Const FALTA_VALOR_VISITAS As String = ""
-    Friend Const NOMBRECLIENTECPLONGITUDMENOR As String = ""
-    Friend Const CAP_MENSAJE_ERROR As String = ""
-    Friend Const NOMBREDDRIVER As String = ""
-    Friend Const RUTACONEXIONINFORMES As String = ""
-    Friend Const DRIVERLLAVE As String = ""
-    Friend Const DRIVERSERVIDOR As String = ""
-    Friend Const RUTA_AYUDA As String = ""
-    Friend Const EXT_AYUDA As String = ""
-    Friend Const VERSION_AYUDA As String = ""
-    Friend Const CAP_MENU_IDIOMA As String = ""
-    Friend Const NOMBRECONFCOLOR As String = ""
-    Friend Const LICENCIA_ALQUILER As Integer = 0
-    Friend Const LICENCIA_CADUCADA As Integer = 0
+    Private Const COLUMNAS_CLIENTE As String = "SELECT PROPIETARIOS.codigocliente, PROPIETARIOS.Nombre, PROPIETARIOS.Apellidos, PROPIETARIOS.Email, "
+    Friend Const STR_LISTADO_CLIENTES As String = COLUMNAS_CLIENTE & "0 AS Importe, 0 AS Visitas FROM PROPIETARIOS WHERE PROPIETARIOS.F_BAJA IS NULL"
+    Friend Const STR_LISTADO_CLIENTES_CONSUMO As String = COLUMNAS_CLIENTE & "CONSUMOS.CONSUMO AS Importe, 0 AS Visitas FROM PROPIETARIOS INNER JOIN " &
+        "(SELECT cliente, Sum(total) AS CONSUMO FROM cabecera_factura GROUP BY cliente) AS CONSUMOS ON PROPIETARIOS.codigocliente = CONSUMOS.cliente WHERE PROPIETARIOS.F_BAJA IS NULL"
+    Friend Const STR_LISTADO_CONSUMO_FIN As String = " ORDER BY CONSUMOS.CONSUMO DESC"
+    Friend Const STR_LISTADO_CLIENTES_VISITAS As String = COLUMNAS_CLIENTE & "0 AS Importe, VISITAS.VISITAS AS Visitas FROM PROPIETARIOS INNER JOIN " &
+        "(SELECT cliente, Count(*) AS VISITAS FROM cabecera_factura GROUP BY cliente) AS VISITAS ON PROPIETARIOS.codigocliente = VISITAS.cliente WHERE PROPIETARIOS.F_BAJA IS NULL AND VISITAS.VISITAS"
+    Friend Const STR_LISTADO_CUMPLE As String = " AND Month(PROPIETARIOS.FechaNacimiento) IN ("
+    Friend Const STR_LISTADO_CUMPLE_DIAS As String = ") AND Day(PROPIETARIOS.FechaNacimiento) IN ("
+    Friend Const STR_LISTADO_VISITAS_MAYOR As String = " >= "
+    Friend Const STR_LISTADO_VISITAS_MENOR As String = " <= "
+    Friend Const STR_LISTADO_VISITAS_MESES As String = " ORDER BY VISITAS.VISITAS DESC"
+    Friend Const STR_LISTADO_VISITAS_DIA As String = " visitas"
+    Friend Const STR_CIERRE As String = ")"
+    Friend Const CONSUMIDORES_SINBAJA As String = "Clientes en activo"
+    ' Las cifras decimales de los importes son las de la configuración regional (037).
+    Friend Const SELECTNumDecimalesImporte As String = "SELECT Decimales FROM CONFREGIONAL"
+    Friend Const CAMPONUMDECIMALESIMPORTE As String = "Decimales"
+    Friend Const CAMPONUMDECIMALESPRECIO As String = "Decimales"
+    ' El disco y el procesador de este equipo.
+    Friend Const SELECTPROCESAIDCAMPOSPARTICULARES As String = "SELECT disco, procesador FROM Parametro"
+    Friend Const CAMPODISCO As String = "disco"
+    Friend Const CAMPOPROCESADOR As String = "procesador"
+    Friend Const FILTRO_CP As String = "Clientes del código postal "
+    Friend Const FILTRO_CONSUMO_MAYOR As String = "Clientes con un consumo de al menos "
+    Friend Const FILTRO_CONSUMO_MENOR As String = "Clientes con un consumo de como mucho "
+    Friend Const FILTRO_CUMPLE_DESDE As String = "Cumpleaños del "
+    Friend Const FILTRO_CUMPLE_HASTA As String = " al "
+    Friend Const FILTRO_VISITAS_MAYOR As String = "Clientes con al menos "
+    Friend Const FILTRO_VISITAS_MENOR As String = "Clientes con como mucho "
+    Friend Const FALTA_VALOR As String = "Indique el importe."
+    Friend Const FALTA_VALOR_VISITAS As String = "Indique el número de visitas."
+    Friend Const NOMBRECLIENTECPLONGITUDMENOR As String = "El código postal debe tener al menos 4 caracteres."
+    Friend Const CAP_MENSAJE_ERROR As String = "Error"
+    Friend Const NOMBREDDRIVER As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source="
+    Friend Const RUTACONEXIONINFORMES As String = "\Informes.accdb"
+    ' Una conexión con usuario es la de un servidor: el nombre de la base de datos es el suyo.
+    Friend Const DRIVERLLAVE As String = "uid"
+    Friend Const DRIVERSERVIDOR As String = "user"
+    Friend Const RUTA_AYUDA As String = "\Ayuda\"
+    Friend Const EXT_AYUDA As String = ".html"
+    Friend Const VERSION_AYUDA As String = "_tpv"
+    Friend Const CAP_MENU_IDIOMA As String = "es-ES"
+    Friend Const NOMBRECONFCOLOR As String = "."
+    ' Códigos de licencia distintos entre sí y de 0, lo que da la lectura sin licencia (1001, 1002 y 1005 son
+    ' las versiones, la edición Windows y la demo): sin licencia no pasa por alquiler.
+    Friend Const LICENCIA_ALQUILER As Integer = 1003
+    Friend Const LICENCIA_CADUCADA As Integer = 1004
 End Module
 
 Namespace My.Resources
-    ''' <summary>El nombre de la fuente de los formularios; su valor no está en este repositorio.</summary>
+    ''' <summary>El nombre de la fuente de los formularios.</summary>
     <HideModuleName()>
     Friend Module Resources
-        Friend ReadOnly Property fuente As String = String.Empty
+        Friend ReadOnly Property fuente As String = "Microsoft Sans Serif"
     End Module
 End Namespace
 
