@@ -1,7 +1,7 @@
-' Values this part reads and that are not in this repository: the hidden strings and numbers of
-' frm_Principal (StringLookup, ConstantResolver), the texts of its lost Resources.resx and the SELECT
-' heads of the sales schema (ART_*, SER_*, OFE_* columns) that BuildProductSearch and its siblings
-' extend. Every member answers the empty value of its type.
+' The hidden strings and numbers of frm_Principal (StringLookup, ConstantResolver): their values are not in
+' this repository, every member answers the empty value of its type. Then the two texts of its lost
+' Resources.resx and the SELECT heads of the mobile sales schema (ART_*, SER_*, OFE_* columns) that
+' BuildProductSearch and its siblings extend with " And ..." and order by FECHAHORA (code, then name first).
 Namespace Support
     Friend NotInheritable Class StringLookup
         Friend Shared Function GetString(ByVal id As Integer) As String
@@ -19,8 +19,8 @@ End Namespace
 Namespace My.Resources
     <HideModuleName()>
     Friend Module Resources
-        Friend ReadOnly Property p_inputName As String = String.Empty
-        Friend ReadOnly Property estado_buscando As String = String.Empty
+        Friend ReadOnly Property p_inputName As String = "Nombre"
+        Friend ReadOnly Property estado_buscando As String = "Buscando..."
     End Module
 End Namespace
 
@@ -33,7 +33,16 @@ End Enum
 
 Friend Module Sentencias
     Friend Function Sentencias_Select(ByVal consulta As Consultas) As String
-        Return String.Empty
+        Select Case consulta
+            Case Consultas.ProductosVentasMovil
+                Return "SELECT ART_CODART, ART_NOMBRE, PRE_PRECIO, ART_CODIGOBARRA FROM ARTICULOS_MOVIL WHERE ART_CODART IS NOT NULL"
+            Case Consultas.ServiciosVentas
+                Return "SELECT OFE_CODIGO, SER_NOMBRE, OFE_PRECIOVENTA FROM OFERTAS_MOVIL WHERE OFE_TIPO = 'SERVICIO'"
+            Case Consultas.PackDeServcios
+                Return "SELECT OFE_CODIGO, OFE_NOMBRE, OFE_PRECIOVENTA FROM OFERTAS_MOVIL WHERE OFE_TIPO = 'PACK'"
+            Case Else
+                Return "SELECT OFE_CODIGO, OFE_NOMBRE, OFE_PRECIOVENTA FROM OFERTAS_MOVIL WHERE OFE_TIPO = 'SPA'"
+        End Select
     End Function
 
     ' The catalogues ConfigureVisibility gives the genre and language panels.

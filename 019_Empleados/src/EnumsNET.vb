@@ -2,7 +2,8 @@ Namespace EnumsNET
 
     ''' <summary>
     ''' Constantes del mantenimiento de empleados (su archivo no está en el repositorio; salen de su uso).
-    ''' Los tipos de licencia valen 0, el valor vacío: sus números no están en este repositorio.
+    ''' Los tipos de licencia no dejan pasar a quien no tiene licencia (la lectura da 0): la licencia por tiempo
+    ''' es 0, que muestra el aviso de caducada, y la del control horario, la única cuyas fechas se miran, otro.
     ''' </summary>
     Public Module ConstantesEmpleados
         ' Nombres de columna de grid_Empleados, en minúsculas porque se comparan con LCase.
@@ -34,11 +35,11 @@ Namespace EnumsNET
         End Enum
 
         Public Enum Licencia
-            Tiempo
+            Tiempo = 0
         End Enum
 
         Public Enum AccesoCaja
-            Control_horario
+            Control_horario = 1
         End Enum
     End Module
 
@@ -54,10 +55,10 @@ Namespace AppSettingsLookup
 End Namespace
 
 Namespace My.Resources
-    ''' <summary>Las imágenes de Resources.resx, que no está en el repositorio: sin imagen.</summary>
+    ''' <summary>Las imágenes de Resources.resx, que no está en el repositorio: marcadores en blanco.</summary>
     <Global.Microsoft.VisualBasic.HideModuleName()>
     Friend Module Resources
-        Friend ReadOnly Property Empleadoperfil As Image = Nothing
-        Friend ReadOnly Property fotowebF As Image = Nothing
+        Friend ReadOnly Property Empleadoperfil As Image = New Bitmap(1, 1)
+        Friend ReadOnly Property fotowebF As Image = New Bitmap(1, 1)
     End Module
 End Namespace

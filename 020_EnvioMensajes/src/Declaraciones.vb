@@ -4,8 +4,8 @@ Imports Utilidades
 ''' <summary>Lo que frmAltaServicio toma del programa: la cadena de conexión Access, la tabla del servicio y el idioma.</summary>
 Partial Class frmAltaServicio
     Private ReadOnly proveedor As String = Utilidades.Utilidades.ProveedorAccess
-    ''' <summary>El resto de la cadena de conexión de AbrirBaseDatos; su valor no está en este repositorio.</summary>
-    Private ReadOnly passwd As String = ""
+    ''' <summary>El resto de la cadena de conexión de AbrirBaseDatos: la base de datos del programa.</summary>
+    Private ReadOnly passwd As String = Application.StartupPath & "\BaseDatos.accdb"
     Private ReadOnly nombreTabla As String = New VariablesIniciales().nombreTabla
 
     ''' <summary>El idioma en que está escrito el formulario: con él no se traduce.</summary>

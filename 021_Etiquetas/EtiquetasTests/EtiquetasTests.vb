@@ -31,4 +31,31 @@ Public Class EtiquetasTests
         Assert.Equal("Precios", grid.Rows(0).Cells(1).Value)
         Assert.Equal("25/03/2024", grid.Rows(0).Cells(3).Value)
     End Sub
+
+    ' El diseñador como lo abre el catálogo, con el código de la etiqueta; su carga, sin Shown (que lee la licencia).
+    Private Function Diseñador(codigo As Integer) As frm_disenoetiquetas
+        Dim f As New frm_disenoetiquetas(cn, "D1", "P1", Tamaño(), "es", codigo)
+        GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+        Return f
+    End Function
+
+    ' Trabajo 5: una etiqueta nueva (código 0) abre con las medidas por omisión, y se pide primero el nombre.
+    <Fact>
+    Public Sub DisenoNuevoAbreConLasMedidasPorOmision()
+        Dim f = Diseñador(0)
+        Assert.Equal("297", Ctl(Of TextBox)(f, "txt_altopapel").Text)
+        Assert.Equal("80", Ctl(Of TextBox)(f, "txt_anchoetiqueta").Text)
+    End Sub
+
+    ' Un diseño guardado muestra sus campos, negritas, impresora y medidas, leídos de su fila del catálogo.
+    <Fact>
+    Public Sub DisenoGuardadoMuestraSusCamposYMedidas()
+        Ejecutar("INSERT INTO Etiquetas VALUES (7, 'Precios', #2024-03-25#, '1', 1, 1, 0, 0, 0, 0, 1, 0, 0, 0, 'Zebra', 1, 2, 3, 4, 5, 6, 2, 3, 40, 80, 150, 100)")
+        Dim f = Diseñador(7)
+        Assert.True(CObj(Ctl(Of Control)(f, "bt_on_nombre")).Valor)
+        Assert.True(Ctl(Of CheckBox)(f, "check_nombre_neg").Checked)
+        Assert.False(CObj(Ctl(Of Control)(f, "bt_on_talla")).Valor)
+        Assert.EndsWith("Zebra", Ctl(Of Label)(f, "lb_impresora").Text)
+        Assert.Equal("150", Ctl(Of TextBox)(f, "txt_altopapel").Text)
+    End Sub
 End Class

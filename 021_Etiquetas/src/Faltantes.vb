@@ -8,26 +8,28 @@ Namespace Global.StringPool
     End Class
 End Namespace
 
-' Nombres de tablas, columnas, campos de diseño y sentencias de etiquetas: sus valores no están en este repositorio.
+' Nombres de tablas, columnas y sentencias del diseñador de etiquetas (frm_disenoetiquetas): sus parámetros (Param_Etq),
+' el diseño de cada etiqueta en su fila del catálogo Etiquetas (las marcas valen 1) y la migración (opción 142 de
+' Opciones, como la lee 045).
 Public NotInheritable Class StringsBD
-    Public Shared ReadOnly CarpetaImagenesLogoEnv As String = String.Empty, Catalog As String = String.Empty,
-        CodigoBarras As String = String.Empty, CodigoEtiquetas As String = String.Empty, Color As String = String.Empty,
-        DatosMigracion As String = String.Empty, etiqxcol As String = String.Empty, etiqxfila As String = String.Empty,
-        ImpresoraElegida As String = String.Empty, InitialCatalog As String = String.Empty,
-        LeerDatosMigracion As String = String.Empty, LetrasFP As String = String.Empty,
-        margin_bottom As String = String.Empty, margin_left As String = String.Empty, margin_right As String = String.Empty,
-        MostrarFormasPago As String = String.Empty, Negrita As String = String.Empty, NegritaCodigo As String = String.Empty,
-        NegritaColor As String = String.Empty, NegritaPvp As String = String.Empty, NegritaTalla As String = String.Empty,
-        NombreCampo As String = String.Empty, Nombreetiqueta As String = String.Empty, NombreTabla As String = String.Empty,
-        numcharcol As String = String.Empty, paperheight As String = String.Empty, paperwidth As String = String.Empty,
-        Param_Etq As String = String.Empty, Pvp As String = String.Empty, SelectTodoFrom As String = String.Empty,
-        separacion As String = String.Empty, Talla As String = String.Empty, textHeight As String = String.Empty,
-        textWidth As String = String.Empty, top As String = String.Empty, WhereCodigoEtiqueta As String = String.Empty
+    Public Shared ReadOnly CarpetaImagenesLogoEnv As String = "\ImagenesLogoEnv\", Catalog As String = "catalog",
+        CodigoBarras As String = "CodigoBarras", CodigoEtiquetas As String = "Codigo", Color As String = "Color",
+        DatosMigracion As String = "ValorCadena", etiqxcol As String = "etiqxcol", etiqxfila As String = "etiqxfila",
+        ImpresoraElegida As String = "ImpresoraElegida", InitialCatalog As String = "initial catalog",
+        LeerDatosMigracion As String = "SELECT ValorCadena, Valor FROM Opciones WHERE CodOpcion = 142", LetrasFP As String = "LetrasFP",
+        margin_bottom As String = "margin_bottom", margin_left As String = "margin_left", margin_right As String = "margin_right",
+        MostrarFormasPago As String = "MostrarFormasPago", Negrita As String = "Negrita", NegritaCodigo As String = "NegritaCodigo",
+        NegritaColor As String = "NegritaColor", NegritaPvp As String = "NegritaPvp", NegritaTalla As String = "NegritaTalla",
+        NombreCampo As String = "NombreCampo", Nombreetiqueta As String = "Nombre", NombreTabla As String = "Valor",
+        numcharcol As String = "numcharcol", paperheight As String = "paperheight", paperwidth As String = "paperwidth",
+        Param_Etq As String = "SELECT MostrarFormasPago, LetrasFP FROM Param_Etq", Pvp As String = "Pvp", SelectTodoFrom As String = "SELECT * FROM ",
+        separacion As String = "separacion", Talla As String = "Talla", textHeight As String = "textHeight",
+        textWidth As String = "textWidth", top As String = "top", WhereCodigoEtiqueta As String = " WHERE Codigo = "
 End Class
 
-' Nombres de tablas: sus valores no están en este repositorio.
+' Nombres de tablas.
 Public NotInheritable Class TablasBD
-    Public Shared ReadOnly Etiquetas As String = String.Empty
+    Public Shared ReadOnly Etiquetas As String = "Etiquetas"
 End Class
 
 ''' <summary>Columnas leídas por nombre.</summary>

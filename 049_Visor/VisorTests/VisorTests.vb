@@ -91,7 +91,7 @@ Public Class VisorTests
 
             Assert.Empty(PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")))
 
-            Assert.Equal(INICIO & Space(7) & "TIENDA" & Space(6) & vbCrLf & Space(20), puerto.Leer())
+            Assert.Equal(INICIO & Space(7) & "TIENDA" & Space(6) & vbCrLf & "9600 bps        Fijo", puerto.Leer())
             Assert.Equal("COM2", Leer("SELECT Con1_2 FROM T_PANEL_HMI WHERE Disco = 'D1' AND Procesador = 'P1' AND Con1_1 = '      TIENDA      '"))
         Finally
             Environment.CurrentDirectory = carpetaInicial

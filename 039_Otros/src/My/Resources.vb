@@ -1,12 +1,12 @@
 Namespace My.Resources
 
     ''' <summary>
-    ''' Los recursos del proyecto (su Resources.resx no está en el repositorio). FUENTE, el nombre de la
-    ''' letra de frmFechas, se perdió con él y queda vacío.
+    ''' Los recursos del proyecto (su Resources.resx no está en el repositorio). FUENTE es el nombre de la
+    ''' letra de frmFechas, la de sus otros formularios.
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleName()>
     Friend Module Resources
-        Friend ReadOnly Property FUENTE As String = ""
+        Friend ReadOnly Property FUENTE As String = "Arial"
     End Module
 
 End Namespace
