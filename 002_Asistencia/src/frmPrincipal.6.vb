@@ -2,14 +2,27 @@ Imports System.Net
 
 Partial Public Class frmPrincipal
 
-    ' Lo que nombra el envío de consultas y que nada en esta pantalla rellena: quedan vacíos.
-    Friend Property PrefijoProyecto As String = ""
-    Friend Property CodProyecto As String = ""
-    Friend Property CodActivoFijo As String = ""
+    ' Lo que el envío de consultas manda de esta instalación: el proyecto es el programa (TPV) de este disco, y el
+    ' activo fijo, este equipo (su procesador).
+    Friend ReadOnly Property PrefijoProyecto As String = "TPV-"
+    Friend ReadOnly Property CodProyecto As String
+        Get
+            Return strDisco
+        End Get
+    End Property
+    Friend ReadOnly Property CodActivoFijo As String
+        Get
+            Return strProc
+        End Get
+    End Property
 
-    ' Datos de conexión del contenedor en el servicio; sus valores no están en este repositorio.
-    Private ReadOnly Property DatosConexionInicio As String = String.Empty
-    Private ReadOnly Property DatosConexionFin As String = String.Empty
+    ' Datos de conexión del contenedor: la dirección de sus consultas en el servicio (la de My.Settings).
+    Private ReadOnly Property DatosConexionInicio As String
+        Get
+            Return My.Settings.ServicioAsistencia
+        End Get
+    End Property
+    Private ReadOnly Property DatosConexionFin As String = "consultas"
 
     ''' <summary>La empresa es la base de datos abierta (el mismo nombre que elige el teléfono de WhatsApp).</summary>
     Private Function GetCodEmpresaSelected() As String
