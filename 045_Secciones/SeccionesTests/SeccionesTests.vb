@@ -102,7 +102,7 @@ Public Class SeccionesTests
 
     <Fact>
     Public Sub Modificar_EntraEnModoCambiosYCancelarVuelveALaSeccion()
-        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'Secciones.Secciones.frm_Principal', 'frm_Principal', 'SI', '12')")
         Dim f = Abrir()
         Dim cambios = Ctl(Of Panel)(f, "fm_boton")
         Assert.False(cambios.Visible)
@@ -117,7 +117,7 @@ Public Class SeccionesTests
 
     <Fact>
     Public Sub Color_ElElegidoQuedaEnElBotonYEntraEnModoCambios()
-        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'Secciones.Secciones.frm_Principal', 'frm_Principal', 'SI', '12')")
         Dim f = Abrir()
         Dim boton = Ctl(Of Button)(f, "cmdColor")
         Usar(Sub() boton.PerformClick(), Sub(d) d.DialogResult = DialogResult.OK)
@@ -135,7 +135,7 @@ Public Class SeccionesTests
 
     <Fact(Skip:="The save goes through Utilidades.ConexionBD.Update_BD_Local, built on hidden strings: today it throws ArgumentException")>
     Public Sub Modificar_AceptarGuardaElNombreYLoMuestra()
-        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
+        Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'Secciones.Secciones.frm_Principal', 'frm_Principal', 'SI', '12')")
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "txtnombre").Text = "Refrescos"
         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
