@@ -43,7 +43,6 @@ Public Class ListadosPrincipalTests
 
     <Fact>
     Public Sub Menu_EntradaDeStockListaLasEntradasDelPeriodo()
-        ColumnasDe026()
         Ejecutar("INSERT INTO Proveedores (codigo, nombre) VALUES (3, 'Cosmeticos SA')",
                  "INSERT INTO Productos (codigo, nombre, CodigoBarras, coste, proveedor) VALUES (10, 'Champu', '8400001', 2.5, 3)",
                  "INSERT INTO historicoStock (codigo, nombre, fecha, tipo, Cantidad, coste) VALUES (10, 'Champu', #03/05/2024#, 1, 12, 2.5)",
@@ -63,16 +62,8 @@ Public Class ListadosPrincipalTests
         Assert.Equal("Cosmeticos SA", t.Rows(0)("Texto23"))
     End Sub
 
-    ''' <summary>Las columnas de productos y proveedores que leen los listados de 026 (nombre, coste, codigo...) y el
-    ''' esquema de 042 no tiene.</summary>
-    Private Sub ColumnasDe026()
-        Ejecutar("ALTER TABLE Productos ADD COLUMN nombre TEXT", "ALTER TABLE Productos ADD COLUMN CodigoBarras TEXT",
-                 "ALTER TABLE Productos ADD COLUMN coste REAL", "ALTER TABLE Productos ADD COLUMN codigocliente TEXT")
-    End Sub
-
     <Fact>
     Public Sub Menu_VisitasPorSeccionListaLasVentasDelPeriodoConSuSeccion()
-        ColumnasDe026()
         Ejecutar("INSERT INTO seccion VALUES (4, 'Cosmetica')", "INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
                  "INSERT INTO Productos (codigo, nombre, precio, coste, seccion) VALUES (10, 'Champu', 5, 2, 4)",
                  "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, empleado) VALUES (1, #03/05/2024#, 0, 1, 7)",
@@ -117,7 +108,6 @@ Public Class ListadosPrincipalTests
 
     <Fact>
     Public Sub Estadisticas_ProductosMasVendidosSumaLasVentasDelPeriodo()
-        ColumnasDe026()
         OpcionesDeEstadisticas()
         Ejecutar("INSERT INTO Productos (codigo, nombre, precio, coste) VALUES (10, 'Champu', 5, 2)",
                  "INSERT INTO cabecera_factura (numero, fechaventa, impuestoincluido) VALUES (1, #03/05/2024#, True)",
@@ -180,7 +170,6 @@ Public Class ListadosPrincipalTests
     End Sub
     <Fact>
     Public Sub Menu_EtiquetasDeLosProductosElegidosConSuPrecio()
-        ColumnasDe026()
         OpcionesDeEstadisticas()
         Ejecutar("ALTER TABLE Productos ADD COLUMN Borrar BOOLEAN",
                  "INSERT INTO Productos (codigo, nombre, precio, codigocliente, Borrar) VALUES (10, 'Champu', 5.5, 'CH10', False)",

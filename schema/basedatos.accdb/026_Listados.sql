@@ -3,3 +3,14 @@ CREATE TABLE IF NOT EXISTS informes (Texto1 TEXT, Texto2 TEXT, Texto3 TEXT, Text
 CREATE TABLE IF NOT EXISTS subinformes (Texto1 TEXT, Numerico1 REAL);
 CREATE TABLE IF NOT EXISTS gastos (fecha DATETIME, empleado INTEGER, motivo TEXT, importe REAL, tienda TEXT);
 CREATE TABLE IF NOT EXISTS relaciones_fijas (indice TEXT, datoa TEXT);
+-- The agenda, the vouchers and their uses, the repairs sent to workshops, the products' extra barcodes and the
+-- voucher consumptions, as the appointment, voucher, repairs, stock and hourly listings read them.
+CREATE TABLE IF NOT EXISTS agenda (num_cita INTEGER, fecha DATETIME, hora_inicio DATETIME, empleado INTEGER, cliente INTEGER, servicio INTEGER, motivo TEXT, anulado INTEGER, modificado INTEGER, eliminados TEXT, tienda TEXT);
+CREATE TABLE IF NOT EXISTS cabecera_bonos (numbono INTEGER, fecha_alta DATETIME, fecha_desde DATETIME, fecha_hasta DATETIME, cliente INTEGER, servicio INTEGER, familia INTEGER, num_sesiones INTEGER, estado INTEGER, num_factura INTEGER, tienda TEXT);
+CREATE TABLE IF NOT EXISTS detalle_bono (num_bono INTEGER, fecha_consumo DATETIME, empleado INTEGER, tienda TEXT);
+CREATE TABLE IF NOT EXISTS familias (codigo INTEGER, nombre TEXT, seccion INTEGER);
+CREATE TABLE IF NOT EXISTS talleres (codigo INTEGER, nombre TEXT);
+CREATE TABLE IF NOT EXISTS arreglos (codigo INTEGER, nombre TEXT);
+CREATE TABLE IF NOT EXISTS arreglos_productos (num_arreglo INTEGER, cod_arreglo INTEGER, cod_taller INTEGER, telefono_recogida TEXT, nom_cliente_recogida TEXT);
+CREATE TABLE IF NOT EXISTS productos_codigosExtra (codigo INTEGER, codigo_extra TEXT, fecha DATETIME);
+CREATE TABLE IF NOT EXISTS cabecera_consumo_bono (numero INTEGER, fechaventa DATETIME, hora DATETIME, total REAL, tienda TEXT);

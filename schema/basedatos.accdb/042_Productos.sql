@@ -1,6 +1,6 @@
 -- 042_Productos: the product list and its barcodes, and what the products screen reads on load
 -- (program kind, decimals and taxes, the employee who opened this till).
-CREATE TABLE IF NOT EXISTS Productos (Codigo INTEGER, IdProducto INTEGER, Descripcion TEXT, IVA REAL, Precio REAL, cste REAL, Seccion INTEGER, Proveedor INTEGER, CodigoX TEXT, CodProductoTextil INTEGER);
+CREATE TABLE IF NOT EXISTS Productos (Codigo INTEGER, IdProducto INTEGER, Descripcion TEXT, IVA REAL, Precio REAL, cste REAL, Seccion INTEGER, Proveedor INTEGER, CodigoX TEXT, CodProductoTextil INTEGER, nombre TEXT, CodigoBarras TEXT, codigocliente TEXT, coste REAL, marca INTEGER, autor INTEGER, isbn TEXT, eslibro BOOLEAN, tienda TEXT);
 -- The code lists a product's barcodes from CBarras but checks, adds and removes them in codBarras (Productos in
 -- one query, Producto in the others): both as the given SQL names them.
 CREATE TABLE IF NOT EXISTS CBarras (Codigo TEXT, FechaA DATETIME, Producto INTEGER);
@@ -14,7 +14,7 @@ CREATE TABLE IF NOT EXISTS PR_Ingredientes (Def_PR_Ingredientes INTEGER, Def_PR_
 CREATE TABLE IF NOT EXISTS Ingredientes (CodigoPadre INTEGER, CodigoHijo INTEGER, Cantidad REAL);
 -- Books (frm_ProductoLibro): seasons, authors, genres, languages, the publishers' touch panel, and the book data.
 CREATE TABLE IF NOT EXISTS Temporadas (Codigo INTEGER, Temporada TEXT);
-CREATE TABLE IF NOT EXISTS Autor (Id INTEGER, Autor TEXT);
+CREATE TABLE IF NOT EXISTS Autor (Id INTEGER, Autor TEXT, codigo INTEGER, nombre TEXT, apellidos TEXT);
 CREATE TABLE IF NOT EXISTS Genero (Id INTEGER, Genero TEXT);
 CREATE TABLE IF NOT EXISTS Lengua (Id INTEGER, Lengua TEXT);
 CREATE TABLE IF NOT EXISTS Editoriales (Codigo INTEGER, Nombre TEXT, Color TEXT);

@@ -26,7 +26,8 @@ Namespace System.Data.OleDb
                 Try
                     Dim n = r.FieldCount - If(limite >= 0, 1, 0)
                     If (behavior And (CommandBehavior.KeyInfo Or CommandBehavior.SchemaOnly)) <> 0 Then _esquema = r.GetSchemaTable()
-                    _nombres = Enumerable.Range(0, n).Select(Function(i) r.GetName(i)).ToArray()
+                    ' SQLite names a column of a parenthesised join that two of its tables hold "coste:1"; Access, "coste".
+                    _nombres = Enumerable.Range(0, n).Select(Function(i) Text.RegularExpressions.Regex.Replace(r.GetName(i), ":\d+$", "")).ToArray()
                     _declarados = Enumerable.Range(0, n).Select(Function(i) r.GetDataTypeName(i)).ToArray()
                     While r.Read()
                         If limite >= 0 AndAlso Convert.ToInt64(r.GetValue(n)) > limite Then Exit While
