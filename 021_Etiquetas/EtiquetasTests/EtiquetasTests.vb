@@ -34,7 +34,7 @@ Public Class EtiquetasTests
 
     ' El diseñador como lo abre el catálogo, con el código de la etiqueta; su carga, sin Shown (que lee la licencia).
     Private Function Diseñador(codigo As Integer) As frm_disenoetiquetas
-        Dim f As New frm_disenoetiquetas(cn, "D1", "P1", Tamaño(), "es", codigo)
+        Dim f As New frm_disenoetiquetas(cn, "0", "0", Tamaño(), "es", codigo)
         GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
         Return f
     End Function

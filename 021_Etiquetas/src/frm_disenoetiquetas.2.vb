@@ -37,7 +37,8 @@ Partial Public Class frm_disenoetiquetas
         _language = idiomaTrad
         _copies = codigolista
 
-        ' The code is disk name followed by processor value.
+        ' The code is disk name followed by processor value. CargarDatosIniciales appends it to
+        ' the Etiquetas table name, so it must be set before that query runs.
         _languageCode = _diskName + _paperSize
         AbroConexionInformes()
         _articleType = obtenerNombreBD()
@@ -154,8 +155,8 @@ Partial Public Class frm_disenoetiquetas
 
         End If
         dr.Close()
-        'cargar los datos de etiqueta (la de su código, en el catálogo)
-        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + StringsBD.WhereCodigoEtiqueta & _copies)
+        'cargar los datos de etiqueta
+        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta & _copies)
         If dr.Read Then
             _labelId = dr.Item(Stringsbd.CodigoEtiquetas)
             _barcodeText = dr.Item(Stringsbd.Nombreetiqueta)
