@@ -51,9 +51,10 @@ Partial Public Class frmHistorial
         End Using
     End Sub
 
-    ' El botón de bonos se ve si la configuración del módulo de clientes lo activa (tabla Configuracion).
+    ' El botón de bonos se ve si la configuración del módulo de clientes lo activa (tabla Configuracion), y
+    ' la de esta ventana lo vuelve a decidir: textoConfigurar es el botón que la ventana configura.
     Private Const Modulo_Clientes As String = "Clientes"
-    Private ReadOnly textoConfigurar As String = ""
+    Private ReadOnly textoConfigurar As String = "cmdBonos"
     Private ReadOnly idVentanaConfigurar As String = "frmHistorial"
     Private ReadOnly Property camposFicheros As CamposConfigurar
         Get

@@ -3,9 +3,9 @@
 ' aplicación (My.Settings), con solo lo que esta parte usa.
 
 Namespace My
-    ''' <summary>Los ajustes que lee frmClientesConDeuda; sus valores no están en este repositorio.</summary>
+    ''' <summary>Los ajustes que lee frmClientesConDeuda: el formato de las fechas de sus pagos y si muestra el teclado táctil.</summary>
     Friend NotInheritable Class MySettings
-        Public Property Autorizacion_Cobro As String = ""
+        Public Property Autorizacion_Cobro As String = "dd/MM/yyyy"
         Public Property MostrarBotonTecladoTactil As Boolean
         Public Property MostrarBotonTecladoTacti_Local As Boolean
     End Class

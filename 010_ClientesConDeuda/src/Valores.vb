@@ -1,9 +1,8 @@
 Imports Utilidades
 
-' Valores que los ficheros de la parte piden por número (StringTable, NumberTable) o por un nombre que quedó
-' sin definir (STR_*, MSG_*, NOMTABLFPAGO*, las consultas ConsEmp y Consultas.CargarFPago...): sus valores
-' no están en este repositorio; cada uno da el valor vacío de su tipo. Solo los nombres que dicen su valor
-' (hbtFalse, hbtCero, Space10...) lo llevan.
+' Las búsquedas por número (StringTable, NumberTable): sus valores no están en este repositorio y dan el valor vacío
+' de su tipo. Los valores con nombre (STR_*, MSG_*, NOMTABLFPAGO*, las consultas ConsEmp y Consultas.CargarFPago...)
+' llevan lo que su nombre y quien los lee piden: tablas y columnas como las nombra el SQL de la parte.
 
 Friend NotInheritable Class StringTable
     Friend Shared Function [Get](id As Integer) As String
@@ -21,7 +20,7 @@ Friend NotInheritable Class NumberTable
 End Class
 
 Friend NotInheritable Class Consultas
-    Friend Const CargarFPago As String = ""
+    Friend Const CargarFPago As String = "SELECT * FROM FORMAS_PAGO Where activo='S' AND consulta='S' order by orden"
 End Class
 
 Friend NotInheritable Class Accion
@@ -43,36 +42,56 @@ Friend Enum TipoDocVentaCaja
 End Enum
 
 Friend Module Valores
+    ' El detalle de un pago (DetallesPago) que frmModificarDetallePago cambia: las columnas de la fila elegida, la
+    ' condición que la busca (NumeroDetallePago = n AND Fecha = '...' AND CodEmpleado = n AND Importe = n) y lo
+    ' que graba; las formas de pago de FORMAS_PAGO, como las lee frmCobro.
     Friend Const _
-        MSG_19_NombreDLL = "", MSG_20_Formato = "", MSG_Almacen = "", MSG_AperturaCodEmpleado = "",
-        MSG_AperturaImportePago = "", MSG_Castellano = "", MSG_CierreFechaPago = "", MSG_CodEmpleadoMayuscula = "",
-        MSG_CodEmpleadoPago = "", MSG_ComillaCierre = "", MSG_CommaSingleQuotationMark = "", MSG_DetallePago = "",
-        MSG_EmpleadosPago = "", MSG_FechaPago = "", MSG_FechaPagoMayuscula = "", MSG_FormaDePagoMayuscula = "",
-        MSG_FormatoFechaDNet = "", MSG_IdDetallePago = "", MSG_ImportePago = "", MSG_ImportePagoMayuscula = "",
-        MSG_Pagos = "", MSG_SeparadorDecimalCodigo = "", MSG_SeparadorDecimalTablas = "", MSG_SinFormaPago = "",
-        MSG_UpdateDetallePago = "", MSG_driverAccessConnection = "", MSG_driverDotNet = "", NOMTABLFPAGO1 = "",
-        NOMTABLFPAGO2 = "", NOMTABLFPAGO3 = "", NOMTABLFPAGO4 = "", NOMTABLFPAGO5 = "", NOMTABLFPAGO6 = "",
-        STR_BTN_TITULO = "", STR_COL_ELIMINAR_REGISTRO = "", STR_COL_IMPORTE = "", STR_COL_IMPRIMIR_RECIBO = "",
-        STR_COL_MODIFICAR_DETALLE = "", STR_COL_MOTIVO = "", STR_COL_OBSERVACIONES = "", STR_ESPACIO_EN_BLANCO = "",
-        STR_HT_Deudas = "", STR_LBL_ALBARANTEMPORADA = "", STR_LBL_CODIGODEUDA = "", STR_LBL_DESCRIPCION = "",
-        STR_LBL_FECHA = "", STR_LBL_IDEMPRESA = "", STR_LBL_IMPORTE = "", STR_LBL_INCIDENCIA_FECHA = "",
-        STR_LBL_INCIDENCIA_IMPORTE = "", STR_LBL_INCIDENCIA_MOTIVO = "", STR_LBL_INCIDENCIA_NUEVO_PAGO = "",
-        STR_LBL_INCIDENCIA_RESPONSABLE = "", STR_LBL_PAGADO = "", STR_LBL_PAGO_MENOR_CONSIDERAR_PAGO = "",
-        STR_OBSERVACIONES = "", STR_ORDEN_TCK_TOPCORDERS2 = "", STR_SEPARADOR_DOS_PUNTOS_ESPACIO = "", STR_TBL_DEUDAS = "",
-        STR_TBL_HISTORICO_DETALLAR_PAGOS2 = "", STR_TBL_OBSERVACIONESGENERALES = "",
-        STR_TIPO_MODIFICACION_ALTA_DEUDA = "", STR_TIPO_MODIFICACION_BAJA_DEUDA = "",
-        STR_TIPO_MODIFICACION_BAJA_REGISTRO = "", STR_TIPO_MODIFICACION_IMPORTE_DEUDA = "", STR_TIPO_PAGO_DEUDA = "",
-        STR_TXT_PARAM = "", STR_TXT_RAZON_SOCIAL_EMPRESA = "", STR_UNDER_SCORE = ""
+        MSG_19_NombreDLL = ".", MSG_20_Formato = "dd/MM/yyyy", MSG_Almacen = "Almacen", MSG_AperturaCodEmpleado = " AND CodEmpleado = ",
+        MSG_AperturaImportePago = " AND Importe = ", MSG_Castellano = "castellano", MSG_CierreFechaPago = "'", MSG_CodEmpleadoMayuscula = "CODEMPLEADO='",
+        MSG_CodEmpleadoPago = "CodEmpleado", MSG_ComillaCierre = "'", MSG_CommaSingleQuotationMark = " AND Fecha = '", MSG_DetallePago = "DetallesPago",
+        MSG_EmpleadosPago = "Empleado", MSG_FechaPago = "Fecha", MSG_FechaPagoMayuscula = "FECHA='", MSG_FormaDePagoMayuscula = "FORMAPAGO='",
+        MSG_FormatoFechaDNet = "MM/dd/yyyy", MSG_IdDetallePago = "NumeroDetallePago", MSG_ImportePago = "Importe", MSG_ImportePagoMayuscula = "IMPORTE='",
+        MSG_Pagos = "FormaPago", MSG_SeparadorDecimalCodigo = ".", MSG_SeparadorDecimalTablas = ",", MSG_SinFormaPago = "Sin forma de pago",
+        MSG_UpdateDetallePago = "NumeroDetallePago = ", MSG_driverAccessConnection = "microsoft.ace.oledb", MSG_driverDotNet = "microsoft.jet.oledb",
+        NOMTABLFPAGO1 = "FORMA", NOMTABLFPAGO2 = "TIPO", NOMTABLFPAGO3 = "ACTIVO", NOMTABLFPAGO4 = "ID", NOMTABLFPAGO5 = "CONSULTA", NOMTABLFPAGO6 = "COLOR_FONDO"
 
-    Friend Const ConsEmp As String = "", ColNotasArticulo As String = "", CodEmpNull As String = "", Vacio As String = "",
-        Es As String = "", hbtSi As String = "", FormaPagoMixto As String = "", FormaPagoTarjeta As String = "", EfectivoOnline As String = "",
-        Impresora As String = "", Puerto As String = "", DefectoIdioma As String = "", gUsuarioLZ As String = "", gPWDLZ As String = "",
-        PSoporte As String = "", Usuario_Perfil_Cajero As String = ""
-    Friend Const hbtGestion As Boolean = False, gUsarBDCentral As Boolean = False, Query As Boolean = False
-    Friend Const hbtDecImpArt As Integer = 0, hbtFormaPagoDefecto As Integer = 0, NumeroNuevo As Integer = 0, hbtNumeroArticulosPanel As Integer = 0
+    ' Las deudas (Deudas_Devoluciones, su renglón num_renglon y su marca Pagada), las observaciones y el histórico de
+    ' pagos, las columnas de la rejilla de pagos, los códigos de las incidencias y los textos que se muestran.
+    Friend Const _
+        STR_BTN_TITULO = "Clientes con deuda", STR_COL_ELIMINAR_REGISTRO = "eliminar", STR_COL_IMPORTE = "Importe", STR_COL_IMPRIMIR_RECIBO = "imprimir",
+        STR_COL_MODIFICAR_DETALLE = "modificar", STR_COL_MOTIVO = "Motivo", STR_COL_OBSERVACIONES = "Observaciones", STR_ESPACIO_EN_BLANCO = " ",
+        STR_HT_Deudas = "Tipo = 'DEUDA' ", STR_LBL_ALBARANTEMPORADA = "AlbaranTemporada", STR_LBL_CODIGODEUDA = "num_renglon = ", STR_LBL_DESCRIPCION = "Descripción",
+        STR_LBL_FECHA = "Fecha", STR_LBL_IDEMPRESA = "IdEmpresa", STR_LBL_IMPORTE = "Importe", STR_LBL_INCIDENCIA_FECHA = "Fecha: ",
+        STR_LBL_INCIDENCIA_IMPORTE = "Importe=", STR_LBL_INCIDENCIA_MOTIVO = "Motivo: rebaja del importe de la deuda.", STR_LBL_INCIDENCIA_NUEVO_PAGO = "Nuevo pago de la deuda ",
+        STR_LBL_INCIDENCIA_RESPONSABLE = "Responsable: ", STR_LBL_PAGADO = "Pagada",
+        STR_LBL_PAGO_MENOR_CONSIDERAR_PAGO = "El importe nuevo es menor que lo pendiente. ¿Se toma la diferencia como un pago?",
+        STR_OBSERVACIONES = "Observaciones", STR_ORDEN_TCK_TOPCORDERS2 = "' ORDER BY Fecha DESC", STR_SEPARADOR_DOS_PUNTOS_ESPACIO = ": ", STR_TBL_DEUDAS = "Deudas_Devoluciones",
+        STR_TBL_HISTORICO_DETALLAR_PAGOS2 = "Historico_DetallarPagos", STR_TBL_OBSERVACIONESGENERALES = "ObservacionesGenerales",
+        STR_TIPO_MODIFICACION_ALTA_DEUDA = "ALTA_DEUDA", STR_TIPO_MODIFICACION_BAJA_DEUDA = "BAJA_DEUDA",
+        STR_TIPO_MODIFICACION_BAJA_REGISTRO = "BAJA_REGISTRO", STR_TIPO_MODIFICACION_IMPORTE_DEUDA = "IMPORTE_DEUDA", STR_TIPO_PAGO_DEUDA = "PAGO_DEUDA",
+        STR_TXT_PARAM = "Tabla = '", STR_TXT_RAZON_SOCIAL_EMPRESA = "RAZON_SOCIAL", STR_UNDER_SCORE = "_"
+
+    ' Los empleados del panel del cobro, con los nombres de columna que lee (de la tabla Empleados).
+    Friend Const ConsEmp As String = "SELECT IdEmpleado AS IDEMP, Codigo AS CODIGO, Nombre AS NOMBRE, Apellidos AS APELLIDO1, '' AS APELLIDO2, '' AS USR, '' AS PIN, Color AS COLORFONDO FROM Empleados"
+    ' Las formas de pago por su ID de FORMAS_PAGO: 1 efectivo, 2 tarjeta, 3 mixto (4, el dinero en depósito de la caja).
+    Friend Const EfectivoOnline As String = "1", FormaPagoTarjeta As String = "2", FormaPagoMixto As String = "3"
+    ' "S" es sí en las marcas de la base (ComprasAlCredito, activo...); la consulta del cajetín selecciona el literal 1.
+    Friend Const hbtSi As String = "S", Es As String = "1", Vacio As String = ""
+    ' La columna de notas de artículo (el cobro de una deuda no la muestra), el empleado sin elegir, la impresora de
+    ' tickets del puesto y su puerto, el idioma del diseño y el perfil del cajero (TipoEmpleado: vendedor).
+    Friend Const ColNotasArticulo As String = "Notas", CodEmpNull As String = "NULL", Impresora As String = "TICKET", Puerto As String = "COM1",
+        DefectoIdioma As String = "castellano", Usuario_Perfil_Cajero As String = "2"
+    ' Sin base central: ni usuario ni contraseña de ella, ni tienda en los cambios del panel, ni migración.
+    Friend Const gUsuarioLZ As String = "", gPWDLZ As String = "", PSoporte As String = "", gUsarBDCentral As Boolean = False, Query As Boolean = False
+    ' El cobro de la caja, no el modo gestión.
+    Friend Const hbtGestion As Boolean = False
+    ' Dos decimales de artículo y la forma de pago 1 (efectivo) cuando CCOMERCIO no las da; cuatro colores de botón por
+    ' defecto, los de cargarColorDefecto.
+    Friend Const hbtDecImpArt As Integer = 2, hbtFormaPagoDefecto As Integer = 1, NumeroNuevo As Integer = 1, hbtNumeroArticulosPanel As Integer = 4
+    ' El recuadro "ninguna forma de pago": el que no lleva valor.
     Friend ReadOnly NingunoSeleccionado As Object = Nothing
-    Friend ReadOnly gColoresFondoPanelTactilDefecto As Color() = {}
-    Friend ReadOnly clrFondoBotonTactilDefecto As Color, clrColorLetraBotonTactilDefecto As Color
+    Friend ReadOnly gColoresFondoPanelTactilDefecto As Color() = {Color.SteelBlue, Color.SeaGreen, Color.Peru, Color.SlateGray}
+    Friend ReadOnly clrFondoBotonTactilDefecto As Color = Color.White, clrColorLetraBotonTactilDefecto As Color = Color.Black
 
     ' Los que dicen su valor en su nombre.
     Friend Const hbtFalse As Boolean = False, hbtTrue As Boolean = True, hbtCero As Integer = 0, NumeroCero As Integer = 0,

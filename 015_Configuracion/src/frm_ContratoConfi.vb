@@ -337,7 +337,7 @@ Partial Public Class frm_ContratoConfi
 
         txtContrato.Text = ""
         Dim rs As DataTableReader = Me.Database.ConsultaBD_DataTableReader(
-                ConstantesGlobales.sCONTRATO_CONFIDENCIAL & ConstantesGlobales.SqlSelect & ConstantesGlobales.sCONTRATO_CONFIDENCIAL & ConstantesGlobales.SqlFrom & ConstantesGlobales.sCONFIGURACIONREGISTRO)
+                ConstantesGlobales.SqlSelect & "*" & ConstantesGlobales.SqlFrom & ConstantesGlobales.sCONFIGURACIONREGISTRO)
 
         If rs.Read Then
             ' The print flag is read straight into Checked, so the column must hold a Boolean

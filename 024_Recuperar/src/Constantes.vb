@@ -1,6 +1,5 @@
 ' Los nombres que frm_Principal lee y que ningún fichero tenía: catálogos, consultas, campos,
-' prefijos de incidencia y textos. Sus textos de pantalla y mensajes no están en este repositorio
-' (quedan vacíos).
+' prefijos de incidencia y textos.
 
 Public NotInheritable Class Constantes
     ' Cada catálogo se llama como su tabla.
@@ -15,6 +14,7 @@ Public NotInheritable Class Constantes
     ' La tabla del personal que lleva el ordenador (Obtener_ClavePadreSocio).
     Public Const Personal As String = "Personal"
 
+    ' La primera fila de la rejilla y una rejilla sin filas: dicen su valor.
     Public Const ColeccionVacia As Integer = 0
     Public Const sinNada As Integer = 0
     ' Recuperar es dar de alta otra vez: se borra la fecha de baja.
@@ -23,7 +23,8 @@ Public NotInheritable Class Constantes
     Public Const IdiomaPorDefecto As String = Utilidades.Comunes.COD_IDIOMA_DEFECTO
     ' La base de datos del programa, donde la tabla Parametro guarda el disco y el procesador.
     Public Const CR_Excel_ucDatos As String = "\BaseDatos.accdb"
-    Public Const EjecutableExterno As String = ""
+    ' El programa de restauración de la base de datos (el de 017, part 028), junto al programa.
+    Public Const EjecutableExterno As String = "\RecuperarBaseDatos.exe"
 End Class
 
 Public NotInheritable Class Tablas
@@ -91,17 +92,21 @@ Public NotInheritable Class DataBase
 End Class
 
 Public NotInheritable Class Textos
-    Public Const TituloProvincias As String = "", TituloEstados As String = "", TituloZonasListadosLaborales As String = ""
-    Public Const TituloClientes As String = "", BuscarImpuestos As String = "", TituloAbrirBaseDatos As String = "", FiltroBaseDatos As String = ""
-    Public Const Tarifa As String = "", Periodo As String = "", Provincia As String = "", Pais As String = "", Estado As String = ""
-    Public Const Idioma As String = "", Moneda As String = "", Impuesto As String = "", ZonaListadosLaborales As String = ""
-    Public Const Medio As String = "", MailCampanya As String = "", GrupoLaboral As String = "", ConceptoFactura As String = ""
-    Public Const Prescriptor As String = "", Socio As String = "", Docente As String = "", Administrativo As String = ""
-    Public Const Ubicacion As String = "", Cliente As String = ""
+    ' Títulos de la pantalla, nombres de cada catálogo en los avisos y el diálogo de abrir otra base.
+    Public Const TituloProvincias As String = "provincias", TituloEstados As String = "estados", TituloZonasListadosLaborales As String = "zonas de listados laborales"
+    Public Const TituloClientes As String = "clientes", BuscarImpuestos As String = "impuestos", TituloAbrirBaseDatos As String = "Abrir base de datos"
+    Public Const FiltroBaseDatos As String = "Bases de datos|*.accdb;*.mdb"
+    Public Const Tarifa As String = "tarifa", Periodo As String = "periodo", Provincia As String = "provincia", Pais As String = "país", Estado As String = "estado"
+    Public Const Idioma As String = "idioma", Moneda As String = "moneda", Impuesto As String = "impuesto", ZonaListadosLaborales As String = "zona de listados laborales"
+    Public Const Medio As String = "medio", MailCampanya As String = "campaña de correo", GrupoLaboral As String = "grupo laboral", ConceptoFactura As String = "concepto de factura"
+    Public Const Prescriptor As String = "prescriptor", Socio As String = "socio", Docente As String = "docente", Administrativo As String = "administrativo"
+    Public Const Ubicacion As String = "ubicación", Cliente As String = "cliente"
 End Class
 
 Public NotInheritable Class Mensajes
-    Public Const NoCampoClave1 As String = "", NoCampoClave2 As String = "", NoDescripcion1 As String = "", NoDescripcion2 As String = ""
-    Public Const NoCodigo1 As String = "", NoCodigo2 As String = "", NoMismoCodigo1 As String = "", TituloMismoCodigo As String = ""
-    Public Const DialogoError1 As String = ""
+    ' El aviso de un código ya en uso: "El código 5 ya existe en otra tarifa activa. ..."
+    Public Const NoCampoClave1 As String = "El código ", NoCampoClave2 As String = " ya existe en otra ", NoDescripcion1 As String = " activa." & vbCrLf & "Para recuperar esta "
+    Public Const NoDescripcion2 As String = " cambie antes el código de la otra ", NoCodigo1 As String = "." & vbCrLf & "No se puede recuperar la ", NoCodigo2 As String = " con el código "
+    Public Const NoMismoCodigo1 As String = ".", TituloMismoCodigo As String = "Código en uso"
+    Public Const DialogoError1 As String = "No se pudo abrir la base de datos: "
 End Class

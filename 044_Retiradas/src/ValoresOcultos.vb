@@ -1,5 +1,6 @@
-' Lookup classes of the hidden strings and numbers of this part. Their values are not in this repository:
-' every member answers the empty value of its type.
+' Lookup classes of the hidden strings and numbers of this part (msgsConsulta, Traducir, nParamGnral, ConstanteStr):
+' their values are not in this repository, every one answers the empty value of its type. The named values beside
+' them get theirs: the two printer classes ObtenerEfectivo tells apart, the key of the exclamation mark, zero.
 Namespace TPV
     Public NotInheritable Class textos
         Public Shared Function msgsConsulta(ByVal id As Integer) As String
@@ -8,15 +9,17 @@ Namespace TPV
     End Class
 
     Public NotInheritable Class clases
-        Public Const clase1 As String = ""
-        Public Const clase2 As String = ""
+        Public Const clase1 As String = "TERMICA"
+        Public Const clase2 As String = "MATRICIAL"
     End Class
 
     Public NotInheritable Class constantes
-        Public Const simbolo_admiracion As Integer = 0
+        ' The key ConstanteStr reads the mark by: its character code.
+        Public Const simbolo_admiracion As Integer = 33
     End Class
 
     Public NotInheritable Class reglasPrograma
+        ' Says its value.
         Public Const num0 As Integer = 0
     End Class
 End Namespace

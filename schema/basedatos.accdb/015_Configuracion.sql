@@ -7,3 +7,7 @@ CREATE TABLE IF NOT EXISTS FazLibroRegFac (FazLibroRegFactura BOOLEAN);
 CREATE TABLE IF NOT EXISTS LINEASCOLORES (codigo INTEGER, valor TEXT);
 CREATE TABLE IF NOT EXISTS CajaDiariaPermisos (EstadoPermiso TEXT);
 CREATE TABLE IF NOT EXISTS tbEmpresas (Password_Cierre TEXT);
+-- The confidentiality contract, the invoice footnote and its print flag (a row with IdTickets = -1).
+CREATE TABLE IF NOT EXISTS ConfiguracionRegistro (ContratoConfidencial TEXT, ContratoImprimir BOOLEAN, ContratoEmpresa TEXT, ContratoDirNombre TEXT);
+CREATE TABLE IF NOT EXISTS AT_OBSERVACIONES (AT_OBSERVACIONES TEXT);
+CREATE TABLE IF NOT EXISTS ATICKETS (IdTickets INTEGER, AT_IMPRIMIR_FACTURA BOOLEAN);

@@ -5,3 +5,5 @@ CREATE TABLE IF NOT EXISTS PRO_Proveedores_Cpl (Codigo TEXT, Nombre TEXT, Codigo
 CREATE TABLE IF NOT EXISTS PreciosEstable (Impuesto TEXT);
 CREATE TABLE IF NOT EXISTS precios (Impuesto TEXT);
 CREATE TABLE IF NOT EXISTS __Vistaprecios (Impuesto TEXT);
+-- The FTP port (CargarDatosIniciales); the working-day and folder-layout settings are Configuracion's (037).
+CREATE TABLE IF NOT EXISTS AccesoFTP (PuertoFTP INTEGER);

@@ -12,14 +12,14 @@ Namespace My
     End Class
 
     Namespace Resources
-        ''' <summary>Los recursos del proyecto (su Resources.resx no está en el repositorio): imagen en blanco (Nothing) y texto perdido.</summary>
+        ''' <summary>Los recursos del proyecto (su Resources.resx no está en el repositorio): imagen en blanco (Nothing) y el título de los avisos.</summary>
         <Global.Microsoft.VisualBasic.HideModuleName()>
         Friend Module Resources
             Friend ReadOnly Property NO_imagen As System.Drawing.Image = Nothing
         End Module
 
         Friend Module Principal
-            Friend ReadOnly Property Aviso As String = ""
+            Friend ReadOnly Property Aviso As String = "Aviso"
         End Module
     End Namespace
 

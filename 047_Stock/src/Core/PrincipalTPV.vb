@@ -1,5 +1,5 @@
-' Nombres que usa el menú de stock del TPV (frmPrincipalTPV) y que ningún archivo define. Sus valores no están en
-' este repositorio: cada uno vale el valor vacío de su tipo.
+' Nombres que usa el menú de stock del TPV (frmPrincipalTPV) y que ningún archivo define: tipos de programa, ayudas
+' de voz, modos de frmStockBase, opciones de listado y tipos de licencia.
 Namespace Global.Core
 
     ''' <summary>El "ningún menú abierto" de frmPrincipalTPV: FormClosing vuelve a él la instancia guardada.</summary>
@@ -9,33 +9,33 @@ Namespace Global.Core
 
     ''' <summary>Tipos de programa con que se compara AppState.CurrentLocale para elegir la ayuda de voz.</summary>
     Friend NotInheritable Class TiposAplicaciones
-        Public Const VusT As String = "", TPVT As String = "", TPVTactilWindows8 As String = "", POS As String = "",
-                     StockTactil As String = "", PedidosTactil As String = "", VentasTactil As String = "",
-                     ListadosTactil As String = "", AlmacenTactil As String = ""
+        Public Const VusT As String = "VusT", TPVT As String = "TPVT", TPVTactilWindows8 As String = "TPVTactilWindows8", POS As String = "POS",
+                     StockTactil As String = "StockTactil", PedidosTactil As String = "PedidosTactil", VentasTactil As String = "VentasTactil",
+                     ListadosTactil As String = "ListadosTactil", AlmacenTactil As String = "AlmacenTactil"
     End Class
 
     ''' <summary>La ayuda de voz del programa táctil y la del TPV.</summary>
     Friend NotInheritable Class TiposProgramaAudio
-        Public Const ProgramaTPVTactil As String = "", ProgramaTPV As String = ""
+        Public Const ProgramaTPVTactil As String = "TPVTactil", ProgramaTPV As String = "TPV"
     End Class
 
-    ''' <summary>Tipos de movimiento de stock que el menú pasa a frmStockBase.</summary>
+    ''' <summary>Tipos de movimiento de stock que el menú pasa a frmStockBase (1 es el inventario, 2 el consumo interno).</summary>
     Friend NotInheritable Class TiposAyudaFamilias
-        Public Const Regularizar As Integer = 0, Devoluciones As Integer = 0, EntradasSinPedido As Integer = 0
+        Public Const Regularizar As Integer = 3, Devoluciones As Integer = 5, EntradasSinPedido As Integer = 6
     End Class
 
     ''' <summary>Opciones de stock y de listado de stock (frmStockBase, frmOrdenListado, Generales).</summary>
     Friend NotInheritable Class OpcionesStock
-        Public Const CalderasListas As Integer = 0, Principal As Integer = 0
+        Public Const CalderasListas As Integer = 8, Principal As Integer = 1
     End Class
 
     Friend NotInheritable Class OpcionesStocklistado
-        Public Const Principal As Integer = 0
+        Public Const Principal As Integer = 1
     End Class
 
     ''' <summary>Tipos de licencia que CheckLicense distingue.</summary>
     Friend NotInheritable Class LicenciasSoftware
-        Public Const LicenciaCortesia As String = "", LicenciaFV As String = ""
+        Public Const LicenciaCortesia As String = "CORTESIA", LicenciaFV As String = "FV"
     End Class
 
     ''' <summary>Las pantallas de stock que el perfil del usuario actual tiene permitidas; nadie lo rellena aquí.</summary>
