@@ -23,7 +23,7 @@ Public Class ClientesTests
         Assert.True(ex Is Nothing OrElse ex.StackTrace.Contains("ObtenerTipoLic"), If(ex?.ToString, ""))
     End Sub
 
-    ' En una base nueva: lee el código de cliente de la empresa por <bd>.dbo.empresa (aquí el nombre de la base queda vacío).
+    ' En una base nueva: lee el código de cliente de la empresa por <bd>.dbo.empresa (la base es BASEDATOS, el nombre de su fichero).
     <Fact>
     Public Sub CargarDatosIniciales_LeeElCodigoDeClienteDeLaEmpresa()
         Ejecutar("INSERT INTO Empresa (CodigoCliente) VALUES (42)")

@@ -84,4 +84,22 @@ Public Class ClientesConDeudaTests
         Next
     End Sub
 
+    ' Cobrar: el panel de empleados del cobro hace un recuadro por empleado (código e inicial del nombre), con los
+    ' empleados de la tabla Empleados.
+    <Fact>
+    Public Sub CobrarMuestraUnRecuadroPorEmpleado()
+        Ejecutar("INSERT INTO Pagos (idPago, PCONSUMO) VALUES (7, 50)",
+                 "INSERT INTO Empleados (IdEmpleado, Codigo, Nombre, Apellidos) VALUES (1, 7, 'Eva', 'Gil')",
+                 "INSERT INTO Empleados (IdEmpleado, Codigo, Nombre, Apellidos) VALUES (2, 8, 'Luis', 'Paz')")
+        Abrir(0)
+        Dim c As New frmCobro(New Drawing.Point(0, 0), New Drawing.Size(600, 500), 3, "Ana", 7, 0, 50)
+        c.CargarEmpleados()
+        Dim recuadros = Todos(Ctl(Of PanelTactil.PanelTactil)(c, "PanelEmpleados")).OfType(Of PanelTactil.ObjetoPanel)()
+        Assert.Equal({"7 E.", "8 L."}, recuadros.Select(Function(r) r.TextoBoton).OrderBy(Function(t) t))
+    End Sub
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
 End Class

@@ -61,4 +61,68 @@ Public Class ConfiguracionTests
         ConAvisos(Sub() Clic(f, "cmdAceptar"))
         Assert.Equal("Ferretería Sol", Leer("SELECT Nombre FROM Configuracion WHERE idEmpresa = 0"))
     End Sub
+    ' Carga la pantalla hasta donde llega: su Load se para en la lectura de la licencia (Utilidades1.ObtenerTipoLic),
+    ' ya con su conexión puesta; las pruebas siguen desde ahí. Disco y proc son números, como los de Parametro: la
+    ' fila de Otros se busca con ellos sin comillas.
+    Private Function CargarHastaLaLicencia() As frm_Principal
+        Ejecutar("INSERT INTO Otros (Empresa, NumFacInicial, animacion, PuertoEsClaveMasSecuencial) VALUES ('12', '1', 0, 0)")
+        Dim f As New frm_Principal(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "es")
+        Dim fallo = Record.Exception(Sub() GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+        Assert.Contains("ObtenerTipoLic", fallo.InnerException.StackTrace)
+        Return f
+    End Function
+
+    ' Mostrar la configuración: la doble numeración (fila DobleNumeracion de relaciones_fijas), las facturas
+    ' rectificativas y el cierre ciego (su fila de CONFIGURACION, 'S') se leen marcados; sin ellas, no.
+    <Fact>
+    Public Sub MostrarConfiguracion_LeeLaDobleNumeracionLasRectificativasYElCierreCiego()
+        Ejecutar("INSERT INTO Configuracion (idEmpresa, TipoDocEmitido, modoCopiaGRupoSeccion, bContraseña, EspDinDep, Privacidad, CajaDiaria, PedirEmpleado, TicketBai, VeriFactu, bloqueoSinStock) VALUES (0, -1, 0, 0, 0, 0, 0, 0, 0, 0, 0)")
+        Dim f = CargarHastaLaLicencia()
+        f.MostrarConfiguracion()
+        f.CargarCheckConteoCierreCiego()
+        Assert.False(Ctl(Of CheckBox)(f, "chkDobleNumeracion").Checked)
+        Assert.False(Ctl(Of CheckBox)(f, "chkFacturasRect").Checked)
+        Assert.False(Ctl(Of CheckBox)(f, "chkCierreCiego").Checked)
+
+        Ejecutar("INSERT INTO relaciones_fijas (indice) VALUES ('DobleNumeracion')",
+                 "INSERT INTO Configuracion (Campo, Valor) VALUES ('FacturasRectificativas', 'True')",
+                 "INSERT INTO Configuracion (Titulo, Contenido) VALUES ('CIERRE_FRONT_CIEGO', 'S')")
+        f.MostrarConfiguracion()
+        f.CargarCheckConteoCierreCiego()
+        Assert.True(Ctl(Of CheckBox)(f, "chkDobleNumeracion").Checked)
+        Assert.True(Ctl(Of CheckBox)(f, "chkFacturasRect").Checked)
+        Assert.True(Ctl(Of CheckBox)(f, "chkCierreCiego").Checked)
+    End Sub
+
+    ' El filtro por terminal se graba en cuanto se marca o desmarca: la marca de la empresa en Configuracion y el
+    ' número en blanco de los terminales sin número, lo que la configuración lee para mostrarlo marcado.
+    <Fact>
+    Public Sub FiltroTerminal_SeGrabaAlMarcarYAlDesmarcar()
+        Ejecutar("INSERT INTO Configuracion (idEmpresa, TerminalActivo) VALUES (0, 0)", "INSERT INTO terminales (Codigo) VALUES (1)")
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "chkActivarFiltroTerminal").Checked = True
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND TerminalActivo = -1")))
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM terminales WHERE NumeroTerminal = Space(20)")))
+        Ctl(Of CheckBox)(f, "chkActivarFiltroTerminal").Checked = False
+        Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND TerminalActivo = -1")))
+    End Sub
+
+    ' Contrato de confidencialidad: el botón abre su pantalla, que muestra el texto guardado; sin texto, arma uno
+    ' con el nombre de la empresa.
+    <Fact>
+    Public Sub Contrato_MuestraElTextoGuardadoOElDeLaEmpresa()
+        Ejecutar("INSERT INTO ConfiguracionRegistro (ContratoConfidencial, ContratoImprimir, ContratoEmpresa, ContratoDirNombre) VALUES ('', -1, 'Ferretería Sol', 'Calle Mayor 1')")
+        Dim f = Abrir()
+        Clic(f, "cmdContratro")
+        Dim contrato = Application.OpenForms.OfType(Of frm_ContratoConfi)().Single()
+        Assert.Contains("Ferretería Sol", Ctl(Of TextBox)(contrato, "txtContrato").Text)
+        Assert.True(Ctl(Of CheckBox)(contrato, "chImprimir").Checked)
+        contrato.Close()
+
+        Ejecutar("UPDATE ConfiguracionRegistro SET ContratoConfidencial = 'Texto propio'")
+        Clic(f, "cmdContratro")
+        contrato = Application.OpenForms.OfType(Of frm_ContratoConfi)().Single()
+        Assert.Equal("Texto propio", Ctl(Of TextBox)(contrato, "txtContrato").Text)
+        contrato.Close()
+    End Sub
 End Class
