@@ -1,6 +1,6 @@
 Namespace My
 
-    ''' <summary>Los ajustes de frmCierre (su Settings.settings no está en el repositorio): valores vacíos.</summary>
+    ''' <summary>Los ajustes de frmCierre (su Settings.settings no está en el repositorio): el cierre sin confirmación y las letras sin escalar.</summary>
     <Global.Microsoft.VisualBasic.HideModuleName()>
     Friend Module MySettingsProperty
         Friend ReadOnly Property Settings As New MySettings
