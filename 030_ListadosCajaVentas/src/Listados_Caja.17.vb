@@ -59,9 +59,9 @@ Partial Public Class Listados_Caja
         Dim indice As Integer
 
         ' When the text is too long, the rightmost characters are kept: "12345" at width 3 gives
-        ' "345".
+        ' "345"; a width of 0 or less (a concept wider than the line) keeps none.
         If numCaracteres <= texto.Length Then
-            indice = texto.Length - numCaracteres
+            indice = Math.Min(texto.Length - numCaracteres, texto.Length)
             cadena = texto.Substring(indice)
         Else
             If texto.Length < numCaracteres Then

@@ -22,7 +22,7 @@ Partial Public Class Listados_Ventas
         da_informes.Fill(dt_informes)
 
         If Desde = Hasta Then
-            sql = "Select sum(Cantidad) from FACTURASCAB_N WHERE TipoLinea=2 and Fecha = #" & Format(Desde, formatoFecha) & "# AND TIENDA='" & tiendaSel & "'"
+            sql = "Select sum(Cantidad) as Expr1 from FACTURASCAB_N WHERE TipoLinea=2 and Fecha = #" & Format(Desde, formatoFecha) & "# AND TIENDA='" & tiendaSel & "'"
             dr = bd.ConsultaBD_DataTableReader(sql)
             If dr.Read Then FCortesia = IIf(IsDBNull(dr("Expr1")), 0, dr("Expr1"))
             dr.Close()

@@ -202,7 +202,7 @@ Partial Public Class Listados_Ventas
             dr = bd.ConsultaBD_DataTableReader(sql)
 
             If dr.Read Then
-                pagosVales = dr("Total")
+                pagosVales = IIf(IsDBNull(dr("Total")), 0, dr("Total"))
             End If
         End If
         '---------------------------------------------------------------------------------------------------

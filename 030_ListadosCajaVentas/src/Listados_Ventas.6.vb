@@ -41,13 +41,13 @@ Partial Public Class Listados_Ventas
             sSQL = "Select Sum(Total) from TicketClientes where Mid([tpv],1," & Format(Desde, formatoFecha) & ")='" & tiendaFiltro & "'"
             rs = bd.ConsultaBD_DataTableReader(sSQL)
             If rs.Read Then
-                TotalTarjeta = rs.Item(0)
+                TotalTarjeta = IIf(IsDBNull(rs.Item(0)), 0, rs.Item(0))
             End If
         End If
         ' First pass covers tickets whose estado is not 'E'. Grouping by terminal, division,
         ' client, date and invoice number makes each row one ticket. Example: Oferta 10, Unidades
         ' 3, IVA 21, MonedaBase 1 gives bases 30 and IVA 6.3.
-        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.FechaTicket, lineatickets.NumFra, sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where estado <>'E' AND (FechaTicket>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.FechaTicket, lineatickets.NumFra, sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where estado <>'E' AND (lineatickets.FechaTicket>=#" & Format(Desde, formatoFecha) & "# And lineatickets.FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
         ' An empty tiendaSel means all terminals. A set one must match in all three joined tables.
         If tiendaSel <> "" Then
             sSQL = sSQL & " and ticket_clientes.tpv='" & tiendaFiltro & "' And lineatickets.Tpv='" & tiendaFiltro & "' And econta_pase.Tpv='" & tiendaFiltro & "' and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket"
@@ -113,7 +113,7 @@ Partial Public Class Listados_Ventas
 
         ' Second pass has no estado filter, takes its lower bound from FechaCaja rather than
         ' FechaTicket, and also joins on codcli. Its rows are labelled by FacturasPeruChile.
-        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and lineatickets.codcli = ticket_clientes.codcli and lineatickets.fechaline = ticket_clientes.fechaline) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (FechaCaja>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and lineatickets.codcli = ticket_clientes.codcli and lineatickets.fechaline = ticket_clientes.fechaline) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (FechaCaja>=#" & Format(Desde, formatoFecha) & "# And lineatickets.FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sSQL = sSQL & " and ticket_clientes.tpv='" & tiendaFiltro & "' And lineatickets.Tpv='" & tiendaFiltro & "' And econta_pase.Tpv='" & tiendaFiltro & "' and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket"
         End If
@@ -172,7 +172,7 @@ Partial Public Class Listados_Ventas
             ' Only when the full listing is asked for. Grouping also by nlinea, desc_impo and
             ' coddependiente splits a ticket into several groups. Each group adds to
             ' TotalOperaciones and reads that ticket's lines again.
-            sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador,nlinea, desc_impo,MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia,coddependiente, 0 as Producto FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (FechaTicket>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+            sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador,nlinea, desc_impo,MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia,coddependiente, 0 as Producto FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (lineatickets.FechaTicket>=#" & Format(Desde, formatoFecha) & "# And lineatickets.FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
             If tiendaSel <> "" Then
                 sSQL = sSQL & " and ticket_clientes.tpv='" & tiendaFiltro & "' And lineatickets.Tpv='" & tiendaFiltro & "' and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket and econta_pase.Tpv='" & tiendaFiltro & "'"
             End If
@@ -236,7 +236,7 @@ Partial Public Class Listados_Ventas
         End If
 
         '//////////////////////////////////////////DEVOLUCIONES//////////////////////////////////////////////
-        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and lineatickets.codcli = ticket_clientes.codcli and lineatickets.fechaline = ticket_clientes.fechaline) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (FechaCaja >=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+        sSQL = "SELECT Ticket_Clientes.tpv, Ticket_Clientes.CodDiv, Econta_pase.Cliente, Ticket_Clientes.Codcli, lineatickets.Fechaticket, lineatickets.NumFra,sum(cantidad) as contador, MonedaBase * Sum(lineatickets.Oferta * lineatickets.Unidades) AS bases, Sum([Oferta]*[Unidades]*([IVA]/100)*[monedaBase]) AS IVA,Sum([Oferta]*[Unidades]*([Recargo]/100)*[monedabase]) AS Equivalencia FROM (ticket_Clientes join lineatickets on ticket_clientes.numfra = lineatickets.numfra and lineatickets.codcli = ticket_clientes.codcli and lineatickets.fechaline = ticket_clientes.fechaline) inner Join econta_pase On (ticket_clientes.coddiv=econta_pase.coddiv and ticket_clientes.codcli = econta_pase.codcli) where (FechaCaja >=#" & Format(Desde, formatoFecha) & "# And lineatickets.FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sSQL = sSQL & " and ticket_clientes.tpv='" & tiendaFiltro & "' And lineatickets.Tpv='" & tiendaFiltro & "' and ticket_clientes.fechaline = lineatickets.fechaline and ticket_clientes.fechaTicket = lineatickets.fechaTicket and econta_pase.Tpv='" & tiendaFiltro & "'"
         End If
@@ -282,7 +282,7 @@ Partial Public Class Listados_Ventas
         Loop
 
         ' SUM over no rows gives DBNull, so TotalCaja falls back to 0.
-        sSQL = "SELECT SUM(Total) FROM ListadoVentas WHERE (FechaCaja>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+        sSQL = "SELECT SUM(Total) AS total FROM ListadoVentas WHERE (FechaCaja>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sSQL = sSQL & " and tpv='" & tiendaFiltro & "'"
         End If
@@ -294,7 +294,7 @@ Partial Public Class Listados_Ventas
         ' The Z total, like the card total, exists only for a single day. For a range TotalZ stays
         ' 0.
         If Desde = Hasta Then
-            sSQL = "SELECT SUM(Total) FROM ListadoZ WHERE (FechaCaja=#" & Format(Desde, formatoFecha) & "#)"
+            sSQL = "SELECT SUM(Total) AS total FROM ListadoZ WHERE (FechaCaja=#" & Format(Desde, formatoFecha) & "#)"
             If tiendaSel <> "" Then
                 sSQL = sSQL & " and tpv='" & tiendaFiltro & "'"
             End If
@@ -347,7 +347,7 @@ Partial Public Class Listados_Ventas
 
         ' Rows from ListadoDetalleVentas only fill four positions of the detail table. The rest
         ' stay empty.
-        sSQL = "SELECT * FROM ListadoDetalleVentas WHERE (DetalleVentas.FechaTicket>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
+        sSQL = "SELECT * FROM ListadoDetalleVentas WHERE (ListadoDetalleVentas.FechaTicket>=#" & Format(Desde, formatoFecha) & "# And FechaTicket<=#" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sSQL = sSQL & " and Tpv='" & tiendaFiltro & "'"
         End If

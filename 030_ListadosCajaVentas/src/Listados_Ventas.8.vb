@@ -61,15 +61,15 @@ Partial Public Class Listados_Ventas
         ' 'S' Servicios row shows 0 and no 'E' Servicios row is written.
         If Desde = Hasta Then
             'Saber si hay Ventas de SERVICIOS
-            Sql = "SELECT Sum(FPV_Importe) AS ImporteServicios FROM (PagosVenta INNER JOIN DetCajas ON PagosVenta.PAV_id = DetCajas.DEC_PagoVenta) INNER JOIN Cajas ON DetCajas.DEC_Caja = Cajas.CAJ_Codigo WHERE FPV_Servicio=-1 AND FPV_Forma=1 AND CAJ_FechaVen=" & Format(Desde, formatoFecha) & " AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "')"
+            Sql = "SELECT Sum(FPV_Importe) AS ImporteServicios FROM (PagosVenta INNER JOIN DetCajas ON PagosVenta.PAV_id = DetCajas.DEC_PagoVenta) INNER JOIN Cajas ON DetCajas.DEC_Caja = Cajas.CAJ_Codigo WHERE FPV_Servicio=-1 AND FPV_Forma=1 AND CAJ_FechaVen=#" & Format(Desde, formatoFecha) & "# AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "')"
 
             rsAux = bd.ConsultaBD_DataTableReader(Sql)
             If rsAux.Read Then
-                TotalFormasPago = rsAux("ImporteServicios")
+                TotalFormasPago = IIf(IsDBNull(rsAux("ImporteServicios")), 0, rsAux("ImporteServicios"))
             End If
         End If
 
-        Sql = "SELECT FPV_Forma, FPV_Cobrado, FPV_Devuelto, FPV_Tarjeta, FPV_APagar, FPV_Pendiente, FPV_DevueltoVales, FPV_Vales, CAV_Numero, FPV_Servicio, FPV_Sec, PAV_Numero, PAV_CabeceraPedido FROM Cajas INNER JOIN ((PedidosVenta INNER JOIN PagosVenta ON PedidosVenta.PAV_Numero = PagosVenta.FPV_NumPedido) INNER JOIN DetCajas ON PagosVenta.PAV_id = DetCajas.DEC_PagoVenta) ON Cajas.CAJ_Codigo=DetCajas.DEC_Caja WHERE Cajas.CAJ_FechaVen Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "SELECT FPV_Forma, FPV_Cobrado, FPV_Devuelto, FPV_Tarjeta, FPV_APagar, FPV_Pendiente, FPV_DevueltoVales, FPV_Vales, CAV_Numero, FPV_Servicio, FPV_Sec, PAV_Numero, PAV_CabeceraPedido FROM Cajas INNER JOIN ((PedidosVenta INNER JOIN PagosVenta ON PedidosVenta.PAV_Numero = PagosVenta.FPV_NumPedido) INNER JOIN DetCajas ON PagosVenta.PAV_id = DetCajas.DEC_PagoVenta) ON Cajas.CAJ_Codigo=DetCajas.DEC_Caja WHERE Cajas.CAJ_FechaVen Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
         ' An empty tiendaSel lists every shop. Otherwise a row matches if any of the four shop
         ' columns equals it.
         If tiendaSel <> "" Then
@@ -196,7 +196,7 @@ Partial Public Class Listados_Ventas
 
         ' The GROUP BY over every other selected column, with MAX on time and register, collapses
         ' a payment joined to several DetCajas rows into one row.
-        Sql = "SELECT FPV_Forma, FPV_Cobrado, FPV_Devuelto, FPV_Tarjeta, FPV_APagar, FPV_Pendiente, FPV_DevueltoVales, FPV_Vales, CAR_Numero, FPV_Servicio, FPV_Sec, PAR_Numero, PAR_Concepto, MAX(DetCajas.DEC_FechaHora) AS FechaHoraAbono, MAX(DetCajas.DEC_Caja) AS Caja FROM Cajas INNER JOIN ((FasesRectificativas INNER JOIN PagosRectificativa ON FasesRectificativas.PAR_Numero = PagosRectificativa.FPV_NumPedido) INNER JOIN DetCajas ON PagosRectificativa.PAV_id = DetCajas.DEC_PagoVenta) ON Cajas.CAJ_Codigo=DetCajas.DEC_Caja WHERE Cajas.CAJ_FechaVen Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "SELECT FPV_Forma, FPV_Cobrado, FPV_Devuelto, FPV_Tarjeta, FPV_APagar, FPV_Pendiente, FPV_DevueltoVales, FPV_Vales, CAR_Numero, FPV_Servicio, FPV_Sec, PAR_Numero, PAR_Concepto, MAX(DetCajas.DEC_FechaHora) AS FechaHoraAbono, MAX(DetCajas.DEC_Caja) AS Caja FROM Cajas INNER JOIN ((FasesRectificativas INNER JOIN PagosRectificativa ON FasesRectificativas.PAR_Numero = PagosRectificativa.FPV_NumPedido) INNER JOIN DetCajas ON PagosRectificativa.PAV_id = DetCajas.DEC_PagoVenta) ON Cajas.CAJ_Codigo=DetCajas.DEC_Caja WHERE Cajas.CAJ_FechaVen Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
         If tiendaSel <> "" Then
             Sql = Sql & " And (CAJ_Tienda='" & ComillasSql(tiendaSel) & "' Or DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or CAJ_TiendaOrigen='" & ComillasSql(tiendaSel) & "' Or PAR_Tienda='" & ComillasSql(tiendaSel) & "')"
         End If
@@ -299,7 +299,7 @@ Partial Public Class Listados_Ventas
 
             ' Movements here are picked by DEC_FechaHora, not by the register's CAJ_FechaVen as in
             ' the sales queries.
-            Sql = "SELECT * FROM DetCajas WHERE DEC_FechaHora Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+            Sql = "SELECT * FROM DetCajas WHERE DEC_FechaHora Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
             If tiendaSel <> "" Then
                 Sql = Sql & " And (DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or CAJ_TiendaOrigen='" & ComillasSql(tiendaSel) & "' Or DEC_TiendaDestino='" & ComillasSql(tiendaSel) & "')"
             End If
@@ -339,7 +339,7 @@ Partial Public Class Listados_Ventas
         ' This runs whatever List_Completo is. With the full listing, a type 3 movement therefore
         ' appears both as the card lines above and as the two rows here: DEC_Importe under the
         ' name of form 1 and DEC_Dolar under the name of form 2.
-        Sql = "SELECT * FROM DetCajas WHERE DEC_Tipo=3 AND DEC_FechaHora Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "SELECT * FROM DetCajas WHERE DEC_Tipo=3 AND DEC_FechaHora Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
         If tiendaSel <> "" Then
             Sql = Sql & " And (DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or CAJ_TiendaOrigen='" & ComillasSql(tiendaSel) & "' Or DEC_TiendaCaja='" & ComillasSql(tiendaSel) & "' Or DEC_TiendaDestino='" & ComillasSql(tiendaSel) & "')"
         End If
@@ -376,7 +376,7 @@ Partial Public Class Listados_Ventas
             End If
         End While
 
-        Sql = "SELECT * FROM DetCajas WHERE DEC_FechaHora Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " AND DEC_Tipo IN (-1, 2, 3)"
+        Sql = "SELECT * FROM DetCajas WHERE DEC_FechaHora Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# AND DEC_Tipo IN (-1, 2, 3)"
         If tiendaSel <> "" Then
             Sql = Sql & " And (DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or DEC_Tienda='" & ComillasSql(tiendaSel) & "' Or CAJ_TiendaOrigen='" & ComillasSql(tiendaSel) & "' Or DEC_TiendaDestino='" & ComillasSql(tiendaSel) & "')"
         End If
@@ -426,7 +426,7 @@ Partial Public Class Listados_Ventas
         End While
 
         ' Only type 4 movements with a non-empty concept are read, and Documento is always 0.
-        Sql = "SELECT DEC_Caja as Registro_, 0 as Documento, DEC_Concepto as Concepto, DEC_Importe as Cantidad, DEC_Usuario FROM DetCajas WHERE DEC_Tipo=4 AND Not DEC_Concepto='' AND DEC_FechaHora Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " ORDER BY DEC_Caja"
+        Sql = "SELECT DEC_Caja as Registro_, 0 as Documento, DEC_Concepto as Concepto, DEC_Importe as Cantidad, DEC_Usuario FROM DetCajas WHERE DEC_Tipo=4 AND Not DEC_Concepto='' AND DEC_FechaHora Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# ORDER BY DEC_Caja"
         rsInforme = bd.ConsultaBD_DataTableReader(Sql)
         While rsInforme.Read()
             TotalDevoluciones += rsInforme("Cantidad")
@@ -445,7 +445,7 @@ Partial Public Class Listados_Ventas
 
         ' ABS makes every amount positive whatever its sign, and MPT_Importe<>0 drops zero
         ' movements. No shop filter applies here.
-        Sql = "SELECT MPT_CajaTarjetaRegalo, MPT_SerieTarjeta, MPT_Referencia, DEC_Concepto, MPT_Tarjeta_Regalo, MPT_Agotable, MPT_Saldo_Virtual, ABS(MPT_Importe) as Importe FROM DetCajas INNER JOIN MovimientosPagoTarjetaRegalo ON DetCajas.DEC_Caja = MovimientosPagoTarjetaRegalo.MPT_CajaTarjetaRegalo AND DetCajas.DEC_Serie = MovimientosPagoTarjetaRegalo.MPT_SerieTarjeta AND DetCajas.DEC_Numero = MovimientosPagoTarjetaRegalo.MPT_NumeroTarjeta WHERE MPT_Fecha Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " AND MPT_Concepto=0 AND DEC_Numero>0 AND ((MPT_Importe)<>0) ORDER BY DEC_Numero"
+        Sql = "SELECT MPT_CajaTarjetaRegalo, MPT_SerieTarjeta, MPT_Referencia, DEC_Concepto, MPT_Tarjeta_Regalo, MPT_Agotable, MPT_Saldo_Virtual, ABS(MPT_Importe) as Importe FROM DetCajas INNER JOIN MovimientosPagoTarjetaRegalo ON DetCajas.DEC_Caja = MovimientosPagoTarjetaRegalo.MPT_CajaTarjetaRegalo AND DetCajas.DEC_Serie = MovimientosPagoTarjetaRegalo.MPT_SerieTarjeta AND DetCajas.DEC_Numero = MovimientosPagoTarjetaRegalo.MPT_NumeroTarjeta WHERE MPT_Fecha Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# AND MPT_Concepto=0 AND DEC_Numero>0 AND ((MPT_Importe)<>0) ORDER BY DEC_Numero"
         rsInforme = bd.ConsultaBD_DataTableReader(Sql)
         While rsInforme.Read()
             Dim FilaReintegroTarjetas = dtInforme.NewRow()
@@ -463,7 +463,7 @@ Partial Public Class Listados_Ventas
 
         ' Concept 50 rows are prefixed "D-" and named as deposit forms. Unlike the query above,
         ' there is no DEC_Numero>0 or non-zero filter.
-        Sql = "SELECT MPT_CajaTarjetaRegalo, MPT_SerieTarjeta, MPT_Referencia, DEC_Concepto, MPT_Tarjeta_Regalo, MPT_Agotable, MPT_Saldo_Virtual, ABS(MPT_Importe) as Importe FROM DetCajas INNER JOIN MovimientosPagoTarjetaRegalo ON DetCajas.DEC_Caja = MovimientosPagoTarjetaRegalo.MPT_CajaTarjetaRegalo AND DetCajas.DEC_Serie = MovimientosPagoTarjetaRegalo.MPT_SerieTarjeta AND DetCajas.DEC_Numero = MovimientosPagoTarjetaRegalo.MPT_NumeroTarjeta WHERE MPT_Fecha Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " AND MPT_Concepto=50 ORDER BY DEC_Numero"
+        Sql = "SELECT MPT_CajaTarjetaRegalo, MPT_SerieTarjeta, MPT_Referencia, DEC_Concepto, MPT_Tarjeta_Regalo, MPT_Agotable, MPT_Saldo_Virtual, ABS(MPT_Importe) as Importe FROM DetCajas INNER JOIN MovimientosPagoTarjetaRegalo ON DetCajas.DEC_Caja = MovimientosPagoTarjetaRegalo.MPT_CajaTarjetaRegalo AND DetCajas.DEC_Serie = MovimientosPagoTarjetaRegalo.MPT_SerieTarjeta AND DetCajas.DEC_Numero = MovimientosPagoTarjetaRegalo.MPT_NumeroTarjeta WHERE MPT_Fecha Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# AND MPT_Concepto=50 ORDER BY DEC_Numero"
         rsInforme = bd.ConsultaBD_DataTableReader(Sql)
         While rsInforme.Read()
             Dim FilaReintegroTarjetas = dtInforme.NewRow()
@@ -483,7 +483,7 @@ Partial Public Class Listados_Ventas
         ' detail rows built above exist in TablaAuxiliarInformes.
         filasActualizadas = AdaptadorInformes.Update(dtInforme)
 
-        Sql = "Select Sum(COB_ImporteEntrada) As Total FROM Cajas INNER JOIN Cobros ON Cajas.CAJ_Codigo = Cobros.COB_Caja WHERE Cajas.CAJ_FechaVen Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "Select Sum(COB_ImporteEntrada) As Total FROM Cajas INNER JOIN Cobros ON Cajas.CAJ_Codigo = Cobros.COB_Caja WHERE Cajas.CAJ_FechaVen Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
         If tiendaSel <> "" Then
             Sql = Sql & " AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "' Or COB_Tienda='" & ComillasSql(tiendaSel) & "')"
         End If
@@ -493,7 +493,7 @@ Partial Public Class Listados_Ventas
             TotalPDT = IIf(IsDBNull(rsServicios("Total")), 0, rsServicios("Total"))
         End If
 
-        Sql = "Select Sum(CAB_ImporteVentaTarj) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vouchers ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vouchers.CAB_Caja WHERE Cajas.CAJ_FechaVen Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "Select Sum(CAB_ImporteVentaTarj) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vouchers ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vouchers.CAB_Caja WHERE Cajas.CAJ_FechaVen Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
         If tiendaSel <> "" Then
             Sql = Sql & " AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "')"
         End If
@@ -505,7 +505,7 @@ Partial Public Class Listados_Ventas
         TotalValesAbono = Principal.ObtenerTotalCobrosValesDescuento(bd, Desde, Hasta, -1, tiendaSel)
         TotalRegalo = Principal.ObtenerTotalCobrosTarjetasRegalo(bd, Desde, Hasta, -1, tiendaSel)
 
-        Sql = "Select Sum(CAV_ImporteVenta) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vales ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vales.CAV_Caja WHERE Cajas.CAJ_FechaVen Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & " "
+        Sql = "Select Sum(CAV_ImporteVenta) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vales ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vales.CAV_Caja WHERE Cajas.CAJ_FechaVen Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "# "
 
         If tiendaSel <> "" Then
             Sql = Sql & " AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "')"
@@ -517,7 +517,7 @@ Partial Public Class Listados_Ventas
 
         ' TotalValesDia is only filled for a single day and stays 0 for a range.
         If Desde = Hasta Then
-            Sql = "Select Sum(CAV_ImporteVenta) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vales ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vales.CAV_Caja WHERE Cajas.CAJ_FechaVen=" & Format(Desde, formatoFecha) & " "
+            Sql = "Select Sum(CAV_ImporteVenta) As Total FROM Cajas INNER JOIN Cabeceras_Cobros_Vales ON Cajas.CAJ_Codigo = Cabeceras_Cobros_Vales.CAV_Caja WHERE Cajas.CAJ_FechaVen=#" & Format(Desde, formatoFecha) & "# "
             If tiendaSel <> "" Then
                 Sql = Sql & " AND (CAJ_Tienda='" & ComillasSql(tiendaSel) & "')"
             End If

@@ -1,291 +1,292 @@
 ' Recursos de texto de Listados_Caja (fragmentos de SQL y nombres de columna del listado diario de ventas,
-' Listados_Caja.2.vb). Sus valores no están en este repositorio: cada uno devuelve la cadena vacía.
+' Listados_Caja.2.vb): las consultas leen las ventas, abonos, deudas, pedidos, movimientos y gastos del esquema, y el
+' listado se escribe en la tabla informes de la base de informes (sus totales, con TipoDocumento 'Totales').
 Namespace My.Resources
     Friend Module Resources
-        Friend ReadOnly Property and8 As String = String.Empty
-        Friend ReadOnly Property And_Entrega_cta As String = String.Empty
-        Friend ReadOnly Property And_fecha As String = String.Empty
-        Friend ReadOnly Property And_tienda As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Devol1 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Devol2 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Devol3 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Entradas1 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Entradas2 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Entradas3 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Entradas4 As String = String.Empty
-        Friend ReadOnly Property And_Tienda_Entradas5 As String = String.Empty
-        Friend ReadOnly Property And_tienda_fmovi As String = String.Empty
-        Friend ReadOnly Property And_tienda_movi As String = String.Empty
-        Friend ReadOnly Property AndTerminal As String = String.Empty
-        Friend ReadOnly Property AndTerminal_Caja As String = String.Empty
-        Friend ReadOnly Property AndTerminal_canjes As String = String.Empty
-        Friend ReadOnly Property AndTerminal_devol As String = String.Empty
-        Friend ReadOnly Property AndTerminal_entradas As String = String.Empty
-        Friend ReadOnly Property AndTerminal_entregas As String = String.Empty
-        Friend ReadOnly Property AndTerminal_movi As String = String.Empty
-        Friend ReadOnly Property AndTerminal_retiradas As String = String.Empty
-        Friend ReadOnly Property AndTerminal_salidas As String = String.Empty
-        Friend ReadOnly Property AndTerminal_tickets As String = String.Empty
-        Friend ReadOnly Property AndTerminal_vales As String = String.Empty
-        Friend ReadOnly Property AndTienda As String = String.Empty
-        Friend ReadOnly Property AndTienda_Movi As String = String.Empty
-        Friend ReadOnly Property AndUp As String = String.Empty
-        Friend ReadOnly Property AutoescuelasTitulo As String = String.Empty
-        Friend ReadOnly Property Col_Caja As String = String.Empty
-        Friend ReadOnly Property Col_Cliente As String = String.Empty
-        Friend ReadOnly Property Col_Comercial As String = String.Empty
-        Friend ReadOnly Property Col_Concepto As String = String.Empty
-        Friend ReadOnly Property Col_Documento As String = String.Empty
-        Friend ReadOnly Property Col_Estado As String = String.Empty
-        Friend ReadOnly Property Col_Fecha As String = String.Empty
-        Friend ReadOnly Property Col_FechaCaja As String = String.Empty
-        Friend ReadOnly Property Col_FormaPago As String = String.Empty
-        Friend ReadOnly Property Col_Hora As String = String.Empty
-        Friend ReadOnly Property Col_Impuestos As String = String.Empty
-        Friend ReadOnly Property Col_Marca As String = String.Empty
-        Friend ReadOnly Property Col_Neto As String = String.Empty
-        Friend ReadOnly Property Col_Nombre As String = String.Empty
-        Friend ReadOnly Property Col_Ticket As String = String.Empty
-        Friend ReadOnly Property Col_TipoDocumento As String = String.Empty
-        Friend ReadOnly Property Col_Total As String = String.Empty
-        Friend ReadOnly Property Coma_Comillas As String = String.Empty
-        Friend ReadOnly Property Coma_Comillas2 As String = String.Empty
-        Friend ReadOnly Property Coma_parentesis_Estado As String = String.Empty
-        Friend ReadOnly Property ComaEstado As String = String.Empty
-        Friend ReadOnly Property ComaEstado2 As String = String.Empty
-        Friend ReadOnly Property ComaRect As String = String.Empty
-        Friend ReadOnly Property comillaAbuelo As String = String.Empty
-        Friend ReadOnly Property Compensado As String = String.Empty
-        Friend ReadOnly Property Concepto_Caja_Inicial As String = String.Empty
-        Friend ReadOnly Property Concepto_Retirada As String = String.Empty
-        Friend ReadOnly Property Concepto_Vale As String = String.Empty
-        Friend ReadOnly Property Concepto_Vale_Cliente As String = String.Empty
-        Friend ReadOnly Property defecto As String = String.Empty
-        Friend ReadOnly Property DELETEmomentaneo As String = String.Empty
-        Friend ReadOnly Property Deposito_de_dinero As String = String.Empty
-        Friend ReadOnly Property Deuda As String = String.Empty
-        Friend ReadOnly Property Deuda_Exp As String = String.Empty
-        Friend ReadOnly Property Devolucion_Factura As String = String.Empty
-        Friend ReadOnly Property Devolucion_NoFiscal As String = String.Empty
-        Friend ReadOnly Property Devolucion_Ticket As String = String.Empty
-        Friend ReadOnly Property DOCUMENTO_NO_FISCAL As String = String.Empty
-        Friend ReadOnly Property dosComillas As String = String.Empty
-        Friend ReadOnly Property Efectivo_Mostrador As String = String.Empty
-        Friend ReadOnly Property Entrega_a_cuenta As String = String.Empty
-        Friend ReadOnly Property Entrega_a_cuenta_pendiente_de_aplicar_ As String = String.Empty
-        Friend ReadOnly Property Entrega_a_cuenta_Pendientes_De_Aplicar As String = String.Empty
-        Friend ReadOnly Property espacioEntreComillas As String = String.Empty
-        Friend ReadOnly Property Etiqueta_01 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_03 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_04 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_06 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_07 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_08 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_09 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_10 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_11 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_12 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_13 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_14 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_15 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_16 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_17 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_18 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_19 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_21 As String = String.Empty
-        Friend ReadOnly Property Etiqueta_22 As String = String.Empty
-        Friend ReadOnly Property Fin_Deudas_Iniciales As String = String.Empty
-        Friend ReadOnly Property Fin_Devoluciones As String = String.Empty
-        Friend ReadOnly Property Fin_Entrega_cta As String = String.Empty
-        Friend ReadOnly Property Fin_Insert_Deuda As String = String.Empty
-        Friend ReadOnly Property Fin_Parentesis As String = String.Empty
-        Friend ReadOnly Property Fin_Rectificativas As String = String.Empty
-        Friend ReadOnly Property Fin_Retiradas As String = String.Empty
-        Friend ReadOnly Property Fin_Vales As String = String.Empty
-        Friend ReadOnly Property Fin_Vales_Cliente As String = String.Empty
-        Friend ReadOnly Property Fld_Alias As String = String.Empty
-        Friend ReadOnly Property Fld_Apellidos As String = String.Empty
-        Friend ReadOnly Property Fld_Caja As String = String.Empty
-        Friend ReadOnly Property Fld_Cantidad As String = String.Empty
-        Friend ReadOnly Property Fld_Cliente As String = String.Empty
-        Friend ReadOnly Property Fld_Cliente2 As String = String.Empty
-        Friend ReadOnly Property Fld_Comercial As String = String.Empty
-        Friend ReadOnly Property Fld_Compartida As String = String.Empty
-        Friend ReadOnly Property Fld_Compensado As String = String.Empty
-        Friend ReadOnly Property Fld_Concepto As String = String.Empty
-        Friend ReadOnly Property Fld_Descripcion As String = String.Empty
-        Friend ReadOnly Property Fld_Deuda As String = String.Empty
-        Friend ReadOnly Property Fld_DeudaRect As String = String.Empty
-        Friend ReadOnly Property Fld_Dia As String = String.Empty
-        Friend ReadOnly Property Fld_EmpleadoLinea As String = String.Empty
-        Friend ReadOnly Property Fld_EsFactura As String = String.Empty
-        Friend ReadOnly Property Fld_Estado As String = String.Empty
-        Friend ReadOnly Property Fld_EstadoDeuda As String = String.Empty
-        Friend ReadOnly Property Fld_Fecha As String = String.Empty
-        Friend ReadOnly Property Fld_FechaDoc As String = String.Empty
-        Friend ReadOnly Property Fld_Forma As String = String.Empty
-        Friend ReadOnly Property Fld_FormaPago As String = String.Empty
-        Friend ReadOnly Property Fld_Garantia As String = String.Empty
-        Friend ReadOnly Property Fld_Grupo As String = String.Empty
-        Friend ReadOnly Property Fld_Hora As String = String.Empty
-        Friend ReadOnly Property Fld_Importe As String = String.Empty
-        Friend ReadOnly Property Fld_ImporteRect As String = String.Empty
-        Friend ReadOnly Property Fld_ImporteTarjeta As String = String.Empty
-        Friend ReadOnly Property Fld_ImporteVale As String = String.Empty
-        Friend ReadOnly Property Fld_ImporteVale2 As String = String.Empty
-        Friend ReadOnly Property Fld_Iva1 As String = String.Empty
-        Friend ReadOnly Property Fld_Iva2 As String = String.Empty
-        Friend ReadOnly Property Fld_Motivo As String = String.Empty
-        Friend ReadOnly Property Fld_Movimiento As String = String.Empty
-        Friend ReadOnly Property Fld_NombreCli As String = String.Empty
-        Friend ReadOnly Property Fld_Numero As String = String.Empty
-        Friend ReadOnly Property Fld_NumeroDevolucion As String = String.Empty
-        Friend ReadOnly Property Fld_NumeroRect As String = String.Empty
-        Friend ReadOnly Property Fld_Origen As String = String.Empty
-        Friend ReadOnly Property Fld_Parcial As String = String.Empty
-        Friend ReadOnly Property Fld_Pendiente As String = String.Empty
-        Friend ReadOnly Property Fld_PendienteAplicar As String = String.Empty
-        Friend ReadOnly Property Fld_Producto As String = String.Empty
-        Friend ReadOnly Property Fld_Referencia As String = String.Empty
-        Friend ReadOnly Property Fld_Talla As String = String.Empty
-        Friend ReadOnly Property Fld_Ticket As String = String.Empty
-        Friend ReadOnly Property Fld_TipoIva As String = String.Empty
-        Friend ReadOnly Property Fld_TipoProducto As String = String.Empty
-        Friend ReadOnly Property Fld_Total As String = String.Empty
-        Friend ReadOnly Property Fld_Usuario As String = String.Empty
-        Friend ReadOnly Property Fld_Vendedor As String = String.Empty
-        Friend ReadOnly Property Fld_Vendedor2 As String = String.Empty
-        Friend ReadOnly Property FormaPago_Vale As String = String.Empty
-        Friend ReadOnly Property FormaPago_Vale_Cliente As String = String.Empty
-        Friend ReadOnly Property Gratuito As String = String.Empty
-        Friend ReadOnly Property groupBy As String = String.Empty
-        Friend ReadOnly Property groupBy_deuda_orderby_textil As String = String.Empty
-        Friend ReadOnly Property groupBy_movi As String = String.Empty
-        Friend ReadOnly Property Idioma_Defecto As String = String.Empty
-        Friend ReadOnly Property insert_caja_importe As String = String.Empty
-        Friend ReadOnly Property insert_cajas_Realizadas As String = String.Empty
-        Friend ReadOnly Property insert_coste As String = String.Empty
-        Friend ReadOnly Property insert_entradas As String = String.Empty
-        Friend ReadOnly Property insert_entrega_total_descripcion As String = String.Empty
-        Friend ReadOnly Property insert_salidas As String = String.Empty
-        Friend ReadOnly Property Insert_Tabla_deudas As String = String.Empty
-        Friend ReadOnly Property Insert_Tabla_deudas_rect As String = String.Empty
-        Friend ReadOnly Property insert_total_coste As String = String.Empty
-        Friend ReadOnly Property insert_total_ventas As String = String.Empty
-        Friend ReadOnly Property insert_unidades As String = String.Empty
-        Friend ReadOnly Property Marca_Caja_Inicial As String = String.Empty
-        Friend ReadOnly Property Marca_Deposito As String = String.Empty
-        Friend ReadOnly Property Marca_Devolucion As String = String.Empty
-        Friend ReadOnly Property Marca_Entrada As String = String.Empty
-        Friend ReadOnly Property Marca_Entrega As String = String.Empty
-        Friend ReadOnly Property Marca_Entrega_Aplicar As String = String.Empty
-        Friend ReadOnly Property Marca_Linea As String = String.Empty
-        Friend ReadOnly Property Marca_Retirada As String = String.Empty
-        Friend ReadOnly Property Marca_Salida As String = String.Empty
-        Friend ReadOnly Property Marca_Tarjeta As String = String.Empty
-        Friend ReadOnly Property Marca_Vale As String = String.Empty
-        Friend ReadOnly Property Marca_Vale_Cliente As String = String.Empty
-        Friend ReadOnly Property One_comilla As String = String.Empty
-        Friend ReadOnly Property OrderBy_Ticket As String = String.Empty
-        Friend ReadOnly Property Parenesis_Deuda_Inicial As String = String.Empty
-        Friend ReadOnly Property Parenesis_Parcialmente_compensado As String = String.Empty
-        Friend ReadOnly Property Parenesis_Pendiente_de_aplicar As String = String.Empty
-        Friend ReadOnly Property Parenesis_Pendiente_de_cobro As String = String.Empty
-        Friend ReadOnly Property Parenesis_Vale_descuento As String = String.Empty
-        Friend ReadOnly Property Parentesis_Deposito_Dinero As String = String.Empty
-        Friend ReadOnly Property Parentesis_Entrada_Caja As String = String.Empty
-        Friend ReadOnly Property Parentesis_Entrega_a_cta As String = String.Empty
-        Friend ReadOnly Property Parentesis_Importe_vale_cliente As String = String.Empty
-        Friend ReadOnly Property Parentesis_Retirada As String = String.Empty
-        Friend ReadOnly Property Parentesis_Salida_Caja As String = String.Empty
-        Friend ReadOnly Property Parentesis_Tarjetas_Regalo As String = String.Empty
-        Friend ReadOnly Property Parentesis_Vale As String = String.Empty
-        Friend ReadOnly Property Parentesis_Vale_Canjeado As String = String.Empty
-        Friend ReadOnly Property Parentesis_Vale_Cliente As String = String.Empty
-        Friend ReadOnly Property Peluquerias As String = String.Empty
-        Friend ReadOnly Property Prefijo_Deposito As String = String.Empty
-        Friend ReadOnly Property Prefijo_Devolucion As String = String.Empty
-        Friend ReadOnly Property Prefijo_Entrada As String = String.Empty
-        Friend ReadOnly Property Prefijo_Especial As String = String.Empty
-        Friend ReadOnly Property Prefijo_Tarjeta As String = String.Empty
-        Friend ReadOnly Property replace_espacio As String = String.Empty
-        Friend ReadOnly Property RestauracionTitulo As String = String.Empty
-        Friend ReadOnly Property selecionar_Tickets_Fechas As String = String.Empty
-        Friend ReadOnly Property [Select] As String = String.Empty
-        Friend ReadOnly Property Select_Caja_Inicial As String = String.Empty
-        Friend ReadOnly Property Select_Deudas_A_Cuenta As String = String.Empty
-        Friend ReadOnly Property Select_Deudas_Iniciales As String = String.Empty
-        Friend ReadOnly Property Select_deudas_rect As String = String.Empty
-        Friend ReadOnly Property Select_Devoluciones As String = String.Empty
-        Friend ReadOnly Property Select_Entradas_Caja As String = String.Empty
-        Friend ReadOnly Property Select_Entregas_pendientes_cobro As String = String.Empty
-        Friend ReadOnly Property Select_facturas_fecha As String = String.Empty
-        Friend ReadOnly Property SELECT_fmovi As String = String.Empty
-        Friend ReadOnly Property Select_Importes_Totales_2 As String = String.Empty
-        Friend ReadOnly Property Select_lin_secun_entCta As String = String.Empty
-        Friend ReadOnly Property Select_Lineas_Devolucion As String = String.Empty
-        Friend ReadOnly Property Select_MOVI As String = String.Empty
-        Friend ReadOnly Property Select_Rectificativas_Entregas As String = String.Empty
-        Friend ReadOnly Property Select_Retiradas As String = String.Empty
-        Friend ReadOnly Property Select_Salidas_Caja As String = String.Empty
-        Friend ReadOnly Property select_suma_importes As String = String.Empty
-        Friend ReadOnly Property SELECT_TEXTO_OBLIGADA_RED As String = String.Empty
-        Friend ReadOnly Property Select_Vales As String = String.Empty
-        Friend ReadOnly Property Select_Vales_Canjeados As String = String.Empty
-        Friend ReadOnly Property selectDineroDeposito As String = String.Empty
-        Friend ReadOnly Property selecterrados As String = String.Empty
-        Friend ReadOnly Property SelectFormadePago As String = String.Empty
-        Friend ReadOnly Property SelectFormadePagoDeposito As String = String.Empty
-        Friend ReadOnly Property selectTarjetasRegalo As String = String.Empty
-        Friend ReadOnly Property Separador_Devolucion As String = String.Empty
-        Friend ReadOnly Property Sql_Vale_descuento As String = String.Empty
-        Friend ReadOnly Property Talla_Defecto As String = String.Empty
-        Friend ReadOnly Property Textil As String = String.Empty
-        Friend ReadOnly Property TICKETS As String = String.Empty
-        Friend ReadOnly Property Tienda_comillaAbuelo As String = String.Empty
-        Friend ReadOnly Property Tipo_Deuda_Inicial As String = String.Empty
-        Friend ReadOnly Property Tipo_Deuda_Venta As String = String.Empty
-        Friend ReadOnly Property TipoIva_Defecto As String = String.Empty
-        Friend ReadOnly Property TipoIva_Incluido As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Coste As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Especial As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Otro As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Servicio1 As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Servicio2 As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Servicio3 As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Venta1 As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Venta2 As String = String.Empty
-        Friend ReadOnly Property TipoLinea_Venta3 As String = String.Empty
-        Friend ReadOnly Property TipoPrograma_A As String = String.Empty
-        Friend ReadOnly Property TipoPrograma_B As String = String.Empty
-        Friend ReadOnly Property TipoPrograma_C As String = String.Empty
-        Friend ReadOnly Property TipoPrograma_D As String = String.Empty
-        Friend ReadOnly Property Uno_comilla As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_01 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_02 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_03 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_04 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_05 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_06 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_07 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_08 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_09 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_10 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_11 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_12 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_13 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_14 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_15 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_16 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_17 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_18 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_19 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_20 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_21 As String = String.Empty
-        Friend ReadOnly Property Upd_Etiqueta_22 As String = String.Empty
+        Friend ReadOnly Property and8 As String = "', 'CajaDiaria', #"
+        Friend ReadOnly Property And_Entrega_cta As String = "#) OR f.numPedido IN (SELECT numDocumento FROM cabDocumentosVenta WHERE DateValue(fechaentrega) BETWEEN #"
+        Friend ReadOnly Property And_fecha As String = "# AND #"
+        Friend ReadOnly Property And_tienda As String = " AND (c.tienda = '"
+        Friend ReadOnly Property And_Tienda_Devol1 As String = " AND f.tienda = '"
+        Friend ReadOnly Property And_Tienda_Devol2 As String = "' AND EXISTS (SELECT * FROM detalle_abono d WHERE d.num_abono = f.numero AND d.tienda = '"
+        Friend ReadOnly Property And_Tienda_Devol3 As String = "') AND EXISTS (SELECT * FROM cabecera_factura v WHERE v.numero = f.num_factura AND v.tienda = '"
+        Friend ReadOnly Property And_Tienda_Entradas1 As String = " AND (m.ID_CAJA IN (SELECT Id_Caja FROM Cajas WHERE CAJ_Tienda = '"
+        Friend ReadOnly Property And_Tienda_Entradas2 As String = "' OR CAJ_TiendaOrigen = '"
+        Friend ReadOnly Property And_Tienda_Entradas3 As String = "') OR m.CONCEPTO LIKE '%"
+        Friend ReadOnly Property And_Tienda_Entradas4 As String = "%' OR m.N_FACTURA_STR LIKE '"
+        Friend ReadOnly Property And_Tienda_Entradas5 As String = "-%' OR m.N_FACTURA_STR = '"
+        Friend ReadOnly Property And_tienda_fmovi As String = " AND (f.tienda = '"
+        Friend ReadOnly Property And_tienda_movi As String = " AND (f.tienda = '"
+        Friend ReadOnly Property AndTerminal As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTerminal_Caja As String = " AND (c.terminal = '"
+        Friend ReadOnly Property AndTerminal_canjes As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTerminal_devol As String = " AND EXISTS (SELECT * FROM cabecera_factura v WHERE v.numero = f.num_factura AND v.terminal = '"
+        Friend ReadOnly Property AndTerminal_entradas As String = " AND (m.ID_CAJA = '"
+        Friend ReadOnly Property AndTerminal_entregas As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTerminal_movi As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTerminal_retiradas As String = " AND (r.ID_CAJA = '"
+        Friend ReadOnly Property AndTerminal_salidas As String = " AND (g.terminal = '"
+        Friend ReadOnly Property AndTerminal_tickets As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTerminal_vales As String = " AND (f.terminal = '"
+        Friend ReadOnly Property AndTienda As String = " AND (f.Idtienda = '"
+        Friend ReadOnly Property AndTienda_Movi As String = " AND (tienda = '"
+        Friend ReadOnly Property AndUp As String = "#, #"
+        Friend ReadOnly Property AutoescuelasTitulo As String = "AUTOESCUELA"
+        Friend ReadOnly Property Col_Caja As String = "Caja"
+        Friend ReadOnly Property Col_Cliente As String = "Cliente"
+        Friend ReadOnly Property Col_Comercial As String = "Comercial"
+        Friend ReadOnly Property Col_Concepto As String = "Concepto"
+        Friend ReadOnly Property Col_Documento As String = "Documento"
+        Friend ReadOnly Property Col_Estado As String = "Estado"
+        Friend ReadOnly Property Col_Fecha As String = "Fecha"
+        Friend ReadOnly Property Col_FechaCaja As String = "FechaCaja"
+        Friend ReadOnly Property Col_FormaPago As String = "FormaPago"
+        Friend ReadOnly Property Col_Hora As String = "Hora"
+        Friend ReadOnly Property Col_Impuestos As String = "Impuestos"
+        Friend ReadOnly Property Col_Marca As String = "Marca"
+        Friend ReadOnly Property Col_Neto As String = "Neto"
+        Friend ReadOnly Property Col_Nombre As String = "Nombre"
+        Friend ReadOnly Property Col_Ticket As String = "Ticket"
+        Friend ReadOnly Property Col_TipoDocumento As String = "TipoDocumento"
+        Friend ReadOnly Property Col_Total As String = "Total"
+        Friend ReadOnly Property Coma_Comillas As String = "', '"
+        Friend ReadOnly Property Coma_Comillas2 As String = "', '"
+        Friend ReadOnly Property Coma_parentesis_Estado As String = "#, '"
+        Friend ReadOnly Property ComaEstado As String = "', '"
+        Friend ReadOnly Property ComaEstado2 As String = "', '"
+        Friend ReadOnly Property ComaRect As String = "', '"
+        Friend ReadOnly Property comillaAbuelo As String = "')"
+        Friend ReadOnly Property Compensado As String = "Compensado"
+        Friend ReadOnly Property Concepto_Caja_Inicial As String = "Caja inicial"
+        Friend ReadOnly Property Concepto_Retirada As String = "Retirada"
+        Friend ReadOnly Property Concepto_Vale As String = "Vale descuento"
+        Friend ReadOnly Property Concepto_Vale_Cliente As String = "Vale de cliente"
+        Friend ReadOnly Property defecto As String = "Varios"
+        Friend ReadOnly Property DELETEmomentaneo As String = "DELETE FROM informes"
+        Friend ReadOnly Property Deposito_de_dinero As String = "Depósito de dinero"
+        Friend ReadOnly Property Deuda As String = "Deuda: "
+        Friend ReadOnly Property Deuda_Exp As String = "Deuda"
+        Friend ReadOnly Property Devolucion_Factura As String = "Devolución factura"
+        Friend ReadOnly Property Devolucion_NoFiscal As String = "Devolución no fiscal"
+        Friend ReadOnly Property Devolucion_Ticket As String = "Devolución ticket"
+        Friend ReadOnly Property DOCUMENTO_NO_FISCAL As String = "Documento no fiscal"
+        Friend ReadOnly Property dosComillas As String = "''"
+        Friend ReadOnly Property Efectivo_Mostrador As String = "Mostrador"
+        Friend ReadOnly Property Entrega_a_cuenta As String = "Entrega a cuenta"
+        Friend ReadOnly Property Entrega_a_cuenta_pendiente_de_aplicar_ As String = "Pendiente de aplicar"
+        Friend ReadOnly Property Entrega_a_cuenta_Pendientes_De_Aplicar As String = "Entrega a cuenta pendiente de aplicar"
+        Friend ReadOnly Property espacioEntreComillas As String = " "
+        Friend ReadOnly Property Etiqueta_01 As String = "Fecha"
+        Friend ReadOnly Property Etiqueta_03 As String = "Documento"
+        Friend ReadOnly Property Etiqueta_04 As String = "Cliente"
+        Friend ReadOnly Property Etiqueta_06 As String = "Concepto"
+        Friend ReadOnly Property Etiqueta_07 As String = "Forma de pago"
+        Friend ReadOnly Property Etiqueta_08 As String = "Estado"
+        Friend ReadOnly Property Etiqueta_09 As String = "Neto"
+        Friend ReadOnly Property Etiqueta_10 As String = "Impuestos"
+        Friend ReadOnly Property Etiqueta_11 As String = "Total"
+        Friend ReadOnly Property Etiqueta_12 As String = "Total ventas"
+        Friend ReadOnly Property Etiqueta_13 As String = "Total coste"
+        Friend ReadOnly Property Etiqueta_14 As String = "Coste"
+        Friend ReadOnly Property Etiqueta_15 As String = "Unidades"
+        Friend ReadOnly Property Etiqueta_16 As String = "Caja inicial"
+        Friend ReadOnly Property Etiqueta_17 As String = "Ventas"
+        Friend ReadOnly Property Etiqueta_18 As String = "Salidas de caja"
+        Friend ReadOnly Property Etiqueta_19 As String = "Entradas de caja"
+        Friend ReadOnly Property Etiqueta_21 As String = "Hasta"
+        Friend ReadOnly Property Etiqueta_22 As String = "Caja diaria"
+        Friend ReadOnly Property Fin_Deudas_Iniciales As String = "#) AND p.estado = 4"
+        Friend ReadOnly Property Fin_Devoluciones As String = "#)"
+        Friend ReadOnly Property Fin_Entrega_cta As String = "#))"
+        Friend ReadOnly Property Fin_Insert_Deuda As String = "')"
+        Friend ReadOnly Property Fin_Parentesis As String = "#)"
+        Friend ReadOnly Property Fin_Rectificativas As String = "#)"
+        Friend ReadOnly Property Fin_Retiradas As String = "#)"
+        Friend ReadOnly Property Fin_Vales As String = "#) AND (f.cliente IS NULL OR f.cliente = 0)"
+        Friend ReadOnly Property Fin_Vales_Cliente As String = "#) AND f.cliente > 0"
+        Friend ReadOnly Property Fld_Alias As String = "Alias"
+        Friend ReadOnly Property Fld_Apellidos As String = "Apellidos"
+        Friend ReadOnly Property Fld_Caja As String = "Caja"
+        Friend ReadOnly Property Fld_Cantidad As String = "Cantidad"
+        Friend ReadOnly Property Fld_Cliente As String = "Cliente"
+        Friend ReadOnly Property Fld_Cliente2 As String = "Cliente2"
+        Friend ReadOnly Property Fld_Comercial As String = "Comercial"
+        Friend ReadOnly Property Fld_Compartida As String = "Compartida"
+        Friend ReadOnly Property Fld_Compensado As String = "Compensado"
+        Friend ReadOnly Property Fld_Concepto As String = "Concepto"
+        Friend ReadOnly Property Fld_Descripcion As String = "Descripcion"
+        Friend ReadOnly Property Fld_Deuda As String = "Deuda"
+        Friend ReadOnly Property Fld_DeudaRect As String = "DeudaRect"
+        Friend ReadOnly Property Fld_Dia As String = "Dia"
+        Friend ReadOnly Property Fld_EmpleadoLinea As String = "EmpleadoLinea"
+        Friend ReadOnly Property Fld_EsFactura As String = "EsFactura"
+        Friend ReadOnly Property Fld_Estado As String = "Estado"
+        Friend ReadOnly Property Fld_EstadoDeuda As String = "EstadoDeuda"
+        Friend ReadOnly Property Fld_Fecha As String = "Fecha"
+        Friend ReadOnly Property Fld_FechaDoc As String = "Fecha"
+        Friend ReadOnly Property Fld_Forma As String = "Forma"
+        Friend ReadOnly Property Fld_FormaPago As String = "FormaPago"
+        Friend ReadOnly Property Fld_Garantia As String = "Garantia"
+        Friend ReadOnly Property Fld_Grupo As String = "Grupo"
+        Friend ReadOnly Property Fld_Hora As String = "Hora"
+        Friend ReadOnly Property Fld_Importe As String = "Importe"
+        Friend ReadOnly Property Fld_ImporteRect As String = "ImporteRect"
+        Friend ReadOnly Property Fld_ImporteTarjeta As String = "ImporteTarjeta"
+        Friend ReadOnly Property Fld_ImporteVale As String = "ImporteVale"
+        Friend ReadOnly Property Fld_ImporteVale2 As String = "ImporteVale2"
+        Friend ReadOnly Property Fld_Iva1 As String = "Iva1"
+        Friend ReadOnly Property Fld_Iva2 As String = "Iva2"
+        Friend ReadOnly Property Fld_Motivo As String = "Motivo"
+        Friend ReadOnly Property Fld_Movimiento As String = "Movimiento"
+        Friend ReadOnly Property Fld_NombreCli As String = "NombreCli"
+        Friend ReadOnly Property Fld_Numero As String = "Numero"
+        Friend ReadOnly Property Fld_NumeroDevolucion As String = "NumeroDevolucion"
+        Friend ReadOnly Property Fld_NumeroRect As String = "NumeroRect"
+        Friend ReadOnly Property Fld_Origen As String = "Origen"
+        Friend ReadOnly Property Fld_Parcial As String = "Parcial"
+        Friend ReadOnly Property Fld_Pendiente As String = "Pendiente"
+        Friend ReadOnly Property Fld_PendienteAplicar As String = "PendienteAplicar"
+        Friend ReadOnly Property Fld_Producto As String = "Producto"
+        Friend ReadOnly Property Fld_Referencia As String = "Referencia"
+        Friend ReadOnly Property Fld_Talla As String = "Talla"
+        Friend ReadOnly Property Fld_Ticket As String = "Ticket"
+        Friend ReadOnly Property Fld_TipoIva As String = "TipoIva"
+        Friend ReadOnly Property Fld_TipoProducto As String = "TipoProducto"
+        Friend ReadOnly Property Fld_Total As String = "Total"
+        Friend ReadOnly Property Fld_Usuario As String = "Usuario"
+        Friend ReadOnly Property Fld_Vendedor As String = "Vendedor"
+        Friend ReadOnly Property Fld_Vendedor2 As String = "Vendedor2"
+        Friend ReadOnly Property FormaPago_Vale As String = "Vale"
+        Friend ReadOnly Property FormaPago_Vale_Cliente As String = "Vale cliente"
+        Friend ReadOnly Property Gratuito As String = "Gratuito"
+        Friend ReadOnly Property groupBy As String = "' OR f.PAV_Tienda = '"
+        Friend ReadOnly Property groupBy_deuda_orderby_textil As String = " ORDER BY f.numero"
+        Friend ReadOnly Property groupBy_movi As String = " ORDER BY f.numero"
+        Friend ReadOnly Property Idioma_Defecto As String = "Español"
+        Friend ReadOnly Property insert_caja_importe As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Ventas', "
+        Friend ReadOnly Property insert_cajas_Realizadas As String = "INSERT INTO ListadosConsulta (Empresa, Espacio, Listado, Desde, Hasta) VALUES ('"
+        Friend ReadOnly Property insert_coste As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Coste', "
+        Friend ReadOnly Property insert_entradas As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Entradas de caja', "
+        Friend ReadOnly Property insert_entrega_total_descripcion As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Caja inicial', "
+        Friend ReadOnly Property insert_salidas As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Salidas de caja', "
+        Friend ReadOnly Property Insert_Tabla_deudas As String = "INSERT INTO informes (Fecha, Documento, Nombre, Concepto, Comercial, Estado, FormaPago, TipoDocumento) VALUES (#"
+        Friend ReadOnly Property Insert_Tabla_deudas_rect As String = "INSERT INTO informes (Fecha, Ticket, Nombre, Documento, Comercial, Total, Concepto) VALUES ('"
+        Friend ReadOnly Property insert_total_coste As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Total coste', "
+        Friend ReadOnly Property insert_total_ventas As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Total ventas', "
+        Friend ReadOnly Property insert_unidades As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Unidades', "
+        Friend ReadOnly Property Marca_Caja_Inicial As String = "I"
+        Friend ReadOnly Property Marca_Deposito As String = "P"
+        Friend ReadOnly Property Marca_Devolucion As String = "D"
+        Friend ReadOnly Property Marca_Entrada As String = "N"
+        Friend ReadOnly Property Marca_Entrega As String = "E"
+        Friend ReadOnly Property Marca_Entrega_Aplicar As String = "A"
+        Friend ReadOnly Property Marca_Linea As String = "L"
+        Friend ReadOnly Property Marca_Retirada As String = "R"
+        Friend ReadOnly Property Marca_Salida As String = "S"
+        Friend ReadOnly Property Marca_Tarjeta As String = "T"
+        Friend ReadOnly Property Marca_Vale As String = "V"
+        Friend ReadOnly Property Marca_Vale_Cliente As String = "C"
+        Friend ReadOnly Property One_comilla As String = "'"
+        Friend ReadOnly Property OrderBy_Ticket As String = " ORDER BY Ticket"
+        Friend ReadOnly Property Parenesis_Deuda_Inicial As String = "(Deuda inicial) "
+        Friend ReadOnly Property Parenesis_Parcialmente_compensado As String = " (Parcialmente compensado)"
+        Friend ReadOnly Property Parenesis_Pendiente_de_aplicar As String = "(Pendiente de aplicar)"
+        Friend ReadOnly Property Parenesis_Pendiente_de_cobro As String = "(Pendiente de cobro)"
+        Friend ReadOnly Property Parenesis_Vale_descuento As String = " (Vale descuento)"
+        Friend ReadOnly Property Parentesis_Deposito_Dinero As String = "(Depósito de dinero)"
+        Friend ReadOnly Property Parentesis_Entrada_Caja As String = "(Entrada de caja)"
+        Friend ReadOnly Property Parentesis_Entrega_a_cta As String = "(Entrega a cuenta)"
+        Friend ReadOnly Property Parentesis_Importe_vale_cliente As String = " x "
+        Friend ReadOnly Property Parentesis_Retirada As String = "(Retirada)"
+        Friend ReadOnly Property Parentesis_Salida_Caja As String = "(Salida de caja)"
+        Friend ReadOnly Property Parentesis_Tarjetas_Regalo As String = "(Tarjeta regalo)"
+        Friend ReadOnly Property Parentesis_Vale As String = "(Vale)"
+        Friend ReadOnly Property Parentesis_Vale_Canjeado As String = "(Vale canjeado)"
+        Friend ReadOnly Property Parentesis_Vale_Cliente As String = "(Vale de cliente)"
+        Friend ReadOnly Property Peluquerias As String = "PELUQUERIA"
+        Friend ReadOnly Property Prefijo_Deposito As String = "D-"
+        Friend ReadOnly Property Prefijo_Devolucion As String = "Devolución: "
+        Friend ReadOnly Property Prefijo_Entrada As String = "Entrada: "
+        Friend ReadOnly Property Prefijo_Especial As String = "Especial: "
+        Friend ReadOnly Property Prefijo_Tarjeta As String = "T-"
+        Friend ReadOnly Property replace_espacio As String = "', '"
+        Friend ReadOnly Property RestauracionTitulo As String = "RESTAURANTE"
+        Friend ReadOnly Property selecionar_Tickets_Fechas As String = "SELECT f.fechaventa AS Dia, f.terminal AS Caja, Format(f.fechaventa, 'hh:nn') AS Hora, Trim(c.Nombre & ' ' & c.Apellidos) AS Cliente2 FROM cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente WHERE (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property [Select] As String = "SELECT f.fecha AS Fecha, f.fecha AS Dia, f.codigoPedven AS Ticket, f.numPedido AS Numero, f.codigo AS Cliente, '' AS Alias, '' AS Comercial, '' AS Vendedor, '' AS FormaPago, f.tipoventa AS Estado, IIf(f.Facturav = 'S', 0, IIf(IsNull(f.VTotal), 0, f.VTotal)) AS PendienteAplicar FROM pedidosventa f WHERE ((DateValue(f.fecha) BETWEEN #"
+        Friend ReadOnly Property Select_Caja_Inicial As String = "SELECT e.Nombre AS Usuario, c.importe AS Importe FROM caja_inicial c LEFT JOIN Empleados e ON e.Codigo = c.empleado WHERE Format(c.fecha, 'dd/mm/yyyy') = '"
+        Friend ReadOnly Property Select_Deudas_A_Cuenta As String = "SELECT f.fechaventa AS Fecha, f.numero AS Referencia, c.Nombre AS NombreCli, c.Apellidos AS Apellidos, fp.nombre AS Motivo, e.Nombre AS Comercial, '' AS Garantia, p.importe AS Deuda, p.estado AS EstadoDeuda, (SELECT Sum(a.total) FROM cabecera_abono a WHERE a.num_factura = f.numero) AS DeudaRect FROM (((cabecera_factura f INNER JOIN cabecera_pago p ON p.num_factura = f.numero) LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago WHERE (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Deudas_Iniciales As String = "SELECT f.fechaventa AS Fecha, f.numero AS Referencia, c.Nombre AS NombreCli, c.Apellidos AS Apellidos, fp.nombre AS Motivo, e.Nombre AS Comercial, '' AS Garantia, p.importe AS Deuda, p.estado AS EstadoDeuda, (SELECT Sum(a.total) FROM cabecera_abono a WHERE a.num_factura = f.numero) AS DeudaRect FROM (((cabecera_factura f INNER JOIN cabecera_pago p ON p.num_factura = f.numero) LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago WHERE (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_deudas_rect As String = "SELECT f.fechaventa AS Fecha, f.numero AS NumeroDevolucion, c.Nombre AS NombreCli, c.Apellidos AS Apellidos, e.Nombre AS Comercial, f.total AS ImporteRect, p.importe AS Deuda FROM ((cabecera_abono f INNER JOIN cabecera_pago p ON p.num_factura = f.num_factura) LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado WHERE (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Devoluciones As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.num_factura AS Numero, f.numero AS NumeroDevolucion, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, fp.nombre AS FormaPago, 0 AS Estado, IIf(f.impuestoincluido, 'Incluido', 'Desglosado') AS TipoIva, False AS EsFactura FROM (cabecera_abono f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN formapago fp ON fp.codigo = f.pago WHERE f.pago > 0 AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Entradas_Caja As String = "SELECT m.FECHA_MOV_CAJA AS Dia, m.ID_CAJA AS Movimiento, m.N_FACTURA_STR AS Origen, '' AS Alias, m.CONCEPTO AS Motivo, 'Efectivo' AS Forma, '' AS Grupo, m.IMPORTE AS Importe, '' AS Usuario FROM MOVIMIENTO_CAJA m WHERE m.ENTRADA_CAJA = True AND (DateValue(m.FECHA_MOV_CAJA) BETWEEN #"
+        Friend ReadOnly Property Select_Entregas_pendientes_cobro As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.numero AS Numero, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, fp.nombre AS FormaPago, 0 AS Pendiente, f.pagoValeDescuento AS Compensado, 0 AS Parcial, IIf(IsNull(p.estado), 0, p.estado) AS Estado, IIf(IsNull(f.total), 0, f.total) AS Total, IIf(IsNull(f.impuesto), 0, f.impuesto) AS Iva1, IIf(IsNull(f.recargo), 0, f.recargo) AS Iva2, '' AS Descripcion FROM (((cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago) LEFT JOIN cabecera_pago p ON p.num_factura = f.numero WHERE p.estado = 0 AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_facturas_fecha As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.numero AS Numero, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, fp.nombre AS FormaPago, 0 AS Pendiente, f.pagoValeDescuento AS Compensado, 0 AS Parcial, IIf(IsNull(p.estado), 0, p.estado) AS Estado, IIf(IsNull(f.total), 0, f.total) AS Total, IIf(IsNull(f.impuesto), 0, f.impuesto) AS Iva1, IIf(IsNull(f.recargo), 0, f.recargo) AS Iva2, '' AS Descripcion FROM (((cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago) LEFT JOIN cabecera_pago p ON p.num_factura = f.numero WHERE p.estado = 1 AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property SELECT_fmovi As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.numero AS Numero, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, fp.nombre AS FormaPago, 0 AS Pendiente, f.pagoValeDescuento AS Compensado, 0 AS Parcial, IIf(IsNull(p.estado), 0, p.estado) AS Estado, IIf(IsNull(f.total), 0, f.total) AS Total, IIf(IsNull(f.impuesto), 0, f.impuesto) AS Iva1, IIf(IsNull(f.recargo), 0, f.recargo) AS Iva2, '' AS Descripcion FROM (((cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago) LEFT JOIN cabecera_pago p ON p.num_factura = f.numero WHERE p.estado = 0 AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Importes_Totales_2 As String = "INSERT INTO informes (TipoDocumento, Numerico1, Concepto) SELECT 'Totales', Sum(Total), ('"
+        Friend ReadOnly Property Select_lin_secun_entCta As String = "SELECT 1 AS Cantidad, l.descripcion AS Descripcion, '' AS EmpleadoLinea, 0 AS Compartida, l.codarticulo AS Producto, 'P' AS TipoProducto, IIf(IsNull(l.total), 0, l.total) AS Total, 0 AS Iva1, 0 AS Iva2, NULL AS Talla FROM lpedidosventa l WHERE l.codPedVen = "
+        Friend ReadOnly Property Select_Lineas_Devolucion As String = "SELECT d.producto AS Descripcion, d.nombreempleado AS EmpleadoLinea, IIf(IsNull(d.impuesto), 0, d.impuesto) AS Iva1, IIf(IsNull(d.impuesto_2), 0, d.impuesto_2) AS Iva2, IIf(IsNull(d.precio), 0, d.precio) AS Total, d.tipo_venta AS TipoProducto, d.unidades AS Cantidad, d.codigo AS Producto, d.codproductotextil AS Talla FROM detalle_abono d WHERE d.num_abono = "
+        Friend ReadOnly Property Select_MOVI As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.numero AS Numero, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, fp.nombre AS FormaPago, 0 AS Pendiente, f.pagoValeDescuento AS Compensado, 0 AS Parcial, IIf(IsNull(p.estado), 0, p.estado) AS Estado, IIf(IsNull(f.total), 0, f.total) AS Total, IIf(IsNull(f.impuesto), 0, f.impuesto) AS Iva1, IIf(IsNull(f.recargo), 0, f.recargo) AS Iva2, '' AS Descripcion FROM (((cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado) LEFT JOIN formapago fp ON fp.codigo = f.pago) LEFT JOIN cabecera_pago p ON p.num_factura = f.numero WHERE (p.estado IS NULL OR p.estado <> 0) AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Rectificativas_Entregas As String = "SELECT f.fechaventa AS Dia, f.numero AS NumeroRect, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, IIf(IsNull(f.total), 0, f.total) AS Importe FROM (cabecera_abono f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado WHERE (f.pago IS NULL OR f.pago = 0) AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Retiradas As String = "SELECT r.FECHA_MOV_CAJA AS Dia, '' AS Usuario, r.IMPORTE AS Importe FROM MOVIMIENTO_CAJA r WHERE r.ENTRADA_CAJA = False AND (DateValue(r.FECHA_MOV_CAJA) BETWEEN #"
+        Friend ReadOnly Property Select_Salidas_Caja As String = "SELECT g.fecha AS Dia, g.motivo AS Concepto, e.Nombre AS Usuario, g.importe AS Importe FROM gastos g LEFT JOIN Empleados e ON e.Codigo = g.empleado WHERE (DateValue(g.fecha) BETWEEN #"
+        Friend ReadOnly Property select_suma_importes As String = "INSERT INTO informes (TipoDocumento, Concepto, Numerico1) SELECT 'Totales', 'Total caja', Sum(Total) FROM informes"
+        Friend ReadOnly Property SELECT_TEXTO_OBLIGADA_RED As String = "SELECT * FROM informes"
+        Friend ReadOnly Property Select_Vales As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, f.pagoValeDescuento AS ImporteVale, f.pagoValeDescuento AS ImporteVale2 FROM (cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado WHERE f.pagoValeDescuento > 0 AND f.pagoValeDescuento < f.total AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property Select_Vales_Canjeados As String = "SELECT f.fechaventa AS Fecha, f.numero AS Ticket, f.cliente AS Cliente, Trim(c.Nombre & ' ' & c.Apellidos) AS Alias, e.Nombre AS Vendedor, f.pagoValeDescuento AS ImporteVale, f.pagoValeDescuento AS ImporteVale2 FROM (cabecera_factura f LEFT JOIN CLIENTES c ON c.Codigo = f.cliente) LEFT JOIN Empleados e ON e.Codigo = f.empleado WHERE f.pagoValeDescuento > 0 AND f.pagoValeDescuento >= f.total AND (DateValue(f.fechaventa) BETWEEN #"
+        Friend ReadOnly Property selectDineroDeposito As String = "#) ORDER BY Numero"
+        Friend ReadOnly Property selecterrados As String = "SELECT * FROM informes"
+        Friend ReadOnly Property SelectFormadePago As String = "SELECT Fecha, Numero AS Ticket, Numero, '' AS Cliente, '' AS Alias, '' AS Vendedor2, 0 AS Estado, Importe AS ImporteTarjeta FROM Facturas_TarjetaRegalo WHERE (DateValue(Fecha) BETWEEN #"
+        Friend ReadOnly Property SelectFormadePagoDeposito As String = "SELECT Fecha, Numero AS Ticket, Numero, '' AS Cliente, '' AS Alias, '' AS Vendedor2, 0 AS Estado, Importe AS ImporteTarjeta FROM Facturas_DineroDeposito WHERE (DateValue(Fecha) BETWEEN #"
+        Friend ReadOnly Property selectTarjetasRegalo As String = "#) ORDER BY Numero"
+        Friend ReadOnly Property Separador_Devolucion As String = "/"
+        Friend ReadOnly Property Sql_Vale_descuento As String = "#) AND p.estado <> 4 AND (f.pagoValeDescuento IS NULL OR f.pagoValeDescuento = 0)"
+        Friend ReadOnly Property Talla_Defecto As String = "0"
+        Friend ReadOnly Property Textil As String = "TEXTIL"
+        Friend ReadOnly Property TICKETS As String = "Ticket"
+        Friend ReadOnly Property Tienda_comillaAbuelo As String = " AND (f.tienda = '"
+        Friend ReadOnly Property Tipo_Deuda_Inicial As String = "Deuda inicial"
+        Friend ReadOnly Property Tipo_Deuda_Venta As String = "Deuda venta"
+        Friend ReadOnly Property TipoIva_Defecto As String = "Incluido"
+        Friend ReadOnly Property TipoIva_Incluido As String = "Incluido"
+        Friend ReadOnly Property TipoLinea_Coste As String = "C"
+        Friend ReadOnly Property TipoLinea_Especial As String = "E"
+        Friend ReadOnly Property TipoLinea_Otro As String = "O"
+        Friend ReadOnly Property TipoLinea_Servicio1 As String = "S"
+        Friend ReadOnly Property TipoLinea_Servicio2 As String = "B"
+        Friend ReadOnly Property TipoLinea_Servicio3 As String = "K"
+        Friend ReadOnly Property TipoLinea_Venta1 As String = "P"
+        Friend ReadOnly Property TipoLinea_Venta2 As String = "PT"
+        Friend ReadOnly Property TipoLinea_Venta3 As String = "PM"
+        Friend ReadOnly Property TipoPrograma_A As String = "TALLACOLOR"
+        Friend ReadOnly Property TipoPrograma_B As String = "ZAPATERIA"
+        Friend ReadOnly Property TipoPrograma_C As String = "TPV-StockTex"
+        Friend ReadOnly Property TipoPrograma_D As String = "PAPELERIA"
+        Friend ReadOnly Property Uno_comilla As String = "'"
+        Friend ReadOnly Property Upd_Etiqueta_01 As String = "UPDATE informes SET Texto1 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_02 As String = "UPDATE informes SET Texto2 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_03 As String = "UPDATE informes SET Texto3 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_04 As String = "UPDATE informes SET Texto4 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_05 As String = "UPDATE informes SET Texto5 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_06 As String = "UPDATE informes SET Texto6 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_07 As String = "UPDATE informes SET Texto7 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_08 As String = "UPDATE informes SET Texto8 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_09 As String = "UPDATE informes SET Texto9 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_10 As String = "UPDATE informes SET Texto10 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_11 As String = "UPDATE informes SET Texto11 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_12 As String = "UPDATE informes SET Texto12 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_13 As String = "UPDATE informes SET Texto13 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_14 As String = "UPDATE informes SET Texto14 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_15 As String = "UPDATE informes SET Texto15 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_16 As String = "UPDATE informes SET Texto16 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_17 As String = "UPDATE informes SET Texto17 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_18 As String = "UPDATE informes SET Texto18 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_19 As String = "UPDATE informes SET Texto19 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_20 As String = "UPDATE informes SET Texto20 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_21 As String = "UPDATE informes SET Texto21 = ('"
+        Friend ReadOnly Property Upd_Etiqueta_22 As String = "UPDATE informes SET Texto22 = ('"
         ' De los listados de ventas (Listados_Ventas.23, .25, .36).
-        Friend ReadOnly Property SQLAuxiliar_SelTodos As String = String.Empty
-        Friend ReadOnly Property DT_Trabajo As String = String.Empty
-        Friend ReadOnly Property Listados As String = String.Empty
+        Friend ReadOnly Property SQLAuxiliar_SelTodos As String = "SELECT * FROM Auxiliar"
+        Friend ReadOnly Property DT_Trabajo As String = "SELECT * FROM Trabajo"
+        Friend ReadOnly Property Listados As String = "Listados_Caja_Ventas.ListadoVentasEliminadas.rdlc"
     End Module
 End Namespace

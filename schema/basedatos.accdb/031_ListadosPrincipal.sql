@@ -24,3 +24,8 @@ CREATE TABLE IF NOT EXISTS impresoraterminal (codigo INTEGER, zonaimpresion INTE
 CREATE TABLE IF NOT EXISTS varios_param (param TEXT, valor TEXT);
 CREATE TABLE IF NOT EXISTS opciones_terminal (terminal TEXT, identificador TEXT);
 CREATE TABLE IF NOT EXISTS detalle_precio (identificador INTEGER, producto INTEGER, precio REAL);
+-- The translations of the listings' captions (Principal.traducirTexto reads traduccion by caption and numbers new ones by
+-- identificador): the same table as 008's languages, with its other column set.
+ALTER TABLE Traducciones ADD COLUMN identificador INTEGER;
+ALTER TABLE Traducciones ADD COLUMN caption TEXT;
+ALTER TABLE Traducciones ADD COLUMN traduccion TEXT;
