@@ -21,3 +21,15 @@ Public Class frmGrafico
         ReportViewer1.RefreshReport()
     End Sub
 End Class
+
+''' <summary>Si el listado deja algo que enseñar: alguna tabla de la base de informes con filas, las que el visor
+''' (frmGrafico) da al informe. Los listados de caja y ventas llenan cada uno sus tablas, no solo la tabla informes.</summary>
+Friend Module VisorInformes
+    Friend Function HayDatos(bdInformes As Utilidades.ConexionBD) As Boolean
+        For Each tabla As DataRow In bdInformes._conexion.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, {Nothing, Nothing, Nothing, "TABLE"}).Rows
+            Dim datos As DataTable = bdInformes.ConsultaBD_DataTable("select * from [" & tabla("TABLE_NAME") & "]")
+            If datos IsNot Nothing AndAlso datos.Rows.Count > 0 Then Return True
+        Next
+        Return False
+    End Function
+End Module

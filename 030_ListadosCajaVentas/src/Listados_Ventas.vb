@@ -177,7 +177,7 @@ Partial Public Class Listados_Ventas
         resultEspera = fEspera.ShowDialog()
 
         ' When there is no data, a notice is shown instead of an empty report.
-        If Principal.HayDatos(bdInformes) = True Then
+        If HayDatos(bdInformes) = True Then
             Dim f As New frmGrafico(conexionInformes)
             f.ReportViewer1.LocalReport.ReportEmbeddedResource = rpt
             ' An empty printer name keeps the viewer's default printer.

@@ -38,11 +38,6 @@ Public Class ListadosCajaVentasTpvTests
     Public Sub MenuListados_DosDeVentasYUnoDeCajaMuestranLasVentasDelPeriodo()
         Dim f = Inicio.Programa.AbrirParte("Listados", cn)
         f.Show()
-        ' Los visores de 030 se abren si la tabla informes tiene filas (HayDatos de 026): las de un listado anterior.
-        Using inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Application.StartupPath, "Informes.accdb"))
-            inf.Open()
-            Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
-        End Using
 
         Pulsar(f, "cmdResumenContable")
         Dim resumen = Tabla("EncabFacSinListar")
@@ -71,7 +66,6 @@ Public Class ListadosCajaVentasTpvTests
         End Using
         Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
         inf.Open()
-        Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
         Dim antes = ReportViewer.Mostrados.Count
 
         Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "mindtrip", False)
@@ -90,7 +84,6 @@ Public Class ListadosCajaVentasTpvTests
                  "INSERT INTO Temporadas (Codigo, Temporada) VALUES (2, 'Verano')")
         Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
         inf.Open()
-        Call New OleDb.OleDbCommand("INSERT INTO informes (Texto1) VALUES ('anterior')", inf).ExecuteNonQuery()
 
         Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
         listado.CrearListadoVentasXTemporadas(#3/1/2024#, #3/31/2024#, False, "")
