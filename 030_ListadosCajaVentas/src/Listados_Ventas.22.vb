@@ -56,7 +56,7 @@ Partial Public Class Listados_Ventas
 
         ' codCliente is added without quotes, so it has to be a numeric code. The dates are
         ' written with formatoFecha.
-        sql = Traduccion.traduccion.facturasClientesFechas & Format(Desde, formatoFecha) & Traduccion.traduccion.y & Format(Hasta, formatoFecha) & " AND facturas.Cliente = " & codCliente
+        sql = Traduccion.traduccion.facturasClientesFechas & Format(Desde, formatoFecha) & Traduccion.traduccion.y & Format(Hasta, formatoFecha) & "# AND facturas.Cliente = " & codCliente
         If tiendaSel <> "" Then sql = sql & Traduccion.traduccion.tiendaFacturas & tiendaFiltro & Traduccion.traduccion.tiendaEspeciales & tiendaFiltro & Traduccion.traduccion.tiendaLineas & tiendaFiltro & Traduccion.traduccion.tiendaFormasPago & tiendaFiltro & "'"
 
         ' F keeps only Tipo_Factura values starting with Factura, and A only those starting with
@@ -175,7 +175,7 @@ Partial Public Class Listados_Ventas
         dr.Close()
 
 
-        sql = Traduccion.traduccion.seleccionaDeudas1 & Format(Desde, formatoFecha) & Traduccion.traduccion.y & Format(Hasta, formatoFecha) & " AND facturas.Cliente = " & codCliente
+        sql = Traduccion.traduccion.seleccionaDeudas1 & Format(Desde, formatoFecha) & Traduccion.traduccion.y & Format(Hasta, formatoFecha) & "# AND facturas.Cliente = " & codCliente
         ' The debt query gets neither the payment-form shop fragment nor a tipoventa filter.
         If tiendaSel <> "" Then sql = sql & Traduccion.traduccion.tiendaFacturas & tiendaFiltro & Traduccion.traduccion.tiendaEspeciales & tiendaFiltro & Traduccion.traduccion.tiendaLineas & tiendaFiltro & "'"
         sql = sql & " ORDER BY facturas.Cliente, lineasfactura.codigo"
