@@ -103,4 +103,27 @@ Public Class ListadosCajaYVentasTests
 
         Assert.Equal({"1 1 Venta 1 Ana R. 1 12.1", "2 2 Venta 2 Ana R. 2 30"}, Filas(t.Select("TipoLinea IS NULL").CopyToDataTable(), "Registro_", "Documento", "Concepto", "Iniciales", "Texto", "Cantidad"))
     End Sub
+
+    ' El histórico de un cliente: sus facturas del periodo, con su forma de pago y sus totales, no las de otro cliente ni las
+    ' de fuera del periodo.
+    <Fact>
+    Public Sub HistoricoXClientes_ListaLasFacturasDelClienteEnElPeriodo()
+        Ejecutar("INSERT INTO formasPago (Codigo, descripcion) VALUES (1, 'F')", "INSERT INTO ARTICULOS (IDARTICULO, Tipo_Produ) VALUES (5, 1)")
+        For Each f In {(10, 1, "#03/14/2024#", 12.1), (11, 2, "#03/14/2024#", 50), (12, 1, "#04/20/2024#", 99)}
+            Ejecutar($"INSERT INTO FACTURAS (Numero, Cliente, Tienda, Fecha, Tipo_Factura, FormaPago, Iva, Rec_Eq) VALUES ({f.Item1}, {f.Item2}, 'T1', {f.Item3}, 'Factura', 1, 2.1, 0)",
+                     $"INSERT INTO lineasfactura (Factura, codigo, Concepto, Cantidad, Subtotal, Empleado) VALUES ({f.Item1}, 5, 'Corte', 1, {f.Item4.ToString(Globalization.CultureInfo.InvariantCulture)}, 'Ana')")
+        Next
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoHistoricoXClientes(#3/14/2024#, #3/15/2024#, True, "", 1, "", "")
+
+        inf.Close()
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+        Dim t = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "ListadoHistoricoClientes").Value, DataTable)
+        Assert.Equal({"10 Luis Gil Corte Efectivo 12.1"}, Filas(t.Select("cuenta <> 'Totales'").CopyToDataTable(), "idF", "nombre", "concepto", "formapago", "totalmasimpuesto"))
+        Assert.Equal(12.1, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Efectivo'")(0)("totalmasimpuesto")), 4)
+    End Sub
 End Class
