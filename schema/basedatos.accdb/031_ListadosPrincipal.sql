@@ -28,3 +28,8 @@ CREATE TABLE IF NOT EXISTS detalle_precio (identificador INTEGER, producto INTEG
 CREATE TABLE IF NOT EXISTS cierre_caja (fecha DATETIME, hora DATETIME, numcierrecaja INTEGER, nom_empleado TEXT, recuento REAL, tarjeta REAL, caja REAL);
 CREATE TABLE IF NOT EXISTS pedidos (cod INTEGER, fecha DATETIME, Proveedor INTEGER);
 CREATE TABLE IF NOT EXISTS PedidosDet (pedido INTEGER, producto INTEGER, coste REAL, unidades REAL);
+-- The translations of the listings' captions (Principal.traducirTexto reads traduccion by caption and numbers new ones by
+-- identificador): the same table as 008's languages, with its other column set.
+ALTER TABLE Traducciones ADD COLUMN identificador INTEGER;
+ALTER TABLE Traducciones ADD COLUMN caption TEXT;
+ALTER TABLE Traducciones ADD COLUMN traduccion TEXT;
