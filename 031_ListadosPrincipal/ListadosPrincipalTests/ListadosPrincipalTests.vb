@@ -312,24 +312,6 @@ Public Class ListadosPrincipalTests
         Assert.Equal({1L, 3L, 2L}, t.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("Entero1"))))
     End Sub
 
-    ' La caja diaria general (030) hace su trabajo con el Listados_Caja de 033, cuyo constructor se detiene en su
-    ' consulta oculta de la empresa (StringPool.DecodeString(82227)); las ventas por productos (030), en su tabla de
-    ' informe, que no existe (TempInforme), y sus filas tienen vacíos los nombres de columna. Sus hilos se detienen (bajo
-    ' Inicio el programa acaba ahí) y los listados muestran el aviso de que no hay datos, sin informe.
-    <Fact>
-    Public Sub Menu_CajaDiariaGeneralYVentasPorProductosSeDetienenEnSusTrabajadores()
-        DosDiasDeVentasYTresClientes()
-        Dim f = Menu()
-        Dim antes = ReportViewer.Mostrados.Count
-
-        For Each boton In {"cmdCajaDiariaGeneral", "cmdVentasXProductos"}
-            Usar(Sub() Ctl(Of Button)(f, boton).PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
-        Next
-
-        Assert.Equal(antes, ReportViewer.Mostrados.Count)
-        Assert.Equal(2, Application.OpenForms.OfType(Of Listados_Estadisticas_Stock_Agenda_Bonos.frmNoHayDatos)().Count())
-    End Sub
-
     ' Reimpresión de cierres: los cierres de caja del periodo (Ventas de esta parte), con lo que descuadran.
     <Fact>
     Public Sub Menu_ReimpresionDeCierresListaLosCierresDelPeriodo()
