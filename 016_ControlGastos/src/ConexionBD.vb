@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-Public Class ConexionBD
+Partial Public Class ConexionBD
     Property _conexion As OleDbConnection
     Private SeparadorDecimales As String
     Private esAccess As Boolean = False
@@ -167,7 +167,7 @@ Public Class ConexionBD
         End If
         Return numRecords
     End Function
-    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "")
+    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional Migracion As Boolean = False, Optional ByVal condicion As String = "")
         Dim Pos As Integer
         Dim Campos As String = "("
         Dim campos_separados() As String
@@ -213,7 +213,7 @@ Public Class ConexionBD
             If Migracion Then Migra_Instrucciones(Valores, tienda)
         End If
     End Sub
-    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "", Optional GeneraIncidencia As Boolean = False, Optional CodIncidencia As String = "", Optional DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
+    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional Migracion As Boolean = False, Optional ByVal condicion As String = "", Optional GeneraIncidencia As Boolean = False, Optional CodIncidencia As String = "", Optional DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
         Dim Pos As Integer
         Dim Campos As String = "("
         Dim Campos_update() As String

@@ -6,13 +6,6 @@ Partial Public Class ConexionBD
     Dim ConsultaBD_Multiusuario As Boolean
     Dim nombreBD_str As String
 
-    ''' <summary>El nombre de la base de datos, que 043 antepone a sus tablas (nombre.dbo.tabla).</summary>
-    Public ReadOnly Property sTabla1 As String
-        Get
-            Return nombreBD_str
-        End Get
-    End Property
-
 #Region "C.R.U.D."
 
     Public Sub New(ByVal Conexion As OleDb.OleDbConnection)
@@ -210,7 +203,7 @@ Partial Public Class ConexionBD
 
     End Function
 
-    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional ByVal Migracion As Boolean = False, Optional ByVal condicion As String = "")
+    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim consulta2 As String = StringResource.ReadString(5343)
         Dim DatosDesglosados() As String
         Dim Campos_Orig() As String
@@ -260,7 +253,7 @@ Partial Public Class ConexionBD
         End If
     End Sub
 
-    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional ByVal Migracion As Boolean = False, Optional ByVal condicion As String = "", Optional ByVal GeneraIncidencia As Boolean = False, Optional ByVal CodIncidencia As String = "", Optional ByVal DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
+    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, ByVal Migracion As Boolean, Optional ByVal condicion As String = "", Optional ByVal GeneraIncidencia As Boolean = False, Optional ByVal CodIncidencia As String = "", Optional ByVal DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
         Dim consulta2 As String = StringResource.ReadString(5343)
         Dim DatosDesglosados() As String
         Dim Campos_Orig() As String
@@ -587,47 +580,6 @@ Partial Public Class ConexionBD
 
     End Sub
 
-    Public Sub GuardarIncidenciaModificacionEliminacion(ByVal Tabla As String, ByVal condicion As String, ByVal dato1_anterior As String, ByVal dato1_nuevo As String, ByVal codigoIncidencia As String, ByVal codEmpleado_Autor As Long, Optional ByVal textolibreincidencia As String = "")
-        Dim consulta As String = ""
-        Dim dato1 As String = ""
-        Dim dato2 As String = ""
-        Dim dato3 As String = ""
-        Dim dato4 As String = ""
-        Dim dato5 As String = ""
-        Dim desc1 As String = ""
-        Dim dato1_str As String = ""
-        Dim dato1_nuevo_str As String = ""
-        Dim descripcion_str As String = ""
-
-        consulta = ""
-
-        Dim numero_incidencia As Long = GetNextIncidenceNumber(codigoIncidencia, condicion)
-        consulta = StringResource.ReadString(6528) & Date.Now.ToShortDateString & StringResource.ReadString(6440) & Date.Now.ToShortTimeString & StringResource.ReadString(5979) &
-            codigoIncidencia & StringResource.ReadString(5376) & Tabla & StringResource.ReadString(6440) &
-            Replace(condicion, StringResource.ReadString(516), StringResource.ReadString(2848)) & StringResource.ReadString(6440) &
-            numero_incidencia & StringResource.ReadString(6521) & dato1_anterior & StringResource.ReadString(6521) & dato1_nuevo & StringResource.ReadString(6962) &
-            textolibreincidencia & StringResource.ReadString(6516) & codEmpleado_Autor & StringResource.ReadString(5373)
-        Dim registros_afectados As Integer = GrabacionBD(consulta)
-
-    End Sub
-
-    Friend Function GetNextIncidenceNumber(ByVal IdIncidencia As String, ByVal condicion As String) As Long
-        Dim returnvalue As Long = 0
-        Dim consulta As String = StringResource.ReadString(7009)
-        Dim dr As DataTableReader
-
-        Dim consulta_incidencia As String = StringResource.ReadString(7022) & IdIncidencia & StringResource.ReadString(7152) & Replace(condicion, StringResource.ReadString(516), StringResource.ReadString(2848)) & StringResource.ReadString(516)
-        dr = ConsultaBD_DataTableReader(consulta_incidencia)
-        If dr.Read Then
-            If IsDBNull(dr.Item(StringResource.ReadString(2738))) = False Then
-                returnvalue = dr.Item(StringResource.ReadString(2738)) + 1
-            End If
-        End If
-
-        Return returnvalue
-
-    End Function
-
     Private Function ObtenerValorCampoCondicion(ByVal Cadena_Condicion As String, ByVal CampoFiltrado As String) As String
         Dim condiciones() As String
         Dim i As Integer
@@ -705,36 +657,5 @@ Partial Public Class ConexionBD
         End If
 
         Return returnValue
-    End Function
-
-    ''' <summary>Cierra el lector sin cerrar la conexión compartida.</summary>
-    Public Sub CerrarReaderSinCerrarConexion(ByVal lector As DataTableReader, ByVal modo As Integer)
-        If lector IsNot Nothing AndAlso Not lector.IsClosed Then lector.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Para cada uno de los tres campos de la incidencia (dato1_str, dato1_nuevo_str, descripcion_str)
-    ''' devuelve su valor actual en la fila de la condición y el nuevo valor de cadenaValores
-    ''' (campo='valor',...). False si la fila no se encuentra.
-    ''' </summary>
-    Private Function SeparaINFO_BD_IncidenciasModificacionEliminacion(ByVal Tabla As String, ByVal condicion As String, ByVal cadenaValores As String,
-            ByVal dato1_str As String, ByRef dato1 As String, ByRef dato2 As String,
-            ByVal dato1_nuevo_str As String, ByRef dato3 As String, ByRef dato4 As String,
-            ByVal descripcion_str As String, ByRef dato5 As String, ByRef desc1 As String) As Boolean
-        Dim dt As DataTable = ConsultaBD_DataTable("SELECT * FROM " & Tabla & If(condicion = "", "", " WHERE " & condicion))
-        If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return False
-        Dim fila As DataRow = dt.Rows(0)
-        Dim actual = Function(campo As String) If(dt.Columns.Contains(Trim(campo)), fila(Trim(campo)).ToString, "")
-        Dim nuevo = Function(campo As String) As String
-                        Dim m = System.Text.RegularExpressions.Regex.Match(If(cadenaValores, ""), "(^|,)\s*" & System.Text.RegularExpressions.Regex.Escape(Trim(campo)) & "\s*=\s*('(?:[^']|'')*'|[^,]*)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-                        If Not m.Success OrElse campo = "" Then Return ""
-                        Dim v = Trim(m.Groups(2).Value)
-                        If v.StartsWith("'") AndAlso v.EndsWith("'") AndAlso v.Length > 1 Then v = v.Substring(1, v.Length - 2).Replace("''", "'")
-                        Return v
-                    End Function
-        dato1 = actual(dato1_str) : dato2 = nuevo(dato1_str)
-        dato3 = actual(dato1_nuevo_str) : dato4 = nuevo(dato1_nuevo_str)
-        dato5 = actual(descripcion_str) : desc1 = nuevo(descripcion_str)
-        Return True
     End Function
 End Class
