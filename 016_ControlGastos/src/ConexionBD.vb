@@ -177,7 +177,7 @@ Partial Public Class ConexionBD
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        campos_separados = Split(Campos_Valores, ",")
+        campos_separados = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
         Dim poscampa As Integer
         For poscampa = 0 To UBound(campos_separados) - 1
             If InStr(campos_separados(poscampa), "=") = 0 Then
@@ -190,12 +190,12 @@ Partial Public Class ConexionBD
         For poscampa = 0 To UBound(campos_separados) - 1
             If campos_separados(poscampa) <> "" Then
                 Separados_sin_blancos(poscampa) = Split(campos_separados(poscampa), "=")(0)
-                Separador(poscampa) = Replace(Split(campos_separados(poscampa), "=")(1), ",", ".", 1)
+                Separador(poscampa) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(campos_separados(poscampa), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
                 If poscampa < UBound(campos_separados) - 1 Then
                     Campos = Campos & Separados_sin_blancos(poscampa) & ","
                 Else
                     If tienda.Length > 0 Then
-                        Campos = Campos & Separados_sin_blancos(poscampa) & ", NumTienda"
+                        Campos = Campos & Separados_sin_blancos(poscampa) & ", NumTienda)"
                     Else
                         Campos = Campos & Separados_sin_blancos(poscampa) & ")"
                     End If
@@ -223,7 +223,7 @@ Partial Public Class ConexionBD
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        Campos_update = Split(Campos_Valores, ",")
+        Campos_update = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
         For Pos = 0 To UBound(Campos_update) - 1
             If InStr(Campos_update(Pos), "=") = 0 Then
                 Campos_update(Pos - 1) = Campos_update(Pos - 1) & Campos_update(Pos)
@@ -235,7 +235,7 @@ Partial Public Class ConexionBD
         For Pos = 0 To UBound(Campos_update) - 1
             If Campos_update(Pos) <> "" Then
                 Separados_sin_blancos(Pos) = Split(Campos_update(Pos), "=")(0)
-                Separador(Pos) = Replace(Split(Campos_update(Pos), "=")(1), ",", ".", 1)
+                Separador(Pos) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(Campos_update(Pos), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
                 If Pos < UBound(Campos_update) - 1 Then
                     Campos = Campos & Separados_sin_blancos(Pos) & ","
                 Else
@@ -245,7 +245,7 @@ Partial Public Class ConexionBD
         Next Pos
         If esAccess Then
             cadenaSQL = actualizaEnTablaDataset(Tabla, Separados_sin_blancos, Separador)
-            If tienda.Length > 0 Then cadenaSQL = cadenaSQL & " AND NumTienda = '" & tienda & "'"
+            If tienda.Length > 0 Then condicion = IIf(condicion = "", "", condicion & " AND ") & "NumTienda = '" & tienda & "'"
             If condicion = "" Then
                 Valores = "UPDATE " & Tabla & " SET " & cadenaSQL
             Else
@@ -311,7 +311,7 @@ Partial Public Class ConexionBD
                 If valores(Pos) IsNot Nothing Then
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
-                Dim nombreColum = objDataSet.Tables("Tabla").Columns(campos(Pos)).DataType.ToString
+                Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
                 Select Case nombreColum
                     Case "System.Int32"
                         cadenaSQL = cadenaSQL & valores(Pos) & ", "
@@ -344,7 +344,7 @@ Partial Public Class ConexionBD
             End If
         Next Pos
 
-        tmp = Mid(cadenaSQL, 1, Len(cadenaSQL) - 2)
+        tmp = Mid(cadenaSQL, 1, Len(RTrim(cadenaSQL)) - 1)
 
         cadenaSQL = "(" & tmp & ")"
         seleccionEnTablaDataset = cadenaSQL
@@ -421,7 +421,7 @@ Partial Public Class ConexionBD
                 If valores(Pos) IsNot Nothing Then
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
-                Dim nombreColum = objDataSet.Tables("Tabla").Columns(campos(Pos)).DataType.ToString
+                Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
                 Select Case nombreColum
                     Case "System.Int32"
                         cadena = cadena & campos(Pos) & "=" & valores(Pos) & ","
@@ -453,7 +453,7 @@ Partial Public Class ConexionBD
                 End Select
             End If
         Next Pos
-        cadena = Mid(cadena, 1, Len(cadena) - 2)
+        cadena = Mid(cadena, 1, Len(cadena) - 1)
         cadenaSQL = cadena
         actualizaEnTablaDataset = cadenaSQL
     End Function

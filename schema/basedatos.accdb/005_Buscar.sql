@@ -6,7 +6,7 @@ CREATE TABLE IF NOT EXISTS FORMA_PAGO (id INTEGER, Nombre TEXT);
 CREATE TABLE IF NOT EXISTS Autores (CODIGO INTEGER, NOMBRE TEXT);
 CREATE TABLE IF NOT EXISTS COLORES_TEXTIL (ID INTEGER, COLOR TEXT);
 CREATE TABLE IF NOT EXISTS EDITORIAL (id INTEGER, nombre TEXT, Editorial TEXT);
-CREATE TABLE IF NOT EXISTS Secciones (Codigo INTEGER, NombreSeccion TEXT, Nombre TEXT, Color TEXT, RutaImagen TEXT, PDV TEXT, Impresora INTEGER, Posicion INTEGER, codContexto INTEGER, the_color TEXT, fila TEXT, descargada INTEGER, CI TEXT, idSeccion TEXT, Id_Secciones INTEGER, "Código" INTEGER, NIF TEXT, Direccion TEXT, Telefono TEXT, visible TEXT);
+CREATE TABLE IF NOT EXISTS Secciones (Codigo INTEGER, NombreSeccion TEXT, Nombre TEXT, Color TEXT, RutaImagen TEXT, PDV TEXT, Impresora INTEGER, Posicion INTEGER, codContexto INTEGER, the_color TEXT, fila TEXT, descargada INTEGER, CI TEXT, idSeccion TEXT, Id_Secciones INTEGER, "Código" INTEGER, NIF TEXT, Direccion TEXT, Telefono TEXT, visible TEXT, NumTienda TEXT);
 CREATE TABLE IF NOT EXISTS Proveedores (CodProveedor INTEGER, RazonSocial TEXT, Codigo INTEGER, "Código" INTEGER, Nombre TEXT, Titular TEXT, NIF TEXT, Direccion TEXT, Telefono TEXT, Color TEXT, visible TEXT);
 CREATE TABLE IF NOT EXISTS Marcas (Id INTEGER, Marca TEXT);
 CREATE TABLE IF NOT EXISTS TipoIVA (Tipo REAL);

@@ -11,3 +11,5 @@ CREATE TABLE IF NOT EXISTS Rutas (ruta TEXT);
 CREATE TABLE IF NOT EXISTS Restricciones (identificador TEXT, usuario TEXT, formulario TEXT, activo TEXT, nombre_formulario TEXT);
 CREATE TABLE IF NOT EXISTS Accesos (campos TEXT, usuario TEXT, formulario TEXT, activo TEXT, nombre_formulario TEXT);
 CREATE TABLE IF NOT EXISTS parconfgeneral (IdiomaPorDefecto TEXT);
+-- The incidents ConexionBD.GenerarIncidencia writes on an update that asks for one.
+CREATE TABLE IF NOT EXISTS Incidencias (Fecha DATETIME, Hora TEXT, Codigo TEXT, Tabla TEXT, Condicion TEXT, ValoresAnteriores TEXT, ValoresNuevos TEXT, LiteralNuevo TEXT, CodEmpleado INTEGER);
