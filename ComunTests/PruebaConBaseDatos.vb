@@ -16,6 +16,7 @@ Public MustInherit Class PruebaConBaseDatos
         Directory.CreateDirectory(carpeta)
         cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "BaseDatos.accdb"))
         cn.Open()
+        AvisosConsulta.Contestar()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -50,7 +51,8 @@ Public MustInherit Class PruebaConBaseDatos
         Dim enDialogo As EventHandler = Nothing
         enDialogo = Sub()
                         Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal)
-                        If f Is Nothing Then Return
+                        ' Dentro de un aviso de consulta fallida (en el Load del diálogo, p. ej.) se espera a que acabe.
+                        If f Is Nothing OrElse AvisosConsulta.EnAviso() Then Return
                         RemoveHandler Application.Idle, enDialogo
                         Try
                             usuario(f)
@@ -96,3 +98,31 @@ Public MustInherit Class PruebaConBaseDatos
     End Sub
 
 End Class
+
+''' <summary>
+''' ConexionBD responde a cada consulta que falla (la lectura de la licencia, entre otras) con el aviso modal
+''' "Error de consulta.": desde que una prueba llama a Contestar, cada uno se contesta con Aceptar, como el usuario.
+''' </summary>
+Public Module AvisosConsulta
+    Public Const Titulo As String = "Error de consulta."
+    ''' <summary>Los avisos contestados desde la última llamada a Contestar.</summary>
+    Public Contestados As Integer
+    Private _contestando As Boolean
+
+    Public Sub Contestar()
+        Contestados = 0
+        If _contestando Then Return
+        _contestando = True
+        AddHandler Application.Idle, Sub()
+                                         For Each aviso In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Text = Titulo AndAlso f.DialogResult = DialogResult.None).ToList()
+                                             Contestados += 1
+                                             aviso.Close()
+                                         Next
+                                     End Sub
+    End Sub
+
+    ''' <summary>Si el hilo está aún en el aviso (su bucle sigue corriendo un momento tras contestarlo).</summary>
+    Public Function EnAviso() As Boolean
+        Return New StackTrace().GetFrames().Any(Function(m) m.GetMethod()?.Name = "ConsultaBD_DataTableReader")
+    End Function
+End Module

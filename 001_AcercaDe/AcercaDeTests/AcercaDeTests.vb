@@ -12,6 +12,7 @@ Public Class AcercaDeTests
 
     Public Sub New()
         Directory.CreateDirectory(_carpeta)
+        AvisosConsulta.Contestar()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

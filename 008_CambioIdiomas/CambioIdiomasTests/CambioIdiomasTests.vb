@@ -4,8 +4,10 @@ Imports CambioIdiomas
 Public Class CambioIdiomasTests
     Inherits PruebaConBaseDatos
 
-    ' Cambiar, borrar y crear idiomas graban con Utilidades.ConexionBD.Update_BD_Local / Delete_BD_Local,
-    ' hechos de textos ocultos: hoy lanzan y no llegan a la base de datos, así que aquí no se prueban.
+    ' Cambiar, borrar y crear idiomas no llegan a grabar, así que aquí no se prueban: cambiar y borrar pasan a
+    ' ConexionBD.Update_BD_Local una sentencia UPDATE entera en lugar de "campo = valor" (ninguna tabla tiene ese
+    ' campo: lanza); crear borra con "Where" delante de su condición (falla) y, con Migracion, busca después el fichero
+    ' de consultas pendientes, que no encuentra (lanza); la traducción base que insertaría está vacía.
 
     ' La pantalla como la abre el inicio (015_Configuracion pasa por Instance, que guarda una sola abierta).
     Private Function Abrir(idioma As String) As frm_Idiomas

@@ -91,6 +91,41 @@ Public Class EmpleadosTests
         Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
     End Sub
 
+    ' Nuevo lee antes el límite de la licencia (ComprobarLimiteItems, que lee ObtenerTipoLic y lanza): la prueba da
+    ' los pasos que siguen en AddEmployee, y Aceptar graba el empleado con Insert_BD_Local.
+    <Fact>
+    Public Sub Nuevo_AceptarGrabaElEmpleado()
+        Dim f = Abrir()
+        Dim privado = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(frm_Principal).GetField("_canEdit", privado).SetValue(f, True)
+        GetType(frm_Principal).GetMethod("LimpiarFormulario", privado).Invoke(f, Nothing)
+        GetType(frm_Principal).GetMethod("DesHabilitarControlesDatos", privado).Invoke(f, Nothing)
+        GetType(frm_Principal).GetField("_pendingAction", privado).SetValue(f, "entrada")
+        Ctl(Of TextBox)(f, "txtcodigo").Text = "4"
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Eva"
+        Ctl(Of TextBox)(f, "txtapellidos").Text = "O'Neil"
+        Ctl(Of CheckBox)(f, "chkCaja").Checked = True
+
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+
+        Assert.Equal("Eva|O'Neil|-1|0", Leer("SELECT Nombre & '|' & Apellidos & '|' & Caja & '|' & Agenda FROM Empleados WHERE IdEmpleado = 4"))
+        Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Modificar_AceptarGrabaLosCambiosDelEmpleado()
+        PermitirModificar()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Anita"
+        Ctl(Of CheckBox)(f, "chkAgenda").Checked = False
+
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+
+        Assert.Equal("Anita|Pérez|0", Leer("SELECT Nombre & '|' & Apellidos & '|' & Agenda FROM Empleados WHERE IdEmpleado = 1"))
+        Assert.Equal("Luis", Leer("SELECT Nombre FROM Empleados WHERE IdEmpleado = 2"))
+        Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
+    End Sub
+
     <Fact>
     Public Sub Modificar_SinPermisoNoAbreLosBotonesDeConfirmar()
         Dim f = Abrir()

@@ -5,9 +5,9 @@ Imports System.Windows.Forms
 Public Class RecuperarTests
     Inherits PruebaConBaseDatos
 
-    ' Recuperar pasa por Utilidades.ConexionBD.Update_BD_Local, hecho de textos ocultos (Resources.StringResource):
-    ' hoy lanza ArgumentException y no llega a la base de datos.
-    Private Const SinUpdate As String = "Utilidades.ConexionBD.Update_BD_Local is built on hidden strings and throws"
+    ' Recuperar graba con ConexionBD.Update_BD_Local "F_BAJA=Null - " (un texto, no una fecha) y le pasa la descripción
+    ' como tienda, que la modificación pide en NumTienda, columna que estas tablas no tienen: la base no cambia.
+    Private Const SinUpdate As String = "Recuperar's Update_BD_Local writes the text 'Null -' as F_BAJA and asks NumTienda (its description), which these tables lack"
 
     Private Shared Function Filas(f As Form) As List(Of String)
         Return Ctl(Of DataGridView)(f, "grid_resultado").Rows.Cast(Of DataGridViewRow)().
@@ -78,7 +78,7 @@ Public Class RecuperarTests
         Assert.Equal("NO", Usar(Function() New Recuperar.Servicios().Recuperar(cn), cancelar))
     End Sub
 
-    <Fact(Skip:=SinUpdate)>
+    <Fact>
     Public Sub Empleados_YFormasPago_DevuelvenCodigoYNombreComoLosLeenSusLlamadores()
         Ejecutar("INSERT INTO tbl_Empleados (codigoEmpleado, Nombre, F_BAJA) VALUES (7, 'Eva', #2024-02-02#)",
                  "INSERT INTO Formas_Pago (Codigo, Cuenta, F_BAJA) VALUES (3, 'Tarjeta', #2024-02-02#)")

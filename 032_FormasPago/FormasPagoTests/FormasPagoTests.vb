@@ -6,10 +6,8 @@ Public Class FormasPagoTests
     Inherits PruebaConBaseDatos
 
     ' Utilidades1.ObtenerTipoLic se hace con textos ocultos y lanza: la comprobación de licencia al mostrarse, Nuevo
-    ' (ComprobarLimiteItems), Eliminar y Recuperar se paran ahí; las grabaciones pasan además por
-    ' Update_BD_Local / Insert_BD_Local, también de textos ocultos.
+    ' (ComprobarLimiteItems), Eliminar y Recuperar se paran ahí.
     Private Const SinLicencia As String = "Utilidades.Utilidades1.ObtenerTipoLic is built on hidden strings and throws"
-    Private Const SinGrabacion As String = "Utilidades.ConexionBD.Update_BD_Local is built on hidden strings and throws"
 
     Public Sub New()
         Ejecutar("INSERT INTO Formas_Pago (Codigo, Cuenta, Descripcion, Color) VALUES ('1', 'Caja', 'Efectivo', '255')",
@@ -127,13 +125,13 @@ Public Class FormasPagoTests
         Cerrar(f)
     End Sub
 
-    <Fact(Skip:=SinGrabacion)>
+    <Fact>
     Public Sub Modificar_GuardaElNombreCambiado()
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "txtnombre").Text = "Metálico"
         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
         Assert.Equal("Metálico", Leer("SELECT Descripcion FROM Formas_Pago WHERE Codigo = '1'"))
-        Assert.Equal("Metálico", Recuadros(f).First().TextoLabel)
+        Assert.Equal({"Cheque", "Metálico", "Tarjeta"}, Recuadros(f).Select(Function(o) o.TextoLabel).OrderBy(Function(t) t).ToArray())
         Cerrar(f)
     End Sub
 

@@ -6,8 +6,8 @@ Public Class ConteoCierreCajaTests
     Inherits PruebaConBaseDatos
 
     ' El cierre pasa primero por la lectura de licencia de frmSelEmpleado (Utilidades1.ObtenerTipoLic, hecha de
-    ' textos ocultos: lanza y el diálogo se cierra) y después por Utilidades.ConexionBD.Insert_BD_Local/Update_BD_Local.
-    Private Const SinCierre As String = "Closing stops at Utilidades1.ObtenerTipoLic and Insert_BD_Local, both built on hidden strings"
+    ' textos ocultos: lanza y el diálogo se cierra).
+    Private Const SinCierre As String = "Closing stops at Utilidades1.ObtenerTipoLic, built on hidden strings"
 
     Private Shared ReadOnly Hace2Dias As String = "#" & Date.Today.AddDays(-2).ToString("yyyy-MM-dd") & "#"
 

@@ -133,17 +133,51 @@ Public Class SeccionesTests
         Assert.False(Ctl(Of Panel)(f, "fm_boton").Visible)
     End Sub
 
-    <Fact(Skip:="The save goes through Utilidades.ConexionBD.Update_BD_Local, built on hidden strings: today it throws ArgumentException")>
+    ' Nuevo lee antes el límite de la licencia (ComprobarLimiteItems, que lee ObtenerTipoLic y lanza): la prueba da
+    ' los pasos que siguen en AddNewItem, y Aceptar graba la sección con Insert_BD_Local.
+    <Fact>
+    Public Sub Nuevo_AceptarGrabaLaSeccionYLaMuestra()
+        Dim f = Abrir()
+        Dim privado = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(frm_Principal).GetField("_canModify", privado).SetValue(f, True)
+        GetType(frm_Principal).GetMethod("BorrarDatosFormulario", privado).Invoke(f, Nothing)
+        GetType(frm_Principal).GetMethod("BuscarCodSec", privado).Invoke(f, Nothing)
+        GetType(frm_Principal).GetField("_lastMessage", privado).SetValue(f, "Añadir")
+        Ctl(Of TextBox)(f, "txtnombre").Text = "Helados"
+
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+
+        Assert.Equal("Helados|4|0", Leer("SELECT Nombre & '|' & codContexto & '|' & descargada FROM Secciones WHERE Codigo = 4"))
+        Assert.Contains("Helados", Recuadros(f).Select(Function(r) r.TextoLabel))
+        Assert.StartsWith("4 Helados", Mostrada(f))
+    End Sub
+
+    <Fact>
     Public Sub Modificar_AceptarGuardaElNombreYLoMuestra()
         Ejecutar("INSERT INTO Restricciones (identificador, usuario, formulario, activo, nombre_formulario) VALUES ('M', 'SeccionesSecciones.frm_Principal', 'frm_Principal', 'SI', '12')")
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "txtnombre").Text = "Refrescos"
         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
         Assert.Equal("Refrescos", Leer("SELECT Nombre FROM Secciones WHERE Codigo = 3"))
+        Assert.Equal("Postres", Leer("SELECT Nombre FROM Secciones WHERE Codigo = 5"))
         Assert.Equal("3 Refrescos 1", Mostrada(f))
     End Sub
 
-    <Fact(Skip:="cmdRecuperar reads the licence type first (Utilidades1.ObtenerTipoLic), which throws; Recuperar's own save goes through the blocked ConexionBD.Update_BD_Local")>
+    ' Eliminar lee antes el tipo de licencia, que lanza: la prueba entra en modo cambios para eliminar, como hace
+    ' cmdEliminar, y Aceptar marca la sección como borrada (descargada = 2) con Update_BD_Local.
+    <Fact>
+    Public Sub Eliminar_AceptarMarcaLaSeccionBorrada()
+        Dim f = Abrir()
+        GetType(frm_Principal).GetMethod("ModoCambios").Invoke(f, Nothing)
+        GetType(frm_Principal).GetField("_lastMessage", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "Eliminar")
+
+        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+
+        Assert.Equal(2L, CLng(Leer("SELECT descargada FROM Secciones WHERE Codigo = 3")))
+        Assert.Equal(DBNull.Value, Leer("SELECT descargada FROM Secciones WHERE Codigo = 5"))
+    End Sub
+
+    <Fact(Skip:="cmdRecuperar reads the licence type first (Utilidades1.ObtenerTipoLic), which throws")>
     Public Sub Recuperar_AbreLaRecuperacionDeSeccionesYMuestraLaRecuperada()
         Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Postres', #2024-03-01#)")
         Dim f = Abrir()

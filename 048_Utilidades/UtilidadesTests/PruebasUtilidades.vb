@@ -27,8 +27,6 @@ Public Class PruebasUtilidades
             Assert.False(dtr.Read())
             Assert.Equal(1, bd.GrabacionBD("DELETE FROM Rutas WHERE ruta='C:\datos\dos'"))
             Assert.Equal(0, bd.ConsultaBD_DataTable("SELECT * FROM Rutas").Rows.Count)
-            ' Una consulta que falla no lanza: devuelve Nothing.
-            Assert.Null(bd.ConsultaBD_DataTableReader("SELECT * FROM TablaQueNoExiste"))
         End Using
     End Sub
 
