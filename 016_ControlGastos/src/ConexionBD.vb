@@ -217,6 +217,7 @@ Partial Public Class ConexionBD
         Dim Pos As Integer
         Dim Campos As String = "("
         Dim Campos_update() As String
+        Campos_Valores = Text.RegularExpressions.Regex.Replace(Campos_Valores, "^\s*UPDATE\s+\S+\s+SET\s+", "", Text.RegularExpressions.RegexOptions.IgnoreCase) ' quien pasa la sentencia entera
         Dim Separados_sin_blancos() As String
         Dim Separador() As String
         Dim Valores As String
@@ -283,6 +284,7 @@ Partial Public Class ConexionBD
     End Sub
     Public Sub Delete_BD_Local(ByVal Tabla As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim SQL As String
+        condicion = Text.RegularExpressions.Regex.Replace(condicion, "^\s*WHERE\s+", "", Text.RegularExpressions.RegexOptions.IgnoreCase) ' quien pasa la condición con su Where
         If condicion = "" Then
             SQL = "DELETE FROM " & Tabla
         Else
@@ -606,7 +608,7 @@ Partial Public Class ConexionBD
     End Function
     Private Sub Migra_Instrucciones(ByVal Sql_file As String, ByVal tienda As String)
         Sql_file = Replace(Sql_file, "INSERT INTO ", "", 1, -1)
-        Dim pathdialogo As String = DirAplicacion()
+        Dim pathdialogo As String = DirAplicacion(True)
         Dim objStreamWriter2 As System.IO.StreamWriter
         Dim exportfile As String
         exportfile = pathdialogo
@@ -617,7 +619,7 @@ Partial Public Class ConexionBD
         Else
             sqlextrafile = Dir(exportfile & "sqlextra.txt", FileAttribute.Normal)
         End If
-        objStreamWriter2 = New System.IO.StreamWriter(sqlextrafile, True)
+        objStreamWriter2 = New System.IO.StreamWriter(exportfile & sqlextrafile, True)
         objStreamWriter2.WriteLine(Sql_file)
         objStreamWriter2.Close()
     End Sub

@@ -61,4 +61,20 @@ Public Class PruebasConexionBD
         Assert.Null(bd.ConsultaBD_DataTableReader("SELECT * FROM TablaQueNoExiste"))
         Assert.Equal(1, AvisosConsulta.Contestados)
     End Sub
+
+    ' Como 008 y 004: la modificación con su sentencia entera y el borrado con su Where; con Migracion, la sentencia se
+    ' guarda además en sqlextra.txt, junto al programa.
+    <Fact>
+    Public Sub LaSentenciaEnteraYElWhereDeSusLlamadoresConMigracionEnSqlextra()
+        Dim bd As New ConexionBD(cn)
+        Dim sqlextra As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ConexionBD).Assembly.Location), "sqlextra.txt")
+        Dim antes As Integer = IO.File.ReadAllLines(sqlextra).Length
+        bd.Insert_BD_Local("Paleta", "Id = 1, padre_rgb = 'azul'", "", True)
+        bd.Update_BD_Local("Paleta", "Update Paleta set padre_rgb='verde'", "", True, "", True, "", "", "", 0)
+        Assert.Equal("verde||", Paleta(1))
+        bd.Delete_BD_Local("Paleta", "", True, "Where Id = 1")
+        Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Paleta")))
+        Assert.Equal({"Paleta (Id , padre_rgb ) VALUES(1, 'azul')", "UPDATE Paleta SET padre_rgb='verde'", "DELETE FROM Paleta WHERE Id = 1"},
+                     IO.File.ReadAllLines(sqlextra).Skip(antes))
+    End Sub
 End Class
