@@ -4,10 +4,8 @@ Imports CambioIdiomas
 Public Class CambioIdiomasTests
     Inherits PruebaConBaseDatos
 
-    ' Cambiar, borrar y crear idiomas no llegan a grabar, así que aquí no se prueban: cambiar y borrar pasan a
-    ' ConexionBD.Update_BD_Local una sentencia UPDATE entera en lugar de "campo = valor" (ninguna tabla tiene ese
-    ' campo: lanza); crear borra con "Where" delante de su condición (falla) y, con Migracion, busca después el fichero
-    ' de consultas pendientes, que no encuentra (lanza); la traducción base que insertaría está vacía.
+    ' Cambiar y borrar el idioma graban con ConexionBD.Update_BD_Local, que recibe la sentencia UPDATE entera; crear
+    ' un idioma graba su fila con Insert_BD_Local (abajo).
 
     ' La pantalla como la abre el inicio (015_Configuracion pasa por Instance, que guarda una sola abierta).
     Private Function Abrir(idioma As String) As frm_Idiomas
@@ -104,4 +102,36 @@ Public Class CambioIdiomasTests
 
         Assert.Single(Application.OpenForms.OfType(Of ConfRegional.frm_Principal)())
     End Sub
+    ' En una base nueva, abrir crea las traducciones: el español, con su recuadro, y la entrada por defecto, que es él.
+    ' Un idioma nuevo se graba como una fila de su código con la traducción base, y sale al volver a abrir.
+    <Fact>
+    Public Sub BaseNueva_CreaElEspañolYUnIdiomaNuevoSaleAlVolverAAbrir()
+        Dim abrir = Function() As frm_Idiomas
+                        Dim f As New frm_Idiomas(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "Trad_Español")
+                        f.Show()
+                        Application.DoEvents()
+                        Return f
+                    End Function
+        Dim primera = abrir()
+        Assert.Equal({"Trad_Español"}, Recuadros(primera).Select(Function(o) o.TextoLabel))
+        Assert.Equal("Trad_Español", Leer("SELECT Valor FROM Traducciones WHERE Codigo = 'Trad_Por_Defecto'"))
+
+        ' Su fichero de idioma se crea en la carpeta de idiomas del programa, que aquí es la del anfitrión de las pruebas.
+        Dim idiomas As String = IO.Path.Combine(Application.StartupPath, "bin", "Idiomas")
+        Dim habia As Boolean = IO.Directory.Exists(idiomas)
+        IO.Directory.CreateDirectory(idiomas)
+        Ctl(Of Button)(primera, "cmdNuevo").PerformClick()
+        Ctl(Of TextBox)(primera, "txtNuevoIdioma").Text = "Aleman"
+        Try
+            Assert.Equal({"Nuevo idioma"}, Contestar("OK", Sub() Ctl(Of Button)(primera, "cmdAceptarTraduccion").PerformClick()))
+            Assert.True(IO.File.Exists(IO.Path.Combine(idiomas, "Aleman.xml")))
+        Finally
+            IO.File.Delete(IO.Path.Combine(idiomas, "Aleman.xml"))
+            If Not habia Then IO.Directory.Delete(IO.Path.Combine(Application.StartupPath, "bin"), True)
+        End Try
+        Assert.True(primera.IsDisposed)
+        Assert.Equal("Trad_Español", Leer("SELECT Valor FROM Traducciones WHERE Codigo = 'Aleman'"))
+        Assert.Equal({"Aleman", "Trad_Español"}, Recuadros(abrir()).Select(Function(o) o.TextoLabel).OrderBy(Function(t) t))
+    End Sub
+
 End Class
