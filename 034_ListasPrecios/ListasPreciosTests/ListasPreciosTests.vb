@@ -48,8 +48,8 @@ Public Class ListasPreciosTests
         control.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(T)}, Nothing).Invoke(control, {argumentos})
     End Sub
 
-    ' Nueva: se nombra la tarifa, se busca un artículo por su nombre y se le pone precio. (Grabar la tarifa pasa por Insert_BD_Local, hecho
-    ' de textos ocultos.)
+    ' Nueva: se nombra la tarifa, se busca un artículo por su nombre, se le pone precio y se acepta. La tarifa sale en la
+    ' lista, con su cabecera en Descuentos (desde hoy, 30 días) y su producto y precio en Condiciones.
     <Fact>
     Public Sub NuevaTarifa_ConUnProductoYSuPrecio()
         Ejecutar("INSERT INTO Articulos (cd_pro, de_pro, pv_pro, co_tip) VALUES ('10', 'Agua', 1.5, 1)",
@@ -68,6 +68,13 @@ Public Class ListasPreciosTests
                  Ctl(Of Button)(d, "cmdAceptarProducto").PerformClick()
                  Dim elegido = Ctl(Of DataGridView)(d, "gridSeleccionados").Rows(0)
                  Assert.Equal({"10", "Agua", "1"}, {elegido.Cells("codCliSeleccionado").Value, elegido.Cells("nombreSeleccionado").Value, elegido.Cells("precioSeleccionado").Value})
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
              End Sub)
+
+        Dim tarifa = Ctl(Of DataGridView)(f, "gridPromosDescuentos").Rows(0)
+        Assert.Equal({"1", "Otoño", Date.Today.ToString("dd/MM/yyyy"), Date.Today.AddDays(30).ToString("dd/MM/yyyy")},
+                     {"identificador", "nombrePromo", "Desde", "Hasta"}.Select(Function(c) tarifa.Cells(c).Value.ToString()))
+        Assert.Equal("1 10 10", Leer("SELECT idDescuento & ' ' & IdProducto & ' ' & Codigo FROM Condiciones"))
+        Assert.Equal(1.0, CDbl(Leer("SELECT Precio FROM Condiciones")))
     End Sub
 End Class
