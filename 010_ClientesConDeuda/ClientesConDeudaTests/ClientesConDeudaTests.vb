@@ -84,4 +84,44 @@ Public Class ClientesConDeudaTests
         Next
     End Sub
 
+    ' Cobrar: el panel de empleados del cobro hace un recuadro por empleado (código e inicial del nombre), con los
+    ' empleados de la tabla Empleados.
+    <Fact>
+    Public Sub CobrarMuestraUnRecuadroPorEmpleado()
+        Ejecutar("INSERT INTO Pagos (idPago, PCONSUMO) VALUES (7, 50)",
+                 "INSERT INTO Empleados (IdEmpleado, Codigo, Nombre, Apellidos) VALUES (1, 7, 'Eva', 'Gil')",
+                 "INSERT INTO Empleados (IdEmpleado, Codigo, Nombre, Apellidos) VALUES (2, 8, 'Luis', 'Paz')")
+        Abrir(0)
+        Dim c As New frmCobro(New Drawing.Point(0, 0), New Drawing.Size(600, 500), 3, "Ana", 7, 0, 50)
+        c.CargarEmpleados()
+        Dim recuadros = Todos(Ctl(Of PanelTactil.PanelTactil)(c, "PanelEmpleados")).OfType(Of PanelTactil.ObjetoPanel)()
+        Assert.Equal({"7 E.", "8 L."}, recuadros.Select(Function(r) r.TextoBoton).OrderBy(Function(t) t))
+    End Sub
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
+
+    ' Clientes con deudas pagadas: pide el periodo (frmFechas) y la rejilla de deudas lista las pagadas en él.
+    <Fact>
+    Public Sub HistoricoDeDeudasPagadasListaLasPagadasDelPeriodo()
+        Ejecutar("INSERT INTO Sujetos (Suc_num_sujeto, Origen, numero, razon_social, site_id) VALUES (1, 'C', '10', 'Ana Ruiz', 10)",
+                 "INSERT INTO Sujetos (Suc_num_sujeto, Origen, numero, razon_social, site_id) VALUES (1, 'C', '11', 'Luis Gil', 11)",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (1, 'VEN', 'F1', 30, True, #03/05/2024#, 1, 'C10')",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (2, 'VEN', 'F2', 20, False, #03/06/2024#, 1, 'C11')",
+                 "INSERT INTO Deudas_Devoluciones (num_renglon, tipo, numero, Total, Pagada, fecha, suc_num_sujeto, num_sujeto) VALUES (3, 'DEV', 'F3', 15, True, #04/02/2024#, 1, 'C11')")
+        Dim f = Abrir(0)
+        Mostrar(f)
+
+        Usar(Sub() Ctl(Of Button)(f, "CmdHistoritoDeudasPagadas").PerformClick(),
+             Sub(d)
+                 Ctl(Of MonthCalendar)(d, "mcDesde").SetDate(#3/1/2024#)
+                 Ctl(Of MonthCalendar)(d, "mcHasta").SetDate(#3/31/2024#)
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+             End Sub)
+
+        Dim deudas = Ctl(Of DataGridView)(f, "grid_Deudas").Rows.Cast(Of DataGridViewRow)
+        Assert.Equal({"Ana Ruiz 30"}, deudas.Select(Function(r) r.Cells("Cliente").Value & " " & r.Cells("Total").Value))
+    End Sub
+
 End Class

@@ -156,7 +156,7 @@ Partial Public Class frm_disenoetiquetas
         End If
         dr.Close()
         'cargar los datos de etiqueta
-        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta)
+        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta & _copies)
         If dr.Read Then
             _labelId = dr.Item(Stringsbd.CodigoEtiquetas)
             _barcodeText = dr.Item(Stringsbd.Nombreetiqueta)
