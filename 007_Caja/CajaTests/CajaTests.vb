@@ -14,8 +14,7 @@ Public Class CajaTests
         App.AppGlobals.BusinessCode = "P1"
         App.AppGlobals.DocumentPrefix = ""
         App.AppGlobals.Languages = New Utilidades.Idiomas
-        ' New Venta se para en una consulta oculta: la venta empieza detrás (como en VentaTests).
-        App.AppGlobals.CurrentSale = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Venta)), Venta)
+        App.AppGlobals.CurrentSale = New Venta(App.AppGlobals.Database)
     End Sub
 
     Private Shared Function Mostrar(Of T As Form)(f As T) As T
@@ -25,10 +24,11 @@ Public Class CajaTests
     End Function
 
     ' J1 Abrir la caja: "Inicio Caja" abre la ventana maximizada sobre una base nueva y su Load la prepara (New Venta, la
-    ' pantalla inicial); al mostrarse comprueba la licencia, que sigue en vigor: la lectura del tipo de licencia
-    ' (Utilidades1.ObtenerTipoLic) no da ninguno y el programa acaba ahí. Se prueba en otro proceso, que es el que se para.
+    ' pantalla inicial); al mostrarse comprueba la licencia, que sigue en vigor: la consulta del tipo de licencia
+    ' (Utilidades1.ObtenerTipoLic) está hecha de textos ocultos, su aviso de error queda abierto y la caja detrás. Se
+    ' prueba en otro proceso, que sigue abierto hasta que la prueba lo cierra (la parada en la licencia: CajaAbierta).
     <Fact>
-    Public Sub InicioCajaAbreLaVentanaHastaLaComprobacionDeLicencia()
+    Public Sub InicioCajaDejaLaCajaAbiertaHastaLaComprobacionDeLicencia()
         Dim raiz As String = AppDomain.CurrentDomain.BaseDirectory
         While Not File.Exists(Path.Combine(raiz, "PuntoVenta.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
@@ -37,13 +37,106 @@ Public Class CajaTests
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         inicio.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(inicio)
-            Dim salida = p.StandardOutput.ReadToEndAsync()
-            Dim errores As String = p.StandardError.ReadToEnd()
-            Assert.True(p.WaitForExit(60000))
-            Assert.NotEqual(0, p.ExitCode)
-            Assert.Contains("at Caja.frm_Caja.CheckLicense", errores & salida.Result)
-            Assert.DoesNotContain("ResizeWhenMaximized", errores & salida.Result)
+            Dim errores = p.StandardError.ReadToEndAsync()
+            Dim abierta As Boolean = Not p.WaitForExit(20000)
+            If abierta Then p.Kill()
+            p.WaitForExit()
+            Assert.True(abierta, errores.Result)
         End Using
+    End Sub
+
+    ' La caja abierta como la abre "Inicio Caja": su Load la prepara y su Shown se para en la licencia (J1), que sigue en
+    ' vigor; las pruebas siguen detrás. ConAvisos: mientras dura la acción, los avisos (salvo los de consulta, que contesta
+    ' AvisosConsulta) se cierran y se anotan, y la ventana T, al abrirse, recibe lo que haría el usuario.
+    Private Function CajaAbierta() As frm_Caja
+        Dim f As New frm_Caja(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "")
+        Dim licencia = Record.Exception(Sub() f.Show())
+        Assert.Contains("CheckLicense", licencia.StackTrace)
+        Return f
+    End Function
+
+    Friend Shared Function ConAvisos(Of T As Form)(accion As Action, usuario As Action(Of T)) As List(Of String)
+        Dim avisos As New List(Of String)
+        Dim hecho As Boolean = False
+        Dim reloj As New Timer() With {.Interval = 100}
+        ' Lo que para un Load de la ventana (un valor oculto) no la cierra: se anota.
+        Dim parada As Threading.ThreadExceptionEventHandler = Sub(o, a) avisos.Add(a.Exception.TargetSite.Name)
+        AddHandler Application.ThreadException, parada
+        AddHandler reloj.Tick, Sub()
+                                   Dim modal = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(m) m.Modal)
+                                   If TypeOf modal Is T Then
+                                       If Not hecho AndAlso usuario IsNot Nothing Then hecho = True : usuario(CType(modal, T))
+                                   ElseIf modal IsNot Nothing AndAlso modal.Text <> AvisosConsulta.Titulo Then
+                                       avisos.Add(modal.Text) : modal.Close()
+                                   End If
+                               End Sub
+        reloj.Start()
+        Try
+            accion()
+        Finally
+            reloj.Stop()
+            RemoveHandler Application.ThreadException, parada
+        End Try
+        Return avisos
+    End Function
+
+    ' J2 Una venta de dos líneas para un cliente, cobrada en efectivo con cambio. Detrás de la comprobación del límite de
+    ' la licencia (Venta, al abrir la venta): la venta toma su número del contador (ParametrosBD NumVenta) y queda en
+    ' tblVentas con su cliente; cada línea (VentaItem, con el precio fijo del artículo y su impuesto) se escribe en el
+    ' ticket y se para al pedir el índice de su línea, una consulta oculta (StringTable 114791). Con el total de las dos
+    ' líneas, el cobro da el cambio, toma la factura del contador y la caja muestra la última venta.
+    <Fact>
+    Public Sub UnaVentaDeDosLineasSeCobraEnEfectivoYLaCajaMuestraLaUltima()
+        Preparar()
+        Dim f = CajaAbierta()
+        Dim venta = App.AppGlobals.CurrentSale
+        venta.AbrirNuevaVenta(App.AppGlobals.Database, 5, "Ana Gil", "3")
+        Assert.Equal(1L, CLng(App.AppGlobals.LicenseLimit))
+        Assert.Equal("5", CStr(Leer("SELECT cCliente FROM tblVentas WHERE nVenta = '1'")))
+        Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumVenta'")))
+
+        Dim empleados As New List(Of Object) From {New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}
+        For Each item In {New App.AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), New App.AppGlobals.BoundsRecord("11", "Tinte", "", "", "", 15, 0, 21, 0, 0, 0)}
+            Dim fallo = Record.Exception(Sub() venta.VentaItem(App.AppGlobals.Database, item, empleados, 1, f.grid_Detalles, f.CajaText_Pago, ""))
+            Assert.Contains("ObtenerIndiceDetalleFacturaTemp", fallo.StackTrace)
+        Next
+        Dim filas = f.grid_Detalles.Rows.Cast(Of DataGridViewRow)
+        Assert.Equal({"10", "11"}, filas.Select(Function(r) CStr(r.Cells("id").Value)))
+        Assert.Equal({20.0, 15.0}, filas.Select(Function(r) CDbl(r.Cells("Importe").Value)))
+        Assert.Equal({4.2, 3.15}, filas.Select(Function(r) CDbl(r.Cells("IVAImporte").Value)))
+        Assert.Equal({"3", "3"}, filas.Select(Function(r) CStr(r.Cells("cod_empleado").Value)))
+
+        f.CajaText_Pago.Text = "35"
+        f.cmdTerminarVenta.Visible = True
+        ConAvisos(Of frmCobrar_Estetica)(Sub() f.cmdTerminarVenta.PerformClick(),
+                                         Sub(c)
+                                             c.SeleccionFPago(1, "Formas/Efectivo")
+                                             Ctl(Of TextBox)(c, "txtEntrega").Text = "50"
+                                             Ctl(Of Button)(c, "cmdTerminarVenta").PerformClick()
+                                         End Sub)
+
+        Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumUltimaFactura'")))
+        Assert.True(f.fr_UltimaVenta.Visible)
+        Assert.Equal({35.0, 50.0, 15.0}, {CDbl(f.txtTotal.Text), CDbl(f.txtEntrega.Text), CDbl(f.txtCambio.Text)})
+        Assert.Equal("Forma de pago: Efectivo", f.lblFormaPago.Text)
+        Assert.Equal("1", f.lblUltimaFactura.Text)
+    End Sub
+
+    ' J5 Cobrar una venta con otra fecha que la de hoy: la caja lo pregunta (Venta.ComprobarFechaVenta) y, si no se
+    ' acepta, no abre el cobro ni toma número de factura.
+    <Fact>
+    Public Sub UnaVentaConOtraFechaNoSeCobraSinAceptarlo()
+        Preparar()
+        Dim f = CajaAbierta()
+        f.CajaText_Pago.Text = "35"
+        f.cmdTerminarVenta.Visible = True
+        f.dtpFechaVenta.Value = Date.Today.AddDays(1)
+        Dim cobro As frmCobrar_Estetica = Nothing
+        Dim avisos = ConAvisos(Of frmCobrar_Estetica)(Sub() f.cmdTerminarVenta.PerformClick(), Sub(c) cobro = c)
+
+        Assert.Equal({"Venta"}, avisos)
+        Assert.Null(cobro)
+        Assert.Equal(1L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumUltimaFactura'")))
     End Sub
 
     ' J2 Entrar con la clave del director (empresas.clave); al tercer fallo el diálogo se cierra con Abort.

@@ -12,45 +12,21 @@ Public Class CobroTests
         App.AppGlobals.BusinessName = "D1"
         App.AppGlobals.BusinessCode = "P1"
         App.AppGlobals.DocumentPrefix = ""
-        ' New Venta se para en la consulta oculta del sorteo semanal: la venta empieza detrás (como en VentaTests).
-        App.AppGlobals.CurrentSale = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Venta)), Venta)
+        App.AppGlobals.CurrentSale = New Venta(App.AppGlobals.Database)
+        App.AppGlobals.TrialDays = 0
     End Sub
 
-    ' La pantalla de cobro mostrada; su Load se para en un valor oculto (ver J9) y lo deja en falloLoad.
-    Private falloLoad As Exception
-
+    ' La pantalla de cobro mostrada. Su Load se para al preseleccionar el efectivo: AppGlobals.GetFieldByKey lee su
+    ' nombre con una consulta oculta (el aviso de la consulta se cierra); el cobro de una venta está en CajaTests (J2).
     Private Function Cobro(total As Double) As frmCobrar_Estetica
         Preparar()
         Dim f As New frmCobrar_Estetica(New Drawing.Point(0, 0), New Drawing.Size(900, 600), total, Nothing, False, Date.Today, Nothing)
-        Dim manejador As Threading.ThreadExceptionEventHandler = Sub(o, a) falloLoad = a.Exception
-        AddHandler Application.ThreadException, manejador
-        Try
-            f.Show()
-            Application.DoEvents()
-        Finally
-            RemoveHandler Application.ThreadException, manejador
-        End Try
+        Dim fallo As Exception = Nothing
+        Dim paradas = CajaTests.ConAvisos(Of frmCobrar_Estetica)(Sub() fallo = Record.Exception(Sub() f.Show()), Nothing)
+        If fallo IsNot Nothing Then paradas.Add(fallo.TargetSite.Name)
+        Assert.Contains("GetFieldByKey", paradas)
         Return f
     End Function
-
-    ' J9 Cobrar en efectivo: la entrega que cubre el total da el cambio y muestra terminar. El Load se para al
-    ' preseleccionar el efectivo (AppGlobals.GetFieldByKey lee su nombre con una consulta oculta), y terminar llega
-    ' a grabar la venta (FinalizarVenta), que se para en la primera consulta de Venta, la de venta ya cerrada.
-    <Fact>
-    Public Sub CobrarEnEfectivoDaElCambioYTerminarGrabaLaVenta()
-        Dim f = Cobro(30)
-        Assert.Contains("GetFieldByKey", falloLoad.StackTrace)
-        f.SeleccionFPago(1, "Formas/Efectivo")
-        Ctl(Of TextBox)(f, "txtEntrega").Text = "50"
-        Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
-        Assert.Equal("Efectivo", f.FormaPago)
-        Assert.True(Ctl(Of Button)(f, "cmdTerminarVenta").Visible)
-
-        Dim fallo = Record.Exception(Sub() Ctl(Of Button)(f, "cmdTerminarVenta").PerformClick())
-
-        Assert.Contains("FinalizarVenta", fallo.StackTrace)
-        Assert.Contains("VentaYaCerrada", fallo.StackTrace)
-    End Sub
 
     ' Pago mixto: lo entregado es la suma de tarjeta y efectivo; una entrega corta no da cambio.
     <Fact>

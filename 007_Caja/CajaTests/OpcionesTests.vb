@@ -104,8 +104,23 @@ Public Class OpcionesTests
     Public Sub CajaInicial_AnotaElImporteDeApertura()
     End Sub
 
-    <Fact(Skip:="La devolución: las opciones comparan la venta elegida con un código de respuesta oculto (0) y no la devuelven; la ventana de devolución para en su Load en New Venta, que lee con una consulta oculta")>
-    Public Sub Devolucion_MuestraLasLineasDeLaVenta()
+    ' J3 Devolver una línea de una venta (frmAbonoVenta, que las opciones abren con un código de respuesta oculto): la
+    ' venta cerrada 7, modificada, muestra sus líneas; elegir la que se devuelve lee la columna de las unidades por un
+    ' nombre oculto (StringTable 3203), y ahí se para, antes de grabar la devolución (InsertDetailRow, también oculto).
+    <Fact>
+    Public Sub Devolucion_MuestraLasLineasDeLaVentaYSeParaAlElegirUna()
+        Ejecutar("INSERT INTO venta VALUES ('', 7, 0)",
+                 "INSERT INTO detalle_modificaciones_fac (NumFactura, Fecha_modificacion, Precio) VALUES (7, '2024-01-02 10:00:00', 20)",
+                 "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Servicio', '', 2, 20, 'Corte', 10)",
+                 "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Producto', '', 1, 15, 'Tinte', 11)")
+        App.AppGlobals.TrialDays = 7
+        Dim f As New frmAbonoVenta(Point.Empty, New Size(900, 600), Empleado(), False)
+        f.Show()
+        Assert.Equal({"Corte 2 20", "Tinte 1 15"}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("producto_item").Value & " " & r.Cells("cantidad_item").Value & " " & r.Cells("pvp_unidad_item").Value))
+
+        Dim fallo = Record.Exception(Sub() GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grid_Detalles, {New DataGridViewCellEventArgs(0, 1)}))
+        Assert.Contains("grid_Detalles_CellClick", fallo.InnerException.StackTrace)
+        Assert.Equal(0, f.grid_Detalles_abono.Rows.Count)
     End Sub
 
     <Fact>

@@ -3,9 +3,8 @@ Imports System.Windows.Forms
 Imports App
 
 ''' <summary>
-''' La venta (Caja.Venta) sobre una base de datos nueva. New Venta lee primero el ajuste del sorteo semanal con
-''' una consulta cuyo texto no está en el repositorio (vacía), y ahí se para; las pruebas empiezan detrás de ese
-''' paso, con una Venta sin constructor, y llaman a los métodos que la caja y 004 le piden.
+''' La venta (Caja.Venta) sobre una base nueva: los métodos que la caja y 004 le piden. Los que no dependen de lo que
+''' New Venta lee (el sorteo semanal) se prueban con una Venta sin constructor.
 ''' </summary>
 Public Class VentaTests
     Inherits PruebaConBaseDatos
@@ -73,5 +72,27 @@ Public Class VentaTests
     Public Sub ElImpuestoDeUnaLineaSeSacaOSeSumaYSeTruncaADosDecimales()
         Assert.Equal(1.73, venta.ObtenerValorImpuesto(True, 10, 21))
         Assert.Equal(21.0, venta.ObtenerValorImpuesto(False, 100, 21))
+    End Sub
+
+    ' New Venta lee el sorteo semanal: los de dados y web dan su Url, que la venta pone como operador en cada línea del
+    ' ticket (que después se para en la consulta oculta de su índice); otro tipo no da ninguno.
+    <Fact>
+    Public Sub ElSorteoSemanalDeDadosOWebDaElOperadorDeLasLineas()
+        Using f As New Caja.frm_Caja(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "")
+        Dim empleados As New List(Of Object) From {New AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}
+        For Each sorteo In {"Web", "Dados_Semana", "Rasca"}
+            Ejecutar("DELETE FROM SorteoSemanal", "INSERT INTO SorteoSemanal VALUES ('" & sorteo & "', 'T7')")
+            Dim conSorteo As New Caja.Venta(bd)
+            Record.Exception(Sub() conSorteo.VentaItem(bd, New AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), empleados, 1, f.grid_Detalles, New TextBox, ""))
+        Next
+        Assert.Equal({"T7", "T7", ""}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("tienda").Value)))
+        End Using
+    End Sub
+
+    ' Los números de bono, de abono y de pago a cuenta (los que pide 004) son cada uno su columna de Contadores.
+    <Fact>
+    Public Sub BonosAbonosYPagosACuentaTomanCadaUnoSuContador()
+        Assert.Equal({1L, 2L, 1L, 1L}, {venta.ObtenerNumBono(bd), venta.ObtenerNumBono(bd), venta.ObtenerNumAbono(bd), venta.ObtenerNumPagoCuenta(bd)})
+        Assert.Equal("3 2 2", CStr(Leer("SELECT cont_bonos || ' ' || cont_abonos || ' ' || cont_pagoscuenta FROM Contadores")))
     End Sub
 End Class

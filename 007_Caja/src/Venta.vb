@@ -52,7 +52,7 @@ Partial Public Class Venta
             ' 41 and leaves 42 in the parameter for the next call.
             NFaReal = dtr("NFaReal")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NFaReal + 1 & ",", _
+                               "Valor=" & NFaReal + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
                         U_True, "", "", "", _
@@ -94,7 +94,7 @@ Partial Public Class Venta
         If dtr.Read Then
             NumVenta = dtr("NumVenta")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NumVenta + 1 & ",", _
+                               "Valor=" & NumVenta + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumVenta) & "'", _
                         U_True, "", "", "", _
@@ -113,7 +113,7 @@ Partial Public Class Venta
         If dtr.Read Then
             NFaReal = dtr("NFaReal")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NFaReal + 1 & ",", _
+                               "Valor=" & NFaReal + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumUltimaFactura) & "'", _
                         U_True, "", "", "", _
@@ -140,7 +140,7 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroConsumoBono = dtr("NumeroConsumoBono")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NumeroConsumoBono + 1 & ",", _
+                               "Valor=" & NumeroConsumoBono + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroConsumoBono) & "'", _
                         U_True, "", "", "", _
@@ -169,7 +169,7 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroTarjetaRegalo = dtr("NumeroTarjetaRegalo")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NumeroTarjetaRegalo + 1 & ",", _
+                               "Valor=" & NumeroTarjetaRegalo + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroTarjetaRegalo) & "'", _
                         U_True, "", "", "", _
@@ -201,7 +201,7 @@ Partial Public Class Venta
         If dtr.Read Then
             NumeroDineroDeposito = dtr("NumeroDineroDeposito")
             bd.Update_BD_Local(_Tablas.parametros, _
-                               "Valor=" & NumeroDineroDeposito + 1 & ",", _
+                               "Valor=" & NumeroDineroDeposito + 1, _
                                 "", U_True, _
                     "ValorParBD='" & _ParBDs(_ParamatrosBD.NumeroDineroDeposito) & "'", _
                         U_True, "", "", "", _

@@ -102,7 +102,7 @@ Partial Public Class Venta
         Dim reader As DataTableReader = bd.ConsultaBD_DataTableReader("Select * from " & CAJA_CONTADORBONOS)
         If reader.Read Then
             numbono = reader("cont_bonos")
-            bd.Update_BD_Local(COMMON_CONTADORES, "cont_bonos='" & numbono + 1 & "',")
+            bd.Update_BD_Local(COMMON_CONTADORES, "cont_bonos='" & numbono + 1 & "'")
         End If
         reader.Close()
         Return numbono
@@ -144,7 +144,7 @@ Partial Public Class Venta
         Dim reader As DataTableReader = bd.ConsultaBD_DataTableReader("Select * from " & CAJA_CONTADORPAGOSCUENTA)
         If reader.Read Then
             numpago = reader!cont_pagoscuenta
-            bd.Update_BD_Local(COMMON_CONTADORES, "cont_pagoscuenta='" & numpago + 1 & "',")
+            bd.Update_BD_Local(COMMON_CONTADORES, "cont_pagoscuenta='" & numpago + 1 & "'")
         End If
         reader.Close()
         Return numpago
@@ -239,7 +239,7 @@ Partial Public Class Venta
         Dim readerBD As DataTableReader = bd.ConsultaBD_DataTableReader("Select * from " & CAJA_CONTADORABONOS)
         If readerBD.Read Then
             numabono = readerBD!cont_abonos
-            Dim sql As String = "cont_abonos='" & numabono + 1 & "',"
+            Dim sql As String = "cont_abonos='" & numabono + 1 & "'"
             bd.Update_BD_Local(COMMON_CONTADORES, sql)
         End If
         readerBD.Close()
