@@ -19,7 +19,7 @@ Public Class ComprobacionesCajaTests
         Dim menu As Form = Inicio.Programa.AbrirParte("Comprobaciones", cn)
         Assert.IsType(Of ComprobacionesCaja.frmComprobacionesCaja)(menu)
         Assert.True(menu.Visible)
-        Assert.Equal({"[SECCIONES]"}, CType(Miembro(menu, "ListaPermisos"), List(Of String)))
+        Assert.Equal({"[SECCIONES]", "[CONTADORES]"}, CType(Miembro(menu, "ListaPermisos"), List(Of String)))
 
         Dim fallo As Exception = Nothing
         Dim alFallar As Threading.ThreadExceptionEventHandler = Sub(s, e) fallo = e.Exception
