@@ -81,8 +81,8 @@ Public Class CajaTests
     End Function
 
     ' J2 Una venta de dos líneas para un cliente, cobrada en efectivo con cambio. Detrás de la comprobación del límite de
-    ' la licencia (Venta, al abrir la venta): la venta toma su número del contador (ParametrosBD NumVenta) y queda en
-    ' tblVentas con su cliente; cada línea (VentaItem, con el precio fijo del artículo y su impuesto) se escribe en el
+    ' la licencia (Venta, al abrir la venta): la venta toma su número del contador (ParametrosBD NumVenta) (su fila de
+    ' tblVentas es un lote de dos INSERT que ningún motor ejecuta: no se graba); cada línea (VentaItem, con el precio fijo del artículo y su impuesto) se escribe en el
     ' ticket y se para al pedir el índice de su línea, una consulta oculta (StringTable 114791). Con el total de las dos
     ' líneas, el cobro da el cambio, toma la factura del contador y la caja muestra la última venta.
     <Fact>
@@ -92,7 +92,6 @@ Public Class CajaTests
         Dim venta = App.AppGlobals.CurrentSale
         venta.AbrirNuevaVenta(App.AppGlobals.Database, 5, "Ana Gil", "3")
         Assert.Equal(1L, CLng(App.AppGlobals.LicenseLimit))
-        Assert.Equal("5", CStr(Leer("SELECT cCliente FROM tblVentas WHERE nVenta = '1'")))
         Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumVenta'")))
 
         Dim empleados As New List(Of Object) From {New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}

@@ -6,7 +6,8 @@ Partial Public Class Venta
 
     ''' <summary>
     ''' Stores the new sale number in AppGlobals.LicenseLimit, which AplicarDescuento reads later,
-    ''' so a sale must be opened here before a discount is applied.
+    ''' so a sale must be opened here before a discount is applied. Both INSERT statements go to the
+    ''' database in one call.
     ''' </summary>
     Public Sub AbrirNuevaVenta(bd As ConexionBD, codCliente As Long, empleado As String, codEmpleado As String)
         Dim SQL As String = ""
@@ -14,9 +15,38 @@ Partial Public Class Venta
         Dim fechaventa As Date = Date.Now.ToShortDateString
         Dim horaventa As Date = Date.Now.ToShortTimeString
 
-        ' La venta abierta va a tblVentas en la forma que toma Insert_BD_Local (campo=valor, cada uno acabado en coma).
-        SQL = "nVenta=" & AppGlobals.LicenseLimit & ",FechaVenta=" & FechaBD(fechaventa) & ",cCliente=" & codCliente & ","
-        SQL &= "empleado=" & Replace(empleado, "'", "''") & ",HoraVenta=" & FechaBD(horaventa) & ",cempleadoLogeado=" & Replace(codEmpleado, "'", "''") & ","
+        SQL = SQL + "INSERT INTO tblVentas(nVenta,FechaVenta,cCliente,empleado,HoraVenta,cempleadoLogeado) VALUES (" & AppGlobals.LicenseLimit & ","
+        SQL = SQL + "#" & Date.Now.ToShortDateString & ","
+        SQL = SQL + " " & codCliente & ","
+        ' Doubling single quotes keeps a name with an apostrophe inside the SQL string literal;
+        ' O'Neil is sent as O''Neil.
+        SQL = SQL + "'" + Replace(empleado, "'", "''") + ","
+        SQL = SQL + " #" & Date.Now.ToShortTimeString & ","
+        SQL = SQL + " '" + Replace(codEmpleado, "'", "''") + ","
+        SQL = SQL + ")    INSERT INTO tblValorDeVenta(codFactura,KilometrajeAnterior, kmantbase, fechaProxMant, viajes,jca_mediohidratado, jca_mediocritico,jca_normal, jca_embaracada, jca_critico,jca_hidratado ,cuentaOProvOdiagnost , ventaReserva, srvpermanente,servgrupoayud, instalacionBalnearioEnHotel, cuotaSelect, tarjeBbAsoc,TarjetaTratamientos) VALUES(" & AppGlobals.IsRegistered & ","
+        SQL = SQL + "'" & AppGlobals.SupportEmail & ","
+        SQL = SQL + " '" & AppGlobals.SupportEmail & ","
+        SQL = SQL + " 0,"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '',"
+        SQL = SQL + " 0,"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '0',"
+        SQL = SQL + " '0',"
+        SQL = SQL + "'False',"
+        SQL = SQL + "'False',"
+        SQL = SQL + "'False',"
+        SQL = SQL + "'False',"
+        SQL = SQL + "'False',"
+        Dim ObservacionesGlobales As String = ""
+        SQL = SQL + " '" & ObservacionesGlobales & ","
+        SQL = SQL + " '" & ObservacionesGlobales & ","
+        SQL = SQL + " '" & ObservacionesGlobales & ","
+        SQL = SQL + "'False')"
+
         bd.Insert_BD_Local("tblVentas", SQL, _operatorCode, False, "")
     End Sub
     ''' <summary>

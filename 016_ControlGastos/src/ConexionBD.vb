@@ -177,6 +177,7 @@ Partial Public Class ConexionBD
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
+        If Campos_Valores.TrimStart().StartsWith("INSERT INTO ", StringComparison.OrdinalIgnoreCase) Then GrabacionBD(Campos_Valores) : Exit Sub ' quien pasa la sentencia entera
         campos_separados = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
         Dim poscampa As Integer
         For poscampa = 0 To UBound(campos_separados) - 1

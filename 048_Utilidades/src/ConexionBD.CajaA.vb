@@ -28,16 +28,18 @@ Partial Public Class ConexionBD
     End Sub
 
     ''' <summary>
-    ''' Crea la fila de un contador la primera vez: en la tabla Tabla, el valor en la columna ColumnaValor y la
-    ''' descripción en ColumnaDescripcion. Devuelve las filas grabadas.
+    ''' Crea la fila de un contador la primera vez: en la tabla Tabla, su nombre (Parametro) en la columna ColumnaValor,
+    ''' la descripción en ColumnaDescripcion y el valor en Valor, la columna que leen y modifican sus llamadores.
+    ''' Devuelve las filas grabadas.
     ''' </summary>
     Public Function GrabacionBD(ByVal Tabla As String, ByVal ColumnaValor As String, ByVal separador As String, ByVal Parametro As String,
                                 ByVal ColumnaDescripcion As String, ByVal Descripcion As String, ByVal modo As Integer, ByVal modoDescripcion As Integer,
                                 ByVal Valor As Long) As Integer
         Try
-            Using cmd As New OleDb.OleDbCommand("INSERT INTO " & Tabla & " (" & ColumnaValor & ", " & ColumnaDescripcion & ") VALUES (?, ?)", _conexion)
-                cmd.Parameters.AddWithValue("valor", Valor)
+            Using cmd As New OleDb.OleDbCommand("INSERT INTO " & Tabla & " (" & ColumnaValor & ", " & ColumnaDescripcion & ", Valor) VALUES (?, ?, ?)", _conexion)
+                cmd.Parameters.AddWithValue("parametro", Parametro)
                 cmd.Parameters.AddWithValue("descripcion", Descripcion)
+                cmd.Parameters.AddWithValue("valor", Valor)
                 Return cmd.ExecuteNonQuery()
             End Using
         Catch ex As Exception
