@@ -139,6 +139,25 @@ Friend Module Globales
         End Get
     End Property
 
+    ' The workstation: the till's terminal, read under these names.
+    Friend ReadOnly Property _nombreTerminal As String
+        Get
+            Return AppServices.Procesador
+        End Get
+    End Property
+    Friend ReadOnly Property gPuesto As String
+        Get
+            Return AppServices.Procesador
+        End Get
+    End Property
+
+    ''' <summary>The name of the window in front (the help chooses its topic by it).</summary>
+    Friend ReadOnly Property _formularioActivo As String
+        Get
+            Return If(Form.ActiveForm Is Nothing, "", Form.ActiveForm.Name)
+        End Get
+    End Property
+
     ' The language and the database name.
     Friend ReadOnly Property Idioma As String
         Get

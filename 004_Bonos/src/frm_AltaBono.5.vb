@@ -81,9 +81,9 @@ Partial Public Class frm_AltaBono
     'Funcion para borrar el bono
     Private Sub DeleteSelectedBono(sender As Object, e As EventArgs) Handles cmdEliminar.Click
 
-        ' The bono to delete is the ID of the row holding the current cell; the list is reloaded
+        ' The bono to delete is the voucher number of the row holding the current cell; the list is reloaded
         ' when the dialog returns Yes, which it does once the cancellation ran.
-        Dim frmElimBono As New frm_EliminacionBono(Me._bonoType, Me.gridBonos.Rows(Me.gridBonos.CurrentCell.RowIndex).Cells("ID").Value)
+        Dim frmElimBono As New frm_EliminacionBono(Me._bonoType, Me.gridBonos.Rows(Me.gridBonos.CurrentCell.RowIndex).Cells(BON_NUMERO_BONO).Value)
         Dim oResult As DialogResult
 
         oResult = frmElimBono.ShowDialog

@@ -303,7 +303,7 @@ Public Class frm_EliminacionBono
         If readerConsulta.Read = True Then
             lblServicio.Tag = readerConsulta!serviciosv
             lblServicio.Text = readerConsulta!numsesiones
-            lblNumSesiones.Text = readerConsulta!Servicios
+            lblNumSesiones.Text = readerConsulta!numsesiones
             lblCliente.Tag = readerConsulta!idcliente
             lblCliente.Text = readerConsulta!nombre
             lblSesionesUtil.Text = Obtenersesonesutilizadas(iEliminar)

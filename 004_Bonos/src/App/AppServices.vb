@@ -43,20 +43,43 @@ Namespace Global.App
         Friend Shared VeriFactuActivo As Boolean
         Friend Shared _ACTIVAR_FACTURACION As Boolean
 
-        ' Set by no file here: they keep their empty values.
+        ' The installation's options, which no file here sets: a plain installation, with none of them.
         Friend Shared TPV As Boolean
         Friend Shared Gempresa As Long
         Friend Shared empresa As Long
-        Friend Shared usuarioActual As String = ""
-        Friend Shared nombrePuesto As String = ""
-        Friend Shared Settings As String = ""
         Friend Shared cLicConexiones As String = ""
         Friend Shared me_cod_configuracion As String = ""
         Friend Shared NomFormHerramientas As String = ""
-        Friend Shared mensajeEnvioInforme As String = ""
-        Friend Shared colorAvisoTexto As String = ""
-        Friend Shared CadenaInner_Ajustes As String = ""
-        Friend Shared CadenaWhere_Ajustes As String = ""
+
+        ' The wait notice before a report: its text and colour.
+        Friend Const mensajeEnvioInforme As String = "Generando el informe..."
+        Friend Const colorAvisoTexto As String = "Black"
+
+        ' The company's settings of the refund ticket (ConfiguracionAjustes), joined to the company.
+        Friend Const CadenaInner_Ajustes As String = " INNER JOIN Empresa ON ConfiguracionAjustes.nidempr = Empresa.nidempr"
+        Friend Shared ReadOnly Property CadenaWhere_Ajustes As String
+            Get
+                Return " WHERE Empresa.nidempr = " & Gempresa
+            End Get
+        End Property
+
+        ' The user and workstation that the voucher's print settings are kept under (Configuracion.Clave), and the
+        ' till whose working day dates the sale: the installation's disk and processor, as the other screens read them.
+        Friend Shared ReadOnly Property usuarioActual As String
+            Get
+                Return Disco
+            End Get
+        End Property
+        Friend Shared ReadOnly Property nombrePuesto As String
+            Get
+                Return Procesador
+            End Get
+        End Property
+        Friend Shared ReadOnly Property Settings As String
+            Get
+                Return DiscoProcesador
+            End Get
+        End Property
 
         ' The connection under the names the screens read it.
         Friend Shared ReadOnly Property gc As OleDbConnection
