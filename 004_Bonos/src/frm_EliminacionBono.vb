@@ -470,10 +470,10 @@ Public Class frm_EliminacionBono
         ' The local copy is matched on numBono. It depends on cFacturaConsecutiva and
         ' MirarModificacionesIdioma from CargarDatosMigracion, and it records
         ' lblUsuarioCliente_ID, so ObtenerBono must set the employee first.
-        _conn.Update_BD_Local("bonosClientes", "activado",
-                              cFacturaConsecutiva, MirarModificacionesIdioma, "WHERE idFactura=" & numBono, True, "EliminarBono", "", "", lblUsuarioCliente_ID)
+        _conn.Update_BD_Local("bonosClientes", "activado=0,",
+                              cFacturaConsecutiva, MirarModificacionesIdioma, "idFactura=" & numBono, True, "EliminarBono", "", "", lblUsuarioCliente_ID)
         ' Runs after the local update, so the change is recorded before the local row is removed.
-        _conn.Delete_BD_Local("bonosClientes", cFacturaConsecutiva, MirarModificacionesIdioma, "WHERE idFactura=" & numBono)
+        _conn.Delete_BD_Local("bonosClientes", cFacturaConsecutiva, MirarModificacionesIdioma, "idFactura=" & numBono)
     End Sub
 
 
