@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-Public Class ConexionBD
+Partial Public Class ConexionBD
     Property _conexion As OleDbConnection
     Private SeparadorDecimales As String
     Private esAccess As Boolean = False
@@ -167,7 +167,7 @@ Public Class ConexionBD
         End If
         Return numRecords
     End Function
-    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "")
+    Public Sub Insert_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional Migracion As Boolean = False, Optional ByVal condicion As String = "")
         Dim Pos As Integer
         Dim Campos As String = "("
         Dim campos_separados() As String
@@ -177,7 +177,7 @@ Public Class ConexionBD
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        campos_separados = Split(Campos_Valores, ",")
+        campos_separados = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
         Dim poscampa As Integer
         For poscampa = 0 To UBound(campos_separados) - 1
             If InStr(campos_separados(poscampa), "=") = 0 Then
@@ -190,12 +190,12 @@ Public Class ConexionBD
         For poscampa = 0 To UBound(campos_separados) - 1
             If campos_separados(poscampa) <> "" Then
                 Separados_sin_blancos(poscampa) = Split(campos_separados(poscampa), "=")(0)
-                Separador(poscampa) = Replace(Split(campos_separados(poscampa), "=")(1), ",", ".", 1)
+                Separador(poscampa) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(campos_separados(poscampa), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
                 If poscampa < UBound(campos_separados) - 1 Then
                     Campos = Campos & Separados_sin_blancos(poscampa) & ","
                 Else
                     If tienda.Length > 0 Then
-                        Campos = Campos & Separados_sin_blancos(poscampa) & ", NumTienda"
+                        Campos = Campos & Separados_sin_blancos(poscampa) & ", NumTienda)"
                     Else
                         Campos = Campos & Separados_sin_blancos(poscampa) & ")"
                     End If
@@ -213,17 +213,18 @@ Public Class ConexionBD
             If Migracion Then Migra_Instrucciones(Valores, tienda)
         End If
     End Sub
-    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "", Optional GeneraIncidencia As Boolean = False, Optional CodIncidencia As String = "", Optional DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
+    Public Sub Update_BD_Local(ByVal Tabla As String, ByVal Campos_Valores As String, Optional ByVal tienda As String = "", Optional Migracion As Boolean = False, Optional ByVal condicion As String = "", Optional GeneraIncidencia As Boolean = False, Optional CodIncidencia As String = "", Optional DetalleModificacion As String = "", Optional ByVal textolibreincidencia As String = "", Optional ByVal codEmpleado_autor As Long = -1)
         Dim Pos As Integer
         Dim Campos As String = "("
         Dim Campos_update() As String
+        Campos_Valores = Text.RegularExpressions.Regex.Replace(Campos_Valores, "^\s*UPDATE\s+\S+\s+SET\s+", "", Text.RegularExpressions.RegexOptions.IgnoreCase) ' quien pasa la sentencia entera
         Dim Separados_sin_blancos() As String
         Dim Separador() As String
         Dim Valores As String
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        Campos_update = Split(Campos_Valores, ",")
+        Campos_update = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
         For Pos = 0 To UBound(Campos_update) - 1
             If InStr(Campos_update(Pos), "=") = 0 Then
                 Campos_update(Pos - 1) = Campos_update(Pos - 1) & Campos_update(Pos)
@@ -235,7 +236,7 @@ Public Class ConexionBD
         For Pos = 0 To UBound(Campos_update) - 1
             If Campos_update(Pos) <> "" Then
                 Separados_sin_blancos(Pos) = Split(Campos_update(Pos), "=")(0)
-                Separador(Pos) = Replace(Split(Campos_update(Pos), "=")(1), ",", ".", 1)
+                Separador(Pos) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(Campos_update(Pos), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
                 If Pos < UBound(Campos_update) - 1 Then
                     Campos = Campos & Separados_sin_blancos(Pos) & ","
                 Else
@@ -245,7 +246,7 @@ Public Class ConexionBD
         Next Pos
         If esAccess Then
             cadenaSQL = actualizaEnTablaDataset(Tabla, Separados_sin_blancos, Separador)
-            If tienda.Length > 0 Then cadenaSQL = cadenaSQL & " AND NumTienda = '" & tienda & "'"
+            If tienda.Length > 0 Then condicion = IIf(condicion = "", "", condicion & " AND ") & "NumTienda = '" & tienda & "'"
             If condicion = "" Then
                 Valores = "UPDATE " & Tabla & " SET " & cadenaSQL
             Else
@@ -283,6 +284,7 @@ Public Class ConexionBD
     End Sub
     Public Sub Delete_BD_Local(ByVal Tabla As String, ByVal tienda As String, Migracion As Boolean, Optional ByVal condicion As String = "")
         Dim SQL As String
+        condicion = Text.RegularExpressions.Regex.Replace(condicion, "^\s*WHERE\s+", "", Text.RegularExpressions.RegexOptions.IgnoreCase) ' quien pasa la condición con su Where
         If condicion = "" Then
             SQL = "DELETE FROM " & Tabla
         Else
@@ -311,7 +313,7 @@ Public Class ConexionBD
                 If valores(Pos) IsNot Nothing Then
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
-                Dim nombreColum = objDataSet.Tables("Tabla").Columns(campos(Pos)).DataType.ToString
+                Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
                 Select Case nombreColum
                     Case "System.Int32"
                         cadenaSQL = cadenaSQL & valores(Pos) & ", "
@@ -344,7 +346,7 @@ Public Class ConexionBD
             End If
         Next Pos
 
-        tmp = Mid(cadenaSQL, 1, Len(cadenaSQL) - 2)
+        tmp = Mid(cadenaSQL, 1, Len(RTrim(cadenaSQL)) - 1)
 
         cadenaSQL = "(" & tmp & ")"
         seleccionEnTablaDataset = cadenaSQL
@@ -421,7 +423,7 @@ Public Class ConexionBD
                 If valores(Pos) IsNot Nothing Then
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
-                Dim nombreColum = objDataSet.Tables("Tabla").Columns(campos(Pos)).DataType.ToString
+                Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
                 Select Case nombreColum
                     Case "System.Int32"
                         cadena = cadena & campos(Pos) & "=" & valores(Pos) & ","
@@ -453,7 +455,7 @@ Public Class ConexionBD
                 End Select
             End If
         Next Pos
-        cadena = Mid(cadena, 1, Len(cadena) - 2)
+        cadena = Mid(cadena, 1, Len(cadena) - 1)
         cadenaSQL = cadena
         actualizaEnTablaDataset = cadenaSQL
     End Function
@@ -606,7 +608,7 @@ Public Class ConexionBD
     End Function
     Private Sub Migra_Instrucciones(ByVal Sql_file As String, ByVal tienda As String)
         Sql_file = Replace(Sql_file, "INSERT INTO ", "", 1, -1)
-        Dim pathdialogo As String = DirAplicacion()
+        Dim pathdialogo As String = DirAplicacion(True)
         Dim objStreamWriter2 As System.IO.StreamWriter
         Dim exportfile As String
         exportfile = pathdialogo
@@ -617,7 +619,7 @@ Public Class ConexionBD
         Else
             sqlextrafile = Dir(exportfile & "sqlextra.txt", FileAttribute.Normal)
         End If
-        objStreamWriter2 = New System.IO.StreamWriter(sqlextrafile, True)
+        objStreamWriter2 = New System.IO.StreamWriter(exportfile & sqlextrafile, True)
         objStreamWriter2.WriteLine(Sql_file)
         objStreamWriter2.Close()
     End Sub
