@@ -8,14 +8,13 @@ Public Class BonosTests
     Private fallo As Exception
 
     ' El menú de bonos, como lo abre Inicio; Servicios abre el espacio de bonos (frm_AltaBono). Su Load se para en la
-    ' consulta oculta de migración (StringTable 5614) y su Shown en la lectura de la licencia (ObtenerTipoLic, tras el
-    ' aviso de su consulta fallida).
+    ' consulta oculta de migración (StringTable 5614) y su Shown en la lectura de la licencia (ObtenerTipoLic).
     Private Function Espacio() As Bonos.frm_AltaBono
         ' La ventana única de la prueba anterior se liberó sin cerrarse (el programa la olvida al cerrarla).
         GetType(Bonos.frm_AltaBono).GetField("_currentForm", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
         Dim menu As New Bonos.frm_Principal(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "")
         menu.Show()
-        Dim shown = Record.Exception(Sub() Aceptando(Sub() Mostrar(Sub() Ctl(Of Button)(menu, "cmdServicios").PerformClick())))
+        Dim shown = Record.Exception(Sub() Mostrar(Sub() Ctl(Of Button)(menu, "cmdServicios").PerformClick()))
         Assert.Contains("ObtenerTipoLic", shown.StackTrace)
         Assert.Contains("CargarDatosMigracion", fallo.StackTrace)
         Return Bonos.frm_AltaBono.Instance("")

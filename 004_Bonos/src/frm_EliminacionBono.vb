@@ -473,7 +473,7 @@ Public Class frm_EliminacionBono
         _conn.Update_BD_Local("bonosClientes", "activado=0,",
                               cFacturaConsecutiva, MirarModificacionesIdioma, "idFactura=" & numBono, True, "EliminarBono", "", "", lblUsuarioCliente_ID)
         ' Runs after the local update, so the change is recorded before the local row is removed.
-        _conn.Delete_BD_Local("bonosClientes", cFacturaConsecutiva, MirarModificacionesIdioma, "idFactura=" & numBono)
+        _conn.Delete_BD_Local("bonosClientes", cFacturaConsecutiva, MirarModificacionesIdioma, "WHERE idFactura=" & numBono)
     End Sub
 
 
