@@ -41,9 +41,13 @@ Public Class BonosTests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
     End Function
 
+    Private Shared Function Recuadros(f As Form, panel As String) As IEnumerable(Of PanelTactil.ObjetoPanel)
+        Return Todos(Ctl(Of PanelTactil.PanelTactil)(f, panel)).OfType(Of PanelTactil.ObjetoPanel)()
+    End Function
+
     ' Pulsa el recuadro del panel táctil que lleva ese texto.
     Private Shared Sub Pulsar(f As Form, panel As String, texto As String)
-        Dim recuadro = Todos(Ctl(Of PanelTactil.PanelTactil)(f, panel)).OfType(Of PanelTactil.ObjetoPanel)().First(Function(r) r.TextoBoton = texto OrElse r.TextoLabel = texto)
+        Dim recuadro = Recuadros(f, panel).First(Function(r) r.TextoBoton = texto OrElse r.TextoLabel = texto)
         Invocar(recuadro, "cmdBoton_Click", recuadro, EventArgs.Empty)
     End Sub
 
@@ -82,6 +86,8 @@ Public Class BonosTests
                  "INSERT INTO EMple1 (ID, Nombre, Apellido, TipoRecep, Orden) VALUES (4, 'Eva', 'Sanz', 0, 2)")
         Dim f = Vender()
         Assert.Equal("Ana", Ctl(Of TextBox)(f, "txtCliente").Text)
+        Assert.Equal({"Efectivo", "Tarjeta"}, Recuadros(f, "panelFormasPago").Select(Function(r) r.TextoBoton))
+        Assert.Equal({"Luis Gil"}, Recuadros(f, "panelEmpleados").Select(Function(r) r.TextoLabel))
         Ctl(Of TextBox)(f, "txtNumSesiones").Text = "10"
         Ctl(Of TextBox)(f, "txtPrecio").Text = "100"
         Pulsar(f, "panelFormasPago", "Efectivo")
