@@ -177,7 +177,7 @@ Partial Public Class ConexionBD
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        campos_separados = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
+        campos_separados = Text.RegularExpressions.Regex.Split(RTrim(Campos_Valores).TrimEnd(","c, ";"c) & ",", ",|;(?=\s*\w+\s*=)") ' pares separados por comas, o por punto y coma (038)
         Dim poscampa As Integer
         For poscampa = 0 To UBound(campos_separados) - 1
             If InStr(campos_separados(poscampa), "=") = 0 Then
@@ -191,6 +191,7 @@ Partial Public Class ConexionBD
             If campos_separados(poscampa) <> "" Then
                 Separados_sin_blancos(poscampa) = Split(campos_separados(poscampa), "=")(0)
                 Separador(poscampa) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(campos_separados(poscampa), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
+                If UCase(Trim(Split(campos_separados(poscampa), "=")(1))) = "NULL" Then Separador(poscampa) = Nothing ' campo=Null, sin comillas: el valor nulo
                 If poscampa < UBound(campos_separados) - 1 Then
                     Campos = Campos & Separados_sin_blancos(poscampa) & ","
                 Else
@@ -218,13 +219,18 @@ Partial Public Class ConexionBD
         Dim Campos As String = "("
         Dim Campos_update() As String
         Campos_Valores = Text.RegularExpressions.Regex.Replace(Campos_Valores, "^\s*UPDATE\s+\S+\s+SET\s+", "", Text.RegularExpressions.RegexOptions.IgnoreCase) ' quien pasa la sentencia entera
+        If Text.RegularExpressions.Regex.IsMatch(Campos_Valores, "^\s*DELETE\s", Text.RegularExpressions.RegexOptions.IgnoreCase) Then ' quien pasa un borrado entero
+            GrabacionBD(Campos_Valores)
+            If Migracion Then Migra_Instrucciones(Campos_Valores, tienda)
+            Exit Sub
+        End If
         Dim Separados_sin_blancos() As String
         Dim Separador() As String
         Dim Valores As String
         Dim cadenaSQL As String
         Dim tmp As String
         Dim tabla_sin_dbs As String
-        Campos_update = Split(RTrim(Campos_Valores).TrimEnd(","c) & ",", ",")
+        Campos_update = Text.RegularExpressions.Regex.Split(RTrim(Campos_Valores).TrimEnd(","c, ";"c) & ",", ",|;(?=\s*\w+\s*=)") ' pares separados por comas, o por punto y coma (038)
         For Pos = 0 To UBound(Campos_update) - 1
             If InStr(Campos_update(Pos), "=") = 0 Then
                 Campos_update(Pos - 1) = Campos_update(Pos - 1) & Campos_update(Pos)
@@ -237,6 +243,7 @@ Partial Public Class ConexionBD
             If Campos_update(Pos) <> "" Then
                 Separados_sin_blancos(Pos) = Split(Campos_update(Pos), "=")(0)
                 Separador(Pos) = Replace(Text.RegularExpressions.Regex.Replace(Trim(Split(Campos_update(Pos), "=")(1)), "^'([\s\S]*)'$", "$1"), ",", ".", 1)
+                If UCase(Trim(Split(Campos_update(Pos), "=")(1))) = "NULL" Then Separador(Pos) = Nothing ' campo=Null, sin comillas: el valor nulo
                 If Pos < UBound(Campos_update) - 1 Then
                     Campos = Campos & Separados_sin_blancos(Pos) & ","
                 Else
@@ -314,7 +321,10 @@ Partial Public Class ConexionBD
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
                 Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
+                If valores(Pos) Is Nothing Then nombreColum = "NULL"
                 Select Case nombreColum
+                    Case "NULL"
+                        cadenaSQL = cadenaSQL & "NULL, "
                     Case "System.Int32"
                         cadenaSQL = cadenaSQL & valores(Pos) & ", "
                     Case "System.Int64"
@@ -424,7 +434,10 @@ Partial Public Class ConexionBD
                     If valores(Pos).Contains("/") Then valores(Pos) = valores(Pos).Replace("/", "-")
                 End If
                 Dim nombreColum = objDataSet.Tables("Tabla").Columns(Trim(campos(Pos))).DataType.ToString
+                If valores(Pos) Is Nothing Then nombreColum = "NULL"
                 Select Case nombreColum
+                    Case "NULL"
+                        cadena = cadena & campos(Pos) & "=NULL,"
                     Case "System.Int32"
                         cadena = cadena & campos(Pos) & "=" & valores(Pos) & ","
                     Case "System.Int64"

@@ -321,10 +321,11 @@ Public Class frm_Principal
 
         Dim campos As String = ""
 
+        ' El par campo=valor acaba en coma, como los separa ConexionBD.
         If queRecupera = Constantes.Ejercicios Then
-            campos = dbFields.F_ALTA_Ejercicio & Constantes.ValorEjercicio & " - "
+            campos = dbFields.F_ALTA_Ejercicio & Constantes.ValorEjercicio & ","
         Else
-            campos = dbFields.F_ALTA & Constantes.ValorGeneral & " - "
+            campos = dbFields.F_ALTA & Constantes.ValorGeneral & ","
         End If
 
         Dim QueX As String = ""
@@ -360,17 +361,18 @@ Public Class frm_Principal
                 QueX = Prefijos.Clientes
         End Select
 
+        ' La tienda es la del usuario de la migración (CargarDatosMigracion), como en las demás fichas.
         If queRecupera = Constantes.Docentes Or
             queRecupera = Constantes.Socios Or
             queRecupera = Constantes.Prescriptores Or
             queRecupera = Constantes.Administrativos Or
             queRecupera = Constantes.Ubicaciones Then
-            miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, "", "", "", 0)
+            miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, "", "", "", 0)
         Else
             If miDescripcion.Length > 0 Then
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, QueX, "", "", Pier)
             Else
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, miDescripcion, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, QueX, "", "", Pier)
             End If
         End If
 

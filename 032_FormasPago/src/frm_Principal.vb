@@ -554,7 +554,7 @@ Public Class frm_Principal
 
     End Sub
     Private Sub Eliminar()
-        Dim sentencia As String = "delete * from Formas_Pago where Codigo=" & CStr(0) & vbCrLf
+        Dim sentencia As String = "delete * from Formas_Pago where Codigo=" & CStr(codigoleer) & vbCrLf
 
         bs.Update_BD_Local("Formas_Pago", sentencia, cadena_codigo, bControlAccesoFormulario, "Tipo=" & CStr(codigoleer), False, CStr(0), "", "", ultimacodigoFormaPago)
         CargarItems()

@@ -13,6 +13,7 @@ CREATE TABLE IF NOT EXISTS VALE_VF (importetotal REAL, formadepago TEXT, verifac
 CREATE TABLE IF NOT EXISTS COMPROBAR (TOTALFACTURA REAL, formadepago TEXT, verifactu_Emisor TEXT, fecha DATETIME, idcaja INTEGER);
 CREATE TABLE IF NOT EXISTS comp_restau (TOTALFACTURA REAL, formadepago TEXT, verifactu_Emisor TEXT, fecha DATETIME, idcaja INTEGER);
 CREATE TABLE IF NOT EXISTS TICKET_VF (TOTALTICKET REAL, formadepago TEXT, verifactu_Emisor TEXT, fecha DATETIME, FECHA_FACTURA DATETIME, idcaja INTEGER);
-CREATE TABLE IF NOT EXISTS CAJA (codcaja INTEGER, fecha DATETIME, hora TEXT, recuento REAL, empleado INTEGER, importe REAL, verifactu_Emisor TEXT);
+-- NumTienda: the shop of a migrated till (configuracione), which ConexionBD writes with the closing row.
+CREATE TABLE IF NOT EXISTS CAJA (codcaja INTEGER, fecha DATETIME, hora TEXT, recuento REAL, empleado INTEGER, importe REAL, verifactu_Emisor TEXT, NumTienda TEXT);
 CREATE TABLE IF NOT EXISTS horario_caja (aplicacion TEXT, horaapertura DATETIME, horacierre DATETIME);
 CREATE TABLE IF NOT EXISTS DependientaTeclas (CodigoDependienta INTEGER, Nombre TEXT, Apellidos TEXT, imagen TEXT, colorBoton TEXT, Clave TEXT, porcentortien REAL, Activo INTEGER);
