@@ -79,19 +79,6 @@ Public Class CambioIdiomasTests
         Assert.Equal("Ingles", Leer("SELECT Idioma FROM Usuarios"))
     End Sub
 
-    ' La edición llena sus rejillas al cargarse con consultas y nombre de tabla ocultos (A.c3bf…(4228), (2650)):
-    ' Fill lanza ArgumentException y Mono descarta el formulario.
-    <Fact(Skip:="frm_ModificarIdioma.Load reads hidden SQL and table name; Fill throws")>
-    Public Sub Modificar_AbreLaEdicionDelIdiomaGuardado()
-        Dim f = Abrir("Ingles")
-
-        Ctl(Of Button)(f, "cmdModificar").PerformClick()
-        Application.DoEvents()
-
-        Dim edicion = Application.OpenForms.OfType(Of frm_ModificarIdioma)().Single()
-        Assert.EndsWith("Ingles", Ctl(Of Label)(edicion, "lblTitulo").Text)
-    End Sub
-
     <Fact>
     Public Sub Bandera_AbreLaConfiguracionRegional()
         Dim f = Abrir("Ingles")

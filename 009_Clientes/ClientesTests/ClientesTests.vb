@@ -4,24 +4,9 @@ Imports Clientes
 Public Class ClientesTests
     Inherits PruebaConBaseDatos
 
-    ' Al mostrarse, la ficha comprueba la licencia (Shown: Utilidades1.ObtenerTipoLic, hecha de textos ocultos),
-    ' que hoy lanza NullReferenceException: Show falla y la ficha queda cerrada.
-    Private Const SinLicencia As String = "Utilidades1.ObtenerTipoLic is built on hidden strings and throws when the form is shown"
-
-    ' La ficha como la abren la caja (Instance) y el inicio. Instance guarda la ficha hasta que se cierra.
-    Private Function Abrir() As frm_Principal
-        Dim f = frm_Principal.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    <Fact(Skip:="The Load then loops without end in cargarGridClientes: the step of its column loop is a hidden number (0)")>
-    Public Sub Mostrar_PasaPorLaComprobacionDeLicencia()
-        Dim f = frm_Principal.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
-        Dim ex = Record.Exception(Sub() f.Show())
-        Assert.True(ex Is Nothing OrElse ex.StackTrace.Contains("ObtenerTipoLic"), If(ex?.ToString, ""))
-    End Sub
+    ' La ficha no llega a mostrarse: su Load da vueltas sin fin en cargarGridClientes (el paso del bucle de columnas es un
+    ' número oculto, IntConstants.Lookup(6852), 0), antes de comprobar la licencia al mostrarse (Shown). Las pruebas
+    ' construyen la ficha sin mostrarla y llaman a lo que hace cada trabajo.
 
     ' En una base nueva: lee el código de cliente de la empresa por <bd>.dbo.empresa (la base es BASEDATOS, el nombre de su fichero).
     <Fact>
@@ -32,47 +17,30 @@ Public Class ClientesTests
         Assert.Equal(42L, GetType(frm_Principal).GetField("_currentClientCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
     End Sub
 
-    <Fact(Skip:=SinLicencia)>
-    Public Sub Abrir_MuestraLaIdentificacionRegionalYEnlazaLaRejilla()
+    ' La carga lee la identificación regional de informacionalimentaria; nula, deja la de siempre (un texto oculto).
+    <Fact>
+    Public Sub Cargaridentificacionregional_MuestraLaDeLaTablaONulaLaDeSiempre()
         Ejecutar("INSERT INTO informacionalimentaria (identificacionregional) VALUES ('CIF')")
-        Dim f = Abrir()
+        Dim f As New frm_Principal(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Cargaridentificacionregional()
         Assert.Equal("CIF", Ctl(Of Label)(f, "Label22").Text)
-        Assert.NotNull(Ctl(Of DataGridView)(f, "grid_Clientes").DataSource)
-        Assert.Same(f, frm_Principal.Instance(cn, "", "", Nothing, ""))
-        f.Close()
-    End Sub
-
-    <Fact(Skip:=SinLicencia)>
-    Public Sub Abrir_ConLaIdentificacionNulaNoFalla()
-        Ejecutar("INSERT INTO informacionalimentaria (identificacionregional) VALUES (NULL)")
-        Dim f = Abrir()
+        Ejecutar("UPDATE informacionalimentaria SET identificacionregional = NULL")
+        f.Cargaridentificacionregional()
         Assert.Equal("", Ctl(Of Label)(f, "Label22").Text)
-        f.Close()
     End Sub
 
-    <Fact(Skip:=SinLicencia)>
-    Public Sub Buscar_AbreElBuscadorDeClientesYCancelarNoCambiaLaFicha()
-        Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, Apellido) VALUES (7, 'Ana', 'Gil')")
-        Dim f = Abrir()
-        Dim vistas As Integer = -1
-        Usar(Sub() Ctl(Of Button)(f, "cmdBuscar").PerformClick(),
-             Sub(d)
-                 vistas = Ctl(Of DataGridView)(d, "grid_resultado").Rows.Count
-                 d.Close()
-             End Sub)
-        Assert.Equal(1, vistas)
-        Assert.Equal("", Ctl(Of TextBox)(f, "txtcodigo").Text)
-        f.Close()
-    End Sub
-
-    <Fact(Skip:=SinLicencia)>
+    ' La ficha es única (Instance, como la abre la caja) hasta que Salir la libera.
+    <Fact>
     Public Sub Cerrar_LiberaLaInstancia()
-        Dim f = Abrir()
-        Ctl(Of Button)(f, "cmd_Salir").PerformClick()
-        Dim otra = Abrir()
+        Dim tamaño As New Utilidades.Redimensionar(cn, "D1", "P1")
+        Dim f = frm_Principal.Instance(cn, "D1", "P1", tamaño, "es")
+        Assert.Same(f, frm_Principal.Instance(cn, "D1", "P1", tamaño, "es"))
+        GetType(frm_Principal).GetMethod("OnExitClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+        Dim otra = frm_Principal.Instance(cn, "D1", "P1", tamaño, "es")
         Assert.NotSame(f, otra)
-        otra.Close()
+        GetType(frm_Principal).GetMethod("OnExitClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(otra, {Nothing, EventArgs.Empty})
     End Sub
+
     ' El visor de informes (frmGrafico) entrega al informe las filas de la tabla informes de Informes.accdb, en la
     ' carpeta del programa.
     <Fact>

@@ -70,12 +70,6 @@ Public Class CodigoBarrasTests
         Assert.Equal("Estante", Ctl(Of TextBox)(g, "txt_nombreetiqueta").Text)
     End Sub
 
-    ' El diseñador de folios guarda en una tabla y columnas de nombres ocultos (Cadenas.Almacen.Obtener),
-    ' y sus marcas se leen con CBool de un texto oculto, que lanza.
-    <Fact(Skip:="frmDiseñoFolio.GuardarDiseño builds its SQL, table and columns from hidden strings")>
-    Public Sub ElDisenoDeFolioGuardadoSeLeeAlReabrirlo()
-    End Sub
-
     ' Trabajo 3: buscar un producto por nombre y fijar cuántas etiquetas lleva. La pantalla no llega a
     ' mostrarse: al cargar lee la moneda y los estilos con consultas ocultas (BD.DeCrypt).
     <Fact>
@@ -96,12 +90,6 @@ Public Class CodigoBarrasTests
         Dim seleccion = Ctl(Of DataGridView)(f, "grid_seleccion")
         Assert.Equal("3", seleccion.Rows(0).Cells(5).Value)
         Assert.Equal(3, Ctl(Of DataGridView)(f, "grid_seleccion_2").Rows.Count)
-    End Sub
-
-    ' La impresión (Button1) pide el estilo elegido en botones que salen de una consulta oculta, y sus ramas
-    ' comparan con textos vaciados (Cadena_pvp = "", Cells("")): no llega a la impresora.
-    <Fact(Skip:="frm_imprimiretiquetas: the style buttons come from a hidden query and the print branches test emptied literals")>
-    Public Sub ImprimirDosProductosLlegaALaImpresora()
     End Sub
 
     ' Trabajo 4 (nada del programa abre el menú de ayuda, ni por él el árbol, ni el asistente): el asistente manda

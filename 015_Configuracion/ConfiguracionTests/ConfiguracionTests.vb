@@ -42,11 +42,12 @@ Public Class ConfiguracionTests
         Assert.True(Abierta(Of ConfRegional.frm_Principal)())
     End Sub
 
-    ' Con TicketBAI activado no se borran los datos de prueba: avisa y vuelve a los botones.
-    <Fact(Skip:="The screen's connection (_database) is set in its Load, which stops at the licence read")>
+    ' Con TicketBAI activado no se borran los datos de prueba: avisa y vuelve a los botones. La conexión de la
+    ' pantalla (_database) se pone en su Load, antes de la licencia.
+    <Fact>
     Public Sub EliminarDatosPrueba_ConTicketBaiActivado_NoBorra()
         Ejecutar("INSERT INTO Configuracion (idEmpresa, TicketBai, VeriFactu) VALUES (0, -1, 0)")
-        Dim f = Abrir()
+        Dim f = CargarHastaLaLicencia()
         Clic(f, "cmdEliminarDatosPrueba")
         Assert.Null(ConAvisos(Sub() Clic(f, "cmdAceptarEliminarDatosPrueba")))
         Assert.False(Ctl(Of Control)(f, "frEliminarDatosPrueba").Visible)

@@ -5,16 +5,12 @@ Imports System.Windows.Forms
 Public Class RecuperarTests
     Inherits PruebaConBaseDatos
 
-    ' Recuperar graba con ConexionBD.Update_BD_Local "F_BAJA=Null - " (un texto, no una fecha) y le pasa la descripción
-    ' como tienda, que la modificación pide en NumTienda, columna que estas tablas no tienen: la base no cambia.
-    Private Const SinUpdate As String = "Recuperar's Update_BD_Local writes the text 'Null -' as F_BAJA and asks NumTienda (its description), which these tables lack"
-
     Private Shared Function Filas(f As Form) As List(Of String)
         Return Ctl(Of DataGridView)(f, "grid_resultado").Rows.Cast(Of DataGridViewRow)().
             Select(Function(r) r.Cells("Codigo").Value.ToString() & " " & r.Cells("Descripcion").Value.ToString()).ToList()
     End Function
 
-    <Fact(Skip:=SinUpdate)>
+    <Fact>
     Public Sub Secciones_RecuperaLaSeccionBorradaYDevuelveSuCodigo()
         Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Bebidas', #2024-03-01#)")
         Dim vistas As List(Of String) = Nothing
@@ -54,7 +50,7 @@ Public Class RecuperarTests
         Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM Seccionestb WHERE F_BAJA IS NOT NULL")))
     End Sub
 
-    <Fact(Skip:=SinUpdate)>
+    <Fact>
     Public Sub Clientes_ListaSoloLosBorradosYDevuelveCodigoYNombre()
         Ejecutar("INSERT INTO CLIENTES (Codigo, Nombre, F_BAJA) VALUES (1, 'Ana', #2024-01-10#)",
                  "INSERT INTO CLIENTES (Codigo, Nombre) VALUES (2, 'Luis')")

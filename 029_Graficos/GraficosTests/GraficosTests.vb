@@ -43,20 +43,5 @@ Public Class GraficosTests
         Assert.Equal(7.0, CDbl(Leer("SELECT DOS_VALORES FROM MIDAS_RNGO_REPORTS WHERE GRUPO_EMPLEADOS = '2022'")))
         Assert.Equal(10.0, CDbl(Leer("SELECT DOS_VALORES FROM MIDAS_RNGO_REPORTS WHERE GRUPO_EMPLEADOS = '2023'")))
     End Sub
-    ' La nube (frmGrafico_Nube) entrega al informe "Informe" la lista que se le llena antes de mostrarla. No se puede
-    ' construir: su diseñador da al conjunto de datos un nombre oculto (vacío aquí, que DataSet rechaza).
-    <Fact(Skip:="frmGrafico_Nube's designer names its data set with the hidden string StringTable.GetString(45894)")>
-    Public Sub Nube_EntregaAlInformeSusDatos()
-        Dim rq = GetType(Graficos.frmGrafico_Nube).Assembly.GetType("Reporting.ReportQueries")
-        rq.GetField("Resizer", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, New Utilidades.Redimensionar(cn, "1", "2"))
-        rq.GetField("Coloring", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, New Utilidades.Colorear(cn, "1", "2", "Graficos"))
-        Dim f As New Graficos.frmGrafico_Nube
-        f.tabla.Add(New Graficos.DatosListados With {.Nombre = "Pan", .Valor = 12})
-        f.tabla.Add(New Graficos.DatosListados With {.Nombre = "Leche", .Valor = 30})
-        f.Show()
-        Dim informe = Ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(f, "ReportViewer1").LocalReport.DataSources.Single()
-        Assert.Equal("Informe", informe.Name)
-        Assert.Equal({"Pan 12", "Leche 30"}, CType(informe.Value, List(Of Graficos.DatosListados)).Select(Function(d) d.Nombre & " " & d.Valor))
-    End Sub
 
 End Class

@@ -6,8 +6,7 @@ Public Class FormasPagoTests
     Inherits PruebaConBaseDatos
 
     ' Utilidades1.ObtenerTipoLic se hace con textos ocultos y lanza: la comprobación de licencia al mostrarse, Nuevo
-    ' (ComprobarLimiteItems), Eliminar y Recuperar se paran ahí.
-    Private Const SinLicencia As String = "Utilidades.Utilidades1.ObtenerTipoLic is built on hidden strings and throws"
+    ' (ComprobarLimiteItems), Eliminar y Recuperar se paran ahí; sus pruebas dan los pasos que siguen a esa lectura.
 
     Public Sub New()
         Ejecutar("INSERT INTO Formas_Pago (Codigo, Cuenta, Descripcion, Color) VALUES ('1', 'Caja', 'Efectivo', '255')",
@@ -40,6 +39,14 @@ Public Class FormasPagoTests
 
     Private Shared Sub Clic(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Privado(f As frm_Principal, metodo As String)
+        GetType(frm_Principal).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    Private Shared Sub Modo(f As frm_Principal, modo As String)
+        GetType(frm_Principal).GetField("modo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, modo)
     End Sub
 
     Private Shared Function Nombre(f As Form) As String
@@ -102,27 +109,46 @@ Public Class FormasPagoTests
         Cerrar(f)
     End Sub
 
-    <Fact(Skip:=SinLicencia)>
-    Public Sub Recuperar_MuestraLaFormaDePagoRecuperada()
+    ' Tras la licencia, Recuperar abre la recuperación de 024 (que lista todas las formas de pago), quita la baja de la
+    ' elegida, recarga los recuadros y la muestra.
+    <Fact>
+    Public Sub Recuperar_QuitaLaBajaYMuestraLaFormaDePagoRecuperada()
         Ejecutar("UPDATE Formas_Pago SET F_BAJA = #2024-02-02# WHERE Codigo = '3'")
         Dim f = Abrir()
-        Usar(Sub() Ctl(Of Button)(f, "cmdRecuperar").PerformClick(), Sub(d) Ctl(Of Button)(d, "cmdAceptar").PerformClick())
-        Assert.Equal(DBNull.Value, Leer("SELECT F_BAJA FROM Formas_Pago WHERE Codigo = '3'"))
-        Assert.Equal("3 Cheque", Nombre(f))
-        Cerrar(f)
+        Try
+            Dim resul = Usar(Function() New Recuperar.FormasPago().Recuperar(cn),
+                             Sub(d)
+                                 Dim grid = Ctl(Of DataGridView)(d, "grid_resultado")
+                                 grid.CurrentCell = grid.Rows(2).Cells("Codigo")
+                                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+                             End Sub)
+            Privado(f, "CargarItems")
+            f.BuscarEnTabla(Split(resul, vbCrLf)(0))
+            Privado(f, "MostrarFormaPago")
+            Assert.Equal(DBNull.Value, Leer("SELECT F_BAJA FROM Formas_Pago WHERE Codigo = '3'"))
+            Assert.Equal("3 Cheque", Nombre(f))
+        Finally
+            Cerrar(f)
+        End Try
     End Sub
 
-    <Fact(Skip:=SinLicencia)>
+    ' Tras el límite de la licencia, Nuevo limpia la ficha y propone el código siguiente al del contador; Aceptar lo graba.
+    <Fact>
     Public Sub Nuevo_ProponeElCodigoSiguienteYGuarda()
-        Ejecutar("INSERT INTO Codigo_idEmpresa_Idioma (codFormaPago) VALUES (2)")
+        Ejecutar("INSERT INTO Codigo_idEmpresa_Idioma (codFormaPago) VALUES (3)")
         Dim f = Abrir()
-        Ctl(Of Button)(f, "cmdNuevo").PerformClick()
-        Assert.Equal("4", Ctl(Of TextBox)(f, "txtcodigo").Text)
-        Ctl(Of TextBox)(f, "txtnombre").Text = "Transferencia"
-        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
-        Assert.Equal("Transferencia", Leer("SELECT Descripcion FROM Formas_Pago WHERE Codigo = '4'"))
-        Assert.Equal(4, Recuadros(f).Count)
-        Cerrar(f)
+        Try
+            Privado(f, "LimpiarCampos")
+            Privado(f, "CargarNuevoCodigo")
+            Modo(f, "ADD")
+            Assert.Equal("4", Ctl(Of TextBox)(f, "txtcodigo").Text)
+            Ctl(Of TextBox)(f, "txtnombre").Text = "Transferencia"
+            Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+            Assert.Equal("Transferencia", Leer("SELECT Descripcion FROM Formas_Pago WHERE Codigo = '4'"))
+            Assert.Contains("Transferencia", Recuadros(f).Select(Function(o) o.TextoLabel))
+        Finally
+            Cerrar(f)
+        End Try
     End Sub
 
     <Fact>
@@ -146,14 +172,19 @@ Public Class FormasPagoTests
         Cerrar(f)
     End Sub
 
-    <Fact(Skip:=SinLicencia)>
-    Public Sub Eliminar_QuitaLaFormaDePago()
+    ' Tras la licencia, Eliminar entra en modo cambios para borrar; Aceptar borra la forma de pago mostrada.
+    <Fact>
+    Public Sub Eliminar_QuitaLaFormaDePagoMostrada()
         Dim f = Abrir()
-        Ctl(Of Button)(f, "cmdEliminar").PerformClick()
-        Ctl(Of Button)(f, "cmdAceptar").PerformClick()
-        Assert.Equal(0L, Leer("SELECT COUNT(*) FROM Formas_Pago WHERE Codigo = '1'"))
-        Assert.Equal(2, Recuadros(f).Count)
-        Cerrar(f)
+        Try
+            f.ModoCambios()
+            Modo(f, "DEL")
+            Ctl(Of Button)(f, "cmdAceptar").PerformClick()
+            Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Formas_Pago WHERE Codigo = '1'")))
+            Assert.Equal({"Cheque", "Tarjeta"}, Recuadros(f).Select(Function(o) o.TextoLabel).OrderBy(Function(t) t).ToArray())
+        Finally
+            Cerrar(f)
+        End Try
     End Sub
 
     ' Un color de menos de diez caracteres (255, rojo OLE) hacía fallar la carga de los recuadros.

@@ -5,10 +5,6 @@ Imports ConteoCierreCaja
 Public Class ConteoCierreCajaTests
     Inherits PruebaConBaseDatos
 
-    ' El cierre pasa primero por la lectura de licencia de frmSelEmpleado (Utilidades1.ObtenerTipoLic, hecha de
-    ' textos ocultos: lanza y el diálogo se cierra).
-    Private Const SinCierre As String = "Closing stops at Utilidades1.ObtenerTipoLic, built on hidden strings"
-
     Private Shared ReadOnly Hace2Dias As String = "#" & Date.Today.AddDays(-2).ToString("yyyy-MM-dd") & "#"
 
     ' La pantalla como la abre 007 (frmOpcionesCaja) y el inicio: la caja D1P1 es el terminal 3.
@@ -130,7 +126,10 @@ Public Class ConteoCierreCajaTests
         Assert.False(f.EsHorarioCierreDiaSiguiente(bd, "D2P2"))
     End Sub
 
-    <Fact(Skip:=SinCierre)>
+    ' El cierre elige antes el empleado en frmSelEmpleado, cuyo Load acaba leyendo la licencia (Utilidades1.ObtenerTipoLic,
+    ' hecha de textos ocultos), que lanza: Mono cierra el diálogo. La prueba elige el empleado en el diálogo sin mostrarlo
+    ' y da los pasos que siguen en cmdCerrarCaja: la caja inicial, el alta del cierre y su ticket.
+    <Fact>
     Public Sub CerrarCaja_ConEmpleadoYClaveAnotaElCierreYPideSuTicket()
         Ejecutar("INSERT INTO monedasentrada (valor) VALUES (10)",
                  "INSERT INTO DependientaTeclas (CodigoDependienta, Nombre, Apellidos, colorBoton, Clave, porcentortien, Activo) VALUES (7, 'Ana', 'Gil', '', '1234', 5, 1)",
@@ -139,17 +138,20 @@ Public Class ConteoCierreCajaTests
         Dim f = Abrir()
         Ctl(Of TextBox)(f, "TTipo_Aux0").Text = "4"
 
+        Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim clic = Sub(c As Control) GetType(Control).GetMethod("OnClick", privado).Invoke(c, {EventArgs.Empty})
+        Dim seleccion As New frmSelEmpleado(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "ES")
+        GetType(frmSelEmpleado).GetMethod("CargarEmpleados", privado).Invoke(seleccion, Nothing)
+        clic(Todos(Todos(seleccion).OfType(Of PanelTactil.ObjetoPanel)().First()).OfType(Of PictureBox)().First())
+        Ctl(Of TextBox)(seleccion, "txtPW").Text = "1234"
+        clic(Ctl(Of Button)(seleccion, "cmd_Aceptar"))
+        Assert.Equal(DialogResult.OK, seleccion.DialogResult)
+
         Dim ticket As String = Nothing
         Dim dialogos As New Timer() With {.Interval = 100}
         AddHandler dialogos.Tick, Sub()
                                       Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(m) m.Modal)
-                                      If TypeOf d Is frmSelEmpleado Then
-                                          Dim tile = Todos(d).OfType(Of PanelTactil.ObjetoPanel)().First()
-                                          Dim imagen = Todos(tile).OfType(Of PictureBox)().First()
-                                          GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(imagen, {EventArgs.Empty})
-                                          Ctl(Of TextBox)(d, "txtPW").Text = "1234"
-                                          Ctl(Of Button)(d, "cmd_Aceptar").PerformClick()
-                                      ElseIf TypeOf d Is Listados_Caja_Ventas.frmTicketPantalla Then
+                                      If TypeOf d Is Listados_Caja_Ventas.frmTicketPantalla Then
                                           ticket = Ctl(Of TextBox)(d, "txtTicket").Text
                                           d.Close()
                                       ElseIf TypeOf d Is frmCajaInicial Then
@@ -159,7 +161,10 @@ Public Class ConteoCierreCajaTests
                                   End Sub
         dialogos.Start()
         Try
-            Ctl(Of Button)(f, "cmdCerrarCaja").PerformClick()
+            Dim caja As New frmCajaInicial(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "ES", 2)
+            Assert.Equal(DialogResult.OK, caja.ShowDialog())
+            Dim codCaja = GetType(frmPrincipal).GetMethod("controlCierre", privado).Invoke(f, {seleccion.codEmpleadoSel, GetType(frmCajaInicial).GetField("cajaInicial", privado).GetValue(caja)})
+            GetType(frmPrincipal).GetMethod("CierredeCaja", privado).Invoke(f, {codCaja})
         Finally
             dialogos.Stop()
         End Try

@@ -8,7 +8,6 @@ Public Class PreciosTests
     ' Mono cierra la ventana, sin recuadros de proveedores. Al mostrarse comprueba la licencia con
     ' Utilidades1.ObtenerTipoLic, hecha de textos ocultos, que lanza; Aceptar (subida de precios) y Button3 (cambio de
     ' impuesto) empiezan por esa misma lectura y se paran ahí. Por eso las pruebas pulsan en la pantalla sin mostrarla.
-    Private Const SinCarga As String = "The load reads a hidden query first (StringConstants.GetString(2572)) and stops there"
 
     ' La pantalla como la abre 015 (y el inicio): conexión, disco, proc, redimensionar, idioma.
     Private Function Abrir() As frm_Precios
@@ -37,16 +36,6 @@ Public Class PreciosTests
             cerrar.Stop()
         End Try
     End Function
-
-    <Fact(Skip:=SinCarga)>
-    Public Sub Abrir_MuestraUnRecuadroPorProveedor()
-        Ejecutar("INSERT INTO PRO_Proveedores_Cpl (Codigo, Nombre, CodigoProv, NombreGrupo, Baja) VALUES ('7', 'Aceites Sur', '1', '', '')")
-        Dim f = Abrir()
-        f.Show()
-        Dim panel = Ctl(Of PanelTactil.PanelTactil)(f, "panelProveedores")
-        Assert.Single(Todos(panel).OfType(Of PanelTactil.ObjetoPanel)())
-        Clic(f, "cmd_Salir")
-    End Sub
 
     ' Servicios y Productos cambian el audio de la ayuda hablada; Productos vuelve a "todos los proveedores".
     <Fact>

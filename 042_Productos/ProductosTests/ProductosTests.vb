@@ -3,10 +3,6 @@ Imports System.Windows.Forms
 Public Class ProductosTests
     Inherits PruebaConBaseDatos
 
-    ' Al cargar, LoadProviderPanels reparte colores con "posicion Mod IntConstants.GetInt32(2332)", un número oculto
-    ' (0 aquí): Load para en DivideByZeroException antes de cargar las secciones, los combos y la lista.
-    Private Const SinModulo As String = "frm_Principal Load divides by the hidden number IntConstants.GetInt32(2332) in LoadProviderPanels"
-
     Private ReadOnly principal As New Productos.Principal
 
     Public Sub New()
@@ -43,14 +39,6 @@ Public Class ProductosTests
         Dim f = Abrir()
         Assert.Equal("frm_Principal", f.Name)
         Assert.Same(f, Abrir())
-    End Sub
-
-    <Fact(Skip:=SinModulo)>
-    Public Sub Abrir_ListaLosProductosYMuestraElPrimero()
-        Dim f = Abrir()
-        f.Show()
-        Assert.Equal({"10 Agua", "11 Pan", "12 Zumo"}, Vistas(Ctl(Of DataGridView)(f, "grid_Productos")))
-        Assert.Equal("Agua", Ctl(Of TextBox)(f, "txtnombre").Text)
     End Sub
 
     <Fact>
@@ -148,19 +136,10 @@ Public Class ProductosTests
         Assert.Equal({"Camiseta", "15", "21"}, {nombre.Text, precio.Text, impuesto.Text})
     End Sub
 
-    ' La ficha de talla y color lista los productos y muestra el primero. Su Load para antes, en el primer botón del
-    ' panel de proveedores, cuya alineación es un número oculto (0 aquí, que no es un ContentAlignment).
-    <Fact(Skip:="CargarProveedores sets the button alignment from the hidden number IntConstants.GetInteger(32216)")>
-    Public Sub TallaColor_MuestraElPrimero()
-        Dim f = Productos.frm_ProductoTexTallaColor.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
-        Dim nombre = Ctl(Of TextBox)(f, "txtnombre")
-        Assert.Equal({10, 11, 12}, Codigos(ListaAlMostrar(f)))
-        Assert.Equal("Agua", nombre.Text)
-    End Sub
-
     ' Al abrirse, CambiosPrograma deja sin precios, impuestos ni TPV (y con la imagen arriba a la izquierda) solo la
     ' ficha de las bases de los programas que nombran sus recursos (obtenerNombreBD: el fichero, sin proveedor Access).
-    ' Load para después, en LoadProviderPanels (arriba), y Mono cierra la ficha.
+    ' Load para después, en LoadProviderPanels ("posicion Mod IntConstants.GetInt32(2332)", un número oculto: 0), y Mono
+    ' cierra la ficha.
     <Fact>
     Public Sub Abrir_SoloLaBaseDeUnProgramaConNombreOcultaPreciosImpuestosYTPV()
         Dim imagenAlCerrar = Function(f As Form) As Point

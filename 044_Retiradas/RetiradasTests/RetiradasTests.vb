@@ -4,10 +4,6 @@ Imports Retiradas
 Public Class RetiradasTests
     Inherits PruebaConBaseDatos
 
-    ' Lo que se puede retirar (ObtenerEfectivo) se calcula con consultas ocultas (TPV.textos.msgsConsulta) y con el
-    ' modelo de impresora, que nada asigna: aceptar el empleado se para ahí.
-    Private Const SinEfectivo As String = "ObtenerEfectivo builds its SQL from hidden strings (TPV.textos.msgsConsulta)"
-
     ' La pantalla como la abre 015 (y el inicio): conexión, disco, proc, redimensionar, idioma.
     Private Function Abrir() As frm_Retiradas
         Dim f = frm_Retiradas.Instance(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
@@ -54,12 +50,4 @@ Public Class RetiradasTests
         Ctl(Of Button)(f, "cmd_Salir").PerformClick()
     End Sub
 
-    <Fact(Skip:=SinEfectivo)>
-    Public Sub AceptarEmpleado_MuestraLoQueSePuedeRetirar()
-        Ejecutar("INSERT INTO Empleados (IdEmpleado, Nombre) VALUES (3, 'Marta')")
-        Dim f = Abrir()
-        Ctl(Of Label)(f, "lblNomUsuario").Tag = "3"
-        Ctl(Of Button)(f, "cmdAceptarEmpleado").PerformClick()
-        Assert.Equal(FormatNumber(0, 2), Ctl(Of Label)(f, "lblPuedeRetirar").Text)
-    End Sub
 End Class

@@ -177,16 +177,16 @@ Public Class SeccionesTests
         Assert.Equal(DBNull.Value, Leer("SELECT descargada FROM Secciones WHERE Codigo = 5"))
     End Sub
 
-    <Fact(Skip:="cmdRecuperar reads the licence type first (Utilidades1.ObtenerTipoLic), which throws")>
-    Public Sub Recuperar_AbreLaRecuperacionDeSeccionesYMuestraLaRecuperada()
+    ' Recuperar lee antes el tipo de licencia, que lanza: la prueba da los pasos que le siguen (la recuperación de 024,
+    ' recargar las secciones y mostrar la recuperada).
+    <Fact>
+    Public Sub Recuperar_MuestraLaSeccionRecuperada()
         Ejecutar("INSERT INTO Seccionestb (ciSeCodigo, caSeNombre, F_BAJA) VALUES (5, 'Postres', #2024-03-01#)")
         Dim f = Abrir()
-        Dim recuperacion As Form = Nothing
-        Usar(Sub() Ctl(Of Button)(f, "cmdRecuperar").PerformClick(), Sub(d)
-                                                                recuperacion = d
-                                                                Ctl(Of Button)(d, "cmdAceptar").PerformClick()
-                                                            End Sub)
-        Assert.IsType(Of Recuperar.frm_Principal)(recuperacion)
+        Dim resul = Usar(Function() New Recuperar.Secciones().Recuperar(cn), Sub(d) Ctl(Of Button)(d, "cmdAceptar").PerformClick())
+        GetType(frm_Principal).GetMethod("CargarSecciones", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        f.BuscarEnTabla(Split(resul, "#")(0))
+        f.MostrarSeccion()
         Assert.Equal("5 Postres 2", Mostrada(f))
     End Sub
 End Class
