@@ -332,8 +332,7 @@ Partial Public Class frm_Caja
 
     ''' <summary>El asistente (el programa PT72 de VariablesIniciales), si está junto al de la caja.</summary>
     Private Sub AbrirAsistente(sender As Object, e As EventArgs) Handles cmdAsistenteIA.Click
-        Dim programa As String = IO.Path.Combine(Application.StartupPath, AppGlobals.InitialVariables.PT72 & ".exe")
-        If IO.File.Exists(programa) Then Process.Start(programa)
+        AppGlobals.InitialVariables.AbrirAsistente()
     End Sub
 
 #End Region

@@ -43,7 +43,6 @@ Partial Public Class frmClientesConDeuda
 
     ''' <summary>El asistente (el programa PT72 de VariablesIniciales), si está junto al programa.</summary>
     Private Sub AbrirAsistente(sender As Object, e As EventArgs) Handles cmdAsistenteIA.Click
-        Dim asistente As String = IO.Path.Combine(Application.StartupPath, New Utilidades.VariablesIniciales().PT72 & ".exe")
-        If IO.File.Exists(asistente) Then Process.Start(asistente)
+        Call New Utilidades.VariablesIniciales().AbrirAsistente()
     End Sub
 End Class

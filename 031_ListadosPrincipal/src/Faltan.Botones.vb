@@ -86,8 +86,7 @@ Friend Class BotonesListados
             Case "Bandera"
                 ConfRegional.frm_Principal.Instance(conexion, disco, proc, tamaño, idioma).Show()
             Case "cmdAsistenteIA"
-                Dim asistente As String = IO.Path.Combine(Application.StartupPath, New VariablesIniciales().PT72 & ".exe")
-                If IO.File.Exists(asistente) Then Process.Start(asistente)
+                Call New VariablesIniciales().AbrirAsistente()
             Case "cmdProductos"
                 Dim frmOrden As New frmOrdenListado(boton.Text, conexion, disco, proc, tamaño)
                 If frmOrden.ShowDialog(menu) = DialogResult.OK Then ListadoGeneral().CrearListadoProductos_DesdeStock("", boton.Text, Nothing, 0, boton.Text, True, frmOrden.orden)

@@ -79,6 +79,12 @@ Public Class VariablesIniciales
         SQLNubeCNstr2 As String = "", ConsultaSQLDeudas As String = "", ConsultaSQLTarjetasPrepago As String = "", hasta As String = "",
         db As String = "", nombreFormularioFechas As String = ""
 
+    ''' <summary>El asistente (el programa PT72), si está junto al programa: lo abren los botones cmdAsistenteIA.</summary>
+    Public Sub AbrirAsistente()
+        Dim programa As String = IO.Path.Combine(Application.StartupPath, PT72 & ".exe")
+        If IO.File.Exists(programa) Then Process.Start(programa)
+    End Sub
+
     ' Textos y valores por número que leen las etiquetas (021): sus valores no están en este repositorio.
     Public Function obtenerMensajeAdvertencia(ByVal id As Integer) As String
         Return String.Empty
