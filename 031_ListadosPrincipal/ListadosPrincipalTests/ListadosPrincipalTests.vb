@@ -365,4 +365,36 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"Laca Productos no vendidos"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Texto1") & " " & r("Texto30")))
         Assert.Equal(4.0, CDbl(t.Rows(0)("Numerico1")))
     End Sub
+
+    ' Facturas modificadas (Ventas de esta parte): las incidencias de facturas y de tickets del periodo.
+    <Fact>
+    Public Sub Menu_FacturasModificadasListaLasIncidenciasDeFacturasYTicketsDelPeriodo()
+        Ejecutar("INSERT INTO Incidencias (Fecha, Hora, cod_incidencia, TextoLibreIncidencia, codtabla, dato1_anterior, dato1_nuevo) VALUES (#03/05/2024#, '10:15', 102, 'Precio', 7, 10, 12)",
+                 "INSERT INTO Incidencias (Fecha, Hora, cod_incidencia, TextoLibreIncidencia, codtabla, dato1_anterior, dato1_nuevo) VALUES (#03/06/2024#, '18:40', 100, 'Forma de pago', 8, 5, 4)",
+                 "INSERT INTO Incidencias (Fecha, Hora, cod_incidencia, TextoLibreIncidencia, codtabla, dato1_anterior, dato1_nuevo) VALUES (#04/05/2024#, '09:00', 102, 'Fuera', 9, 1, 2)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdModFacturas").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal({"Facturas 10:15 Precio 7 10 12", "Tickets 18:40 Forma de pago 8 5 4"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("Texto20"), r("Texto11"), r("Texto12"), r("Numerico10"), r("Numerico2"), r("Numerico4"))))
+    End Sub
+
+    ' Ventas por horas (el gráfico de horas de esta parte): el total de las ventas del periodo en la hora de cada una.
+    <Fact>
+    Public Sub Menu_VentasPorHorasSumaLasVentasDelPeriodoEnSuHora()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, total, hora) VALUES (1, #03/05/2024#, 10, #03/05/2024 10:20:00#)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, total, hora) VALUES (2, #03/06/2024#, 9, #03/06/2024 10:45:00#)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, total, hora) VALUES (3, #03/06/2024#, 6, #03/06/2024 17:05:00#)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, total, hora) VALUES (4, #04/02/2024#, 4, #04/02/2024 10:00:00#)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXHoras").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal({"10:00 19", "17:00 6"}, t.Rows.Cast(Of DataRow).Where(Function(r) CDbl(r("Numerico2")) <> 0).Select(Function(r) r("Texto4") & " " & CDbl(r("Numerico2"))))
+    End Sub
 End Class

@@ -182,13 +182,11 @@ Friend Class BotonesListados
             Case "cmdVentasXSecciones" : Ventas().CrearListadoVentasXSecciones(desde, hasta, True, "")
             Case "cmdConsumoBonos" : Ventas().CrearListadoConsumoBonos(desde, hasta, True, "", -1, "", False)
             Case "cmdPendientesPago" : Ventas().CrearListadoPendientesPago("", desde, hasta)
-            Case "cmdVentasXHoras" : Ventas().CrearListadoVentasXHoras(desde, hasta, True, "")
             Case "cmdProductosVendidos" : Ventas().CrearListadoProductosVendidos(desde, hasta, True, "", -1, "", -1)
             Case "cmdCajaTotalesDia" : Ventas().CrearListadoVentasTotalesxDia(desde, hasta, True, "")
             Case "cmdResumenContable" : Ventas().CrearInformeResumenContable(desde, hasta, "")
             Case "cmdResumenContableRD" : Ventas().CrearInformeResumenContableTotalizado_RD(desde, hasta, "")
             Case "cmdRepDominicana" : Ventas().crearInformeResumenVentasRepDominicana(desde, hasta)
-            Case "cmdModFacturas" : Ventas().CrearListadoModificaciones(desde, hasta, "Facturas")
             Case "cmdVentasXPackServicios" : Ventas().CrearListadoVentasxPackSpa(desde, hasta, True, "", "")
             Case "cmdVentasXServicios" : Ventas().CrearListadoVentasxServicios(desde, hasta, True, "", "")
             Case "cmdVentasXProductos" : Ventas().CrearListadoVentasxProductos(desde, hasta, True, "", "P")
@@ -200,6 +198,12 @@ Friend Class BotonesListados
             Case "cmdReimpCierres" : ListadoVentas(Sub(v) v.CierresCajaFormatoTicket(desde, hasta), "Listados_Principal.cierredecaja2.rdlc")
             Case "cmdHistoricoXEmpleados" : ListadoVentas(Sub(v) v.CrearInformeVentasXProductosEmpleados(desde, hasta, -1), "Listados_Principal.VentasXProductosEmpleados.rdlc")
             Case "cmdReImpresionPed" : ListadoVentas(Sub(v) v.CrearInformePedidosAProveedor(desde, hasta), "Listados_Principal.PedidosAProveedor.rdlc")
+            ' Las facturas modificadas (las incidencias de ventas del periodo) y las ventas por horas (el gráfico de horas): los
+            ' de esta parte, en el SQL de Access de su base; los de 030 de ese nombre leen tablas y SQL de SQL Server.
+            Case "cmdModFacturas" : ListadoVentas(Sub(v) v.CrearListadoModificaciones(desde, hasta, "FACTURA"), "Listados_Principal.LogModificaciones.rdlc")
+            Case "cmdVentasXHoras"
+                PasarAPrincipal(conexion, conexionInformes, disco, proc, idioma)
+                Call New GraficosCaja(PosicionEspera, zona.Size, idioma, False).MostrarReportXHoras(boton.Text, desde, hasta, True, "", "BARRAS", False)
             ' Los que ningún archivo tiene: consultas del periodo.
             Case "cmdcajainicial"
                 General(nombre, "Caja inicial", "SELECT fecha, empleado, importe FROM caja_inicial WHERE fecha BETWEEN ? AND ? ORDER BY fecha", desde, hasta)

@@ -9,8 +9,9 @@ CREATE TABLE IF NOT EXISTS cabecera_factura_anulaciones (numero INTEGER, fechave
 CREATE TABLE IF NOT EXISTS detalle_factura_anulaciones (num_factura INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, impuesto_2 REAL, tipoimpuesto TEXT, codempleado INTEGER, nombreempleado TEXT, tipo_venta TEXT, codproductotextil TEXT, tienda TEXT, precio_unit REAL, descuento REAL);
 CREATE TABLE IF NOT EXISTS cabecera_abono (numero INTEGER, fechaventa DATETIME, cliente INTEGER, pago INTEGER, empleado INTEGER, total REAL, tienda TEXT, caracteristicaventa TEXT, num_factura INTEGER, impuestoincluido BOOLEAN, impuesto REAL, descuento REAL, recargo REAL, camarero TEXT, hora DATETIME, FacturaPeruChile BOOLEAN, terminal TEXT, numcierre INTEGER);
 CREATE TABLE IF NOT EXISTS detalle_abono (num_abono INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, impuesto_2 REAL, tipoimpuesto TEXT, codempleado INTEGER, nombreempleado TEXT, tipo_venta TEXT, codproductotextil TEXT, tienda TEXT, precio_unit REAL, descuento REAL, recargo REAL, ProductoDeMenu BOOLEAN, Menu BOOLEAN, num_factura INTEGER, coste REAL, MargenComercial REAL);
--- The receipts (boletas) that the statistics menu's products sold listing reads beside the invoices.
-CREATE TABLE IF NOT EXISTS cabecera_boleta (numero INTEGER, fechaventa DATETIME, impuestoincluido BOOLEAN, cliente INTEGER, pago INTEGER, total REAL, impuesto REAL, descuento REAL, recargo REAL, camarero TEXT, clientellevar TEXT);
+-- The receipts (boletas) that the statistics menu's products sold listing and the sales by hours chart read beside the
+-- invoices.
+CREATE TABLE IF NOT EXISTS cabecera_boleta (numero INTEGER, fechaventa DATETIME, impuestoincluido BOOLEAN, cliente INTEGER, pago INTEGER, total REAL, impuesto REAL, descuento REAL, recargo REAL, camarero TEXT, clientellevar TEXT, hora DATETIME);
 CREATE TABLE IF NOT EXISTS detalle_boleta (num_factura INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, precio_unit REAL, descuento REAL, recargo REAL, ProductoDeMenu BOOLEAN, Menu BOOLEAN);
 CREATE TABLE IF NOT EXISTS cabecera_pago (num_factura INTEGER, importe REAL, estado INTEGER, tienda TEXT);
 CREATE TABLE IF NOT EXISTS detalle_pago (fecha DATETIME, importe REAL, tienda TEXT);

@@ -11,5 +11,6 @@ CREATE TABLE IF NOT EXISTS Rutas (ruta TEXT);
 CREATE TABLE IF NOT EXISTS Restricciones (identificador TEXT, usuario TEXT, formulario TEXT, activo TEXT, nombre_formulario TEXT);
 CREATE TABLE IF NOT EXISTS Accesos (campos TEXT, usuario TEXT, formulario TEXT, activo TEXT, nombre_formulario TEXT);
 CREATE TABLE IF NOT EXISTS parconfgeneral (IdiomaPorDefecto TEXT);
--- The incidents ConexionBD.GenerarIncidencia writes on an update that asks for one.
-CREATE TABLE IF NOT EXISTS Incidencias (Fecha DATETIME, Hora TEXT, Codigo TEXT, Tabla TEXT, Condicion TEXT, ValoresAnteriores TEXT, ValoresNuevos TEXT, LiteralNuevo TEXT, CodEmpleado INTEGER);
+-- The incidents ConexionBD.GenerarIncidencia writes on an update that asks for one; the sales incidents that 031's
+-- modified invoices listing reads (Ventas.CrearListadoModificaciones) are its other column set.
+CREATE TABLE IF NOT EXISTS Incidencias (Fecha DATETIME, Hora DATETIME, Codigo TEXT, Tabla TEXT, Condicion TEXT, ValoresAnteriores TEXT, ValoresNuevos TEXT, LiteralNuevo TEXT, CodEmpleado INTEGER, cod_incidencia INTEGER, TextoLibreIncidencia TEXT, codtabla INTEGER, dato1_anterior REAL, dato1_nuevo REAL);
