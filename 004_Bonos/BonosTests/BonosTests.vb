@@ -226,4 +226,40 @@ Public Class BonosTests
         Dim tpv = Record.Exception(Function() New Bonos.frm_PrincipalTPV(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), ""))
         Assert.Contains("Font", tpv.StackTrace)
     End Sub
+    ' J4 Devolver un bono: el espacio abre la devolución del bono elegido; su Load muestra las formas de pago y marca
+    ' Imprimir según los ajustes de la empresa (lImprFiso 'S'), que guarda en Configuracion, y se para en la consulta de
+    ' empleados, de SQL Server (isnull con dos argumentos), como la de los datos del bono (coalesce, char(13)). Elegir la
+    ' forma de pago muestra Aceptar, que vuelve a la misma consulta: ningún empleado se elige y nada se devuelve.
+    <Fact>
+    Public Sub DevolverUnBono_MuestraLasFormasDePagoYSeParaEnLaConsultaTSQLDeEmpleados()
+        BonoDeAna(9)
+        Ejecutar("INSERT INTO Formas_Pago (Codigo, Descripcion) VALUES ('1', 'Efectivo')",
+                 "INSERT INTO Formas_Pago (Codigo, Descripcion) VALUES ('2', 'Tarjeta')",
+                 "INSERT INTO Empresa (nidempr, EnableConfBono) VALUES (0, 2)",
+                 "INSERT INTO ConfiguracionAjustes (nidempr, lImprFiso) VALUES (0, 'S')")
+        Dim f = Espacio()
+        ElegirBono(f, 9)
+        Dim formas As String() = Nothing, imprimir As Boolean, carga As Exception = Nothing, aceptar As Exception = Nothing
+        Dim datos As Exception = Nothing, fPago As Object = Nothing, aceptarVisible As Boolean
+        Mostrar(Sub() Usar(Sub() Ctl(Of Button)(f, "cmdDevolucion").PerformClick(),
+             Sub(d)
+                 carga = fallo
+                 formas = Recuadros(d, "panelFormasPago").Select(Function(r) r.TextoBoton).ToArray()
+                 imprimir = Ctl(Of CheckBox)(d, "chkImprimir").Checked
+                 datos = Record.Exception(Sub() Invocar(d, "LoadBonoData"))
+                 Pulsar(d, "panelFormasPago", "Tarjeta")
+                 fPago = Ctl(Of Label)(d, "lblNomFPago").Tag
+                 aceptarVisible = Ctl(Of Button)(d, "cmdAceptar").Visible
+                 aceptar = Record.Exception(Sub() Ctl(Of Button)(d, "cmdAceptar").PerformClick())
+                 d.Close()
+             End Sub))
+        Assert.Contains("LoadEmployeePanels", carga.StackTrace)
+        Assert.Equal({"Efectivo", "Tarjeta"}, formas)
+        Assert.True(imprimir)
+        Assert.Equal("S", CStr(Leer("SELECT Valor FROM Configuracion WHERE Clave = 'ImprimirBonosEfectivo_'")))
+        Assert.Contains("LoadBonoData", datos.InnerException.StackTrace)
+        Assert.Equal("2", fPago)
+        Assert.True(aceptarVisible)
+        Assert.Contains("LoadEmployeePanels", aceptar.StackTrace)
+    End Sub
 End Class

@@ -19,3 +19,9 @@ CREATE TABLE IF NOT EXISTS clientef (Numero INTEGER, nombre TEXT, picture TEXT, 
 CREATE TABLE IF NOT EXISTS hempleados (idEmpleadoEntrada INTEGER, empleado TEXT, sexo TEXT, cargoEmpresa TEXT, idseccion INTEGER);
 CREATE TABLE IF NOT EXISTS gestion (empleado INTEGER, Color TEXT);
 CREATE TABLE IF NOT EXISTS hseries_facturacion (prefijo INTEGER);
+-- The refund (frm_DevolucionBono) when it loads: the refund ticket's print settings and whether it prints (lImprFiso
+-- 'S'), the company's invoicing (migration) data and its refund numbering, by company (nidempr; Empresa's columns are
+-- in 005_Buscar.sql, which creates it).
+CREATE TABLE IF NOT EXISTS ConfiguracionAjustes (nidempr INTEGER, cMantelBa TEXT, nAltCabeBn REAL, cAltoFoBn TEXT, cRazonSeBn TEXT, lImprFiso TEXT);
+CREATE TABLE IF NOT EXISTS Empresa_Facturar (nidempr INTEGER, nLiquiBO INTEGER, NomberFa TEXT, cNomberLi TEXT, cNomFisi TEXT);
+CREATE TABLE IF NOT EXISTS TicketDevolucionBono (nidempr INTEGER, cNumeDevo INTEGER);
