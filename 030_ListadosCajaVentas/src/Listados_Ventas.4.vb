@@ -540,7 +540,7 @@ Partial Public Class Listados_Ventas
 
             consulta = bd.ConsultaBD_DataTableReader(cadena)
             If consulta.Read Then
-                Serv_Serv = IIf(IsDBNull(consulta("dtoC")), 0, consulta("dtoC"))
+                Serv_Serv = IIf(IsDBNull(consulta("totUnd")), 0, consulta("totUnd"))
             End If
         End If
 
