@@ -34,3 +34,6 @@ CREATE TABLE IF NOT EXISTS PedidosDet (pedido INTEGER, producto INTEGER, coste R
 ALTER TABLE Traducciones ADD COLUMN identificador INTEGER;
 ALTER TABLE Traducciones ADD COLUMN caption TEXT;
 ALTER TABLE Traducciones ADD COLUMN traduccion TEXT;
+-- The country of the regional settings (its first row's nombre, Chile or Peru, turns on receipts), which the menus'
+-- sales listings, charts and statistics read.
+CREATE TABLE IF NOT EXISTS ConfiguracionRegional (bandera TEXT, nombre TEXT);
