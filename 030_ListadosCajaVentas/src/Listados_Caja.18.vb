@@ -51,7 +51,7 @@ Partial Public Class Listados_Caja
         ' give 7. Between includes both Desde and Hasta.
         sql = "SELECT HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA, Sum(TotalSiva) AS Importe, Sum(Can*PCos) AS Coste, First(CosteBase) " & _
                 "FROM HISTORICO GROUP BY HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA " & _
-                "HAVING (((HISTORICO.FECHA) Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & ")) "
+                "HAVING (((HISTORICO.FECHA) Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "#)) "
 
         RegistroDT = bd.ConsultaBD_DataTableReader(sql)
 
@@ -139,7 +139,7 @@ Partial Public Class Listados_Caja
         CbInfAlbaran = New OleDbCommandBuilder(Cs_UpInfAlbaran)
         Cs_UpInfAlbaran.InsertCommand = CbInfAlbaran.GetInsertCommand(True)
         n_tpv = Cs_UpInfAlbaran.Fill(RegistroInfAlbaran)
-        sql = "SELECT * FROM HISTORICO WHERE (FECHA Between " & Format(Desde, formatoFecha) & " And " & Format(Hasta, formatoFecha) & "')"
+        sql = "SELECT * FROM HISTORICO WHERE (FECHA Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "#)"
         ' An empty tiendaSel keeps every store in the result.
         If tiendaSel <> "" Then
             sql = sql + " AND TIENDA='" & Replace(tiendaSel, "'", "''") & "'"

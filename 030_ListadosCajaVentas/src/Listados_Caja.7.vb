@@ -49,7 +49,7 @@ Partial Public Class Listados_Caja
         End While
         ' Here apostrophes in the employee name are removed rather than doubled.
         bdInformes.GrabacionBD("INSERT INTO Lis_Caja_Usuarios (Usuario_NomMaq, Espacio, Desde, Hasta) VALUES " _
-           & "('" & Emp_Nombre.Replace("'", "") & "', " & espacio & ", #" & Desde.ToShortDateString & "#, #" _
+           & "('" & Emp_Nombre.Replace("'", "") & "', '" & espacio & "', #" & Desde.ToShortDateString & "#, #" _
            & Hasta.ToShortDateString & "#)")
     End Sub
 
