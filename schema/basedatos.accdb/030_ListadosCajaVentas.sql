@@ -26,7 +26,7 @@ CREATE TABLE IF NOT EXISTS cobrostarjetasregalo (Fecha DATETIME, importe REAL);
 CREATE TABLE IF NOT EXISTS cobrosdinerodeposito (Fecha DATETIME, importe REAL);
 -- The closing ticket's count of a till closing (ObtenerConteoCierreCaja).
 CREATE TABLE IF NOT EXISTS CierreCajas (codCierre INTEGER, Empleado TEXT, ConteoDineroTarjeta REAL);
-CREATE TABLE IF NOT EXISTS Facturas_TarjetaRegalo (Numero INTEGER, Fecha DATETIME, Importe REAL, codFormaPago INTEGER);
+CREATE TABLE IF NOT EXISTS Facturas_TarjetaRegalo (Numero INTEGER, Fecha DATETIME, Importe REAL, codFormaPago INTEGER, Serie INTEGER, ImporteGastosBanco REAL, Cliente INTEGER);
 CREATE TABLE IF NOT EXISTS Facturas_DineroDeposito (Numero INTEGER, Fecha DATETIME, Importe REAL, codFormaPago INTEGER);
 -- What 033's sales loaders read first (the shop, its printers, numbering), before they look for the database from
 -- before the migration.
