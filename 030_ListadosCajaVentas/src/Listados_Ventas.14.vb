@@ -53,7 +53,7 @@ Partial Public Class Listados_Ventas
             sql = "Select Sum(Importe) as SumaEfectivo from Ok_Caja where Origen_Apunte = 40 And (Ok_Caja.Fecha = " & Format(Desde, formatoFecha) & ") and Tienda='" & tiendaSQL & "'"
             MyReaderP = bd.ConsultaBD_DataTableReader(sql)
             If MyReaderP.Read Then
-                Cobrado_Efectivo = MyReaderP("SumaEfectivo")
+                Cobrado_Efectivo = IIf(IsDBNull(MyReaderP("SumaEfectivo")), 0, MyReaderP("SumaEfectivo"))
             End If
         End If
         sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 2 AND Origen_IDTipoApunte = 8 and (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"

@@ -1,0 +1,60 @@
+Imports System.Windows.Forms
+Imports Microsoft.Reporting.WinForms
+
+Partial Public Class ListadosPrincipalTests
+
+    ' Ventas por marcas (030): en su resumen de caja, lo cobrado con vales descuento en los dos días del periodo.
+    <Fact>
+    Public Sub Menu_VentasPorMarcasResumeLoCobradoConValesDescuentoEnElPeriodo()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (1, #03/13/2024#, 5)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (2, #03/14/2024#, 2.5)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (3, #03/20/2024#, 40)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXMarcas").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "Informe_Cuadre_Caja")
+        Assert.Equal("XREPORTVENTASXMARCAS", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal({"- 7.5 Cobros con vales descuento"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Signo") & " " & CDbl(r("Importe")).ToString(Globalization.CultureInfo.InvariantCulture) & " " & r("Concepto")))
+    End Sub
+
+    ' Consumo de bonos (030): por empleado, las líneas del periodo pagadas con los bonos que vendió.
+    <Fact>
+    Public Sub Menu_ConsumoDeBonosListaLasLineasPagadasConLosBonosDeCadaEmpleado()
+        Ejecutar("INSERT INTO Tbempleados (codigo_Empleado, nombre_Empleado) VALUES (1, 'Ana')",
+                 "INSERT INTO Tbempleados (codigo_Empleado, nombre_Empleado) VALUES (2, 'Luis')",
+                 "INSERT INTO Tbvendedores_bonos (Bono_Venta_Bono, Cod_Empleado_Venta_Bono, Fecha_Venta_Bono, Precio_Venta_Bono) VALUES (100, 1, #03/01/2024#, 60)",
+                 "INSERT INTO Tbvendedores_bonos (Bono_Venta_Bono, Cod_Empleado_Venta_Bono, Fecha_Venta_Bono, Precio_Venta_Bono) VALUES (200, 2, #03/02/2024#, 30)",
+                 "INSERT INTO TbLineasVentas (Cod_BonoAcumulado, Fecha_Venta_Linea_Ventas, TiendaVenta, Nombre_Linea_Ventas, descripcion_Linea_Ventas, Codigo_Empleado_Venta_Linea_Ventas) VALUES (100, #03/13/2024#, '1', 'Corte', 'S', 3)",
+                 "INSERT INTO TbLineasVentas (Cod_BonoAcumulado, Fecha_Venta_Linea_Ventas, TiendaVenta, Nombre_Linea_Ventas, descripcion_Linea_Ventas, Codigo_Empleado_Venta_Linea_Ventas) VALUES (200, #03/14/2024#, '9', 'Tinte', 'S', 4)",
+                 "INSERT INTO TbLineasVentas (Cod_BonoAcumulado, Fecha_Venta_Linea_Ventas, TiendaVenta, Nombre_Linea_Ventas, descripcion_Linea_Ventas, Codigo_Empleado_Venta_Linea_Ventas) VALUES (100, #03/20/2024#, '1', 'Peinado', 'S', 3)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdConsumoBonos").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "TbTmpConsumoBono")
+        Assert.Equal("Listado_Consumo_Bonos", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
+        Assert.Equal({"Ana Corte 3", "Luis Cajón - Tinte 4"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) r("Nombre_Venta_Compartida") & " " & r("Nombre_Articulo") & " " & CDbl(r("cantidad"))))
+    End Sub
+
+    ' Formas de pago por días (030): los cobros con vales descuento y con tarjetas regalo del periodo, en su resumen.
+    <Fact>
+    Public Sub Menu_FormasDePagoPorDiasResumeLosCobrosConValesYTarjetasRegalo()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (1, #03/13/2024#, 5)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (2, #03/14/2024#, 2.5)",
+                 "INSERT INTO cobrostarjetasregalo (Fecha, importe) VALUES (#03/14/2024#, 20)",
+                 "INSERT INTO cobrostarjetasregalo (Fecha, importe) VALUES (#03/20/2024#, 40)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
+        Assert.Equal({"Cupon Descuento 7.5", "Tarjetas Regalo 20"},
+                     t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
+                         Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
+    End Sub
+End Class
