@@ -47,16 +47,16 @@ Partial Public Class Listados_Ventas
         ' This query always filters by store, unlike the others that filter only when a store is
         ' selected.
         If Desde = Hasta Then
-            ' The formatted date is concatenated without quotes, so formatoFecha has to yield a
-            ' literal the database accepts as it stands. Cash collected is read only for one-day
-            ' listings. Over a range it stays 0 and has no summary row.
-            sql = "Select Sum(Importe) as SumaEfectivo from Ok_Caja where Origen_Apunte = 40 And (Ok_Caja.Fecha = " & Format(Desde, formatoFecha) & ") and Tienda='" & tiendaSQL & "'"
+            ' The formatted date goes between # marks, as Access reads a date literal. Cash
+            ' collected is read only for one-day listings. Over a range it stays 0 and has no
+            ' summary row.
+            sql = "Select Sum(Importe) as SumaEfectivo from Ok_Caja where Origen_Apunte = 40 And (Ok_Caja.Fecha = #" & Format(Desde, formatoFecha) & "#) and Tienda='" & tiendaSQL & "'"
             MyReaderP = bd.ConsultaBD_DataTableReader(sql)
             If MyReaderP.Read Then
                 Cobrado_Efectivo = IIf(IsDBNull(MyReaderP("SumaEfectivo")), 0, MyReaderP("SumaEfectivo"))
             End If
         End If
-        sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 2 AND Origen_IDTipoApunte = 8 and (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+        sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 2 AND Origen_IDTipoApunte = 8 and (Desde is null) and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " and Tienda='" & tiendaSQL & "'"
         End If
@@ -68,7 +68,7 @@ Partial Public Class Listados_Ventas
         End If
         MyReaderP.Close()
 
-        sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 5 and (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+        sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 5 and (Desde is null) and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " And Tienda='" & tiendaSQL & "'"
         End If
@@ -80,7 +80,7 @@ Partial Public Class Listados_Ventas
 
         ' Full listings also add origin 5 entries whatever their Desde value.
         If List_Completo Then
-            sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 5 and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+            sql = "Select Sum(Importe) as SumaOtrosIngresos from Ok_Caja where Origen_Apunte = 5 and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
 
             If tiendaSel <> "" Then
                 sql = sql & " and Ok_Caja.Tienda='" & tiendaSQL & "'"
@@ -98,7 +98,7 @@ Partial Public Class Listados_Ventas
                 "Ok_CabeceraTickets.FECHA as Fecha, Ok_CabeceraTickets.FECHA as FechaCaja, Ok_CabeceraTickets.IDTICKET as IDTICKET, Ok_CabeceraTickets.NUMTICKET as DocumentoDesc, " &
                 "Ok_LineasTickets.CODART as CODART, Ok_LineasTickets.DESCART as DesArt, Ok_LineasTickets.UNID as Cantidad, Ok_LineasTickets.CODBAR as CodBar, " &
                 "Ok_LineasTickets.TIPOLINEA as TipoLinea, Ok_LineasTickets.TOTBRUTO as TOTBRUTO, Ok_LineasTickets.IMPORTEIVA as Impuesto, Ok_LineasTickets.TOTRECAR as Recargo, Ok_LineasTickets.IVA as PorcIva " &
-                "from Ok_LineasTickets, Ok_CabeceraTickets where Ok_CabeceraTickets.IDTICKET = Ok_LineasTickets.IDTICKET) V where (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+                "from Ok_LineasTickets, Ok_CabeceraTickets where Ok_CabeceraTickets.IDTICKET = Ok_LineasTickets.IDTICKET) V where (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " and Tienda='" & tiendaSQL & "' and TiendaLinea='" & tiendaSQL & "' and TiendaOrigen='" & tiendaSQL & "'"
         End If
@@ -255,7 +255,7 @@ Partial Public Class Listados_Ventas
                 "ticket_tpv.FechaHora as Fecha, ticket_tpv.FechaHora as FechaCaja, ticket_tpv.IdTicket as IDTICKET, ticket_tpv.NumDocumento as DocumentoDesc, " &
                 "linea_tpv.Articulo as CODART, linea_tpv.DescArticulo as DesArt, linea_tpv.Unidades as Cantidad, linea_tpv.CodBar as CodBar, " &
                 "linea_tpv.TipoLinea as TipoLinea, linea_tpv.TotBruto as TOTBRUTO, linea_tpv.ImporteImpuesto as Impuesto, linea_tpv.Recargo as Recargo, linea_tpv.PorcImpuesto as PorcIva " &
-                "from linea_tpv, ticket_tpv where linea_tpv.IdTicket = ticket_tpv.IdTicket And linea_tpv.NumDocumento = ticket_tpv.NumDocumento) V where (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+                "from linea_tpv, ticket_tpv where linea_tpv.IdTicket = ticket_tpv.IdTicket And linea_tpv.NumDocumento = ticket_tpv.NumDocumento) V where (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " And Tienda='" & tiendaSQL & "' and TiendaLinea='" & tiendaSQL & "' and TiendaOrigen='" & tiendaSQL & "'"
         End If
@@ -385,7 +385,7 @@ Partial Public Class Listados_Ventas
                     "Ok_CabeceraTickets.FECHA as Fecha, Ok_CabeceraTickets.FECHA as FechaCaja, Ok_CabeceraTickets.IDTICKET as IDTICKET, Ok_CabeceraTickets.NUMTICKET as DocumentoDesc, " &
                     "Ok_LineasTickets.CODART as CODART, Ok_LineasTickets.DESCART as DesArt, Ok_LineasTickets.UNID as Cantidad, Ok_LineasTickets.CODBAR as CodBar, " &
                     "Ok_LineasTickets.TIPOLINEA as TipoLinea, Ok_LineasTickets.TOTBRUTO as TOTBRUTO, Ok_LineasTickets.IMPORTEIVA as Impuesto, Ok_LineasTickets.TOTRECAR as Recargo, Ok_LineasTickets.IVA as PorcIva " &
-                    "from Ok_LineasTickets, Ok_CabeceraTickets where Ok_CabeceraTickets.IDTICKET = Ok_LineasTickets.IDTICKET AND (Ok_CabeceraTickets.TIPO = 11 Or Ok_CabeceraTickets.TIPO = 13)) V where (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+                    "from Ok_LineasTickets, Ok_CabeceraTickets where Ok_CabeceraTickets.IDTICKET = Ok_LineasTickets.IDTICKET AND (Ok_CabeceraTickets.TIPO = 11 Or Ok_CabeceraTickets.TIPO = 13)) V where (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
             If tiendaSel <> "" Then
                 sql = sql & " AND Tienda='" & tiendaSQL & "' and TiendaLinea='" & tiendaSQL & "' and TiendaOrigen='" & tiendaSQL & "'"
             End If
@@ -506,7 +506,7 @@ Partial Public Class Listados_Ventas
 
         ' Expenses come from Origen_IDApunte 8 or 11. With a store selected, both Tienda and
         ' TiendaCaja must match it.
-        sql = "Select Sum(Importe) as SumaVale from Ok_Caja where (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ") and Origen_IDApunte In (8,11)"
+        sql = "Select Sum(Importe) as SumaVale from Ok_Caja where (Desde is null) and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#) and Origen_IDApunte In (8,11)"
 
         If tiendaSel <> "" Then
             sql = sql & " and Tienda='" & tiendaSQL & "' and TiendaCaja='" & tiendaSQL & "'"
@@ -518,7 +518,7 @@ Partial Public Class Listados_Ventas
         End If
 
         'cobro con vales
-        sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 9 and (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+        sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 9 and (Desde is null) and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " and Ok_Caja.Tienda='" & tiendaSQL & "'"
         End If
@@ -533,7 +533,7 @@ Partial Public Class Listados_Ventas
               "Ok_CabeceraFacturas.NUMFACTURA as NumFactura, Ok_CabeceraFacturas.NUMFACTURA as DocumentoDesc, Ok_CabeceraFacturas.ESTADO as Estado, " &
               "Ok_LineasFacturas.CODART as CODART, Ok_LineasFacturas.DESCART as DesArt, Ok_LineasFacturas.UNID as Cantidad, Ok_LineasFacturas.CODBAR as CodBar, " &
               "Ok_LineasFacturas.TIPOLINEA as TipoLinea, Ok_LineasFacturas.TOTBRUTO as TOTBRUTO, Ok_LineasFacturas.IMPORTEIVA as Impuesto, Ok_LineasFacturas.TOTRECAR as Recargo, Ok_LineasFacturas.IVA as PorcIva " &
-              "from Ok_LineasFacturas, Ok_CabeceraFacturas where Ok_CabeceraFacturas.IDFACTURA = Ok_LineasFacturas.IDFACTURA) V where (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+              "from Ok_LineasFacturas, Ok_CabeceraFacturas where Ok_CabeceraFacturas.IDFACTURA = Ok_LineasFacturas.IDFACTURA) V where (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         ' Invoices need the header, origin and line store all to match the selected store.
         If tiendaSel <> "" Then
             sql = sql & " and Tienda='" & tiendaSQL & "' and TiendaOrigen='" & tiendaSQL & "' and TiendaLinea='" & tiendaSQL & "'"
@@ -661,7 +661,7 @@ Partial Public Class Listados_Ventas
         Loop
 
         'devolucion
-        sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 10 and (Desde is null) and (Fecha >= " & Format(Desde, formatoFecha) & " And Fecha <= " & Format(Hasta, formatoFecha) & ")"
+        sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 10 and (Desde is null) and (Fecha >= #" & Format(Desde, formatoFecha) & "# And Fecha <= #" & Format(Hasta, formatoFecha) & "#)"
         If tiendaSel <> "" Then
             sql = sql & " and Tienda='" & tiendaSQL & "'"
         End If
@@ -673,7 +673,7 @@ Partial Public Class Listados_Ventas
         ' those with type 8 and a null Desde, and is subtracted in the summary.
         If Desde = Hasta Then
             'otros ingresos
-            sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 2 and (Ok_Caja.Fecha = " & Format(Desde, formatoFecha) & ")"
+            sql = "Select Sum(Importe) as Suma from Ok_Caja where Origen_Apunte = 2 and (Ok_Caja.Fecha = #" & Format(Desde, formatoFecha) & "#)"
             If tiendaSel <> "" Then
                 sql = sql & " and Tienda='" & tiendaSQL & "'"
             End If

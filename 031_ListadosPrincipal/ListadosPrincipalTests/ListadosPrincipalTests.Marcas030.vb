@@ -3,20 +3,34 @@ Imports Microsoft.Reporting.WinForms
 
 Partial Public Class ListadosPrincipalTests
 
-    ' Ventas por marcas (030): en su resumen de caja, lo cobrado con vales descuento en los dos días del periodo.
+    ' Ventas por marcas (030): las líneas de tickets de los dos días con su marca, su total y el resumen de caja (servicios, gastos), no las del día de fuera.
     <Fact>
-    Public Sub Menu_VentasPorMarcasResumeLoCobradoConValesDescuentoEnElPeriodo()
-        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (1, #03/13/2024#, 5)",
-                 "INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (2, #03/14/2024#, 2.5)",
-                 "INSERT INTO cabecera_factura (numero, fechaventa, pagoValeDescuento) VALUES (3, #03/20/2024#, 40)")
+    Public Sub Menu_VentasPorMarcasSumaLasVentasYLaCajaDeLosDosDiasDelPeriodo()
+        Ejecutar("INSERT INTO Marcas (codigo, nombre) VALUES (1, 'Lakme')", "INSERT INTO Marcas (codigo, nombre) VALUES (2, 'Wella')",
+                 "INSERT INTO Productos (codigo, nombre, marca) VALUES (10, 'Champu', 1)", "INSERT INTO Productos (codigo, nombre, marca) VALUES (11, 'Tinte', 2)",
+                 "INSERT INTO Ok_CabeceraTickets (IDTICKET, NUMTICKET, TIENDA, TIENDAORIGEN, FECHA, TIPO) VALUES (1, 'T-1', 'T1', 'T1', #03/13/2024#, 1)",
+                 "INSERT INTO Ok_CabeceraTickets (IDTICKET, NUMTICKET, TIENDA, TIENDAORIGEN, FECHA, TIPO) VALUES (2, 'T-2', 'T1', 'T1', #03/14/2024#, 1)",
+                 "INSERT INTO Ok_CabeceraTickets (IDTICKET, NUMTICKET, TIENDA, TIENDAORIGEN, FECHA, TIPO) VALUES (3, 'T-3', 'T1', 'T1', #03/20/2024#, 1)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (1, 'T1', 10, 'Champu', 1, 'N', 12, 2, 0, 21)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (2, 'T1', 11, 'Tinte', 2, 'N', 24, 4, 0, 21)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (2, 'T1', 2, 'Servicio', 1, 'N', 30, 5, 0, 21)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 10, 'Champu', 1, 'N', 100, 17, 0, 21)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 2, 'Servicio', 1, 'N', 50, 9, 0, 21)",
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/14/2024#, 'T1', 4, 8)",
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/20/2024#, 'T1', 40, 8)")
         Dim f = Menu()
         Dim antes = ReportViewer.Mostrados.Count
 
         Usar(Sub() Ctl(Of Button)(f, "cmdVentasXMarcas").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
 
-        Dim t = TablaDelInforme(antes, "Informe_Cuadre_Caja")
+        Dim cuadre = TablaDelInforme(antes, "Informe_Cuadre_Caja")
+        Dim lineas = TablaDelInforme(antes, "Informe_Listado_Ventas_Por_Marcas")
+        Dim inv = Globalization.CultureInfo.InvariantCulture
         Assert.Equal("XREPORTVENTASXMARCAS", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
-        Assert.Equal({"- 7.5 Cobros con vales descuento"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Signo") & " " & CDbl(r("Importe")).ToString(Globalization.CultureInfo.InvariantCulture) & " " & r("Concepto")))
+        Assert.Equal({"Champu Lakme 12 36 26", "Tinte Wella 24 36 26"},
+                     lineas.Rows.Cast(Of DataRow).Select(Function(r) r("CONCEPTO") & " " & r("MARCA") & " " & CDbl(r("NETO")).ToString(inv) & " " &
+                                                                     CDbl(r("TOTAL_CONTADO")).ToString(inv) & " " & CDbl(r("DIFERENCIA")).ToString(inv)))
+        Assert.Equal({"+ 30 Ventas de servicios", "- 4 Otros gastos"}, cuadre.Rows.Cast(Of DataRow).Select(Function(r) r("Signo") & " " & CDbl(r("Importe")).ToString(inv) & " " & r("Concepto")))
     End Sub
 
     ' Consumo de bonos (030): por empleado, las líneas del periodo pagadas con los bonos que vendió.
