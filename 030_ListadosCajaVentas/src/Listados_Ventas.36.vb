@@ -57,7 +57,7 @@ Partial Public Class Listados_Ventas
         ' Fill loads rows already in the table, so Update sends inserts only for the rows added in
         ' the loop below.
         Dim num As Integer = da.Fill(ctaElim)
-        sSQL = "SELECT * FROM Hist_Cab_Fac WHERE Fecha_Factura >= " & Format(Desde, formatoFecha) & " AND Fecha_Factura <= " & Format(Hasta, formatoFecha) & " AND Tipo_Venta='ELIMINADO'"
+        sSQL = "SELECT * FROM Hist_Cab_Fac WHERE Fecha_Factura >= #" & Format(Desde, formatoFecha) & "# AND Fecha_Factura <= #" & Format(Hasta, formatoFecha) & "# AND Tipo_Venta='ELIMINADO'"
         If bdAzure Then sSQL = sSQL.Replace("Cab_Factura", "Hist_Cab_Fac")
         Dim DT_Lineas As System.Data.DataTableReader
         DT_Lineas = bd.ConsultaBD_DataTableReader(sSQL)
@@ -92,7 +92,7 @@ Partial Public Class Listados_Ventas
         DT_Lineas.Close()
         num = da.Update(ctaElim)
         ' NUMCUENTAS counts only the rows read by this query, not the old-store rows.
-        bdInformes.GrabacionBD("INSERT INTO INFORMES(EMPRESA,TIENDA,NUMCUENTAS,FECHA_DESDE,FECHA_HASTA) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "'," & numelem & "," & Me.Desde.ToShortDateString & ",#" & Me.Hasta.ToShortDateString & "#)")
+        bdInformes.GrabacionBD("INSERT INTO INFORMES(EMPRESA,TIENDA,NUMCUENTAS,FECHA_DESDE,FECHA_HASTA) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "'," & numelem & ",#" & Me.Desde.ToShortDateString & "#,#" & Me.Hasta.ToShortDateString & "#)")
     End Sub
     Public Sub CrearListadoVentasUnProducto(desde As Date, hasta As Date, List_Completo As Boolean, tiendaSel As String, formato_tipo As String, cod_Producto As Long)
         mCargarDatos = New Listados_Ventas(conexion, conexionInformes, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, tipo_Programa, migracion)

@@ -227,7 +227,7 @@ Public Class ListadosPrincipalTests
     End Sub
     <Fact>
     Public Sub Menu_HistoricoDeClienteBuscaElClienteEntreLosQueNoEstanBorrados()
-        Ejecutar("ALTER TABLE clientes ADD COLUMN movil TEXT", "ALTER TABLE clientes ADD COLUMN cif TEXT", "ALTER TABLE clientes ADD COLUMN poblacion TEXT",
+        Ejecutar("ALTER TABLE clientes ADD COLUMN movil TEXT", "ALTER TABLE clientes ADD COLUMN poblacion TEXT",
                  "ALTER TABLE clientes ADD COLUMN provincia TEXT", "ALTER TABLE clientes ADD COLUMN E_Mail TEXT", "ALTER TABLE clientes ADD COLUMN codigo_postal TEXT",
                  "ALTER TABLE clientes ADD COLUMN Borrar BOOLEAN",
                  "INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono, Borrar) VALUES (1, 'Anabel', 'Ruiz', '600111222', False)",

@@ -171,7 +171,7 @@ Friend Class BotonesListados
             Case "cmdCajaDiariaGeneral" : Caja().CrearListadoCajaDiariaGeneral(desde, hasta, True, "", False, -1)
             Case "cmdCajaDiariaFormatoTicket" : Caja().CrearListadoCajaDiariaGeneralFormatoTicket(desde, hasta, True, "")
             Case "cmdDiariaResumido" : Caja().CrearListadoCajaDiariaGeneralTotalizadoClientes(desde, hasta, True, "", True, -1)
-            Case "cmdventaseliminadas" : Caja().ListadoDetallesBorrados(desde, hasta, True, "", False, -1)
+            Case "cmdventaseliminadas" : Ventas().CrearListadoVentasEliminada(desde, hasta, "")
             Case "cmdValesDescuento" : Caja().CrearListadoEmisionValesDescuento(desde, hasta, "", 0)
             Case "cmdTarjetasRegalo" : Caja().CrearListadoTarjetaRegalo(desde, hasta, "")
             Case "cmdAbonos" : Caja().CrearListadoAbonos(desde, hasta, "")

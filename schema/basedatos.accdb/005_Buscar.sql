@@ -1,6 +1,6 @@
 -- 005_Buscar: the queries its facades hand the picker, the lists of its filter combos and the caption
 -- of the regional code.
-CREATE TABLE IF NOT EXISTS CLIENTES (Codigo INTEGER, Nombre TEXT, Apellido TEXT, Ruc TEXT, Telefono TEXT, Direccion TEXT, F_BAJA DATETIME, id INTEGER, Apellidos TEXT, FechaNacimiento DATETIME, Observaciones TEXT, DinDeposito REAL, ultimavisita DATETIME, nif TEXT);
+CREATE TABLE IF NOT EXISTS CLIENTES (Codigo INTEGER, Nombre TEXT, Apellido TEXT, Ruc TEXT, Telefono TEXT, Direccion TEXT, F_BAJA DATETIME, id INTEGER, Apellidos TEXT, FechaNacimiento DATETIME, Observaciones TEXT, DinDeposito REAL, ultimavisita DATETIME, nif TEXT, cif TEXT);
 CREATE TABLE IF NOT EXISTS SERVICIOS (id INTEGER, CODIGO TEXT, Costo REAL, idservicio INTEGER, codigoS INTEGER, cgcNombreServicio TEXT, centrouno TEXT, Precio REAL, Impuesto REAL, SegundoImpuesto REAL, Duracion INTEGER, Margen REAL, Posicion INTEGER, MostrarEnCaja BOOLEAN, CATEGORIA INTEGER, Color TEXT, Foto TEXT, hotel TEXT, traduccion TEXT, bloqueado BOOLEAN, nombre TEXT, seccion INTEGER, codigocliente TEXT, MargenComercial REAL);
 CREATE TABLE IF NOT EXISTS FORMA_PAGO (id INTEGER, Nombre TEXT);
 CREATE TABLE IF NOT EXISTS Autores (CODIGO INTEGER, NOMBRE TEXT);

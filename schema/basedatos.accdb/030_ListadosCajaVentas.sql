@@ -44,8 +44,6 @@ CREATE TABLE IF NOT EXISTS cajatiendadependientas (fecha TEXT, CJ_Fecha TEXT, CJ
 CREATE TABLE IF NOT EXISTS cajatiendadependientasnota (fechanota TEXT, CJ_Fecha TEXT, terminal TEXT, idtiendaorigen INTEGER, CJ_Activo INTEGER, CJ_VentaReal TEXT, cj_codigodependienta INTEGER, baseimponible REAL, ImporteSalidaCompras REAL, NotaCreditoDineroFraccionado REAL, TipoPago TEXT, TipoMovER TEXT, IdMovCaja INTEGER, IdPrevCom INTEGER);
 CREATE TABLE IF NOT EXISTS historicocajadependientas (CJ_Fecha TEXT, TipoDocumento INTEGER, valor REAL);
 CREATE TABLE IF NOT EXISTS historicocambiostiendaarticulos (idtienda INTEGER, tipocambio INTEGER, idarticulo INTEGER, idmovimiento INTEGER, valorcampo INTEGER);
--- The deleted details listing: the lines deleted from the send queue.
-CREATE TABLE IF NOT EXISTS BORRADO (FECHA DATETIME, HORA TEXT, TIPO TEXT, OPERACION TEXT, Descripcion TEXT, IMPORTE REAL, SALIDA REAL, ENTRADA REAL, PENDIENTES REAL);
 -- The packs (spa) listing: the tickets of each customer and their lines, the customers' accounts, and the cash and Z totals.
 CREATE TABLE IF NOT EXISTS TicketClientes (tpv TEXT, Total REAL);
 CREATE TABLE IF NOT EXISTS Ticket_Clientes (tpv TEXT, CodDiv TEXT, Codcli TEXT, NumFra TEXT, fechaline TEXT, FechaTicket DATETIME, FechaCaja DATETIME, estado TEXT, Subfamilia TEXT, TipoVenta INTEGER);

@@ -20,10 +20,6 @@ CREATE TABLE IF NOT EXISTS caja (id_caja INTEGER PRIMARY KEY AUTOINCREMENT, CAJ_
 CREATE TABLE IF NOT EXISTS listadoventasdependientas (id_caja INTEGER, empresa TEXT, tienda TEXT, desde DATETIME, hasta DATETIME, idCodigoVenta INTEGER, Dependienta TEXT, total REAL, Efectivo REAL, TipoMov TEXT, Tarjeta REAL, TCredito REAL, TipoMovTCredito TEXT, ImpEntregasCta REAL, TipoMovEntregasCta TEXT);
 CREATE TABLE IF NOT EXISTS informeaux (campoOrden INTEGER, importe1 REAL, texto1 TEXT, texto2 TEXT, texto3 TEXT, texto4 TEXT, texto5 TEXT, texto6 TEXT, texto7 TEXT, texto8 TEXT, texto9 TEXT, texto10 TEXT);
 CREATE TABLE IF NOT EXISTS ListadosImpresos (Listado TEXT, FechaListado DATETIME);
--- The deleted details listing: its lines and header, the tax bases and the captions.
-CREATE TABLE IF NOT EXISTS Listados (Empresa TEXT, texto TEXT, TMP_FECHA DATETIME, TMP_TEXTO TEXT, TMP_TEXTO2 TEXT, TMP_CODIGO TEXT, TMP_DESCRIPCION TEXT, TMP_IMPORTE REAL, TMP_NUMERO REAL, TMP_CANTIDAD REAL, TMP_BASE0 TEXT, TMP_BASE1 TEXT);
-CREATE TABLE IF NOT EXISTS Bases (Bases TEXT, Totales REAL);
-CREATE TABLE IF NOT EXISTS Traducciones (Empresa TEXT, Desc_Articulo TEXT);
 -- The packs (spa) listing: its lines (by position: base, taxes, units, total...), its detail and its totals.
 CREATE TABLE IF NOT EXISTS ListadoVentasSpa (Tpv TEXT, Base REAL, Impuestos REAL, Cliente TEXT, NombreCliente TEXT, CodCli TEXT, Articulo TEXT, ImporteLinea REAL, Precio REAL, Unidades TEXT, FechaVenta DATETIME, Tipo INTEGER, Descripcion TEXT, Hora TEXT, Subtitulo1 TEXT, Subtitulo2 TEXT, Total REAL, Subtitulo3 TEXT, Subtitulo4 TEXT, Entregado TEXT, Clase TEXT);
 CREATE TABLE IF NOT EXISTS ListadoVentasSpaDetalle (Factura TEXT, Fecha TEXT, Linea TEXT, Ensamblados TEXT, Id TEXT, Articulo TEXT, Hora TEXT, Base TEXT, Impuestos TEXT, Unidades TEXT, Total TEXT, Tpv TEXT, Clase TEXT, Cantidad TEXT, Subtitulo1 TEXT, Subtitulo2 TEXT, Subtitulo3 TEXT, Subtitulo4 TEXT, Subtitulo5 TEXT, Subtitulo6 TEXT, Subtitulo7 TEXT, Subtitulo8 TEXT, Subtitulo9 TEXT, Subtitulo10 TEXT, Subtitulo11 TEXT, Subtitulo12 TEXT, Subtitulo13 TEXT, Totales TEXT);
