@@ -39,7 +39,7 @@ Partial Public Class Listados_Ventas
         ' Efectivo
         If Desde = Hasta Then
             sSQL = "select sum(totalefec) as total from tickets " &
-            "where fechahora ='" & Format(Desde, formatoFecha) & "' and " &
+            "where (fechahora ='" & Format(Desde, formatoFecha) & "' and " &
             "Anulada=0 and Pendiente_Cobro=0 and tipodoc<=2 and liquidada = 0" & tiendaSel & ")"
             dr = bd.ConsultaBD_DataTableReader(sSQL)
             If dr.Read Then
