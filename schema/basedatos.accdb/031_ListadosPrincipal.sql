@@ -15,7 +15,7 @@ CREATE TABLE IF NOT EXISTS cabecera_boleta (numero INTEGER, fechaventa DATETIME,
 CREATE TABLE IF NOT EXISTS detalle_boleta (num_factura INTEGER, codigo INTEGER, producto TEXT, unidades REAL, precio REAL, impuesto REAL, precio_unit REAL, descuento REAL, recargo REAL, ProductoDeMenu BOOLEAN, Menu BOOLEAN);
 CREATE TABLE IF NOT EXISTS cabecera_pago (num_factura INTEGER, importe REAL, estado INTEGER, tienda TEXT);
 CREATE TABLE IF NOT EXISTS detalle_pago (fecha DATETIME, importe REAL, tienda TEXT);
-CREATE TABLE IF NOT EXISTS formapago (codigo INTEGER, nombre TEXT, tienda TEXT);
+CREATE TABLE IF NOT EXISTS formapago (codigo INTEGER, nombre TEXT, tienda TEXT, codpago INTEGER, descripcion TEXT);
 CREATE TABLE IF NOT EXISTS seccion (codigo INTEGER, nombre TEXT);
 CREATE TABLE IF NOT EXISTS caja_inicial (fecha DATETIME, empleado INTEGER, importe REAL, tienda TEXT);
 -- The printers of each terminal (and the zone each prints, which the reprint screen reads), the e-invoicing settings
