@@ -38,7 +38,7 @@ Partial Public Class Listados_Ventas
             Condicion = "SELECT SUM(LineasTicket.pvp)AS anterior FROM Tickets INNER JOIN LineasTicket ON Tickets.id = LineasTicket.idticket INNER JOIN Articulos ON LineasTicket.idarticulo = Articulos.Id WHERE (NoSistema Is Null) AND (Tickets.factura='" & Format(Desde, formatoFecha) & "')" & tiendaSel & ""
             dtrG = bd.ConsultaBD_DataTableReader(Condicion)
             If dtrG.Read Then
-                anterior = dtrG("anterior")
+                anterior = IIf(IsDBNull(dtrG("anterior")), 0, dtrG("anterior"))
             End If
         End If
         '*************Descuentos Facturas*************************** 
@@ -281,7 +281,8 @@ Partial Public Class Listados_Ventas
         If tiendaSel <> "" Then
             Condicion = Condicion & " and (Albaranes.Tienda=" & tiendaSel & " or Albaranes.Tienda=" & tiendaSel & " or Albaranes.Tienda=" & tiendaSel & ")"
         End If
-        Condicion = Condicion & " and idarticulo=" & codProducto
+        ' Articulos holds an IDARTICULO column too (the labels' catalogue): the line's column is named with its table.
+        Condicion = Condicion & " and LineasAlbaran.idarticulo=" & codProducto
         Condicion &= " and articulos.hosteleria=false"
         ' Only lines with tipolinea 0 are read. Other line types never reach the report.
         Condicion &= " and tipolinea=0"

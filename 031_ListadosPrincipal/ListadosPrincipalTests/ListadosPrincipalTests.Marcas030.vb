@@ -73,12 +73,12 @@ Partial Public Class ListadosPrincipalTests
     End Sub
 
     ' Formas de pago por días (030) en un solo día: la base, el efectivo y los cheques de los tickets de ese día, no los del
-    ' siguiente. Sus consultas comparan fechahora con la fecha escrita 'dd/MM/yyyy'; tickets de tipo 0, pues los de tipos
-    ' 1 y 2 paran el listado al leer tipodoc, que su consulta no selecciona.
+    ' siguiente (sus consultas comparan la fecha con el texto 'dd/MM/yyyy', que Access lee como fecha); tickets de tipo 0,
+    ' pues los de tipos 1 y 2 paran el listado al leer tipodoc, que su consulta no selecciona.
     <Fact>
     Public Sub Menu_FormasDePagoPorDiasEnUnDiaSumaLaBaseElEfectivoYLosChequesDeEseDia()
-        For Each v In {"'13/03/2024', 'EFECTIVO', 12, 12, 10", "'13/03/2024', 'CHEQUE', 30, 0, 25",
-                       "'14/03/2024', 'EFECTIVO', 50, 50, 40", "'14/03/2024', 'CHEQUE', 70, 0, 60"}
+        For Each v In {"#03/13/2024#, 'EFECTIVO', 12, 12, 10", "#03/13/2024#, 'CHEQUE', 30, 0, 25",
+                       "#03/14/2024#, 'EFECTIVO', 50, 50, 40", "#03/14/2024#, 'CHEQUE', 70, 0, 60"}
             Ejecutar("INSERT INTO tickets (fechahora, formaspago, total, totalefec, base, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (" & v & ", 0, 0, 0, 0)")
         Next
         Dim f = Menu()

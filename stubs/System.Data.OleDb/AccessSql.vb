@@ -177,14 +177,18 @@ Namespace System.Data.OleDb
             Return If(k >= 0 AndAlso k < t.Count, k, -1)
         End Function
 
-        ' Access compares and sorts text without regard to case: text columns get COLLATE NOCASE when created.
+        ' Access compares and sorts text without regard to case: text columns get COLLATE NOCASE when created; it
+        ' compares a date column with a text as two dates: date columns get the collation acc_fechas; and its numbers
+        ' with decimals are doubles: REAL columns are declared DOUBLE, which Mono.Data.Sqlite reads as Double, not Single.
         Friend Function SinMayusculas(ddl As String) As String
+            ddl = Regex.Replace(ddl, "(?<=[\w\]""]\s+)DATETIME(?=\s*[,)]|\s+(?:NOT|NULL|DEFAULT|PRIMARY|UNIQUE)\b)", "$0 COLLATE acc_fechas", RegexOptions.IgnoreCase)
+            ddl = Regex.Replace(ddl, "(?<=[\w\]""]\s+)REAL(?=\s*[,)]|\s+(?:NOT|NULL|DEFAULT|PRIMARY|UNIQUE)\b)", "DOUBLE", RegexOptions.IgnoreCase)
             Return Regex.Replace(ddl, "(?<=[\w\]""]\s+)(?:TEXT|VARCHAR|NVARCHAR|CHAR|MEMO|LONGTEXT)(?:\s*\(\s*\d+\s*\))?(?=\s*[,)]|\s+(?:NOT|NULL|DEFAULT|PRIMARY|UNIQUE)\b)",
                                  "$0 COLLATE NOCASE", RegexOptions.IgnoreCase)
         End Function
 
         ' #...# as Access reads it: month/day/year (day/month/year when the month can't be one), or year-month-day.
-        Private Function FechaLiteral(texto As String) As String
+        Friend Function FechaLiteral(texto As String) As String
             Try
                 Dim m = Regex.Match(texto, "^\s*(\d{1,4})[/.-](\d{1,2})[/.-](\d{1,4})(.*)$")
                 If Not m.Success Then Return Iso(Hora(Date.Parse(texto, CultureInfo.InvariantCulture, DateTimeStyles.NoCurrentDateDefault)))
@@ -224,7 +228,7 @@ Namespace System.Data.OleDb
             Return Nothing
         End Function
 
-        Private Function Iso(f As Date) As String
+        Friend Function Iso(f As Date) As String
             Return f.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
         End Function
 
@@ -371,6 +375,30 @@ Namespace System.Data.OleDb
     <SqliteFunction(Name:="round", Arguments:=2)> Friend Class FRound : Inherits FuncionAccess : End Class
     <SqliteFunction(Name:="acc_fecha", Arguments:=1)> Friend Class FAccFecha : Inherits FuncionAccess : End Class
     <SqliteFunction(Name:="acc_bool", Arguments:=1)> Friend Class FAccBool : Inherits FuncionAccess : End Class
+
+    ' The collation of the date columns: a text that reads as a date (in the regional settings, else as #...# reads)
+    ' is compared as that date, as Access compares a date column with a text.
+    <SqliteFunction(Name:="acc_fechas", FuncType:=FunctionType.Collation)>
+    Friend Class FFechas
+        Inherits SqliteFunction
+
+        Public Overrides Function Compare(param1 As String, param2 As String) As Integer
+            Return String.CompareOrdinal(Clave(param1), Clave(param2))
+        End Function
+
+        Private Shared Function Clave(texto As String) As String
+            If EsFecha(texto) Then Return texto
+            Try
+                Return Iso(AFecha(texto))
+            Catch ex As InvalidCastException
+            End Try
+            Try
+                Return FechaLiteral(texto)
+            Catch ex As OleDbException
+                Return texto
+            End Try
+        End Function
+    End Class
 
     ' Access First(): the value of the first row of the group.
     <SqliteFunction(Name:="first", Arguments:=1, FuncType:=FunctionType.Aggregate)>
