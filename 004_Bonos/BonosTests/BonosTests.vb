@@ -191,13 +191,14 @@ Public Class BonosTests
         Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM bonosClientes WHERE idFactura = 9")))
     End Sub
 
-    ' La lista de bonos: Activos muestra los de hoy (la fecha en el formato de los ajustes, vacío aquí) e Histórico
-    ' todos, el último primero.
+    ' La lista de bonos: Activos muestra los de hoy (la fecha en el formato de los ajustes, vacío aquí: con la hora, así
+    ' que el bono de hoy se escribe al empezar un segundo, en el que se pulsa) e Histórico todos, el último primero.
     <Fact>
     Public Sub LaListaDeBonosMuestraLosDeHoyYElHistorico()
+        Dim f = Espacio()
+        While Date.Now.Millisecond > 500 : Threading.Thread.Sleep(10) : End While
         Ejecutar("INSERT INTO vis_BonoPorcentajeAnticipoActivo VALUES (8, 'B8', 'Activo', 'Efectivo', '01/01/2020')",
                  "INSERT INTO vis_BonoPorcentajeAnticipoActivo VALUES (9, 'B9', 'Activo', 'Tarjeta', '" & Format(Date.Now, "") & "')")
-        Dim f = Espacio()
         Dim rejilla = Ctl(Of DataGridView)(f, "gridBonos")
         Ctl(Of Button)(f, "cmdBonosActivos").PerformClick()
         Assert.Equal({9}, rejilla.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("codigo").Value)))
