@@ -386,8 +386,18 @@ Namespace System.Data.OleDb
             Return String.CompareOrdinal(Clave(param1), Clave(param2))
         End Function
 
+        ' The key of each text that is not a stored date, read once: a query's text is compared with every row.
+        Private Shared ReadOnly Claves As New Dictionary(Of String, String)
+
         Private Shared Function Clave(texto As String) As String
             If EsFecha(texto) Then Return texto
+            SyncLock Claves
+                If Not Claves.ContainsKey(texto) Then Claves(texto) = Leer(texto)
+                Return Claves(texto)
+            End SyncLock
+        End Function
+
+        Private Shared Function Leer(texto As String) As String
             Try
                 Return Iso(AFecha(texto))
             Catch ex As InvalidCastException
