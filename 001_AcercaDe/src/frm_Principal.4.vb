@@ -32,12 +32,18 @@ Partial Public Class frm_Principal
     End Sub
 
 
+    Private _estadoVentanaPrevio As FormWindowState = FormWindowState.Normal
+
     ''' <summary>
     ''' Maximizing does not raise ResizeBegin or ResizeEnd, so this Resize handler covers that case.
+    ''' Restoring from maximized to normal raises neither either, so it is handled here as well.
     ''' Other states are left to the drag handlers.
     ''' </summary>
     Private Sub ScaleWhenMaximized(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim estadoPrevio As FormWindowState = _estadoVentanaPrevio
+        _estadoVentanaPrevio = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse
+           (Me.WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
             Dim AnchoActual, AltoActual As Double
             AnchoActual = Me.Width
             AltoActual = Me.Height
@@ -55,7 +61,8 @@ Partial Public Class frm_Principal
 
 
     Private Sub ReduceResolutionOnZoom1Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        _redimensionador.ReducirResolucion(Me)
+        ' From maximized, ScaleWhenMaximized scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _redimensionador.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
