@@ -82,9 +82,13 @@ Partial Public Class frmPrincipal
 
             End Using
 
-            ' Inside the Try, so an export failure is reported like a send failure, though the
-            ' query was already sent.
-            Await Me.ExportarMovimientoFichaje(True)
+            ' An export failure is reported on its own and leaves the send status as it is, since
+            ' the query was already sent.
+            Try
+                Await Me.ExportarMovimientoFichaje(True)
+            Catch exExport As Exception
+                MessageBox.Show(exExport.Message, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(14088), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
 
         Catch ex As Net.WebException
             lblEstadoAzure.ForeColor = Color.Firebrick
