@@ -106,7 +106,7 @@ Public Class AsistenciaTests
         Assert.Equal({"7", "Impresora", "Abierta"}, {rejilla.Rows(0).Cells(0).Value.ToString(), rejilla.Rows(0).Cells("Consulta").Value, rejilla.Rows(0).Cells("Estado").Value})
         Assert.Equal(New DateTime(2024, 3, 5, 10, 20, 30, DateTimeKind.Utc).ToLocalTime().ToString("H:mm:ss"), rejilla.Rows(0).Cells("Hora").Value)
         Assert.Equal("Consulta: 7 - Impresora", Ctl(Of Label)(f, "lblDetalleAzure").Text)
-        Assert.Equal("Pregunta: No imprime\nel ticket" & vbCrLf & vbCrLf & "Respuesta: Todavía no obtuvimos respuesta...", Ctl(Of TextBox)(f, "txtRespuestaAzure").Text)
+        Assert.Equal("Pregunta: No imprime" & vbCrLf & "el ticket" & vbCrLf & vbCrLf & "Respuesta: Todavía no obtuvimos respuesta...", Ctl(Of TextBox)(f, "txtRespuestaAzure").Text)
     End Sub
 
     <Fact>

@@ -190,7 +190,7 @@ Partial Public Class frmPrincipal
 
         resultado = Regex.Replace(resultado, "&nbsp;", " ")
 
-        resultado = resultado.Trim().Replace(vbCrLf, "\n")
+        resultado = resultado.Trim()
         Return resultado
     End Function
 
@@ -248,7 +248,7 @@ Partial Public Class frmPrincipal
             e.Graphics.DrawRectangle(pen, cuadradoRect)
         End Using
         ' Dibuja el texto dentro del cuadrado
-        TextRenderer.DrawText(e.Graphics, "colEliminarAzure", dgvConsultasAzure.Font, cuadradoRect, Color.Black, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+        TextRenderer.DrawText(e.Graphics, "Eliminar", dgvConsultasAzure.Font, cuadradoRect, Color.Black, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
 
         ' Without this, the grid would paint the default cell content over the custom drawing.
         e.Handled = True
