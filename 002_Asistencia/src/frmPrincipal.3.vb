@@ -123,7 +123,7 @@ Partial Public Class frmPrincipal
         Dim _procesadorEmpresa = ""
         Dim sProcesadorServidor = _vars.localizarProcesador(_procesadorEmpresa)
         Dim _nombre = ""
-        Dim _sql = "Select Nombre from Proyectos where codigoDelegacion = " & _SERVER & _procesadorEmpresa & "'"
+        Dim _sql = "Select Nombre from Proyectos where codigoDelegacion = '" & _SERVER & _procesadorEmpresa & "'"
         Dim _rs = BD.ConsultaBD_DataTableReader(_sql)
         If _rs.Read Then
             If IsDBNull(_rs("Nombre")) = False Then _nombre = CStr(_rs("Nombre"))
@@ -241,12 +241,8 @@ Partial Public Class frmPrincipal
                 If fileToLoad.Length > 0 Then
                     Dim cadenaconexion As String = "provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + fileToLoad
                     CRM = New OleDbConnection(cadenaconexion)
-                    Try
-                        ' An open failure is swallowed and leaves CRM assigned but closed.
-                        CRM.Open()
-                    Catch ex As Exception
-
-                    End Try
+                    ' An open failure is reported to the user below and leaves CRM assigned but closed.
+                    CRM.Open()
                 End If
             Catch ex As Exception
                 Dim resultado = MessageBox.Show("Error al abrir archivo:" & ex.Message)
