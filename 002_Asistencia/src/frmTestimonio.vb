@@ -135,15 +135,11 @@ Partial Public Class frmTestimonio
                 Dim path_BD As String = openFile.FileName
                 ' The database is opened only for paths longer than 4 characters. If the dialog is
                 ' cancelled or the path is shorter, conexion is not assigned here. A failure in
-                ' Open leaves the connection created but closed.
+                ' Open is reported below and leaves the connection created but closed.
                 If path_BD.Length > 4 Then
                     Dim ConexionBaseDatosOle As String = My.Resources.ResourceManager.GetString("conexionBD") & path_BD
                     conexion = New OleDbConnection(ConexionBaseDatosOle)
-                    Try
-                        conexion.Open()
-                    Catch ex As Exception
-
-                    End Try
+                    conexion.Open()
                 End If
 
             Catch ex As Exception
@@ -193,7 +189,7 @@ Partial Public Class frmTestimonio
         ' MaxLength is 1024, so a text at exactly that length may have been cut off. It is
         ' rejected, which leaves 1023 characters as the longest text that can be sent.
         If txtConsulta.Text.Length = 1024 Then
-            Dim r As MsgBoxResult = MsgBox(My.Resources.ResourceManager.GetString("lonMensaje"), vbAbort)
+            Dim r As MsgBoxResult = MsgBox(My.Resources.ResourceManager.GetString("lonMensaje"), MsgBoxStyle.OkOnly)
             txtConsulta.Focus()
         Else
             enviarMensaje()
@@ -360,7 +356,7 @@ Partial Public Class frmTestimonio
                 lblInfoNoDatos.Visible = True
             End With
         Else
-            Dim r As MsgBoxResult = MsgBox(My.Resources.ResourceManager.GetString("alertConexionTest"), vbAbort, My.Resources.ResourceManager.GetString("AlertCorreo"))
+            Dim r As MsgBoxResult = MsgBox(My.Resources.ResourceManager.GetString("alertConexionTest"), MsgBoxStyle.Exclamation, My.Resources.ResourceManager.GetString("AlertCorreo"))
         End If
     End Sub
 
