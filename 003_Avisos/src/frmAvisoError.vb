@@ -103,15 +103,18 @@ Public Class frmAvisoError
         Dim conString As String = My.Resources.conex_bd_configuracion
         Dim connection As OleDb.OleDbConnection = New OleDb.OleDbConnection(conString)
         connection.Open()
-        Dim _conexionBD As Utilidades.ConexionBD = New Utilidades.ConexionBD(connection)
-        Dim dr As System.Data.DataTableReader
-        dr = _conexionBD.ConsultaBD_DataTableReader(My.Resources.consulta_conf_bd)
-        ' If the query returns no row, servidor and disco stay empty.
-        If dr.Read() Then
-            servidor = dr(My.Resources.datos_bd_servidor)
-            disco = dr(My.Resources.datos_bd_disco)
-        End If
-        connection.Close()
+        Try
+            Dim _conexionBD As Utilidades.ConexionBD = New Utilidades.ConexionBD(connection)
+            Dim dr As System.Data.DataTableReader
+            dr = _conexionBD.ConsultaBD_DataTableReader(My.Resources.consulta_conf_bd)
+            ' If the query returns no row, servidor and disco stay empty.
+            If dr.Read() Then
+                servidor = dr(My.Resources.datos_bd_servidor)
+                disco = dr(My.Resources.datos_bd_disco)
+            End If
+        Finally
+            connection.Close()
+        End Try
     End Sub
 
     Private Sub Conectar()
@@ -200,7 +203,9 @@ Public Class frmAvisoError
         Dim alto As Integer = sender.Height
 
         ' Fills the panel with a vertical gradient from the configured colour down to white.
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + alto), _colorear.ObtenercolorHijo, Color.White), y, x, ancho, alto)
+        Using brocha As New Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + alto), _colorear.ObtenercolorHijo, Color.White)
+            e.Graphics.FillRectangle(brocha, y, x, ancho, alto)
+        End Using
         x = x + (alto + My.Resources.SistemaCoordenadasWindows)
 
     End Sub
@@ -212,7 +217,9 @@ Public Class frmAvisoError
         Dim ancho As Integer = sender.Width
         Dim alto As Integer = sender.Height
 
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + alto), _colorear.ObtenercolorNieto, Color.White), y, x, ancho, alto)
+        Using brocha As New Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + alto), _colorear.ObtenercolorNieto, Color.White)
+            e.Graphics.FillRectangle(brocha, y, x, ancho, alto)
+        End Using
         x = x + (alto + My.Resources.SistemaCoordenadasWindows)
 
     End Sub
