@@ -34,7 +34,7 @@ Partial Class frmAvisoInfoSqlServer
         Me.frPadre.Controls.Add(Me.Button2)
         Me.frPadre.Controls.Add(Me.Label3)
         Me.frPadre.Controls.Add(Me.Label1)
-        Me.frPadre.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.frPadre.Dock = System.Windows.Forms.DockStyle.Top
         Me.frPadre.Location = New System.Drawing.Point(0, 0)
         Me.frPadre.Name = "frPadre"
         Me.frPadre.Size = New System.Drawing.Size(472, 282)

@@ -12,7 +12,7 @@ Public Class frmAvisoInfoSqlServer
     Dim contador As Integer
     Dim coloresForm(3) As Color
 
-    Private Sub acep_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub acep_Click(sender As Object, e As EventArgs) Handles Button2.Click, Button1.Click
         Me.Close()
     End Sub
 
