@@ -29,16 +29,18 @@ Partial Public Class frmModCaducado
         Dim strConn As String = Utilidades.Globales.ConnectionString
         Dim OleDbConn As New OleDbConnection(strConn)
         OleDbConn.Open()
-
-        Dim ClBD_Idi As New Utilidades.ConexionBD(OleDbConn)
-        Dim drBD_Idi As DataTableReader
-        drBD_Idi = ClBD_Idi.ConsultaBD_DataTableReader(My.Resources.SQLIdiomaPredeterminado)
-        ' Only the first row is read; with no row both codes stay empty.
-        If drBD_Idi.Read Then
-            CodLanguage = drBD_Idi("CodLanguage")
-            CodAplicacion = drBD_Idi("CodAplicacion")
-        End If
-        OleDbConn.Close()
+        Try
+            Dim ClBD_Idi As New Utilidades.ConexionBD(OleDbConn)
+            Dim drBD_Idi As DataTableReader
+            drBD_Idi = ClBD_Idi.ConsultaBD_DataTableReader(My.Resources.SQLIdiomaPredeterminado)
+            ' Only the first row is read; with no row both codes stay empty.
+            If drBD_Idi.Read Then
+                CodLanguage = drBD_Idi("CodLanguage")
+                CodAplicacion = drBD_Idi("CodAplicacion")
+            End If
+        Finally
+            OleDbConn.Close()
+        End Try
     End Sub
 
     Private Sub CargarDatosGeneralConexion()
