@@ -84,7 +84,7 @@ Public Class frmSelTarjetaRegalo
         ' Devolvemos el Importe de la tarjeta
         Dim existe As Boolean = False
 
-        Dim cSql As String = "SELECT saldo FROM BonosRegalo where serieFactura = " & Nfactura
+        Dim cSql As String = "SELECT saldo, caducidad, serie FROM BonosRegalo where serieFactura = " & Nfactura
         Dim dt As DataTableReader = _conexion.ConsultaBD_DataTableReader(cSql)
         If dt.Read Then
             If Not IsDBNull(dt!saldo) Then
@@ -100,7 +100,7 @@ Public Class frmSelTarjetaRegalo
                     End If
                 Else
                     Serie = dt!serie
-                    cSql = "SELECT tv.empleado, tf.fecha, tf.serie FROM ventas tv inner join ticket tf on tf.id = tv.numfactura WHERE tv.numfactura = " & Serie
+                    cSql = "SELECT tv.empleado, tv.nombre, tf.fecha, tf.serie FROM ventas tv inner join ticket tf on tf.id = tv.numfactura WHERE tv.numfactura = " & Serie
                     dt = _conexion.ConsultaBD_DataTableReader(cSql)
                     If dt.Read Then
                         empleado = dt!empleado & " - " & dt!nombre
