@@ -91,14 +91,13 @@ Public Class frmSelValeDescuento
         Dim consulta As String
 
         Dim importe As Double
-        Dim totalVentaString As String = totalVenta
         Dim numValeSeguro As Long
         ' Text that does not parse as a Long returns False and leaves every ByRef argument
         ' unchanged, so the caller treats the voucher as unknown.
         If Not Long.TryParse(numvale, numValeSeguro) Then Return valeaplicado
 
 
-        consulta = "Select Num_factura, Fecha_factura, FEcha_Caducidad, Cantidad, Facturas.Num_Empleado, Facturas.Nombre as NombreEmp FROM fact_bonos, Facturas, empleados where Facturas.Num_empleado=Empleados.num_empleado AND Num_Factura=fact_bonos.idFactura and Num_Vale = " & numValeSeguro & " and Fact_bonos.salida_pagada=0" & totalVentaString.Replace(",", ".")
+        consulta = "Select Num_factura, Fecha_factura, FEcha_Caducidad, Cantidad, Facturas.Num_Empleado, Facturas.Nombre as NombreEmp FROM fact_bonos, Facturas, empleados where Facturas.Num_empleado=Empleados.num_empleado AND Num_Factura=fact_bonos.idFactura and Num_Vale = " & numValeSeguro & " and Fact_bonos.salida_pagada=0"
 
         Dim dr As System.Data.DataTableReader
 
@@ -176,7 +175,8 @@ Public Class frmSelValeDescuento
             Dim fechaFacturaAplicada As String = ""
             Dim empFactAplicada As String = ""
             Dim fcaducidad As New Date(2000, 1, 1)
-            If ExisteNumValeEnLista(txtnumVale.Text) = False Then
+            Dim numValeLista As Long
+            If Not Long.TryParse(txtnumVale.Text, numValeLista) OrElse ExisteNumValeEnLista(numValeLista) = False Then
 
 
                 If AplicaVale(txtnumVale.Text, numfactura, fechaFacturaAplicada, empFactAplicada, fcaducidad) = True Then
