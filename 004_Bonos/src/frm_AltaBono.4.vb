@@ -34,14 +34,14 @@ Partial Public Class frm_AltaBono
 
                 If valor_precio = App.StringTable.GetString(5730) Then
                     _isLoading = (App.ResourceBlob.ReadInt32(3076) <> 0)
-                    ' CStr raises InvalidCastException if this column is DBNull. The check above
-                    ' covers only the first column.
-                    _filterText = CStr(reader_precio_premi.Item(App.StringTable.GetString(5733)))
+                    ' A DBNull in this column leaves the filter empty. The check above covers
+                    ' only the first column.
+                    _filterText = If(IsDBNull(reader_precio_premi.Item(App.StringTable.GetString(5733))), "", CStr(reader_precio_premi.Item(App.StringTable.GetString(5733))))
                 End If
 
                 If valor_precio = App.StringTable.GetString(5758) Then
                     _isLoading = (App.ResourceBlob.ReadInt32(3084) <> 0)
-                    _filterText = CStr(reader_precio_premi.Item(App.StringTable.GetString(5733)))
+                    _filterText = If(IsDBNull(reader_precio_premi.Item(App.StringTable.GetString(5733))), "", CStr(reader_precio_premi.Item(App.StringTable.GetString(5733))))
                 End If
             End If
         End If
