@@ -50,6 +50,7 @@ Partial Public Class frm_AltaBono
         Dim dbconn As OleDb.OleDbConnection
         dbconn = New OleDb.OleDbConnection(CadenaConexion)
         dbconn.Open()
+        Try
 
         Dim conexionLocal As Utilidades.ConexionBD
         conexionLocal = New Utilidades.ConexionBD(dbconn)
@@ -72,7 +73,7 @@ Partial Public Class frm_AltaBono
 
         Dim daardoc As DataTableReader
 
-        daardoc = _database.ConsultaBD_DataTableReader("select nombreEjercicioarticulos,nombrearticulos from titulos")
+        daardoc = _database.ConsultaBD_DataTableReader("select nombreEjerciciosArticulos,nombreArticulos,campo2,campo3,campo4 from titulos")
         If daardoc.Read = True Then
             sfamilia = daardoc.Item("nombreejerciciosArticulos")
             sarticulo = daardoc.Item("nombreArticulos")
@@ -170,6 +171,10 @@ Partial Public Class frm_AltaBono
 
         Dim ifilas As Integer
         ifilas = miData.Update(dt)
+        conexionLocal.GrabacionBD("COMMIT TRANSACTION")
+        Finally
+            dbconn.Close()
+        End Try
 
         If bgraficos = True Then
             ShowReport("rpt_VentaBonos.rdlc")
