@@ -95,7 +95,7 @@ Partial Class frm_DevolucionBono
 
         ' This stays -1 when the voucher has no row in fac_usoBonos.
         Dim sesionesUtilizadas As Integer = -1
-        Dim sql As String = "select ub.Idbono as vecesUtilizado from fac_usoBonos ub where ub.Idbono=" & numeroBono
+        Dim sql As String = "select count(*) as vecesUtilizado from fac_usoBonos ub where ub.Idbono=" & numeroBono & " group by ub.Idbono"
 
         Dim dbConsultaStock As DataTableReader = _database.ConsultaBD_DataTableReader(sql)
         If dbConsultaStock.Read Then
