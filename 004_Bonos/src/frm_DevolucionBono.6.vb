@@ -81,6 +81,7 @@ Partial Public Class frm_DevolucionBono
             _database.Insert_BD_Local("bonos", SQL, _localReference, _isActive, "")
 
         End If
+        TBventas.Close()
     End Sub
 
 #End Region
