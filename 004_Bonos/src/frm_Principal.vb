@@ -11,6 +11,7 @@ Partial Public Class frm_Principal
     ''' </summary>
     Dim Tam_IniX As Double
     Dim Tam_IniY As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
 
     Dim tColorear As Colorear
     Private Shared instancia As frm_Principal
@@ -153,10 +154,12 @@ Partial Public Class frm_Principal
     End Sub
 
     ''' <summary>
-    ''' Only maximizing is rescaled here. Normal drags are handled by ResizeEnd.
+    ''' Only maximizing and restoring from maximized are rescaled here. Normal drags are handled by ResizeEnd.
     ''' </summary>
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim WidthInicial As Double = Me.Width
             Dim HeightInicial As Double = Me.Height
             Me.Width = Tam_IniX
@@ -171,6 +174,8 @@ Partial Public Class frm_Principal
     Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         ' permite redimensionar el tamaño de la resolucion del monitor para hacer mas legible los elementos del formulario
         ' procede a realizar un zoom 
+        ' ReducirResolucion rescales the restore itself, so Resize must not rescale it again.
+        EstadoAnterior = FormWindowState.Normal
         FormLayout.ReducirResolucion(Me)
     End Sub
 
