@@ -185,9 +185,9 @@ Partial Public Class frm_VenderBono
                 If txtDesc.Text.Length > clng0 Then
 
                     sesionesBono = CInt(Val(txtNumSesiones.Text))
-                    ' CDbl uses the current culture and throws on text it cannot parse, unlike the
-                    ' Val call used for the session count.
-                    cantDesc = CDbl(txtDesc.Text)
+                    ' Double.TryParse uses the current culture and leaves zero on text it cannot
+                    ' parse, unlike the Val call used for the session count.
+                    Double.TryParse(txtDesc.Text, cantDesc)
 
                     txtDesc.Tag = FormatNumber(_importeDeuda * (cantDesc / cPorcentaje), _decimalDigits, TriState.True, TriState.True)
                     _bonoCanjeado = True
@@ -233,8 +233,8 @@ Partial Public Class frm_VenderBono
             objFPago = New PanelTactil.ObjetoPanel
             objFPago.VisibleLabel = True
             If dtr.Item(cNombreColorLetra).ToString.Length > clng0 Then
-                ' The stored colour keeps its RGB, but its alpha is replaced by clng0.
-                objFPago.ColorBoton = Color.FromArgb(clng0, Color.FromArgb(dtr.Item(cNombreColorLetra)))
+                ' The stored colour keeps its RGB, but its alpha is replaced by 255 (opaque).
+                objFPago.ColorBoton = Color.FromArgb(255, Color.FromArgb(dtr.Item(cNombreColorLetra)))
             Else
                 si = Posicion Mod 2
                 objFPago.ColorBoton = _colorScheme.ObtenercolorFondoBoton
