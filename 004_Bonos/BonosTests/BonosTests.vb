@@ -227,6 +227,18 @@ Public Class BonosTests
         Dim tpv = Record.Exception(Function() New Bonos.frm_PrincipalTPV(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), ""))
         Assert.Contains("Font", tpv.StackTrace)
     End Sub
+
+    ' Con el precio aún vacío, escribir lo entregado o los importes del pago mixto toma el precio como cero.
+    <Fact>
+    Public Sub ConElPrecioVacio_LoEntregadoYElPagoMixtoNoFallan()
+        Dim f = Vender()
+        Ctl(Of TextBox)(f, "txtPrecio").Text = ""
+        Assert.Null(Record.Exception(Sub() Ctl(Of TextBox)(f, "txtEntrega").Text = "10"))
+        Assert.Equal(10.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
+        Assert.Null(Record.Exception(Sub() Ctl(Of TextBox)(f, "txtMixtoTarjeta").Text = "10"))
+        Assert.Null(Record.Exception(Sub() Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text = "10"))
+    End Sub
+
     ' J4 Devolver un bono: el espacio abre la devolución del bono elegido; su Load muestra las formas de pago y marca
     ' Imprimir según los ajustes de la empresa (lImprFiso 'S'), que guarda en Configuracion, y se para en la consulta de
     ' empleados, de SQL Server (isnull con dos argumentos), como la de los datos del bono (coalesce, char(13)). Elegir la

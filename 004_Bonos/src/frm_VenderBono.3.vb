@@ -63,9 +63,8 @@ Partial Public Class frm_VenderBono
         cmdDeuda.Visible = ResourceBlob.ReadInt32(7480) <> 0
         Dim precio As Double, entrega As Double
         If txtEntrega.Text.Length > ResourceBlob.ReadInt32(7484) Then
-            ' Only the tendered box is length-checked, so an empty or non-numeric price makes CDbl
-            ' throw.
-            precio = CDbl(txtPrecio.Text)
+            ' The price is taken as zero while its box is empty.
+            precio = If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0)
             entrega = CDbl(txtEntrega.Text)
             If If(entrega >= precio, 0, 1) = ResourceBlob.ReadInt32(7488) Then
                 ' Change is tendered minus price; for example, 20 tendered on a 15 price shows 5.
@@ -108,9 +107,8 @@ Partial Public Class frm_VenderBono
             Dim tarjeta As Double, efectivo As Double, precio As Double
             tarjeta = ResourceBlob.ReadDouble(7604)
             efectivo = ResourceBlob.ReadDouble(7612)
-            ' This is an implicit String-to-Double conversion, so an empty price raises
-            ' InvalidCastException.
-            precio = txtPrecio.Text
+            ' An empty price is taken as zero.
+            precio = If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0)
             If txtMixtoTarjeta.Text.Length > ResourceBlob.ReadInt32(7620) Then
                 tarjeta = CDbl(txtMixtoTarjeta.Text)
                 If txtMixtoEfectivo.Text.Length > ResourceBlob.ReadInt32(7624) Then
@@ -146,7 +144,7 @@ Partial Public Class frm_VenderBono
             Dim tarjeta As Double, efectivo As Double, precio As Double
             tarjeta = ResourceBlob.ReadDouble(7712)
             efectivo = ResourceBlob.ReadDouble(7720)
-            precio = txtPrecio.Text
+            precio = If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0)
             If txtMixtoEfectivo.Text.Length > ResourceBlob.ReadInt32(7728) Then
                 efectivo = CDbl(txtMixtoEfectivo.Text)
                 If txtMixtoTarjeta.Text.Length > ResourceBlob.ReadInt32(7732) Then
@@ -204,6 +202,7 @@ Partial Public Class frm_VenderBono
                         ' from txtCliente.Tag.
                         Dim frm As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppServices.server, AppServices.username, AppServices.password, AppServices.catalog, locat, tam, txtCliente.Tag)
                         Dim resultado = frm.ShowDialog()
+                        frm.Dispose()
                         ' Only the stored dialog result marks the data as captured. Any other
                         ' result leaves the staff panel hidden.
                         If resultado = ResourceBlob.ReadInt32(8052) Then
