@@ -134,7 +134,7 @@ Partial Public Class frm_VenderBono
         If _taxIncluded = True Then impBase -= iva
 
         servicio = _IDBONO & txtServicio.Tag & _FINSQL_C
-        servicio += _NOMBREBONO & txtServicio.Text & _FINSQL_C
+        servicio += _NOMBREBONO & Replace(txtServicio.Text, "'", "''") & _FINSQL_C
         servicio += _NUMSESIONES & txtNumSesiones.Text & _FINSQL_C
         servicio += _DESCRIPCION & impBase & _FINSQL_C
         servicio += _ABONO & NumeroFacturaReal & _FINSQL_C
@@ -143,7 +143,7 @@ Partial Public Class frm_VenderBono
         servicio += _IVABONO & iva & _FINSQL_C
         servicio += _IMPUESTOBONO & _taxRate & _FINSQL_C
         servicio += _IDEMPLEADO & _giftCardNumber & _FINSQL_C
-        servicio += _NOMBREEMPLEADO & _displayText & _FINSQL_C
+        servicio += _NOMBREEMPLEADO & Replace(_displayText, "'", "''") & _FINSQL_C
         'SE PONE TABLA, ID, LLAMADA Y FECHAHORA
         servicio += _SEPONETABLAIDLLAMADAFECHAHORA
         servicio += BONOS & ","
