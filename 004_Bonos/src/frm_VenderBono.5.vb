@@ -115,7 +115,7 @@ Partial Public Class frm_VenderBono
         vStrSql &= "DECLARE @IdCliente INT " & vbCrLf &
             "SET @IdCliente=" & txtCliente.Tag & vbCrLf
         vStrSql &= "DECLARE @NombreCliente VARCHAR(50) " & vbCrLf &
-            "SET @NombreCliente='" & CStr(_giftCardNumber) & "'" & vbCrLf
+            "SET @NombreCliente='" & Replace(txtCliente.Text, "'", "''") & "'" & vbCrLf
 
         If _billingMode = cAjustes.LITERAL_COMO_BONO Then
             vStrSql &= "DECLARE @Producto VARCHAR(100) " & vbCrLf &
@@ -195,7 +195,7 @@ Partial Public Class frm_VenderBono
             End If
         End If
 
-        ok = CDbl(txtPrecio.Text) - importe
+        ok = If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0.0) - importe
         Return ok
 
     End Function
@@ -208,11 +208,11 @@ Partial Public Class frm_VenderBono
 
         frInfoDeuda.Visible = False
 
-        If lblNomFPago.Tag = Nothing Then
+        If lblNomFPago.Tag Is Nothing Then
             lblNomFPago.Tag = 0
         Else
 
-            If lblNomFPago.Tag = 0 Or lblNomFPago.Tag.ToString.Length = 0 Then
+            If lblNomFPago.Tag.ToString.Length = 0 OrElse lblNomFPago.Tag = 0 Then
                 lblNomFPago.Tag = ID_FORMA_PAGO_EFECTIVO
             End If
         End If
