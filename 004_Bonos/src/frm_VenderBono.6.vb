@@ -35,7 +35,7 @@ Partial Public Class frm_VenderBono
                 txtCliente.Tag = Tabla("idCliente")
                 txtCliente.Text = Tabla("NombreCompleto")
                 txtNumSesiones.Text = Tabla("Sesiones")
-                _currentDate = Tabla("CostoBono")
+                _currentDate = Tabla("FechaBono")
                 txtFecha.Text = _currentDate
                 dtpFechaDesde.Value = Tabla("ControlSesion")
                 dtpFechaHasta.Value = Tabla("FechaBono")
@@ -43,7 +43,7 @@ Partial Public Class frm_VenderBono
                 _displayText = Tabla("TipoBono")
                 _giftCardNumber = Tabla("idFactura")
 
-                lblNomEmpleado.Text = Tabla("TipoBono")
+                lblNomEmpleado.Text = Tabla("EmpleadoModifico")
                 txtNumFactura.Text = Tabla("NumFactura")
 
                 ' The stored price already has the discount taken off, so the percentage is
@@ -162,7 +162,7 @@ Partial Public Class frm_VenderBono
         Dim NumFactura = txtNumFactura.Text
         Dim txt = ""
 
-        txt = txt & "Descripcion: " & _giftCardNumber & vbCrLf
+        txt = txt & "Descripcion: " & _displayText & vbCrLf
 
         ' An empty price field is logged as 0 instead of being passed to CDbl as an empty string.
         txt = txt & "Precio total: " & CDbl(IIf(txtPrecio.Text.Length() = 0, 0, txtPrecio.Text)) & vbCrLf
@@ -190,7 +190,7 @@ Partial Public Class frm_VenderBono
                 ' value never goes below zero. For example, 10 remaining and 4 sessions store 6. A
                 ' null or smaller count writes nothing.
                 If Tabla("Sesiones_Fin") >= Sesiones Then
-                    _database.Update_BD_Local("Facturas", "Sesiones_Fin=" & Tabla("Sesiones_Fin") - Sesiones, _currentUser, _localMode, "idSesion=" & idSesion)
+                    _database.Update_BD_Local("Sesiones", "Sesiones_Fin=" & Tabla("Sesiones_Fin") - Sesiones, _currentUser, _localMode, "idSesion=" & idSesion)
                 End If
             End If
         End If
