@@ -47,7 +47,7 @@ Partial Public Class frm_VenderBono
         Dim codCliente As String = ""
         Dim codServicio As String = ""
 
-        Dim myConnection As New OleDbConnection(proveedor & Application.StartupPath & rutaBaseDatos)
+        Using myConnection As New OleDbConnection(proveedor & Application.StartupPath & rutaBaseDatos)
         myConnection.Open()
         Dim cn As New ConexionBD(myConnection)
         Dim nr As Integer = cn.GrabacionBD("SELECT TOP 1 * FROM PreFacturas")
@@ -153,6 +153,10 @@ Partial Public Class frm_VenderBono
         Next
         ' All generated rows are written in one Update call after the loop.
         Dim valorfilasactualizadas As Integer = da.Update(dt)
+        cmdCliente.Dispose()
+        cb.Dispose()
+        da.Dispose()
+        End Using
         If modif Then
 
             ShowReport("sqlListadoFactura.xml")
