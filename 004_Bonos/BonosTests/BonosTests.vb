@@ -239,6 +239,22 @@ Public Class BonosTests
         Assert.Null(Record.Exception(Sub() Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text = "10"))
     End Sub
 
+    ' Pagar con una tarjeta regalo cuyo saldo (50) cubre el precio (30): no queda nada por pagar ni por entregar. Con
+    ' precio, el botón de la tarjeta se muestra según un valor oculto (ResourceBlob 7556, 0 aquí): se llama a su manejador.
+    <Fact>
+    Public Sub UnaTarjetaRegaloQueCubreElPrecio_DejaElPrecioACero()
+        Ejecutar("INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (11, 50, '2099-01-01', 'i', 'Tarjeta Regalo')")
+        Dim f = Vender()
+        Ctl(Of TextBox)(f, "txtPrecio").Text = "30"
+        Usar(Sub() Invocar(f, "OnGiftCardButtonClick", f, EventArgs.Empty),
+             Sub(d)
+                 Ctl(Of TextBox)(d, "txtnumVale").Text = "11"
+                 Ctl(Of Button)(d, "cmdAplicaTRegalo").PerformClick()
+             End Sub)
+        Assert.Equal(0.0, Val(Ctl(Of TextBox)(f, "txtPrecio").Text))
+        Assert.Equal(0.0, Val(Ctl(Of TextBox)(f, "txtEntrega").Text))
+    End Sub
+
     ' J4 Devolver un bono: el espacio abre la devolución del bono elegido; su Load muestra las formas de pago y marca
     ' Imprimir según los ajustes de la empresa (lImprFiso 'S'), que guarda en Configuracion, y se para en la consulta de
     ' empleados, de SQL Server (isnull con dos argumentos), como la de los datos del bono (coalesce, char(13)). Elegir la

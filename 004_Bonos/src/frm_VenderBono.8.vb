@@ -43,6 +43,7 @@ Partial Public Class frm_VenderBono
                 _changeAmount = Math.Round(_giftCardAmount - importe, _decimalDigits)
                 _giftCardAmount = importe
                 importe = 0
+                Me.txtPrecio.Text = FormatNumber(importe, _decimalDigits, TriState.False, TriState.False, TriState.False)
                 Me.lblNomFPago.Text = "EFECTIVO"
                 ' The Tag carries the payment method id that matches the label text, here the cash
                 ' method.
