@@ -60,10 +60,10 @@ Partial Public Class frm_Principal
                 txtcodProd.Text = ""
                 txtIsbn.Text = ""
                 txtTipoImpuestoProd.Text = ""
-                txtTipoImpuestoProd.SelectedIndex = 1
-                txtSecProd.SelectedIndex = 2
-                txtProvProd.SelectedIndex = 3
-                cbMarca.SelectedIndex = 4
+                txtTipoImpuestoProd.SelectedIndex = -1
+                txtSecProd.SelectedIndex = -1
+                txtProvProd.SelectedIndex = -1
+                cbMarca.SelectedIndex = -1
                 cbMarca.Text = ""
                 txtNomProd.Focus()
 
@@ -71,20 +71,20 @@ Partial Public Class frm_Principal
                 txtNomServ.Text = ""
                 txtPrecioServ.Text = ""
                 txtCodServ.Text = ""
-                txtSecServ.SelectedIndex = 6
+                txtSecServ.SelectedIndex = -1
                 txtNomServ.Focus()
 
             Case "TabPage6"
                 txtNomPackS.Text = ""
                 txtPrecioPackS.Text = ""
                 txtCodigoPackS.Text = ""
-                cbSeccionPackS.SelectedIndex = 5
+                cbSeccionPackS.SelectedIndex = -1
 
             Case "TabPage7"
                 txtNomSPA.Text = ""
                 txtPrecioSPA.Text = ""
                 txtCodSpa.Text = ""
-                cbSeccionSPA.SelectedIndex = 6
+                cbSeccionSPA.SelectedIndex = -1
 
             Case "TabPage8"
                 txtNomProv.Text = ""
@@ -120,11 +120,11 @@ Partial Public Class frm_Principal
                 txtCodBarrasProd.Text = ""
                 txtcodProd.Text = ""
                 txtIsbn.Text = ""
-                txtSecProd.SelectedIndex = 7
-                txtProvProd.SelectedIndex = 8
+                txtSecProd.SelectedIndex = -1
+                txtProvProd.SelectedIndex = -1
                 txtTipoImpuestoProd.Text = ""
-                txtTipoImpuestoProd.SelectedIndex = 9
-                cbMarca.SelectedIndex = 10
+                txtTipoImpuestoProd.SelectedIndex = -1
+                cbMarca.SelectedIndex = -1
                 cbMarca.Text = ""
                 txtNomProd.Focus()
 
@@ -170,13 +170,14 @@ Partial Public Class frm_Principal
 
     Private Sub SearchEmployees()
         Cargaridentificacionregional()
-        Dim sqlc1 As String = "SELECT * FROM Empleado WHERE "
+        Dim sqlc1 As String = "SELECT * FROM Empleado WHERE 1=1 "
         If txtNomEmp.Text.Length = 0 And txtApeEmp.Text.Length = 0 And txtTlfEmp.Text.Length = 0 And txtCodEmp.Text.Length = 0 And txtMovilEmp.Text.Length = 0 And txtDNIEmp.Text.Length = 0 Then
             txtNomEmp.Focus()
+            Exit Sub
         Else
             If txtNomEmp.Text = "Nombre Empleado" = True Then txtNomEmp.Text = ""
             If txtNomEmp.Text <> "" Then
-                sqlc1 = sqlc1 + "Nombre LIKE '" + txtNomEmp.Text.Replace("'", "''") + "%'"
+                sqlc1 = sqlc1 + "     AND Nombre LIKE '" + txtNomEmp.Text.Replace("'", "''") + "%'"
             End If
             If txtApeEmp.Text <> "" Then
                 sqlc1 = sqlc1 + "     AND Apellidos LIKE '" + txtApeEmp.Text.Replace("'", "''") + "%'"
