@@ -18,6 +18,7 @@ Partial Public Class frm_Principal
         cbMarca.SelectedIndex = 0 Then
 
             Me.txtNomProd.Focus()
+            Exit Sub
 
         Else
 
@@ -48,7 +49,7 @@ Partial Public Class frm_Principal
                     bx = bx.Replace(",", "")
                 End If
 
-                aux_busq = aux_busq & " AND productos.PRECIO LIKE '%" & bx.Replace("'", "''")
+                aux_busq = aux_busq & " AND productos.PRECIO LIKE '%" & bx.Replace("'", "''") & "%'"
             End If
 
 
@@ -63,7 +64,7 @@ Partial Public Class frm_Principal
             End If
 
             If txtSecProd.SelectedIndex > 0 Then
-                aux_busq = aux_busq & " AND (productos.COD_SECCION = " & Me.txtSecProd.SelectedValue
+                aux_busq = aux_busq & " AND productos.COD_SECCION = " & Me.txtSecProd.SelectedValue
             End If
 
             If txtProvProd.SelectedIndex > 0 Then
@@ -93,10 +94,10 @@ Partial Public Class frm_Principal
             End If
 
             If Me.cbMarca.SelectedIndex > 0 Then
-                aux_busq = aux_busq & " AND productos.MARCA = '" & Me.cbMarca.SelectedValue
+                aux_busq = aux_busq & " AND productos.MARCA = '" & Me.cbMarca.SelectedValue & "'"
             End If
 
-            str_sqlConsult = str_sqlConsult & aux_busq & ")" 'tuve q agregar el parentesi que cierra asi
+            str_sqlConsult = str_sqlConsult & "(1=1" & aux_busq & ")" 'tuve q agregar el parentesi que cierra asi
 
 
         End If
@@ -118,6 +119,7 @@ Partial Public Class frm_Principal
               txtProvProd.SelectedIndex = 0 Then
 
             Me.txtNomProd.Focus()
+            Exit Sub
 
         Else
 
@@ -148,13 +150,13 @@ Partial Public Class frm_Principal
                     bx = bx.Replace(",", "")
                 End If
 
-                aux_busq = aux_busq & " AND PRECIO LIKE '%" & bx.Replace("'", "''")
+                aux_busq = aux_busq & " AND PRECIO LIKE '%" & bx.Replace("'", "''") & "%'"
             End If
 
 
             If Me.txtCodBarrasProd.Text <> "" Then
 
-                str_sqlConsult = " AND COD_BARRAS  LIKE '%" & Me.txtCodBarrasProd.Text.Replace("'", "''") & "%' OR " & " COD_BARRAS  LIKE '%" & Me.txtCodBarrasProd.Text.Replace("'", "''") & "%'"
+                aux_busq = aux_busq & " AND (COD_BARRAS  LIKE '%" & Me.txtCodBarrasProd.Text.Replace("'", "''") & "%' OR " & " COD_BARRAS  LIKE '%" & Me.txtCodBarrasProd.Text.Replace("'", "''") & "%')"
 
             End If
 
@@ -186,7 +188,7 @@ Partial Public Class frm_Principal
                 aux_busq = aux_busq & " AND PORC_IVA = " & bx
             End If
 
-            str_sqlConsult = str_sqlConsult & aux_busq & ""
+            str_sqlConsult = str_sqlConsult & "1=1" & aux_busq & ""
 
         End If
 
