@@ -35,7 +35,7 @@ Partial Public Class frm_Principal
                 Words(1) = txtCodBarrasProd.Text.Replace("'", "''")
                 Words(3) = txtCodBarrasProd.Text.Replace("'", "''")
                 Words(5) = txtCodBarrasProd.Text.Replace("'", "''")
-                Select_ = String.Concat(Words)
+                Where &= String.Concat(Words)
             End If
 
             If txtcodProd.Text <> "" Then
@@ -86,7 +86,7 @@ Partial Public Class frm_Principal
             End If
 
             If txtPrecioServ.Text <> "" AndAlso IsNumeric(txtPrecioServ.Text) Then
-                Where &= " And OFE_PRECIOVENTA = " & txtPrecioServ.Text
+                Where &= " And OFE_PRECIOVENTA = " & CDec(txtPrecioServ.Text).ToString(Globalization.CultureInfo.InvariantCulture)
             End If
 
             If txtCodServ.Text <> "" Then
@@ -116,7 +116,7 @@ Partial Public Class frm_Principal
             End If
 
             If txtPrecioPackS.Text <> "" AndAlso IsNumeric(txtPrecioPackS.Text) Then
-                Where &= " And OFE_PRECIOVENTA = " & txtPrecioPackS.Text
+                Where &= " And OFE_PRECIOVENTA = " & CDec(txtPrecioPackS.Text).ToString(Globalization.CultureInfo.InvariantCulture)
             End If
 
             If txtCodigoPackS.Text <> "" Then
@@ -146,7 +146,7 @@ Partial Public Class frm_Principal
             End If
 
             If txtPrecioSPA.Text <> "" AndAlso IsNumeric(txtPrecioSPA.Text) Then
-                Where &= " And OFE_PRECIOVENTA = " & txtPrecioSPA.Text
+                Where &= " And OFE_PRECIOVENTA = " & CDec(txtPrecioSPA.Text).ToString(Globalization.CultureInfo.InvariantCulture)
             End If
 
             If txtCodSpa.Text <> "" Then
