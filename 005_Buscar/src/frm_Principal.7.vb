@@ -15,8 +15,8 @@ Partial Public Class frm_Principal
     End Function
 
     Private Sub ValidateProvider()
-        ' WHERE 1=1 gives each optional filter a clause to attach to with AND or OR, whichever
-        ' field comes first.
+        ' WHERE 1=1 keeps the query valid with no filter; the filled fields are grouped in one
+        ' bracket and joined with OR.
         Dim sqlCmd As String = "SELECT * FROM v_xa_proveedores WHERE 1=1"
 
         ' With every field empty, focus goes back to the name box and the query is still passed on
@@ -28,9 +28,10 @@ Partial Public Class frm_Principal
             ' before this line, so a box holding only the placeholder still gets to the query
             ' building and adds no name filter.
             If txtNomProv.Text = "AutoIncremento" Then txtNomProv.Text = ""
+            sqlCmd &= " AND (1=0"
             ' SQL_Latin1_General_CP1_CI_AI compares ignoring case and accents, so typing garcia
             ' matches García. The % on both sides finds the text anywhere in the name.
-            If txtNomProv.Text <> "" Then sqlCmd &= " AND (nombre_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomProv.Text) & "%') "
+            If txtNomProv.Text <> "" Then sqlCmd &= " OR (nombre_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomProv.Text) & "%') "
             If txtContactoProv.Text <> "" Then sqlCmd &= " OR (contacto_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtContactoProv.Text) & "%' OR contacto_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtContactoProv.Text) & "%') "
             ' One typed value is matched against both phone columns.
             If txtTlfProv.Text <> "" Then sqlCmd &= " OR (tel1_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtTlfProv.Text) & "%' OR tel2_proveedor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtTlfProv.Text) & "%') "
@@ -51,8 +52,9 @@ Partial Public Class frm_Principal
             txtNomMarca.Focus()
         Else
             If txtNomMarca.Text = "AutoIncremento" Then txtNomMarca.Text = ""
+            sqlCmd &= " AND (1=0"
 
-            If txtNomMarca.Text <> "" Then sqlCmd &= " AND (nombre_marca COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomMarca.Text) & "%') "
+            If txtNomMarca.Text <> "" Then sqlCmd &= " OR (nombre_marca COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomMarca.Text) & "%') "
             ' Like the provider code, the brand code has no % and must match the whole value.
             If txtCodMarca.Text <> "" Then sqlCmd &= " OR (reg_marca COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '" & EscaparSql(txtCodMarca.Text) & "') "
             sqlCmd &= ")"
@@ -68,7 +70,8 @@ Partial Public Class frm_Principal
             txtNombreTalla.Focus()
         Else
             If txtNombreTalla.Text = "AutoIncremento" Then txtNombreTalla.Text = ""
-            If txtNombreTalla.Text <> "" Then sqlCmd &= " AND (nombre_talla COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNombreTalla.Text) & "%') "
+            sqlCmd &= " AND (1=0"
+            If txtNombreTalla.Text <> "" Then sqlCmd &= " OR (nombre_talla COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNombreTalla.Text) & "%') "
             ' The short description also has no %, so it must match in full.
             If txtDescCortaTalla.Text <> "" Then sqlCmd &= " OR (desc_corta_talla COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '" & EscaparSql(txtDescCortaTalla.Text) & "') "
             sqlCmd &= ")"
@@ -86,6 +89,7 @@ Partial Public Class frm_Principal
             ' The placeholder is cleared after the length check, so a box holding only
             ' AutoIncremento leads to a query with no colour filter.
             If txtColoresTextil.Text = "AutoIncremento" Then txtColoresTextil.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtColoresTextil.Text <> "" Then sqlCmd &= " AND (nombre_color COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtColoresTextil.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -100,6 +104,7 @@ Partial Public Class frm_Principal
             txtNomSeccion.Focus()
         Else
             If txtNomSeccion.Text = "AutoIncremento" Then txtNomSeccion.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtNomSeccion.Text <> "" Then sqlCmd &= " AND (nombre_seccion COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomSeccion.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -114,6 +119,7 @@ Partial Public Class frm_Principal
             txtNomTemporada.Focus()
         Else
             If txtNomTemporada.Text = "AutoIncremento" Then txtNomTemporada.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtNomTemporada.Text <> "" Then sqlCmd &= " AND (nombre_temporada COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomTemporada.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -132,7 +138,8 @@ Partial Public Class frm_Principal
             txtNomAutor.Focus()
         Else
             If txtNomAutor.Text = "AutoIncremento" Then txtNomAutor.Text = ""
-            If txtNomAutor.Text <> "" Then sqlCmd &= " AND (nombre_autor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomAutor.Text) & "%') "
+            sqlCmd &= " AND (1=0"
+            If txtNomAutor.Text <> "" Then sqlCmd &= " OR (nombre_autor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomAutor.Text) & "%') "
             If txtApeAutor.Text <> "" Then sqlCmd &= " OR (apellido_autor COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtApeAutor.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -147,6 +154,7 @@ Partial Public Class frm_Principal
             txtNomEditorial.Focus()
         Else
             If txtNomEditorial.Text = "AutoIncremento" Then txtNomEditorial.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtNomEditorial.Text <> "" Then sqlCmd &= " AND (nombre_editorial COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomEditorial.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -161,6 +169,7 @@ Partial Public Class frm_Principal
             txtNomGenero.Focus()
         Else
             If txtNomGenero.Text = "AutoIncremento" Then txtNomGenero.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtNomGenero.Text <> "" Then sqlCmd &= " AND (nombre_genero COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomGenero.Text) & "%') "
             sqlCmd &= ")"
         End If
@@ -175,6 +184,7 @@ Partial Public Class frm_Principal
             txtNomLengua.Focus()
         Else
             If txtNomLengua.Text = "AutoIncremento" Then txtNomLengua.Text = ""
+            sqlCmd &= " AND (1=1"
             If txtNomLengua.Text <> "" Then sqlCmd &= " AND (nombre_lengua COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomLengua.Text) & "%') "
             sqlCmd &= ")"
         End If
