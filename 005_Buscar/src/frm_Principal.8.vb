@@ -30,8 +30,8 @@ Partial Class frm_Principal
         y = Me.Height
     End Sub
     Private Sub RestoreFormSizeWhenNormal(sender As Object, e As EventArgs)
-        ' Acts only while the window is Minimized; in any other state the size is left alone.
-        If Me.WindowState = FormWindowState.Minimized Then
+        ' Acts only while the window is Normal; in any other state the size is left alone.
+        If Me.WindowState = FormWindowState.Normal Then
             Dim inicialancho As Double, inicialalto As Double
             inicialancho = Me.Width
             inicialalto = Me.Height
