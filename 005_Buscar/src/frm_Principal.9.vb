@@ -38,15 +38,19 @@ Partial Class frm_Principal
         Dim conn As New OleDb.OleDbConnection(conexionstr)
         ' This method opens the connection before handing it to ConexionBD and closes it itself.
         conn.Open()
-        Dim conexion As New Utilidades.ConexionBD(conn)
-        Dim dTR As DataTableReader
-        dTR = conexion.ConsultaBD_DataTableReader("select * from Equipo")
-        ' Only the first row returned is used.
-        If dTR.Read Then
-            disco = dTR("HDD")
-            procesador = dTR("Procesador")
-        End If
-        conn.Close()
+        Dim dTR As DataTableReader = Nothing
+        Try
+            Dim conexion As New Utilidades.ConexionBD(conn)
+            dTR = conexion.ConsultaBD_DataTableReader("select * from Equipo")
+            ' Only the first row returned is used.
+            If dTR.Read Then
+                disco = dTR("HDD")
+                procesador = dTR("Procesador")
+            End If
+        Finally
+            If dTR IsNot Nothing Then dTR.Close()
+            conn.Close()
+        End Try
     End Sub
     Friend WithEvents Label58 As Label
     Friend WithEvents Label61 As Label
