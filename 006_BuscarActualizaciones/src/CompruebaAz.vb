@@ -40,12 +40,15 @@ Partial Public Class CompruebaAz
 
     Private Sub DescargarParametrosDesdeAzure()
 
+        Dim factory As ServiceModel.ChannelFactory(Of ActualizacionesAzure.IService1) = Nothing
+        Dim canal As ActualizacionesAzure.IService1 = Nothing
+
         Try
 
             Dim basicBinding As ServiceModel.BasicHttpBinding = New ServiceModel.BasicHttpBinding()
             Dim cliente As ServiceModel.EndpointAddress = New ServiceModel.EndpointAddress(msj("{3DCE079D-EB14-4519-A920-C7CCEA3E3D07}"))
-            Dim factory As ServiceModel.ChannelFactory(Of ActualizacionesAzure.IService1) = New ServiceModel.ChannelFactory(Of ActualizacionesAzure.IService1)(basicBinding, cliente)
-            Dim canal As ActualizacionesAzure.IService1 = factory.CreateChannel
+            factory = New ServiceModel.ChannelFactory(Of ActualizacionesAzure.IService1)(basicBinding, cliente)
+            canal = factory.CreateChannel
 
             If canal.EstaActivo Then
                 Dim mensaje As String = ""
@@ -78,8 +81,11 @@ Partial Public Class CompruebaAz
             End If
             Dim canal2 As ServiceModel.IClientChannel = DirectCast(canal, ServiceModel.IClientChannel)
             canal2.Close()
+            factory.Close()
 
         Catch ex As Exception
+            If canal IsNot Nothing Then DirectCast(canal, ServiceModel.IClientChannel).Abort()
+            If factory IsNot Nothing Then factory.Abort()
         End Try
     End Sub
 
@@ -152,8 +158,8 @@ Partial Public Class CompruebaAz
                     Else
                         ComprobarNumeroDeVersionesAzure(_Util, tipoLic, numero, rutaArchivo, fechaActualizacion, url, version, _Util.ObtenerFechaCaducidad, dias, Id, compilacion, copia_usu, estado)
                     End If
-                    dr.Close()
                 End If
+                dr.Close()
             Else
                 BajadaOpcional = False
             End If
@@ -266,11 +272,13 @@ Partial Public Class CompruebaAz
             fechaActualizacion = IIf(IsDBNull(dr(msj("{cdcc2bdb-b55f-4af6-889b-3c6ecca6225d}"))), "", dr(msj("{cdcc2bdb-b55f-4af6-889b-3c6ecca6225d}")))
             rutaArchivo = IIf(IsDBNull(dr(msj("{cc2be5f7-8d0f-4281-b35e-2fecec5d597f}"))), "", dr(msj("{cc2be5f7-8d0f-4281-b35e-2fecec5d597f}")))
         End If
+        dr.Close()
 
         'obtener url de nueva version
         proceso = msj("{5622ac31-74f8-47ad-b1db-ab16e026bc7f}")
         dr = bd.ConsultaBD_DataTableReader(proceso)
         If dr.Read Then url = IIf(IsDBNull(dr(0)), "", dr(0))
+        dr.Close()
 
         estado = ""
 
