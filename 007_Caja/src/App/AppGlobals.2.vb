@@ -141,6 +141,7 @@ Namespace Global.App
                 ' EnableAudit is only set when this value exceeds the stored limit and the second
                 ' query's row also matches. Otherwise it keeps its prior value.
                 If dq(StringTable.GetString(91775)) > EmbeddedData.ReadInt32(48304) Then
+                    dq.Close()
                     dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(91802))
                     If dq.Read Then
                         If dq(StringTable.GetString(50259)) = StringTable.GetString(25911) Then
