@@ -20,7 +20,7 @@ Partial Module AppGlobals
             cad = _insercion_detalles & " " & _comen_var
             b = 1
             a = 1
-            While a < Len(cad)
+            While a <= Len(cad)
                 b = 150
                 cad_2 = Mid(cad, a, b)
                 If InStr(cad_2, Chr(60)) <> 0 Then
@@ -67,10 +67,10 @@ Partial Module AppGlobals
         Dim c1 As String = "INSERT INTO DETALLE_PEDIDO (FechaDetallePedido,Camarero,Mesa,Comentario,IDTicket,HoraDetallePedido,Finalizado,IdPedido) values(" '"
 
         If Len(cadena_insert) > 0 Then
-            If Len(cadena_insert) Mod 5 > 0 Then
-                b = CInt(Val((Len(cad) / 15) + 1))
+            If Len(cad) Mod 15 > 0 Then
+                b = Len(cad) \ 15 + 1
             Else
-                b = CInt(Val(Len(cad) / 15))
+                b = Len(cad) \ 15
             End If
             For a = 1 To b - 1
 
