@@ -140,8 +140,8 @@ Partial Module AppGlobals
                                                   CurrentSale.obtenerComisionCompartidaXCodEmpleado(BD, CLng(dr("id"))))
             ' The label is name, price and "c/IVA" on separate lines, with the last 8 characters
             ' of the price string dropped. A 12-character price keeps its first 4, and a price
-            ' under 8 characters makes Substring throw.
-            Dim bot As ObjetoPanel = CreateTouchButton(producto, "", codigo, BackgroundColor, DefaultLabelColor, colorBoton, DefaultLabelColor, CStr(dr("producto") & Chr(13) & dr("precio").ToString.Substring(0, dr("precio").ToString.Length - 8) & Chr(13) & "c/IVA"), False)
+            ' under 8 characters is shown whole.
+            Dim bot As ObjetoPanel = CreateTouchButton(producto, "", codigo, BackgroundColor, DefaultLabelColor, colorBoton, DefaultLabelColor, CStr(dr("producto") & Chr(13) & If(dr("precio").ToString.Length >= 8, dr("precio").ToString.Substring(0, dr("precio").ToString.Length - 8), dr("precio").ToString) & Chr(13) & "c/IVA"), False)
             lista_productos.Add(bot)
 
             ' n counts every row, including those with their own color, so the fallback cycle
