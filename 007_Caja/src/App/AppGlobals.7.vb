@@ -154,7 +154,7 @@ Partial Friend Module AppGlobals
     Public Function TruncateToTwoDecimals(ByVal dCantidad As Double) As Double
 
         ' This truncates toward zero: 2.789 gives 2.78 and -2.789 gives -2.78.
-        Return (Math.Truncate(dCantidad * 100)) / 100
+        Return CDbl(Math.Truncate(CDec(dCantidad) * 100D) / 100D)
 
     End Function
 
