@@ -201,17 +201,20 @@ Partial Module AppGlobals
         Dim cn As New System.Data.OleDb.OleDbConnection(conexion)
         Dim conexionBD As Utilidades.ConexionBD
         cn.Open()
-        conexionBD = New Utilidades.ConexionBD(cn)
-        ' Only the first row is read, so with several numaso=0 rows the one with the greatest
-        ' razonsocial wins.
-        consulta = "select * from clientes where numaso=0 order by  razonsocial desc"
-        dataReader = conexionBD.ConsultaBD_DataTableReader(consulta)
-        If dataReader.Read Then
-            taxId = dataReader.Item("nit")
-            BusinessCode = dataReader("razonsocial")
-        End If
-        dataReader.Close()
-        cn.Close()
+        Try
+            conexionBD = New Utilidades.ConexionBD(cn)
+            ' Only the first row is read, so with several numaso=0 rows the one with the greatest
+            ' razonsocial wins.
+            consulta = "select * from clientes where numaso=0 order by  razonsocial desc"
+            dataReader = conexionBD.ConsultaBD_DataTableReader(consulta)
+            If dataReader.Read Then
+                taxId = dataReader.Item("nit")
+                BusinessCode = dataReader("razonsocial")
+            End If
+            dataReader.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' The Database parameter hides the module-level Database, so this query runs on whichever
@@ -227,7 +230,7 @@ Partial Module AppGlobals
         CurrentUser = ""
         InsertFlag = False
         consulta = _
-            "Select valortexto from maestro where numaso = 0 and codvar=10 "
+            "Select valortexto, texto2 from maestro where numaso = 0 and codvar=10 "
         dataReader = Database.ConsultaBD_DataTableReader(consulta)
         If dataReader.Read Then
             If IsDBNull(dataReader("valortexto")) Then
