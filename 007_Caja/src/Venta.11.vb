@@ -38,7 +38,7 @@ Partial Public Class Venta
             ' Aggregates always return one row, so Read succeeds even when no voucher matches.
             Sql = "select MAX(CBonoNum) As NumBono, sum(bono." & colItem & ") As Contratadas, MAX(bono.CBonoM) As CBonoM FROM Bono bono INNER JOIN " & tablaItem & " tb ON bono.IdBono = tb." & colItem & " WHERE fechaCaducidad>='" & Format(DateTime.Now, formatoFechaLaAnterior) & "' and CBonoCliente = '" & codCliente & "' and bono.IdBono in (select IdBono FROM " & tablaItem & " WHERE CodItem = '" & codItem & "')"
             dtr = bd.ConsultaBD_DataTableReader(Sql)
-            If (dtr.Read()) Then
+            If dtr.Read() AndAlso Not IsDBNull(dtr("NumBono")) Then
                 bonos = CountUsedBonus(bd, dtr("NumBono"))
                 ' A voucher stays usable only while contracted uses exceed used ones. For example,
                 ' 10 contracted and 10 used is exhausted.
@@ -61,7 +61,7 @@ Partial Public Class Venta
         ' The used count is the highest CV_MaxNum logged, not the number of rows, so each log
         ' entry must carry the running total.
         Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT max(CV_MaxNum) As Utilizadas FROM ConteoVenta WHERE CV_IdBono = " & numBono)
-        If dtr.Read Then
+        If dtr.Read AndAlso Not IsDBNull(dtr("Utilizadas")) Then
             resultado = dtr("Utilizadas")
         End If
         dtr.Close()
