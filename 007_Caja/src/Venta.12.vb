@@ -50,16 +50,16 @@ Partial Public Class Venta
 
                 insertFormaPago = "INSERT INTO t_DocumentosVentaFormasPago (Tipodocumento, Serie, Numero)"
                 insertFormaPago = insertFormaPago & " VALUES ('1','" & numFacReal & "'"
-                insertFormaPago = insertFormaPago & ",'" & FormatNumber(pagoSinPagoVale - pagaTarjeta, AppGlobals.SessionTimeout, , , False) & "'"
+                insertFormaPago = insertFormaPago & ",'" & FormatNumber(pagoSinPagoVale - pagaTarjeta, AppGlobals.SessionTimeout, , , False) & "')"
 
-                bd.Insert_BD_Local(NombreTabla_DocumentosVentaCabecera, insertFormaPago, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
+                bd.Insert_BD_Local("t_DocumentosVentaFormasPago", insertFormaPago, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
 
                 'guardar la forma de pago con tarjeta normal
                 insertFormaPago = "INSERT INTO t_DocumentosVentaFormasPago (Tipodocumento, Serie, Numero)"
                 insertFormaPago = insertFormaPago & " VALUES ('2','" & numFacReal & "'"
-                insertFormaPago = insertFormaPago & ",'" & pagaTarjeta & "'"
+                insertFormaPago = insertFormaPago & ",'" & pagaTarjeta & "')"
 
-                bd.Insert_BD_Local(NombreTabla_DocumentosVentaCabecera, insertFormaPago, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
+                bd.Insert_BD_Local("t_DocumentosVentaFormasPago", insertFormaPago, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
             End If
 
 
@@ -97,9 +97,9 @@ Partial Public Class Venta
 
             'insertar cabecera con las formas de pago
             If esBoleta = EtipoDocumento.Boleta Then
-                bd.Insert_BD_Local(NombreTabla_DocumentosVentaDetalle, insertSql, _operatorCode, _isSynced, "")
+                bd.Insert_BD_Local(NombreTabla_DocumentosVentaCabecera, insertSql, _operatorCode, _isSynced, "")
             Else
-                bd.Insert_BD_Local(NombreTabla_DocumentosVentaDetalle, insertSql, _operatorCode, _isSynced, "")
+                bd.Insert_BD_Local(NombreTabla_DocumentosVentaCabecera, insertSql, _operatorCode, _isSynced, "")
             End If
 
             If fechaFactura.Date <> Date.Now.Date Then
