@@ -60,7 +60,7 @@ Partial Public Class Venta
             observaciones = Replace(observaciones, "\", "\\")
             SQL = SQL & ",Observaciones='" & observaciones & "'"
             If AbonoVenta Then SQL &= ",Abono_a_mascotas_de_esta_venta='1'"
-            If dt_Datos_Ventas("Codigo_Cliente") > 0 Then
+            If Not IsDBNull(dt_Datos_Ventas("Codigo_Cliente")) AndAlso dt_Datos_Ventas("Codigo_Cliente") > 0 Then
                 sqlLocal = "Fecha_Ultima_Visita='" & Date.Now.Date & "'"
                 Dim condicionLocal As String = "id=" & dt_Datos_Ventas("Codigo_Cliente")
                 If _operatorCode.Length > 0 Then condicionLocal = "id=" & dt_Datos_Ventas("Codigo_Cliente") & " AND idempresa='" & _operatorCode & "'"
