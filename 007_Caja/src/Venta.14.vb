@@ -49,9 +49,8 @@ Partial Public Class Venta
     Public Function VentaconDeudaXNumFactura(ByVal bd As Utilidades.ConexionBD, ByVal numFac As Long, ByVal esBoleta As Boolean) As Boolean
         Dim tieneDeuda As Boolean = False
         Dim CUENTA As String = "SELECT * FROM Factura WHERE Codigo=" & numFac & " AND "
-        ' The Boolean is appended as the text True or False, so the filter is TieneDeudaCliente
-        ' equal to the flag passed in.
-        CUENTA &= "TieneDeudaCliente=" & esBoleta
+        ' Only invoices marked as having customer debt match the filter.
+        CUENTA &= "TieneDeudaCliente=True"
         Dim drr As DataTableReader = bd.ConsultaBD_DataTableReader(CUENTA)
 
         ' One matching invoice row is enough to report debt. The columns themselves are never
@@ -188,7 +187,7 @@ Partial Public Class Venta
     Public Sub DevolverVenta(ByVal bd As Utilidades.ConexionBD, ByVal numVenta As Long, ByRef numVentaTemp As String, ByVal esBoleta As Boolean)
         ' The effective date is read from the original sale before anything is copied, so the
         ' copied detail keeps that date.
-        Dim fecha As Date = obtenerFechaVenta(bd, numVenta)
+        Dim fecha As Date = obtenerFechaVenta(bd, numVenta, esBoleta)
         ' The new temporary sale number is obtained first and handed back to the caller through
         ' the ByRef argument.
         numVentaTemp = ObtenerNumVenta(bd)
@@ -220,13 +219,13 @@ Partial Public Class Venta
     ''' <summary>
     ''' Devuelve la fecha efectiva de la venta que deseamos duplicar
     ''' </summary>
-    Public Function obtenerFechaVenta(ByVal bd As Utilidades.ConexionBD, ByVal numVenta As Long) As Date
+    Public Function obtenerFechaVenta(ByVal bd As Utilidades.ConexionBD, ByVal numVenta As Long, Optional ByVal esBoleta As Boolean = False) As Date
 
         ' Defaults to today when no movement matches the invoice. If several match, the first row
         ' read wins.
         Dim fecha As Date = Date.Now.Date
 
-        Dim drr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT movimiento.FechaEfectiva FROM movimiento WHERE movimiento.numeroFactura=" & numVenta)
+        Dim drr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT movimiento.FechaEfectiva FROM movimiento WHERE movimiento." & IIf(esBoleta, "NumeroBoleta", "numeroFactura") & "=" & numVenta)
         If drr.Read() Then
             fecha = drr("FechaEfectiva")
         End If
