@@ -23,9 +23,9 @@ Partial Public Class Venta
                     detMovStock = detMovStock & My.Resources.Recursos.Num_presupuesto & CStr(numFacturaReal) & My.Resources.Recursos.separador_campos
                     detMovStock = detMovStock & My.Resources.Recursos.Tipo_Movimiento & My.Resources.Recursos.Stock_Menos & My.Resources.Recursos.separador_campos
                     detMovStock = detMovStock & My.Resources.Recursos.Cabecera_de_Documento & My.Resources.Recursos.separador_campos
-                End If
 
-                bd.Insert_BD_Local(My.Resources.Recursos.MovimientoStock, detMovStock, _operatorCode, _isSynced, "")
+                    bd.Insert_BD_Local(My.Resources.Recursos.MovimientoStock, detMovStock, _operatorCode, _isSynced, "")
+                End If
             End If
         End While
         dtData.Close()
@@ -84,8 +84,8 @@ Partial Public Class Venta
             sql = sql & My.Resources.Recursos.servicio_de_mensajeria & My.Resources.Recursos.separador_campos
             sql = sql & My.Resources.Recursos.Es_Boleta & EsBoleta & My.Resources.Recursos.separador_campos
             If dtDataVenta.Item(My.Resources.Recursos.Num_de_Deposito) > si Then
-                Dim sqlUpdate As String = "UPDATE " & My.Resources.Recursos.FacturaDeposito & My.Resources.Recursos.Set & My.Resources.Recursos.FacDeposito_FECHA_TOTAL & My.Resources.Recursos.Equal & " '" & System.DateTime.Now.Date & My.Resources.Recursos.separador_campos
-                bd.Update_BD_Local(My.Resources.Recursos.FacturaDeposito, sqlUpdate, _operatorCode, _isSynced, My.Resources.Recursos.Where & My.Resources.Recursos.Num_de_Deposito & My.Resources.Recursos.Equal & dtDataVenta.Item(My.Resources.Recursos.Num_de_Deposito) & " and " & My.Resources.Recursos.Identificador & My.Resources.Recursos.Equal & _operatorCode & "'")
+                Dim sqlUpdate As String = "UPDATE " & My.Resources.Recursos.FacturaDeposito & My.Resources.Recursos.Set & My.Resources.Recursos.FacDeposito_FECHA_TOTAL & My.Resources.Recursos.Equal & " '" & System.DateTime.Now.Date & "'" & My.Resources.Recursos.separador_campos
+                bd.Update_BD_Local(My.Resources.Recursos.FacturaDeposito, sqlUpdate, _operatorCode, _isSynced, My.Resources.Recursos.Where & My.Resources.Recursos.Num_de_Deposito & My.Resources.Recursos.Equal & dtDataVenta.Item(My.Resources.Recursos.Num_de_Deposito) & " and " & My.Resources.Recursos.Identificador & My.Resources.Recursos.Equal & "'" & _operatorCode & "'")
             End If
             bd.Insert_BD_Local(My.Resources.Recursos.Factura, sql, _operatorCode, _isSynced, "")
         End If
