@@ -8,11 +8,11 @@ Partial Public Class Venta
     Public Sub GuardarConsumoDinDep(bd As ConexionBD, numVenta As Long, codcliente As Long, importe As Double, esBoleta As Boolean)
         Dim Query As String
         Query = "SELECT Nombre_Cliente,COD_Cliente FROM tbClientes " &
-                    "WHERE COD_Cliente = " & numVenta
+                    "WHERE COD_Cliente = " & codcliente
 
         If (esBoleta) Then
             Query = "SELECT Nombre_Cliente,COD_Cliente FROM tbClientes " &
-                    "WHERE COD_Cliente = " & numVenta
+                    "WHERE COD_Cliente = " & codcliente
         End If
         Dim Nombre_Cliente As String
         Dim Reader As DataTableReader
@@ -71,6 +71,7 @@ Partial Public Class Venta
                 End If
             End If
         End If
+        Reader.Close()
         Return MaxConsumo
     End Function
 
@@ -115,9 +116,9 @@ Partial Public Class Venta
     Function ObtenerMaxNumVale() As Long
         Dim QueryPedido As String
         Dim Reader1 As DataTableReader
-        ' Unlike ObtenerMaxConsumoDinDep this starts at 0, so an empty table gives voucher number
-        ' 0 and MAX 7 gives 8.
-        Dim MaxNUmVale As Long = 0
+        ' Like ObtenerMaxConsumoDinDep this starts at 1, so an empty table gives voucher number
+        ' 1 and MAX 7 gives 8.
+        Dim MaxNUmVale As Long = 1
 
         QueryPedido = "select MAX(num_vale) from tbVales"
 
@@ -132,6 +133,7 @@ Partial Public Class Venta
                 End If
             End If
         End If
+        Reader1.Close()
 
         Return MaxNUmVale
 
@@ -148,7 +150,7 @@ Partial Public Class Venta
         ' On a different day the user can still go ahead; only answering Yes makes this return
         ' True.
         If Not puedeVender Then
-            Dim Mensaje = MsgBox("El día establecido para la venta (" + fechaSel.ToLongDateString() + ") es mayor que la fecha del día de hoy (" + fechaSel.ToShortDateString() + ")" + vbCrLf +
+            Dim Mensaje = MsgBox("El día establecido para la venta (" + fechaSel.ToLongDateString() + ") es mayor que la fecha del día de hoy (" + fechaVenta.ToShortDateString() + ")" + vbCrLf +
 "  No debería hacer la venta el día de hoy. ¿ Desea continuar ?.", MsgBoxStyle.YesNo, "Venta")
 
             If (Mensaje = MsgBoxResult.Yes) Then
@@ -176,7 +178,7 @@ Partial Public Class Venta
         Update = Update & ", Hora_Inicio = '" & Date.Now.ToShortTimeString & "'"
         Update = Update & ", Hora_Actual = '" & Date.Now.ToShortTimeString & "'"
         Update = Update & ", Cod_Empleado = '" & Replace(codEmpleado, "'", "''") & "'"
-        Update = Update & ", Nombre_Empleado = '" & AppGlobals.IsRegistered & "'"
+        Update = Update & ", Nombre_Empleado = '" & Replace(empleado, "'", "''") & "'"
         Update = Update & ", Email = '" & AppGlobals.SupportEmail & "'"
         Update = Update & ", Devuelto = 0"
         Update = Update & ", NumMaxCesta = 0"
