@@ -79,60 +79,56 @@ Partial Public Class Venta
                 Dim valorIva As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.IsRegistered, ivaUni, dtr2.Item("IVA"))
                 Dim valorRE As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.IsRegistered, ivaUni, dtr2.Item("TipoRE"))
 
-                sqlDetalleMod = "SELECT * " &
-                                "FROM FacturasModificaciones_Detalle " &
-                                "WHERE NumeroFactura = " & facturaReal & " And "
-                sqlDetalleMod = sqlDetalleMod & "Codigo = " & dtr2.Item("Codigo") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Descripcion = " & dtr2.Item("Descripcion") & " And "
-                sqlDetalleMod = sqlDetalleMod & "PrecioTotal = " & unitotal * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "PrecioIVA = " & ivaUni * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "Precio = " & uni & " And "
-                sqlDetalleMod = sqlDetalleMod & "Lote = " & dtr2.Item("Lote") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Cantidad = " & dtr2.Item("Cantidad") * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "Exento = " & IIf(dtr2.Item("Exento") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "Servicio = " & IIf(dtr2.Item("Servicio") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "Compuesto = " & IIf(dtr2.Item("Compuesto") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "ID_Item = " & IIf(IsDBNull(dtr2.Item("ID_Item")), "0", dtr2.Item("ID_Item")) & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorIVA = " & valorIva & " And "
-                sqlDetalleMod = sqlDetalleMod & "IVA = " & dtr2.Item("IVA") & " And "
-                sqlDetalleMod = sqlDetalleMod & "PorcDetraccion = " & dtr2.Item("PorcDetraccion") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Descuento = " & dtr2.Item("Descuento") & " And "
-                sqlDetalleMod = sqlDetalleMod & "UnidadMedida = " & dtr2.Item("UnidadMedida") & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorTipoRE = " & valorRE & " And "
-                sqlDetalleMod = sqlDetalleMod & "TipoRE = " & dtr2.Item("TipoRE") & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorDescuentoVenta = " & dtr2.Item("ValorDescuentoVenta") & " And "
+                sqlDetalleMod = "NumeroFactura = " & facturaReal & ", "
+                sqlDetalleMod = sqlDetalleMod & "Codigo = " & dtr2.Item("Codigo") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Descripcion = '" & dtr2.Item("Descripcion").ToString().Replace("'", "''") & "', "
+                sqlDetalleMod = sqlDetalleMod & "PrecioTotal = " & unitotal * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "PrecioIVA = " & ivaUni * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "Precio = " & uni & ", "
+                sqlDetalleMod = sqlDetalleMod & "Lote = " & dtr2.Item("Lote") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Cantidad = " & dtr2.Item("Cantidad") * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "Exento = " & IIf(dtr2.Item("Exento") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "Servicio = " & IIf(dtr2.Item("Servicio") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "Compuesto = " & IIf(dtr2.Item("Compuesto") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "ID_Item = " & IIf(IsDBNull(dtr2.Item("ID_Item")), "0", dtr2.Item("ID_Item")) & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorIVA = " & valorIva & ", "
+                sqlDetalleMod = sqlDetalleMod & "IVA = " & dtr2.Item("IVA") & ", "
+                sqlDetalleMod = sqlDetalleMod & "PorcDetraccion = " & dtr2.Item("PorcDetraccion") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Descuento = " & dtr2.Item("Descuento") & ", "
+                sqlDetalleMod = sqlDetalleMod & "UnidadMedida = " & dtr2.Item("UnidadMedida") & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorTipoRE = " & valorRE & ", "
+                sqlDetalleMod = sqlDetalleMod & "TipoRE = " & dtr2.Item("TipoRE") & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorDescuentoVenta = " & dtr2.Item("ValorDescuentoVenta") & ", "
                 Dim nit As String = IIf(IsDBNull(dtr2.Item("NIT")), "", dtr2.Item("NIT"))
-                sqlDetalleMod = sqlDetalleMod & "Abono = " & numabono & " And "
+                sqlDetalleMod = sqlDetalleMod & "Abono = " & numabono
 
-                If cambio Then bd.Insert_BD_Local("BD_LOCAL", sqlDetalleMod, nit)
+                If cambio Then bd.Insert_BD_Local("FacturasModificaciones_Detalle", sqlDetalleMod, nit)
             Else
                 Dim DatoUltimaMod As Integer = 4
-                sqlDetalleMod = "SELECT * " &
-                                "FROM FacturasModificaciones_Detalle " &
-                                "WHERE NumeroFactura = " & facturaReal & " And "
-                sqlDetalleMod = sqlDetalleMod & "Codigo = " & dtr.Item("Codigo") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Descripcion = " & dtr.Item("Descripcion") & " And "
-                sqlDetalleMod = sqlDetalleMod & "PrecioTotal = " & dtr.Item("PrecioTotal") * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "PrecioIVA = " & dtr.Item("PrecioIVA") * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "Precio = " & dtr.Item("Precio") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Lote = " & dtr.Item("Lote") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Cantidad = " & dtr.Item("Cantidad") * DatoUltimaMod & " And "
-                sqlDetalleMod = sqlDetalleMod & "Exento = " & IIf(dtr.Item("Exento") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "Servicio = " & IIf(dtr.Item("Servicio") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "Compuesto = " & IIf(dtr.Item("Compuesto") = 1, 1, 0) & " And "
-                sqlDetalleMod = sqlDetalleMod & "ID_Item = " & IIf(IsDBNull(dtr.Item("ID_Item")), "0", dtr.Item("ID_Item")) & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorIVA = " & dtr.Item("ValorIVA") & " And "
-                sqlDetalleMod = sqlDetalleMod & "IVA = " & dtr.Item("IVA") & " And "
-                sqlDetalleMod = sqlDetalleMod & "PorcDetraccion = " & dtr.Item("PorcDetraccion") & " And "
-                sqlDetalleMod = sqlDetalleMod & "Descuento = " & dtr.Item("Descuento") & " And "
-                sqlDetalleMod = sqlDetalleMod & "UnidadMedida = " & dtr.Item("UnidadMedida") & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorTipoRE = " & dtr.Item("ValorTipoRE") & " And "
-                sqlDetalleMod = sqlDetalleMod & "TipoRE = " & dtr.Item("TipoRE") & " And "
-                sqlDetalleMod = sqlDetalleMod & "ValorDescuentoVenta = " & dtr.Item("ValorDescuentoVenta") & " And "
+                sqlDetalleMod = "NumeroFactura = " & facturaReal & ", "
+                sqlDetalleMod = sqlDetalleMod & "Codigo = " & dtr.Item("Codigo") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Descripcion = '" & dtr.Item("Descripcion").ToString().Replace("'", "''") & "', "
+                sqlDetalleMod = sqlDetalleMod & "PrecioTotal = " & dtr.Item("PrecioTotal") * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "PrecioIVA = " & dtr.Item("PrecioIVA") * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "Precio = " & dtr.Item("Precio") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Lote = " & dtr.Item("Lote") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Cantidad = " & dtr.Item("Cantidad") * DatoUltimaMod & ", "
+                sqlDetalleMod = sqlDetalleMod & "Exento = " & IIf(dtr.Item("Exento") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "Servicio = " & IIf(dtr.Item("Servicio") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "Compuesto = " & IIf(dtr.Item("Compuesto") = 1, 1, 0) & ", "
+                sqlDetalleMod = sqlDetalleMod & "ID_Item = " & IIf(IsDBNull(dtr.Item("ID_Item")), "0", dtr.Item("ID_Item")) & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorIVA = " & dtr.Item("ValorIVA") & ", "
+                sqlDetalleMod = sqlDetalleMod & "IVA = " & dtr.Item("IVA") & ", "
+                sqlDetalleMod = sqlDetalleMod & "PorcDetraccion = " & dtr.Item("PorcDetraccion") & ", "
+                sqlDetalleMod = sqlDetalleMod & "Descuento = " & dtr.Item("Descuento") & ", "
+                sqlDetalleMod = sqlDetalleMod & "UnidadMedida = " & dtr.Item("UnidadMedida") & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorTipoRE = " & dtr.Item("ValorTipoRE") & ", "
+                sqlDetalleMod = sqlDetalleMod & "TipoRE = " & dtr.Item("TipoRE") & ", "
+                sqlDetalleMod = sqlDetalleMod & "ValorDescuentoVenta = " & dtr.Item("ValorDescuentoVenta") & ", "
                 Dim nit As String = IIf(IsDBNull(dtr.Item("NIT")), "", dtr.Item("NIT"))
-                sqlDetalleMod = sqlDetalleMod & "Abono = " & numabono & " And "
+                sqlDetalleMod = sqlDetalleMod & "Abono = " & numabono
 
-                bd.Insert_BD_Local("BD_LOCAL", sqlDetalleMod, nit)
+                bd.Insert_BD_Local("FacturasModificaciones_Detalle", sqlDetalleMod, nit)
             End If
 
             dtr2.Close()
