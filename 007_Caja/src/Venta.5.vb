@@ -40,7 +40,7 @@ Partial Public Class Venta
             grid.Rows(nRow).Cells("PrecioUnitario").Value = Reader("PrecioUnitario")
             grid.Rows(nRow).Cells("Cantidad").Value = Reader("Cantidad")
             grid.Rows(nRow).Cells("IVAImporte").Value = Reader("IVAImporte")
-            grid.Rows(nRow).Cells("ISR").Value = Reader("Descuento_Importe")
+            grid.Rows(nRow).Cells("ISR").Value = Reader("ISR")
             ' A null Dato4 or Cantidad_Total is shown as 0 instead of DBNull.
             If Microsoft.VisualBasic.IsDBNull(Reader("Dato4")) Then
                 grid.Rows(nRow).Cells("Dato4").Value = 0
