@@ -211,7 +211,7 @@ Partial Public Class Venta
             ' branch below also filters by day. The item code is forced to a number with
             ' CLng(Val(...)) before it is concatenated.
             If tipo_itemVenta = TIPO_ITEM_ELEMENTO_TPV_PACK Then
-                Dim sqlStr As String = "UPDATE " & Tabla_Ticket_Actual_Cabecera & " set En_Prestamo = 1"
+                Dim sqlStr As String = "UPDATE " & Tabla_Ticket_Actual_Detalles & " set En_Prestamo = 1"
                 Dim sqlStrW As String
 
                 sqlStrW = "WHERE Id = " & numFacturaConsumoPack & " AND idItemVenta = " & CLng(Val(dato.Code)) & " AND codPack = " & codPack
