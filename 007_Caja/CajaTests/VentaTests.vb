@@ -74,6 +74,29 @@ Public Class VentaTests
         Assert.Equal(21.0, venta.ObtenerValorImpuesto(False, 100, 21))
     End Sub
 
+    ' Una línea vendida entre varios empleados anota la parte de cada uno, una sola vez (comprobar '1').
+    <Fact>
+    Public Sub LaParteDeUnEmpleadoEnUnaVentaCompartidaSeAnotaUnaVez()
+        venta.AñadirEmpleadoVentaCompartidaTemp(bd, 7, 3, 10, "Servicio", 12.5, 40)
+        venta.AñadirEmpleadoVentaCompartidaTemp(bd, 7, 3, 10, "Servicio", 12.5, 40)
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM tblVentasCompartidas WHERE codFactura = '7' AND cempleado = '3' AND comprobar = '1'")))
+        Assert.Equal(12.5, CDbl(Leer("SELECT importe FROM tblVentasCompartidas")))
+    End Sub
+
+    ' J5 El descuento de la venta: cada línea se rebaja en un porcentaje, el escrito con % o el que el importe en € es del
+    ' total (la línea se para después al grabarse, en SaveSaleRow, oculto).
+    <Fact>
+    Public Sub ElDescuentoEnPorcentajeYEnEurosRebajaLaLineaEnSuParte()
+        For Each descuento In {New KeyValuePair(Of String, Double)("%", 10), New KeyValuePair(Of String, Double)("€", 20)}
+            Dim grid As New DataGridView With {.AllowUserToAddRows = False}
+            For i = 0 To 70 : grid.Columns.Add("c" & i, "") : Next
+            grid.Rows.Add()
+            grid.Rows(0).Cells(Caja.CINDEX_IMPORTE).Value = 200.0
+            Record.Exception(Sub() venta.AplicarDescuento(bd, descuento.Key, descuento.Value, grid, New TextBox With {.Text = "200"}))
+            Assert.Equal(180.0, CDbl(grid.Rows(0).Cells(Caja.CINDEX_IMPORTE).Value))
+        Next
+    End Sub
+
     ' New Venta lee el sorteo semanal: los de dados y web dan su Url, que la venta pone como operador en cada línea del
     ' ticket (que después se para en la consulta oculta de su índice); otro tipo no da ninguno.
     <Fact>

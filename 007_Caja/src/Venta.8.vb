@@ -2,6 +2,7 @@ Imports App
 Imports Ticket
 Imports Utilidades
 Imports System.Data.OleDb
+Imports System.Globalization
 Partial Public Class Venta
 
     ''' <summary>
@@ -16,16 +17,16 @@ Partial Public Class Venta
         Dim horaventa As Date = Date.Now.ToShortTimeString
 
         SQL = SQL + "INSERT INTO tblVentas(nVenta,FechaVenta,cCliente,empleado,HoraVenta,cempleadoLogeado) VALUES (" & AppGlobals.LicenseLimit & ","
-        SQL = SQL + "#" & Date.Now.ToShortDateString & ","
+        SQL = SQL + "#" & Date.Now.ToShortDateString & "#,"
         SQL = SQL + " " & codCliente & ","
         ' Doubling single quotes keeps a name with an apostrophe inside the SQL string literal;
         ' O'Neil is sent as O''Neil.
-        SQL = SQL + "'" + Replace(empleado, "'", "''") + ","
-        SQL = SQL + " #" & Date.Now.ToShortTimeString & ","
-        SQL = SQL + " '" + Replace(codEmpleado, "'", "''") + ","
+        SQL = SQL + "'" + Replace(empleado, "'", "''") + "',"
+        SQL = SQL + " #" & Date.Now.ToShortTimeString & "#,"
+        SQL = SQL + " '" + Replace(codEmpleado, "'", "''") + "'"
         SQL = SQL + ")    INSERT INTO tblValorDeVenta(codFactura,KilometrajeAnterior, kmantbase, fechaProxMant, viajes,jca_mediohidratado, jca_mediocritico,jca_normal, jca_embaracada, jca_critico,jca_hidratado ,cuentaOProvOdiagnost , ventaReserva, srvpermanente,servgrupoayud, instalacionBalnearioEnHotel, cuotaSelect, tarjeBbAsoc,TarjetaTratamientos) VALUES(" & AppGlobals.IsRegistered & ","
-        SQL = SQL + "'" & AppGlobals.SupportEmail & ","
-        SQL = SQL + " '" & AppGlobals.SupportEmail & ","
+        SQL = SQL + "'" & AppGlobals.SupportEmail & "',"
+        SQL = SQL + " '" & AppGlobals.SupportEmail & "',"
         SQL = SQL + " 0,"
         SQL = SQL + " '0',"
         SQL = SQL + " '',"
@@ -42,9 +43,6 @@ Partial Public Class Venta
         SQL = SQL + "'False',"
         SQL = SQL + "'False',"
         Dim ObservacionesGlobales As String = ""
-        SQL = SQL + " '" & ObservacionesGlobales & ","
-        SQL = SQL + " '" & ObservacionesGlobales & ","
-        SQL = SQL + " '" & ObservacionesGlobales & ","
         SQL = SQL + "'False')"
 
         bd.Insert_BD_Local("tblVentas", SQL, _operatorCode, False, "")
@@ -71,14 +69,15 @@ Partial Public Class Venta
         If dtr.Read Then
         Else
             Dim QueryInsert As String = ""
-            QueryInsert = QueryInsert + "INSERT INTO tblVentasCompartidas(codFactura, cempleado, codItem, cantidad, pctcomision, tipoItem,importe,comprobar) Values (" & NumVentaParametro & ","
+            QueryInsert = QueryInsert + "INSERT INTO tblVentasCompartidas(codFactura, cempleado, codItem, pctcomision, tipoItem,importe,comprobar) Values (" & NumVentaParametro & ","
             QueryInsert = QueryInsert + " " & codEmp & ","
-            QueryInsert = QueryInsert + " '" & codItem & ","
-            QueryInsert = QueryInsert + " " & porcentajeComision & ","
-            QueryInsert = QueryInsert + " '" & Replace(tipo_Item, "'", "''") & ","
+            QueryInsert = QueryInsert + " '" & codItem & "',"
+            QueryInsert = QueryInsert + " " & porcentajeComision.ToString(CultureInfo.InvariantCulture) & ","
+            QueryInsert = QueryInsert + " '" & Replace(tipo_Item, "'", "''") & "',"
             ' Two decimals with no leading zero, so 3.5 becomes "3.50" and 0.5 becomes ".50",
-            ' using the current culture's decimal separator.
-            QueryInsert = QueryInsert + " " & FormatNumber(importe, 2, False, (0)) & ","
+            ' using a period as the decimal separator.
+            QueryInsert = QueryInsert + " " & importe.ToString("#.00", CultureInfo.InvariantCulture) & ","
+            QueryInsert = QueryInsert + " '1')"
             bd.Insert_BD_Local("tblVentasCompartidas", QueryInsert, _operatorCode, False, "")
         End If
         dtr.Close()
@@ -133,13 +132,13 @@ Partial Public Class Venta
         Dim importeDescont As Double
         Select Case tipo
             Case "%"
+                importeDescont = importe
+            Case "€"
                 ' Non-numeric text throws InvalidCastException, and a total of 0 gives Infinity,
                 ' or NaN when importe is also 0.
                 Dim totalBruto As Double = cajaTotal.Text
                 ' An importe of 10 on a total of 200 gives 5.
                 importeDescont = importe / totalBruto * 100
-            Case "€"
-                importeDescont = importe
         End Select
         ' Any other tipo leaves the discount at 0, and the rows are still recalculated.
         RecalculateRowCommissions(bd, AppGlobals.LicenseLimit, importeDescont, grid, cajaTotal)
