@@ -35,9 +35,9 @@ Partial Public Class Venta
                                                 "SELECT TOP (1) IdTipoCargo, Saldo, IdNotaCredito, MontoNotaCredito FROM Venta_NotasCredito With(Nolock) WHERE idCuenta=" _
                                                 , CStr(idCuenta) _
                                                 , " AND " _
-                                                , Format(DateTime.Now, sCampoFechaInt) _
+                                                , sCampoFechaInt _
                                                 , "=Cast(UNION_UTILERIAS.dbo.ConvDateTimeToString(Getdate()," _
-                                                , Format(DateTime.Now, sCampoFechaInt) _
+                                                , sCampoFechaInt _
                                                 , ") As bigint) ORDER BY IdNotaCredito DESC" _
                                             })
         Dim drdDatos As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sQuery)
@@ -79,9 +79,9 @@ Partial Public Class Venta
                                                 "SELECT TOP (1) IdTipoCargo, Saldo, IdNotaCredito, MontoNotaCredito FROM Venta_NotasCredito With(Nolock) WHERE idCuenta=" _
                                                 , CStr(idCuenta) _
                                                 , " AND " _
-                                                , Format(DateTime.Now, sCampoFechaInt) _
+                                                , sCampoFechaInt _
                                                 , "=Cast(UNION_UTILERIAS.dbo.ConvDateTimeToString(Getdate()," _
-                                                , Format(DateTime.Now, sCampoFechaInt) _
+                                                , sCampoFechaInt _
                                                 , ") As bigint) ORDER BY IdNotaCredito DESC" _
                                             })
         Dim drdDatos As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sQuery)
