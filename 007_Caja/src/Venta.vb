@@ -106,6 +106,9 @@ Partial Public Class Venta
         Return NumVenta
     End Function
     Function ObtenerNumFacConsecutivo(ByVal bd As ConexionBD) As Long
+        'BLOQUEO DE ID FACTURA
+        bd.Bloqueo_IDs(_Bloqueos_IDs.Facturas)
+        bd.EspeOn_Bloqueo_IDs(_Bloqueos_IDs.Facturas)
         Dim NFaReal As Long = 0
         ' Always counts contract invoices, whatever type the caller wants.
         Dim FaTipo As String = _FaTipo.Contrato
@@ -125,6 +128,8 @@ Partial Public Class Venta
                                           "Numero de la ultima factura, lo utiliza el programa soltaLor " & FaTipo, U_Siguiente, U_Siguiente, NFaReal + 1)
         End If
         dtr.Close()
+        'DESBLOQUEO DE ID FACTURA
+        bd.Desb_Bloqueo_IDs(_Bloqueos_IDs.Facturas)
         Return NFaReal
     End Function
     Function ObtenerNumeroConsumoBono(ByVal bd As ConexionBD, _
