@@ -55,9 +55,9 @@ Partial Public Class frmAbonoVenta
         Dim precio As Double = row_selected.Cells(col_precio).Value
         Dim codigo_selecc As String = row_selected.Cells(col_codigo).Value
 
-        ' Cant is capped at the remaining balance, so a click never moves more than is still
-        ' owed.
-        Dim val_existencia As Double = GetRowBalance(row_selected)
+        ' Cant is capped at the remaining balance, or, when moving back to the sale, at the
+        ' row's units, so a click never moves more than is there.
+        Dim val_existencia As Double = If(dgv_destino Is grid_Detalles_abono, GetRowBalance(row_selected), stock)
         If val_existencia > 0 Then
             If cant > val_existencia Then cant = val_existencia
 
@@ -138,8 +138,7 @@ Partial Public Class frmAbonoVenta
         Dim dtr As DataTableReader
         Dim bono As Integer
         Try
-            ' The selected row itself is in this grid, so its own units count toward the
-            ' amount paid.
+            ' Units of this item already moved to the refund grid count toward the amount paid.
             For Each row As DataGridViewRow In grid_Detalles_abono.Rows
                 If row.Cells(col_codigo).Value = row_selected.Cells("col_Codigo").Value And
                    row.Cells(col_concepto).Value = row_selected.Cells("col_Concepto").Value Then
