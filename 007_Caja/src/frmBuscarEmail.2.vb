@@ -48,7 +48,7 @@ Partial Public Class frmBuscarEmail
 
 	Private Sub LoadCustomerData()
 		Dim dtr As DataTableReader
-		dtr = _database.ConsultaBD_DataTableReader("SELECT * FROM clientes WHERE CodCliente = " & AppGlobals.BusinessName & ";")
+		dtr = _database.ConsultaBD_DataTableReader("SELECT * FROM clientes WHERE CodCliente = " & CodCliente & ";")
 		If dtr.Read Then
 			_loadedIdentifier = IIf(IsDBNull(dtr("RFC")) = True, "", dtr("RFC"))
 			_loadedDocument = IIf(IsDBNull(dtr("Documento")) = True, "", dtr("Documento"))
@@ -80,15 +80,15 @@ Partial Public Class frmBuscarEmail
 		Dim consultar As String = ""
 		Dim model As Integer = CodCliente
 		consultar &= "NombreT='" & Replace(txtNombre.Text, "'", "''") & "',"
-		' Mail is written from the last address ValidateEmail accepted, not from txtCorreo.
-		consultar &= "Mail='" & Replace(_originalEmail, "'", "''") & "',"
+		' Mail is written from txtCorreo.
+		consultar &= "Mail='" & Replace(txtCorreo.Text, "'", "''") & "',"
 		consultar &= "Telefono='" & Replace(txtTelefono.Text, "'", "''") & "'"
 		model = CodCliente
 		_database.Update_BD_Local("clientes", consultar, "", True, "CodCliente=" & model, False, "", "", "", 0)
 	End Sub
 
 	Private Function CheckEmailAvailability(_Correo As String) As Boolean
-		Dim resp As Boolean = True
+		Dim resp As Boolean = False
 
 		Dim consultar As String = "SELECT * FROM Clientes WHERE Mail='" & Replace(_Correo, "'", "''") & "';"
 		Dim dtr As DataTableReader = _database.ConsultaBD_DataTableReader(consultar)
