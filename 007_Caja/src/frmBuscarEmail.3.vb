@@ -113,13 +113,28 @@ Partial Public Class frmBuscarEmail
 
     Private Sub ValidatePhone(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicTel.Click
         If txtTelefono.Text.Length > 0 Then
-            If FindCustomerByEmail(txtTelefono.Text) Then
+            If FindClientByPhoneNumber(txtTelefono.Text) Then
 
             End If
         End If
 
 
     End Sub
+
+    Private Function FindClientByPhoneNumber(ByVal telefono As String) As Boolean
+        Dim codigo As Long = 0
+        Dim oDA As New OleDb.OleDbDataAdapter("select cod_cliente from cliente where telefono_movil=? or telefono_adicional=?", App.AppGlobals.Connection)
+        ' OleDb binds ? parameters by position, so the number goes in twice.
+        oDA.SelectCommand.Parameters.AddWithValue("?", telefono)
+        oDA.SelectCommand.Parameters.AddWithValue("?", telefono)
+        Dim dt As New DataTable
+        If oDA.Fill(dt) > 0 Then codigo = IIf(IsDBNull(dt.Rows(0)("cod_cliente")), 0, dt.Rows(0)("cod_cliente"))
+        If codigo > 0 Then
+            LoadClient(codigo)
+            Return True
+        End If
+        Return False
+    End Function
 
     Private Sub SearchByEmail(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCorreo.TextChanged
         Dim dt As DataTable
