@@ -98,6 +98,10 @@ Partial Public Class frmBuscarEmail
                         Me.Close()
                     Else
                         Dim respuesta As MsgBoxResult = MsgBox("No ha introducido algun campo obligatorio(*) del cliente. ¿Quiere continuar sin agregar un cliente?", MsgBoxStyle.YesNo, "Atencion")
+                        If respuesta = MsgBoxResult.Yes Then
+                            Me.DialogResult = DialogResult.Cancel
+                            Me.Close()
+                        End If
                     End If
                 Else
                     Me.DialogResult = DialogResult.Cancel
