@@ -76,8 +76,8 @@ Partial Public Class frmCobrar_Estetica
 
         SQL = SQL & _DTO_APLICADO & " = " & valeAplicado & StringTable.GetString(6702)
         ' The date and time use the short formats of the current culture.
-        SQL = SQL & _DTO_FECHA_UTILIZACION & " = '" & Date.Now.ToShortDateString & StringTable.GetString(6702)
-        SQL = SQL & _DTO_HORA_USUARIO_APLICA & " = '" & Date.Now.ToShortTimeString & StringTable.GetString(6702)
+        SQL = SQL & _DTO_FECHA_UTILIZACION & " = '" & Date.Now.ToShortDateString & "'" & StringTable.GetString(6702)
+        SQL = SQL & _DTO_HORA_USUARIO_APLICA & " = '" & Date.Now.ToShortTimeString & "'" & StringTable.GetString(6702)
 
         ' An insert, so each use of a voucher adds its own row.
         AppGlobals.Database.Insert_BD_Local(_TABLA_VALES_DESCUENTO_APLICADOS, SQL, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
