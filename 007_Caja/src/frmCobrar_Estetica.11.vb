@@ -221,16 +221,17 @@ Partial Public Class frmCobrar_Estetica
         ' panel.
         posfrBono.X = Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width
         posfrBono.Y = Me.Top + fr_SeparacionH1.Height
-        Dim tamfrBono As New Size(Me.Width - posfrBono.X, Me.Height - fr_SeparacionH1.Height)
+        Dim tamfrBono As New Size(Me.Width - (posfrBono.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
 
         Dim frBonoDenda As New FacturacionElectronicaPV.frmBonoDenda(Connection, BusinessName, BusinessCode, DocumentPrefix, posfrBono, tamfrBono)
         If frBonoDenda.ShowDialog = DialogResult.OK Then
+            Dim bonoAnterior As Double = _bonoDendaAmount
             _bonoDendaAmount = frBonoDenda.importeBonoDenda
             ' An empty total counts as 0. Non-numeric text makes CDbl throw.
             Dim total As Double = If(txtTotal.Text.Length > 0, CDbl(txtTotal.Text), 0)
-            ' Example: total 100 and voucher 15 give 85. Each accepted voucher subtracts again,
-            ' while _bonoDendaAmount keeps only the last one.
-            total -= _bonoDendaAmount
+            ' Example: total 100 and voucher 15 give 85. A voucher accepted earlier is added back
+            ' first, so only the last one, kept in _bonoDendaAmount, is subtracted.
+            total += bonoAnterior - _bonoDendaAmount
             ' The number of decimals comes from SessionTimeout.
             txtTotal.Text = FormatNumber(total, SessionTimeout, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         End If
