@@ -73,8 +73,8 @@ Partial Public Class frmCobrar_Estetica
 
 			If l_DataTableReader("ColorFondo").ToString.Length > 0 Then
 				' The stored value is read as an integer color, and the outer FromArgb replaces
-				' its alpha with 0; rows with an empty value take the colorizer's button color.
-				l_ColorFondo = Drawing.Color.FromArgb(0, System.Drawing.Color.FromArgb(CInt(l_DataTableReader("ColorFondo"))))
+				' its alpha with 255; rows with an empty value take the colorizer's button color.
+				l_ColorFondo = Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(CInt(l_DataTableReader("ColorFondo"))))
 			Else
 				l_cont = l_Pos Mod 10
 				l_ColorFondo = _colorizer.ObtenercolorFondoBoton
