@@ -54,6 +54,15 @@ Public Class CobroTests
         Assert.False(Ctl(Of Panel)(f, "frPideVale").Visible)
     End Sub
 
+    ' Efectivo con una entrega menor que el total: el botón de terminar la venta no aparece.
+    <Fact>
+    Public Sub UnaEntregaCortaEnEfectivoNoMuestraTerminar()
+        Dim f = Cobro(30)
+        Ctl(Of TextBox)(f, "txtEntrega").Text = "10"
+        f.SeleccionFPago(1, "Efectivo")
+        Assert.False(Ctl(Of Button)(f, "cmdTerminarVenta").Visible)
+    End Sub
+
     ' J11 Enviar el ticket por correo: se escribe el ticket en la carpeta de tickets y se entrega al servicio de
     ' correo con la dirección del cliente.
     <Fact>

@@ -238,7 +238,7 @@ Partial Public Class frmCobrar_Estetica
             Me.cmdTerminarVenta.Visible = True 'intento aquí lo de cobrar cuando solo se necesita rellenar el pago con tarjeta
         Else
             If Me.txtEntrega.Text.Length > 0 Then
-                If CDbl(Me.txtEntrega.Text) < Me.txtTotal.Text Then
+                If CDbl(Me.txtEntrega.Text) >= CDbl(Me.txtTotal.Text) Then
                     Me.cmdTerminarVenta.Visible = True
                 Else
                     txtEntrega.Focus()
@@ -293,7 +293,7 @@ Partial Public Class frmCobrar_Estetica
                 FinalizeExactPayment()
             End If
         Else
-            If txtEntrega.SelectionLength = Len(txtEntrega.Text) Then txtEntrega.Text = ""
+            If sender.SelectionLength = Len(sender.Text) Then sender.Text = ""
             Dim comprobar As New Utilidades.Comprobaciones
             e.KeyChar = comprobar.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
         End If
@@ -305,8 +305,7 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private Sub FinalizeExactPayment()
         ' The total is copied first, so SeleccionFPago(1, ...) finds the amount not below the
-        ' total and only moves focus. The click handler is then called directly, whether or not
-        ' its button is visible.
+        ' total and shows the finish button. The click handler is then called directly.
         txtEntrega.Text = txtTotal.Text
 
         SeleccionFPago(1, "Efectivo")
