@@ -112,7 +112,7 @@ Partial Public Class frmCobrar_Estetica
         ' below the top separator. Its size fills the rest of the form. Example: Left 100,
         ' separator at 300 with width 4, so X is 404.
         Dim pPoint As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-        Dim pSize As New Size(Me.Width - pPoint.X, Me.Height - fr_SeparacionH1.Height)
+        Dim pSize As New Size(Me.Width - (pPoint.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
         ' The pending amount reflects the fields as they stand when the button is clicked.
         Dim montoPendiente As Double = obtenerValorPendiente()
         Dim frD As New frmInfoDeuda(pPoint, pSize, _amountDue, _clientFullName, montoPendiente)
