@@ -204,9 +204,9 @@ Partial Public Class frmCobrar_Estetica
     End Sub
     Private Sub ShowVoucherPanel(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdapliVale.Click
 
-        cmdTerminarVenta.Enabled = True
-        cmdDeuda.Enabled = True
-        cmdSalirCobrar.Enabled = True
+        cmdTerminarVenta.Enabled = False
+        cmdDeuda.Enabled = False
+        cmdSalirCobrar.Enabled = False
 
         ' The voucher panel is placed at SeparacionV2's position, so it covers that area.
         frPideVale.Location = SeparacionV2.Location
