@@ -54,6 +54,18 @@ Public Class CobroTests
         Assert.False(Ctl(Of Panel)(f, "frPideVale").Visible)
     End Sub
 
+    ' J10 Un vale sin caducidad (caducidad nula) vale siempre: rebaja el total como uno vigente.
+    <Fact>
+    Public Sub UnValeSinCaducidadRebajaElTotal()
+        Ejecutar("INSERT INTO Vales (numvale, importe, conPago, noCobrar) VALUES (6, 10, 0, 0)")
+        Dim f = Cobro(30)
+        Ctl(Of Button)(f, "cmdapliVale").PerformClick()
+        Ctl(Of TextBox)(f, "txtnumVale").Text = "6"
+        Ctl(Of Button)(f, "cmdAplicaVale").PerformClick()
+
+        Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtTotal").Text))
+    End Sub
+
     ' Efectivo con una entrega menor que el total: el botón de terminar la venta no aparece.
     <Fact>
     Public Sub UnaEntregaCortaEnEfectivoNoMuestraTerminar()

@@ -143,7 +143,7 @@ Partial Public Class frmCobrar_Estetica
         If dtLocal.Read() Then
             ' With a null amount the voucher is not applied and the expiry is left unchanged.
             If (IsDBNull(dtLocal!importe) = False) Then
-                fcaducidad = dtLocal!caducidad
+                If IsDBNull(dtLocal!caducidad) Then fcaducidad = #1/1/1900# Else fcaducidad = dtLocal!caducidad
 
                 ' A voucher with no amount left counts as already spent. The Devolucion column
                 ' then points to the invoice where it was used.
