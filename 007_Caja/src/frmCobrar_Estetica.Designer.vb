@@ -1194,7 +1194,7 @@ Partial Class frmCobrar_Estetica
         Me.Button12.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Button12.Image = CType(resources.GetObject("Button12.Image"), System.Drawing.Image)
         Me.Button12.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.Button12.Location = New System.Drawing.Point(361, 285)
+        Me.Button12.Location = New System.Drawing.Point(361, 347)
         Me.Button12.Name = "Button12"
         Me.Button12.Size = New System.Drawing.Size(65, 65)
         Me.Button12.TabIndex = 10
