@@ -209,6 +209,17 @@ Public Class CajaTests
         Assert.Equal(10.0, f.Valor)
     End Sub
 
+    ' J5 Un descuento sin número (una coma sola) no se acepta: el diálogo responde No y Valor queda en 0.
+    <Fact>
+    Public Sub UnDescuentoSinNumeroNoSeAcepta()
+        Preparar()
+        Dim f = Mostrar(New frmDescuento(New Drawing.Point(0, 0), New Drawing.Size(400, 300), "Dto. %", "%"))
+        Ctl(Of TextBox)(f, "txtDescuento").Text = ","
+        Ctl(Of Button)(f, "cmdAceptarDescuento").PerformClick()
+        Assert.Equal(DialogResult.No, f.DialogResult)
+        Assert.Equal(0.0, f.Valor)
+    End Sub
+
     ' J8 Historial del cliente (009): la ventana se construye y se para al leer el nombre del cliente, con una
     ' consulta oculta (App.Reports.StringTable 71347).
     <Fact>

@@ -76,11 +76,12 @@ Public Class frmDescuento
     End Sub
 
     Private Sub cmdAceptarDescuento_Click(sender As Object, e As EventArgs) Handles cmdAceptarDescuento.Click
-        If txtDescuento.Text.Length > 0 Then
-            Valor = txtDescuento.Text
+        Dim numero As Double
+        If txtDescuento.Text.Length > 0 AndAlso Double.TryParse(txtDescuento.Text, numero) Then
+            Valor = numero
             Me.DialogResult = vbOK
         Else
-            ' An empty box returns No and leaves Valor at 0.
+            ' An empty or non-numeric box returns No and leaves Valor at 0.
             Me.DialogResult = vbNo
         End If
         Me.Close()
@@ -91,7 +92,8 @@ Public Class frmDescuento
         ' is kept; the text is converted to a number for the comparison.
         If tipoDesc <> "Importe" = True Then
             If txtDescuento.Text.Length > 0 Then
-                If txtDescuento.Text > 100 Then
+                Dim numero As Double
+                If Double.TryParse(txtDescuento.Text, numero) AndAlso numero > 100 Then
                     txtDescuento.Text = ""
                 End If
             End If
