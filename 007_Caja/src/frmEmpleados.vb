@@ -132,6 +132,7 @@ Public Class frmEmpleados
         Dim ObjectPanel As New PanelTactil.ObjetoPanel
         ObjectPanel = objeto
         Dim Sln As AppGlobals.MeasurementRecord = ObjectPanel.Valor
+        If Sln Is Nothing AndAlso Not VentasMultiempleados Then Exit Sub
         Valor.Add(Sln)
 
         ' When this flag is set, the first tap closes the dialog. Otherwise taps keep adding to
@@ -143,9 +144,9 @@ Public Class frmEmpleados
 
         Else
             Me.lblEmpSeleccionados.Visible = True
-            ' Unit needs at least two characters, or Substring throws. The label text always ends
+            ' Unit is cut to at most its first two characters. The label text always ends
             ' with a comma.
-            Me.lblEmpSeleccionados.Text = Me.lblEmpSeleccionados.Text & Sln.Name & " " & Sln.Unit.Substring(0, 2) & ","
+            Me.lblEmpSeleccionados.Text = Me.lblEmpSeleccionados.Text & Sln.Name & " " & Sln.Unit.Substring(0, Math.Min(2, Sln.Unit.Length)) & ","
         End If
     End Sub
     Private Sub cmdContinuar_Click(sender As System.Object, e As System.EventArgs) Handles cmdContinuar.Click
