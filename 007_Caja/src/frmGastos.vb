@@ -18,7 +18,7 @@ Public Class frmGastos
         lblNomEmpleado.Text = e.Name & " " & e.Unit.Substring(0, 1) & ","
         If LCase(AppGlobals.Database._conexion.ConnectionString).Contains("sqloledb") Or LCase(AppGlobals.Database._conexion.ConnectionString).Contains("sqlncli") Then
             mostrarConFecha = True
-            convertirFecha = "#,##0.00"
+            convertirFecha = "yyyyMMdd HH:mm"
         End If
 
     End Sub
@@ -78,7 +78,7 @@ Public Class frmGastos
             Else
 
                 MsgBox("Debe indicar el concepto.", MsgBoxStyle.Critical, "Gastos")
-                lbConcepto.Focus()
+                txtNuevoConcepto.Focus()
             End If
         Else
             MsgBox("Debe indicar el importe.", MsgBoxStyle.Critical, "Gastos")
@@ -156,7 +156,7 @@ Public Class frmGastos
             Dim oDS As DataSet = New DataSet
             Dim oDA As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(selectcmd, AppGlobals.Connection)
             ' OleDb binds ? parameters by position, not by name.
-            oDA.SelectCommand.Parameters.AddWithValue("?", txtNuevoConcepto.Text & "*")
+            oDA.SelectCommand.Parameters.AddWithValue("?", txtNuevoConcepto.Text & "%")
 
             oDS.Reset()
             Dim NRows As Integer = oDA.Fill(oDS, "tblProd")
