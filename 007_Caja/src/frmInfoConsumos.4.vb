@@ -13,12 +13,12 @@ Partial Public Class frmInfoConsumos
         ' Both states run the same query text. They differ only in the sinStock handling further
         ' down.
         If _tipoConsumo = "Desmarcado" Then
-            ' Rows are ordered by pd.idBono so that each voucher's rows arrive together. The
+            ' Rows are ordered by p.idBono so that each voucher's rows arrive together. The
             ' header-row grouping below depends on this order.
             where = "SELECT 
                     p.idPaquete,
                     p.nombre,
-                    CAST (if(IFNULL(pr.idPaquete , 0) = 1 ,1 ,0 ) as BIT(1)) as marcado,
+                    CAST (if(pr.idPaquete IS NULL ,0 ,1 ) as BIT(1)) as marcado,
                     p.sinStock,
                     pd.idProducto,
                     p.idBono ,
@@ -33,12 +33,12 @@ Partial Public Class frmInfoConsumos
                      LEFT JOIN paquetes_productosRequeridos pr 
                             ON pd.idBono = pr.idBono 
                     AND pd.idPaquete = pr.idPaquete  
-                                                            WHERE 0 = 0 ORDER BY pd.idBono"
+                                                            WHERE 0 = 0 ORDER BY p.idBono"
         ElseIf _tipoConsumo = "Marcado" Then
             where = "SELECT 
                     p.idPaquete,
                     p.nombre,
-                    CAST (if(IFNULL(pr.idPaquete , 0) = 1 ,1 ,0 ) as BIT(1)) as marcado,
+                    CAST (if(pr.idPaquete IS NULL ,0 ,1 ) as BIT(1)) as marcado,
                     p.sinStock,
                     pd.idProducto,
                     p.idBono ,
@@ -53,7 +53,7 @@ Partial Public Class frmInfoConsumos
                      LEFT JOIN paquetes_productosRequeridos pr 
                             ON pd.idBono = pr.idBono 
                     AND pd.idPaquete = pr.idPaquete  
-                                                            WHERE 0 = 0 ORDER BY pd.idBono"
+                                                            WHERE 0 = 0 ORDER BY p.idBono"
         End If
 
         ' where stays empty for any other _tipoConsumo, such as "VentaPaquetes", and the grid is
@@ -93,8 +93,8 @@ Partial Public Class frmInfoConsumos
                 gridPack.Rows(gridPack.Rows.Count - 1).Cells("cantidad").Value = dTR("cantidad")
                 gridPack.Rows(gridPack.Rows.Count - 1).Cells("idPaq").Value = dTR("idPaquete")
 
-                ' The query makes marcado 1 only when pr.idPaquete equals 1. Every other case,
-                ' including no match, gives 0.
+                ' The query makes marcado 1 whenever there is a required-product match. No
+                ' match gives 0.
                 If dTR("marcado") = True Or dTR("marcado") = True Then
                     gridPack.Rows(gridPack.Rows.Count - 1).Cells("pM").Value = True
                     gridPack.Rows(gridPack.Rows.Count - 1).Cells("productos").Value = "marcado"
@@ -154,8 +154,8 @@ Partial Public Class frmInfoConsumos
                         ' "-". For example, "Agua" with unit "Litro" gives "Agua Lit-".
                         nombProducto = nombProducto & imagenProducto.Name & " " & Mid(imagenProducto.Unit, 1, 3) & "-"
                     Next
-                    ' Keeps the text from its third character onward.
-                    nombProducto = Mid(nombProducto, 3, nombProducto.Length - 1)
+                    ' Drops the trailing "-".
+                    nombProducto = Mid(nombProducto, 1, nombProducto.Length - 1)
                     r.Cells("productos").Value = "marcado"
                     r.Cells("nombrePaquete").Value = nombProducto
                     r.Cells("listaProductos").Value = arrListImagenes
@@ -197,8 +197,8 @@ Partial Public Class frmInfoConsumos
         For Each r As DataGridViewRow In gridPack.Rows
             ' A row goes into the sale only when it is both a pM row and toggled to "marcado".
             If r.Cells("productos").Value = "marcado" And r.Cells("pM").Value = True Then
-                ' The cantidad cell is used as the item code for the "Paquetes" lookup.
-                Dim paquete As AppGlobals.BoundsRecord = AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, CStr(r.Cells("cantidad").Value), "Paquetes")
+                ' The idPaq cell is used as the item code for the "Paquetes" lookup.
+                Dim paquete As AppGlobals.BoundsRecord = AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, CStr(r.Cells("idPaq").Value), "Paquetes")
                 AddSaleItems(paquete, r.Cells("listaProductos").Value, r.Cells("idBono").Value, r.Cells("idPaq").Value, r.Cells("sinStock").Value)
                 cerrar = True
             End If
