@@ -25,12 +25,13 @@ Partial Public Class frmInfoConsumos
         Dim listadatos As New List(Of Object)
         listadatos.Clear()
 
-        Dim aga As New frmEmpleados(Location, Size, App.AppGlobals.AllowDiscount)
-        Dim r As DialogResult = aga.ShowDialog()
-        ' On any other dialog result, the empty list is returned.
-        If CInt(r) = App.EmbeddedData.ReadInt32(26188) Then
-            listadatos = aga.Valor
-        End If
+        Using aga As New frmEmpleados(Location, Size, App.AppGlobals.AllowDiscount)
+            Dim r As DialogResult = aga.ShowDialog()
+            ' On any other dialog result, the empty list is returned.
+            If CInt(r) = App.EmbeddedData.ReadInt32(26188) Then
+                listadatos = aga.Valor
+            End If
+        End Using
         Return listadatos
     End Function
 End Class
