@@ -272,6 +272,8 @@ Public Class frmLupa
                 ListaMovimientoItem = listaOperario
             End If
 
+        Else
+            frmFlotante.Dispose()
         End If
     End Sub
 
