@@ -108,6 +108,7 @@ Public Class frmObservacionesCaja
     End Sub
 
     Private Sub lbObservaciones_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles lbObservaciones.CellClick
+        If e.RowIndex < 0 Then Exit Sub
         'Modificar la observacion
         frModObservacion.Top = frInicio.Height - frModObservacion.Height
         frModObservacion.Left = 0
@@ -184,7 +185,7 @@ Public Class frmObservacionesCaja
     End Sub
 
     Private Sub panelEmpleados_ColorActivadoChanged(sender As Object, e As EventArgs) Handles panelEmpleados.ColorActivadoChanged
-        Dim cad As String = "SET ColorearPanelTactil = " & panelEmpleados.ColorActivado & ","
+        Dim cad As String = "ColorearPanelTactil = " & panelEmpleados.ColorActivado & ","
 
         Database.Update_BD_Local("ConfiguracionGlobal", cad, CurrentUser, InsertFlag, "")
         UseBarcodeScanner = panelEmpleados.ColorActivado
