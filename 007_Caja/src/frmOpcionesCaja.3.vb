@@ -93,7 +93,7 @@ Partial Public Class frmOpcionesCaja
         If AppGlobals.ReorderLevel > EmbeddedData.ReadInt32(33232) Then
             ' CInt rounds halves to even, so 2.5 gives 2 and 3.5 gives 4. A day count that maps
             ' between two slider steps lands on the even one.
-            slCadTarjetaRegalo.Value = CInt((AppGlobals.ReorderLevel / EmbeddedData.ReadDouble(33236)) + EmbeddedData.ReadDouble(33244))
+            slCadTarjetaRegalo.Value = Math.Min(slCadTarjetaRegalo.Maximum, CInt((AppGlobals.ReorderLevel / EmbeddedData.ReadDouble(33236)) + EmbeddedData.ReadDouble(33244)))
             lblDiasTarjetaRegalo.Text = CStr(AppGlobals.ReorderLevel) & StringTable.GetString(54042)
         Else
             ' When the stored day count is not above the threshold, the slider sits at its Maximum
@@ -103,7 +103,7 @@ Partial Public Class frmOpcionesCaja
         End If
 
         If AppGlobals.MaxDiscountPercent > EmbeddedData.ReadInt32(33252) Then
-            slDiasDevolucion.Value = CInt((AppGlobals.MaxDiscountPercent / EmbeddedData.ReadDouble(33256)) + EmbeddedData.ReadDouble(33264))
+            slDiasDevolucion.Value = Math.Min(slDiasDevolucion.Maximum, CInt((AppGlobals.MaxDiscountPercent / EmbeddedData.ReadDouble(33256)) + EmbeddedData.ReadDouble(33264)))
             lblDiasDevolucion.Text = CStr(AppGlobals.MaxDiscountPercent) & StringTable.GetString(54042)
         Else
             slDiasDevolucion.Value = slDiasDevolucion.Maximum
