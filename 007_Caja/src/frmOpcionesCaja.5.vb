@@ -180,16 +180,18 @@ Partial Public Class frmOpcionesCaja
         Dim clientesSF As New Point(Me.Location)
         Dim tamanoSF As New Size(Me.Size)
 
-        Dim siguiente As New Ticket.frmValesDescuento(Connection, BusinessName, BusinessCode, FormResizer, clientesSF, tamanoSF)
-        Dim dr As DialogResult = siguiente.ShowDialog()
+        Using siguiente As New Ticket.frmValesDescuento(Connection, BusinessName, BusinessCode, FormResizer, clientesSF, tamanoSF)
+            Dim dr As DialogResult = siguiente.ShowDialog()
+        End Using
     End Sub
 
     Private Sub ShowGiftCards(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTarjetasRegalo.Click
         Dim clientesSF As New Point(Me.Location)
         Dim tamanoSF As New Size(Me.Size)
 
-        Dim siguiente As New Ticket.frmTarjetasRegalo(Connection, BusinessName, BusinessCode, FormResizer, clientesSF, tamanoSF)
-        Dim dr As DialogResult = siguiente.ShowDialog()
+        Using siguiente As New Ticket.frmTarjetasRegalo(Connection, BusinessName, BusinessCode, FormResizer, clientesSF, tamanoSF)
+            Dim dr As DialogResult = siguiente.ShowDialog()
+        End Using
     End Sub
 
 End Class
