@@ -21,7 +21,7 @@ Public Class frmPedirClave
 
     Public Shared ReadOnly Property Instance(posicion As Point, tamaño As Size, ClaveDireccion As Boolean) As frmPedirClave
         Get
-            If (_Instance Is Nothing) Then
+            If (_Instance Is Nothing) OrElse _Instance.IsDisposed OrElse Not _Instance.Visible Then
 
                 _Instance = New frmPedirClave(posicion, tamaño, ClaveDireccion)
 
