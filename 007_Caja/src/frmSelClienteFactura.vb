@@ -50,8 +50,9 @@ Public Class frmSelClienteFactura
         Dim col2 As Color = c_Colores.ObtenercolorHijo
 
         ' Vertical gradient from white at the top to the child colour at the bottom of the panel.
-        Dim g As New Drawing2D.LinearGradientBrush(New Point(xInicial, desde), New Point(xInicial, desde + alto_linea), col1, col2)
-        e.Graphics.FillRectangle(g, xInicial, desde, ancho_linea, alto_linea)
+        Using g As New Drawing2D.LinearGradientBrush(New Point(xInicial, desde), New Point(xInicial, desde + alto_linea), col1, col2)
+            e.Graphics.FillRectangle(g, xInicial, desde, ancho_linea, alto_linea)
+        End Using
         desde = desde + (alto_linea + 5)
     End Sub
 
