@@ -33,7 +33,7 @@ Partial Public Class frm_Caja
                         If (AppGlobals.LicenseLimit = 1) And ((AppGlobals.AutoPrint = True) And (txtnomCliente.Tag = 0)) Then
                             Continuar = SelectCustomer()
                         Else
-                            Continuar = False
+                            Continuar = True
                         End If
                     Else
                         Continuar = False
@@ -146,6 +146,7 @@ Partial Public Class frm_Caja
             Dim IdCliente As String = Split(elValor, S(7011))(0)
             Dim NomCliente As String = Split(elValor, S(7011))(1)
             LoadCustomer(CLng(IdCliente))
+            conResultado = True
         End If
         Return conResultado
 
@@ -221,6 +222,7 @@ Partial Public Class frm_Caja
 
         ' Any result other than OK from the new-customer form returns False without loading a
         ' customer.
+        frmCliente.Dispose()
         Return conResultado
 
     End Function
