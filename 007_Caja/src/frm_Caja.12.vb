@@ -41,6 +41,7 @@ Partial Public Class frm_Caja
                 LimpiarPantalla()
                 MostrarVenta(fr_Ventas.Valor)
             End If
+            fr_Ventas.Dispose()
 
             ' The text up to the marker string is kept and only the count after it is rebuilt.
             ' This runs whatever the dialog returned, so the count is refreshed each time the list
