@@ -53,9 +53,9 @@ Partial Public Class frm_Caja
         ' at that button's top.
         If Me.cmd_Consumo.Top + Me.cmd_Consumo.Height > Me.cmdHistXFechas.Top Then
             Me.cmd_Consumo.Height = Me.cmdHistXFechas.Top - Me.cmd_Consumo.Top
-            tmrHistorialConsumo.Enabled = True
+            tmrHistorialConsumo.Enabled = False
         Else
-            Me.cmd_Consumo.Height = Me.cmd_Consumo.Height - 1
+            Me.cmd_Consumo.Height = Me.cmd_Consumo.Height + 1
         End If
     End Sub
 
@@ -80,7 +80,7 @@ Partial Public Class frm_Caja
         If Me.frInfoConsumos.Left < Me.Width Then
             tmrMovInfoConsumo.Enabled = False
         Else
-            Me.frInfoConsumos.Left = Me.frInfoConsumos.Left + 1
+            Me.frInfoConsumos.Left = Me.frInfoConsumos.Left - 1
         End If
     End Sub
 
