@@ -126,6 +126,7 @@ Partial Public Class frm_Caja
         ' The voice control is shown only while the dialog is open, and it is hidden again whether
         ' or not the dialog returned OK.
         LocucionVoz1.Visible = False
+        frmImporte.Dispose()
     End Sub
 
     Private Sub OpenGiftCardNotes(sender As Object, e As EventArgs) Handles btnObsPieTRegalo.Click
@@ -160,6 +161,7 @@ Partial Public Class frm_Caja
         ' The button's Tag must hold a value convertible to Long; an empty Tag passes 0.
         Dim frm As New Ticket.frmTicketRegalo(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, sizeAgrandar, ptDesplazamiento, AppGlobals.DocumentPrefix, CLng(Me.cmdImpTicketRegalo.Tag), True, _autoPrint)
         Dim resDlg As DialogResult = frm.ShowDialog
+        frm.Dispose()
     End Sub
 
     Private Sub OnCustomerNameChanged(sender As Object, e As EventArgs) Handles cmdOcultaDinDep.Click
