@@ -21,8 +21,8 @@ Partial Public Class frm_Caja
             Dim Fecha2 As Date = fila2.Cells("Fecha").Value
 
             Dim CompareResult As Integer = Fecha1.CompareTo(Fecha2)
-            ' 1 is SortOrder.Ascending; only that value flips the date order.
-            If _sortDirection = 1 Then CompareResult = -CompareResult
+            ' 2 is SortOrder.Descending; only that value flips the date order.
+            If _sortDirection = 2 Then CompareResult = -CompareResult
             Return CompareResult
         End Function
     End Class
