@@ -119,12 +119,13 @@ Partial Public Class frm_Caja
     End Sub
 
     ''' <summary>
-    ''' The steps after the first If run whether or not e.Cancel was set there.
+    ''' The steps after the first If run only when e.Cancel was not set there.
     ''' </summary>
     Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If frModificandoCerrada.Visible Then
             MsgBox("No puede salir de la aplicación hasta que no haya terminado de modificar el ticket", CType(EmbeddedData.ReadInt32(39496), MsgBoxStyle), "Caja")
             e.Cancel = EmbeddedData.ReadInt32(39500) <> 0
+            If e.Cancel Then Return
         End If
         If AppGlobals.ConfirmDelete Then
 
