@@ -64,6 +64,7 @@ Partial Public Class frm_Caja
                     Dim mResultado As DialogResult
                     f = New frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, mLocationForm, mSize, mCodigoSplit)
                     mResultado = f.ShowDialog()
+                    f.Dispose()
                     ' Any result other than OK leaves the sale's customer unchanged.
                     If mResultado = Windows.Forms.DialogResult.OK Then
                         correcto = True
