@@ -72,8 +72,8 @@ Partial Public Class frm_Caja
         cmdProductos.BackColor = cTop
         cmdFamilias.BackColor = cTop
 
-        ' Top 6 sits above each reset position, so the pressed button shows raised.
-        cButton.Top = 6
+        ' Moving up 7 from its reset position makes the pressed button show raised.
+        cButton.Top = cButton.Top - 7
         cButton.BackColor = App.AppGlobals.SelectionColor
 
     End Sub
