@@ -105,10 +105,10 @@ Partial Public Class frm_Caja
                 ElseIf codigojerarquia = "" Then
                     ' Retry only when the first lookup found nothing: the code is cleaned by
                     ' SkipLeadingChars and looked up again. A first result of "Local" is rejected
-                    ' without a retry, but here any non-empty result, "Local" included, is sold.
+                    ' without a retry, and here too "Local" is refused with the alarm.
                     Dim codigobarras As String = AppGlobals.SkipLeadingChars(ct_buscar_c.Text)
                     codigojerarquia = AppGlobals.CountRecords(AppGlobals.Connection, codigobarras, AppGlobals.ReceiptFooter)
-                    If codigojerarquia <> "" Then
+                    If codigojerarquia <> "" And codigojerarquia <> "Local" Then
                         Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.ReceiptFooter))
                         ct_buscar_c.Text = ""
                         ct_buscar_c.Focus()
@@ -182,6 +182,7 @@ Partial Public Class frm_Caja
                             Dim f As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosicionPantalla, tamaño, CodigoCliente)
 
                             Dim dr As DialogResult = f.ShowDialog
+                            f.Dispose()
 
                             If dr = Windows.Forms.DialogResult.OK Then
 
@@ -318,6 +319,7 @@ Partial Public Class frm_Caja
                         Dim fCliente As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosicionPantalla, tamaño, f.Valor)
 
                         Dim drCliente As DialogResult = fCliente.ShowDialog
+                        fCliente.Dispose()
 
                         If drCliente = Windows.Forms.DialogResult.OK Then
 
@@ -335,6 +337,7 @@ Partial Public Class frm_Caja
 
 
             End If
+            f.Dispose()
         End If
         LocucionVoz1.Visible = True
     End Sub
