@@ -120,6 +120,7 @@ Partial Public Class frm_Caja
         If R = Windows.Forms.DialogResult.OK Then
             Retorno = Val.Valor
         End If
+        Val.Dispose()
         Return Retorno
     End Function
     Private Sub OnEmployeeButtonClick(sender As Object, e As EventArgs) Handles cmd_CambioEmpleado.Click
@@ -127,7 +128,7 @@ Partial Public Class frm_Caja
             MsgBox(_FRPrincipal.Advertencia.frmCajaModificandoCerrada, MsgBoxStyle.Exclamation, _FRPrincipal.Titulo)
         Else
 
-            OpenEmployeeSelector(False)
+            OpenEmployeeSelector(True)
         End If
     End Sub
     ''' <summary>
