@@ -390,7 +390,8 @@ Public Class frm_ModificarIdioma
         End If
     End Sub
     ''' <summary>
-    ''' Same as SeleccionarTraducirGrid, over the untranslated table.
+    ''' Same as SeleccionarTraducirGrid, over the untranslated table, but the row is found by its
+    ''' place in the grid's view, which the search box may filter.
     ''' </summary>
     Private Sub SeleccionarSinTraducirGrid(origen As String)
         grid_SinTraducir.ClearSelection()
@@ -399,7 +400,11 @@ Public Class frm_ModificarIdioma
         If origen <> String.Empty Then
             If ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).Rows.Count > CInt(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(1600)) Then
                 If ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).Select(String.Concat(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5259), Replace(origen, "'", "''"), A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2698))).Length > CInt(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(1604)) Then
-                    selindex = ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).Rows.IndexOf(ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).Select(String.Concat(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5259), Replace(origen, "'", "''"), A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2698)))(CInt(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(1608))))
+                    Dim filaSel As DataRow = ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).Select(String.Concat(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5259), Replace(origen, "'", "''"), A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2698)))(CInt(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(1608)))
+                    ' The grid shows the table's default view, which the search box may filter.
+                    For i As Integer = 0 To ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).DefaultView.Count - 1
+                        If ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650)).DefaultView(i).Row Is filaSel Then selindex = i : Exit For
+                    Next
                 End If
             End If
         End If
@@ -469,19 +474,21 @@ Public Class frm_ModificarIdioma
         'Se crea un nuevo archivo y lo escribimos
         Dim escritor As System.IO.StreamWriter = New StreamWriter(String.Concat(Application.StartupPath, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(1693), _idiomaTraducir, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(1708)))
 
-        Dim Lectura As DataTableReader = _csBD_local.ConsultaBD_DataTableReader(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5282))
+        Try
+            Dim Lectura As DataTableReader = _csBD_local.ConsultaBD_DataTableReader(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5282))
 
-        While Lectura.Read
-            Dim linea As String = Lectura(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5524)) & A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2647) & Lectura(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5539))
+            While Lectura.Read
+                Dim linea As String = Lectura(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5524)) & A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2647) & Lectura(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5539))
 
-            escritor.WriteLine(linea)
-            ' Flushing per line leaves every line written so far on disk even if a later read
-            ' stops the loop.
-            escritor.Flush() ' Escribimos el valor en el archivo
-        End While
+                escritor.WriteLine(linea)
+                ' Flushing per line leaves every line written so far on disk even if a later read
+                ' stops the loop.
+                escritor.Flush() ' Escribimos el valor en el archivo
+            End While
 
-
-        escritor.Close()
+        Finally
+            escritor.Close()
+        End Try
 
     End Sub
 
