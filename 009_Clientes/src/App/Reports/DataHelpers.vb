@@ -11,7 +11,7 @@ Module DataHelpers
             If .Read Then
                 digitos = CInt(IIf(IsDBNull(.Item(StringTable.GetString(70703))), IntConstants.GetInt32(27588), .Item(StringTable.GetString(70703))))
                 If digitos > IntConstants.GetInt32(27592) Then
-                    codigoIdentificador = CLng(IIf(IsDBNull(Long.Parse(CStr(.Item(StringTable.GetString(70720))))), IntConstants.GetInt32(27596), Long.Parse(CStr(.Item(StringTable.GetString(70720)))) + IntConstants.GetInt32(27600)))
+                    codigoIdentificador = CLng(If(IsDBNull(.Item(StringTable.GetString(70720))), IntConstants.GetInt32(27596), Long.Parse(CStr(.Item(StringTable.GetString(70720)))) + IntConstants.GetInt32(27600)))
                 Else
                     codigoIdentificador = IntConstants.GetInt32(27604)
                 End If
@@ -96,18 +96,18 @@ Module DataHelpers
                 If If(IsDBNull(usuario.Item(StringTable.GetString(71795))), 1, 0) = IntConstants.GetInt32(27680) Then
                     If usuario.Item(StringTable.GetString(71795)).ToString.Length > IntConstants.GetInt32(27684) Then
                         separador = StringTable.GetString(71826)
-                        lf_descripcion_usuario = CStr(StringTable.GetString(37471) & usuario.Item(StringTable.GetString(71795)) & StringTable.GetString(2909))
+                        lf_descripcion_usuario = CStr(StringTable.GetString(37471) & EscapeSqlText(usuario.Item(StringTable.GetString(71795))) & StringTable.GetString(2909))
                         lf_observaciones = StringTable.GetString(71839)
                     End If
                 End If
                 consulta = CStr(StringTable.GetString(71854) & separador & StringTable.GetString(71961) _
-                    & movimiento.Item(StringTable.GetString(21469)) & StringTable.GetString(3076) & movimiento.Item(StringTable.GetString(21482)) _
-                    & StringTable.GetString(71986) & StringTable.GetString(2909) & observaciones _
-                    & StringTable.GetString(71986) & StringTable.GetString(2909) & usuario.Item(StringTable.GetString(21469)) _
-                    & StringTable.GetString(71986) & StringTable.GetString(2909) & usuario.Item(StringTable.GetString(1779)) _
-                    & StringTable.GetString(3076) & usuario.Item(StringTable.GetString(36545)) _
-                    & StringTable.GetString(3076) & usuario.Item(StringTable.GetString(36507)) _
-                    & StringTable.GetString(3076) & usuario.Item(StringTable.GetString(36526)) _
+                    & EscapeSqlText(movimiento.Item(StringTable.GetString(21469))) & StringTable.GetString(3076) & EscapeSqlText(movimiento.Item(StringTable.GetString(21482))) _
+                    & StringTable.GetString(71986) & StringTable.GetString(2909) & EscapeSqlText(observaciones) _
+                    & StringTable.GetString(71986) & StringTable.GetString(2909) & EscapeSqlText(usuario.Item(StringTable.GetString(21469))) _
+                    & StringTable.GetString(71986) & StringTable.GetString(2909) & EscapeSqlText(usuario.Item(StringTable.GetString(1779))) _
+                    & StringTable.GetString(3076) & EscapeSqlText(usuario.Item(StringTable.GetString(36545))) _
+                    & StringTable.GetString(3076) & EscapeSqlText(usuario.Item(StringTable.GetString(36507))) _
+                    & StringTable.GetString(3076) & EscapeSqlText(usuario.Item(StringTable.GetString(36526))) _
                     & StringTable.GetString(71993) & lf_descripcion_usuario & StringTable.GetString(71998))
                 Dim filasGrabadas = grabacion.GrabacionBD(consulta)
             End If
@@ -130,7 +130,7 @@ Module DataHelpers
         If filtrarPorProducto Then
             consulta = String.Concat(StringTable.GetString(72001) _
                                      , CStr(codigoIdentificador) _
-                                     , StringTable.GetString(72515), codigoProducto, StringTable.GetString(2909))
+                                     , StringTable.GetString(72515), EscapeSqlText(codigoProducto), StringTable.GetString(2909))
         Else
             consulta = String.Concat(StringTable.GetString(72584) _
                                      , CStr(codigoIdentificador), StringTable.GetString(73100))
@@ -213,5 +213,8 @@ Module DataHelpers
     Public Sub SetPanelVisibilityByText(texto As String, panel As Panel)
         If texto.Contains(StringTable.GetString(25154)) Then panel.Visible = IntConstants.GetInt32(28044) <> 0
     End Sub
+    Private Function EscapeSqlText(valor As Object) As String
+        Return CStr(valor & "").Replace("'", "''")
+    End Function
 End Module
 End Namespace
