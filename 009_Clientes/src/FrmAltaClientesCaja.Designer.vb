@@ -458,7 +458,7 @@ Partial Class frmAltaClientesCaja
         '
         Me.txtPoblacion.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtPoblacion.Font = New System.Drawing.Font("Times New Roman", 14.0!)
-        Me.txtPoblacion.Location = New System.Drawing.Point(191, 397)
+        Me.txtPoblacion.Location = New System.Drawing.Point(191, 360)
         Me.txtPoblacion.MaxLength = 50
         Me.txtPoblacion.Name = "txtPoblacion"
         Me.txtPoblacion.Size = New System.Drawing.Size(1038, 30)
@@ -480,7 +480,7 @@ Partial Class frmAltaClientesCaja
         '
         Me.txtDireccion.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtDireccion.Font = New System.Drawing.Font("Times New Roman", 14.0!)
-        Me.txtDireccion.Location = New System.Drawing.Point(191, 360)
+        Me.txtDireccion.Location = New System.Drawing.Point(191, 323)
         Me.txtDireccion.MaxLength = 100
         Me.txtDireccion.Name = "txtDireccion"
         Me.txtDireccion.Size = New System.Drawing.Size(1038, 30)
@@ -502,7 +502,7 @@ Partial Class frmAltaClientesCaja
         '
         Me.txtEmail.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtEmail.Font = New System.Drawing.Font("Times New Roman", 14.0!)
-        Me.txtEmail.Location = New System.Drawing.Point(191, 323)
+        Me.txtEmail.Location = New System.Drawing.Point(191, 286)
         Me.txtEmail.MaxLength = 60
         Me.txtEmail.Name = "txtEmail"
         Me.txtEmail.Size = New System.Drawing.Size(1038, 30)
