@@ -37,6 +37,7 @@ Public Class frmAltaClientesCaja
         AbroConexionInformes()
 
         AbrirDialogo()
+        If cn Is Nothing Then Throw New OperationCanceledException()
 
         strNombreBD = obtenerNombreBD()
         iTraducir = New Redimensionar(cn, strDisco, strProcesador)
@@ -138,6 +139,8 @@ Public Class frmAltaClientesCaja
                     Try
                         cn.Open()
                     Catch ex As Exception
+                        cn = Nothing
+                        Throw
                     End Try
                 End If
             Catch e As Exception
@@ -270,8 +273,8 @@ Public Class frmAltaClientesCaja
             sqlinsert = sqlinsert & ObtenerLit(3319) & txtCP.Text & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3326) & txtEmail.Text & ObtenerLit(3108)
             Dim mesNac As Integer = Convert.ToInt32(txtMes.Value)
-            Dim diaNac As Integer = Math.Min(Convert.ToInt32(txtDia.Value), Date.DaysInMonth(Date.Now.Year - 2000, mesNac))
-            Dim fecha As Date = New Date(Date.Now.Year - 2000, mesNac, diaNac)
+            Dim diaNac As Integer = Math.Min(Convert.ToInt32(txtDia.Value), Date.DaysInMonth(Date.Now.Year, mesNac))
+            Dim fecha As Date = New Date(Date.Now.Year, mesNac, diaNac)
             sqlinsert = sqlinsert & ObtenerLit(3339) & fecha.ToShortDateString & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3362) & Date.Now.ToShortDateString & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3379) & Date.Now.ToShortDateString & ObtenerLit(3108)
