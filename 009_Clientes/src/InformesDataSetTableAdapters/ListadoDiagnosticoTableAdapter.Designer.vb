@@ -174,7 +174,11 @@ Namespace InformesDataSetTableAdapters
             Me._commandCollection = New Global.System.Data.OleDb.OleDbCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.OleDb.OleDbCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT Cliente, Nombre FROM Clientes"
+            Me._commandCollection(0).CommandText = "SELECT Cliente, Centro, Codigo, Fecha, Nombre, Direccion, Ciudad, TelPersonal, Tel"& _ 
+                "Profesional, FechaNacimiento, Trabajo, Desayuno, Comida, Cena, MediaManiana, Mer"& _ 
+                "ienda, AguaCantidad, AguaLitros, Cafe, Comentario1, Tabaco, Alcohol, Comentario2"& _ 
+                ", HabitoIntestinal, HabMitadManiana, Digestiones, te, Controlado, Complemento, M"& _ 
+                "otivo FROM ListadoDiagnostico"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
