@@ -124,7 +124,7 @@ Public Class frmEmpleados
 
             'alterar el tamaño de fuente del boton
             objPanel_Empleado.FuenteTextoBoton = New Font("Microsoft Sans Serif", 7.0, FontStyle.Regular)
-            objPanel_Empleado.TextoLabel = _dtr_Empleados.Item("nombre_completo") & " " & _dtr_Empleados.Item("color_texto")
+            objPanel_Empleado.TextoLabel = _dtr_Empleados.Item("nombre_completo").ToString
             objPanel_Empleado.Anchor = AnchorStyles.None
 
             Dim tmp As New EmployeeRecord(_dtr_Empleados.Item("Id_empleado").ToString, _dtr_Empleados.Item("nombre_completo").ToString, _
