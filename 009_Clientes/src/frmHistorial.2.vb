@@ -142,6 +142,7 @@ Partial Public Class frmHistorial
         Dim sConexion As String = StringTable.GetString(197) & Application.StartupPath & StringTable.GetString(290)
         Dim conn As New OleDb.OleDbConnection(sConexion)
         conn.Open()
+        Try
 
         Dim con As New ConexionBD(conn)
         Dim sSQL As String = "SELECT * FROM HC_Opciones"
@@ -151,7 +152,9 @@ Partial Public Class frmHistorial
             disco = CStr(dtr.Item("Disco"))
             procesador = CStr(dtr.Item("Procesador"))
         End If
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
 End Class
