@@ -31,7 +31,7 @@ Partial Public Class frmHistorial
 
     Private Sub LoadClienteData()
         lblNomCliente.Text = DataHelpers.GetNameById(_database, _clientId)
-        DataHelpers.LoadReportIntoGrid(_connection, _clientId, lb_Observaciones, _clientStoreName, True, cldDesde.Value, cldHasta.Value)
+        DataHelpers.LoadReportIntoGrid(_connection, _clientId, lb_Observaciones, _clientStoreName, _isClientMigrated, cldDesde.Value, cldHasta.Value)
         ' The caja flag decides which consumption loader fills the grid.
         If _isCajaView Then
             ReloadConsumption()
