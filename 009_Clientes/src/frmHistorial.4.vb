@@ -73,6 +73,7 @@ Partial Public Class frmHistorial
                 num_observacion = reader.Item("Nada") + 1
             End If
         End If
+        reader.Close()
         Return num_observacion
     End Function
 
@@ -118,6 +119,8 @@ Partial Public Class frmHistorial
                 output = emp.ShowDialog()
                 If output = Windows.Forms.DialogResult.OK Then
                     _employeeCode = emp.Valor
+                Else
+                    Exit Sub
                 End If
             End If
             GuardarObservacion(_database, _employeeCode, txtObservaciones.Text, Me._clientId, Date.Now)
