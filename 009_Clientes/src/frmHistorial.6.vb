@@ -83,10 +83,10 @@ Partial Public Class frmHistorial
         ' reload.
         gridConsumo.Columns(Historial.NUMERO_FACTURA).Visible = Me._hasDoubleNumbering
 
-        ' The left join keeps invoices without detail lines. For those idCab is null, so importe,
-        ' cantidad and iva come back as 0 instead of null.
+        ' The inner join keeps only invoices with detail lines. Invoices without them are loaded
+        ' further down as their own block.
         Sql = "select f.*, iif(isnull(idCab),0,importe) as Importe, iif(isnull(idCab),0,cantidad) as cantidad,  iif(isnull(idCab),0,IVA) as iva, f.fecha as F,cPrimNumFACT from " & NOMBRE_TABLA_FACTURAS & " f "
-        Sql &= " left join detFacts d on d.idCab  = " & FacturasVentas.CODIGO & NOMBRE_TABLA_FACTURAS
+        Sql &= " inner join detFacts d on d.idCab  = " & FacturasVentas.CODIGO & NOMBRE_TABLA_FACTURAS
         Sql &= " where " & FacturasVentas.COD_CLIENTE & "=" & Me._clientId
         Sql &= " and f.borrado = 0 and " & Facturas.ESTADO_FACTURA & " <> 3"
         Sql &= " and f.fecha >= '" & Format(cldDesde.Value, _dateFormat) & "'"
@@ -150,9 +150,11 @@ Partial Public Class frmHistorial
         '====================================================================
 
         Sql = "select f.*, 0.00 as Importe, 0.00 as Cantidad, f.Iva, f.Fecha as F from " & NOMBRE_TABLA_FACTURAS & " f "
-        ' Nothing here filters on detail lines or state. Every non-deleted invoice in range gets
-        ' one more row with zero amount and quantity.
+        ' Only non-deleted, non-cancelled invoices in range without detail lines get a row here,
+        ' with zero amount and quantity.
         Sql &= " where f." & FacturasVentas.COD_CLIENTE & "=" & Me._clientId
+        Sql &= " and " & Facturas.ESTADO_FACTURA & " <> 3"
+        Sql &= " and not exists (select 1 from detFacts d where d.idCab = f." & FacturasVentas.CODIGO & NOMBRE_TABLA_FACTURAS & ")"
 
         Sql &= " and f.borrado = 0 "
 
@@ -204,7 +206,7 @@ Partial Public Class frmHistorial
         ' buttons are hidden.
         If Me._hasDoubleNumbering And Not Me._hasTickets Then
 
-            gridConsumo.Left = 230
+            gridConsumo.Left = 0
             gridConsumo.Top = 0
             gridConsumo.Size = PanelConsumo.Size
 
