@@ -31,9 +31,9 @@ Partial Public Class frmHistorial
         If e.RowIndex < 0 Then Exit Sub
 
         ' The row's background colour decides which document it holds and which cell carries its
-        ' number. The first row (index 0) never takes this credit-note branch, even when
+        ' number. Any row, the first included, takes this credit-note branch when
         ' LightYellow.
-        If e.RowIndex > 0 AndAlso gridConsumo.Rows(e.RowIndex).DefaultCellStyle.BackColor <> Color.Yellow AndAlso gridConsumo.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.LightYellow Then
+        If e.RowIndex >= 0 AndAlso gridConsumo.Rows(e.RowIndex).DefaultCellStyle.BackColor <> Color.Yellow AndAlso gridConsumo.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.LightYellow Then
 
             Dim num As Long
             Dim ultimaFila As Integer
@@ -110,12 +110,15 @@ Partial Public Class frmHistorial
         Dim caj As New Size(93, 17)
 
         ' _auxConnection must be closed on entry, because Open throws on an already open
-        ' connection. It is closed again only when CrearFactura returns normally.
+        ' connection. It is closed again whether or not CrearFactura returns normally.
         _auxConnection.Open()
-        Dim factura As New Ticket.ImprimirFactura(_connection, _auxConnection,
-        posicion, caj, _colorizer, _resizer, _cadenaSistema, "")
-        factura.CrearFactura(numero)
-        _auxConnection.Close()
+        Try
+            Dim factura As New Ticket.ImprimirFactura(_connection, _auxConnection,
+            posicion, caj, _colorizer, _resizer, _cadenaSistema, "")
+            factura.CrearFactura(numero)
+        Finally
+            _auxConnection.Close()
+        End Try
     End Sub
     Public Sub ImpresionTicket(numero As Long)
         Dim objeto As New Ticket.Imprimir(_database, _connectionKey, NumDecimales)
@@ -134,12 +137,15 @@ Partial Public Class frmHistorial
 
 
         ' _auxConnection has the same rule as in ImprimirFactura: closed on entry, and closed
-        ' again only if CrearAbonoModificacion returns.
+        ' again whether or not CrearAbonoModificacion returns.
         _auxConnection.Open()
-        Dim imprimirFactura As New Ticket.ImprimirFactura(_connection, _auxConnection,
-        posicion, caj, _colorizer, _resizer, _cadenaSistema, "")
-        imprimirFactura.CrearAbonoModificacion(numero, "NUM")
-        _auxConnection.Close()
+        Try
+            Dim imprimirFactura As New Ticket.ImprimirFactura(_connection, _auxConnection,
+            posicion, caj, _colorizer, _resizer, _cadenaSistema, "")
+            imprimirFactura.CrearAbonoModificacion(numero, "NUM")
+        Finally
+            _auxConnection.Close()
+        End Try
 
     End Sub
     Public Sub ImpresionTicketAbono(numero As Long)
