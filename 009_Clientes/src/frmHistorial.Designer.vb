@@ -526,7 +526,7 @@ Partial Class frmHistorial
         Me.fechaConsumo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         Me.fechaConsumo.DataPropertyName = "fecha"
         DataGridViewCellStyle7.Format = "d"
-        DataGridViewCellStyle7.NullValue = vbNull
+        DataGridViewCellStyle7.NullValue = ""
         Me.fechaConsumo.DefaultCellStyle = DataGridViewCellStyle7
         Me.fechaConsumo.FillWeight = 55.0!
         resources.ApplyResources(Me.fechaConsumo, "fechaConsumo")
@@ -566,7 +566,7 @@ Partial Class frmHistorial
         Me.precioconsumo.DataPropertyName = "precio"
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle9.Format = "C2"
-        DataGridViewCellStyle9.NullValue = vbNull
+        DataGridViewCellStyle9.NullValue = ""
         Me.precioconsumo.DefaultCellStyle = DataGridViewCellStyle9
         Me.precioconsumo.FillWeight = 60.0!
         resources.ApplyResources(Me.precioconsumo, "precioconsumo")
