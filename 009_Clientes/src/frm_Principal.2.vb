@@ -103,6 +103,7 @@ Partial Public Class frm_Principal
         _launchArgs = obtenerNombreBD()
 
         lanzarPrincipal()
+        ApplyTranslation()
         ' This value is the client code to open. OnFormLoad searches the grid for it only when it
         ' is greater than zero.
         _languageId = _codigocliente_mostrar
