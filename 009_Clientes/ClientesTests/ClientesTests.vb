@@ -29,6 +29,18 @@ Public Class ClientesTests
         Assert.Equal("", Ctl(Of Label)(f, "Label22").Text)
     End Sub
 
+    ' Buscar (SearchClients) busca lo elegido en todas las columnas de la rejilla, con sus cabeceras, y marca la fila.
+    <Fact>
+    Public Sub BuscarEnGrid_SinColumnaMarcaLaFilaDelCliente()
+        Dim f As New frm_Principal(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        Dim grid = Ctl(Of DataGridView)(f, "grid_Clientes")
+        For Each c As DataGridViewColumn In grid.Columns : c.HeaderText = c.Name : Next
+        grid.Rows.Add("7", "Ana", "Ruiz")
+        grid.Rows.Add("12", "Luis", "Gil")
+        f.BuscarEnGrid("12", "Luis", "", "", grid)
+        Assert.Equal({1}, grid.SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Index))
+    End Sub
+
     ' La ficha es única (Instance, como la abre la caja) hasta que Salir la libera.
     <Fact>
     Public Sub Cerrar_LiberaLaInstancia()

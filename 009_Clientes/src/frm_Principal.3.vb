@@ -285,7 +285,7 @@ Partial Public Class frm_Principal
         grid.ClearSelection()
         If Columna = String.Empty Then
             Dim filasFlt = From fila As DataGridViewRow In grid.Rows, celdas As DataGridViewCell In fila.Cells
-                           Where celdas.Value.ToString().ToUpper().Contains(Palabra.ToUpper()) And celdas.OwningColumn.HeaderText = Columna Select fila
+                           Where celdas.Value.ToString().ToUpper().Contains(Palabra.ToUpper()) Select fila
             If filasFlt.Any Then grid.Rows(filasFlt.FirstOrDefault.Index).Selected = 1
         Else
             Dim filasFlt As IEnumerable(Of DataGridViewRow)
