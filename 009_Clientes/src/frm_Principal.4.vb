@@ -132,9 +132,8 @@ Partial Public Class frm_Principal
 
         Dim nOrden As Long = ObtenerNumObservacion(codCliente)
 
-        ' Apostrophes are doubled for the SQL literal. This happens before splitting, so the
-        ' doubled quotes count toward the 255 limit.
-        cadena = Replace(cadena, "'", "''")
+        ' Apostrophes are doubled for the SQL literal. This happens on each piece after splitting,
+        ' so the doubled quotes do not count toward the 255 limit.
 
         ' Line breaks are stored as the "§" marker.
         textInsert = Replace(cadena, vbCrLf, "§", 1, , CompareMethod.Text)
@@ -143,7 +142,7 @@ Partial Public Class frm_Principal
         If Len(cadena) > 0 Then
             ' For example, 600 characters give Int(600/255)+1 = 3 pieces, while exactly 510 give
             ' 2.
-            If Len(cadena) Mod LongMaxfich > 0 Then
+            If Len(textInsert) Mod LongMaxfich > 0 Then
                 NumFichas = Int(Len(textInsert) / LongMaxfich) + 1
             Else
                 NumFichas = Val(Len(textInsert) / LongMaxfich)
@@ -153,7 +152,7 @@ Partial Public Class frm_Principal
                 textFich = textFich & "" & FECHA.ToShortDateString & "_"
                 textFich = textFich & "" & empleado & "_"
                 ' Each piece is trimmed, so spaces at a piece boundary are not kept.
-                textFich = textFich & "" & Trim(Mid(textInsert, LongMaxfich * pos + 1, LongMaxfich)) & "_"
+                textFich = textFich & "" & Replace(Trim(Mid(textInsert, LongMaxfich * pos + 1, LongMaxfich)), "'", "''") & "_"
                 textFich = textFich & "" & (pos + 1) & "_"
                 textFich = textFich & "" & nOrden & "_"
                 _database.Insert_BD_Local("Observaciones", textFich, _bonosLocation, _bonosEnabled, "")
@@ -186,18 +185,17 @@ Partial Public Class frm_Principal
         Dim resp As DialogResult
         Dim margen As Integer
 
-        ' If the editor is open, this resets it over the list and returns to list view without
-        ' saving.
-        If txtObservaciones.Visible = True Then
+        ' If the editor is closed, this places it over the list and opens it empty.
+        If txtObservaciones.Visible = False Then
             cmdNuevaObservacion.Text = "Añadir nueva..."
             txtObservaciones.Top = lb_Observaciones.Top
             txtObservaciones.Left = lb_Observaciones.Left
             txtObservaciones.Width = lb_Observaciones.Width
             txtObservaciones.Height = lb_Observaciones.Height
 
-            lb_Observaciones.Visible = True
-            txtObservaciones.Visible = False
-            cmdModificarObservacion.Visible = True
+            lb_Observaciones.Visible = False
+            txtObservaciones.Visible = True
+            cmdModificarObservacion.Visible = False
             txtObservaciones.Text = ""
             txtObservaciones.Focus()
         Else
