@@ -24,12 +24,14 @@ Partial Public Class frm_Principal
          ' The send form gets the address typed in txtEmail at the moment of the click.
          Dim frmEnvio As New ServicioCorreos.FrmEnvioCorreo(_accessConnection, _currentBalance, _depositBalance, _discoName, _licenseOwner, txtEmail.Text)
          Dim resultadoEnvio As DialogResult = frmEnvio.ShowDialog()
+         frmEnvio.Dispose()
       Else
          ' Without stored settings, the user is told, then the settings form opens instead.
          ' Nothing is sent during this click.
          MsgBox(App.Reports.StringTable.GetString(39360), CType(App.Reports.IntConstants.GetValue(9372), MsgBoxStyle), App.Reports.StringTable.GetString(39465))
          Dim frmConfiguracion As New ServicioCorreos.frmPrincipal(_accessConnection, _discoName, _licenseOwner, _alertText)
          Dim resultadoConfiguracion As DialogResult = frmConfiguracion.ShowDialog()
+         frmConfiguracion.Dispose()
       End If
 #End If
    End Sub
