@@ -3,9 +3,10 @@
 ' aplicación (My.Settings), con solo lo que esta parte usa.
 
 Namespace My
-    ''' <summary>Los ajustes que lee frmClientesConDeuda: el formato de las fechas de sus pagos y si muestra el teclado táctil.</summary>
+    ''' <summary>Los ajustes que lee frmClientesConDeuda: el formato de las fechas de sus pagos y si muestra el teclado táctil (los _Local, con un servidor o base local).</summary>
     Friend NotInheritable Class MySettings
         Public Property Autorizacion_Cobro As String = "dd/MM/yyyy"
+        Public Property Autorizacion_Cobro_Local As String = "dd/MM/yyyy"
         Public Property MostrarBotonTecladoTactil As Boolean
         Public Property MostrarBotonTecladoTacti_Local As Boolean
     End Class

@@ -54,7 +54,7 @@ Partial Public Class frmClientesConDeuda
         ' string containing "servidorpos" or "localdatabase" takes the local settings.
         If LCase(AppState.Database2._conexion.ConnectionString).Contains("servidorpos") Or LCase(AppState.Database2._conexion.ConnectionString).Contains("localdatabase") Then
             _isLoaded = My.Settings.MostrarBotonTecladoTacti_Local
-            _dateFormat = "Autorizacion_Cobro_Local"
+            _dateFormat = My.Settings.Autorizacion_Cobro_Local
         End If
     End Sub
     ''' <summary>
@@ -83,7 +83,7 @@ Partial Public Class frmClientesConDeuda
         _selectedClientCode = clienteCaja
         If LCase(AppState.Database2._conexion.ConnectionString).Contains("servidorpos") Or LCase(AppState.Database2._conexion.ConnectionString).Contains("localdatabase") Then
             _isLoaded = My.Settings.MostrarBotonTecladoTacti_Local
-            _dateFormat = "Autorizacion_Cobro_Local"
+            _dateFormat = My.Settings.Autorizacion_Cobro_Local
         End If
 
     End Sub
