@@ -123,13 +123,16 @@ Partial Public Class frmClientesConDeuda
         Dim RutaBBDD = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\PuntoVenta.mdb"
         Dim CN As New OleDbConnection(RutaBBDD)
         CN.Open()
-        Dim CB As New Utilidades.ConexionBD(CN)
-        Dim DT As DataTableReader = CB.ConsultaBD_DataTableReader("SELECT * FROM ZV_ELEMENTIF")
-        If DT.Read Then
-            disco = DT.Item("DST")
-            procesador = DT.Item("CPU")
-        End If
-        CN.Close()
+        Try
+            Dim CB As New Utilidades.ConexionBD(CN)
+            Dim DT As DataTableReader = CB.ConsultaBD_DataTableReader("SELECT * FROM ZV_ELEMENTIF")
+            If DT.Read Then
+                disco = DT.Item("DST")
+                procesador = DT.Item("CPU")
+            End If
+        Finally
+            CN.Close()
+        End Try
     End Sub
 
     ''' <summary>
