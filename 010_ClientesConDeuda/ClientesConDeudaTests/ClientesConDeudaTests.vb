@@ -27,9 +27,8 @@ Public Class ClientesConDeudaTests
         Return fallo
     End Function
 
-    ' El listado de deudas (LoadDebts) y la consulta de usuarios del Load están escritos para SQL Server
-    ' (dbo., CASE, DateDiff(DAY..), GETDATE, LIMIT): en Access no corren, la rejilla queda vacía y el Load se
-    ' detiene en la segunda, que no devuelve lector.
+    ' El listado de deudas (LoadDebts) está escrito para SQL Server (dbo., CASE, DateDiff(DAY..), GETDATE): en
+    ' Access no corre y la rejilla queda vacía; el Load sigue con la consulta de usuarios (TOP 1) y termina.
     <Fact>
     Public Sub AbrirLaListaDeDeudasSeDetieneEnSuSqlDeSqlServer()
         Ejecutar("INSERT INTO variables (LimiteVozDeudas, vozDeudaActiva) VALUES (45, True)")
@@ -38,8 +37,8 @@ Public Class ClientesConDeudaTests
 
         Dim fallo = Mostrar(f)
 
-        Assert.IsType(Of NullReferenceException)(fallo)
-        Assert.Contains("OnFormLoad", fallo.StackTrace)
+        Assert.Null(fallo)
+        Assert.Equal(0, Ctl(Of DataGridView)(f, "grid_Deudas").Rows.Count)
     End Sub
 
     ' Cobrar (cmdCobro): el diálogo de cobro muestra lo pendiente del pago: su consumo menos la parte con tarjeta de un pago mixto.

@@ -10,7 +10,7 @@ Partial Public Class frmClientesConDeuda
         AppState.BloquearColumnas(Frame4)
 
 
-        Dim dr As DataTableReader = AppState.Database2.ConsultaBD_DataTableReader("SELECT TOP 1 * FROM " + AppState.bd_nombre + ".dbo.usuarios LIMIT 1 ")
+        Dim dr As DataTableReader = AppState.Database2.ConsultaBD_DataTableReader("SELECT TOP 1 * FROM " + AppState.bd_nombre + ".dbo.usuarios ")
         ' _clientName is set only when the query returns a row.
         If dr.Read() Then
             _clientName = dr("letra")
@@ -22,7 +22,7 @@ Partial Public Class frmClientesConDeuda
     Private Sub LoadDebts()
 
         Dim letra_campo As String = "digito_verificador"
-        Dim consulta As String = " Select 999999 As K, r.num_renglon as id, s.razon_social as Cliente, Case when r.tipo='DEV' then r.numero_factura else r.numero end as comprobante, '1' + " & letra_campo & " as numero, r.Total As Total, s.telefono As Telefono,s.celular As Celular,s.email As Email, s.site_id As idCliente,r.Pagada as pagada, r.tipo,  g.mg_descrip as motivo, r.numero_recibo as numero_recibo,  r.Sucursal, r.fecha, r.sis_usuario, DateDiff(DAY, r.Fecha_Vencimiento, GETDATE()) AS dias from dbo.Deudas_Devoluciones As r INNER JOIN dbo.Sujetos As s ON r.suc_num_sujeto = s.Suc_num_sujeto AND s.[Origen] & s.numero=r.num_sujeto LEFT JOIN dbo.motivo_gestiones g on r.motivo = g.mg_codigo LEFT JOIN dbo.Cobranzas cob on r.num_renglon=cob.renglon_devueltos where (r.Pagada= Falso AND r.Tipo IN ('DEV', 'VEN'))"
+        Dim consulta As String = " Select 999999 As K, r.num_renglon as id, s.razon_social as Cliente, Case when r.tipo='DEV' then r.numero_factura else r.numero end as comprobante, '1' + " & letra_campo & " as numero, r.Total As Total, s.telefono As Telefono,s.celular As Celular,s.email As Email, s.site_id As idCliente,r.Pagada as pagada, r.tipo,  g.mg_descrip as motivo, r.numero_recibo as numero_recibo,  r.Sucursal, r.fecha, r.sis_usuario, DateDiff(DAY, r.Fecha_Vencimiento, GETDATE()) AS dias from dbo.Deudas_Devoluciones As r INNER JOIN dbo.Sujetos As s ON r.suc_num_sujeto = s.Suc_num_sujeto AND s.[Origen] & s.numero=r.num_sujeto LEFT JOIN dbo.motivo_gestiones g on r.motivo = g.mg_codigo LEFT JOIN dbo.Cobranzas cob on r.num_renglon=cob.renglon_devueltos where (r.Pagada= 0 AND r.Tipo IN ('DEV', 'VEN'))"
         If AppState.letras_en_los_campos And AppState.Usuario_Actual = "USUARIO_ESPECIAL" Then
             consulta = consulta & "'" & AppState.Usuario_Actual & "'+ CAST(r.numero AS varchar(16)) " & AppState.Usuario_Actual & ".dbo.usuarios LIMIT 1 "
         End If
@@ -47,11 +47,11 @@ Partial Public Class frmClientesConDeuda
                 F.Visible = True
             End If
 
-            ' A visible row is logged and hidden when its Email cell is not null and compares at
-            ' or above Total.
+            ' A visible row is logged and hidden when its Email cell holds a number at or above
+            ' Total; an e-mail address is no number and never hides its row.
             If F.Visible = True Then
                 If IsDBNull(F.Cells("Email").Value) = 0 Then
-                    If F.Cells("Email").Value >= F.Cells("Total").Value Then
+                    If IsNumeric(F.Cells("Email").Value) AndAlso F.Cells("Email").Value >= F.Cells("Total").Value Then
                         AppState.Database2.Update_BD_Local("be_nombre", "cargo_comentario", AppState.Usuario_Actual, AppState.letras_en_los_campos, "Reúsa la gara 999999 en la grilla hoy: " & F.Cells("id").Value, False, "", "", "", 0)
                         F.Visible = False
                     End If
