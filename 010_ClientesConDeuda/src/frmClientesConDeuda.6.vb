@@ -24,6 +24,7 @@ Partial Public Class frmClientesConDeuda
             Dim CadenaConexión As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\BD\" + nombreBDNueva + ";Jet OLEDB:Database Password=<password>"
 
             Dim ConBDNueva As OleDbConnection = New OleDbConnection(CadenaConexión)
+            Try
             If ConBDNueva.State = ConnectionState.Closed Then
                 ConBDNueva.Open()
             End If
@@ -42,7 +43,7 @@ Partial Public Class frmClientesConDeuda
 
             While drectagest.Read
 
-                Dim sql_tagest As String = "INSERT INTO Tbl_TagsEstacionadosCortesia (NumDispositivo, B10, NumVenta, FechaCorte, BloqueTag) VALUES ("
+                Dim sql_tagest As String = "INSERT INTO Tbl_TagsEstacionadosCortesia VALUES ("
 
                 sql_tagest += drectagest("NumDispositivo") & ","
                 sql_tagest += IIf(IsDBNull(drectagest("B10")), 0, (drectagest("B10"))) & ","
@@ -52,7 +53,7 @@ Partial Public Class frmClientesConDeuda
                 sql_tagest += "'" + DateTime.Now.ToShortTimeString + "'" + ","
                 sql_tagest += IIf(IsDBNull(drectagest("BloqueTag")), 0, (drectagest("BloqueTag"))) & ","
                 ' Any Autoest value other than 1 is written as 0.
-                sql_tagest += IIf(drectagest("Autoest") = 1, 1, 0) & ","
+                sql_tagest += IIf(Not IsDBNull(drectagest("Autoest")) AndAlso drectagest("Autoest") = 1, 1, 0) & ","
                 ' IIf evaluates both branches, so TextoSQL also runs on DBNull. That is harmless
                 ' because Convert.ToString(DBNull.Value) returns an empty string.
                 sql_tagest += IIf(IsDBNull(drectagest("Ruta")), "Null", TextoSQL(drectagest("Ruta"))) & ","
@@ -112,7 +113,7 @@ Partial Public Class frmClientesConDeuda
             While drectagcobros.Read
 
 
-                Dim sql_tagcobro As String = "INSERT INTO Tbl_TagsCobrosCortesia (NumDispositivo, B10, NumVenta, FechaCorte, BloqueTag) VALUES  ("
+                Dim sql_tagcobro As String = "INSERT INTO Tbl_TagsCobrosCortesia VALUES  ("
 
                 sql_tagcobro += drectagcobros("NumDispositivo") & ","
                 sql_tagcobro += IIf(IsDBNull(drectagcobros("B10")), 0, (drectagcobros("B10"))) & ","
@@ -159,8 +160,10 @@ Partial Public Class frmClientesConDeuda
 
             End While
             drectagcobros.Close()
-            ' The connection is closed only after both tables have been copied.
+            Finally
+            ' The connection is closed after both tables have been copied, or when a copy step fails.
             ConBDNueva.Close()
+            End Try
 
 
         End If
