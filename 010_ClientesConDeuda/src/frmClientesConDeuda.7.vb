@@ -105,7 +105,7 @@ Partial Public Class frmClientesConDeuda
         Dim min_posCobro As Point = New Point(Me.Left + Me._childPanel2.Left + Me.frMotivos.Left + 13, Me.Top + Me._childPanel2.Top + Me.frMotivos.Top + 20)
         Dim tamCobro As Size = New Size(Me.Width - min_posCobro.X - 13, Me.Height - min_posCobro.Y - 13)
 
-        Dim frCobro As frmCobro = New frmCobro(min_posCobro, tamCobro, _selectedClientCode, Me.lblNomCliente.Text, _selectedDebtId, _clientId, Me._selectedDebtAmount)
+        Using frCobro As frmCobro = New frmCobro(min_posCobro, tamCobro, _selectedClientCode, Me.lblNomCliente.Text, _selectedDebtId, _clientId, Me._selectedDebtAmount)
         ' On OK the selection is cleared and its panels and buttons hidden, so no later action
         ' reuses the ids of the debt just collected.
         If frCobro.ShowDialog() = DialogResult.OK Then
@@ -121,6 +121,7 @@ Partial Public Class frmClientesConDeuda
             ResetDebtFilter(sender, EventArgs.Empty)
             LoadDebts()
         End If
+        End Using
     End Sub
 
     Private Sub OnModifyAmountClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModificarDeuda.Click
