@@ -103,9 +103,9 @@ Partial Public Class frmClientesConDeuda
         frModificarImporte.Location = frDeudas.Location
         frModificarImporte.Visible = True
         frNuevoImporte.Visible = False
-        lblInfoModificar.Visible = True
+        lblInfoModificar.Visible = False
         lblInfoEliminar.Location = frNuevoImporte.Location
-        lblInfoEliminar.Visible = False
+        lblInfoEliminar.Visible = True
     End Sub
 
     Private Sub HandleGridPagosCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridPagos.CellClick
@@ -201,7 +201,7 @@ Partial Public Class frmClientesConDeuda
 
         ' The length is checked again because the setup may still leave no printer.
         If aviso And AppState.ReceiptPrinter.Length > 0 Then
-            Dim importePagado As String = FormatNumber(d.Cells(STR_COL_MOTIVO).Value, AppState.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+            Dim importePagado As String = FormatNumber(d.Cells(STR_COL_OBSERVACIONES).Value, AppState.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
             Dim valorCero As String = FormatNumber(0, AppState.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
@@ -221,7 +221,7 @@ Partial Public Class frmClientesConDeuda
     Private Sub EditPaymentDetail(d As DataGridViewRow)
         Dim sql As String = "SELECT * FROM " & STR_TBL_OBSERVACIONESGENERALES & "" &
         " WHERE " & STR_LBL_IDEMPRESA & " = " & AppState.CompanyId & AppState.StoreId &
-            (" WHERE " & STR_HT_Deudas & "AND " & STR_LBL_ALBARANTEMPORADA & " IS NOT NULL" & " AND " & STR_TXT_PARAM & STR_TBL_DEUDAS & STR_ORDEN_TCK_TOPCORDERS2)
+            (" AND " & STR_HT_Deudas & " AND " & STR_LBL_ALBARANTEMPORADA & " IS NOT NULL" & " AND " & STR_TXT_PARAM & STR_TBL_DEUDAS & STR_ORDEN_TCK_TOPCORDERS2)
 
         Dim dr As DataTableReader = AppState.Database2.ConsultaBD_DataTableReader(sql)
         If dr.Read Then
@@ -229,7 +229,7 @@ Partial Public Class frmClientesConDeuda
             Dim p As New Point(Me.Left + _childPanel2.Left + frPagos.Left + 2, Me.Top + _childPanel2.Top + frPagos.Top + 10)
             ' The dialog is as wide as the payments panel and reaches down to 10 px above the
             ' form's bottom edge.
-            Dim s As New Size(frPagos.Width, Me.Height - p.Y - 10)
+            Dim s As New Size(frPagos.Width, Me.Top + Me.Height - p.Y - 10)
             Dim f As New frmModificarDetallePago(p, s, d)
 
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
