@@ -89,7 +89,7 @@ Partial Public Class frmCobro
             If dinDeposito < 0 Then
                 dinDeposito = 0
             End If
-            Dim SentenciaInsert As String = "UPDATE Clientes SET  DinDeposito=" & dinDeposito & ","
+            Dim SentenciaInsert As String = "UPDATE Clientes SET  DinDeposito=" & dinDeposito.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
             bd.Update_BD_Local(1, SentenciaInsert, "", True, "Codigo= " & codigoCliente, True, "", "", "", 0)
         End If
         reader.Close()
@@ -124,7 +124,7 @@ Partial Public Class frmCobro
         SentenciaInsert += "FechaEntrada=" & DateTime.Now.ToShortDateString() & ","
         SentenciaInsert += "NumeroMovimiento=" & numVenta & ","
         SentenciaInsert += "CodigoCliente=" & codcliente & ","
-        SentenciaInsert += "Importe=" & importe & ","
+        SentenciaInsert += "Importe=" & importe.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
         SentenciaInsert += "Ordinal=" & ordinal & ","
         If esBoleta Then
             SentenciaInsert += "TipoDocCaja=" & TipoDocVentaCaja.Boleta & ","
@@ -136,8 +136,8 @@ Partial Public Class frmCobro
     End Sub
 
     ''' <summary>
-    ''' This returns MAX(Codigo)+1, or 0 when the table is empty or its largest code is not
-    ''' positive; for example, 41 gives 42.
+    ''' This returns MAX(Codigo)+1, or 0 when the table is empty or its largest code is
+    ''' negative; for example, 41 gives 42.
     ''' </summary>
     Public Function ObtenerMaxConsumoDinDep(ByVal bd As ConexionBD) As Long
         Dim max As Long = 0
@@ -145,11 +145,12 @@ Partial Public Class frmCobro
         Dim reader As DataTableReader = bd.ConsultaBD_DataTableReader(Cadena)
         If reader.Read Then
             If Not IsDBNull(reader("Maximo")) Then
-                If reader("Maximo") > 0 Then
+                If reader("Maximo") >= 0 Then
                     max = reader("Maximo") + 1
                 End If
             End If
         End If
+        reader.Close()
         Return max
     End Function
 
