@@ -34,7 +34,7 @@ Public Class frmEmpleados
         Dim cont As Integer = 144
         Dim lstEmpleados As New List(Of Object)
         Dim indice As Integer
-        Dim strConsulta As String = "SELECT Codigo,Nombre,Imagen,IdEmpleado,Acceso,Padre,activo FROM Empleados ORDER BY Nombre"
+        Dim strConsulta As String = "SELECT Codigo,Nombre,Imagen,IdEmpleado,Acceso,Padre,activo,ColorTexto FROM Empleados ORDER BY Nombre"
         Dim lector As DataTableReader
         Dim obj As Employee
         Dim colorLetra As Color
@@ -63,7 +63,7 @@ Public Class frmEmpleados
     Public Function cargarColorDefecto(ByVal indice As Integer) As Color
         Dim cRet As Color
         Select Case indice
-            Case 0
+            Case 0, 4, 8
                 cRet = objColorear.ObtenercolorFondoBoton
             Case 1
                 cRet = objColorear.ObtenercolorFondoBoton
