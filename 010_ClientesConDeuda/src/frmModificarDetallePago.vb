@@ -131,10 +131,11 @@ Public Class frmModificarDetallePago
         Dim ventana As AppState.Employee = Nothing
         Dim TamañoForm As Size = Me.frFecha.Size
         Dim posicionForm As New Point(Me.Left + Me.frFecha.Left, Me.Top + Me.frFecha.Top)
-        Dim frmcodEmpleado As New frmEmpleados(posicionForm, TamañoForm, True)
-        If frmcodEmpleado.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ventana = frmcodEmpleado.Valor
-        End If
+        Using frmcodEmpleado As New frmEmpleados(posicionForm, TamañoForm, True)
+            If frmcodEmpleado.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ventana = frmcodEmpleado.Valor
+            End If
+        End Using
         Return ventana
     End Function
 
@@ -246,7 +247,7 @@ Public Class frmModificarDetallePago
                                 & MSG_CierreFechaPago & MSG_AperturaCodEmpleado & filaDetallePago.Cells(MSG_CodEmpleadoPago).Value _
                                 & MSG_AperturaImportePago & Replace(filaDetallePago.Cells(MSG_ImportePago).Value, MSG_SeparadorDecimalTablas, MSG_SeparadorDecimalCodigo)
 
-            AppState.Database2.Update_BD_Local(MSG_DetallePago, MSG_ImportePagoMayuscula & txtImporteNuevo.Text & MSG_ComillaCierre, AppState._bbddLocal, AppState._conexionCentral, _
+            AppState.Database2.Update_BD_Local(MSG_DetallePago, MSG_ImportePagoMayuscula & Replace(importeNuevo.ToString(), MSG_SeparadorDecimalTablas, MSG_SeparadorDecimalCodigo) & MSG_ComillaCierre, AppState._bbddLocal, AppState._conexionCentral, _
                                      act, True, 0, MSG_Almacen, "", codempleados.Valor)
 
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -266,7 +267,7 @@ Public Class frmModificarDetallePago
                                 & MSG_CierreFechaPago & MSG_AperturaCodEmpleado & filaDetallePago.Cells(MSG_CodEmpleadoPago).Value _
                                 & MSG_AperturaImportePago & Replace(filaDetallePago.Cells(MSG_ImportePago).Value, MSG_SeparadorDecimalTablas, MSG_SeparadorDecimalCodigo)
 
-            AppState.Database2.Update_BD_Local(MSG_DetallePago, MSG_FechaPagoMayuscula & mc_Fecha.SelectionEnd & MSG_ComillaCierre, AppState._bbddLocal, AppState._conexionCentral, _
+            AppState.Database2.Update_BD_Local(MSG_DetallePago, MSG_FechaPagoMayuscula & Format(mc_Fecha.SelectionEnd, FORMATOFECHA) & MSG_ComillaCierre, AppState._bbddLocal, AppState._conexionCentral, _
                                      act, True, 0, MSG_Almacen, "", codempleados.Valor)
 
             Me.DialogResult = Windows.Forms.DialogResult.OK
