@@ -66,13 +66,14 @@ Public Class ClientesConDeudaTests
         Assert.Equal(50.0, CDbl(Ctl(Of TextBox)(c, "txtTotal").Text))
     End Sub
 
-    ' Pagar con tarjeta regalo: una tarjeta emitida y sin caducar se acepta; una caducada no.
+    ' Pagar con tarjeta regalo: una tarjeta emitida y sin caducar se acepta, también el día que caduca; una caducada no.
     <Fact>
     Public Sub TarjetaRegaloValidaSeAceptaYCaducadaNo()
         Ejecutar("INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (11, 25, '2099-01-01', 'i', 'Tarjeta Regalo')",
-                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (12, 25, '2001-01-01', 'i', 'Tarjeta Regalo')")
+                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (12, 25, '2001-01-01', 'i', 'Tarjeta Regalo')",
+                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (13, 25, '" & Date.Today.ToString("yyyy-MM-dd") & "', 'i', 'Tarjeta Regalo')")
         Abrir(0)
-        For Each caso In {New With {.num = "11", .ok = True}, New With {.num = "12", .ok = False}}
+        For Each caso In {New With {.num = "11", .ok = True}, New With {.num = "12", .ok = False}, New With {.num = "13", .ok = True}}
             Dim t As New frmSelTarjetaRegalo(New Drawing.Point(0, 0), New Drawing.Size(500, 400))
             Assert.Null(Mostrar(t))
             Ctl(Of TextBox)(t, "txtnumVale").Text = caso.num

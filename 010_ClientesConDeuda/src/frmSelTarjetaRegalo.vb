@@ -70,8 +70,8 @@ Public Class frmSelTarjetaRegalo
                 If vale_factura > 0 Then
                     Panel2.Visible = True
                     lblFactura.Text = vale_factura
-                    lblEmpleado.Text = vale_delafecha
-                    lblFecha.Text = vale_empleado
+                    lblEmpleado.Text = vale_empleado
+                    lblFecha.Text = vale_delafecha
                     lblCaducidad.Text = vale_caducidad.ToShortDateString
 
                     If vale_caducidad = New Date(1, 1, 1) Then
@@ -121,7 +121,7 @@ Public Class frmSelTarjetaRegalo
                     tarjeta_regalo_caducidad = Reemb.Item("Caduca")
 
                     ' si no ha caducado, devuelve el importe 
-                    If tarjeta_regalo_caducidad = New Date(1, 1, 1) Or tarjeta_regalo_caducidad >= Date.Now Then
+                    If tarjeta_regalo_caducidad = New Date(1, 1, 1) Or tarjeta_regalo_caducidad.Date >= Date.Today Then
                         _selectedVoucherAmount = Reemb.Item("Importe")
                         compruebaTRegalo = True
                     End If
