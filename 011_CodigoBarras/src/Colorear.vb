@@ -50,7 +50,7 @@ Public Class Colorear
         _conexion = Conexion
         _dirProcedimientos = disco
         _archivoProc = proc
-        _primera_llamada = False
+        _primera_llamada = True
     End Sub
 
     ''' <summary>
@@ -413,6 +413,7 @@ Public Class Colorear
                 _color15 = IIf(IsDBNull(dtrColoresBS("color15")), 0, dtrColoresBS("color15"))
                 _color16 = IIf(IsDBNull(dtrColoresBS("color16")), 0, dtrColoresBS("color16"))
                 _color18 = IIf(IsDBNull(dtrColoresBS("color18")), 0, dtrColoresBS("color18"))
+                _color19 = IIf(IsDBNull(dtrColoresBS("color19")), 0, dtrColoresBS("color19"))
                 _color17 = IIf(IsDBNull(dtrColoresBS("color17")), 0, dtrColoresBS("color17"))
                 _color20 = IIf(IsDBNull(dtrColoresBS("color20")), 0, dtrColoresBS("color20"))
                 _color21 = IIf(IsDBNull(dtrColoresBS("color21")), 0, dtrColoresBS("color21"))
@@ -827,7 +828,7 @@ Public Class Colorear
         On Error Resume Next
         Dim maximo As Long = 1
         Dim c As New ConexionBD(_conexion)
-        Dim DR As DataTableReader = c.ConsultaBD_DataTableReader("SELECT MAX(id) FROM registro;")
+        Dim DR As DataTableReader = c.ConsultaBD_DataTableReader("SELECT MAX(id) FROM Controles;")
         If DR.Read Then
             ' MAX over an empty table returns Null, which is treated as 0.
             maximo = IIf(IsDBNull(DR("MAX(id)")), 0, DR("MAX(id)")) + 1
