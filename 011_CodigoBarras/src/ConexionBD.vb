@@ -117,7 +117,9 @@ Public Class ConexionBD
             cmd = New OleDbCommand(consulta, Me._conexion)
             DR = cmd.ExecuteReader
         Catch ex As OleDbException
+            Throw
         Catch ex As Exception
+            Throw
         End Try
         If cmd IsNot Nothing Then cmd.Dispose()
         Return DR
@@ -140,7 +142,9 @@ Public Class ConexionBD
             DR = dt.CreateDataReader()
         Catch ex As OleDbException
             If Me._esPostgres Then MsgBox(Frases.Texto(5369) & consulta & Frases.Texto(5414) & ex.ToString() & Frases.Texto(5457) & ex.ErrorCode, MsgBoxStyle.Information, Frases.Texto(5484))
+            Throw
         Catch ex As Exception
+            Throw
         End Try
         Return DR
     End Function
@@ -160,7 +164,9 @@ Public Class ConexionBD
             dt = New DataTable
             Dim registros = da.Fill(dt)
         Catch ex As OleDbException
+            Throw
         Catch ex As Exception
+            Throw
         End Try
         Return dt
     End Function
@@ -617,7 +623,7 @@ Public Class ConexionBD
                 dato1_nuevo = campos_anterior
                 encontrado = True
             End If
-            If Not (Err Is Nothing) Then
+            If Err.Number <> 0 Then
                 If Trim(CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(0)}, Nothing, Nothing, Nothing))) <> Trim(campos_anterior) Then
                     dato1_anterior = CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(0)}, Nothing, Nothing, Nothing))
                     dato1_nuevo = campos_anterior
@@ -635,7 +641,7 @@ Public Class ConexionBD
                     encontrado = True
                 End If
 
-                If Not (Err Is Nothing) Then
+                If Err.Number <> 0 Then
                     If Trim(CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(1)}, Nothing, Nothing, Nothing))) <> Trim(campos_anterior) Then
                         dato2_anterior = CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(1)}, Nothing, Nothing, Nothing))
                         dato2_nuevo = campos_anterior
@@ -655,7 +661,7 @@ Public Class ConexionBD
                     encontrado = True
                 End If
 
-                If Not (Err Is Nothing) Then
+                If Err.Number <> 0 Then
                     If Trim(CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(2)}, Nothing, Nothing, Nothing))) <> Trim(ObtenerValoresCamposFromCadenaValores(cadenaValores, campo3)) Then
                         dato3_anterior = CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), Frases.Texto(7387), New Object() {registro(2)}, Nothing, Nothing, Nothing))
                         dato3_nuevo = campos_anterior
@@ -683,7 +689,7 @@ Public Class ConexionBD
         Dim resultado As String = ""
         i = 0
         If UBound(valores) > 0 Then
-            Do While i < UBound(valores) And Not encontrado
+            Do While i <= UBound(valores) And Not encontrado
                 If Trim(UCase(Split(valores(i), Frases.Texto(5525))(0))) = UCase(camposModificados) Then
                     resultado = UCase(Split(valores(i), Frases.Texto(5525))(1))
                     resultado = Trim(resultado)
@@ -713,7 +719,7 @@ Public Class ConexionBD
         TipoPrograma = TipoPrograma
         Dim f = FreeFile()
         Dim Ruta_bat As String
-        If UnidadOrigen = Frases.Texto(7398) Then Ruta_bat = Dir$(TipoPrograma & Frases.Texto(7415), FileAttribute.Normal) Else Ruta_bat = Dir$(TipoPrograma & Frases.Texto(7448), FileAttribute.Normal)
+        If UnidadOrigen = Frases.Texto(7398) Then Ruta_bat = TipoPrograma & Frases.Texto(7415) Else Ruta_bat = TipoPrograma & Frases.Texto(7448)
         Dim objStreamWriter As New System.IO.StreamWriter(Ruta_bat, True)
 
         '*** Escribimos las lineas en nuestro archivo
