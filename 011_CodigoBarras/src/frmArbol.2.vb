@@ -42,7 +42,7 @@ Partial Public Class frmArbol
         procesador = ""
         Dim bd As String = PROVEEDOR_BD & Application.StartupPath & "\bd_BarFCT.mdb"
         Try
-            Dim conBD As OleDbConnection = New OleDbConnection(bd)
+            Using conBD As OleDbConnection = New OleDbConnection(bd)
             conBD.Open()
             Dim bdatos As ConexionBD = New ConexionBD(conBD)
             Dim resul As DataTableReader = bdatos.ConsultaBD_DataTableReader(Consultas.obtenerDiscoProcesador())
@@ -51,6 +51,7 @@ Partial Public Class frmArbol
                 procesador = CStr(resul("Procesador"))
             End If
             conBD.Close()
+            End Using
         Catch ex As Exception
             ' Any failure while reading leaves both values empty and starts depurador.exe from the
             ' application folder.
