@@ -95,6 +95,7 @@ Partial Public Class frmArbol
             tsArboles = New DataSet("arboles")
             tsArboles.Reset()
             adaptadorArboles.Fill(tsArboles, "arboles_preguntas")
+            conexionArboles.Close()
         End If
     End Sub
 
@@ -212,6 +213,7 @@ Partial Public Class frmArbol
                 sRespuesta &= dtrDatosFaq("respuesta")
             Loop
             dtrDatosFaq.Close()
+            conexionCategorias.Close()
         End If
         Return sRespuesta
     End Function
@@ -233,6 +235,7 @@ Partial Public Class frmArbol
                 sRespuesta &= dtrDatosFaq("respuesta")
             Loop
             dtrDatosFaq.Close()
+            conexionCategorias.Close()
         End If
         Return sRespuesta
     End Function
