@@ -27,6 +27,7 @@ Partial Public Class frmArbol
         Dim objOleDbConexion As OleDbConnection = Nothing
 
         If AbrirConexionNuevo(objOleDbConexion) Then
+          Using objOleDbConexion
 
             objConexionBD = New ConexionBD(objOleDbConexion)
             objConexionBD.GrabacionBD(MSG1455)
@@ -38,7 +39,7 @@ Partial Public Class frmArbol
             cSql += cTextoIn
 
 
-            Dim drColeccion As DataTableReader = objConexionBD.ConsultaBD_DataTableReader(cSql)
+            Using drColeccion As DataTableReader = objConexionBD.ConsultaBD_DataTableReader(cSql)
             While drColeccion.Read
                 pgBuscar.Refresh()
                 pgBuscar.Value += 10
@@ -69,6 +70,8 @@ Partial Public Class frmArbol
                 End If
             End While
             drColeccion.Close()
+            End Using
+          End Using
         End If
     End Sub
 
@@ -78,14 +81,17 @@ Partial Public Class frmArbol
         Dim objOleDbConexion As OleDbConnection = Nothing
 
         If AbrirConexionNuevo(objOleDbConexion) Then
+          Using objOleDbConexion
             objConexionBD = New ConexionBD(objOleDbConexion)
 
             Dim cSql$ = MSG5327 + idPadre.ToString
-            Dim drColeccion As DataTableReader = objConexionBD.ConsultaBD_DataTableReader(cSql)
+            Using drColeccion As DataTableReader = objConexionBD.ConsultaBD_DataTableReader(cSql)
 
             If drColeccion.Read Then
                 blnExiste = True
             End If
+            End Using
+          End Using
         End If
 
         Return blnExiste
@@ -98,6 +104,7 @@ Partial Public Class frmArbol
         Dim objOleDbConexion As OleDbConnection = Nothing
 
         If AbrirConexionNuevo(objOleDbConexion) Then
+          Using objOleDbConexion
 
             objConexionBD = New ConexionBD(objOleDbConexion)
 
@@ -127,6 +134,7 @@ Partial Public Class frmArbol
                 End If
             End If
             drColeccion.Close()
+          End Using
         End If
 
     End Sub
@@ -135,6 +143,7 @@ Partial Public Class frmArbol
         Dim objConexionDB As OleDbConnection = Nothing
 
         If AbrirConexionNuevo(objConexionDB) Then
+          Using objConexionDB
             Dim sConsulta$ = MSG6740 + idBaseDatos.ToString + MSG4229 + idTabla.ToString + MSG6909
 
             Dim odaCategoria As New OleDbDataAdapter(sConsulta, objConexionDB)
@@ -143,6 +152,7 @@ Partial Public Class frmArbol
             dsDatos.Reset()
 
             Dim objNum% = odaCategoria.Fill(dsDatos, MSG2844)
+          End Using
         End If
 
     End Sub
@@ -196,7 +206,7 @@ Partial Public Class frmArbol
         End If
 
         If nodo.Nodes.Count > 0 Then
-            For Each nodoHijo As TreeNode In nodo.Nodes
+            For Each nodoHijo As TreeNode In nodo.Nodes.Cast(Of TreeNode)().ToList()
                 If nodoHijo IsNot Nothing Then
                     Dim objCategoriaHijo As Categoria = CType(nodoHijo.Tag, Categoria)
                     If objCategoriaHijo.Descripcion.ToLower.Contains(cTexto) Then
@@ -360,7 +370,7 @@ Partial Public Class frmArbol
                 If i = 8 And Len(txtBusqueda.Text) > 0 Then
                     txtBusqueda.Text = txtBusqueda.Text.Substring(0, Len(txtBusqueda.Text) - 1)
                 Else
-                    If i <> 8 And i <> 13 Then
+                    If i <> 8 And i <> 13 And i <> 0 Then
                         txtBusqueda.Text = txtBusqueda.Text + Chr(i)
                     End If
                 End If
