@@ -133,7 +133,7 @@ Public Class frmAsistente
         Dim scriptconexion As String = "provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & Application.StartupPath & "\Conexion.mdb"
 
         Try
-            Dim b_Conexion As New OleDbConnection(scriptconexion)
+            Using b_Conexion As New OleDbConnection(scriptconexion)
 
             Dim cCnxbd As ConexionBD
 
@@ -150,6 +150,7 @@ Public Class frmAsistente
             End If
 
             b_Conexion.Close()
+            End Using
 
         Catch exc As Exception
 
