@@ -102,11 +102,11 @@ Public Class frmDiseñoEtiqueta
 
     ''' <summary>
     ''' Keeps one form at a time. While objCodigoBarras is set, later calls activate that form and
-    ''' ignore their arguments. cmd_Salir_Click clears it, so the next call builds a new form.
+    ''' ignore their arguments. Closing the form clears it, so the next call builds a new form.
     ''' </summary>
     Public Shared ReadOnly Property Instance(conexion As OleDbConnection, disco As String, proc As String, tamaño As Redimensionar, idiomaTrad As String, codigolista As Integer) As frmDiseñoEtiqueta
         Get
-            If objCodigoBarras Is Nothing Then
+            If objCodigoBarras Is Nothing OrElse objCodigoBarras.IsDisposed Then
                 objCodigoBarras = New frmDiseñoEtiqueta(conexion, disco, proc, tamaño, idiomaTrad, codigolista)
             Else
                 objCodigoBarras.Activate()
@@ -239,6 +239,10 @@ Public Class frmDiseñoEtiqueta
         txt_nombreetiqueta.Text = ""
         Me.Close()
 
+    End Sub
+
+    Private Sub frmDiseñoEtiqueta_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If objCodigoBarras Is Me Then objCodigoBarras = Nothing
     End Sub
 
     ''' <summary>
@@ -426,6 +430,7 @@ Public Class frmDiseñoEtiqueta
                 bt_on_corte.Valor = False
             End If
             lb_impresora.Text = "xxxxxxxxxxxxxxxxxx" & reader("IMPRESORA")
+            nombre_impresora = "" & reader("IMPRESORA")
             txt_e.Text = reader("SeparacionCorte")
             If Not IsDBNull(reader("ColumnasEtiqueta")) Then
                 numeroColumnas = reader("ColumnasEtiqueta")
@@ -977,7 +982,11 @@ Public Class frmDiseñoEtiqueta
             pvp_cen = "0"
 
 
-            nombre_impresora = lb_impresora.Text
+            siN_C = If(check_nombre_cen.Checked, 1, 0)
+            siT_C = If(check_talla_cen.Checked, 1, 0)
+            siC_C = If(check_color_cen.Checked, 1, 0)
+            siP_C = If(check_pvp_cen.Checked, 1, 0)
+            siB_C = If(check_codigo_cen.Checked, 1, 0)
             Dim siTablaOAxo As String = "-"
             ' Doubling single quotes keeps the name inside its SQL literal: JERSEY 'S' becomes
             ' 'JERSEY ''S'''.
@@ -1007,6 +1016,8 @@ Public Class frmDiseñoEtiqueta
             sentencia = sentencia & "Tabla='" & siTablaOAxo & "',"
             ' The SET list is built as text and passed to Update_BD_Local together with
             ' Val(lb_codigoetiqueta.Text), the code loaded by CargadorListaetiquetas.
+            sentencia = sentencia & "SeparacionCorte=" & Val(txt_e.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ","
+            sentencia = sentencia & "IMPRESORA='" & Replace(nombre_impresora, "'", "''") & "',"
             sentencia = sentencia & "MostrandoCorte='" & siCortar & "',"
             'efectuar la modificacion del registro anterior
             conexion_BD.Update_BD_Local("T_CONFIGURACIONES_ETIQUETAS_DETALLE", sentencia, "", False, "" & Val(lb_codigoetiqueta.Text) & ";", False, "", "", "", -1)
@@ -1097,20 +1108,20 @@ Public Class frmDiseñoEtiqueta
         Dim val4 As String = ""
         Dim val5 As String = ""
 
-        If UBound(Split(secuencia, ".")) > 0 Then
+        If UBound(Split(secuencia, ".")) >= 0 Then
             val1 = Split(secuencia, ".")(0)
         End If
 
-        If UBound(Split(secuencia, ".")) > 1 Then
+        If UBound(Split(secuencia, ".")) >= 1 Then
             val2 = Split(secuencia, ".")(1)
         End If
 
-        If UBound(Split(secuencia, ".")) > 2 Then
+        If UBound(Split(secuencia, ".")) >= 2 Then
             val3 = Split(secuencia, ".")(2)
         End If
 
 
-        If UBound(Split(secuencia, ".")) > 3 Then
+        If UBound(Split(secuencia, ".")) >= 3 Then
             val4 = Split(secuencia, ".")(3)
         End If
 
