@@ -172,14 +172,19 @@ Partial Public Class frmDiseñoFolio
         procesador = ""
         Dim coneccion As String = A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(5247) & Application.StartupPath + A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7489)
         Dim conexionLocal As New OleDbConnection(coneccion)
-        conexionLocal.Open()
-        Dim controlBD As New ConexionBD(conexionLocal)
-        Dim dr2 As DataTableReader = controlBD.ConsultaBD_DataTableReader(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7520))
-        If dr2.Read() = True Then
-            disco = CStr(dr2(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7581)))
-            procesador = CStr(dr2(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7592)))
-        End If
-        conexionLocal.Close()
+        Dim dr2 As DataTableReader = Nothing
+        Try
+            conexionLocal.Open()
+            Dim controlBD As New ConexionBD(conexionLocal)
+            dr2 = controlBD.ConsultaBD_DataTableReader(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7520))
+            If dr2.Read() = True Then
+                disco = CStr(dr2(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7581)))
+                procesador = CStr(dr2(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7592)))
+            End If
+        Finally
+            If dr2 IsNot Nothing Then dr2.Close()
+            conexionLocal.Close()
+        End Try
     End Sub
 
     Public Function obtenerNombreBD() As String
