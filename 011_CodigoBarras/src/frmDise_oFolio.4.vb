@@ -144,7 +144,7 @@ Partial Public Class frmDiseñoFolio
         GroupNumEtiquetas.Visible = True
         GroupBox3.Visible = True
 
-        Dim cadenaDiseño As String = "SELECT Impresora,Nombre,Formulario FROM _EtiquetasDiseno WHERE idEtiqueta=" & codigo_etiqueta
+        Dim cadenaDiseño As String = "SELECT Impresora,Nombre,Formulario,Margen_a,Margen_b,Margen_c,Margen_d,Margen_e,Margen_Entre,Etiqu_xFila,Etiqu_xColum,Etiqu_Alto,Etiqu_Ancho,Hoja_Alto,Hoja_Ancho FROM " & tabla_empresa & "_EtiquetasDiseno WHERE idEtiqueta=" & codigo_etiqueta
         Dim activo As String
         Dim negrita As String
         Dim drImpre As DataTableReader
@@ -239,7 +239,7 @@ Partial Public Class frmDiseñoFolio
             txt_b.Text = drImpre.Item("Margen_b")
             txt_c.Text = drImpre.Item("Margen_c")
             txt_d.Text = drImpre.Item("Margen_d")
-            txt_e.Text = drImpre.Item("Etiqu_xFila")
+            txt_e.Text = drImpre.Item("Margen_e")
             txt_f.Text = drImpre.Item("Margen_Entre")
 
             txt_etiqxfila.Text = drImpre.Item("Etiqu_xFila")
@@ -276,6 +276,7 @@ Partial Public Class frmDiseñoFolio
             End If
 
         End While
+        drImpre.Close()
 
     End Sub
 
