@@ -42,6 +42,8 @@ Partial Public Class frmDiseñoFolio
             panel_impresoras.Visible = True
         Else
             txtLinea_nombre.Visible = False
+            cuenta_lineas -= 1
+            altura_lineas -= txtLinea_nombre.Height
         End If
 
         ' The save button is revealed only while _nombre equals the localized text 1541; for any
@@ -271,13 +273,17 @@ Partial Public Class frmDiseñoFolio
     End Sub
 
     ''' <summary>
-    ''' Unlike the other bold and centre checks, this one never reveals the save button.
+    ''' Like the other bold and centre checks, this one reveals the save button.
     ''' </summary>
     Private Sub check_codigo_cen_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles check_codigo_cen.CheckedChanged
         If check_codigo_cen.Checked = True Then
             Me.txtCodBarras.TextAlign = HorizontalAlignment.Center
         Else
             Me.txtCodBarras.TextAlign = HorizontalAlignment.Left
+        End If
+
+        If _nombre = Extensiones.TextoIdioma(1541) Then
+            cmdGuardarDiseño.Visible = True
         End If
     End Sub
 
