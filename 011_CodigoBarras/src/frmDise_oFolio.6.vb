@@ -86,10 +86,10 @@ Partial Public Class frmDiseñoFolio
             Dim nivel As Integer = 0
             rowFolio.Item(Cadenas.Almacen.Obtener(20057)) = codigo_disenoE
 
-            ' An empty name only shows a message. The row is still added and saved below, with the
-            ' name column left unset.
+            ' An empty name shows a message and leaves without saving, so the form stays open.
             If txt_nombreetiqueta.Text = "" Then
                 MsgBox(Cadenas.Almacen.Obtener(19808), )
+                Exit Sub
             Else
                 rowFolio.Item(Cadenas.Almacen.Obtener(19474)) = IIf(IsDBNull(txt_nombreetiqueta.Text), Cadenas.Almacen.Obtener(2888), txt_nombreetiqueta.Text)
             End If
@@ -273,24 +273,23 @@ Partial Public Class frmDiseñoFolio
                 codigo_neg = Cadenas.Almacen.Obtener(3437)
             End If
 
-            ' This branch assigns the text straight to Integer variables. Empty or non-numeric
-            ' text throws InvalidCastException, and nothing is saved. Fractions are rounded half
-            ' to even, so 2.5 becomes 2 and 3.5 becomes 4 when the culture uses '.' as the decimal
-            ' separator.
-            alto_folio = txt_altopapel.Text
-            ancho_folio = txt_anchopapel.Text
-            etiq_x_col = txt_etixcol.Text
-            etiq_x_fila = txt_etiqxfila.Text
-            alto_etiqueta = txt_altoetiqueta.Text
-            ancho_etiqueta = txt_anchoetiqueta.Text
+            ' This branch reads the text with Val, as the insert branch does, so empty text gives 0
+            ' and "12abc" gives 12. Fractions are rounded half to even, so 2.5 becomes 2 and 3.5
+            ' becomes 4.
+            alto_folio = CInt(Val(txt_altopapel.Text))
+            ancho_folio = CInt(Val(txt_anchopapel.Text))
+            etiq_x_col = CInt(Val(txt_etixcol.Text))
+            etiq_x_fila = CInt(Val(txt_etiqxfila.Text))
+            alto_etiqueta = CInt(Val(txt_altoetiqueta.Text))
+            ancho_etiqueta = CInt(Val(txt_anchoetiqueta.Text))
 
 
-            a1 = txt_a.Text
-            b1 = txt_b.Text
-            c1 = txt_c.Text
-            d1 = txt_d.Text
-            e1 = txt_e.Text
-            f1 = txt_f.Text
+            a1 = CInt(Val(txt_a.Text))
+            b1 = CInt(Val(txt_b.Text))
+            c1 = CInt(Val(txt_c.Text))
+            d1 = CInt(Val(txt_d.Text))
+            e1 = CInt(Val(txt_e.Text))
+            f1 = CInt(Val(txt_f.Text))
 
             ' Single quotes are doubled so the name can sit inside a quoted SQL literal: O'Neil
             ' becomes O''Neil. Each fragment is a stored prefix, then the value, then the
