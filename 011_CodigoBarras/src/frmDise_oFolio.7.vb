@@ -145,9 +145,9 @@ Partial Public Class frmDiseñoFolio
         ' Rows start one regular-font line height below the top of the page.
         posY = fuente.GetHeight(e.Graphics)
 
-        ' The loop ends on contPrecio alone because the price line is drawn unconditionally. Name
-        ' and barcode counters advance only when those fields are shown.
-        While contPrecio < totalEtiquetas
+        ' The loop ends on contPrecio because the price line is drawn unconditionally, or at once
+        ' with no columns. Name and barcode counters advance only when those fields are shown.
+        While contPrecio < totalEtiquetas AndAlso columnas > 0
             posX = 0 + margenA
             For columna = 1 To columnas
                 If contNombre < totalEtiquetas Then
@@ -239,6 +239,10 @@ Partial Public Class frmDiseñoFolio
         End While
         ' All labels go on this single page; rows that run past the bottom edge are not continued.
         e.HasMorePages = False
+        fuente.Dispose()
+        fuenteNegrita.Dispose()
+        fuenteCodigo.Dispose()
+        fuenteCodigoNegrita.Dispose()
     End Sub
 
     Private Sub txt_altopapel_TextChanged(sender As Object, e As EventArgs) Handles txt_altopapel.TextChanged
