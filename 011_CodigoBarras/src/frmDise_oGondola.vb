@@ -573,7 +573,7 @@ Public Class frmDiseñoGondola
 
         Dim nombrelinea, lineanegrita, nombre_centrado, corte_neg, precio_centrado, codigo_centrado, lineaprecio, cortetickets, lineaprecioneg, codbarras, codbarrasneg As String
         Dim titulo_y, titulo_x, dir_y, dir_x, precio_y, precio_x, linea_y As Integer
-        Dim codbarras_x, codbarras_y, nombre_x, nombre_y As Integer
+        Dim codbarras_x, codbarras_y, nombre_x, nombre_y As String
 
         ' The new IDORDEN is MAX + 1. An empty table gives a NULL maximum, which becomes 0, so the
         ' first design gets 1. It is computed in both modes but only used by the insert.
@@ -724,6 +724,7 @@ Public Class frmDiseñoGondola
 
             'BASE DE DATOS CENTRALIZADA
             conbd_cen.GrabacionBD("commit")
+            lb_codigoetiqueta.Text = newid
 
             cmdGuardarDiseño.Visible = False
 
@@ -821,7 +822,7 @@ Public Class frmDiseñoGondola
             sqlconsulta = sqlconsulta & "" & cortetickets & "_"
 
             ' The row is found by Val(lb_codigoetiqueta.Text), which CargarDatosExistentes filled
-            ' from _codigolista.
+            ' from _codigolista, or the insert filled with the new id.
             conbd_cen.Update_BD_Local("MG4_DISEGONDOLA", sqlconsulta, "", False, "" & Val(lb_codigoetiqueta.Text) & "", False, "", "", "", -1)
 
         End If
@@ -910,13 +911,13 @@ Public Class frmDiseñoGondola
         Dim cortar4 As String = ""
         Dim cortar5 As String = ""
         ' The sequence is split on "_" into at most five codes, and each is sent as
-        ' Chr(Val(code)). The first code is only taken when there is at least one "_", and missing
-        ' codes become Chr(0). Example: "10_20" sends Chr(10), Chr(20) and three Chr(0), always
+        ' Chr(Val(code)). Each code present is taken, and missing codes become Chr(0).
+        ' Example: "10_20" sends Chr(10), Chr(20) and three Chr(0), always
         ' five characters.
-        If UBound(Split(secuencia, "_")) > 0 Then cortar1 = Split(secuencia, "_")(0)
-        If UBound(Split(secuencia, "_")) > 1 Then cortar2 = Split(secuencia, "_")(1)
-        If UBound(Split(secuencia, "_")) > 2 Then cortar3 = Split(secuencia, "_")(2)
-        If UBound(Split(secuencia, "_")) > 3 Then cortar4 = Split(secuencia, "_")(3)
+        If UBound(Split(secuencia, "_")) >= 0 Then cortar1 = Split(secuencia, "_")(0)
+        If UBound(Split(secuencia, "_")) >= 1 Then cortar2 = Split(secuencia, "_")(1)
+        If UBound(Split(secuencia, "_")) >= 2 Then cortar3 = Split(secuencia, "_")(2)
+        If UBound(Split(secuencia, "_")) >= 3 Then cortar4 = Split(secuencia, "_")(3)
         If UBound(Split(secuencia, "_")) >= 4 Then cortar5 = Split(secuencia, "_")(4)
 
 
@@ -1046,6 +1047,12 @@ Public Class frmDiseñoGondola
         End If
 
         x = 0
+
+        fuente.Dispose()
+        fontBold.Dispose()
+        fontPvp.Dispose()
+        fontBarras.Dispose()
+        fontBarrasBold.Dispose()
 
     End Sub
 
