@@ -91,8 +91,9 @@ Public Class frmMenuAyuda
         procesador = ""
 
         Dim str As String = "Provider=" & My.Resources.StrAccessProv & Application.StartupPath & My.Resources.StrArchivoConec
+        Dim conexion As OleDbConnection = Nothing
         Try
-            Dim conexion As New OleDbConnection(str)
+            conexion = New OleDbConnection(str)
             conexion.Open()
 
             Dim _reader As DataTableReader
@@ -105,6 +106,7 @@ Public Class frmMenuAyuda
             End If
             conexion.Close()
         Catch ex As Exception
+            If conexion IsNot Nothing Then conexion.Close()
             ' On any failure the first-run process is started and both values stay empty.
             Dim procesoInicial As Process = Process.Start(Application.StartupPath & My.Resources.StrProcesoFirst)
         End Try
