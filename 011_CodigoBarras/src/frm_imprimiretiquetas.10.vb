@@ -55,7 +55,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim m_datos As New DatosListados
 
         Dim j As Integer = 1
-        While j < etiquetasporfolio
+        While j <= etiquetasporfolio
             ' Slots before the start position, and every slot once all grid rows are used up, are
             ' written empty rather than left unset.
             If i > j Or m_grid_selected_index > grid_seleccion.Rows.Count - 1 Then
@@ -72,7 +72,7 @@ Partial Public Class frm_imprimiretiquetas
                     art_cant = art_cant - m_grid_unidades_impresas
                 End If
                 Do Until ip > art_cant
-                    nombre = grid_seleccion.Rows(m_grid_selected_index).Cells(1).Value
+                    nombre = IIf(IsNothing(grid_seleccion.Rows(m_grid_selected_index).Cells(1).Value), "", grid_seleccion.Rows(m_grid_selected_index).Cells(1).Value)
                     Dim Nombretmp As String = nombre
                     If Nombretmp.Length > 0 Then
                         If Nombretmp.Length > 20 Then Nombretmp = Nombretmp.Substring(0, 20)
@@ -83,7 +83,7 @@ Partial Public Class frm_imprimiretiquetas
                     ' The asterisks are the Code 39 start/stop character, which the barcode font
                     ' needs to render a scannable symbol.
                     codigo = "*" & ccc & "*"
-                    precio = IIf(IsNothing(grid_seleccion.Rows(m_grid_selected_index).Cells(4).Value), "", grid_seleccion.Rows(m_grid_selected_index).Cells(4).Value)
+                    precio = IIf(IsNothing(grid_seleccion.Rows(m_grid_selected_index).Cells(4).Value), 0, grid_seleccion.Rows(m_grid_selected_index).Cells(4).Value)
                     m_datos.texto(j, Nombretmp)
                     m_datos.codigo(j, codigo)
                     m_datos.numero(j, precio)
@@ -333,6 +333,10 @@ Partial Public Class frm_imprimiretiquetas
         Next
 
         e.Graphics.DrawString(" ", FontConsolas, System.Drawing.Brushes.Black, 0, YpointsProductImpar + 50)
+        FontConsolas.Dispose()
+        FontConsolasBold.Dispose()
+        FontCodigoBarras.Dispose()
+        FontCodigoBarrasBold.Dispose()
 
 
     End Sub
@@ -454,6 +458,13 @@ Partial Public Class frm_imprimiretiquetas
         Next
 
         e.Graphics.DrawString(" ", FontConsolas, System.Drawing.Brushes.Black, 0, YpointsProduct + 60)
+        FontConsolas.Dispose()
+        FontConsolasBold.Dispose()
+        FontConsolasTC.Dispose()
+        FontConsolasTCBold.Dispose()
+        FontCodigoBarras.Dispose()
+        FontCodigoBarrasBold.Dispose()
+        center.Dispose()
 
 
     End Sub
