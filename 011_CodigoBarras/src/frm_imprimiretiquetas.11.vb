@@ -405,6 +405,7 @@ Partial Public Class frm_imprimiretiquetas
             doc2.PrinterSettings.PrinterName = objImprimir.Impresora
             AddHandler doc2.PrintPage, AddressOf printDocument2_PrintPage
             doc2.Print()
+            RemoveHandler doc2.PrintPage, AddressOf printDocument2_PrintPage
             ' Clearing the Shared img affects every instance of this form, because a Shared field
             ' exists once, not once per form.
             img = Nothing
@@ -451,11 +452,11 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
 
     ''' <summary>
-    ''' Unlike the single click, a double click removes the row from both grids whichever column was
-    ''' clicked.
+    ''' Unlike the single click, a double click removes the row from both grids for any column except
+    ''' the delete column, which the single click already handles.
     ''' </summary>
     Private Sub grid_seleccion_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellDoubleClick
-        If e.RowIndex > -1 Then
+        If e.RowIndex > -1 AndAlso grid_seleccion.Columns(e.ColumnIndex).Name <> "eliminar" Then
             grid_seleccion.Rows.RemoveAt(e.RowIndex)
             grid_seleccion_2.Rows.RemoveAt(e.RowIndex)
         End If
