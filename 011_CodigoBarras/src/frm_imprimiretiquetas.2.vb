@@ -135,14 +135,19 @@ Partial Public Class frm_imprimiretiquetas
 		Dim strcon As String = Cadenas.Obtener(5247) & Application.StartupPath & Cadenas.Obtener(7489)
 		Dim cn As OleDb.OleDbConnection = New OleDb.OleDbConnection(strcon)
 		cn.Open()
-		Dim conn As ConexionBD = New ConexionBD(cn)
-		Dim DR As DataTableReader = conn.ConsultaBD_DataTableReader(Cadenas.Obtener(7520))
-		' Only the first row is read.
-		If DR.Read() Then
-			disco = CStr(DR(Cadenas.Obtener(7581)))
-			procesador = CStr(DR(Cadenas.Obtener(7592)))
-		End If
-		cn.Close()
+		Dim DR As DataTableReader = Nothing
+		Try
+			Dim conn As ConexionBD = New ConexionBD(cn)
+			DR = conn.ConsultaBD_DataTableReader(Cadenas.Obtener(7520))
+			' Only the first row is read.
+			If DR.Read() Then
+				disco = CStr(DR(Cadenas.Obtener(7581)))
+				procesador = CStr(DR(Cadenas.Obtener(7592)))
+			End If
+		Finally
+			If DR IsNot Nothing Then DR.Close()
+			cn.Close()
+		End Try
 	End Sub
 
 #End Region
