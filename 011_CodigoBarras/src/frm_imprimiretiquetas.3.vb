@@ -344,6 +344,9 @@ Partial Public Class frm_imprimiretiquetas
             End While
             Buscarproductoporcodigo()
         Else
+            While grid_productos.Rows.Count > 0
+                grid_productos.Rows.RemoveAt(0)
+            End While
             cargartodosproductos()
         End If
     End Sub
