@@ -83,7 +83,6 @@ Partial Public Class frm_imprimiretiquetas
                                     grid_productos.Rows(indice).Cells(0).Value = Nom_
                                 End If
 
-                                grid_productos.Rows(indice).Cells(0).Value = Nom_
                                 ' Column layout: 0 code or barcode, 1 description, 2 price, 3
                                 ' presentation, 4 Presen_codb, 5 product id.
                                 grid_productos.Rows(indice).Cells(1).Value = Descrip_
@@ -149,7 +148,7 @@ Partial Public Class frm_imprimiretiquetas
         ' nothing.
         If encontrado = False Then
             If dgv_buscar.Contains(Idioma.frmimprimotrodocumento(7)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(8)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(13)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(9)) Then
-                consulta = "SELECT m.cm_obs1 ,m.cm_desc,m.cm_idmaestra from tbmaestrasI As m WHERE (m.cm_nom='" + GB_REFERENCIAPRODUCTO + "') And (lTRIM(m.cm_codigo) = '" & codigo_sql & "') or (lTRIM(m.cm_extra3) = '" & codigo_sql & "') "
+                consulta = "SELECT m.cm_obs1 ,m.cm_desc,m.cm_idmaestra from tbmaestrasI As m WHERE (m.cm_nom='" + GB_REFERENCIAPRODUCTO + "') And ((lTRIM(m.cm_codigo) = '" & codigo_sql & "') or (lTRIM(m.cm_extra3) = '" & codigo_sql & "')) "
                 dr2 = cn.ConsultaBD_DataTableReader(consulta)
 
                 'Buscar por codigo de barras
@@ -188,7 +187,6 @@ Partial Public Class frm_imprimiretiquetas
                                     grid_productos.Rows(indice).Cells(0).Value = Nom_
                                 End If
 
-                                grid_productos.Rows(indice).Cells(0).Value = Nom_
                                 grid_productos.Rows(indice).Cells(1).Value = Descrip_
                                 grid_productos.Rows(indice).Cells(2).Value = Precio_
                                 grid_productos.Rows(indice).Cells(3).Value = Presen_
