@@ -92,6 +92,19 @@ Public Class CodigoBarrasTests
         Assert.Equal(3, Ctl(Of DataGridView)(f, "grid_seleccion_2").Rows.Count)
     End Sub
 
+    ' Trabajo 3: un producto sin fila en el listado de la empresa se encuentra por nombre con sus datos de producto.
+    <Fact>
+    Public Sub LaImpresionBuscaPorNombreUnProductoSinListado()
+        Ejecutar("INSERT INTO producto (pr_codigo_producto, pr_codigo_barra, pr_nombre_corto, pr_marca) VALUES (8, '8410002', 'Tuerca fina', 'Acme')")
+        Dim f As New frm_imprimiretiquetas(cn, "1", "1", Tamaño(), "es")
+        Ctl(Of TextBox)(f, "txt_nombreproducto").Text = "Tuerca"
+        Clic(f, "bt_buscarnombre")
+
+        Dim fila = Ctl(Of DataGridView)(f, "grid_productos").Rows(0)
+        Assert.Equal("Acme", fila.Cells(0).Value)
+        Assert.Equal("Tuerca fina", fila.Cells(1).Value)
+    End Sub
+
     ' Trabajo 4 (nada del programa abre el menú de ayuda, ni por él el árbol, ni el asistente): el asistente manda
     ' la pregunta al servicio de la dirección de los ajustes y muestra la respuesta.
     <Fact>

@@ -92,10 +92,13 @@ Partial Public Class frm_imprimiretiquetas
 
                 Else
 
-                    producto = dtcodigos_relacionados.Item("pr_nombre_corto")
-                    nombreproducto = dtcodigos_relacionados.Item("cj_nom_cas")
-                    marca = IIf(IsDBNull(dtcodigos_relacionados.Item("cj_mar_nombre")), "", (dtcodigos_relacionados.Item("cj_mar_nombre")))
-                    pr_grande = IIf(IsDBNull(dtcodigos_relacionados.Item("pr_descrip_grande")), "", (dtcodigos_relacionados.Item("pr_descrip_grande")))
+                    Dim dtproducto = BD.ConsultaBD_DataTableReader("SELECT * FROM producto WHERE pr_codigo_producto=" & codigobuscar)
+                    dtproducto.Read()
+                    producto = dtproducto.Item("pr_nombre_corto")
+                    nombreproducto = dtproducto.Item("pr_nombre_corto")
+                    marca = IIf(IsDBNull(dtproducto.Item("pr_marca")), "", (dtproducto.Item("pr_marca")))
+                    pr_grande = IIf(IsDBNull(dtproducto.Item("pr_descrip_grande")), "", (dtproducto.Item("pr_descrip_grande")))
+                    dtproducto.Close()
 
                     'Agrego Fila al grid del buscador
 
@@ -130,7 +133,7 @@ Partial Public Class frm_imprimiretiquetas
                 End If
                 Dim dtlistado0 = BD.ConsultaBD_DataTableReader(consulta)
                 ' Only the first listadoempresas row for the code is used. With none, the row
-                ' comes from the outer reader instead.
+                ' comes from the producto table instead.
                 If dtlistado0.Read Then
                     producto = dtlistado0.Item("pr_nombre_corto")
                     ' For any filter with a p marker the name is blanked, so column 0 shows only
@@ -172,15 +175,18 @@ Partial Public Class frm_imprimiretiquetas
                     grid_productos.Rows(n).Cells(5).Value = codigobuscar
 
                 Else
-                    producto = dtcodigos_relacionados.Item("pr_nombre_corto")
+                    Dim dtproducto = BD.ConsultaBD_DataTableReader("SELECT * FROM producto WHERE pr_codigo_producto=" & codigobuscar)
+                    dtproducto.Read()
+                    producto = dtproducto.Item("pr_nombre_corto")
                     If filtinombre.Contains("P%") Or filtinombre.Contains("p%") Or filtinombre.Contains("P") Or filtinombre.Contains("%P") Or filtinombre.Contains("%p") Or filtinombre.Contains("p") Then
                         nombreproducto = ""
                     Else
-                        nombreproducto = dtcodigos_relacionados.Item("cj_nom_cas")
+                        nombreproducto = dtproducto.Item("pr_nombre_corto")
                     End If
 
-                    marca = IIf(IsDBNull(dtcodigos_relacionados.Item("cj_mar_nombre")), "", (dtcodigos_relacionados.Item("cj_mar_nombre")))
-                    pr_grande = IIf(IsDBNull(dtcodigos_relacionados.Item("pr_descrip_grande")), "", (dtcodigos_relacionados.Item("pr_descrip_grande")))
+                    marca = IIf(IsDBNull(dtproducto.Item("pr_marca")), "", (dtproducto.Item("pr_marca")))
+                    pr_grande = IIf(IsDBNull(dtproducto.Item("pr_descrip_grande")), "", (dtproducto.Item("pr_descrip_grande")))
+                    dtproducto.Close()
 
                     'Agrego Fila al grid del buscador
 
@@ -321,8 +327,8 @@ Partial Public Class frm_imprimiretiquetas
 
             ' The cells are read by column position, so the column order written by
             ' Buscarproductopornombre must stay in step with these indexes.
-            codigoproductoseleccionado = grid_productos.Rows(filagrid).Cells(0).Value.ToString()
-            nombreproductoseleccionado = grid_productos.Rows(filagrid).Cells(2).Value.ToString()
+            codigoproductoseleccionado = grid_productos.Rows(filagrid).Cells(5).Value.ToString()
+            nombreproductoseleccionado = grid_productos.Rows(filagrid).Cells(1).Value.ToString()
             precioproductoseleccionado = grid_productos.Rows(filagrid).Cells(3).Value.ToString()
             Indice_Grid_Producto = filagrid
             lb_nombreproducto.Text = grid_productos.Rows(filagrid).Cells(1).Value.ToString()
