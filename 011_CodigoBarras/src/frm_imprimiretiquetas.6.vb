@@ -137,8 +137,8 @@ Partial Public Class frm_imprimiretiquetas
             End If
             Dim ALTELIN As Boolean = False
 
-            If IsDBNull(DT("PRIREFEN")) = False Then
-                If DT("PRIREFEN") = "1" Then
+            If IsDBNull(DT("ALTELIN")) = False Then
+                If DT("ALTELIN") = "1" Then
                     ALTELIN = True
                 End If
             End If
