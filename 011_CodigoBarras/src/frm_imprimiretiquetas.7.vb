@@ -190,6 +190,7 @@ Partial Public Class frm_imprimiretiquetas
         Dim tam_fuente_codigo As Single = 22
         Dim empezar As Integer = 1
         empezar = CInt(Val(txt_empezar.Text))
+        If empezar < 1 Then empezar = 1
         ' Every layout setting is scaled by the same factor 3.78 and rounded to an integer, so a
         ' setting of 10 becomes 38.
         margen_d = CInt(etiquetas.D * 3.78)
@@ -238,10 +239,10 @@ Partial Public Class frm_imprimiretiquetas
         ' Positions before the chosen start count toward the total. For example, 10 labels started
         ' at position 4 fill 13 positions, and the first 3 are empty.
         total_etiquetas = total_cantidad + empezar - 1
-        cont_codigos = 0
-        cont_nombres = 0
-        cont_tallas = 0
-        posicion = 0
+        cont_codigos = m_Etiquetas_impresas
+        cont_nombres = m_Etiquetas_impresas
+        cont_tallas = m_Etiquetas_impresas
+        posicion = m_Etiquetas_impresas
         fila = 0
         filas = 0
         filas = etiquetas.Filas
@@ -262,7 +263,7 @@ Partial Public Class frm_imprimiretiquetas
                     If indice_fila < 0 Then
                         nombre = ""
                     Else
-                        nombre = CStr(grid_seleccion_2.Rows(indice_fila).Cells(1).Value)
+                        nombre = CStr(IIf(IsNothing(grid_seleccion_2.Rows(indice_fila).Cells(1).Value), "", grid_seleccion_2.Rows(indice_fila).Cells(1).Value))
                     End If
                     If cont_nombres < total_etiquetas Then
                         If etiquetas.Nombre Then
@@ -365,9 +366,9 @@ Partial Public Class frm_imprimiretiquetas
                     posicion += 1
                 Next
             Else
-                ' With prices hidden, the counter rises by one for the whole row, not once per
-                ' column.
-                m_Etiquetas_impresas += 1
+                ' With prices hidden, the counter rises once for each position of the row that is
+                ' below the total.
+                m_Etiquetas_impresas = Math.Min(inicio_fila + columnas, total_etiquetas)
             End If
             posicion = inicio_fila
             pos_y += 20
@@ -430,6 +431,12 @@ Partial Public Class frm_imprimiretiquetas
         Else
             e.HasMorePages = False
         End If
+        fuente.Dispose()
+        fuente_pequena.Dispose()
+        fuente_pequena_negrita.Dispose()
+        fuente_negrita.Dispose()
+        fuente_codigo.Dispose()
+        fuente_codigo_negrita.Dispose()
     End Sub
 
 End Class
