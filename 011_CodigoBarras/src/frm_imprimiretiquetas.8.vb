@@ -27,9 +27,9 @@ Partial Public Class frm_imprimiretiquetas
         Dim ajusteY_nombre As Single = 8
         Dim ajusteY_codigobarras As Single = 17
         Dim pos_inicial As Integer = 1
-        ' Val gives 0 for empty or non-numeric text. With pos_inicial 0, slot m reads row m + 1
-        ' and pagActual is one less than the total.
-        pos_inicial = CInt(Val(txt_empezar.Text))
+        ' Val gives 0 for empty or non-numeric text, so anything below 1 falls back to the first
+        ' position.
+        pos_inicial = Math.Max(1, CInt(Val(txt_empezar.Text)))
 
         ' Each etiq measure is multiplied by 3.78 and rounded, so 5 becomes 19 and 210 becomes
         ' 794.
@@ -96,7 +96,7 @@ Partial Public Class frm_imprimiretiquetas
         j = 0
         k = 0
         l = 0
-        m = 0
+        m = cc
 
         Dim x As Integer = 0
         Dim numero_etiqueta As Double = 0
@@ -241,8 +241,8 @@ Partial Public Class frm_imprimiretiquetas
             Else
 
                 ' Without the price pass cc must still move, or the while loop would not end. Here
-                ' it rises once per row instead of once per label.
-                cc = cc + 1
+                ' it rises by one row of labels at a time.
+                cc = cc + columnas
             End If
 
             m = valoractual
@@ -313,6 +313,7 @@ Partial Public Class frm_imprimiretiquetas
             m = valoractual + columnas
             i = 1
             x = x + 1
+            formatoCadena.Dispose()
 
         End While
 
@@ -321,6 +322,12 @@ Partial Public Class frm_imprimiretiquetas
         Else
             e.HasMorePages = False
         End If
+        fuente.Dispose()
+        fuenteminima.Dispose()
+        fuenteminima_bold.Dispose()
+        fuente_bold.Dispose()
+        fuentecodigo.Dispose()
+        fuentecodigo_bold.Dispose()
     End Sub
 
 
