@@ -197,19 +197,19 @@ Partial Class frm_imprimiretiquetas
 
         Dim sas As Object
 
-        If (UBound(Split(secuencia, ";")) > 0) Then
+        If (UBound(Split(secuencia, ";")) >= 0) Then
             dosele_1 = Split(secuencia, ";")(0)
         End If
 
-        If (UBound(Split(secuencia, ";")) > 1) Then
+        If (UBound(Split(secuencia, ";")) >= 1) Then
             dosele_2 = Split(secuencia, ";")(1)
         End If
 
-        If (UBound(Split(secuencia, ";")) > 2) Then
+        If (UBound(Split(secuencia, ";")) >= 2) Then
             dosele_3 = Split(secuencia, ";")(2)
         End If
 
-        If (UBound(Split(secuencia, ";")) > 3) Then
+        If (UBound(Split(secuencia, ";")) >= 3) Then
             dosele_4 = Split(secuencia, ";")(3)
         End If
 
@@ -246,7 +246,7 @@ Partial Class frm_imprimiretiquetas
 
         ' This is the position on the sheet for the first label, counted from 1. Val reads a
         ' leading number and gives 0 for empty or non-numeric text.
-        contador_imprimir_numero_unidades = CInt(Val(txt_empezar.Text))
+        contador_imprimir_numero_unidades = Math.Max(1, CInt(Val(txt_empezar.Text)))
 
         'datos en pixeles.
         margen_x = Records.D * 3.78
@@ -299,7 +299,7 @@ Partial Class frm_imprimiretiquetas
         Dim fuente_Gde_negrita As New Font("C39HrP24DhTt", tamaño_descripcion, FontStyle.Bold)
 
         'obtenemos el alto de la fuente
-        y_pos = fuente.GetHeight(e.Graphics)
+        y_pos += fuente.GetHeight(e.Graphics)
 
         Dim descripcion_alternativa As String = ""
         Dim codBarras As String = ""
@@ -326,7 +326,7 @@ Partial Class frm_imprimiretiquetas
         contador_cod_impresos = 0
         contador_productos_impresos = 0
         contador_alt_impresos = 0
-        contador_pos_grid_ett = 0
+        contador_pos_grid_ett = Me.contador_articulos
         contFila = 0
         filasPorPagina = 0
         filasPorPagina = 12
@@ -474,7 +474,7 @@ Partial Class frm_imprimiretiquetas
                     contador_pos_grid_ett += 1
                 Next
             Else
-                Me.contador_articulos += 1
+                Me.contador_articulos += numColumnas
             End If
 
             contador_pos_grid_ett = posicion_inicio_fila
