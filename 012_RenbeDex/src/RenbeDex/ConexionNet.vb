@@ -6,6 +6,7 @@ Public Class ConexionNet
     Public Property _conexion As OleDbConnection
     Private separadorDecimal As String
     Private esSqlServer As Boolean = False
+    Private grabacionFallida As Boolean = False
 
     Public Sub New(Conexion As OleDbConnection)
         _conexion = Conexion 'Tomamos la cadena de conexión
@@ -102,6 +103,7 @@ Public Class ConexionNet
             cmConsultaBD = New OleDbCommand(consulta, _conexion)
             drResultados = cmConsultaBD.ExecuteReader()
         Catch oledbEx As OleDbException
+            MsgBox(oledbEx.ToString)
         Catch ex As Exception
             Dim msg As MsgBoxResult = MsgBox(ex.ToString)
         End Try
@@ -133,8 +135,11 @@ Public Class ConexionNet
         Catch oledbEx As OleDbException
             If esSqlServer Then
                 MsgBox(GetString(6093) & consulta & GetString(6138) & oledbEx.ToString & GetString(6181) & oledbEx.ErrorCode, MsgBoxStyle.Information, GetString(6208))
+            Else
+                MsgBox(oledbEx.ToString)
             End If
         Catch ex As Exception
+            MsgBox(ex.ToString)
         End Try
 
         Return dtrResultados
@@ -156,6 +161,7 @@ Public Class ConexionNet
             dtResultados = New DataTable
             da.Fill(dtResultados)
         Catch oledbEx As OleDbException
+            MsgBox(oledbEx.ToString)
         Catch ex As Exception
 
         End Try
@@ -175,11 +181,15 @@ Public Class ConexionNet
 
         Dim cmConsultaBD As New OleDbCommand
 
+        grabacionFallida = False
         Try
             cmConsultaBD = New OleDbCommand(consulta, _conexion)
             numRegAfectados = cmConsultaBD.ExecuteNonQuery()
         Catch oledbEx As OleDbException
+            grabacionFallida = True
+            MsgBox(oledbEx.ToString)
         Catch ex As Exception
+            grabacionFallida = True
             MsgBox(ex.ToString)
         End Try
 
@@ -237,7 +247,7 @@ Public Class ConexionNet
             consulta = GetString(6277) & Tabla & GetString(4205) & cadenaValores & GetString(6302) & insert
             GrabacionBD(consulta)
 
-            If Migracion = True Then
+            If Migracion = True And Not grabacionFallida Then
                 RegistrarMigracion(consulta, tienda)
             End If
         End If
@@ -327,7 +337,7 @@ Public Class ConexionNet
 
         numRegAfec = GrabacionBD(update)
 
-        If Migracion Then
+        If Migracion And Not grabacionFallida Then
             RegistrarMigracion(update, tienda)
         End If
         Return numRegAfec
@@ -344,7 +354,7 @@ Public Class ConexionNet
         End If
         GrabacionBD(delete)
 
-        If Migracion Then
+        If Migracion And Not grabacionFallida Then
             RegistrarMigracion(delete, tienda)
         End If
     End Sub
@@ -583,7 +593,7 @@ Public Class ConexionNet
 
         drResultados = ConsultaBD_DataTableReader(Cadena)
 
-        If drResultados.Read Then
+        If drResultados IsNot Nothing AndAlso drResultados.Read Then
             'La primera condición
             ValorTXT = ObtenerValorCampo(cadenaValores, campoCondicion)
             On Error Resume Next
@@ -594,7 +604,7 @@ Public Class ConexionNet
                 Exito = True
             End If
 
-            If Err IsNot Nothing Then
+            If Err.Number <> 0 Then
                 If Trim(UCase(drResultados(0))) <> Trim(ValorTXT) Then
                     columnaCondicion = drResultados(0)
                     cantidadAnterior = ValorTXT
@@ -612,7 +622,7 @@ Public Class ConexionNet
                     cantidadSiguiente = ValorTXT
                     Exito = True
                 End If
-                If Err IsNot Nothing Then
+                If Err.Number <> 0 Then
                     If Trim(UCase(drResultados(1))) <> Trim(ValorTXT) Then
                         columnaValor = drResultados(1)
                         cantidadSiguiente = ValorTXT
@@ -631,7 +641,7 @@ Public Class ConexionNet
                     importeSiguiente = ValorTXT
                     Exito = True
                 End If
-                If Err IsNot Nothing Then
+                If Err.Number <> 0 Then
                     If Trim(UCase(drResultados(2))) <> Trim(ObtenerValorCampo(cadenaValores, campoImporte)) Then
                         importeAnterior = drResultados(2)
                         importeSiguiente = ValorTXT
@@ -656,7 +666,7 @@ Public Class ConexionNet
         Dim ValorTXT As String = ""
         i = 0
         If UBound(vecSoloCampos) > 0 Then
-            While i < UBound(vecSoloCampos) And Not Exito
+            While i <= UBound(vecSoloCampos) And Not Exito
                 If Trim(UCase(Split(vecSoloCampos(i), GetString(6246))(0))) = UCase(campo) Then
                     ValorTXT = UCase(Split(vecSoloCampos(i), GetString(6246))(1))
                     ValorTXT = Trim(ValorTXT)
@@ -694,9 +704,9 @@ Public Class ConexionNet
         RutaSitioSQL = RutaSitioSQL
         idfile = FreeFile()
         If tienda = GetString(7445) Then
-            Queryfile = Dir(RutaSitioSQL & GetString(7462))
+            Queryfile = RutaSitioSQL & GetString(7462)
         Else
-            Queryfile = Dir(RutaSitioSQL & GetString(7495))
+            Queryfile = RutaSitioSQL & GetString(7495)
         End If
 
         Dim sw As New System.IO.StreamWriter(Queryfile, True)
