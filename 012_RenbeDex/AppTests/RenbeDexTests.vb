@@ -59,4 +59,28 @@ Public Class RenbeDexTests
         Assert.Equal("DESCUENTO EN  FRANJA", titulo)
         Assert.True(CBool(Leer(c, "SELECT Imagen_Mostrada FROM Cod_PromocionColaborador WHERE Id_Promocion = 7")))
     End Sub
+
+    <Fact>
+    Public Sub SalirMientrasSeAbreElAvisoDeActualizacionLoCierra()
+        Dim c = NuevaBase()
+        Dim pulsado As Boolean = False, atascado As Boolean = False
+        Dim reloj As New Timer With {.Interval = 10}
+        Dim inicio As Date = Date.Now
+        AddHandler reloj.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of frmActualizacion)().FirstOrDefault()
+                                   If f Is Nothing Then Return
+                                   If Not pulsado AndAlso f.Height > 50 Then
+                                       pulsado = True
+                                       f.cmdSalir.PerformClick()
+                                   ElseIf (Date.Now - inicio).TotalSeconds > 8 Then
+                                       atascado = True
+                                       f.DialogResult = DialogResult.Cancel
+                                   End If
+                               End Sub
+        reloj.Start()
+        Call New ComprobarActualizacion(c, "DISCO", "PROC").MostrarActualizcion(Point.Empty, Size.Empty)
+        reloj.Stop()
+        Assert.True(pulsado)
+        Assert.False(atascado)
+    End Sub
 End Class

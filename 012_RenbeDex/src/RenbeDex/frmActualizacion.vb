@@ -145,6 +145,7 @@ Public Class frmActualizacion
 
 
     Private Sub cmdSalir_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
+        tmrAbrir.Enabled = False
         tmrCerrar.Enabled = True
     End Sub
 
