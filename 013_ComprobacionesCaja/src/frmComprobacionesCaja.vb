@@ -55,6 +55,7 @@ Public Class frmComprobacionesCaja
         ObtenerDisco_Procesador(Raiz, cCarpetaProc)
 
         AbroConexion_conSeleccionRuta()
+        If miConexion Is Nothing Then Throw New InvalidOperationException("No database file was opened.")
         ConAux = New ConexionBD(miConexion)
         MiRedim = New Utilidades.Redimensionar(miConexion, Raiz, cCarpetaProc)
         MiColor = New Utilidades.Colorear(miConexion, Raiz, cCarpetaProc, Reflection.Assembly.GetExecutingAssembly.GetName.Name & StringResources.ReadString(1557) & Me.GetType.ToString)
@@ -258,7 +259,7 @@ Public Class frmComprobacionesCaja
 
     ''' <summary>
     ''' If the dialog is cancelled or the path is too short, miConexion stays unassigned. An error
-    ''' while opening is swallowed, and the connection object is kept but remains closed.
+    ''' while opening is shown to the user, and miConexion is left unassigned.
     ''' </summary>
     Private Sub AbroConexion_conSeleccionRuta()
 
@@ -285,7 +286,8 @@ Public Class frmComprobacionesCaja
                     Try
                         miConexion.Open()
                     Catch ex As Exception
-
+                        miConexion = Nothing
+                        Throw
                     End Try
 
                 End If
