@@ -15,6 +15,7 @@ Public Class frmPrincipal
     Dim cmsi_Procesador As String
     Dim cmsi_Ancho As Double
     Dim cmsi_Alto As Double
+    Dim cmsi_Maximizado As Boolean
     Dim cmsi_Idioma As String
     Dim cmsi_DiscoProcesador As String
     Dim cmsi_NombreBD As String
@@ -218,11 +219,12 @@ Public Class frmPrincipal
                     cmsi_con = New System.Data.OleDb.OleDbConnection(cadenaConexion)
 
                     Try
-                        ' An open failure is caught with no message, which leaves cmsi_con
-                        ' assigned but closed.
+                        ' An open failure is passed to the outer handler, which shows the message;
+                        ' cmsi_con stays assigned but closed.
                         cmsi_con.Open()
 
                     Catch ex As Exception
+                        Throw
 
 
                     End Try
@@ -295,8 +297,25 @@ Public Class frmPrincipal
 
     Private Sub frmPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
-        ' Maximizing does not raise ResizeBegin or ResizeEnd, so that case is handled here.
+        ' Maximizing and restoring do not raise ResizeBegin or ResizeEnd, so those cases are handled here.
         If Me.WindowState = FormWindowState.Maximized Then
+            cmsi_Maximizado = True
+
+            Dim anchoActual As Double = Me.Width
+            Dim altoActual As Double = Me.Height
+
+            Me.Width = cmsi_Ancho
+            Me.Height = cmsi_Alto
+
+            cmsi_Redimensionar.CambiarTamaño(Me, cmsi_Ancho, _
+                                             cmsi_Alto, _
+       anchoActual, altoActual, _
+       True)
+
+            cmsi_Ancho = Me.Width
+            cmsi_Alto = Me.Height
+        ElseIf Me.WindowState = FormWindowState.Normal AndAlso cmsi_Maximizado Then
+            cmsi_Maximizado = False
 
             Dim anchoActual As Double = Me.Width
             Dim altoActual As Double = Me.Height
@@ -324,6 +343,7 @@ Public Class frmPrincipal
         Dim conUtilidades As OleDb.OleDbConnection = New OleDb.OleDbConnection(cadenaConexion)
 
         conUtilidades.Open()
+        Try
 
         'obtenemos el disco duro de la bd de Utilidades.
         Dim _conexion As New Utilidades.ConexionBD(conUtilidades)
@@ -341,7 +361,9 @@ Public Class frmPrincipal
             procesador = _reader("CodProc")
         End If
 
-        conUtilidades.Close()
+        Finally
+            conUtilidades.Close()
+        End Try
 
     End Sub
 End Class
