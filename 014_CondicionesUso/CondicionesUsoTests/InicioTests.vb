@@ -37,4 +37,16 @@ Public Class InicioTests
         Assert.Null(Inicio.Programa.AbrirParte("NoExiste", Nothing))
     End Sub
 
+    <Fact>
+    Public Sub PrincipalTPV_ElBotonSalirCabeEnSuContenedor()
+        Using conexion = BaseDatosNueva()
+            Dim formulario As Form = Inicio.Programa.AbrirParte("CondicionesUsoTPV", conexion)
+            formulario.Show()
+            Application.DoEvents()
+            Dim salir = formulario.Controls.Find("cmd_Salir", True)(0)
+            Assert.True(salir.Parent.ClientRectangle.Contains(salir.Bounds))
+            formulario.Close()
+        End Using
+    End Sub
+
 End Class

@@ -229,7 +229,6 @@ Partial Class frmPrincipalTPV
         '
         Me.SeparacionH2.BackColor = System.Drawing.Color.Gray
         Me.SeparacionH2.Controls.Add(Me.lblDll)
-        Me.SeparacionH2.Controls.Add(Me.cmd_Salir)
         Me.SeparacionH2.Location = New System.Drawing.Point(779, 37)
         Me.SeparacionH2.Name = "SeparacionH2"
         Me.SeparacionH2.Size = New System.Drawing.Size(2, 422)
@@ -303,6 +302,7 @@ Partial Class frmPrincipalTPV
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(796, 496)
+        Me.Controls.Add(Me.cmd_Salir)
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.SeparacionH2)
         Me.Controls.Add(Me.SeparacionH1)
