@@ -62,17 +62,20 @@ Public Class frmPrincipalTPV
         Dim conex As OleDbConnection
         conex = New OleDbConnection(strConn)
         conex.Open()
-        Dim consulta As String
-        Dim conexionBD As New ConexionBD(conex)
-        consulta = "SELECT * FROM Config"
-        Dim dtrConfig As DataTableReader
-        dtrConfig = conexionBD.ConsultaBD_DataTableReader(consulta)
-        ' Only the first Config row is used; with no rows both values stay empty.
-        If dtrConfig.Read Then
-            disco = dtrConfig("Disco")
-            procesador = dtrConfig("Procesador")
-        End If
-        conex.Close()
+        Try
+            Dim consulta As String
+            Dim conexionBD As New ConexionBD(conex)
+            consulta = "SELECT * FROM Config"
+            Dim dtrConfig As DataTableReader
+            dtrConfig = conexionBD.ConsultaBD_DataTableReader(consulta)
+            ' Only the first Config row is used; with no rows both values stay empty.
+            If dtrConfig.Read Then
+                disco = dtrConfig("Disco")
+                procesador = dtrConfig("Procesador")
+            End If
+        Finally
+            conex.Close()
+        End Try
     End Sub
 #End Region
 
@@ -137,10 +140,13 @@ Public Class frmPrincipalTPV
                 strFileNameAux = openFD.FileName
                 If strFileNameAux.Length > 0 Then
                     cadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Persist Security Info=False;Data Source=" & strFileNameAux
-                    conexion = New OleDbConnection(cadenaConexion)
+                    Dim nuevaConexion As New OleDbConnection(cadenaConexion)
                     Try
-                        conexion.Open()
+                        nuevaConexion.Open()
+                        conexion = nuevaConexion
                     Catch ex As Exception
+                        nuevaConexion.Dispose()
+                        Throw
                     End Try
                 End If
 
