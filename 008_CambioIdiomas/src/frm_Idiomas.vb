@@ -16,6 +16,7 @@ Public Class frm_Idiomas
     Private procUsuario As String
     Private anchoVentana As Double
     Private altoVentana As Double
+    Private estadoVentanaPrevio As FormWindowState = FormWindowState.Normal
     Private DB_Usuario As String
     Private DB_Predeterminada As String
     Private nombreBD As String
@@ -183,11 +184,14 @@ Public Class frm_Idiomas
     End Sub
 
     ''' <summary>
-    ''' Maximizing raises no ResizeBegin or ResizeEnd, so it is handled here. The form goes back to
-    ''' the last stored size, and that size and the maximized size are passed to CambiarTamaño.
+    ''' Maximizing, and restoring from maximized, raise no ResizeBegin or ResizeEnd, so they are
+    ''' handled here. The form goes back to the last stored size, and that size and the new size are
+    ''' passed to CambiarTamaño.
     ''' </summary>
     Private Sub Form_idioma_Resizeo(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim estadoPrevio As FormWindowState = estadoVentanaPrevio
+        estadoVentanaPrevio = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
             Dim anchoAux As Double = Me.Width
             Dim altoAux As Double = Me.Height
             Me.Width = CInt(anchoVentana)
@@ -198,7 +202,8 @@ Public Class frm_Idiomas
         End If
     End Sub
     Private Sub Form_idioma_Reducir(ByVal sender As Object, ByVal e As EventArgs) Handles fr_Zoom1.Click
-        clase_Redimensionar.ReducirResolucion(Me)
+        ' From maximized, Form_idioma_Resizeo scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else clase_Redimensionar.ReducirResolucion(Me)
     End Sub
 
     Private Sub fr_Zoom1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles fr_Zoom1.MouseMove
