@@ -140,17 +140,20 @@ Public Class frmAviso
         Dim conexion2 As OleDbConnection
         conexion2 = New OleDbConnection(path)
         conexion2.Open()
-        Dim bd As ConexionBD
-        bd = New ConexionBD(conexion2)
-        Dim dtr As DataTableReader
-        dtr = bd.ConsultaBD_DataTableReader("select disco,proc from Configuracion")
+        Try
+            Dim bd As ConexionBD
+            bd = New ConexionBD(conexion2)
+            Dim dtr As DataTableReader
+            dtr = bd.ConsultaBD_DataTableReader("select disco,proc from Configuracion")
 
-        ' If Configuracion has no rows, disco and proc stay empty.
-        If dtr.Read Then
-            disco = dtr.Item("disco")
-            proc = dtr.Item("proc")
-        End If
-        conexion2.Close()
+            ' If Configuracion has no rows, disco and proc stay empty.
+            If dtr.Read Then
+                disco = dtr.Item("disco")
+                proc = dtr.Item("proc")
+            End If
+        Finally
+            conexion2.Close()
+        End Try
     End Sub
     Private Sub inicializarConexion()
 
