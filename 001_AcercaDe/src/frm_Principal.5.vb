@@ -56,14 +56,17 @@ Partial Public Class frm_Principal
 
         Dim conBD As New OleDbConnection(CADENAOLEDB & Application.StartupPath & DATABASE)
         conBD.Open()
-        Dim cBD As New ConexionBD(conBD)
+        Try
+            Dim cBD As New ConexionBD(conBD)
 
-        Dim dr As DataTableReader = cBD.ConsultaBD_DataTableReader("Select * from Parametro ")
-        If dr.Read Then
-            disco = dr.Item("disco")
-            procesador = dr.Item("procesador")
-        End If
-        conBD.Close()
+            Dim dr As DataTableReader = cBD.ConsultaBD_DataTableReader("Select * from Parametro ")
+            If dr.Read Then
+                disco = dr.Item("disco")
+                procesador = dr.Item("procesador")
+            End If
+        Finally
+            conBD.Close()
+        End Try
     End Sub
 
     Private Sub CargarConexiones()
