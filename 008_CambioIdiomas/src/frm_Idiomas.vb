@@ -130,15 +130,17 @@ Public Class frm_Idiomas
         Dim cnUsuarios As OleDb.OleDbConnection
         cnUsuarios = New OleDb.OleDbConnection(cadenaConexion)
         cnUsuarios.Open()
-
-        Dim conexionUsuarios As ConexionBD
-        conexionUsuarios = New ConexionBD(cnUsuarios)
-        Dim MiData As DataTableReader = conexionUsuarios.ConsultaBD_DataTableReader("Select * from Parametros")
-        If MiData.Read Then
-            disco = CStr(MiData("DiscoSecundario"))
-            procesador = CStr(MiData("Procesador"))
-        End If
-        cnUsuarios.Close()
+        Try
+            Dim conexionUsuarios As ConexionBD
+            conexionUsuarios = New ConexionBD(cnUsuarios)
+            Dim MiData As DataTableReader = conexionUsuarios.ConsultaBD_DataTableReader("Select * from Parametros")
+            If MiData.Read Then
+                disco = CStr(MiData("DiscoSecundario"))
+                procesador = CStr(MiData("Procesador"))
+            End If
+        Finally
+            cnUsuarios.Close()
+        End Try
     End Sub
     Public Sub AbroConexionInformes()
         ''En esta ruta se encuentra la base de datos.
