@@ -169,14 +169,16 @@ Partial Public Class frmTestimonio
         Dim ConexionBaseDatosOle As String = My.Resources.ResourceManager.GetString("conexionreportes")
         Dim conexionAux As OleDbConnection = New OleDbConnection(ConexionBaseDatosOle)
         conexionAux.Open()
-
-        Dim bd As New ConexionBD(conexionAux)
-        Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT TOP 1 Disco,Procesador FROM Empresas")
-        If rs.Read Then
-            disco = rs.Item("Disco")
-            procesador = rs.Item("Procesador")
-        End If
-        conexionAux.Close()
+        Try
+            Dim bd As New ConexionBD(conexionAux)
+            Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT TOP 1 Disco,Procesador FROM Empresas")
+            If rs.Read Then
+                disco = rs.Item("Disco")
+                procesador = rs.Item("Procesador")
+            End If
+        Finally
+            conexionAux.Close()
+        End Try
     End Sub
 
 #Region "Eventos Iniciales y Componentes"
