@@ -117,11 +117,11 @@ Partial Public Class frm_VenderBono
                 End If
                 If Miregistro.Item(StringTable.GetString(5707)) = StringTable.GetString(5730) Then
                     _localMode = ResourceBlob.ReadInt32(7024) <> 0
-                    _currentUser = Miregistro.Item(StringTable.GetString(5733))
+                    _currentUser = Miregistro.Item(StringTable.GetString(5733)) & ""
                 End If
                 If Miregistro.Item(StringTable.GetString(5707)) = StringTable.GetString(5758) Then
                     _localMode = ResourceBlob.ReadInt32(7032) <> 0
-                    _currentUser = Miregistro.Item(StringTable.GetString(5733))
+                    _currentUser = Miregistro.Item(StringTable.GetString(5733)) & ""
                 End If
             End If
         End If
