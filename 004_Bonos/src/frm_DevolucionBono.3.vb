@@ -25,11 +25,11 @@ Partial Public Class frm_DevolucionBono
                 ' last check that matches, and one matching neither keeps the defaults.
                 If TbReCli("NomberFa") = Configuration.Empresa Then
                     _isActive = True
-                    _localReference = TbReCli("cNomberLi")
+                    _localReference = TbReCli("cNomberLi") & ""
                 End If
                 If TbReCli("NomberFa") = Funciones.TxaEmpresa Then
                     _isActive = True
-                    _localReference = TbReCli("cNomberLi")
+                    _localReference = TbReCli("cNomberLi") & ""
                 End If
             End If
         End If
