@@ -183,11 +183,11 @@ Public Class frm_EliminacionBono
                 End If
                 If readerConsSql!NumeroRelacionadoBono = "0" Then
                     MirarModificacionesIdioma = True
-                    cFacturaConsecutiva = CStr(readerConsSql!NumFactura)
+                    cFacturaConsecutiva = readerConsSql!NumFactura & ""
                 End If
                 If readerConsSql!NumeroRelacionadoBono = "2" Then
                     MirarModificacionesIdioma = True
-                    cFacturaConsecutiva = CStr(readerConsSql!NumFactura)
+                    cFacturaConsecutiva = readerConsSql!NumFactura & ""
                 End If
             End If
         End If
