@@ -3,6 +3,7 @@ Imports Utilidades
 Imports App.AppServices.FormLayout
 Partial Public Class frm_AltaBono
     Inherits System.Windows.Forms.Form
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
 
     Private Sub frm_AltaBono_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
         ' Record the size at the start of a drag so ResizeEnd can pass both the old and the new
@@ -29,9 +30,11 @@ Partial Public Class frm_AltaBono
     End Sub
     Private Sub frm_AltaBono_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim vFormAncho, vFormAlto As Double
-        ' ResizeBegin and ResizeEnd are not raised when the form is maximised, so that case is
-        ' handled here with the same old-size and new-size steps.
-        If Me.WindowState = FormWindowState.Maximized Then
+        ' ResizeBegin and ResizeEnd are not raised when the form is maximised or restored from
+        ' maximised, so those cases are handled here with the same old-size and new-size steps.
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             vFormAncho = Me.Width
             vFormAlto = Me.Height
             Me.Width = _amountValue
@@ -44,6 +47,8 @@ Partial Public Class frm_AltaBono
 
     End Sub
     Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+        ' ReducirResolucion rescales the restore itself, so Resize must not rescale it again.
+        EstadoAnterior = FormWindowState.Normal
         ReducirResolucion(Me)
     End Sub
     Private Sub fr_Zoom1_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom1.MouseMove
