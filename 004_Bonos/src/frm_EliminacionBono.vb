@@ -11,6 +11,7 @@ Public Class frm_EliminacionBono
     'calculos para el tamaño del formulario
     Dim ScaleWidth As Double
     Dim ScaleHeight As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
 
     Dim GestionVentas As Caja.Venta
     Dim lblServicio_bono_facturado As Integer = 0
@@ -86,10 +87,13 @@ Public Class frm_EliminacionBono
     End Sub
 
     ''' <summary>
-    ''' Maximizing does not raise ResizeBegin or ResizeEnd, so it is scaled here from the last base.
+    ''' Maximizing and restoring from maximized do not raise ResizeBegin or ResizeEnd, so they are
+    ''' scaled here from the last base.
     ''' </summary>
     Private Sub frm_EliminacionBono_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim anchoActual As Double = Me.Width
             Dim altoActual As Double = Me.Height
             Me.Width = CInt(ScaleWidth)
@@ -101,6 +105,8 @@ Public Class frm_EliminacionBono
     End Sub
 
     Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+        ' ReducirResolucion rescales the restore itself, so Resize must not rescale it again.
+        EstadoAnterior = FormWindowState.Normal
         AppServices.FormLayout.ReducirResolucion(Me)
     End Sub
 
