@@ -200,7 +200,6 @@ Partial Public Class frm_Principal
         Else
             If txtNomRaza.Text = "AutoIncremento" Then txtNomRaza.Text = ""
             If txtNomRaza.Text <> "" Then sqlCmd &= " AND (nombre_raza COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomRaza.Text) & "%') "
-            sqlCmd &= ")"
         End If
 
         BuscarResultados(sqlCmd, "")
@@ -214,7 +213,6 @@ Partial Public Class frm_Principal
         Else
             If txtNomFormaPago.Text = "AutoIncremento" Then txtNomFormaPago.Text = ""
             If txtNomFormaPago.Text <> "" Then sqlCmd &= " AND (forma_pago COLLATE SQL_Latin1_General_CP1_CI_AI LIKE '%" & EscaparSql(txtNomFormaPago.Text) & "%') "
-            sqlCmd &= ")"
         End If
 
         BuscarResultados(sqlCmd, "")
