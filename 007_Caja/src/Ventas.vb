@@ -161,6 +161,7 @@ Partial Public Class Venta
         If reader.Read Then
             valorDeuda = IIf(IsDBNull(reader!deuda), 0, reader!deuda)
         End If
+        reader.Close()
 
         ' Payments are subtracted only when there is some debt, so a customer with no debt
         ' never ends up with a negative value.
@@ -171,6 +172,7 @@ Partial Public Class Venta
 
                 valorDeuda -= abonos
             End If
+            reader.Close()
         End If
 
         If valorDeuda > 0 Then
