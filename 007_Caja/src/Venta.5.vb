@@ -61,6 +61,7 @@ Partial Public Class Venta
                     ' All matching inventory descriptions are joined with no separator.
                     Des &= Reader2("descripcion")
                 End While
+                Reader2.Close()
                 'Trata de ver si es un articulo que NO se vende a granel
                 Consulta2 = "SELECT Contenido FROM articulos WHERE UPPER(Clave)=LEFT('" & Replace(Replace(Reader("Clave_Servicio").ToString(), "\", "\\"), "'", "''") & "',length(Clave)) AND ArticulosId=" & Reader("ArticulosId")
                 Dim Substr As String = ""
@@ -70,6 +71,7 @@ Partial Public Class Venta
                     ' match, Substr stays empty.
                     Substr = Mid(Reader2("Contenido"), 1, 50)
                 End While
+                Reader2.Close()
                 Des &= "  " & Substr
                 ' Drops the first four characters when the text is longer than five. For example,
                 ' "ABCDEFG" (length 7) becomes Mid(Des, 5, 3) = "EFG". Des always ends with two
