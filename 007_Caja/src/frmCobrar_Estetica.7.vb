@@ -118,7 +118,7 @@ Partial Public Class frmCobrar_Estetica
             ' The dialog fills the form area right of the vertical separator and below the
             ' horizontal one.
             Dim PosInicio As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-            Dim SizeDeseado As New Size(Me.Width - PosInicio.X, Me.Height - fr_SeparacionH1.Height)
+            Dim SizeDeseado As New Size(Me.Width - (PosInicio.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
             Dim bCliente As New frmSelClienteFactura(PosInicio, SizeDeseado, _employee)
 
             If (bCliente.ShowDialog = DialogResult.OK) Then
