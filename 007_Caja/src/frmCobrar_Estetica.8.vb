@@ -17,7 +17,7 @@ Partial Public Class frmCobrar_Estetica
                 ' For example, with Left=0, Top=0, separator at 600 and 4 wide, and a header 80
                 ' high, this gives (604, 80).
                 Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-                Dim tamaño As New Size(Me.Width - posicion.X + 16, Me.Height - fr_SeparacionH1.Height)
+                Dim tamaño As New Size(Me.Width - (posicion.X - Me.Left) + 16, Me.Height - fr_SeparacionH1.Height)
                 Dim verifactu As String
                 Dim _BuscarClientes As New Buscar.Clientes
                 verifactu = _BuscarClientes.Buscar(Connection)
@@ -87,7 +87,7 @@ Partial Public Class frmCobrar_Estetica
             If _cachedCustomer Is Nothing Then
                 Dim miconexion As New FacturacionElectronicaPV.ConexionNet(Database._conexion)
                 Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-                Dim tamaño As New Size(Me.Width - posicion.X + 16, Me.Height - fr_SeparacionH1.Height)
+                Dim tamaño As New Size(Me.Width - (posicion.X - Me.Left) + 16, Me.Height - fr_SeparacionH1.Height)
                 Dim verifactu As String
                 Dim _BuscarClientes As New Buscar.Clientes
                 verifactu = _BuscarClientes.Buscar(Connection)
