@@ -129,7 +129,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub OnGiftCardPaymentClick(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPagoTarjetaRegalo.Click
         Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-        Dim tamano As New Size(Me.Width - posicion.X, Me.Height - fr_SeparacionH1.Height)
+        Dim tamano As New Size(Me.Width - (posicion.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
         ' The picker is 010's: it reads the connection and the resizer from that part's shared state.
         Holders.AppState.Connection = AppGlobals.Connection
         Holders.AppState.FormResizer = AppGlobals.FormResizer
