@@ -14,8 +14,8 @@ Public Class frmGastos
         configuracionRegional()
         Dim e As AppGlobals.MeasurementRecord = empleado
         _idEmpleado = e.Code
-        ' Unit must not be empty, since its first letter is taken with Substring(0, 1).
-        lblNomEmpleado.Text = e.Name & " " & e.Unit.Substring(0, 1) & ","
+        ' Only the first letter of Unit is shown; an empty Unit shows none.
+        lblNomEmpleado.Text = e.Name & " " & e.Unit.Substring(0, Math.Min(1, e.Unit.Length)) & ","
         If LCase(AppGlobals.Database._conexion.ConnectionString).Contains("sqloledb") Or LCase(AppGlobals.Database._conexion.ConnectionString).Contains("sqlncli") Then
             mostrarConFecha = True
             convertirFecha = "yyyyMMdd HH:mm"
