@@ -107,6 +107,7 @@ Partial Public Class frm_Caja
                     Dim mResultado As DialogResult
                     f = New frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, mLocationForm, mSize, mCodigoSplit)
                     mResultado = f.ShowDialog()
+                    f.Dispose()
                     If mResultado = Windows.Forms.DialogResult.OK Then
                         correcto = True
                     End If
