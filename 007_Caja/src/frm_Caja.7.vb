@@ -230,6 +230,7 @@ Partial Public Class frm_Caja
                             Dim f As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosicionPantalla, tamaño, CodigoCliente)
 
                             Dim dr As DialogResult = f.ShowDialog
+                            f.Dispose()
                             If dr = Windows.Forms.DialogResult.OK Then
                                 Datos_cliente_ok = True
                                 LoadCustomer(CodigoCliente)
