@@ -96,7 +96,7 @@ Partial Public Class frmCobro
     End Sub
 
     Public Sub VentaConDinDeposito(ByVal bd As ConexionBD, ByVal numFactura As Long, ByVal ValorConsumoDinDeposito As Double)
-        Dim SentenciaInsert As String = "UPDATE Facturas SET ValorConsumoDinDeposito= " & ValorConsumoDinDeposito & ","
+        Dim SentenciaInsert As String = "UPDATE Facturas SET ValorConsumoDinDeposito= " & ValorConsumoDinDeposito.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
         bd.Update_BD_Local(1, SentenciaInsert, "", True, "Numero= " & numFactura, True, "", "", "", 0)
 
     End Sub
