@@ -177,9 +177,9 @@ Partial Public Class frmCobro
         Dim Aplicado As Double = NuevoImporte
         Dim Saldo As Double = AnteriorImporte - Aplicado
         Dim strSQL As String = "ZFNum=" & numTarjeta & ","
-        strSQL += "ZFMImporteini=" & AnteriorImporte & ","
-        strSQL += "ZFMImporte=" & NuevoImporte & ","
-        strSQL += "ZFMSaldo=" & Saldo & ","
+        strSQL += "ZFMImporteini=" & Replace(AnteriorImporte, ",", ".") & ","
+        strSQL += "ZFMImporte=" & Replace(NuevoImporte, ",", ".") & ","
+        strSQL += "ZFMSaldo=" & Replace(Saldo, ",", ".") & ","
         ' Date and time use the short formats of the current culture.
         strSQL += "FechaFactura='" & fechacaja.ToShortDateString & "',"
         strSQL += "Hora='" & DateTime.Now.ToShortTimeString & "',"
