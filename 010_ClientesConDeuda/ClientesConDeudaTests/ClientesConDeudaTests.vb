@@ -41,6 +41,23 @@ Public Class ClientesConDeudaTests
         Assert.Equal(0, Ctl(Of DataGridView)(f, "grid_Deudas").Rows.Count)
     End Sub
 
+    ' Modificar y eliminar una deuda (los botones se ven al elegir una, lo que se para en nombres de columna ocultos):
+    ' eliminar oculta el importe nuevo y muestra su aviso, y aceptar elimina; modificar muestra el importe nuevo y su
+    ' aviso, y aceptar cambia el importe (con el importe oculto, aceptar eliminaría la deuda).
+    <Fact>
+    Public Sub ModificarMuestraElImporteNuevoYEliminarSuAviso()
+        Dim f = Abrir(0)
+        Mostrar(f)
+        Dim eliminar = Ctl(Of Button)(f, "cmdEliminarDeuda"), modificar = Ctl(Of Button)(f, "cmdModificarDeuda")
+        eliminar.Visible = True : modificar.Visible = True
+        Dim vistos = Function() {"frNuevoImporte", "lblInfoModificar", "lblInfoEliminar"}.Select(Function(n) Ctl(Of Control)(f, n).Visible)
+
+        eliminar.PerformClick()
+        Assert.Equal({False, False, True}, vistos())
+        modificar.PerformClick()
+        Assert.Equal({True, True, False}, vistos())
+    End Sub
+
     ' Cobrar (cmdCobro): el diálogo de cobro muestra lo pendiente del pago: su consumo menos la parte con tarjeta de un pago mixto.
     <Fact>
     Public Sub CobrarMuestraLoPendienteYElCambio()

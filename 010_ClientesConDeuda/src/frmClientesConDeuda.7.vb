@@ -128,8 +128,8 @@ Partial Public Class frmClientesConDeuda
         ' The edit panel is drawn over the debts panel.
         Me.frModificarImporte.Location = Me.frDeudas.Location
         Me.frModificarImporte.Visible = True
-        Me.lblInfoModificar.Visible = False
-        Me.frNuevoImporte.Visible = False
+        Me.lblInfoModificar.Visible = True
+        Me.frNuevoImporte.Visible = True
         Me.lblInfoEliminar.Visible = False
         Me.txtImporteNuevo.Focus()
     End Sub
