@@ -36,6 +36,7 @@ Partial Class frm_Principal
 
         Dim Cn As New OleDb.OleDbConnection(cadenaCn)
         Cn.Open()
+        Try
 
         Dim CnBD = New Utilidades.ConexionBD(Cn)
 
@@ -50,7 +51,9 @@ Partial Class frm_Principal
             procesador = CStr(dataTableReader("ProcesadorSN"))
         End If
 
-        Cn.Close()
+        Finally
+            Cn.Close()
+        End Try
 
     End Sub
     Friend WithEvents imgWA As PictureBox
