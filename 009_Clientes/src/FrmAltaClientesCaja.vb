@@ -158,6 +158,7 @@ Public Class frmAltaClientesCaja
         Dim cnInformes As OleDbConnection
         cnInformes = New OleDbConnection(stConexionInformes)
         cnInformes.Open()
+        Try
         Dim ConsultaBD As New ConexionBD(cnInformes)
         Dim dtrLicencia As DataTableReader = ConsultaBD.ConsultaBD_DataTableReader(ObtenerLit(2216))
         If dtrLicencia.Read Then
@@ -165,7 +166,9 @@ Public Class frmAltaClientesCaja
             procesador = dtrLicencia(ObtenerLit(2288))
         End If
 
-        cnInformes.Close()
+        Finally
+            cnInformes.Close()
+        End Try
 
     End Sub
 
