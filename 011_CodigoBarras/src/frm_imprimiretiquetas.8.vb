@@ -124,7 +124,7 @@ Partial Public Class frm_imprimiretiquetas
                     If contadornombre < 0 Then
                         cadena2ImprimirNombre = ""
                     Else
-                        cadena2ImprimirNombre = grid_seleccion_2.Rows(contadornombre).Cells(1).Value
+                        cadena2ImprimirNombre = If(IsNothing(grid_seleccion_2.Rows(contadornombre).Cells(1).Value), "", grid_seleccion_2.Rows(contadornombre).Cells(1).Value)
                     End If
                     If k < pagActual Then
                         If etiq.Nombre Then
