@@ -286,6 +286,9 @@ Partial Public Class frm_imprimiretiquetas
         Else
             ' An empty name lists every product instead of warning, unlike pressing Enter in the
             ' name box.
+            While grid_productos.Rows.Count > 0
+                grid_productos.Rows.RemoveAt(0)
+            End While
             cargartodosproductos()
         End If
 
