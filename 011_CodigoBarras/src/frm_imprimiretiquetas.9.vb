@@ -123,6 +123,9 @@ Partial Class frm_imprimiretiquetas
         End While
 
         e.Graphics.DrawString(" ", fuente_thin, Brushes.Black, 0, yNombre + 60)
+        For Each f As Font In {fuente_normal, fuente_normal_titulo, fuente_negrita_titulo, fuente_negrita_precio, fuente_normal_codigoBarras, fuente_negrita_codigoBarras, fuente_normal_codigoBarrasGrande, fuente_negrita_codigoBarrasGrande, fuente_thin}
+            f.Dispose()
+        Next
 
     End Sub
 
@@ -544,6 +547,7 @@ Partial Class frm_imprimiretiquetas
             y_pos += 20
             contador_pos_grid_ett = posicion_inicio_fila + numColumnas
             n = 1
+            sf.Dispose()
 
             contFila += 1
         End While
@@ -554,6 +558,9 @@ Partial Class frm_imprimiretiquetas
         Else
             e.HasMorePages = False
         End If
+        For Each f As Font In {fuente, fuente_peque, fuente_peque_negrita, fuente_negrita, fuente_Gde, fuente_Gde_negrita}
+            f.Dispose()
+        Next
 
     End Sub
 
