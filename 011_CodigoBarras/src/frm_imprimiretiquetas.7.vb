@@ -423,6 +423,7 @@ Partial Public Class frm_imprimiretiquetas
             ' 10 is followed by one starting at 15.
             posicion = inicio_fila + columnas
             fila += 1
+            formato.Dispose()
         Loop
         ' m_Etiquetas_impresas is a field, so it carries over between PrintPage calls. Another
         ' page is requested while it is below total_etiquetas.
