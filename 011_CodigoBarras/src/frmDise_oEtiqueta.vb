@@ -1232,6 +1232,7 @@ Public Class frmDiseñoEtiqueta
             ancho = 0
             col = col + 1
         End While
+        fuente.Dispose() : FuenteB.Dispose() : fuenteCB.Dispose() : fuenteCB_B.Dispose()
     End Sub
 
     ''' <summary>
@@ -1292,6 +1293,7 @@ Public Class frmDiseñoEtiqueta
         End If
 
         ancho = 0
+        fuente.Dispose() : FuenteB.Dispose() : fuenteCB.Dispose() : fuenteCB_B.Dispose()
 
     End Sub
 
