@@ -13,10 +13,10 @@ Partial Public Class frm_imprimiretiquetas
 
         ' Exactly five characters are always sent. Any entry that isn't read, or isn't numeric,
         ' goes out as Chr(0), because Val returns 0 for it.
-        If UBound(Split(secuencia, ",")) > 0 Then v1 = Split(secuencia, ",")(0)
-        If UBound(Split(secuencia, ",")) > 1 Then v2 = Split(secuencia, ",")(1)
-        If UBound(Split(secuencia, ",")) > 2 Then v3 = Split(secuencia, ",")(2)
-        If UBound(Split(secuencia, ",")) > 3 Then v4 = Split(secuencia, ",")(3)
+        If UBound(Split(secuencia, ",")) >= 0 Then v1 = Split(secuencia, ",")(0)
+        If UBound(Split(secuencia, ",")) >= 1 Then v2 = Split(secuencia, ",")(1)
+        If UBound(Split(secuencia, ",")) >= 2 Then v3 = Split(secuencia, ",")(2)
+        If UBound(Split(secuencia, ",")) >= 3 Then v4 = Split(secuencia, ",")(3)
         If UBound(Split(secuencia, ",")) >= 4 Then v5 = Split(secuencia, ",")(4)
 
 
