@@ -501,19 +501,18 @@ Public Class frmSeleccionEtiquetasTpv
         Dim S4 As String = ""
         Dim S5 As String = ""
 
-        ' Field i is taken only when the split has more than i + 1 parts, except the fifth, which
-        ' needs exactly five or more. With three fields, S1 and S2 are set and S3 to S5 stay
-        ' empty. A sequence with no separator sets nothing.
-        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) > 0 Then
+        ' Field i is taken when the split has at least i parts. With three fields, S1 to S3 are set
+        ' and S4 and S5 stay empty. A sequence with no separator sets S1.
+        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) >= 0 Then
             S1 = Split(secuencia, EncodedStrings.ReadEncodedString(6440))(0) 'tamaño del corte
         End If
-        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) > 1 Then
+        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) >= 1 Then
             S2 = Split(secuencia, EncodedStrings.ReadEncodedString(6440))(1) 'secuencia de caracteres 1
         End If
-        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) > 2 Then
+        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) >= 2 Then
             S3 = Split(secuencia, EncodedStrings.ReadEncodedString(6440))(2) 'secuencia de caracteres 2
         End If
-        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) > 3 Then
+        If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) >= 3 Then
             S4 = Split(secuencia, EncodedStrings.ReadEncodedString(6440))(3) 'secuencia de caracteres 3
         End If
         If UBound(Split(secuencia, EncodedStrings.ReadEncodedString(6440))) < 4 Then
@@ -522,7 +521,7 @@ Public Class frmSeleccionEtiquetasTpv
         End If
         ' Each field becomes one character by its numeric value, and an empty or non-numeric field
         ' gives Val 0 and so Chr(0). Exactly five characters are always sent. For example, fields
-        ' 10, 20 and 30 send Chr(10), Chr(20) and three Chr(0); the third field is dropped.
+        ' 10, 20 and 30 send Chr(10), Chr(20), Chr(30) and two Chr(0).
         Dim result = RawPrinterHelper.SendStringToPrinter(impresora, Chr(Val(S1)) + Chr(Val(S2)) + Chr(Val(S3)) + Chr(Val(S4)) + Chr(Val(S5)))
 
     End Sub
