@@ -359,20 +359,20 @@ Public Class frmImprimirEtiquetas
         Dim aux3 = ""
         Dim aux4 = ""
         Dim aux5 = ""
-        If UBound(Split(secuencia, "|"), 1) > 0 Then
+        If UBound(Split(secuencia, "|"), 1) >= 0 Then
             aux1 = Split(secuencia, "|")(0)
 
         End If
-        If UBound(Split(secuencia, "|"), 1) > 1 Then
+        If UBound(Split(secuencia, "|"), 1) >= 1 Then
             aux2 = Split(secuencia, "|")(1)
 
         End If
-        If UBound(Split(secuencia, "|"), 1) > 2 Then
+        If UBound(Split(secuencia, "|"), 1) >= 2 Then
             aux3 = Split(secuencia, "|")(2)
 
         End If
 
-        If UBound(Split(secuencia, "|"), 1) > 3 Then
+        If UBound(Split(secuencia, "|"), 1) >= 3 Then
             aux4 = Split(secuencia, "|")(3)
 
         End If
