@@ -39,7 +39,7 @@ Partial Public Class Venta
         Insert = Insert & ", Fecha = '" & Date.Now.ToShortDateString & "'"
         Insert = Insert & ", Temp_NumVenta = '" & numVenta & "'"
         Insert = Insert & ", Cod_Cliente = '" & codcliente & "'"
-        Insert = Insert & ", Importe = '" & importe & "'"
+        Insert = Insert & ", Importe = '" & importe.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'"
         ' Single quotes in the name are doubled so they do not end the quoted value early.
         Insert = Insert & ", Nombre_Cliente = '" & Replace(Nombre_Cliente, "'", "''") & "'"
 
@@ -79,7 +79,7 @@ Partial Public Class Venta
     Public Sub VentaConDinDeposito(bd As ConexionBD, numFactura As Long, ValorConsumoDinDeposito As Double)
 
         Dim Update As String
-        Update = "Consumo_Dinero_Deposito = '" & ValorConsumoDinDeposito & "'"
+        Update = "Consumo_Dinero_Deposito = '" & ValorConsumoDinDeposito.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'"
         bd.Update_BD_Local("tbVentas", Update, _operatorCode, _isSynced, "Num_Factura = " & numFactura, True, "", "", "", 0)
 
     End Sub
