@@ -28,9 +28,12 @@ Partial Public Class frmClientesConDeuda
         _baseWidth = Me.Width
         _baseHeight = Me.Height
     End Sub
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
     Private Sub ResizeOnWindowStateChange(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Only maximising is handled here. Ordinary drags are handled at ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized Then
+        ' Only maximising and restoring from maximised are handled here. Ordinary drags are handled at ResizeEnd.
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             Dim ancho As Double
             Dim algo As Double
             ancho = Me.Width
@@ -48,7 +51,8 @@ Partial Public Class frmClientesConDeuda
     ''' Runs on every click of fr_Zoom1.
     ''' </summary>
     Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        AppState.FormResizer.ReducirResolucion(Me)
+        ' From maximised, ResizeOnWindowStateChange scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else AppState.FormResizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
