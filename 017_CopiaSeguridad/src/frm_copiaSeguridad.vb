@@ -20,6 +20,7 @@ Public Class frm_copiaSeguridad
     Dim redimen As Utilidades.Redimensionar
     Dim AnchoForm As Double
     Dim AltoForm As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Dim Colorear As Utilidades.Colorear
     Dim disc As String
     Dim proces As String
@@ -179,10 +180,12 @@ Public Class frm_copiaSeguridad
     End Sub
 
     ''' <summary>
-    ''' Maximizing raises neither ResizeBegin nor ResizeEnd, so the same rescale is done here.
+    ''' Maximizing, and restoring from maximized, raise neither ResizeBegin nor ResizeEnd, so the same rescale is done here.
     ''' </summary>
     Private Sub frm_copiaSeguridad_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If WindowState = FormWindowState.Maximized Then
+        Dim estadoPrevio As FormWindowState = EstadoAnterior
+        EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
             Dim ancho As Double = Me.Width
             Dim alto As Double = Me.Height
             Me.Width = CInt(AnchoForm)
@@ -194,7 +197,8 @@ Public Class frm_copiaSeguridad
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        redimen.ReducirResolucion(Me)
+        ' From maximized, frm_copiaSeguridad_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal Else redimen.ReducirResolucion(Me)
     End Sub
 
     Private Sub fr_Zoom1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fr_Zoom1.MouseMove
