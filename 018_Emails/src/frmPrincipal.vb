@@ -7,6 +7,7 @@ Imports System.Reflection
 
 Public Class frmPrincipal
     Dim conex As ConexionBD
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Private Shared m_vb6FormDefInstance As frmPrincipal
 
     Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTraduccion As String)
@@ -413,7 +414,9 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub frmPrincipal_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
-        If WindowState = FormWindowState.Maximized Then
+        Dim estadoPrevio As FormWindowState = EstadoAnterior
+        EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
             Dim anchoNuevo As Double = Me.Width
             Dim altoNuevo As Double = Me.Height
             Me.Width = CInt(WidthForm)
