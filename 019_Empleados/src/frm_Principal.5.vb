@@ -30,15 +30,19 @@ Partial Public Class frm_Principal
         _baseHeight = Me.Height
     End Sub
 
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
+
     ''' <summary>
-    ''' This runs on every size change, including the ones set here, but only a maximized form is
-    ''' rescaled. Dragged resizes go through ScaleFormOnResize instead.
+    ''' This runs on every size change, including the ones set here, but only a maximized form, or one
+    ''' just restored from maximized, is rescaled. Dragged resizes go through ScaleFormOnResize instead.
     ''' </summary>
     Private Sub ScaleFormWhenMaximized(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim wa As Double
         Dim hw As Double
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
         'Controla las redimensiones del formulario
-        If Me.WindowState = FormWindowState.Maximized Then
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             'Nos permite almacenar el tamaño del formulario cuando se redimensiona
             wa = Me.Width
             hw = Me.Height
@@ -56,7 +60,8 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub ReduceResolutionOnClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        _resizer.ReducirResolucion(Me)
+        ' From maximized, ScaleFormWhenMaximized scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _resizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
