@@ -27,12 +27,15 @@ Partial Public Class frmPrincipal
         AltoAnterior = Me.Height
     End Sub
 
+    Private EstadoAnterior As FormWindowState = FormWindowState.Normal
     ''' <summary>
-    ''' Maximizing does not raise ResizeBegin or ResizeEnd, so that case is handled here with the
-    ''' same steps, using the last saved size as the old dimensions.
+    ''' Maximizing, and restoring from maximized, do not raise ResizeBegin or ResizeEnd, so those
+    ''' cases are handled here with the same steps, using the last saved size as the old dimensions.
     ''' </summary>
     Private Sub frmPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If WindowState <> FormWindowState.Minimized Then EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim AnchoNuevo As Double = Me.Width
             Dim AltoNuevo As Double = Me.Height
             Me.Width = CInt(AnchoAnterior)
@@ -44,7 +47,8 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        redimens.ReducirResolucion(Me)
+        ' From maximized, frmPrincipal_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal Else redimens.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
