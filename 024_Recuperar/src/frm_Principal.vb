@@ -28,6 +28,7 @@ Public Class frm_Principal
     'EXTENSIBLE
     Dim Resolucion_Visual As Double
     Dim Resolucion_20_minimizado As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     'FIN EXTENSIBLE
 
     Dim valorVariableLectura As String
@@ -491,7 +492,9 @@ Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
-        If WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If WindowState <> FormWindowState.Minimized Then EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim nuevoAncho As Double = Me.Width
             Dim nuevoAlto As Double = Me.Height
             Me.Width = CInt(Resolucion_Visual)
@@ -503,7 +506,8 @@ Public Class frm_Principal
     End Sub
 
     Private Sub ReducirPantalla(sender As Object, e As EventArgs)
-        clasR.ReducirResolucion(Me)
+        ' Desde maximizado, frm_Principal_Resize ya reduce el contenido al restaurar; ReducirResolucion lo reduciría dos veces.
+        If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal Else clasR.ReducirResolucion(Me)
     End Sub
 
     Private Sub EjecutarAplicacion(sender As Object, e As EventArgs)
