@@ -4,6 +4,7 @@ Imports Utilidades
 Public Class FrmSelComparacion
     Private ws As Double
     Private Hs As Double
+    Private EstadoAnterior As FormWindowState = FormWindowState.Normal
     Private botonActivo As System.Windows.Forms.Button
     Friend _selectedFromYear, _selectedToYear, _selectedFromMonth, _selectedToMonth As Integer
     Friend _resultCode, _selectionMode As String
@@ -119,11 +120,14 @@ Public Class FrmSelComparacion
     End Sub
 
     ''' <summary>
-    ''' Maximizing does not raise ResizeBegin or ResizeEnd, so it is scaled here instead.
+    ''' Maximizing, and restoring from maximized, do not raise ResizeBegin or ResizeEnd, so they are
+    ''' scaled here instead.
     ''' </summary>
     Private Sub FrmSelComparacion_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim wsa, hsa As Double
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             wsa = Me.Width
             hsa = Me.Height
 
