@@ -6,6 +6,7 @@ Public Class FrmSeleccion
 
     Private Ancho As Double
     Private Altura As Double
+    Private EstadoAnterior As FormWindowState = FormWindowState.Normal
 
     Private BotonOldPulsado As Button
     Private Botoncurpulsado As Button
@@ -165,9 +166,11 @@ Public Class FrmSeleccion
         Dim GW As Double
         Dim GH As Double
 
-        ' Maximizing does not raise ResizeBegin or ResizeEnd, so that case is handled here the
-        ' same way.
-        If WindowState = FormWindowState.Maximized Then
+        ' Maximizing, and restoring from maximized, do not raise ResizeBegin or ResizeEnd, so those
+        ' cases are handled here the same way.
+        Dim Restaurada As Boolean = WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If WindowState <> FormWindowState.Minimized Then EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse Restaurada Then
             GW = Me.Width
             GH = Me.Height
 
