@@ -9,6 +9,7 @@ Public Class frmPrincipal
     ''' </summary>
     Dim primerResize As Double
     Dim segundoResize As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Private Shared Instance4 As frmPrincipal
 
     Dim DataAccess As ConexionBD
@@ -277,11 +278,13 @@ Public Class frmPrincipal
     End Sub
 
     ''' <summary>
-    ''' Maximize does not raise ResizeBegin or ResizeEnd, so it is handled here with the same steps.
-    ''' Other size changes are left to the drag handlers.
+    ''' Maximize, and restore from maximized, do not raise ResizeBegin or ResizeEnd, so they are
+    ''' handled here with the same steps. Other size changes are left to the drag handlers.
     ''' </summary>
     Private Sub frmPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim anchoAnt As Double = Me.Width
             Dim altoAnt As Double = Me.Height
             Me.Width = CInt(primerResize)
@@ -293,7 +296,8 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        Resizer.ReducirResolucion(Me)
+        ' From maximized, frmPrincipal_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else Resizer.ReducirResolucion(Me)
     End Sub
 
     Private Sub fr_Zoom1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fr_Zoom1.MouseMove
