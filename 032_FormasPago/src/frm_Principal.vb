@@ -41,6 +41,7 @@ Public Class frm_Principal
     Dim proc As String
     Dim ancho As Double
     Dim alto As Double
+    Dim estadoAnterior As FormWindowState = FormWindowState.Normal
     Dim DirIdiomas As String
     Dim aplicacion As String
     Dim fichero_entrada_BD As String
@@ -910,9 +911,11 @@ Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ' Maximizing raises no ResizeBegin or ResizeEnd, so this path repeats the ResizeEnd
-        ' scaling only for that case.
-        If WindowState = FormWindowState.Maximized Then
+        ' Maximizing, and restoring from maximized, raise no ResizeBegin or ResizeEnd, so this path
+        ' repeats the ResizeEnd scaling only for those cases.
+        Dim restaurada As Boolean = WindowState = FormWindowState.Normal AndAlso estadoAnterior = FormWindowState.Maximized
+        If WindowState <> FormWindowState.Minimized Then estadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse restaurada Then
             Dim anchoNuevo As Double = Me.Width
             Dim altoNuevo As Double = Me.Height
             Me.Width = CInt(ancho)
@@ -924,7 +927,8 @@ Public Class frm_Principal
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        oRedimensionar.ReducirResolucion(Me)
+        ' From maximized, frm_Principal_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal Else oRedimensionar.ReducirResolucion(Me)
     End Sub
 
     Private Sub fr_Zoom1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fr_Zoom1.MouseMove
