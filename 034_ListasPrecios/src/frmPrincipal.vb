@@ -12,6 +12,7 @@ Public Class frmPrincipal
     Private conexionInformes As OleDbConnection
     Dim TamañoOriginal_anchura As Double
     Dim TamañoOriginal_Altura As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
 
     Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Utilidades.Redimensionar, idiomaTrad As String)
 
@@ -284,8 +285,11 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Maximizing raises no ResizeBegin/ResizeEnd pair, so the same rescale runs here.
-        If Me.WindowState = FormWindowState.Maximized Then
+        ' Maximizing, and restoring from maximized, raise no ResizeBegin/ResizeEnd pair, so the same
+        ' rescale runs here.
+        Dim Restaurada As Boolean = Me.WindowState = FormWindowState.Normal AndAlso EstadoAnterior = FormWindowState.Maximized
+        If Me.WindowState <> FormWindowState.Minimized Then EstadoAnterior = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
 
             Dim ancho = Me.Width
             Dim alto = Me.Height
@@ -301,7 +305,8 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub fr_Zoom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom1.Click
-        miTamaño.ReducirResolucion(Me)
+        ' From maximized, frmPrincipal_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else miTamaño.ReducirResolucion(Me)
     End Sub
 
     Private Sub fr_Zoom1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles fr_Zoom1.MouseLeave
