@@ -40,12 +40,17 @@ Partial Public Class frm_Principal
         _originalHeight = Me.Height
     End Sub
 
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
+
     ''' <summary>
     ''' Maximizing does not raise ResizeEnd, so the maximized state is scaled here, with the same
-    ''' restore-then-scale steps as a drag.
+    ''' restore-then-scale steps as a drag. Restoring from maximized raises no ResizeEnd either, so it
+    ''' is scaled here too.
     ''' </summary>
     Private Sub ScaleMaximizedForm(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             Dim intPantallaWidth As Double
             Dim intPantallaHeight As Double
 
@@ -67,7 +72,8 @@ Partial Public Class frm_Principal
 #Region "Menu de Botones"
 
     Private Sub ApplyReducedResolution(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        _resizer.ReducirResolucion(Me)
+        ' From maximized, ScaleMaximizedForm scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _resizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
