@@ -22,6 +22,7 @@ Public Class frmPrincipal
     Dim ProcGlobal As String
     Dim AnchoFormulario As Double
     Dim AltoFormulario As Double
+    Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Dim idiomaGlobal As String
     Dim Apli_Bdatos As String
     Dim BDDivisa As String 'Base de datos de divisas
@@ -974,8 +975,10 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
-        ' Maximising raises no ResizeBegin or ResizeEnd, so the same scaling is done here.
-        If WindowState = FormWindowState.Maximized Then
+        ' Maximising or restoring raises no ResizeBegin or ResizeEnd, so the same scaling is done here.
+        Dim estadoPrevio As FormWindowState = EstadoAnterior
+        EstadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
             Dim anchoNuevo As Double = Me.Width
             Dim altoNuevo As Double = Me.Height
             Me.Width = CInt(AnchoFormulario)
