@@ -41,13 +41,16 @@ Partial Public Class frm_Precios
         _marginPercent = Me.Width
         _priceValue = Me.Height
     End Sub
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
     ''' <summary>
-    ''' Same rescale as ResizeForm, but only while maximized. In any other window state the stored
-    ''' baseline is left unchanged.
+    ''' Same rescale as ResizeForm, but only while maximized or on the restore from maximized. In any
+    ''' other window state the stored baseline is left unchanged.
     ''' </summary>
     Private Sub ResizeWhenMaximized(sender As System.Object, e As System.EventArgs) Handles Me.Resize
 
-        If Me.WindowState = FormWindowState.Maximized Then
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             Dim anteriorAncho As Double = Me.Width
             Dim anteriorAlto As Double = Me.Height
             Me.Width = _marginPercent
@@ -58,7 +61,8 @@ Partial Public Class frm_Precios
         End If
     End Sub
     Private Sub ReduceResolution(sender As System.Object, e As System.EventArgs) Handles fr_Zoom1.Click
-        _resizer.ReducirResolucion(Me)
+        ' From maximized, ResizeWhenMaximized scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _resizer.ReducirResolucion(Me)
 
     End Sub
 
