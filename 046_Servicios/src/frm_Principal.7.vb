@@ -39,11 +39,15 @@ Partial Public Class frm_Principal
 
     End Sub
 
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
+
     Private Sub ResizeWhenWindowStateMatches(sender As Object, e As EventArgs) Handles Me.Resize
         Dim OriginalWidth, OriginalHeight As Double
-        ' Only maximizing is rescaled here; every other Resize event, including those during a
-        ' drag, passes through, and drags are handled at ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized Then
+        ' Only maximizing and the restore from maximized are rescaled here; every other Resize
+        ' event, including those during a drag, passes through, and drags are handled at ResizeEnd.
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             OriginalWidth = Me.Width
             OriginalHeight = Me.Height
 
@@ -61,7 +65,8 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        _formResizer.ReducirResolucion(Me)
+        ' From maximized, ResizeWhenWindowStateMatches scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _formResizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
