@@ -19,6 +19,7 @@ Public Class frmPrincipal
     Dim procesador As String
     Private anchoNormal As Double
     Private altoNormal As Double
+    Private estadoAnterior As FormWindowState = FormWindowState.Normal
     Dim idioma As String
     Dim ruta_discoYproc As String
     Dim nombreBD As String
@@ -389,8 +390,10 @@ Public Class frmPrincipal
 
     End Sub
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
-        ' Maximizing does not raise ResizeBegin or ResizeEnd, so the same scaling is done here.
-        If WindowState = FormWindowState.Maximized Then 'Cuando se maximice la ventana
+        ' Maximizing, or restoring from it, raises no ResizeBegin or ResizeEnd, so the same scaling is done here.
+        Dim estadoPrevio As FormWindowState = estadoAnterior
+        estadoAnterior = WindowState
+        If WindowState = FormWindowState.Maximized OrElse (WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then 'Cuando se maximice la ventana o se restaure desde maximizada
             Dim anchoF As Double = Me.Width
             Dim altoF As Double = Me.Height
             Me.Width = anchoNormal
@@ -407,7 +410,8 @@ Public Class frmPrincipal
 #Region "zoom 1"
     'eventos del boton de zoom1
     Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        m.ReducirResolucion(Me)
+        'desde maximizada, frmPrincipal_Resize ya reescala al restaurar; ReducirResolucion reescalaria dos veces
+        If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal Else m.ReducirResolucion(Me)
     End Sub
     Private Sub fr_Zoom1_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom1.MouseMove
         LblInfo_Zoom1.Visible = True
