@@ -54,6 +54,27 @@ Public Class CobroTests
         Assert.False(Ctl(Of Panel)(f, "frPideVale").Visible)
     End Sub
 
+    ' J10 Un vale sin caducidad (caducidad nula) vale siempre: rebaja el total como uno vigente.
+    <Fact>
+    Public Sub UnValeSinCaducidadRebajaElTotal()
+        Ejecutar("INSERT INTO Vales (numvale, importe, conPago, noCobrar) VALUES (6, 10, 0, 0)")
+        Dim f = Cobro(30)
+        Ctl(Of Button)(f, "cmdapliVale").PerformClick()
+        Ctl(Of TextBox)(f, "txtnumVale").Text = "6"
+        Ctl(Of Button)(f, "cmdAplicaVale").PerformClick()
+
+        Assert.Equal(20.0, CDbl(Ctl(Of TextBox)(f, "txtTotal").Text))
+    End Sub
+
+    ' Efectivo con una entrega menor que el total: el botón de terminar la venta no aparece.
+    <Fact>
+    Public Sub UnaEntregaCortaEnEfectivoNoMuestraTerminar()
+        Dim f = Cobro(30)
+        Ctl(Of TextBox)(f, "txtEntrega").Text = "10"
+        f.SeleccionFPago(1, "Efectivo")
+        Assert.False(Ctl(Of Button)(f, "cmdTerminarVenta").Visible)
+    End Sub
+
     ' J11 Enviar el ticket por correo: se escribe el ticket en la carpeta de tickets y se entrega al servicio de
     ' correo con la dirección del cliente.
     <Fact>

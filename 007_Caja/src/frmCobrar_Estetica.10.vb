@@ -76,8 +76,8 @@ Partial Public Class frmCobrar_Estetica
 
         SQL = SQL & _DTO_APLICADO & " = " & valeAplicado & StringTable.GetString(6702)
         ' The date and time use the short formats of the current culture.
-        SQL = SQL & _DTO_FECHA_UTILIZACION & " = '" & Date.Now.ToShortDateString & StringTable.GetString(6702)
-        SQL = SQL & _DTO_HORA_USUARIO_APLICA & " = '" & Date.Now.ToShortTimeString & StringTable.GetString(6702)
+        SQL = SQL & _DTO_FECHA_UTILIZACION & " = '" & Date.Now.ToShortDateString & "'" & StringTable.GetString(6702)
+        SQL = SQL & _DTO_HORA_USUARIO_APLICA & " = '" & Date.Now.ToShortTimeString & "'" & StringTable.GetString(6702)
 
         ' An insert, so each use of a voucher adds its own row.
         AppGlobals.Database.Insert_BD_Local(_TABLA_VALES_DESCUENTO_APLICADOS, SQL, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
@@ -129,7 +129,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub OnGiftCardPaymentClick(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPagoTarjetaRegalo.Click
         Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)
-        Dim tamano As New Size(Me.Width - posicion.X, Me.Height - fr_SeparacionH1.Height)
+        Dim tamano As New Size(Me.Width - (posicion.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
         ' The picker is 010's: it reads the connection and the resizer from that part's shared state.
         Holders.AppState.Connection = AppGlobals.Connection
         Holders.AppState.FormResizer = AppGlobals.FormResizer

@@ -37,6 +37,7 @@ Public Class frmAltaClientesCaja
         AbroConexionInformes()
 
         AbrirDialogo()
+        If cn Is Nothing Then Throw New OperationCanceledException()
 
         strNombreBD = obtenerNombreBD()
         iTraducir = New Redimensionar(cn, strDisco, strProcesador)
@@ -138,6 +139,8 @@ Public Class frmAltaClientesCaja
                     Try
                         cn.Open()
                     Catch ex As Exception
+                        cn = Nothing
+                        Throw
                     End Try
                 End If
             Catch e As Exception
@@ -155,6 +158,7 @@ Public Class frmAltaClientesCaja
         Dim cnInformes As OleDbConnection
         cnInformes = New OleDbConnection(stConexionInformes)
         cnInformes.Open()
+        Try
         Dim ConsultaBD As New ConexionBD(cnInformes)
         Dim dtrLicencia As DataTableReader = ConsultaBD.ConsultaBD_DataTableReader(ObtenerLit(2216))
         If dtrLicencia.Read Then
@@ -162,7 +166,9 @@ Public Class frmAltaClientesCaja
             procesador = dtrLicencia(ObtenerLit(2288))
         End If
 
-        cnInformes.Close()
+        Finally
+            cnInformes.Close()
+        End Try
 
     End Sub
 
@@ -270,8 +276,8 @@ Public Class frmAltaClientesCaja
             sqlinsert = sqlinsert & ObtenerLit(3319) & txtCP.Text & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3326) & txtEmail.Text & ObtenerLit(3108)
             Dim mesNac As Integer = Convert.ToInt32(txtMes.Value)
-            Dim diaNac As Integer = Math.Min(Convert.ToInt32(txtDia.Value), Date.DaysInMonth(Date.Now.Year - 2000, mesNac))
-            Dim fecha As Date = New Date(Date.Now.Year - 2000, mesNac, diaNac)
+            Dim diaNac As Integer = Math.Min(Convert.ToInt32(txtDia.Value), Date.DaysInMonth(Date.Now.Year, mesNac))
+            Dim fecha As Date = New Date(Date.Now.Year, mesNac, diaNac)
             sqlinsert = sqlinsert & ObtenerLit(3339) & fecha.ToShortDateString & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3362) & Date.Now.ToShortDateString & ObtenerLit(3108)
             sqlinsert = sqlinsert & ObtenerLit(3379) & Date.Now.ToShortDateString & ObtenerLit(3108)

@@ -27,9 +27,8 @@ Public Class ClientesConDeudaTests
         Return fallo
     End Function
 
-    ' El listado de deudas (LoadDebts) y la consulta de usuarios del Load están escritos para SQL Server
-    ' (dbo., CASE, DateDiff(DAY..), GETDATE, LIMIT): en Access no corren, la rejilla queda vacía y el Load se
-    ' detiene en la segunda, que no devuelve lector.
+    ' El listado de deudas (LoadDebts) está escrito para SQL Server (dbo., CASE, DateDiff(DAY..), GETDATE): en
+    ' Access no corre y la rejilla queda vacía; el Load sigue con la consulta de usuarios (TOP 1) y termina.
     <Fact>
     Public Sub AbrirLaListaDeDeudasSeDetieneEnSuSqlDeSqlServer()
         Ejecutar("INSERT INTO variables (LimiteVozDeudas, vozDeudaActiva) VALUES (45, True)")
@@ -38,8 +37,25 @@ Public Class ClientesConDeudaTests
 
         Dim fallo = Mostrar(f)
 
-        Assert.IsType(Of NullReferenceException)(fallo)
-        Assert.Contains("OnFormLoad", fallo.StackTrace)
+        Assert.Null(fallo)
+        Assert.Equal(0, Ctl(Of DataGridView)(f, "grid_Deudas").Rows.Count)
+    End Sub
+
+    ' Modificar y eliminar una deuda (los botones se ven al elegir una, lo que se para en nombres de columna ocultos):
+    ' eliminar oculta el importe nuevo y muestra su aviso, y aceptar elimina; modificar muestra el importe nuevo y su
+    ' aviso, y aceptar cambia el importe (con el importe oculto, aceptar eliminaría la deuda).
+    <Fact>
+    Public Sub ModificarMuestraElImporteNuevoYEliminarSuAviso()
+        Dim f = Abrir(0)
+        Mostrar(f)
+        Dim eliminar = Ctl(Of Button)(f, "cmdEliminarDeuda"), modificar = Ctl(Of Button)(f, "cmdModificarDeuda")
+        eliminar.Visible = True : modificar.Visible = True
+        Dim vistos = Function() {"frNuevoImporte", "lblInfoModificar", "lblInfoEliminar"}.Select(Function(n) Ctl(Of Control)(f, n).Visible)
+
+        eliminar.PerformClick()
+        Assert.Equal({False, False, True}, vistos())
+        modificar.PerformClick()
+        Assert.Equal({True, True, False}, vistos())
     End Sub
 
     ' Cobrar (cmdCobro): el diálogo de cobro muestra lo pendiente del pago: su consumo menos la parte con tarjeta de un pago mixto.
@@ -67,13 +83,14 @@ Public Class ClientesConDeudaTests
         Assert.Equal(50.0, CDbl(Ctl(Of TextBox)(c, "txtTotal").Text))
     End Sub
 
-    ' Pagar con tarjeta regalo: una tarjeta emitida y sin caducar se acepta; una caducada no.
+    ' Pagar con tarjeta regalo: una tarjeta emitida y sin caducar se acepta, también el día que caduca; una caducada no.
     <Fact>
     Public Sub TarjetaRegaloValidaSeAceptaYCaducadaNo()
         Ejecutar("INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (11, 25, '2099-01-01', 'i', 'Tarjeta Regalo')",
-                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (12, 25, '2001-01-01', 'i', 'Tarjeta Regalo')")
+                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (12, 25, '2001-01-01', 'i', 'Tarjeta Regalo')",
+                 "INSERT INTO Reembolsos_de_Clientes (célula, importe_tarjeta_regalo, día_caducidad_tarjeta_regalo, estado_reembolso, tipo_reembolso) VALUES (13, 25, '" & Date.Today.ToString("yyyy-MM-dd") & "', 'i', 'Tarjeta Regalo')")
         Abrir(0)
-        For Each caso In {New With {.num = "11", .ok = True}, New With {.num = "12", .ok = False}}
+        For Each caso In {New With {.num = "11", .ok = True}, New With {.num = "12", .ok = False}, New With {.num = "13", .ok = True}}
             Dim t As New frmSelTarjetaRegalo(New Drawing.Point(0, 0), New Drawing.Size(500, 400))
             Assert.Null(Mostrar(t))
             Ctl(Of TextBox)(t, "txtnumVale").Text = caso.num

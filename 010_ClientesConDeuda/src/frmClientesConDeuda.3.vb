@@ -28,9 +28,12 @@ Partial Public Class frmClientesConDeuda
         _baseWidth = Me.Width
         _baseHeight = Me.Height
     End Sub
+    Private _previousWindowState As FormWindowState = FormWindowState.Normal
     Private Sub ResizeOnWindowStateChange(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Only maximising is handled here. Ordinary drags are handled at ResizeEnd.
-        If Me.WindowState = FormWindowState.Maximized Then
+        ' Only maximising and restoring from maximised are handled here. Ordinary drags are handled at ResizeEnd.
+        Dim previousState As FormWindowState = _previousWindowState
+        _previousWindowState = Me.WindowState
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             Dim ancho As Double
             Dim algo As Double
             ancho = Me.Width
@@ -48,7 +51,8 @@ Partial Public Class frmClientesConDeuda
     ''' Runs on every click of fr_Zoom1.
     ''' </summary>
     Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
-        AppState.FormResizer.ReducirResolucion(Me)
+        ' From maximised, ResizeOnWindowStateChange scales the contents back on the restore; ReducirResolucion would scale them twice.
+        If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else AppState.FormResizer.ReducirResolucion(Me)
     End Sub
 
     ''' <summary>
@@ -123,13 +127,16 @@ Partial Public Class frmClientesConDeuda
         Dim RutaBBDD = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\PuntoVenta.mdb"
         Dim CN As New OleDbConnection(RutaBBDD)
         CN.Open()
-        Dim CB As New Utilidades.ConexionBD(CN)
-        Dim DT As DataTableReader = CB.ConsultaBD_DataTableReader("SELECT * FROM ZV_ELEMENTIF")
-        If DT.Read Then
-            disco = DT.Item("DST")
-            procesador = DT.Item("CPU")
-        End If
-        CN.Close()
+        Try
+            Dim CB As New Utilidades.ConexionBD(CN)
+            Dim DT As DataTableReader = CB.ConsultaBD_DataTableReader("SELECT * FROM ZV_ELEMENTIF")
+            If DT.Read Then
+                disco = DT.Item("DST")
+                procesador = DT.Item("CPU")
+            End If
+        Finally
+            CN.Close()
+        End Try
     End Sub
 
     ''' <summary>
