@@ -218,16 +218,9 @@ Public Class frmPrincipal
                     Dim cadenaConexion As String = "PROVIDER=Microsoft.ACE.OLEDB.12.0;DATA SOURCE=" & rutaArchivo
                     cmsi_con = New System.Data.OleDb.OleDbConnection(cadenaConexion)
 
-                    Try
-                        ' An open failure is passed to the outer handler, which shows the message;
-                        ' cmsi_con stays assigned but closed.
-                        cmsi_con.Open()
-
-                    Catch ex As Exception
-                        Throw
-
-
-                    End Try
+                    ' An open failure is passed to the outer handler, which shows the message;
+                    ' cmsi_con stays assigned but closed.
+                    cmsi_con.Open()
 
 
 
@@ -298,24 +291,8 @@ Public Class frmPrincipal
     Private Sub frmPrincipal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         ' Maximizing and restoring do not raise ResizeBegin or ResizeEnd, so those cases are handled here.
-        If Me.WindowState = FormWindowState.Maximized Then
-            cmsi_Maximizado = True
-
-            Dim anchoActual As Double = Me.Width
-            Dim altoActual As Double = Me.Height
-
-            Me.Width = cmsi_Ancho
-            Me.Height = cmsi_Alto
-
-            cmsi_Redimensionar.CambiarTamaño(Me, cmsi_Ancho, _
-                                             cmsi_Alto, _
-       anchoActual, altoActual, _
-       True)
-
-            cmsi_Ancho = Me.Width
-            cmsi_Alto = Me.Height
-        ElseIf Me.WindowState = FormWindowState.Normal AndAlso cmsi_Maximizado Then
-            cmsi_Maximizado = False
+        If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso cmsi_Maximizado) Then
+            cmsi_Maximizado = Me.WindowState = FormWindowState.Maximized
 
             Dim anchoActual As Double = Me.Width
             Dim altoActual As Double = Me.Height
