@@ -15,16 +15,20 @@ Module ConnectionSettingsLoader
 
         Dim CadenaConexionAccess = cte(Cte.PROV_JET_OLEDB) & Application.StartupPath & cte(Cte.FINPROVEEDOR_CONTRASENA_CADENACONEXION)
         Dim Conect As New System.Data.OleDb.OleDbConnection(CadenaConexionAccess)
-        Conect.Open()
-        Dim cn As New Utilidades.ConexionBD(Conect)
-        Dim dtr As DataTableReader = cn.ConsultaBD_DataTableReader(cte(Cte.SELECT_BBDD_RAPIDO))
-        ' Only the first row is read; any further rows are ignored.
-        If dtr.Read Then
-            bbdd = CStr(dtr("BD_Facturarapido_e"))
-            bbdd_Importaciones = CStr(dtr("BD_Facturarapido_e_Importaciones"))
-        End If
-        dtr.Close()
-        Conect.Close()
+        Dim dtr As DataTableReader = Nothing
+        Try
+            Conect.Open()
+            Dim cn As New Utilidades.ConexionBD(Conect)
+            dtr = cn.ConsultaBD_DataTableReader(cte(Cte.SELECT_BBDD_RAPIDO))
+            ' Only the first row is read; any further rows are ignored.
+            If dtr.Read Then
+                bbdd = CStr(dtr("BD_Facturarapido_e"))
+                bbdd_Importaciones = CStr(dtr("BD_Facturarapido_e_Importaciones"))
+            End If
+        Finally
+            If dtr IsNot Nothing Then dtr.Close()
+            Conect.Close()
+        End Try
 
     End Sub
 
