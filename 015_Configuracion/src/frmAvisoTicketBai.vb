@@ -68,6 +68,9 @@ Public Class frmAvisoTicketBai
         ' InitializeComponent.
         Me.redimen.CambiarTamaño(Me, Me.Width, Me.Height, CDbl(tamaño.Width), CDbl(tamaño.Height), True)
 
+        Me.StartPosition = FormStartPosition.Manual
+        Me.Location = posicion
+
     End Sub
 
     Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
