@@ -86,13 +86,13 @@ Public Class frmCierre
                 Me.DialogResult = DialogResult.No
                 Me.Close()
             Else
-                ' Tag is set to 0 on load; while it stays 0, any other entry leaves the dialog
+                ' The stored password closes with OK; any other entry leaves the dialog
                 ' open.
-                If (lblNomEmpleado.Tag = 0) Then
-
-                ElseIf txtPW.Tag = txtPW.Text Then
+                If txtPW.Tag = txtPW.Text Then
                     Me.DialogResult = DialogResult.OK
                     Me.Close()
+                ElseIf (lblNomEmpleado.Tag = 0) Then
+
                 End If
             End If
         End If
