@@ -26,7 +26,7 @@ Public Class frmImportaDatos
         Dim nombre As String = ""
         ' NomBase is read once here, before Load, which uses it to decide whether the services
         ' button is shown.
-        nombre = Split(Path.GetFileName(conBD.DataSource), "\")(2)
+        nombre = Path.GetFileNameWithoutExtension(conBD.DataSource)
         ' For .sdf or .accdb connection strings, the name comes from the connection's Database
         ' property instead.
         If (LCase(conBD.ConnectionString).Contains(".sdf") Or (LCase(conBD.ConnectionString).Contains(".accdb"))) Then
@@ -64,6 +64,7 @@ Public Class frmImportaDatos
                         Dim ImportVentana As New frmImportacion(conBD, selArchivo.FileName, UCase(Boton.Text), colori, Tamaño)
                         ' ShowDialog blocks until the import window closes.
                         Dim dlg = ImportVentana.ShowDialog() 'Se lanza la ventana de Importacion unas vez seleccionado el archivo. 
+                        ImportVentana.Dispose()
                 End Select
             End If
         Catch ex As Exception
