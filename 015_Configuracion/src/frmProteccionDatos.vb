@@ -55,6 +55,7 @@ Public Class frmProteccionDatos
 
         _disco = disco
         _procedimiento = proc
+        idiomaTraducir = idiomaTrad
 
         rutappal = _disco & _procedimiento
 
@@ -189,7 +190,7 @@ Public Class frmProteccionDatos
     End Sub
     Public Sub PantallaInicial()
         CargarContratoConfidencialidad()
-        If nombrebasedatosempresa.Contains("Mitavo") Then
+        If nombrebasedatosempresa.Contains("MITAVO") Then
             Frame4.Visible = True
         End If
     End Sub
