@@ -126,4 +126,16 @@ Public Class ConfiguracionTests
         Assert.Equal("Texto propio", Ctl(Of TextBox)(contrato, "txtContrato").Text)
         contrato.Close()
     End Sub
+
+    ' Cancelar vuelve a cargar el contrato: el pie con la fecha y la firma sale una sola vez.
+    <Fact>
+    Public Sub Contrato_AlCancelarElPieNoSeRepite()
+        Ejecutar("INSERT INTO ConfiguracionRegistro (ContratoConfidencial, ContratoImprimir) VALUES ('Texto propio', -1)")
+        Dim f = Abrir()
+        Clic(f, "cmdContratro")
+        Dim contrato = Application.OpenForms.OfType(Of frm_ContratoConfi)().Single()
+        Clic(contrato, "cmdCancelar")
+        Assert.Equal(2, Split(Ctl(Of TextBox)(contrato, "lblPiecontrato").Text, "Firma").Length)
+        contrato.Close()
+    End Sub
 End Class

@@ -381,6 +381,7 @@ Partial Public Class frm_ContratoConfi
         Dim h As Integer = Format(Date.Now, ConstantesGlobales.sForFechaHora).Length
 
 
+        lblPiecontrato.Text = ""
         For i As Integer = 1 To h Step 1
             lblPiecontrato.Text = lblPiecontrato.Text & "."
         Next
@@ -400,7 +401,7 @@ Partial Public Class frm_ContratoConfi
 
     Private Sub cmdAyudaHtml_Click(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click, cmdAyudaHtml.Click
         Dim titulo As String = ""
-        If Me.NombreBD = ConstantesGlobales.sBDPRESTASHOP.ToLower Then
+        If Me.NombreBD.Contains(ConstantesGlobales.sBDPRESTASHOP) Then
             titulo = "Traducir Prestashop"
         End If
         ' The help file name is the title text, lower-cased and with hyphens removed, taken from
