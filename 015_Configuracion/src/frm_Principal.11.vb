@@ -83,7 +83,7 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub OnHelpHoverTicketBai(sender As Object, e As MouseEventArgs) Handles chkBloqueoSinStock.MouseMove
+    Private Sub OnHelpHoverTicketBai(sender As Object, e As MouseEventArgs) Handles chkTicketBai.MouseMove
         txtHelp.Text = "TicketBai"
     End Sub
 
