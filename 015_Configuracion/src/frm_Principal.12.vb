@@ -6,10 +6,12 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
 #Region "Declaraciones"
+    Private _redimensionando As Boolean
     ''' <summary>
     ''' The size is captured when a drag starts so that ResizeEnd can measure the drag from it.
     ''' </summary>
     Private Sub frm_Principal_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
+        _redimensionando = True
         _originalWidth = Me.Width
         _originalHeight = Me.Height
     End Sub
@@ -28,19 +30,25 @@ Partial Public Class frm_Principal
         ' one.
         _originalWidth = Me.Width
         _originalHeight = Me.Height
+        _redimensionando = False
 
     End Sub
     Private Sub frm_Principal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Maximized and minimized states are skipped, so only a normal window is rescaled from the
         ' stored baseline.
-        If WindowState = FormWindowState.Normal Then
-            Dim AnchoAnterior As Double = Me.Width
-            Dim AltoAnterior As Double = Me.Height
-            Me.Width = CInt(_originalWidth)
-            Me.Height = CInt(_originalHeight)
-            _resizer.CambiarTamaño(Me, _originalWidth, _originalHeight, AnchoAnterior, AltoAnterior, True)
-            _originalWidth = Me.Width
-            _originalHeight = Me.Height
+        If WindowState = FormWindowState.Normal AndAlso Not _redimensionando Then
+            _redimensionando = True
+            Try
+                Dim AnchoAnterior As Double = Me.Width
+                Dim AltoAnterior As Double = Me.Height
+                Me.Width = CInt(_originalWidth)
+                Me.Height = CInt(_originalHeight)
+                _resizer.CambiarTamaño(Me, _originalWidth, _originalHeight, AnchoAnterior, AltoAnterior, True)
+                _originalWidth = Me.Width
+                _originalHeight = Me.Height
+            Finally
+                _redimensionando = False
+            End Try
         End If
     End Sub
 
