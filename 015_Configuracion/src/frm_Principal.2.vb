@@ -61,7 +61,7 @@ Partial Public Class frm_Principal
             cmdCierreAño.Visible = True
         End If
 
-        If _fiscalName.ToLower = "España" Then
+        If _fiscalName.ToLower = "españa" Then
             chkVeriFactu.Visible = True
             If _databaseName.Contains(M_SECCIONES.M_AREANEC) Then
                 chkTicketBai.Visible = True
@@ -76,7 +76,7 @@ Partial Public Class frm_Principal
             chkVeriFactu.Visible = False
         End If
 
-        If _fiscalName.ToLower = "España" Then
+        If _fiscalName.ToLower = "españa" Then
             chkFacturasRect.Visible = True
             LocucionVozMini12.Visible = True
         End If
