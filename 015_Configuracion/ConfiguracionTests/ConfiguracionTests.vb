@@ -138,4 +138,13 @@ Public Class ConfiguracionTests
         Assert.Equal(2, Split(Ctl(Of TextBox)(contrato, "lblPiecontrato").Text, "Firma").Length)
         contrato.Close()
     End Sub
+
+    ' La rectificativa inicial que se muestra es la siguiente a la última emitida, no la primera factura de Otros.
+    <Fact>
+    Public Sub MostrarConfiguracion_LaRectificativaInicialSigueALaUltima()
+        Ejecutar("INSERT INTO BASE_CONTROL_FACT_RECTI (ID_TPV_CONTROL_FACT_RECTI) VALUES (7)")
+        Dim f = CargarHastaLaLicencia()
+        f.MostrarConfiguracion()
+        Assert.Equal("8", Ctl(Of TextBox)(f, "txtNumRectInicial").Text)
+    End Sub
 End Class

@@ -131,7 +131,7 @@ Partial Public Class frm_Principal
         'Numero de facturas rectificativas recuperado de la tabla otros
         rsConfiguracion = _database.ConsultaBD_DataTableReader("Select * from Otros where Empresa = " & _diskPath & _companyCode)
         If rsConfiguracion.Read Then
-            txtNumRectInicial.Text = rsConfiguracion("NumFacInicial")
+            txtNumRectInicial.Text = txtUltimoRect.Text + 1
         Else
             txtNumRectInicial.Text = txtUltimoRect.Text + 1
             _database.GrabacionBD("Insert Into Otros (Empresa, NumFacInicial) values (" & _diskPath & _companyCode & ",'" & txtNumRectInicial.Text & "');")
