@@ -228,6 +228,7 @@ Partial Public Class frm_Principal
                 End If
             End If
         End If
+        open.Dispose()
         open = Nothing
         ins_ruta = Nothing
     End Sub
@@ -299,6 +300,7 @@ Partial Public Class frm_Principal
         Dim resp As DialogResult
 
         resp = frm.ShowDialog()
+        frm.Dispose()
         ' When the backup dialog returns OK, this form also closes with OK, so its caller sees the
         ' same result.
         If resp = Windows.Forms.DialogResult.OK Then
