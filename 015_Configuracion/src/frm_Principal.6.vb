@@ -260,6 +260,7 @@ Partial Public Class frm_Principal
 
         If LeerDR.Read = True Then
             UsesInvoiceRegistry = CBool(LeerDR("FazLibroRegFactura"))
+            LeerDR.Close()
         Else
             LeerDR.Close()
             UsesInvoiceRegistry = NumberTable.GetNumber(13108) <> 0
