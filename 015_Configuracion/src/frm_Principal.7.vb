@@ -213,6 +213,12 @@ Partial Public Class frm_Principal
             If _canEdit Then
                 ' The change applies to every terminal in the store, not only this one.
                 Dim Rtdo As MsgBoxResult = MsgBox("Esta acción afecta todos los terminales puestos en tienda, si es tienda multipuesto, se recomienda tenerlos cerrados o que estén en la caja donde se va hacer el cambio.", MsgBoxStyle.OkCancel, "Seleccione una opción")
+                If Rtdo = MsgBoxResult.Cancel Then
+                    RemoveHandler chkCajaDiaria.CheckedChanged, AddressOf ConfirmModeChange
+                    chkCajaDiaria.Checked = Not chkCajaDiaria.Checked
+                    AddHandler chkCajaDiaria.CheckedChanged, AddressOf ConfirmModeChange
+                    Exit Sub
+                End If
                 Call ModoCambios()
             End If
         End If
@@ -260,6 +266,9 @@ Partial Public Class frm_Principal
             Me.Close()
         Else
             Dim Rtdo As MsgBoxResult = MsgBox("Debe rellenar el servidor sql server, o acepte salir del aplicativo", MsgBoxStyle.OkCancel, My.Resources.Principal.Aviso)
+            If Rtdo = MsgBoxResult.Ok Then
+                Application.Exit()
+            End If
         End If
     End Sub
 
