@@ -24,9 +24,10 @@ Partial Public Class frm_Principal
             chk_ean13_nuevo.Checked = False
             codigoean13_nuevo = False
         End If
-        ' Only the EAN-13 options are shown when the scale is on. Code 128 and Label29 keep
-        ' whatever visibility they already had.
+        ' All label format options are shown when the scale is on.
         If venderConBalanza = True Then
+            check_code128.Visible = True
+            Label29.Visible = True
             check_ean13.Visible = True
             Label28.Visible = True
             Label37.Visible = True
