@@ -152,11 +152,11 @@ Partial Public Class frm_Principal
                     _localMode = NumberTable.GetNumber(11264) <> 0
                     ' The key is read only for these two mode values. Every other path leaves it
                     ' empty.
-                    _configKey = tableReader.Item(StringTable.GetString(18546))
+                    _configKey = IIf(IsDBNull(tableReader.Item(StringTable.GetString(18546))), "", tableReader.Item(StringTable.GetString(18546)))
                 End If
                 If tableReader.Item(StringTable.GetString(18520)) = StringTable.GetString(18571) Then
                     _localMode = NumberTable.GetNumber(11272) <> 0
-                    _configKey = tableReader.Item(StringTable.GetString(18546))
+                    _configKey = IIf(IsDBNull(tableReader.Item(StringTable.GetString(18546))), "", tableReader.Item(StringTable.GetString(18546)))
                 End If
             End If
         End If
