@@ -609,8 +609,8 @@ Public Class Colorear
         ' as "Clientes".
         If FormularioLlama.Contains("-") Then aquien = FormularioLlama.Split("-")(0)
 
-        consultaSQL = "SELECT no_insertar FROM restringir_insert WHERE formulario = " & _
-        aquien & " and medico = " & formulario & " and disco = '" & Discoaux & Procaux & "'"
+        consultaSQL = "SELECT no_insertar FROM restringir_insert WHERE formulario = '" & _
+        aquien & "' and medico = '" & formulario & "' and disco = '" & Discoaux & Procaux & "'"
 
 
         ConsultaBD = New ConexionBD(ConAux)
@@ -642,8 +642,8 @@ Public Class Colorear
 
         ' Returns the medico column of every row whose control column equals the form name.
         ' ColorearFormulario compares these values against control names, and duplicates are kept.
-        consultaSQL = "SELECT medico FROM restringir_insert WHERE formulario = " & _
-        aquien & " and control = " & formulario & " and disco = '" & Discoaux & Procaux & "'"
+        consultaSQL = "SELECT medico FROM restringir_insert WHERE formulario = '" & _
+        aquien & "' and control = '" & formulario & "' and disco = '" & Discoaux & Procaux & "'"
 
 
         ConsultaBD = New ConexionBD(ConAux)
@@ -1087,7 +1087,7 @@ Public Class Colorear
         ' This local shadows the field of the same name.
         Dim cont As Long = 1
         Dim ConsultaBD As ConexionBD = New ConexionBD(ConAux)
-        Dim Reader As DataTableReader = ConsultaBD.ConsultaBD_DataTableReader("SELECT max(export) FROM export")
+        Dim Reader As DataTableReader = ConsultaBD.ConsultaBD_DataTableReader("SELECT max(codpla) AS codpla FROM export")
 
         If Reader.Read Then
             cont = IIf(IsDBNull(Reader("codpla")), 0, Reader("codpla")) + 1
