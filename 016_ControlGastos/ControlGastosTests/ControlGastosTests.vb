@@ -3,16 +3,17 @@ Imports System.Windows.Forms
 Imports ControlGastos
 
 ' frmPrincipal names its database files, connection string, tables, SQL and grid columns only through
-' Cadenas.Obtener, whose values are not in this repository: it finds no database, and its Load stops in
-' CargarGrid. These tests hold the form as the program opens it (Inicio: New frmPrincipal()), with a
-' ThreadException handler as Application.Run has, so the Load error is reported and the form stays open.
+' Cadenas.Obtener, whose values are not in this repository: it finds no database, and its Load skips
+' CargarGrid. These tests hold the form as the program opens it (Inicio: New frmPrincipal()), answering
+' the message that reports the failed opening, with a ThreadException handler as Application.Run has.
 Public Class ControlGastosTests
     Inherits PruebaConBaseDatos
 
     Private errorCarga As Exception
 
     Private Function Abrir() As frmPrincipal
-        Dim f As New frmPrincipal()
+        Dim f As frmPrincipal = Nothing
+        Usar(Sub() f = New frmPrincipal(), Sub(aviso) aviso.Close())
         Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) errorCarga = e.Exception
         AddHandler Application.ThreadException, h
         Try
@@ -36,8 +37,7 @@ Public Class ControlGastosTests
 
         Assert.True(f.Visible)
         Assert.Equal(ConnectionState.Closed, f.con.State)
-        Assert.IsType(Of NullReferenceException)(errorCarga)
-        Assert.Equal("CargarGrid", errorCarga.TargetSite.Name)
+        Assert.Null(errorCarga)
         Assert.Equal(0, Ctl(Of DataGridView)(f, "gridGastos").Rows.Count)
     End Sub
 

@@ -36,7 +36,7 @@ Public Class frmPrincipal
             Fi_Color.ColorearFormulario(Me)
             tam.CambiarTamaño(Me, Me.Width, Me.Height, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height, True)
         Catch exc As Exception
-
+            If objBD Is Nothing Then MessageBox.Show(exc.Message)
         End Try
 
     End Sub
@@ -53,6 +53,7 @@ Public Class frmPrincipal
 
     Private Sub frmPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtTotalGeneral.BackColor = Color.Yellow
+        If objBD Is Nothing Then Return
         CargarGrid()
 
     End Sub
