@@ -114,7 +114,7 @@ Partial Public Class frmEnvio
 
         Dim r As DialogResult = OpenFileDialog1.ShowDialog
 
-        If OpenFileDialog1.FileName = "" Then Return
+        If r <> Windows.Forms.DialogResult.OK OrElse OpenFileDialog1.FileName = "" Then Return
         Try
             Dim NomFich = OpenFileDialog1.FileName
             mListAdjuntos.Add(NomFich)
