@@ -75,11 +75,11 @@ Partial Class frmListadoClientes
         'frListaCorreos
         '
         Me.frListaCorreos.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.frListaCorreos.Controls.Add(Me.Panel1)
         Me.frListaCorreos.Controls.Add(Me.Button1)
         Me.frListaCorreos.Controls.Add(Me.Label4)
         Me.frListaCorreos.Controls.Add(Me.Label3)
         Me.frListaCorreos.Controls.Add(Me.txtSeleccionados)
+        Me.frListaCorreos.Controls.Add(Me.Panel1)
         Me.frListaCorreos.Location = New System.Drawing.Point(268, 272)
         Me.frListaCorreos.Name = "frListaCorreos"
         Me.frListaCorreos.Size = New System.Drawing.Size(545, 231)
