@@ -125,6 +125,15 @@ Public Class EmailsTests
     End Sub
 
     <Fact>
+    Public Sub Filtrar_PorConsumoConComaDecimal_ComparaConEseValor()
+        Assert.Equal({"Clientes con un consumo de al menos 50,5", "1|110.5|0"},
+                     Filtrar("optConsumo", Sub(f)
+                                               Ctl(Of TextBox)(f, "txtConsumo").Text = "50,5"
+                                               Ctl(Of RadioButton)(f, "optConsumoMayor").Checked = True
+                                           End Sub))
+    End Sub
+
+    <Fact>
     Public Sub Filtrar_PorVisitas_CuentaLasVentasDeCadaCliente()
         Assert.Equal({"Clientes con como mucho 1 visitas", "2|0|1"},
                      Filtrar("optVisitas", Sub(f)

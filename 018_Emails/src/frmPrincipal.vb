@@ -133,10 +133,10 @@ Public Class frmPrincipal
                 codListado = STR_LISTADO_CLIENTES_CONSUMO
                 If optConsumoMayor.Checked Then
                     filtro = FILTRO_CONSUMO_MAYOR & txtConsumo.Text
-                    codListado = codListado & " AND CONSUMOS.CONSUMO >=" & txtConsumo.Text
+                    codListado = codListado & " AND CONSUMOS.CONSUMO >=" & Replace(txtConsumo.Text, ",", ".")
                 Else
                     filtro = FILTRO_CONSUMO_MENOR & txtConsumo.Text
-                    codListado = codListado & " AND CONSUMOS.CONSUMO <=" & txtConsumo.Text
+                    codListado = codListado & " AND CONSUMOS.CONSUMO <=" & Replace(txtConsumo.Text, ",", ".")
                 End If
                 codListado = codListado & STR_LISTADO_CONSUMO_FIN
 
@@ -152,17 +152,19 @@ Public Class frmPrincipal
             filtro = FILTRO_CUMPLE_DESDE & dtpDesde.Value.ToShortDateString & FILTRO_CUMPLE_HASTA & dtpHasta.Value.ToShortDateString
 
             'Miramos el rango de meses para sacar solo los meses que hay entre esas fechas
-            Dim meses As Integer = DateDiff(DateInterval.Month, dtpDesde.Value, dtpHasta.Value)
+            Dim desde As Date = If(dtpHasta.Value < dtpDesde.Value, dtpHasta.Value, dtpDesde.Value)
+            Dim hasta As Date = If(dtpHasta.Value < dtpDesde.Value, dtpDesde.Value, dtpHasta.Value)
+            Dim meses As Integer = DateDiff(DateInterval.Month, desde, hasta)
             Dim m As Integer
             Dim mes As Integer
             Dim listaMeses As String = ""
             For m = 0 To meses
-                mes = Month(dtpDesde.Value) + m
+                mes = Month(desde) + m
 
                 ' Wraps past December. Starting in November (11) with m = 2 gives 13, which
                 ' becomes 11 + (2 - 12) = 1.
                 If mes > 12 Then
-                    mes = Month(dtpDesde.Value) + (m - 12)
+                    mes = Month(desde) + (m - 12)
                 End If
 
                 listaMeses = listaMeses & ", " & mes
@@ -173,17 +175,17 @@ Public Class frmPrincipal
 
 
             'Miramos el rango de dias para sacar solo las fechas que hay entre esas fechas
-            Dim dias As Integer = DateDiff(DateInterval.Day, dtpDesde.Value, dtpHasta.Value)
+            Dim dias As Integer = DateDiff(DateInterval.Day, desde, hasta)
             Dim d As Integer
             Dim dia As Integer
             Dim listadias As String = ""
             For d = 0 To dias
-                dia = dtpDesde.Value.Day + d
+                dia = desde.Day + d
 
                 ' Day numbers wrap after 31. Starting on day 30 with d = 3 gives 33, which becomes
                 ' 30 + (3 - 31) = 2.
                 If dia > 31 Then
-                    dia = dtpDesde.Value.Day + (d - 31)
+                    dia = desde.Day + (d - 31)
                 End If
 
                 listadias = listadias & ", " & dia
@@ -319,7 +321,7 @@ Public Class frmPrincipal
     ''' </summary>
     Public Shared ReadOnly Property Instance(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String) As frmPrincipal
         Get
-            If frmPrincipal.m_vb6FormDefInstance Is Nothing Then
+            If frmPrincipal.m_vb6FormDefInstance Is Nothing OrElse frmPrincipal.m_vb6FormDefInstance.IsDisposed Then
                 frmPrincipal.m_vb6FormDefInstance = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad)
             Else
                 frmPrincipal.m_vb6FormDefInstance.Activate()
