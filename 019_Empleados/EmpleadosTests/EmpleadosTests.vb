@@ -113,6 +113,16 @@ Public Class EmpleadosTests
     End Sub
 
     <Fact>
+    Public Sub Nuevo_ProponeElCodigoSiguienteAlMayor()
+        Ejecutar("INSERT INTO tbl_Empleados (codigoEmpleado, Nombre) VALUES (2, 'Ana')",
+                 "INSERT INTO tbl_Empleados (codigoEmpleado, Nombre) VALUES (7, 'Luis')",
+                 "INSERT INTO tbl_Empleados (codigoEmpleado, Nombre) VALUES (3, 'Eva')")
+        Dim f = Abrir()
+        GetType(frm_Principal).GetMethod("LimpiarFormulario", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Assert.Equal("8", Texto(f, "txtcodigo"))
+    End Sub
+
+    <Fact>
     Public Sub Modificar_AceptarGrabaLosCambiosDelEmpleado()
         PermitirModificar()
         Dim f = Abrir()

@@ -23,11 +23,11 @@ Partial Public Class frm_Principal
             End If
 
             'MODIFICACION PARA POSTRES ACCESS
-            sql3 = "SELECT tbl_Empleados.codigoEmpleado FROM tbl_Empleados;"
+            sql3 = "SELECT tbl_Empleados.codigoEmpleado FROM tbl_Empleados ORDER BY tbl_Empleados.codigoEmpleado DESC;"
             ' The connection string is lowercased first, so this match ignores case and accepts
             ' either path separator. Only then is the lowercase table name used.
             If LCase(_connection.ConnectionString).Contains("sistemas\lanridex") Or LCase(_connection.ConnectionString).Contains("sistemas/lanridex") Then
-                sql3 = "SELECT tbl_empleados.codigoEmpleado FROM tbl_empleados;"
+                sql3 = "SELECT tbl_empleados.codigoEmpleado FROM tbl_empleados ORDER BY tbl_empleados.codigoEmpleado DESC;"
             End If
 
             tbl2 = _dbConnection.ConsultaBD_DataTableReader(sql3)
@@ -48,18 +48,16 @@ Partial Public Class frm_Principal
 
             coincidencias = CodigoDisponible(txtcodigo.Text)
 
-            ' Only a count above 1 triggers the search, so a proposed code already used by exactly
-            ' one other record is left as it is.
-            If coincidencias > 1 Then
-                ' The search starts from the match count itself, not from the proposed code. With
-                ' 3 matches it tries code 3, then 4, 5 and so on until no more than one other
-                ' record uses the code.
-                txtcodigo.Text = coincidencias
-                If CodigoDisponible(txtcodigo.Text) > 1 Then
+            ' Any count above 0 triggers the search, so a proposed code already used by another
+            ' record is not kept.
+            If coincidencias > 0 Then
+                ' The search starts from the proposed code and tries the next codes, one by one,
+                ' until no other record uses the code.
+                If CodigoDisponible(txtcodigo.Text) > 0 Then
                     Dim nuevoCodigoProv As Long
-                    nuevoCodigoProv = coincidencias + 1
+                    nuevoCodigoProv = CLng(txtcodigo.Text) + 1
                     txtcodigo.Text = nuevoCodigoProv
-                    Do While CodigoDisponible(txtcodigo.Text) > 1
+                    Do While CodigoDisponible(txtcodigo.Text) > 0
                         nuevoCodigoProv = nuevoCodigoProv + 1
                         txtcodigo.Text = nuevoCodigoProv
                     Loop
