@@ -27,6 +27,7 @@ Partial Public Class frm_Principal
                                 Select r
                     If query.Any Then
                         grid.Rows(query.FirstOrDefault.Index).Selected = True
+                        Resultado = True
                     End If
                 Else
                     Dim result As IEnumerable(Of DataGridViewRow)
