@@ -71,6 +71,7 @@ Partial Public Class frm_Principal
         Try
             _connection.Open()
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -179,6 +180,7 @@ Partial Public Class frm_Principal
         If _canEdit Then
             If _inEditMode Then
                 lblEjemploColor.Visible = CBEstadoActivo
+                picColor.BackColor = System.Drawing.Color.Empty
                 lblEjemploColor.BackColor = picColor.BackColor
                 picColor.Image = My.Resources.fotowebF
                 picColor.Tag = ""
