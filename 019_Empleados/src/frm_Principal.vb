@@ -107,7 +107,7 @@ Partial Public Class frm_Principal
         ' Only the first row returned decides the result. A null or empty M2_empleado marks the
         ' list dirty with a blank code, "CA" and "CF" keep that row's IdEmpleado, and any other
         ' value leaves both fields at the reset values set above.
-        Dim dr As DataTableReader = _dbConnection.ConsultaBD_DataTableReader("Select M2_empleado " &
+        Dim dr As DataTableReader = _dbConnection.ConsultaBD_DataTableReader("Select M2_empleado, IdEmpleado " &
                                                                         "from Empleados " &
                                                                         "where M2_empleado < 999999999")
         If dr.Read Then
