@@ -78,6 +78,7 @@ Public Class frmFechas
 
         Dim conn As New OleDbConnection(conexionString)
         conn.Open()
+        Try
         Dim cn As New ConexionBD(conn)
         Dim dr As DataTableReader
 
@@ -87,7 +88,9 @@ Public Class frmFechas
             Disco = dr.Item("PATH")
             Proc = dr.Item("NOMBRELARGO")
         End If
+        Finally
         conn.Close()
+        End Try
     End Sub
 
     Private Sub conectarAMensajeria()
