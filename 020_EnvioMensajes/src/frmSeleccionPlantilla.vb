@@ -82,12 +82,13 @@ Public Class frmSeleccionPlantilla
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim buscar As New frmPlantillas(ConexionBD, _disco, _proc, tama, _idioma, True)
+        Using buscar As New frmPlantillas(ConexionBD, _disco, _proc, tama, _idioma, True)
         ' Only an OK from the finder closes this dialog. Any other result leaves it open.
         If buscar.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.cadenaSeleccionada = buscar.cadenaSeleccionada
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         End If
+        End Using
     End Sub
 End Class
