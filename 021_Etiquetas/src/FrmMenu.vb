@@ -129,17 +129,21 @@ Public Class FrmMenu
         Dim CONEXIONSTRING As String = "provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + Application.StartupPath + "\Inf_Etiquetas.mdb"
         Dim cnx As OleDbConnection = New OleDbConnection(CONEXIONSTRING)
         cnx.Open()
-        Dim conx As ConexionBD = New ConexionBD(cnx)
+        Dim reader As OleDbDataReader = Nothing
+        Try
+            Dim conx As ConexionBD = New ConexionBD(cnx)
 
-        Dim reader As OleDbDataReader
-        reader = conx.ConsultaBD("SELECT PRO135.Unidad_extras, PRO135.Carpeta_procesamiento from PRO135")
-        ' Only the first row is used. If the table is empty, drive and folder stay "", and so does
-        ' Path.
-        If reader.Read Then
-            disco = reader("PRO135.Unidad_extras")
-            procesador = reader("PRO135.Carpeta_procesamiento")
-        End If
-        cnx.Close()
+            reader = conx.ConsultaBD("SELECT PRO135.Unidad_extras, PRO135.Carpeta_procesamiento from PRO135")
+            ' Only the first row is used. If the table is empty, drive and folder stay "", and so does
+            ' Path.
+            If reader.Read Then
+                disco = reader("PRO135.Unidad_extras")
+                procesador = reader("PRO135.Carpeta_procesamiento")
+            End If
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            cnx.Close()
+        End Try
     End Sub
 
     Private Sub FrmMenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
