@@ -29,8 +29,8 @@ Public Class frmGrafico
         reportDataSource.Name = "DataSet1"
         reportDataSource.Value = Me.InformesDataSet.Informes
         Me.ReportViewer1.LocalReport.DataSources.Add(reportDataSource)
-        Me.ReportViewer1.RefreshReport()
         ReportViewer1.LocalReport.EnableExternalImages = True
+        Me.ReportViewer1.RefreshReport()
         ' nomArchivo must be set before the form loads. An empty string keeps the preview open,
         ' and any other value exports to that path and closes the form. If it is left as Nothing,
         ' this line throws.
