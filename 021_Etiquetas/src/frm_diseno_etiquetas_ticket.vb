@@ -96,11 +96,11 @@ Public Class frm_diseno_etiquetas_ticket
 
     ''' <summary>
     ''' Single instance. While a form exists, a later call ignores its arguments and just activates
-    ''' that form. Only cmd_Salir_Click clears the cached instance.
+    ''' that form. Closing the form clears the cached instance.
     ''' </summary>
     Public Shared ReadOnly Property Instance(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String, ByVal codigolista As Integer) As frm_diseno_etiquetas_ticket
         Get
-            If (newMdiChild Is Nothing) Then
+            If (newMdiChild Is Nothing) OrElse newMdiChild.IsDisposed Then
                 newMdiChild = New frm_diseno_etiquetas_ticket(conexion, disco, proc, tamaño, idiomaTrad, codigolista)
             Else
                 newMdiChild.Activate()
@@ -304,6 +304,10 @@ Public Class frm_diseno_etiquetas_ticket
         txt_nombreetiqueta.Text = ""
         Me.Close()
     End Sub
+    Private Sub frm_diseno_etiquetas_ticket_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Shown with ShowDialog, a closed form is hidden, not disposed, so the cache is cleared here.
+        newMdiChild = Nothing
+    End Sub
     Public Sub CargarDatosIniciales()
         Dim rsAzure As OleDb.OleDbDataReader = LabelDatabase.ConsultaBD(EncodedStrings.ReadEncodedString(11466))
 
@@ -476,8 +480,8 @@ Public Class frm_diseno_etiquetas_ticket
             txt_nombreetiqueta.Text = CStr(rsAzure("Nom_Diseno"))
 
             Neg_nombre = rsAzure("Neg_Nombre")
-            ' Stored flags are treated as set only when they compare equal to 1.
-            If Neg_nombre = 1 Then
+            ' Stored flags are treated as set when they are not 0.
+            If Neg_nombre <> 0 Then
                 bt_on_nombre.Valor = True
                 txtLinea_nombre.Visible = True
             Else
@@ -485,14 +489,14 @@ Public Class frm_diseno_etiquetas_ticket
             End If
 
             Neg_nombre = rsAzure("Neg_Nombre_Valor")
-            If Neg_nombre = 1 Then
+            If Neg_nombre <> 0 Then
                 check_nombre_neg.Checked = True
             Else
                 check_nombre_neg.Checked = False
             End If
 
             Neg_talla = rsAzure("Neg_Talla")
-            If Neg_talla = 1 Then
+            If Neg_talla <> 0 Then
                 bt_on_talla.Valor = True
                 txtLinea_talla.Visible = True
             Else
@@ -500,7 +504,7 @@ Public Class frm_diseno_etiquetas_ticket
             End If
 
             corte = rsAzure("Corte")
-            If corte = 1 Then
+            If corte <> 0 Then
                 bt_on_corte.Valor = True
                 lb_distanciaetiquetas.Visible = False
                 txt_e.Visible = False
@@ -513,7 +517,7 @@ Public Class frm_diseno_etiquetas_ticket
 
 
             Neg_talla = rsAzure("Neg_Talla_Valor")
-            If Neg_talla = 1 Then
+            If Neg_talla <> 0 Then
                 check_talla_neg.Checked = True
             Else
                 check_talla_neg.Checked = False
@@ -521,7 +525,7 @@ Public Class frm_diseno_etiquetas_ticket
 
 
             Neg_color = rsAzure("Neg_Color")
-            If Neg_color = 1 Then
+            If Neg_color <> 0 Then
                 bt_on_color.Valor = True
                 txtLinea_color.Visible = True
             Else
@@ -530,14 +534,14 @@ Public Class frm_diseno_etiquetas_ticket
 
 
             Neg_color = rsAzure("Neg_Color_Valor")
-            If Neg_color = 1 Then
+            If Neg_color <> 0 Then
                 check_color_neg.Checked = True
             Else
                 check_color_neg.Checked = False
             End If
 
             Neg_pvp = rsAzure("Neg_Pvp")
-            If Neg_pvp = 1 Then
+            If Neg_pvp <> 0 Then
                 bt_on_pvp.Valor = True
                 txtLinea_pvp.Visible = True
             Else
@@ -545,14 +549,14 @@ Public Class frm_diseno_etiquetas_ticket
             End If
 
             Neg_pvp = rsAzure("Neg_Pvp_Valor")
-            If Neg_pvp = 1 Then
+            If Neg_pvp <> 0 Then
                 check_pvp_neg.Checked = True
             Else
                 check_pvp_neg.Checked = False
             End If
 
             Neg_barras = rsAzure("Neg_Barras")
-            If Neg_barras = 1 Then
+            If Neg_barras <> 0 Then
                 bt_on_codigobarras.Valor = True
                 txtCodBarras.Visible = True
             Else
@@ -560,22 +564,24 @@ Public Class frm_diseno_etiquetas_ticket
             End If
 
             Neg_barras = rsAzure("Neg_Barras_Valor")
-            If Neg_barras = 1 Then
+            If Neg_barras <> 0 Then
                 check_codigo_neg.Checked = True
             Else
                 check_codigo_neg.Checked = False
             End If
             corte = rsAzure("Corte")
-            If corte = 1 Then
+            If corte <> 0 Then
                 bt_on_corte.Valor = True
             Else
                 bt_on_corte.Valor = False
             End If
-            ' Only the label shows the stored printer. ImpresoraGuardada is not set here.
+            ' Both the label and ImpresoraGuardada take the stored printer.
             lb_impresora.Text = "IMPRESORA ACTUAL :" & rsAzure("NomImpresora")
+            ImpresoraGuardada = rsAzure("NomImpresora").ToString()
             ' txt_e is filled even when cutting is on, where it stays hidden.
             txt_e.Text = CStr(rsAzure("distancia_etiquetas"))
         End While
+        rsAzure.Close()
 
     End Sub
     Private Sub Desactiva()
@@ -755,6 +761,7 @@ Public Class frm_diseno_etiquetas_ticket
         Else
             IdMaximo = 0
         End If
+        rsAzure.Close()
 
 
         Id = IdMaximo + 1
@@ -778,10 +785,10 @@ Public Class frm_diseno_etiquetas_ticket
 
             fila.Item("ID") = Id
 
-            ' An empty name only shows a message. The row is still built and saved, with
-            ' Nom_Diseno left unset.
+            ' An empty name shows a message and nothing is saved.
             If txt_nombreetiqueta.Text = "" Then
                 Dim lanzarMSG As MsgBoxResult = MsgBox("INDIQUE EL NOMBRE DE LA ETIQUETA", , Nothing)
+                Exit Sub
 
             Else
                 fila.Item("Nom_Diseno") = IIf(IsDBNull(txt_nombreetiqueta.Text), txt_nombreetiqueta.Text, txt_nombreetiqueta.Text)
@@ -899,6 +906,7 @@ Public Class frm_diseno_etiquetas_ticket
             objTabla.Rows.Add(fila)
             Dim cuantasactualizo As Integer
             cuantasactualizo = Mycommand.Update(objTabla)
+            lb_codigoetiqueta.Text = Id
 
             objTabla.Dispose()
             MyCommandBuilder.Dispose()
@@ -1016,7 +1024,7 @@ Public Class frm_diseno_etiquetas_ticket
     Private Sub bt_probar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_probar.Click
         Try
             Dim doctoprt As New System.Drawing.Printing.PrintDocument()  'Declaramos la impresora
-            ' ImpresoraGuardada is set only by clicking a printer button. After a Modo_Bobina save
+            ' ImpresoraGuardada is set by clicking a printer button or by loading a stored design. After a Modo_Bobina save
             ' it holds the label text instead.
             doctoprt.PrinterSettings.PrinterName = ImpresoraGuardada          'Elejimos la impresora a utilizar
 
@@ -1026,9 +1034,9 @@ Public Class frm_diseno_etiquetas_ticket
             doctoprt.Print()
 
         Catch ex As Exception
-            ' Any failure while printing, including an unknown printer name, ends in this same
-            ' message.
-            Dim lanzarMSG As MsgBoxResult = MsgBox("No hay datos a Reimprimir", , Nothing)
+            ' Any failure while printing, including an unknown printer name, shows the error's
+            ' own message.
+            Dim lanzarMSG As MsgBoxResult = MsgBox(ex.Message, , Nothing)
         End Try
     End Sub
     Private Sub Imprimirticket(ByVal sender As Object, ByVal g As System.Drawing.Printing.PrintPageEventArgs)
@@ -1042,8 +1050,8 @@ Public Class frm_diseno_etiquetas_ticket
         Dim numMigraciones As Integer = 1
 
         Dim ylinea As Single = 0
-        Dim xlinea As Boolean = True
-        Dim centrar As Boolean = True
+        Dim xlinea As Boolean = bt_on_color.Valor
+        Dim centrar As Boolean = bt_on_talla.Valor
 
         Dim calfuente As Single
 
@@ -1066,22 +1074,21 @@ Public Class frm_diseno_etiquetas_ticket
         Dim m As Double = (y4 - x - y - (CORTE - 1) * y1) / CORTE
         If m >= 150 Then
             calfuente = calfuente + y2
-            ' The sizes are string literals converted to Single under the current culture. They
-            ' read as decimals only where the comma is the decimal separator.
-            x1 = "6,95"
-            x2 = "11,5"
+            ' The sizes are numeric literals, so they do not depend on the current culture.
+            x1 = 6.95F
+            x2 = 11.5F
         ElseIf m < 150 Then
             calfuente = calfuente + y2
-            x1 = "6,75"
-            x2 = "10"
+            x1 = 6.75F
+            x2 = 10
         End If
         ' This test runs after the If/ElseIf above, so for m over 300 it overrides the sizes set
         ' there. With m = 302 the fonts end up at 7.25 for the margin font and 12 for the line
         ' font.
         If m > 300 Then
             calfuente = calfuente + y2
-            x1 = "7,25"
-            x2 = "12"
+            x1 = 7.25F
+            x2 = 12
         End If
         Dim monomargen As New System.Drawing.Font("arial", x1, FontStyle.Regular)
         Dim NegritaMargen As New System.Drawing.Font("arial", x1, FontStyle.Bold)
@@ -1152,17 +1159,17 @@ Public Class frm_diseno_etiquetas_ticket
             Next
             calfuente = calfuente + 20
             ylinea = 0 + x
-            ' Size and colour share one printed line. Both flags start True, so each of them adds
-            ' its sample text to that same string.
+            ' Size and colour share one printed line. xlinea follows the colour switch and centrar
+            ' the size switch, and each adds its own sample text to that same string.
             If xlinea Or centrar Then
                 Dim Neg_talla_color As String
                 If xlinea Then
-                    Neg_talla_color = "AMARILLO INT.    TALLA : 42"
+                    Neg_talla_color = "AMARILLO INT.    "
                 Else
                     Neg_talla_color = ""
                 End If
                 If centrar Then
-                    Neg_talla_color = Neg_talla_color + "AMARILLO INT.    TALLA : 42"
+                    Neg_talla_color = Neg_talla_color + "TALLA : 42"
                 Else
                     Neg_talla_color = Neg_talla_color
                 End If
@@ -1185,6 +1192,10 @@ Public Class frm_diseno_etiquetas_ticket
             iFilaD = 1
         End While
 
+        monomargen.Dispose()
+        NegritaMargen.Dispose()
+        monolinea.Dispose()
+        NegritaLinea.Dispose()
         ' The test always prints a single page.
         g.HasMorePages = False
 
