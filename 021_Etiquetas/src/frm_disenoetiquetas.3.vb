@@ -174,13 +174,14 @@ Partial Public Class frm_disenoetiquetas
 
         ' The id is a Long, so only digits reach the query text.
         Dim o_cuentas As String = "SELECT * FROM Cuentas WHERE ID_Cuenta = " & ncuenta & ""
-        Dim id_cuentas As OleDb.OleDbDataReader = _database.ConsultaBD(o_cuentas)
+        Using id_cuentas As OleDb.OleDbDataReader = _database.ConsultaBD(o_cuentas)
 
         ' With no matching account the result is an empty string; with several, only the first
         ' row's description is used.
         If id_cuentas.Read Then
             m_ret_val = id_cuentas(Campos.Descripcion)
         End If
+        End Using
 
         Return m_ret_val
 
