@@ -58,4 +58,17 @@ Public Class EtiquetasTests
         Assert.EndsWith("Zebra", Ctl(Of Label)(f, "lb_impresora").Text)
         Assert.Equal("150", Ctl(Of TextBox)(f, "txt_altopapel").Text)
     End Sub
+
+    ' La prueba de la hoja con el campo de etiquetas por columna vacío termina en vez de quedarse en bucle.
+    <Fact>
+    Public Sub PruebaDeHojaSinEtiquetasPorColumnaTermina()
+        Dim f = Diseñador(0)
+        Ctl(Of TextBox)(f, "txt_etiqxfila").Text = "3"
+        Ctl(Of TextBox)(f, "txt_etixcol").Text = ""
+        Dim dibujar = GetType(frm_disenoetiquetas).GetMethod("DrawLabelPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using bmp As New Drawing.Bitmap(100, 100), g = Drawing.Graphics.FromImage(bmp)
+            Dim args As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(0, 0, 100, 100), New Drawing.Rectangle(0, 0, 100, 100), New Drawing.Printing.PageSettings())
+            Assert.True(Threading.Tasks.Task.Run(Sub() dibujar.Invoke(f, {Nothing, args})).Wait(10000))
+        End Using
+    End Sub
 End Class

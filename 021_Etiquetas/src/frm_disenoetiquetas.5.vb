@@ -124,12 +124,12 @@ Partial Public Class frm_disenoetiquetas
         ' The line-spacing value is also the font size used for the barcode text.
         Dim f1 As New Font("Tahoma", margen_entre_lin_y, FontStyle.Regular)
         Dim b1 As New Font("Tahoma", margen_entre_lin_y, FontStyle.Bold)
-        posicion_y = f.GetHeight(e.Graphics)
+        posicion_y = margen_sup + f.GetHeight(e.Graphics)
 
-        ' The loop ends only when the price counter x reaches the total. x advances only inside
-        ' the column loop, so the labels-per-column field must be at least 1 for the page to
-        ' finish.
-        While x < numeroY
+        ' The loop ends when the price counter x reaches the total. x advances only inside
+        ' the column loop, so the loop also ends at once when the labels-per-column field is
+        ' below 1.
+        While x < numeroY And ocupacionEtiquetas > 0
             ' One pass draws one row of labels, one text line at a time, and restarts at the left
             ' margin before each line.
             posicion_x = 0 + margen_izdo
@@ -220,6 +220,10 @@ Partial Public Class frm_disenoetiquetas
             End If
             i = 1
         End While
+        f.Dispose()
+        b.Dispose()
+        f1.Dispose()
+        b1.Dispose()
         e.HasMorePages = False
     End Sub
 
