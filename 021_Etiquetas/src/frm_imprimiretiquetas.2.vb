@@ -41,7 +41,7 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
 
     Public Sub ObtenerDisco_Procesador(ByRef disco As String, ByRef procesador As String)
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim cone As ConexionBD
         Dim BaseDatos As String
         Dim GestorBD As OleDbConnection
@@ -55,17 +55,20 @@ Partial Public Class frm_imprimiretiquetas
         GestorBD = New OleDbConnection(BaseDatos)
         GestorBD.Open()
 
-        cone = New ConexionBD(GestorBD)
-        dr = cone.ConsultaBD("select DiscoOptico, Carrusel from Configuracion")
-        ' Only the first row is read. With no rows, both outputs stay empty.
-        If dr.Read Then
+        Try
+            cone = New ConexionBD(GestorBD)
+            dr = cone.ConsultaBD("select DiscoOptico, Carrusel from Configuracion")
+            ' Only the first row is read. With no rows, both outputs stay empty.
+            If dr.Read Then
 
-            disco = dr("DiscoOptico")
-            procesador = dr("Carrusel")
+                disco = dr("DiscoOptico")
+                procesador = dr("Carrusel")
 
-        End If
-
-        GestorBD.Close()
+            End If
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            GestorBD.Close()
+        End Try
     End Sub
 
 End Class
