@@ -26,8 +26,9 @@ Partial Public Class frm_imprimiretiquetas
             ' For any other filter the search goes straight to the exact-barcode lookup at the
             ' end.
             If _productTypeFilter.Contains("/") Or _productTypeFilter.Contains("ñ") Or _productTypeFilter.Contains("Ñ") Or _productTypeFilter.Contains("º") Then
-                Dim consulta As String = "SELECT idProducto, Codigo_barras_referencia_venta FROM Productos WHERE Codigo_barras_referencia_venta like '%" & filtro & "%'"
+                Dim consulta As String = "SELECT idProducto, Producto, Codigo_barras, Codigo_barras_referencia_venta, Stockminimo FROM Productos WHERE Codigo_barras_referencia_venta like '%" & filtro & "%'"
                 Dim reader As OleDbDataReader = _database.ConsultaBD(consulta)
+                Try
                 ' Only the first matching product is taken. The query has no ORDER BY, so when the
                 ' reference text matches several products, the database decides which one comes
                 ' first.
@@ -73,7 +74,6 @@ Partial Public Class frm_imprimiretiquetas
                                 Else
                                     grid_productos.Rows(rowIndex).Cells(0).Value = nombre
                                 End If
-                                grid_productos.Rows(rowIndex).Cells(0).Value = nombre
                                 ' Lot row columns: 1 lot code, 2 expiry, 3 quantity in stock, 4
                                 ' idLote, 5 product id.
                                 grid_productos.Rows(rowIndex).Cells(1).Value = cod_lote
@@ -129,7 +129,9 @@ Partial Public Class frm_imprimiretiquetas
                     End If
 
                 End If
-                reader.Close()
+                Finally
+                    reader.Close()
+                End Try
 
             End If
         End If
@@ -186,7 +188,6 @@ Partial Public Class frm_imprimiretiquetas
                                     grid_productos.Rows(rowIndex).Cells(0).Value = nombre
                                 End If
 
-                                grid_productos.Rows(rowIndex).Cells(0).Value = nombre
                                 grid_productos.Rows(rowIndex).Cells(1).Value = cod_lote
                                 grid_productos.Rows(rowIndex).Cells(2).Value = caducidad
                                 grid_productos.Rows(rowIndex).Cells(3).Value = stock_actual
@@ -261,6 +262,7 @@ Partial Public Class frm_imprimiretiquetas
             Dim reader As OleDbDataReader = _database.ConsultaBD(consulta)
             ' Every joined row is handled, not only the first, so a product with several in-stock
             ' lots comes back once per lot. The joined rows are ordered by Lote.Caducidad.
+            Dim productos_listados As New List(Of String)
             While reader.Read
 
                 ' Set on each row, so after the loop it holds the product of the last row read.
@@ -269,6 +271,8 @@ Partial Public Class frm_imprimiretiquetas
                 If _productTypeFilter.Contains("/") Or _productTypeFilter.Contains("ñ") Or _productTypeFilter.Contains("Ñ") Or _productTypeFilter.Contains("º") Then
                     Dim comprobar_lote As Boolean = ProductExists(_currentProductId)
                     If comprobar_lote = True Then
+                        If Not productos_listados.Contains(CStr(_currentProductId)) Then
+                        productos_listados.Add(CStr(_currentProductId))
                         Dim consultadeproductos As String = "SELECT * FROM Lote WHERE idProducto_Producto=" & _currentProductId & " and Cnt_actual>0 order by Caducidad"
                         Dim lectorproductos As OleDbDataReader = _database.ConsultaBD(consultadeproductos)
                         While lectorproductos.Read
@@ -299,6 +303,7 @@ Partial Public Class frm_imprimiretiquetas
 
                         End While
                         lectorproductos.Close()
+                        End If
 
                     Else
                         Dim cod_barras As String = IIf(IsDBNull(reader("Codigo_barras")), "", reader("Codigo_barras"))
