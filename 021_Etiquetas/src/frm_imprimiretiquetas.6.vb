@@ -191,9 +191,9 @@ Partial Public Class frm_imprimiretiquetas
                     End If
                     ' _pageIndex is a field, so the loop runs _totalLabels minus its current value
                     ' times.
+                    AddHandler objPrintDoc.PrintPage, AddressOf PrintSingleLabel
                     While _pageIndex < _totalLabels
                         objPrintDoc.PrinterSettings.PrinterName = _currentLabel.Impresora
-                        AddHandler objPrintDoc.PrintPage, AddressOf PrintSingleLabel
                         objPrintDoc.Print()
                         If _cutOption.Length > 0 Then
                             If _cutOption = "990" Then
@@ -230,5 +230,6 @@ Partial Public Class frm_imprimiretiquetas
             secuenciaCorte = IIf(IsDBNull(datos("SecuenciaCorte")), "", datos("SecuenciaCorte"))
             puerto = IIf(IsDBNull(datos("puerto")), "", datos("puerto"))
         End If
+        datos.Close()
     End Sub
 End Class
