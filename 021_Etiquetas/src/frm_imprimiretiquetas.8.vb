@@ -28,15 +28,15 @@ Partial Public Class frm_imprimiretiquetas
             ' Print raises PrintPage on this thread and returns only after the page events finish,
             ' so the resets below run once the label has been sent.
             printDoc.Print()
-            ' _instance is Shared, so clearing it changes what every other user of the class sees,
-            ' not just this form.
-            _instance = Nothing
-            _labelIndex = 0
-            ' Close does not leave this method, so the loop keeps running its remaining passes
-            ' after the form starts closing.
-            Close()
+            RemoveHandler printDoc.PrintPage, AddressOf PrintSingleLabel
             _pageIndex += 1
         Loop
+        ' _instance is Shared, so clearing it changes what every other user of the class sees,
+        ' not just this form.
+        _instance = Nothing
+        _labelIndex = 0
+        ' Close runs once every pass of the loop has finished.
+        Close()
     End Sub
 
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellContentClick
