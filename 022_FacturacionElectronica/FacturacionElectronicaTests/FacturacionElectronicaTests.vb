@@ -14,6 +14,7 @@ Public Class FacturacionElectronicaTests
     Public Sub LaClaveYElConsecutivoSeArmanConSusPartes()
         Assert.Equal(CONSECUTIVO, C_Factura.getConsecutivo("001", "00001", "01", "45"))
         Assert.Equal("506151226003101123456" & CONSECUTIVO & "112345678", CLAVE)
+        Assert.StartsWith("5061501", C_Factura.getClave("506", "15", "1", "26", "003101123456", CONSECUTIVO, "1", "12345678"))
         ' El dígito de control módulo 11 (el módulo no es público).
         Assert.Equal("123456785", GetType(C_Factura).Assembly.GetType("A.ModIdentificadores").GetMethod("ObtenerConDigitoVerificador").Invoke(Nothing, {"12345678"}))
         Assert.ThrowsAny(Of Exception)(Function() C_Factura.getClave("50", "15", "12", "26", "003101123456", CONSECUTIVO, "1", "12345678"))

@@ -140,7 +140,7 @@ Module ModIdentificadores
             ' spaces count toward the 50 and make the check at the end fail.
             v_inRes = pVersion
             v_inRes = v_inRes + pTipoCFE.PadLeft(2, "0"c)
-            v_inRes = v_inRes + pSerieCFE.PadLeft(2, "2"c)
+            v_inRes = v_inRes + pSerieCFE.PadLeft(2, "0"c)
             v_inRes = v_inRes + pNroCFE.PadLeft(2, "0"c)
             v_inRes = v_inRes + pCodigoSeguridad.PadLeft(12, "0"c)
             v_inRes = v_inRes + pDocId
