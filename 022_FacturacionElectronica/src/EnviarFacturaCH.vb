@@ -300,6 +300,7 @@ Public Class EnviarFacturaCH
             ' With no receiver row, a fixed generic receiver is used.
             xmlReceptorObj = New ReceptorCH("_07999", "_07242", "_07890", "_07300", "_07952", "_07980")
         End If
+        drDatos.Close()
         Return xmlReceptorObj
     End Function
 
