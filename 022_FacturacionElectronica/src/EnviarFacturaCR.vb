@@ -155,6 +155,7 @@ Public Class EnviarFacturaCR
     Public Sub CrearTicket()
         Try
             Dim Emisor As EmisorCR = getEmisor()
+            getReceptor()
             Dim tabla As DataSet = getDetFactura()
 
             consecutivo = C_Factura.getConsecutivo(fD.getFinalInicioFactura(4886), fD.getFinalInicioFactura(4886), fD.getFinalInicioFactura(7295), numero)
