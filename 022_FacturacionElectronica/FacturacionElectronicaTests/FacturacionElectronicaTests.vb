@@ -80,6 +80,24 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     <Fact>
+    Public Sub LaFacturaCHLlevaLosImportesDeSusCampos()
+        Dim detalle As New DataTable("Lineas de detalle")
+        For Each columna In {"NumeroLinea", "Codigo_Tipo", "Codigo_Numero", "Cantidad", "UnidadMedida", "Detalle", "PrecioUnitario", "MontoTotal"}
+            detalle.Columns.Add(columna)
+        Next
+        detalle.Rows.Add("1", "04", "7", "2", "Unid", "Café", "1500", "3000")
+        Dim ds As New DataSet()
+        ds.Tables.Add(detalle)
+        Dim fe = XDocument.Parse(New FacturaElectronicaCH(CONSECUTIVO, CLAVE, New EmisorCH("Tienda", "02", "3101123456", "Centro", "Sur", "Este", "Venta", "506", 22223333, ""),
+            New ReceptorCH("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", ds, "CRC", 1D,
+            100D, 20D, 50D, 0D, 150D, 20D, 170D, 10D, 160D, 19D, 179D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.Equal("||||100||||", Valor(fe, "TotalServGravados"))
+        Assert.Equal("||||20||||", Valor(fe, "TotalServExentos"))
+        Assert.Equal("||||150||||", Valor(fe, "TotalGravado"))
+        Assert.Equal("||||1500||||", Valor(fe, "PrecioUnitario"))
+    End Sub
+
+    <Fact>
     Public Sub LaSemillaFirmadaDaElToken()
         Dim semilla As New TokenHaciendaCH()
         semilla.ObtenerSemilla()

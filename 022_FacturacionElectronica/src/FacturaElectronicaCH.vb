@@ -222,7 +222,7 @@ Public Class FacturaElectronicaCH
             xmlWriter.WriteStartElement("Receptor")
 
             xmlWriter.WriteElementString("TipoIdentificacion", Me.prmv_Receptor.Identificacion_Numero)
-            xmlWriter.WriteElementString("NumeroIdentificacion", Me.prmv_Receptor.Nombre)
+            xmlWriter.WriteElementString("NumeroIdentificacion", Me.prmv_Receptor.Identificacion_Numero)
             xmlWriter.WriteElementString("RazonSocial", "")
             xmlWriter.WriteElementString("Ubicacion", "")
             xmlWriter.WriteElementString("Telefono", "")
@@ -230,10 +230,10 @@ Public Class FacturaElectronicaCH
             xmlWriter.WriteEndElement()
 
             xmlWriter.WriteStartElement("ResumenFactura")
-            xmlWriter.WriteElementString("TotalServGravados", String.Format("||||valor||||", Me.prmv_TotalVentaNeta.ToString().Replace("|", "")))
-            xmlWriter.WriteElementString("TotalServExentos", String.Format("||||valor||||", Me.prmv_TotalImpuesto.ToString().Replace("|", "")))
-            xmlWriter.WriteElementString("TotalGravado", String.Format("||||valor||||", Me.prmv_TotalImpuesto.ToString().Replace("|", "")))
-            xmlWriter.WriteElementString("TotalComprobante", String.Format("||||valor||||", Me.prmv_TotalComprobante.ToString().Replace("|", "")))
+            xmlWriter.WriteElementString("TotalServGravados", String.Format("||||{0}||||", Me.prmv_TotalServGravados.ToString().Replace("|", "")))
+            xmlWriter.WriteElementString("TotalServExentos", String.Format("||||{0}||||", Me.prmv_TotalServExentos.ToString().Replace("|", "")))
+            xmlWriter.WriteElementString("TotalGravado", String.Format("||||{0}||||", Me.prmv_TotalGravado.ToString().Replace("|", "")))
+            xmlWriter.WriteElementString("TotalComprobante", String.Format("||||{0}||||", Me.prmv_TotalComprobante.ToString().Replace("|", "")))
             xmlWriter.WriteEndElement()
             ' Closes IdDocumento, which holds Emision, Emisor, Receptor and ResumenFactura. The
             ' detail lines that follow are siblings of IdDocumento inside Encabezado.
@@ -257,8 +257,8 @@ Public Class FacturaElectronicaCH
                 xmlWriter.WriteElementString("Cantidad", dr("Cantidad").ToString())
                 xmlWriter.WriteElementString("UnidadMedida", dr("UnidadMedida").ToString())
                 xmlWriter.WriteElementString("Detalle", dr("Detalle").ToString())
-                xmlWriter.WriteElementString("PrecioUnitario", String.Format("||||valor||||", dr("PrecioUnitario").ToString().Replace("|", "")))
-                xmlWriter.WriteElementString("MontoTotal", String.Format("||||valor||||", dr("MontoTotal").ToString().Replace("|", "")))
+                xmlWriter.WriteElementString("PrecioUnitario", String.Format("||||{0}||||", dr("PrecioUnitario").ToString().Replace("|", "")))
+                xmlWriter.WriteElementString("MontoTotal", String.Format("||||{0}||||", dr("MontoTotal").ToString().Replace("|", "")))
 
                 xmlWriter.WriteEndElement()
 
@@ -287,7 +287,7 @@ Public Class FacturaElectronicaCH
             xmlWriter.WriteElementString("FechaEmision", DateTime.Now.ToString("yyyy-MM-dd"))
             xmlWriter.WriteElementString("IdentificacionEmisor", Me.prmv_Emisor.Identificacion_Numero)
             xmlWriter.WriteElementString("NombreEmisor", Me.prmv_Emisor.Nombre)
-            xmlWriter.WriteElementString("DetalleServicio", String.Format("||||valor||||", Me.prmv_TotalComprobante.ToString().Replace("|", "")))
+            xmlWriter.WriteElementString("DetalleServicio", String.Format("||||{0}||||", Me.prmv_TotalComprobante.ToString().Replace("|", "")))
             xmlWriter.WriteElementString("Autorizo", vlv_TextoImpuesto)
 
             xmlWriter.WriteStartElement("Otros")
