@@ -26,15 +26,30 @@ Public Class FacturacionElectronicaTests
         Assert.Equal("https://tribunet.hacienda.go.cr/docs/esquemas/2016/v4.2/facturaElectronica", fe.Root.Name.NamespaceName)
         Assert.Equal(CLAVE, Valor(fe, "Clave"))
         Assert.Equal("Café", Valor(fe, "Detalle"))
-        Assert.Equal("3000.5", Valor(fe, "MontoTotal"))
+        Assert.Equal("3000.50000", Valor(fe, "MontoTotal"))
         Assert.Empty(fe.Descendants().Where(Function(e) e.Name.LocalName = "Descuento"))
-        Assert.Equal("3390.57", Valor(fe, "TotalComprobante"))
+        Assert.Equal("3390.57000", Valor(fe, "TotalComprobante"))
 
         Dim tiquete = XDocument.Parse(New TiqueteElectronicoCR(CONSECUTIVO, CLAVE, Emisor(), "01", "", "01", Lineas(), "CRC", 1D,
             0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "", "").CreaXMLFacturaElectronica().OuterXml)
         Assert.Equal("TiqueteElectronico", tiquete.Root.Name.LocalName)
         Assert.Equal(CLAVE, Valor(tiquete, "Clave"))
         Assert.Equal("1", tiquete.Descendants().Where(Function(e) e.Name.LocalName = "LineaDetalle").Count().ToString())
+    End Sub
+
+    <Fact>
+    Public Sub LaFacturaConComaDecimalLlevaElDescuentoYElTipoDeCambioConPunto()
+        Dim cultura = System.Threading.Thread.CurrentThread.CurrentCulture
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("es-ES")
+        Try
+            Dim detalle = Lineas()
+            detalle.Tables(0).Rows(0)("MontoDescuento") = "0,5"
+            Dim fe = XDocument.Parse(Factura(detalle, 540.25D).OuterXml)
+            Assert.Equal("0.50000", Valor(fe, "MontoDescuento"))
+            Assert.Equal("540.25", Valor(fe, "TipoCambio"))
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 
     <Fact>
@@ -130,9 +145,9 @@ Public Class FacturacionElectronicaTests
         Return ds
     End Function
 
-    Private Shared Function Factura() As XmlDocument
-        Return New FacturaElectronicaCR(CONSECUTIVO, CLAVE, Emisor(), New ReceptorCR("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", Lineas(),
-            "CRC", 1D, 0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "DGT-R-48-2016", "07-10-2016").CreaXMLFacturaElectronica()
+    Private Shared Function Factura(Optional detalle As DataSet = Nothing, Optional tipoCambio As Decimal = 1D) As XmlDocument
+        Return New FacturaElectronicaCR(CONSECUTIVO, CLAVE, Emisor(), New ReceptorCR("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", If(detalle, Lineas()),
+            "CRC", tipoCambio, 0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "DGT-R-48-2016", "07-10-2016").CreaXMLFacturaElectronica()
     End Function
 
     ''' <summary>La factura, guardada como documento.xml, firmada por FirmaCH con el certificado del archivo y leída como la lee EnviarFacturaCR.</summary>

@@ -189,34 +189,34 @@ Public Class FacturaElectronicaCR
 
                 XmlWriter.WriteElementString("UnidadMedida", dRowDetalle("UnidadMedida").ToString())
                 XmlWriter.WriteElementString("Detalle", dRowDetalle("Detalle").ToString())
-                ' ToString follows the current culture. The Replace turns a decimal comma into a
-                ' dot, so "1500,25" becomes "1500.25".
-                XmlWriter.WriteElementString("PrecioUnitario", String.Format("{0:0.00000}", dRowDetalle("PrecioUnitario").ToString().Replace(",", ".")))
+                ' A value is read as a number through Val, after its decimal comma becomes a dot, so
+                ' "1500,25" is read as 1500.25; it is written with the invariant culture.
+                XmlWriter.WriteElementString("PrecioUnitario", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("PrecioUnitario").ToString().Replace(",", "."))))
 
-                XmlWriter.WriteElementString("MontoTotal", String.Format("{0:0.00000}", dRowDetalle("MontoTotal").ToString().Replace(",", ".")))
+                XmlWriter.WriteElementString("MontoTotal", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("MontoTotal").ToString().Replace(",", "."))))
 
                 ' Val reads DBNull or an empty value as 0, so those rows carry no Descuento block.
                 ' The block is written only for an amount above zero.
-                If Val(dRowDetalle("MontoDescuento").ToString()) > 0 Then
+                If Val(dRowDetalle("MontoDescuento").ToString().Replace(",", ".")) > 0 Then
                     XmlWriter.WriteStartElement("Descuento")
-                    XmlWriter.WriteElementString("MontoDescuento", String.Format("{0:0.00000}", dRowDetalle("MontoDescuento").ToString().Replace(",", ".")))
+                    XmlWriter.WriteElementString("MontoDescuento", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("MontoDescuento").ToString().Replace(",", "."))))
                     XmlWriter.WriteElementString("NaturalezaDesc", dRowDetalle("NaturalezaDesc").ToString())
                     XmlWriter.WriteEndElement()
                 End If
 
-                XmlWriter.WriteElementString("SubTotal", String.Format("{0:0.00000}", dRowDetalle("SubTotal").ToString().Replace(",", ".")))
-                XmlWriter.WriteElementString("BaseImponible", String.Format("{0:0.00000}", dRowDetalle("BaseImponible").ToString().Replace(",", ".")))
+                XmlWriter.WriteElementString("SubTotal", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("SubTotal").ToString().Replace(",", "."))))
+                XmlWriter.WriteElementString("BaseImponible", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("BaseImponible").ToString().Replace(",", "."))))
 
                 ' Every line gets exactly one Impuesto block, including lines whose amount is
                 ' zero.
                 XmlWriter.WriteStartElement("Impuesto")
                 XmlWriter.WriteElementString("Codigo", dRowDetalle("CodigoImpuesto").ToString())
                 XmlWriter.WriteElementString("CodigoTarifa", dRowDetalle("CodigoTarifa").ToString())
-                XmlWriter.WriteElementString("Tarifa", String.Format("{0:0.00}", dRowDetalle("Tarifa").ToString().Replace(",", ".")))
-                XmlWriter.WriteElementString("Monto", String.Format("{0:0.00000}", dRowDetalle("MontoImpuesto").ToString().Replace(",", ".")))
+                XmlWriter.WriteElementString("Tarifa", String.Format(CultureInfo.InvariantCulture, "{0:0.00}", Val(dRowDetalle("Tarifa").ToString().Replace(",", "."))))
+                XmlWriter.WriteElementString("Monto", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("MontoImpuesto").ToString().Replace(",", "."))))
                 XmlWriter.WriteEndElement()
 
-                XmlWriter.WriteElementString("MontoTotalLinea", String.Format("{0:0.00000}", dRowDetalle("MontoTotalLinea").ToString().Replace(",", ".")))
+                XmlWriter.WriteElementString("MontoTotalLinea", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Val(dRowDetalle("MontoTotalLinea").ToString().Replace(",", "."))))
 
                 XmlWriter.WriteEndElement()
             Next
@@ -227,18 +227,18 @@ Public Class FacturaElectronicaCR
             ' keep them consistent with the detail rows.
             XmlWriter.WriteStartElement("ResumenFactura")
             XmlWriter.WriteElementString("CodigoMoneda", Me.vCodigoMoneda)
-            XmlWriter.WriteElementString("TipoCambio", CStr(Me.vTipoCambio))
-            XmlWriter.WriteElementString("TotalServGravados", String.Format("{0:0.00000}", Me.vTotalServGravados.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalServExentos", String.Format("{0:0.00000}", Me.vTotalServExentos.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalMercanciasGravadas", String.Format("{0:0.00000}", Me.vTotalMercanciasGravadas.ToString().Replace(",", ".")))
+            XmlWriter.WriteElementString("TipoCambio", Me.vTipoCambio.ToString(CultureInfo.InvariantCulture))
+            XmlWriter.WriteElementString("TotalServGravados", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalServGravados))
+            XmlWriter.WriteElementString("TotalServExentos", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalServExentos))
+            XmlWriter.WriteElementString("TotalMercanciasGravadas", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalMercanciasGravadas))
             XmlWriter.WriteElementString("TotalMercanciasExentas", String.Format("{0:0.00000}", Me.vTotalMercanciasExentas).ToString().Replace(",", "."))
-            XmlWriter.WriteElementString("TotalGravado", String.Format("{0:0.00000}", Me.vTotalGravado.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalExento", String.Format("{0:0.00000}", Me.vTotalExento.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalVenta", String.Format("{0:0.00000}", Me.vTotalVenta.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalDescuentos", String.Format("{0:0.00000}", Me.vTotalDescuentos.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalVentaNeta", String.Format("{0:0.00000}", Me.vTotalVentaNeta.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalImpuesto", String.Format("{0:0.00000}", Me.vTotalImpuesto.ToString().Replace(",", ".")))
-            XmlWriter.WriteElementString("TotalComprobante", String.Format("{0:0.00000}", Me.vTotalComprobante.ToString().Replace(",", ".")))
+            XmlWriter.WriteElementString("TotalGravado", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalGravado))
+            XmlWriter.WriteElementString("TotalExento", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalExento))
+            XmlWriter.WriteElementString("TotalVenta", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalVenta))
+            XmlWriter.WriteElementString("TotalDescuentos", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalDescuentos))
+            XmlWriter.WriteElementString("TotalVentaNeta", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalVentaNeta))
+            XmlWriter.WriteElementString("TotalImpuesto", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalImpuesto))
+            XmlWriter.WriteElementString("TotalComprobante", String.Format(CultureInfo.InvariantCulture, "{0:0.00000}", Me.vTotalComprobante))
             XmlWriter.WriteEndElement()
 
             XmlWriter.WriteStartElement("Normativa")
