@@ -24,6 +24,7 @@ Public Class FirmaCH
         'CREAMOS LAS REFERENCIAS QUE VAMOS A FIRMAR
         Dim referencia As Reference = New Reference()
         referencia.Uri = referenciaUri
+        referencia.AddTransform(New XmlDsigEnvelopedSignatureTransform())
         signetureXML.SignedInfo.AddReference(referencia)
 
         'CREAMOS LA INFORMACION DE LA LLAVE
@@ -79,13 +80,14 @@ Public Class FirmaCH
             parametros.Signer = New FirmaXadesNet.Crypto.Signer(certX509)
 
             'Realizamos la firma
-            Dim fsDocumentaFirmar As New FileStream(pathXML + "documento.xml", FileMode.Open)
-            Dim firmaxades As FirmaXadesNet.Signature.SignatureDocument = xadesService.Sign(fsDocumentaFirmar, parametros)
+            Using fsDocumentaFirmar As New FileStream(pathXML + "documento.xml", FileMode.Open)
+                Dim firmaxades As FirmaXadesNet.Signature.SignatureDocument = xadesService.Sign(fsDocumentaFirmar, parametros)
 
-            firmaxades.Save(pathXML + "documentoFirmadoXades.xml")
-            fsDocumentaFirmar.Close()
+                firmaxades.Save(pathXML + "documentoFirmadoXades.xml")
+                fsDocumentaFirmar.Close()
 
-            firmaxades = Nothing
+                firmaxades = Nothing
+            End Using
         Catch ex As Exception
             Throw
         End Try
