@@ -39,13 +39,14 @@ Public Class FirmaEC
             parametros.Signer = New Signer(cert)
 
             ' FileMode.Open throws if Documento.xml does not exist.
-            Dim output As FileStream = New FileStream(pathXML & "Documento.xml", FileMode.Open)
-            Dim sigDoc = xadesService.Sign(output, parametros)
+            Using output As FileStream = New FileStream(pathXML & "Documento.xml", FileMode.Open)
+                Dim sigDoc = xadesService.Sign(output, parametros)
 
-            sigDoc.Save(pathXML & "DocumentoFirmado.xml")
+                sigDoc.Save(pathXML & "DocumentoFirmado.xml")
 
-            output.Close()
-            sigDoc = Nothing
+                output.Close()
+                sigDoc = Nothing
+            End Using
         Catch ex As Exception
             Throw
         End Try
