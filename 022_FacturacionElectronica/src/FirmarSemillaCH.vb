@@ -114,14 +114,14 @@ Public Class FirmarSemillaCH
     End Function
 
     ''' <summary>
-    ''' Returns an empty string when signing fails instead of throwing. Double.Parse runs outside
-    ''' the Try, so a non-numeric seed still throws.
+    ''' Returns an empty string when signing fails instead of throwing. The seed text is used
+    ''' exactly as given.
     ''' </summary>
     Public Function FirmarSemilla(seed As String, certificado As String, esThumbprint As Boolean, clave As String) As String
         Dim retorno As String = String.Empty
-        ' The seed is round-tripped through Double with the current culture. For example, "0123"
-        ' becomes "123", and 12345678901234567890 becomes "1.23456789012346E+19".
-        Dim documentoSemilla As String = String.Format("<getToken><item><Semilla>{0}</Semilla></item></getToken>", Double.Parse(seed).ToString())
+        ' The seed is placed in the document exactly as issued, so leading zeros and every digit
+        ' are kept.
+        Dim documentoSemilla As String = String.Format("<getToken><item><Semilla>{0}</Semilla></item></getToken>", seed)
         Dim certificadoX509 As X509Certificate2 = FirmarDocumento(certificado, esThumbprint, clave)
         Try
 
@@ -138,12 +138,16 @@ Public Class FirmarSemillaCH
         Dim userToken As String = ""
 
         Dim client As New Servicio_GetTokenFroSeed_CH_DESARROLLO.GetTokenFromSeedClient
-        Dim state As String = client.getState
-        Dim soap = client.getTokenAsync(docSemilla)
-        Dim resp As Servicio_GetTokenFroSeed_CH_DESARROLLO.GetTokenFromSeed = soap
-        userToken = resp.ToString
-        ' The service response text is kept in accessSeed.
-        accessSeed = userToken
+        Try
+            Dim state As String = client.getState
+            Dim soap = client.getTokenAsync(docSemilla)
+            Dim resp As Servicio_GetTokenFroSeed_CH_DESARROLLO.GetTokenFromSeed = soap
+            userToken = resp.ToString
+            ' The service response text is kept in accessSeed.
+            accessSeed = userToken
+        Finally
+            client.Close()
+        End Try
     End Sub
 
 End Class

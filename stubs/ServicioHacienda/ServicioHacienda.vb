@@ -129,5 +129,9 @@ Namespace Servicio_GetTokenFroSeed_CH_DESARROLLO
             If semilla IsNot Nothing AndAlso Semillas.TryRemove(semilla.InnerText, Nothing) AndAlso FirmaValida(xml) Then respuesta.Token = NuevoToken()
             Return respuesta
         End Function
+
+        ''' <summary>El cierre del canal de un cliente de servicio web (ClientBase).</summary>
+        Public Sub Close()
+        End Sub
     End Class
 End Namespace
