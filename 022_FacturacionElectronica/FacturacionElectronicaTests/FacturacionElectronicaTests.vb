@@ -70,6 +70,23 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     <Fact>
+    Public Sub ElTiqueteCHDeclaraXsiYLlevaElCorreoYLosImportesConTresDecimales()
+        Dim detalle As New DataTable("Detalle")
+        For Each columna In {"CodigoDetalle", "CodigoTipo", "Codigo", "Cantidad_NoDecimal_14", "UnidadMedida", "Detalle", "PrecioUnitario", "MontoTotal",
+                             "Descuento", "Descripcion_Descuento", "SubTotal", "tmp_IVA", "TarifaIVA", "MontoIVA", "Total"}
+            detalle.Columns.Add(columna)
+        Next
+        detalle.Rows.Add("1", "04", "7", "2", "Unid", "Café", "1500", "3000", "0", "", "3000", "01", "13", "390", "3390")
+        Dim ds As New DataSet()
+        ds.Tables.Add(detalle)
+        Dim tiquete = XDocument.Parse(New TiqueteElectronicoCH(CONSECUTIVO, CLAVE, New EmisorCH("Tienda", "02", "3101123456", "Centro", "Sur", "Este", "Venta", "506", 22223333, "tienda@example.com"),
+            "01", "", "01", ds, "CRC", 1D, 0D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 390D, 3390D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.NotNull(tiquete.Root.Attribute(XNamespace.Get("http://www.w3.org/2001/XMLSchema-instance") + "schemaLocation"))
+        Assert.Equal("tienda@example.com", Valor(tiquete, "CorreoElectronico"))
+        Assert.Equal("1500.000", Valor(tiquete, "PrecioUnitario"))
+    End Sub
+
+    <Fact>
     Public Sub ElComprobanteFirmadoSeEnviaYSuEstadoSeConsulta()
         Dim servidor = ServicioHacienda.Iniciar("http://127.0.0.1:8768/hacienda/")
         Try

@@ -115,8 +115,8 @@ Public Class TiqueteElectronicoCH
             xd.WriteStartDocument()
             xd.WriteStartElement("tiquete")
             xd.WriteAttributeString("xmlns", "https://www.hacienda.go.cr/ATV/ComprobanteElectronico/docs/esquemas/2016/v4.1/tiqueteElectronico")
-            xd.WriteAttributeString("xsi", "http://www.w3.org/2001/XMLSchema-instance")
-            xd.WriteAttributeString("schemaLocation", "https://www.hacienda.go.cr/ATV/ComprobanteElectronico/docs/esquemas/2016/v4.1/tiqueteElectronico https://www.hacienda.go.cr/ATV/ComprobanteElectronico/docs/esquemas/2016/v4.1/TiqueteElectronico.xsd")
+            xd.WriteAttributeString("xmlns", "xsi", Nothing, "http://www.w3.org/2001/XMLSchema-instance")
+            xd.WriteAttributeString("xsi", "schemaLocation", "http://www.w3.org/2001/XMLSchema-instance", "https://www.hacienda.go.cr/ATV/ComprobanteElectronico/docs/esquemas/2016/v4.1/tiqueteElectronico https://www.hacienda.go.cr/ATV/ComprobanteElectronico/docs/esquemas/2016/v4.1/TiqueteElectronico.xsd")
 
             xd.WriteElementString("Clave", pNumeroClave)
             xd.WriteElementString("NumeroConsecutivo", pNumeroConsecutivo)
@@ -138,7 +138,7 @@ Public Class TiqueteElectronicoCH
             xd.WriteElementString("CodigoPais", pEmisor.Telefono_CodigoPais)
             xd.WriteElementString("NumTelefono", pEmisor.Telefono_Numero.ToString)
             xd.WriteEndElement()
-            xd.WriteElementString("Fax", pEmisor.CorreoElectronico)
+            xd.WriteElementString("CorreoElectronico", pEmisor.CorreoElectronico)
             xd.WriteEndElement()
             '------------------
             xd.WriteElementString("CondicionVenta", pCondicionVenta)
@@ -168,26 +168,26 @@ Public Class TiqueteElectronicoCH
                 xd.WriteElementString("Cantidad", item("Cantidad_NoDecimal_14").ToString)
                 xd.WriteElementString("UnidadMedida", item("UnidadMedida").ToString)
                 xd.WriteElementString("Detalle", item("Detalle").ToString)
-                ' Replacing the comma makes values from a comma-decimal culture use a dot, e.g.
-                ' "1500,25" becomes "1500.25".
-                xd.WriteElementString("PrecioUnitario", String.Format("{0:#.000}", item("PrecioUnitario").ToString.Replace(",", ".")))
-                xd.WriteElementString("MontoTotal", String.Format("{0:#.000}", item("MontoTotal").ToString.Replace(",", ".")))
+                ' Each amount is read as a number (Val, after a decimal comma becomes a dot), then
+                ' formatted; a comma in the result becomes a dot, e.g. "1500,25" gives "1500.250".
+                xd.WriteElementString("PrecioUnitario", String.Format("{0:#.000}", Val(item("PrecioUnitario").ToString.Replace(",", "."))).Replace(",", "."))
+                xd.WriteElementString("MontoTotal", String.Format("{0:#.000}", Val(item("MontoTotal").ToString.Replace(",", "."))).Replace(",", "."))
                 ' Val reads only the leading number and always treats the dot as the decimal
-                ' separator, so "12,5" gives 12. MontoDescuento and NaturalezaDescuento are
+                ' separator, so the comma is replaced first. MontoDescuento and NaturalezaDescuento are
                 ' written together or not at all.
-                If Val(item("Descuento").ToString) > 0 Then
-                    xd.WriteElementString("MontoDescuento", String.Format("{0:#.000}", item("Descuento").ToString.Replace(",", ".")))
+                If Val(item("Descuento").ToString.Replace(",", ".")) > 0 Then
+                    xd.WriteElementString("MontoDescuento", String.Format("{0:#.000}", Val(item("Descuento").ToString.Replace(",", "."))).Replace(",", "."))
                     xd.WriteElementString("NaturalezaDescuento", item("Descripcion_Descuento").ToString)
                 End If
-                xd.WriteElementString("SubTotal", String.Format("{0:#.000}", item("SubTotal").ToString.Replace(",", ".")))
+                xd.WriteElementString("SubTotal", String.Format("{0:#.000}", Val(item("SubTotal").ToString.Replace(",", "."))).Replace(",", "."))
 
                 xd.WriteStartElement("Impuesto")
                 xd.WriteElementString("Codigo", item("tmp_IVA").ToString)
-                xd.WriteElementString("Tarifa", String.Format("{0:#.00}", item("TarifaIVA").ToString.Replace(",", ".")))
-                xd.WriteElementString("Monto", String.Format("{0:#.000}", item("MontoIVA").ToString.Replace(",", ".")))
+                xd.WriteElementString("Tarifa", String.Format("{0:#.00}", Val(item("TarifaIVA").ToString.Replace(",", "."))).Replace(",", "."))
+                xd.WriteElementString("Monto", String.Format("{0:#.000}", Val(item("MontoIVA").ToString.Replace(",", "."))).Replace(",", "."))
                 xd.WriteEndElement()  'Impuesto
 
-                xd.WriteElementString("MontoTotalLinea", String.Format("{0:#.000}", item("Total").ToString.Replace(",", ".")))
+                xd.WriteElementString("MontoTotalLinea", String.Format("{0:#.000}", Val(item("Total").ToString.Replace(",", "."))).Replace(",", "."))
 
                 xd.WriteEndElement()  ' LineaDetalle
             Next
@@ -196,20 +196,20 @@ Public Class TiqueteElectronicoCH
 
             xd.WriteStartElement("ResumenFactura")
             xd.WriteElementString("CodigoMoneda", pCodigoMoneda)
-            xd.WriteElementString("TipoCambio", pTipoCambio)
-            xd.WriteElementString("TotalServGravados", String.Format("{0:#.000}", pTotalServGravados.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalServExentos", String.Format("{0:#.000}", pTotalServExentos.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalMercanciasGravadas", String.Format("{0:#.000}", pTotalMercanciasGravadas.ToString.Replace(",", ".")))
+            xd.WriteElementString("TipoCambio", pTipoCambio.ToString(System.Globalization.CultureInfo.InvariantCulture))
+            xd.WriteElementString("TotalServGravados", String.Format("{0:#.000}", pTotalServGravados).Replace(",", "."))
+            xd.WriteElementString("TotalServExentos", String.Format("{0:#.000}", pTotalServExentos).Replace(",", "."))
+            xd.WriteElementString("TotalMercanciasGravadas", String.Format("{0:#.000}", pTotalMercanciasGravadas).Replace(",", "."))
             ' Here the Decimal is formatted before the comma is replaced, e.g. 1234.5 gives
             ' "1234.500" (or "1234,500" in a comma culture, then "1234.500").
             xd.WriteElementString("TotalMercanciasExentas", String.Format("{0:#.000}", pTotalMercanciasExentas).ToString.Replace(",", "."))
-            xd.WriteElementString("TotalGravado", String.Format("{0:#.000}", pTotalGravado.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalExento", String.Format("{0:#.000}", pTotalExento.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalVenta", String.Format("{0:#.000}", pTotalVenta.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalDescuentos", String.Format("{0:#.000}", pTotalDescuentos.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalVentaNeta", String.Format("{0:#.000}", pTotalVentaNeta.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalImpuesto", String.Format("{0:#.000}", pTotalImpuesto.ToString.Replace(",", ".")))
-            xd.WriteElementString("TotalComprobante", String.Format("{0:#.000}", pTotalComprobante.ToString.Replace(",", ".")))
+            xd.WriteElementString("TotalGravado", String.Format("{0:#.000}", pTotalGravado).Replace(",", "."))
+            xd.WriteElementString("TotalExento", String.Format("{0:#.000}", pTotalExento).Replace(",", "."))
+            xd.WriteElementString("TotalVenta", String.Format("{0:#.000}", pTotalVenta).Replace(",", "."))
+            xd.WriteElementString("TotalDescuentos", String.Format("{0:#.000}", pTotalDescuentos).Replace(",", "."))
+            xd.WriteElementString("TotalVentaNeta", String.Format("{0:#.000}", pTotalVentaNeta).Replace(",", "."))
+            xd.WriteElementString("TotalImpuesto", String.Format("{0:#.000}", pTotalImpuesto).Replace(",", "."))
+            xd.WriteElementString("TotalComprobante", String.Format("{0:#.000}", pTotalComprobante).Replace(",", "."))
             xd.WriteEndElement()
 
             xd.WriteStartElement("Normativa")
