@@ -35,6 +35,7 @@ Public Class FacturacionElectronicaTests
         Assert.Equal("TiqueteElectronico", tiquete.Root.Name.LocalName)
         Assert.Equal(CLAVE, Valor(tiquete, "Clave"))
         Assert.Equal("1", tiquete.Descendants().Where(Function(e) e.Name.LocalName = "LineaDetalle").Count().ToString())
+        Assert.Equal("01", tiquete.Descendants().First(Function(e) e.Name.LocalName = "Impuesto").Elements().First(Function(e) e.Name.LocalName = "Codigo").Value)
     End Sub
 
     <Fact>

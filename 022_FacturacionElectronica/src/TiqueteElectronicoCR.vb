@@ -163,7 +163,7 @@ Public Class TiqueteElectronicoCR
                 ' The Descuento block is written only when MontoDescuento's leading digits read
                 ' above zero through Val. A zero, empty or non-numeric value leaves the whole
                 ' block out.
-                If Val(CurrentRow("MontoDescuento").ToString()) > 0 Then
+                If Val(CurrentRow("MontoDescuento").ToString().Replace(",", ".")) > 0 Then
                     w.WriteStartElement("Descuento")
                     w.WriteElementString("MontoDescuento", String.Format("{0:#0.00}", CurrentRow("MontoDescuento").ToString.Replace(",", ".")))
                     w.WriteElementString("Naturaleza", CurrentRow("NaturalezaDescuento").ToString())
@@ -175,7 +175,7 @@ Public Class TiqueteElectronicoCR
 
                 'Impuestos
                 w.WriteStartElement("Impuesto")
-                w.WriteElementString("Cantidad", CurrentRow("CodigoImpuesto").ToString())
+                w.WriteElementString("Codigo", CurrentRow("CodigoImpuesto").ToString())
                 w.WriteElementString("CodigoTarifa", CurrentRow("CodigoTarifa").ToString())
                 w.WriteElementString("Tarifa", String.Format("{0:#0.##}", CurrentRow("Tarifa").ToString.Replace(",", ".")))
                 w.WriteElementString("Monto", String.Format("{0:#0.00}", CurrentRow("Monto").ToString.Replace(",", ".")))
