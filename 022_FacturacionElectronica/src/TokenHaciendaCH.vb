@@ -24,14 +24,14 @@ Public Class TokenHaciendaCH
             ' The identity service of the tax authority, at the address of the setting ServicioHacienda.
             Dim url_ = My.Settings.ServicioHacienda & "token"
 
-            Dim client = New HttpClient()
+            Using client As New HttpClient()
             Dim dict = New List(Of KeyValuePair(Of String, String))
             dict.Add(New KeyValuePair(Of String, String)("client_id", clientID))
             dict.Add(New KeyValuePair(Of String, String)("grant_type", "password"))
             dict.Add(New KeyValuePair(Of String, String)("username", usuario))
             dict.Add(New KeyValuePair(Of String, String)("password", password))
             Dim formUrlEncodedContent = New FormUrlEncodedContent(dict)
-            Dim token = client.PostAsync(url_, formUrlEncodedContent).Result
+            Using token = client.PostAsync(url_, formUrlEncodedContent).Result
             Dim stJson As String
             stJson = token.Content.ReadAsStringAsync().Result
 
@@ -42,11 +42,13 @@ Public Class TokenHaciendaCH
             ' Only status 200 is accepted. The token properties are set after this check, never
             ' before.
             If token.StatusCode <> HttpStatusCode.OK Then
-                Throw New Exception("400.0" + token.GetHashCode())
+                Throw New Exception("400.0: " & CInt(token.StatusCode).ToString() & " " & token.ReasonPhrase)
             End If
 
             accessToken = objetoToken.access_token
             refreshToken = objetoToken.refresh_token
+            End Using
+            End Using
 
         Catch ex As Exception
             Throw
@@ -63,6 +65,7 @@ Public Class TokenHaciendaCH
         Dim userToken As String = ""
 
         Dim client As New Servicio_CrSeed_CH_DESARROLLO.CrSeedClient
+        Try
         Dim state As String = client.getStateAsync().Result
         Dim Exito As Boolean = False
 
@@ -73,6 +76,10 @@ Public Class TokenHaciendaCH
                 Exito = True
             End If
         End While
+
+        Finally
+            If client.State = System.ServiceModel.CommunicationState.Faulted Then client.Abort() Else client.Close()
+        End Try
 
         accessToken = userToken
 

@@ -103,6 +103,17 @@ Namespace Servicio_CrSeed_CH_DESARROLLO
             Semillas(semilla) = True
             Return Task.FromResult(semilla)
         End Function
+
+        ''' <summary>El estado, el cierre y la anulación del canal de un cliente de servicio web (ClientBase).</summary>
+        Public Property State As System.ServiceModel.CommunicationState = System.ServiceModel.CommunicationState.Opened
+
+        Public Sub Close()
+            State = System.ServiceModel.CommunicationState.Closed
+        End Sub
+
+        Public Sub Abort()
+            State = System.ServiceModel.CommunicationState.Closed
+        End Sub
     End Class
 End Namespace
 
