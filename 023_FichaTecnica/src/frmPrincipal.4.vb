@@ -2,7 +2,7 @@ Partial Public Class frmPrincipal
     Inherits Form
 
     Private Sub cmdAceptarMoldeados_Click(sender As Object, e As EventArgs) Handles cmdAceptarMoldeados.Click
-        If HayDatosMoldeado() = True Then
+        If HayDatosMoldeado() = True AndAlso Trim(txtTipoMolde.Text) <> "" Then
             Dim codigo As Integer = gridMoldeados.Rows.Add
             With gridMoldeados.Rows(gridMoldeados.Rows.Count - 1)
                 .Cells(Columnas.FechaHora).Value = Date.Now
