@@ -84,4 +84,15 @@ Public Class FichaTecnicaTests
                    Assert.Contains("Alergia al amoniaco", CStr(filas(0).Cells(2).Value))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Observaciones_SinFechaSeListanYCadaNuevaEmpiezaSuFila()
+        Ejecutar("INSERT INTO Observaciones (CODIGO, EMPLEADO, SWNUEVAVISITA, DESCRIPCION) VALUES (2, '7', 0, 'Tinte suave')",
+                 "INSERT INTO Observaciones (CODIGO, EMPLEADO, SWNUEVAVISITA, DESCRIPCION) VALUES (1, '7', -1, 'Alergia al amoniaco')")
+        Con(7, Sub(f)
+                   Dim filas = Ctl(Of DataGridView)(f, "lb_Observaciones").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+                   Assert.Equal(2, filas.Count)
+                   Assert.Equal("Observación: Alergia al amoniaco", CStr(filas(1).Cells(2).Value))
+               End Sub)
+    End Sub
 End Class

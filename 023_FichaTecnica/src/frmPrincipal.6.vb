@@ -80,12 +80,12 @@ Partial Public Class frmPrincipal
                     ' empty, so AñadoObservaciones_grid adds nothing.
                     AñadoObservaciones_grid(CadenaCliente, fec_ant, nombre_empleado, lb_Observaciones, Cod_Empleado2)
 
-                    nombre_empleado = DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")
+                    nombre_empleado = nom_empleado2
 
-                    fec_ant = DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("FECHAREALIZACION")
+                    fec_ant = fecha2
                     txt_ant = IIf(IsDBNull(DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")), "", DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO"))
                     ' This label becomes the prefix of the first wrapped line of the group.
-                    Cod_Empleado2 = IIf(IsDBNull(DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")), "", DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")) & ") " & Mid(IIf(IsDBNull(DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("SWNUEVAVISITA")), "", DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("SWNUEVAVISITA")), 1, 25)
+                    Cod_Empleado2 = IIf(IsDBNull(DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")), "", DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("EMPLEADO")) & ") " & Mid(IIf(IsDBNull(DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("DESCRIPCION")), "", DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("DESCRIPCION")), 1, 25)
 
                     CadenaCliente = DsVisitas.Tables("OBSERVACIONES").Rows(codObservaciones).Item("DESCRIPCION")
 
@@ -110,8 +110,7 @@ Partial Public Class frmPrincipal
         Dim cadenaaux As String = ""
         Dim Auxiliar As String = ""
 
-        cadena = Replace(cadena, "Nueva Observación", vbCrLf)
-        cadenaaux = cadena
+        cadenaaux = Replace(cadena, "Nueva Observación", vbCrLf)
         cadena = Replace(cadena, "Nueva Observación", "Observación: ")
 
         If cadena <> "" Then
@@ -121,7 +120,7 @@ Partial Public Class frmPrincipal
             longitud = 0
             I = 1
 
-            While I < Len(Auxiliar)
+            While I <= Len(Auxiliar)
 
                 ' Each grid row shows at most 87 characters. For example, a 200-character text
                 ' starts rows at 1, 88 and 175, giving three rows.
@@ -133,7 +132,6 @@ Partial Public Class frmPrincipal
                 If InStr(textoaux, "Observación: ") > 1 Then
                     longitud = (InStr(textoaux, "Observación: ") - 1)
                     textoaux = Mid(textoaux, 1, longitud)
-                    longitud += 1
                 End If
 
                 textoaux = Replace(textoaux, vbCrLf, "")
@@ -180,14 +178,14 @@ Partial Public Class frmPrincipal
 #Region "ManejoControles"
 
     Private Sub cmdNuevaObservacion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNuevaObservacion.Click
-        If Me.txtObservaciones.Visible = True Then
-            Me.cmdNuevaObservacion.Text = "Nueva Observación"
+        If Me.txtObservaciones.Visible = False Then
+            Me.cmdNuevaObservacion.Text = "Guardar Observación de " & Me.lblNomCliente.Text
             txtObservaciones.Top = Me.lb_Observaciones.Top
             txtObservaciones.Left = Me.lb_Observaciones.Left
             txtObservaciones.Width = Me.lb_Observaciones.Width
             txtObservaciones.Height = Me.lb_Observaciones.Height
             Me.lb_Observaciones.Visible = False
-            Me.txtObservaciones.Visible = False
+            Me.txtObservaciones.Visible = True
             Me.txtObservaciones.Text = ""
 
             Me.txtObservaciones.Focus()
@@ -201,13 +199,13 @@ Partial Public Class frmPrincipal
             Select Case P.ShowDialog()
                 Case Windows.Forms.DialogResult.OK
                     Me.codUsuario = P.Valor
-                    Me.cmdNuevaObservacion.Text = "Guardar Observación de " & Me.lblNomCliente.Text
+                    Me.cmdNuevaObservacion.Text = "Nueva Observación"
                     ' The observation is saved with the current date and time, then the grid is
                     ' reloaded so the new entry appears in its date group.
                     GuardarObservacion(Me.codUsuario, Me.txtObservaciones.Text, Me.codCliente, Date.Now())
                     cargarObservacionesCli()
                     Me.lb_Observaciones.Visible = True
-                    Me.txtObservaciones.Visible = True
+                    Me.txtObservaciones.Visible = False
             End Select
         End If
     End Sub
