@@ -35,7 +35,7 @@ Partial Public Class frmPrincipal
         Dim sSql As String
         Dim strCadena As String = "^"
         'ajustamos el numer de vueltas tambien se ajusta a la cadena de 75 
-        If (Len(cadena) > 75) Then
+        If (Len(str) > 0) Then
             ' Rows hold 75 characters each; for example, 160 characters give 160 \ 75 = 2 rows
             ' plus a remainder of 10, so 3 rows: 1-75, 76-150 and 151-160.
             If Len(str) Mod 75 > 0 Then
@@ -48,7 +48,7 @@ Partial Public Class frmPrincipal
 
             ' Single quotes are doubled in every text value because the SQL is built by
             ' concatenation.
-            sSql = "insert into Observaciones (CodCliente,Observacion,FechaObservacion,EMPLEADO,FIJO,Visible) values ('" & Replace(codCliente, "'", "''") & "','"
+            sSql = "insert into Observaciones (CodCliente,FechaObservacion,EMPLEADO,Observacion,Visible,FIJO) values ('" & Replace(codCliente, "'", "''") & "','"
             ' ToShortDateString follows the current culture, so the stored date text depends on
             ' the machine's regional settings.
             sSql = sSql + FECHA.ToShortDateString() & "','"
@@ -96,7 +96,7 @@ Partial Public Class frmPrincipal
         Dim nom As String
         Dim cod As String
         Dim obs As String
-        If lb_Observaciones.Rows.Count > 0 Then
+        If lb_Observaciones.Rows.Count > 0 AndAlso lb_Observaciones.CurrentRow IsNot Nothing Then
             nom = lb_Observaciones.CurrentRow.Cells("Observacion").Value.ToString
             cod = lb_Observaciones.CurrentRow.Cells("Fecha").Value.ToString
             obs = lb_Observaciones.CurrentRow.Cells("Empleado").Value.ToString
@@ -112,7 +112,7 @@ Partial Public Class frmPrincipal
                     frModObs.BackColor = colores.ObtenerColor_Foco
                     frModObsCaja.Visible = True
                     frModObs.Visible = True
-                    txtobs.Text = cod
+                    txtobs.Text = nom
                 End If
             End If
         End If
