@@ -82,4 +82,17 @@ Public Class RecuperarTests
         Assert.Equal("7-Eva", Usar(Function() New Recuperar.Empleados().Recuperar(cn), aceptar))
         Assert.Equal("3" & vbCrLf & "Tarjeta", Usar(Function() New Recuperar.FormasPago().Recuperar(cn), aceptar))
     End Sub
+
+    <Fact>
+    Public Sub Productos_ListaLosProductosConSuMarca()
+        Ejecutar("INSERT INTO Marcastb (ciMaCodigo, caMaNombre) VALUES (3, 'Champú')",
+                 "INSERT INTO RaProductosdtb (ciPrCodigo, ciMaCodigo, cfMaMarca, F_BAJA) VALUES (1, 3, 'Acme', #2024-02-02#)")
+        Dim vistas As List(Of String) = Nothing
+        Usar(Function() New Recuperar.Productos().Recuperar(cn),
+             Sub(f)
+                 vistas = Filas(f)
+                 Ctl(Of Button)(f, "cmdCancelar").PerformClick()
+             End Sub)
+        Assert.Equal({"3 Acme"}, vistas)
+    End Sub
 End Class

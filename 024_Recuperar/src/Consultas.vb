@@ -20,6 +20,7 @@ Public Class Generos
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -31,6 +32,7 @@ Public Class Lenguas
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -42,6 +44,7 @@ Public Class Marcas
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -53,6 +56,7 @@ Public Class PackServicios
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -64,6 +68,7 @@ Public Class PackSpa
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -72,24 +77,26 @@ Public Class Productos
         Dim Resultado = "NULL"
         ' Both joins are LEFT joins, so a row in RaProductosdtb with no matching product or brand
         ' still appears, with Null in Producto or Marca.
-        Dim MyBuscar As New frm_Principal(con, "SELECT ciMaCodigo AS K1,cfMaMarca as Marca,caMaNombre as Producto, caMaObservaciones FROM (RaProductosdtb left join RaProductostb on RaProductosdtb.ciPrCodigo=RaProductostb.ciPrCodigo) left join Marcastb on RaProductosdtb.ciMaCodigo=Marcastb.ciMaCodigo")
+        Dim MyBuscar As New frm_Principal(con, "SELECT RaProductosdtb.ciMaCodigo AS K1,cfMaMarca as Marca,caMaNombre as Producto, caMaObservaciones FROM (RaProductosdtb left join RaProductostb on RaProductosdtb.ciPrCodigo=RaProductostb.ciPrCodigo) left join Marcastb on RaProductosdtb.ciMaCodigo=Marcastb.ciMaCodigo")
         Dim result As DialogResult = MyBuscar.ShowDialog()
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
 Public Class Proveedores
     Public Function Recuperar(ByVal con As OleDbConnection) As String
         Dim Resultado = "NULL"
-        ' If any of the three name parts is Null, + makes the whole Proveedor value Null. For
-        ' example, a missing second surname blanks the entire name, not just that part.
-        Dim MyBuscar As New frm_Principal(con, "SELECT ciPrCodigo AS K1,caPrNombre+', '+caPrApellido1+', '+caPrApellido2 AS Proveedor from Proveedorestb")
+        ' If any of the three name parts is Null, & treats it as empty text. For
+        ' example, a missing second surname leaves only that part empty, not the entire name.
+        Dim MyBuscar As New frm_Principal(con, "SELECT ciPrCodigo AS K1,caPrNombre & ', ' & caPrApellido1 & ', ' & caPrApellido2 AS Proveedor from Proveedorestb")
         Dim result As DialogResult = MyBuscar.ShowDialog()
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -101,6 +108,7 @@ Public Class Razas
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -114,6 +122,7 @@ Public Class Secciones
         If result = DialogResult.OK Then
             Resultado = Replace(MyBuscar.MyResultado, " - ", "#", 1, 1)
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -126,6 +135,7 @@ Public Class Servicios
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -137,6 +147,7 @@ Public Class Tallas
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -148,6 +159,7 @@ Public Class Talleres
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -159,6 +171,7 @@ Public Class Temporadas
         If result = DialogResult.OK Then
             Resultado = MyBuscar.MyResultado
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -172,6 +185,7 @@ Public Class Empleados
         If result = DialogResult.OK Then
             Resultado = Replace(MyBuscar.MyResultado, " - ", "-", 1, 1)
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -184,6 +198,7 @@ Public Class Clientes
         If result = DialogResult.OK Then
             Resultado = Replace(MyBuscar.MyResultado, " - ", ",", 1, 1)
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
@@ -196,6 +211,7 @@ Public Class FormasPago
         If result = DialogResult.OK Then
             Resultado = Replace(MyBuscar.MyResultado, " - ", vbCrLf, 1, 1)
         End If
+        MyBuscar.Dispose()
         Return Resultado
     End Function
 End Class
