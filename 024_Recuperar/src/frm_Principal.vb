@@ -462,7 +462,7 @@ Public Class frm_Principal
                     Try
                         miConexionKey.Open()
                     Catch ex As Exception
-
+                        Throw
                     End Try
                 End If
 
