@@ -18,10 +18,10 @@ Public Class ObjetoPanel
         InitializeComponent()
 
         ' El botó ocupa el mateix espai que el picture.
-        Me.cmdBoton.Top = 0
+        Me.cmdBoton.Top = Me.picImagen.Top
         ' The button is anchored on all four sides like the picture, so once it takes the
         ' picture's size both stretch together when the tile resizes.
-        Me.cmdBoton.Left = 0
+        Me.cmdBoton.Left = Me.picImagen.Left
         Me.cmdBoton.Height = Me.picImagen.Height
         Me.cmdBoton.Width = Me.picImagen.Width
         Me.cmdBoton.Tag = ""
