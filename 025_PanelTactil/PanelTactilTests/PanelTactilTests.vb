@@ -27,13 +27,28 @@ Public Class PanelTactilTests
         formulario.Show()
         control.MostrarLista(Teselas(10))
         Assert.Equal(4, Panel(2, control).Controls.Count)
-        Assert.Equal(4, Panel(1, control).Controls.Count)
+        Assert.Equal(4, Panel(3, control).Controls.Count)
+        Assert.Equal(2, Panel(1, control).Controls.Count)
         Assert.True(Flecha("cmd_Der", control).Visible)
         Assert.NotNull(Flecha("cmd_Der", control).Image)
 
         control.MostrarLista(Teselas(3))
         Assert.Equal(3, Panel(2, control).Controls.Count)
         Assert.False(Flecha("cmd_Izq", control).Visible)
+        formulario.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DosPaginas_AvanzarDosVecesVuelveALaPrimeraPaginaCompleta()
+        Dim control As New PanelTactil.PanelTactil() With {.MovimientoActivado = False}
+        Dim formulario As New Form()
+        formulario.Controls.Add(control)
+        formulario.Show()
+        control.MostrarLista(Teselas(6))
+        Flecha("cmd_Der", control).PerformClick()
+        Flecha("cmd_Der", control).PerformClick()
+        Assert.True(Panel(2, control).Visible)
+        Assert.Equal(4, Panel(2, control).Controls.Count)
         formulario.Close()
     End Sub
 

@@ -141,11 +141,11 @@ Public Class PanelTactil
         End Set
     End Property
     Private Sub SetNumeroFilasColumnasPanelBoton(tbl As TableLayoutPanel, tamanyo As Single)
-        While tbl.RowStyles.Count > 1
+        While tbl.RowStyles.Count > 0
             tbl.RowStyles.RemoveAt(0)
         End While
-        ' The loop bound reads Panel_1.RowCount, so RowCount must be set before this runs. One
-        ' existing style is kept and one percent style per row is added after it.
+        ' The loop bound reads Panel_1.RowCount, so RowCount must be set before this runs. All
+        ' existing styles are removed and one percent style per row is added.
         For i As Integer = 0 To NumFilasPanelInterno - 1 Step 1
             tbl.RowStyles.Add(New RowStyle(SizeType.Percent, tamanyo))
         Next
@@ -167,7 +167,7 @@ Public Class PanelTactil
     End Property
     Private Sub SetNumeroColumnasPanelBoton(tbl As TableLayoutPanel, tamanyo As Single)
         'Ajuste de5 tamaño de cada columna
-        While tbl.ColumnStyles.Count > 1
+        While tbl.ColumnStyles.Count > 0
             tbl.ColumnStyles.RemoveAt(0)
         End While
         ' The loop bound reads Panel_1.ColumnCount, so ColumnCount must be set before this runs.
@@ -201,6 +201,11 @@ Public Class PanelTactil
         ColorFondoObjeto(Panel_1, ResaltarColor)
         ColorFondoObjeto(Panel_2, ResaltarColor)
         ColorFondoObjeto(Panel_3, ResaltarColor)
+        If ListaObjetosTactiles IsNot Nothing Then
+            For Each obj As Object In ListaObjetosTactiles
+                CType(obj, ObjetoPanel).MostrarBoton = ResaltarColor
+            Next
+        End If
     End Sub
     ''' <summary>
     ''' Every control in the grids must be an ObjetoPanel or the cast throws. Only items placed in a
@@ -264,11 +269,11 @@ Public Class PanelTactil
             valorInicial = TotalItemsPanel
             Me.VaciarInsertarPanel(Panel_3, valorInicial)
             If RelacionItemsConPanel > 2 Then
-                ' This is the start of the last page, for Panel_1. With 4 per page the remainder
-                ' is never above 5, so 12 items start it at 8. With 9 per page, 25 items leave 7
-                ' and start at 18, and 20 items leave 2 and start at 11.
+                ' This is the start of the last page, for Panel_1. With 4 per page, 12 items start
+                ' it at 8 and 9 items leave 1 and start at 8. With 9 per page, 25 items leave 7
+                ' and start at 18, and 20 items leave 2 and start at 18.
                 Dim resto As Long = cantTotalObjetos Mod TotalItemsPanel
-                If resto > 5 Then
+                If resto > 0 Then
                     valorInicial = cantTotalObjetos - resto
                 Else
                     valorInicial = cantTotalObjetos - TotalItemsPanel
@@ -340,7 +345,7 @@ Public Class PanelTactil
         End Select
     End Function
     ''' <summary>
-    ''' Fills the grid after NavegacionActual (1→2, 2→3, 3→1) from the item after the last one
+    ''' Fills the grid after NavegacionActual (1→2, 2→3, 3→1, or 3→2 with two pages) from the item after the last one
     ''' shown, and wraps to item 0 past the end of the list.
     ''' </summary>
     Private Sub CargarPanelSiguiente()
@@ -355,11 +360,15 @@ Public Class PanelTactil
             Case 2
                 VaciarInsertarPanel(Panel_3, posicion)
             Case 3
-                VaciarInsertarPanel(Panel_1, posicion)
+                If Me.RelacionItemsConPanel > 2 Then
+                    VaciarInsertarPanel(Panel_1, posicion)
+                Else
+                    VaciarInsertarPanel(Panel_2, posicion)
+                End If
         End Select
     End Sub
     ''' <summary>
-    ''' Fills the grid before NavegacionActual (1→3, 2→1, 3→2) with the page that ends just before
+    ''' Fills the grid before NavegacionActual (1→3, 2→1, 3→2, or 2→3 with two pages) with the page that ends just before
     ''' PosicionInicialCarga. When that page would start below 0, it takes the last page by the same
     ''' remainder rule as MostrarLista.
     ''' </summary>
@@ -368,7 +377,7 @@ Public Class PanelTactil
         If resto < 0 Then
             Dim resto2 As Long = Me.ListaObjetosTactiles.Count
             Dim otroResto As Integer = resto2 Mod Me.TotalItemsPanel
-            If otroResto > 5 Then
+            If otroResto > 0 Then
                 resto = resto2 - otroResto
             Else
                 resto = resto2 - Me.TotalItemsPanel
@@ -379,7 +388,11 @@ Public Class PanelTactil
             Case 1
                 VaciarInsertarPanel(Panel_3, resto)
             Case 2
-                VaciarInsertarPanel(Panel_1, resto)
+                If Me.RelacionItemsConPanel > 2 Then
+                    VaciarInsertarPanel(Panel_1, resto)
+                Else
+                    VaciarInsertarPanel(Panel_3, resto)
+                End If
             Case 3
                 VaciarInsertarPanel(Panel_2, resto)
         End Select
@@ -439,6 +452,7 @@ Public Class PanelTactil
 
     'MOVIMIENTO DE DESPLAZAMIENTO DERECHA MANUAL
     Private Sub IniciarMovimientoDerecha()
+        If tmrMovIzquierda.Enabled Then Exit Sub
         If Me.RelacionItemsConPanel > 2 Then
             Select Case Me.NavegacionActual
                 Case 1
@@ -515,6 +529,7 @@ Public Class PanelTactil
 
     'MOVIMIENTO DE DESPLAZAMIENTO IZQUIERDA MANUAL
     Private Sub IniciarMovimientoIzquierda()
+        If tmrMovDerecha.Enabled Then Exit Sub
         If Me.RelacionItemsConPanel > 2 Then
             Select Case Me.NavegacionActual
                 Case 1
