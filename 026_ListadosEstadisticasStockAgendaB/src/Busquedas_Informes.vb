@@ -149,7 +149,7 @@ Module Principal
 
         ' The last character is always the comma from the final row, so removing it leaves "Ana
         ' G,Luis P" for two employees.
-        cadena = cadena.Substring(0, cadena.Length - 1) ' le quita la coma final
+        If cadena.Length > 0 Then cadena = cadena.Substring(0, cadena.Length - 1) ' le quita la coma final
 
         Return cadena
 
