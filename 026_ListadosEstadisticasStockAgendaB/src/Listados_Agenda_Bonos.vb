@@ -293,6 +293,7 @@ Public Class Listados_Agenda_Bonos
             If Not String.IsNullOrEmpty(serviciosEliminados) Then
                 ' Non-numeric pieces are dropped. For example, "12/7//x" becomes "12,7".
                 Dim arrayEliminados2() As String = serviciosEliminados.Split("/"c).Where(Function(c) Long.TryParse(c, Nothing)).ToArray()
+                If arrayEliminados2.Length > 0 Then
                 Dim serviciosEliminadosString2 As String = String.Join(",", arrayEliminados2)
                 Dim sqlServiciosEliminados As String = "SELECT nombre FROM servicios WHERE codigo IN (" & serviciosEliminadosString2 & ")"
                 Dim dtServiciosEliminados As DataTable = bd.ConsultaBD_DataTable(sqlServiciosEliminados)
@@ -301,6 +302,7 @@ Public Class Listados_Agenda_Bonos
                 Dim nombresServiciosEliminados = (From row In dtServiciosEliminados Select nombre = row("nombre").ToString()).ToArray()
                 Dim nombresConComas As String = String.Join(", ", nombresServiciosEliminados)
                 EliminadoServicio = "Serv. Eliminados " + nombresConComas
+                End If
 
 
             End If
