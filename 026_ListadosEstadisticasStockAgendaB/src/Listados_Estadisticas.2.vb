@@ -356,8 +356,9 @@ Partial Public Class Listados_Estadisticas
             ' or 2 touch them.
             fila = DtInformes.NewRow
 
+            Encontrado = False
             If DrLeer.Read Then
-
+                Encontrado = True
                 fechaActual = DrLeer("fechaventa")
                 fila("fecha3") = DrLeer("fechaventa")
                 fila.Item("texto" & DrLeer("horaVenta") - 6) = DrLeer("numventas")
@@ -384,7 +385,9 @@ Partial Public Class Listados_Estadisticas
             Loop
 
 
-            DtInformes.Rows.Add(fila)
+            If Encontrado Then
+                DtInformes.Rows.Add(fila)
+            End If
 
         End If
 
