@@ -158,6 +158,7 @@ Partial Public Class Listados_Estadisticas
                 ' Cancelled invoices start their own rows, separate from the rows of the first
                 ' pass, even for the same customer.
                 clienteT = driT("cliente")
+                numFacT = IIf(IsDBNull(driT("numero")), 0, driT("numero"))
                 dr = datos.NewRow
                 dr("texto1") = driT("nomcliente")
                 dr("fecha3") = driT("fechaventa")
@@ -172,9 +173,11 @@ Partial Public Class Listados_Estadisticas
             Do While driT.Read
                 If driT("cliente") = clienteT Then
                     dr("fecha3") = IIf(driT("fechaventa") > dr("fecha3"), driT("fechaventa"), dr("fecha3"))
-                    ' Here every detail line adds 1, unlike the first pass, which adds 1 only per
-                    ' new invoice number.
-                    dr("numerico21") = dr("numerico21") + 1
+                    ' As in the first pass, 1 is added only per new invoice number.
+                    If driT("numero") <> numFacT Then
+                        dr("numerico21") = dr("numerico21") + 1
+                        numFacT = driT("numero")
+                    End If
                     dr("numerico22") = dr("numerico22") + driT("precio")
                     If driT("tipo_venta") = "P" Then
                         dr("numerico1") = IIf(IsDBNull(dr("numerico1")), 0, dr("numerico1")) + driT("precio")
@@ -185,6 +188,7 @@ Partial Public Class Listados_Estadisticas
                     datos.Rows.Add(dr)
                     dr = datos.NewRow
                     clienteT = driT("cliente")
+                    numFacT = IIf(IsDBNull(driT("numero")), 0, driT("numero"))
                     dr = datos.NewRow
                     dr("texto1") = driT("nomcliente")
                     dr("fecha3") = driT("fechaventa")
