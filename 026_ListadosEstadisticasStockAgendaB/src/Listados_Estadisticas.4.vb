@@ -531,7 +531,7 @@ Partial Public Class Listados_Estadisticas
                         End If
                     Else
                         rowinforme("numerico2") = -(reader2("precio"))
-                        rowinforme("numerico3") = reader2("impuesto") + IIf(IsDBNull(reader2("impuesto_2")), 0, reader2("impuesto_2"))
+                        rowinforme("numerico3") = -(reader2("impuesto") + IIf(IsDBNull(reader2("impuesto_2")), 0, reader2("impuesto_2")))
 
                     End If
                 End If
@@ -555,7 +555,7 @@ Partial Public Class Listados_Estadisticas
                     ventasSpa = ventasSpa - reader2("precio")
                 End If
 
-                If reader2("tipo_venta") = "SP" Then
+                If reader2("tipo_venta") = "PSPA" Then
                     ventasPackSpa = ventasPackSpa - reader2("precio")
                 End If
 
