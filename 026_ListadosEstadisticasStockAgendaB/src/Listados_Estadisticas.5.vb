@@ -140,8 +140,8 @@ Partial Public Class Listados_Estadisticas
                     End If
                 End If
                 ' The product code and variant code are joined, so each variant gets its own key.
-                ' For example, product 12 with variant 7 gives "127".
-                dw("texto5") = dr("codprod") & dr("codproductotextil")
+                ' For example, product 12 with variant 7 gives "12|7".
+                dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
             End If
             dt.Rows.Add(dw)
         End While
@@ -219,7 +219,7 @@ Partial Public Class Listados_Estadisticas
                         dw("numerico3") = costetextil
                     End If
                 End If
-                dw("texto5") = dr("codprod") & dr("codproductotextil")
+                dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
             End If
             dt.Rows.Add(dw)
         End While
@@ -302,7 +302,7 @@ Partial Public Class Listados_Estadisticas
                     If dr("codproductotextil").ToString.Length > 0 And dr("codproductotextil") <> "-1" Then
                         dw("numerico3") = costetextil
                     End If
-                    dw("texto5") = dr("codprod") & dr("codproductotextil")
+                    dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
                 End If
             End If
             dt.Rows.Add(dw)
