@@ -417,6 +417,7 @@ Partial Public Class Listados_Estadisticas
         mCargarDatos = New Listados_Estadisticas(conexion, conexionInformes, posicionEspera, tamañoEspera, _
                                                  colorEspera, tamEspera, idiomaTrad, tipo_Programa, migracion)
 
+        mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.anyo1 = _anyo1
         mCargarDatos.Month1 = _mes1
         mCargarDatos.anyo2 = _anyo2
@@ -509,17 +510,18 @@ Partial Public Class Listados_Estadisticas
         ' as 0.
         Dim ticketsMes1 As Dictionary(Of Integer, Integer) = New Dictionary(Of Integer, Integer)
 
-        ' DateValue drops the time of day, so all sales of one day fall into one group. The query
-        ' has no store filter.
+        ' DateValue drops the time of day, so all sales of one day fall into one group. A chosen
+        ' store keeps only its sales, as in the other listings.
         sConsulta = "SELECT Day(DateValue(cabecera_factura.fechaventa)) AS DiaNum, " & _
                         "       Sum(cabecera_factura.total) AS totalVentas, " & _
                         "       Count(cabecera_factura.numero) AS numTickets " & _
                         "FROM cabecera_factura " & _
                         "WHERE Year(cabecera_factura.fechaventa) = " & anyo1 & _
                         " AND Month(cabecera_factura.fechaventa) = " & Month1 & _
+                        If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta)
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))
@@ -542,9 +544,10 @@ Partial Public Class Listados_Estadisticas
                         "FROM cabecera_factura " & _
                         "WHERE Year(cabecera_factura.fechaventa) = " & anyo2 & _
                         " AND Month(cabecera_factura.fechaventa) = " & Month2 & _
+                        If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta)
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))

@@ -74,6 +74,7 @@ Partial Public Class Listados_Estadisticas
         mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.desde = desde
         mCargarDatos.hasta = hasta
+        mCargarDatos.list_completo = List_Completo
 
         mThreadCarga = New System.Threading.Thread(New ThreadStart(AddressOf mCargarDatos.CrearListadoRankingFacturacion))
         mThreadCarga.IsBackground = True
@@ -216,6 +217,7 @@ Partial Public Class Listados_Estadisticas
     Public Sub MostrarComparacionMesesWPF(_titulo As String, _anyo1 As Integer, _anyo2 As Integer, _mes1 As Integer, _mes2 As Integer, List_Completo As Boolean, tiendaSel As String, formato As String)
 
         mCargarDatos = New Listados_Estadisticas(conexion, conexionInformes, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, Me.tipo_Programa, Me.migracion)
+        mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.anyo1 = _anyo1
         mCargarDatos.Month1 = _mes1
         mCargarDatos.anyo2 = _anyo2
