@@ -215,9 +215,9 @@ Partial Public Class Listados_Estadisticas
 
             fila("Numerico1") = dr("precio")
 
-            ' The sale price is converted to Integer, so a price that rounds to 0 or below counts
-            ' as a 100% discount.
-            Dim dato1 As Integer = dr("precio")
+            ' The sale price is kept as a Double, so only a price of 0 or below counts as a 100%
+            ' discount.
+            Dim dato1 As Double = dr("precio")
             Dim dato2 As Integer = dr("precio_unit")
             Dim dato3 As Integer = 0
             dato3 = dr("precio_unit") - dr("precio")
@@ -291,8 +291,8 @@ Partial Public Class Listados_Estadisticas
         ' they must run after Update.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
             "                    TEXTO34= '" & Replace(espacio, "'", "''") & "', " &
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " &
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
         ' When migracion is set, the store filter is stamped into texto33 as the store label.
         If migracion Then bdInformes.GrabacionBD("update informes set texto33= 'Tienda = " & Replace(tiendaSel, "'", "''") & "'")
 
