@@ -47,4 +47,21 @@ Public Class Listados_Estadisticas_Stock_Agenda_BonosTests
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmNoHayDatos)
     End Sub
 
+    <Fact>
+    Public Sub ListadoAutores_RestaLasDevolucionesPorSuNumeroDeAbono()
+        Ejecutar("insert into autor (codigo, nombre, apellidos) values (3, 'Rosa', 'Diaz')",
+                 "insert into productos (codigo, nombre, codigocliente, coste, autor, eslibro) values (10, 'Novela', 'L10', 5, 3, true)",
+                 "insert into cabecera_abono (numero, fechaventa, num_factura) values (1, #03/05/2024#, 40)",
+                 "insert into detalle_abono (num_abono, num_factura, codigo, precio, unidades) values (1, 40, 10, 20, 1)")
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Estadisticas().CrearListadoBeneficiosAutores(#3/1/2024#, #3/31/2024#, -1, "")
+
+        Assert.Equal(antes + 1, ReportViewer.Mostrados.Count)
+        Dim t = Informe()
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(-1.0, CDbl(t.Rows(0)("Numerico2")))
+        Assert.Equal(-20.0, CDbl(t.Rows(0)("Numerico4")))
+    End Sub
+
 End Class

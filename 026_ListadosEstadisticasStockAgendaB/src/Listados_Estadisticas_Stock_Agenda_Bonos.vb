@@ -216,7 +216,7 @@ Partial Public Class Listados_Estadisticas
         End If
 
         ' Every row carries the requested date range for the report header.
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#, " & "                    fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -448,7 +448,7 @@ Partial Public Class Listados_Estadisticas
             "      productos.coste,  " &
             "      autor.codigo as codautor,  " &
             "      autor.nombre & ' ' & autor.apellidos as nomautor " &
-            "  from cabecera_abono inner join (detalle_abono inner join (productos inner join autor on productos.autor = autor.codigo) on detalle_abono.codigo = productos.codigo) on detalle_abono.num_factura = cabecera_abono.numero " &
+            "  from cabecera_abono inner join (detalle_abono inner join (productos inner join autor on productos.autor = autor.codigo) on detalle_abono.codigo = productos.codigo) on detalle_abono.num_abono = cabecera_abono.numero " &
             " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
         If tipo_Programa.Contains("TALLACOLOR") Or tipo_Programa.Contains("ZAPATERIA") Then
             texto = "Select productos.codigo as codprod, " &
@@ -461,7 +461,7 @@ Partial Public Class Listados_Estadisticas
             "      autor.codigo as codautor,  " &
             "      autor.nombre & ' ' & autor.apellidos as nomautor, " &
             "      detalle_abono.codproductotextil " &
-            "  from cabecera_abono inner join (detalle_abono inner join (productos inner join autor on productos.autor = autor.codigo) on detalle_abono.codigo = productos.codigo) on detalle_abono.num_factura = cabecera_abono.numero " &
+            "  from cabecera_abono inner join (detalle_abono inner join (productos inner join autor on productos.autor = autor.codigo) on detalle_abono.codigo = productos.codigo) on detalle_abono.num_abono = cabecera_abono.numero " &
             " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
         End If
         texto = texto & " and eslibro=true"
