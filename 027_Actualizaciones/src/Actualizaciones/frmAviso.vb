@@ -6,8 +6,8 @@ Imports AppCore
 Namespace Actualizaciones
 Public Class frmAviso
     ''' <summary>
-    ''' Single shared instance. It is cleared before every self-close in tmrCerrar_Tick and
-    ''' frmAviso_Shown, so that the next Instance call builds a new form.
+    ''' Single shared instance. It is cleared before every self-close in tmrCerrar_Tick,
+    ''' cmdActualizar_Click and frmAviso_Shown, so that the next Instance call builds a new form.
     ''' </summary>
     Private Shared _Inst As frmAviso
     ''' <summary>
@@ -257,6 +257,7 @@ Public Class frmAviso
         lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + hcab), color_1, color_2)
 
         e.Graphics.FillRectangle(lgBrush, y, x, fcab, hcab)
+        lgBrush.Dispose()
 
         x = x + (hcab + EmbeddedData.ReadInt32(1348))
 
@@ -286,6 +287,7 @@ Public Class frmAviso
         lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(y, x), New Point(y, x + hcab), color_1, color_2)
 
         e.Graphics.FillRectangle(lgBrush, y, x, fcab, hcab)
+        lgBrush.Dispose()
 
         x = x + (hcab + EmbeddedData.ReadInt32(1312))
 
@@ -346,6 +348,7 @@ Public Class frmAviso
 
         End Try
 
+        _Inst = Nothing
         Me.Close()
 
     End Sub
