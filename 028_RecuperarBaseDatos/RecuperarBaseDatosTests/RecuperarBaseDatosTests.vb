@@ -80,4 +80,22 @@ Public Class RecuperarBaseDatosTests
         Assert.False(Directory.Exists(backupsAdv))
     End Sub
 
+    <Fact>
+    Public Sub AceptarUnaCopiaSinCorchete_AvisaYNoTocaLasCopias()
+        Dim f = Abrir()
+        ElegirFila(f, "BASEDATOS.zip")
+        Dim cerrarAviso As New Timer() With {.Interval = 100}
+        AddHandler cerrarAviso.Tick, Sub()
+                                         For Each abierto As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If abierto IsNot f Then abierto.Close()
+                                         Next
+                                     End Sub
+        cerrarAviso.Start()
+        Control(Of Button)(f, "cmdAceptar").PerformClick()
+        cerrarAviso.Stop()
+        Assert.Equal("actual", File.ReadAllText(Path.Combine(backups, "BASEDATOS.zip")))
+        Assert.False(Directory.Exists(backupsAdv))
+        f.Close()
+    End Sub
+
 End Class

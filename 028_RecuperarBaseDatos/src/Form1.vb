@@ -58,9 +58,13 @@ Public Class Form1
         If rowSelected > -1 Then
             Dim archivoACopiar As String = rutaArchivoACopiar
 
-            ' The file name must contain "[", or IndexOf returns -1 and Substring throws. For
+            ' The file name must contain "["; names without it are not restored. For
             ' example, "Datos[copia].zip" becomes "Datos".
             Dim y As Long = archivoACopiar.IndexOf("[")
+            If y < 0 Then
+                MsgBox("El archivo seleccionado no es una copia de seguridad válida", MsgBoxStyle.Exclamation, "Restaurar BD")
+                Exit Sub
+            End If
             archivoACopiar = archivoACopiar.Substring(0, y)
 
             If File.Exists(Application.StartupPath & "\Backups\" & archivoACopiar & ".zip") Then
