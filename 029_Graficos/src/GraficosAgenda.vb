@@ -58,6 +58,8 @@ Public Class GraficosAgenda
         objGraf._anyo = _anyo
         objGraf._mes = _mes
         objGraf._dia = _dia
+        objGraf._fechaInicio = New DateTime(_anyo, If(_mes > 0, _mes, 1), If(_dia > 0, _dia, 1))
+        objGraf._fechaFin = If(_dia > 0, objGraf._fechaInicio, If(_mes > 0, objGraf._fechaInicio.AddMonths(1).AddDays(-1), objGraf._fechaInicio.AddYears(1).AddDays(-1)))
         objGraf._List_Completo = List_Completo
         objGraf._titulo = _titulo
         objGraf._acumuladoX = _acumuladoX
