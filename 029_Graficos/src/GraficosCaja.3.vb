@@ -78,6 +78,7 @@ Partial Public Class GraficosCaja
             If IO.File.Exists(Application.StartupPath & StringTable.GetString(592) & rutaImagen) Then
                 cadenaConexion = StringTable.GetString(607) & Application.StartupPath & StringTable.GetString(592) & rutaImagen & StringTable.GetString(700)
                 cnBD = New OleDbConnection(cadenaConexion)
+                Try
 
                 ' Cn and every query in this block use this connection, not QueryConnection. Open
                 ' is called only when State equals the configured value.
@@ -196,9 +197,9 @@ Partial Public Class GraficosCaja
                 While dtrHistoria.Read()
                     durHistoria = dtHistoria.NewRow
                     durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
-                    ' At this point fDesde holds the value that ended the day loop, not a date
-                    ' from the query, so every row read here carries that same date.
-                    durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                    ' Each row takes its date from the query, not from fDesde, which holds the
+                    ' value that ended the day loop.
+                    durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                     durHistoria.Item(StringTable.GetString(1844)) = EndDate.Year.ToString()
                     dtHistoria.Rows.Add(durHistoria)
                 End While
@@ -215,12 +216,16 @@ Partial Public Class GraficosCaja
                         ' value throws instead of giving zero. The same holds in the main-database
                         ' block.
                         durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
-                        durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                        durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                         durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15012)).Year.ToString()
                         dtHistoria.Rows.Add(durHistoria)
                     End While
 
                 End If
+
+                Finally
+                    cnBD.Dispose()
+                End Try
 
             End If
 
@@ -383,7 +388,7 @@ Partial Public Class GraficosCaja
             While dtrHistoria.Read()
                 durHistoria = dtHistoria.NewRow
                 durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
-                durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                 durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15444)).Year.ToString()
                 dtHistoria.Rows.Add(durHistoria)
             End While
