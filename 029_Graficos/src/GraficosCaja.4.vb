@@ -73,6 +73,7 @@ Partial Public Class GraficosCaja
 
                 CadenaConexion = StringTable.Get(607) & Application.StartupPath & StringTable.Get(592) & ModeloCaja & StringTable.Get(700)
                 Conexion = New OleDbConnection(CadenaConexion)
+                Try
 
                 ' Open is called only when the state matches the tested value. A connection
                 ' already in another state is used as it is.
@@ -212,6 +213,9 @@ Partial Public Class GraficosCaja
                     End While
 
                 End If
+                Finally
+                    Conexion.Dispose()
+                End Try
 
             End If
 
