@@ -76,6 +76,7 @@ Partial Public Class GraficosCaja
                 ' start-up directory.
                 cadenaCont = StringTable.GetString(607) & Application.StartupPath & StringTable.GetString(592) & nomcombcont & StringTable.GetString(700)
                 cnxCont = New OleDbConnection(cadenaCont)
+                Try
                 If cnxCont.State = NumberTable.GetNumber(16528) Then cnxCont.Open()
 
                 Conexioncont = New ConexionBD(cnxCont)
@@ -187,6 +188,9 @@ Partial Public Class GraficosCaja
                     nd(StringTable.GetString(1844)) = Anyo2
                     tab.Rows.Add(nd)
                 Loop
+                Finally
+                    cnxCont.Dispose()
+                End Try
             End If
 
         End If
