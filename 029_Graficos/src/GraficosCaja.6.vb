@@ -57,11 +57,11 @@ Partial Public Class GraficosCaja
         ' exists. If the file is missing, this section is skipped without any message.
         If IncludeImportedRows Then
             ArchivoImagen = "banco_sica"
-            If IO.File.Exists(Application.StartupPath & "\Resources\" & ArchivoImagen) Then
+            If IO.File.Exists(Application.StartupPath & "\Resources\" & ArchivoImagen & ".mdb") Then
                 Dim cadOleDB As String = "Provider=Microsoft.Jet.OLEDB.4.0;" &
                             "Data Source=" & Application.StartupPath & "\Resources\" & ArchivoImagen & ".mdb;" &
                             "Jet OLEDB:Database Password=PASSWORD_PLACEHOLDER"
-                Dim ConexOle As New OleDbConnection(cadOleDB)
+                Using ConexOle As New OleDbConnection(cadOleDB)
                 ' A new connection always starts closed, so Open always runs here.
                 If ConexOle.State = ConnectionState.Closed Then
                     ConexOle.Open()
@@ -143,11 +143,12 @@ Partial Public Class GraficosCaja
                 drLote = bd1.ConsultaBD_DataTableReader(cadena)
                 Do While drLote.Read()
                     Dim dr As DataRow = dt.NewRow()
-                    dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber))
+                    dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
                     dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
                     dt.Rows.Add(dr)
                 Loop
+                End Using
             End If
         End If
 
@@ -242,7 +243,7 @@ Partial Public Class GraficosCaja
         drLote = QueryConnection.ConsultaBD_DataTableReader(cadena)
         Do While drLote.Read()
             Dim dr As DataRow = dt.NewRow()
-            dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber))
+            dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
             dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr)
