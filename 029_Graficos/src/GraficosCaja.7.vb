@@ -85,6 +85,7 @@ Partial Public Class GraficosCaja
                     tabla_datos.Rows.Add(nuevafila)
                 Loop
 
+                con.Dispose()
             End If
 
         End If
