@@ -87,7 +87,7 @@ Partial Public Class GraficosCaja
         End While
         num = odaMeses.Update(dtbMeses)
 
-        Dim dAct As Integer = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_13 & NombreTienda & ", " & StartDate.ToShortDateString & ", " & EndDate.ToShortDateString & _
+        Dim dAct As Integer = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_13 & NombreTienda.Replace("'", "''") & ", " & StartDate.ToShortDateString & ", " & EndDate.ToShortDateString & _
                                            ", " & StartDate.ToShortDateString & "," & EndDate.ToShortDateString & ")")
         dAct = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_14 & RecordCode & Traduccion(Of GraficosR).BD_15)
     End Sub
