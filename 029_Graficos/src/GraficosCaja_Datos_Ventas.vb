@@ -39,6 +39,7 @@ Partial Public Class GraficosCaja
                 Dim stConexion As String = RecursosTexto.ProveedorMDB & Application.StartupPath & RecursosTexto.Barra & nombreDB & RecursosTexto.FinConexionMDB
                 cnImportada = New OleDbConnection(stConexion)
                 If cnImportada.State = ConnectionState.Closed Then cnImportada.Open()
+                Try
                 BD_Importada = New ConexionBD(cnImportada)
 
                 sqlCaja = RecursosTexto.comillasimple & RecursosGraficos.GraficoCaja_Ventas_Agrupadoras _
@@ -50,7 +51,7 @@ Partial Public Class GraficosCaja
                     Dim drIns As DataRow
                     drIns = dtCaja.NewRow
 
-                    Dim SfCajaId As Integer = IIf(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
+                    Dim SfCajaId As Integer = If(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
                     drIns(RecursosCaja.sfCajaId) = SfCajaId
                     ' A zero or negative SfCajaId stores 0 instead of dividing by it.
                     If SfCajaId > 0 Then
@@ -68,6 +69,9 @@ Partial Public Class GraficosCaja
 
                     dtCaja.Rows.Add(drIns)
                 End While
+                Finally
+                    cnImportada.Dispose()
+                End Try
             End If
         End If
 
@@ -81,7 +85,7 @@ Partial Public Class GraficosCaja
             Dim drIns As DataRow
             drIns = dtCaja.NewRow
 
-            Dim SfCajaId As Integer = IIf(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
+            Dim SfCajaId As Integer = If(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
             drIns(RecursosCaja.sfCajaId) = SfCajaId
             If SfCajaId > 0 Then
                 drIns(RecursosCaja.ImporteCaja) = FormatNumber(FormatNumber(dr.Item(RecursosTexto.CampoImporte) / SfCajaId, ReportQueries.StoredNumber, TriState.True), ReportQueries.StoredNumber, TriState.True)
@@ -103,7 +107,7 @@ Partial Public Class GraficosCaja
             Dim drIns As DataRow
             drIns = dtCaja.NewRow
 
-            Dim SfCajaId As Integer = IIf(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
+            Dim SfCajaId As Integer = If(IsDBNull(dr(RecursosTexto.CampoSfCajaId)) = True, 0, CInt(dr(RecursosTexto.CampoSfCajaId)))
             drIns(RecursosCaja.sfCajaId) = SfCajaId
             If SfCajaId > 0 Then
                 drIns(RecursosCaja.ImporteCaja) = FormatNumber(FormatNumber(dr.Item(RecursosTexto.CampoImporte) / SfCajaId, ReportQueries.StoredNumber, TriState.True), ReportQueries.StoredNumber, TriState.True)
