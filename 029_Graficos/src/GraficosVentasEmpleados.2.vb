@@ -91,6 +91,7 @@ Partial Public Class GraficosVentasEmpleados
                     dt.Rows.Add(dr)
                 End While
 
+                cn.Close()
             End If
         End If
 
