@@ -44,4 +44,34 @@ Public Class GraficosTests
         Assert.Equal(10.0, CDbl(Leer("SELECT DOS_VALORES FROM MIDAS_RNGO_REPORTS WHERE GRUPO_EMPLEADOS = '2023'")))
     End Sub
 
+    <Fact>
+    Public Sub VentasEmpleados_ConAñoDeComparacionLasUnidadesDelOtroAñoNoCambianDeSigno()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa) VALUES (1, #2023-03-01#)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa) VALUES (2, #2022-03-01#)",
+                 "INSERT INTO detalle_factura (num_factura, unidades, precio, codempleado) VALUES (1, 2, 10, 5)",
+                 "INSERT INTO detalle_factura (num_factura, unidades, precio, codempleado) VALUES (2, 3, 7, 5)")
+        Dim rq = GetType(Graficos.GraficosVentasEmpleados).Assembly.GetType("Reporting.ReportQueries")
+        rq.GetField("PrimaryConnection", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, cn)
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & IO.Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        rq.GetField("SecondaryConnection", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, inf)
+        Dim g As New Graficos.GraficosVentasEmpleados(Point.Empty, Size.Empty, "", False)
+        Dim t = g.GetType()
+        Dim campos = BindingFlags.Instance Or BindingFlags.NonPublic
+        t.GetField("Anio", campos).SetValue(g, 2023)
+        t.GetField("AnioComparado", campos).SetValue(g, 2022)
+        t.GetField("Titulo", campos).SetValue(g, "Ventas")
+        t.GetField("EmpleadoSeleccionado", campos).SetValue(g, New Graficos.Empleado("5", "Ana", "Gil", "", "", "", ""))
+        t.GetMethod("RefreshSalesData", campos).Invoke(g, Nothing)
+        Dim importes As New List(Of Double)
+        Using cmd As New OleDb.OleDbCommand("SELECT Importe FROM TablaGraficoEmpleado WHERE Fecha = '2022'", inf), dr = cmd.ExecuteReader()
+            While dr.Read()
+                importes.Add(CDbl(dr(0)))
+            End While
+        End Using
+        inf.Close()
+        importes.Sort()
+        Assert.Equal({3.0, 7.0}, importes)
+    End Sub
+
 End Class

@@ -243,11 +243,11 @@ Partial Public Class GraficosVentasEmpleados
                     dReaderBBDD = ConeBDjornadas.ConsultaBD_DataTableReader(sql)
                     While dReaderBBDD.Read()
                         Dim dr As DataRow = df_Dias.NewRow
-                        dr(DatosIniciales.campoNumerico) = -CDbl(FormatNumber(dReaderBBDD(DatosIniciales.nombreCampoImportes),
-                                                                              ReportQueries.StoredNumber,
-                                                                              TriState.True,
-                                                                              TriState.True,
-                                                                              TriState.True))
+                        dr(DatosIniciales.campoNumerico) = FormatNumber(dReaderBBDD(DatosIniciales.nombreCampoImportes),
+                                                                        ReportQueries.StoredNumber,
+                                                                        TriState.True,
+                                                                        TriState.True,
+                                                                        TriState.True)
                         If Mes > DatosIniciales.sinMes Then
                             Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                             dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
@@ -259,6 +259,7 @@ Partial Public Class GraficosVentasEmpleados
                         df_Dias.Rows.Add(dr)
                     End While
                 End If
+                conjornadas.Close()
             End If
         End If
         'ventas
@@ -512,11 +513,11 @@ Partial Public Class GraficosVentasEmpleados
             dReaderBBDD = ConexionPrimaria.ConsultaBD_DataTableReader(sql)
             While dReaderBBDD.Read()
                 Dim dr As DataRow = df_Dias.NewRow
-                dr(DatosIniciales.campoNumerico) = -CDbl(FormatNumber(dReaderBBDD(DatosIniciales.nombreCampoImportes),
-                                                                      ReportQueries.StoredNumber,
-                                                                      TriState.True,
-                                                                      TriState.True,
-                                                                      TriState.True))
+                dr(DatosIniciales.campoNumerico) = FormatNumber(dReaderBBDD(DatosIniciales.nombreCampoImportes),
+                                                                ReportQueries.StoredNumber,
+                                                                TriState.True,
+                                                                TriState.True,
+                                                                TriState.True)
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
@@ -563,6 +564,6 @@ Partial Public Class GraficosVentasEmpleados
                       CStr(Anio) &
                       DatosIniciales.cierreTitulo
         End If
-        Dim infoTitulo As Integer = ConexionSecundaria.GrabacionBD(String.Concat(My.Resources.Recursos.sqlActualizaTitulo, Titulo, My.Resources.Recursos.sqlActualizaTituloFin))
+        Dim infoTitulo As Integer = ConexionSecundaria.GrabacionBD(String.Concat(My.Resources.Recursos.sqlActualizaTitulo, Titulo.Replace("'", "''"), My.Resources.Recursos.sqlActualizaTituloFin))
     End Sub
 End Class
