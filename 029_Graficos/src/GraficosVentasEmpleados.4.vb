@@ -194,6 +194,7 @@ Partial Public Class GraficosVentasEmpleados
                     End If
                     tabla.Rows.Add(fila)
                 End While
+                conexionOleDb.Close()
             End If
         End If
         ' The main database is read every time, whatever EsFechaValida is. Rows from both
@@ -381,10 +382,10 @@ Partial Public Class GraficosVentasEmpleados
         Dim filasActualizadas As Integer = adaptador.Update(tabla)
 
         ' Single quotes in TextoCabecera are doubled so the text stays inside its quoted literal.
-        ' The dates go between # as date literals, in the short date format of the current
+        ' The dates go between # as date literals, in month/day/year order whatever the current
         ' culture.
         ConexionSecundaria.GrabacionBD("Insert Into TablaGrafico_Ej (Referencia,FecJun1,FecJun2) VALUES ('" _
-                                       & Replace(TextoCabecera, "'", "''") & "',#" & FechaDesde.ToShortDateString & "#,#" & FechaHasta.ToShortDateString & "#)")
+                                       & Replace(TextoCabecera, "'", "''") & "',#" & FechaDesde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,#" & FechaHasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
         ' Titulo gets the same quote doubling before it is used in the proveedor comparison. This
         ' statement runs after the header insert above.
         Dim filasBorradas As Integer = ConexionSecundaria.GrabacionBD("Delete DISTINCT Proveedor from TablaGrafico_Ej Where proveedor='" & Replace(Titulo, "'", "''") & "'")
