@@ -61,7 +61,7 @@ Partial Public Class GraficosVentasEmpleados
             ' IsDBNull returns a Boolean, and False compares equal to 0, so this branch runs only
             ' when the latest summary date is not null.
             If IsDBNull(dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha)) = 0 Then
-                If dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha).ToString.Length > 1000000 Then
+                If dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha).ToString.Length > 0 Then
                     ' The stored value must be exactly eight digits, year then month then day.
                     ' Anything else makes ParseExact throw out of the constructor. Invariant
                     ' culture keeps the parse independent of the machine's locale.
