@@ -552,6 +552,7 @@ Public Class GraficosVentasSecciones
                         Loop
                     End If
                 End If
+                oledbConnection.Close()
             End If
         End If
 
@@ -1088,6 +1089,13 @@ Public Class GraficosVentasSecciones
         ' Apostrophes in the working directory are doubled so the value stays inside its SQL
         ' string literal. Dates are written with ToShortDateString, so their layout follows the
         ' worker thread's current culture.
+        If _ultimo_mes > 0 Then
+            _fecha_desde = New Date(_ultimoAño, _ultimo_mes, 1)
+            _fecha_hasta = _fecha_desde.AddMonths(1).AddDays(-1)
+        Else
+            _fecha_desde = New Date(_ultimoAño, 1, 1)
+            _fecha_hasta = New Date(_ultimoAño, 12, 31)
+        End If
         _Conex_hco.GrabacionBD(StringTable.GetString(6165) & Replace(_Dir_Trabajo, "'", "''") & StringTable.GetString(6226) & _fecha_desde.ToShortDateString & StringTable.GetString(6291) & _fecha_hasta.ToShortDateString & StringTable.GetString(6356))
 
         ' The title gets month and year when a month was chosen, otherwise only the year.
