@@ -60,6 +60,8 @@ Public Class GraficosVentasXTipo
         _Grafico.AñoInicio = _anyo
         _Grafico.AñoInicio2 = _anyo2
         _Grafico.MesDesde = _mes
+        _Grafico.FechaInicio = New Date(_anyo, If(_mes > 0, _mes, 1), 1)
+        _Grafico.FechaDesde = _Grafico.FechaInicio
         _Grafico.ListaCompleta = List_Completo
         _Grafico.titulo = _titulo
         _Thread = New System.Threading.Thread(AddressOf _Grafico.GenerarReportXTipoVentas)
