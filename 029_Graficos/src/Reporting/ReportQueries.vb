@@ -217,10 +217,10 @@ Module ReportQueries
       result = result + ", " & reader("DescripcionEnCronogramas")
       descriptions = descriptions + ", " & reader("Descripcion")
     End While
-    ' Mid from position 2 drops the leading comma added before the first entry.
+    ' Mid from position 3 drops the leading ", " added before the first entry.
     If (result.Length > 1) Then
-      result = Mid(result, 2)
-      descriptions = Mid(descriptions, 2)
+      result = Mid(result, 3)
+      descriptions = Mid(descriptions, 3)
     Else
       result = ""
     End If
@@ -276,7 +276,7 @@ Module ReportQueries
       list = list + ", " & reader("Descripcion")
     End While
     ' Mid on an empty string returns "", so no rows give an empty list.
-    list = Mid(list, 2)
+    list = Mid(list, 3)
     Return list
   End Function
 
