@@ -209,8 +209,9 @@ Public Class frmPrincipal
         Dim cadena As String = ""
 
         ' Keeps the second piece of the file name split on the separator. If the name has no
-        ' separator, Split returns a single element and index 1 throws.
-        cadena = Split(IO.Path.GetFileName(PrimaryConnection.DataSource), traducir(35589))(1)
+        ' separator, the whole file name is kept.
+        Dim partes() As String = Split(IO.Path.GetFileName(PrimaryConnection.DataSource), traducir(35589))
+        cadena = If(partes.Length > 1, partes(1), partes(0))
 
         ' DataAccess must already be assigned before this runs, because both tests read its
         ' connection string. When either text appears, the database name replaces the file-derived
@@ -856,7 +857,7 @@ Public Class frmPrincipal
     Private Sub cmdTicketMedio_Click(sender As Object, e As EventArgs) Handles cmdTicketMedio.Click
         If permisoUsuario() Then
 
-            Dim f As New FrmSelVentasXDias(chFechaFin, True, cmdVentasXMeses.Text)
+            Dim f As New FrmSelVentasXDias(chFechaFin, False, cmdTicketMedio.Text)
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 cmGrafCaja.CrearListadoTicketMedioXMeses(cmdTicketMedio.Text, f._startDate, f._endDate, True, "", f._resultKey, False)
