@@ -88,7 +88,7 @@ Partial Public Class Listados_Caja
                         ElseIf tr("effectivo") > 0 Then
                             Dim tot2 As Double
                             If impuestoincluido Then
-                                tot2 = tr("totalneto")
+                                tot2 = tr("total")
                             Else
                                 tot2 = tr("totalneto")
                             End If
@@ -97,7 +97,7 @@ Partial Public Class Listados_Caja
                                 ' Change and returns reduce the amount, for example 50 net - 5
                                 ' change - 10 returned = 35. Any error here is swallowed and keeps
                                 ' whatever was subtracted before it.
-                                If tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
+                                If Not IsDBNull(tr("cambio")) AndAlso tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
                                 Dim devolucion As Double = 0
                                 If Not IsDBNull(tr("devolucion")) Then devolucion = tr("devolucion")
                                 If devolucion > 0 Then tot2 = tot2 - devolucion
@@ -123,6 +123,7 @@ Partial Public Class Listados_Caja
                         End If
                     End While
                     tr.Close()
+                    cn.Close()
                 End If
             End If
         End If
@@ -169,13 +170,13 @@ Partial Public Class Listados_Caja
             ElseIf tr("effectivo") > 0 Then
                 Dim tot2 As Double
                 If impuestoincluido Then
-                    tot2 = tr("totalneto")
+                    tot2 = tr("total")
                 Else
                     tot2 = tr("totalneto")
                 End If
                 Dim FormaPAgo As String
                 Try
-                    If tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
+                    If Not IsDBNull(tr("cambio")) AndAlso tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
                     Dim devolucion As Double = 0
                     If Not IsDBNull(tr("devolucion")) Then devolucion = tr("devolucion")
                     If devolucion > 0 Then tot2 = tot2 - devolucion
