@@ -32,16 +32,18 @@ Partial Public Class Listados_Caja
                     conex = New System.Data.OleDb.OleDbConnection(citastr)
                     If conex.State = ConnectionState.Closed Then conex.Open()
                     bd2 = New Utilidades.ConexionBD(conex)
+                    Try
 
                     ' A value of -1 or lower in TerminalListado or numCierre leaves that filter
                     ' out.
-                    Query = "SELECT * from CABECVENTAS  WHERE (((CABECVENTAS.FECHA) Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))" & IIf(TerminalListado > -1, " AND CABECVENTAS.TERMINAL =" & TerminalListado & ")", "")
+                    Query = "SELECT * from CABECVENTAS  WHERE (((CABECVENTAS.FECHA) Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))" & IIf(TerminalListado > -1, " AND CABECVENTAS.TERMINAL =" & TerminalListado, "") & ")"
                     If numCierre > -1 Then Query = Query & " AND NUMCIERRE =" & numCierre
                     ' Quotes are doubled for the SQL literal. In an Access LIKE, # matches one
                     ' digit and * any text, so "T1" matches CAJA "T12..." but not "T1A...".
                     If tiendaSel <> "" Then Query = Query & " AND  CABECVENTAS.CAJA like '" & tiendaSel.Replace("'", "''") & "#*' AND NUMSERIE Like '" & tiendaSel.Replace("'", "''") & "#*'"
                     Query = Query & " ORDER BY CABECVENTAS.FECHA , CABECVENTAS.HORA "
                     dr = bd2.ConsultaBD_DataTableReader(Query)
+                    Dim clientesDeuda As New List(Of Object)
                     While dr.Read
 
                         If Me.impuestoincluido Then
@@ -53,9 +55,10 @@ Partial Public Class Listados_Caja
 
                         End If
                         Dim adeudado As Double = 0
-                        ' The debt is looked up per sale, so a customer with several sales in the
-                        ' range is deducted once for each of them.
-                        If Principal.tiene_deuda(bd2, dr.Item("idcliente"), adeudado, False) Then
+                        ' The debt is looked up once per customer, so a customer with several
+                        ' sales in the range is deducted only once.
+                        If Not clientesDeuda.Contains(dr.Item("idcliente")) AndAlso Principal.tiene_deuda(bd2, dr.Item("idcliente"), adeudado, False) Then
+                            clientesDeuda.Add(dr.Item("idcliente"))
                             ' The debt is printed as a negative amount next to the invoice number.
                             TextoVentas &= Me.TextoDetalle(dr.Item("Numfactura"), " (deuda)", -adeudado, Me.numCaracteresImp, False, False) & vbCrLf
                             totalDia -= adeudado
@@ -102,7 +105,7 @@ Partial Public Class Listados_Caja
                             ' the sale keeps whatever was already taken off.
                             Try
                                 'restar importes contra facturas, si no hay importe facurado el total es=importevenat
-                                If dr.Item("ImporteFacAlb") > 0 Then
+                                If Not IsDBNull(dr.Item("ImporteFacAlb")) AndAlso dr.Item("ImporteFacAlb") > 0 Then
                                     ImporteVenta -= dr.Item("ImporteFacAlb")
                                 End If
 
@@ -128,7 +131,7 @@ Partial Public Class Listados_Caja
                                 Dim query3 As String
                                 ' The series is "-2" followed by the payment code, so code 5 gives
                                 ' "-25".
-                                query3 = "SELECT     MP.FECHA, MP.NUMFACTURA, MP.IMPORTE, MP.NUMSERIE, MP.IDTIENDA, MP.TERMINAL FROM         pagosvales AS MP WHERE     (MP.NUMSERIE = '" & CStr(-2) & "" & dr.Item("formapago") & "') AND (MP.NUMFACTURA Between " & Format(Desde, formatoFecha) & " AND " & Format(Hasta, formatoFecha) & ")"
+                                query3 = "SELECT     MP.FECHA, MP.NUMFACTURA, MP.IMPORTE, MP.NUMSERIE, MP.IDTIENDA, MP.TERMINAL FROM         pagosvales AS MP WHERE     (MP.NUMSERIE = '" & CStr(-2) & "" & dr.Item("formapago") & "') AND (MP.FECHA Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))"
 
                                 Dim dr3 As System.Data.DataTableReader
                                 dr3 = bd2.ConsultaBD_DataTableReader(query3)
@@ -147,17 +150,21 @@ Partial Public Class Listados_Caja
                     End While
 
                     dr.Close()
+                    Finally
+                        conex.Dispose()
+                    End Try
                 End If
             End If
         End If
 
 
         ' The current database is always read, with the same filters as the archive query.
-        Query = "SELECT * from CABECVENTAS  WHERE (((CABECVENTAS.FECHA) Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))" & IIf(TerminalListado > -1, " AND CABECVENTAS.TERMINAL =" & TerminalListado & ")", "")
+        Query = "SELECT * from CABECVENTAS  WHERE (((CABECVENTAS.FECHA) Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))" & IIf(TerminalListado > -1, " AND CABECVENTAS.TERMINAL =" & TerminalListado, "") & ")"
         If numCierre > -1 Then Query = Query & " AND NUMCIERRE =" & numCierre
         If tiendaSel <> "" Then Query = Query & " AND  CABECVENTAS.CAJA like '" & tiendaSel.Replace("'", "''") & "#*' AND NUMSERIE Like '" & tiendaSel.Replace("'", "''") & "#*'"
         Query = Query & " ORDER BY CABECVENTAS.FECHA , CABECVENTAS.HORA "
         dr = bd.ConsultaBD_DataTableReader(Query)
+        Dim clientesDeuda2 As New List(Of Object)
         While dr.Read
 
             If Me.impuestoincluido Then
@@ -169,7 +176,8 @@ Partial Public Class Listados_Caja
 
             End If
             Dim adeudado2 As Double = 0
-            If Principal.tiene_deuda(bd, dr.Item("idcliente"), adeudado2, False) Then
+            If Not clientesDeuda2.Contains(dr.Item("idcliente")) AndAlso Principal.tiene_deuda(bd, dr.Item("idcliente"), adeudado2, False) Then
+                clientesDeuda2.Add(dr.Item("idcliente"))
                 TextoVentas &= Me.TextoDetalle(dr.Item("Numfactura"), " (deuda)", -adeudado2, Me.numCaracteresImp, False, False) & vbCrLf
                 totalDia -= adeudado2
             End If
@@ -207,7 +215,7 @@ Partial Public Class Listados_Caja
 
                 End If
                 Try
-                    If dr.Item("ImporteFacAlb") > 0 Then
+                    If Not IsDBNull(dr.Item("ImporteFacAlb")) AndAlso dr.Item("ImporteFacAlb") > 0 Then
                         ImporteVenta -= dr.Item("ImporteFacAlb")
                     End If
                     Dim dacuenta As Double = 0
@@ -228,7 +236,7 @@ Partial Public Class Listados_Caja
 
                 If Not fPago.Keys.Contains(nom_forma_pago) Then
                     Dim query3 As String
-                    query3 = "SELECT     MP.FECHA, MP.NUMFACTURA, MP.IMPORTE, MP.NUMSERIE, MP.IDTIENDA, MP.TERMINAL FROM         pagosvales AS MP WHERE     (MP.NUMSERIE = '" & CStr(-2) & "" & dr.Item("formapago") & "') AND (MP.NUMFACTURA Between " & Format(Desde, formatoFecha) & " AND " & Format(Hasta, formatoFecha) & ")"
+                    query3 = "SELECT     MP.FECHA, MP.NUMFACTURA, MP.IMPORTE, MP.NUMSERIE, MP.IDTIENDA, MP.TERMINAL FROM         pagosvales AS MP WHERE     (MP.NUMSERIE = '" & CStr(-2) & "" & dr.Item("formapago") & "') AND (MP.FECHA Between cdate('" & Format(Desde, formatoFecha) & "') AND cdate('" & Format(Hasta, formatoFecha) & "'))"
                     Dim dr3 As System.Data.DataTableReader
                     dr3 = bd.ConsultaBD_DataTableReader(query3)
                     total_ini = 0
