@@ -24,7 +24,7 @@ Partial Public Class Listados_Caja
             s &= " and VEN_Aux_Tienda='" & TextoSql(tiendaSel) & "' and ((VEN_Aux_Terminal IS NULL) or (VEN_AUX_Terminal IN (SELECT TER_CODIGO FROM [LPC_Cajas Registradora] WHERE TER_TIENDA='" & TextoSql(tiendaSel) & "'))) "
         End If
         ' Only tickets marked EV count as voucher issues.
-        s &= " AND VEN_RefTicket = 'EV'"
+        s &= " AND VEN_ReferenciaTicket = 'EV'"
 
         dr = bd.ConsultaBD_DataTableReader(s)
         ' SUM returns one row, which is NULL when nothing matched; in that case the result stays
@@ -128,6 +128,7 @@ Partial Public Class Listados_Caja
                 totalDia += IIf(IsDBNull(dr("VEN_Importe")), 0, dr("VEN_Importe"))
             End If
         End If
+        dr.Close()
 
         Return totalCobrosTR
 
@@ -177,6 +178,7 @@ Partial Public Class Listados_Caja
                     End If
 
                 End While
+                drc.Close()
             Else
                 If dr("VEN_Pagado") > 0 Then
                     Dim nomFPago As String = Principal.obtenerNomFormaPagoXCodigo(bd, dr("VEN_TipoVenta"))
@@ -189,6 +191,7 @@ Partial Public Class Listados_Caja
             End If
 
         End While
+        dr.Close()
 
         Return textoDeudas
 
@@ -209,6 +212,7 @@ Partial Public Class Listados_Caja
             ' Each note is written as its text, a CRLF, its date, then a bare carriage return.
             textoObservaciones = textoObservaciones & dr("OBS_Texto") & vbCrLf & dr("OBS_Fecha") & Chr(13)
         End While
+        dr.Close()
 
         Return textoObservaciones
     End Function
