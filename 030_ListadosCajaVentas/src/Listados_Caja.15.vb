@@ -213,7 +213,7 @@ Partial Public Class Listados_Caja
             Texto6 = TextoDetalle(0, "CONTEO FÍSICO", importe, numCaracteresImp, True, False)
             Linea += Texto6 & Chr(13)
 
-            Dim totalConteoFisico As Double = importe
+            Dim totalConteoFisico As Double = importe - ImporteConteoFinal
 
             'restar el importe pagado con pluspago o sodexo y otras formas de pago que se pagan contra caja mediante terminales
             If fPago.Keys.Contains("CONTEO FÍSICO") Then
