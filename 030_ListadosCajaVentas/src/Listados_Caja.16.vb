@@ -143,14 +143,15 @@ Partial Public Class Listados_Caja
                     ' When prices exclude tax, the tax column is added so the return is counted at
                     ' its full amount.
                     If impuestoincluido Then
-                        coleccionConceptos.Add(nomFormaPago, dT1("total"))
+                        coleccionConceptos.Add(nomFormaPago, -dT1("total"))
                     Else
-                        coleccionConceptos.Add(nomFormaPago, dT1("total") + dT1("totimpuestos"))
+                        coleccionConceptos.Add(nomFormaPago, -(dT1("total") + dT1("totimpuestos")))
                     End If
+                Else
                     If impuestoincluido Then
                         coleccionConceptos.Item(nomFormaPago) = coleccionConceptos.Item(nomFormaPago) - dT1("total")
                     Else
-                        coleccionConceptos.Item(nomFormaPago) = coleccionConceptos.Item(nomFormaPago) - dT1("total") + dT1("totimpuestos")
+                        coleccionConceptos.Item(nomFormaPago) = coleccionConceptos.Item(nomFormaPago) - (dT1("total") + dT1("totimpuestos"))
                     End If
                 End If
 
@@ -206,7 +207,7 @@ Partial Public Class Listados_Caja
 
         'Ventas Cobros Minimo
         Dim totalCobMinimo = ""
-        strSQL = "SELECT anotacion,totalimporte,login,dia,mes FROM ventascobrosminimo INNER JOIN formaspago AS formaspago ON " &
+        strSQL = "SELECT SUM(totalimporte) AS total FROM ventascobrosminimo INNER JOIN formaspago AS formaspago ON " &
             "ventascobrosminimo.formapago=formaspago.codigo LEFT JOIN clientes AS clientes ON ventascobrosminimo.codigocliente=clientes.codigo " &
             "where ventascobrosminimo.fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "'" & IIf(TerminalListado > -1, " AND ventascobrosminimo.terminal=" & CStr(TerminalListado) & "", "")
         If tiendaSel <> "" Then
@@ -226,12 +227,12 @@ Partial Public Class Listados_Caja
         End If
 
         'Reembolsos
-        strSQL = "SELECT * FROM vales WHERE Tipo=3 and fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "' " & IIf(TerminalListado > -1, " AND terminal=" & CStr(TerminalListado) & "", "")
+        strSQL = "SELECT SUM(total) AS total FROM vales WHERE Tipo=3 and fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "' " & IIf(TerminalListado > -1, " AND terminal=" & CStr(TerminalListado) & "", "")
         If tiendaSel <> "" Then
             strSQL = strSQL & " AND vales.tienda=" & tiendaSel & ""
         End If
         dT1 = bd.ConsultaBD_DataTableReader(strSQL)
-        ' Only the first refund voucher row is read, and only when its total is not NULL.
+        ' The summed refund voucher total is read, and only used when it is not NULL.
         If dT1.Read Then
             If Not IsDBNull(dT1("total")) Then
                 texto_listado = texto_listado & TextoDetalle(0, " Reembolsos", IIf(IsDBNull(dT1("total")), 0, dT1("total")), numCaracteresImp, False, False) & New String(enter, 1)
@@ -242,11 +243,11 @@ Partial Public Class Listados_Caja
 
         'Precargar ventas
         If Desde = Hasta Then
-            strSQL = "SELECT SUM(importe) AS cant_pagada FROM Precarga_Ventas WHERE Fecha='" & Format(Desde, formatoFecha) & "' AND Tienda=" & tiendaSel & ""
+            strSQL = "SELECT SUM(importe) AS cant_pagada FROM Precarga_Ventas WHERE Fecha='" & Format(Desde, formatoFecha) & "'" & IIf(tiendaSel <> "", " AND Tienda=" & tiendaSel, "")
             dT1 = bd.ConsultaBD_DataTableReader(strSQL)
             If dT1.Read Then
                 ' caja_cobros holds the preloaded sales sum.
-                caja_cobros = dT1("cant_pagada")
+                caja_cobros = IIf(IsDBNull(dT1("cant_pagada")), 0, dT1("cant_pagada"))
             End If
         End If
 
@@ -312,9 +313,9 @@ Partial Public Class Listados_Caja
         texto_listado = texto_listado & TextoDetalle(0, "Total", total_ventas, numCaracteresImp, False, False) & New String(enter, 1)
 
         Dim separador As String = ""
-        ' The loop runs from 0 to numCaracteresImp inclusive. A width of 40 gives 41 "="
+        ' The loop runs from 0 to numCaracteresImp - 1. A width of 40 gives 40 "="
         ' characters.
-        For i As Integer = 0 To numCaracteresImp
+        For i As Integer = 0 To numCaracteresImp - 1
             separador = separador & "="
         Next
         texto_listado = texto_listado & separador & New String(enter, 1)
