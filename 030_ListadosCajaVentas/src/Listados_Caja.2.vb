@@ -504,6 +504,7 @@ Partial Public Class Listados_Caja
                             nuevo.Item(My.Resources.Col_Total) = totalLinea
                         Else
                             ivaUno *= -1
+                            ivaDos *= -1
                             nuevo.Item(My.Resources.Col_Neto) = totalLinea + ivaUno + ivaDos
                             nuevo.Item(My.Resources.Col_Impuestos) = -ivaUno - ivaDos
                             nuevo.Item(My.Resources.Col_Total) = totalLinea
@@ -526,6 +527,7 @@ Partial Public Class Listados_Caja
                             nuevo.Item(My.Resources.Col_Total) = totalLinea + ivaUno + ivaDos
                         Else
                             ivaUno *= -1
+                            ivaDos *= -1
                             nuevo.Item(My.Resources.Col_Neto) = totalLinea
                             nuevo.Item(My.Resources.Col_Impuestos) = -ivaUno - ivaDos
                             nuevo.Item(My.Resources.Col_Total) = totalLinea - ivaUno - ivaDos

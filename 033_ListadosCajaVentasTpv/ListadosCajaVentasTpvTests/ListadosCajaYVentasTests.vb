@@ -63,6 +63,17 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal(1, CInt(Leer("SELECT count(*) FROM traducciones WHERE caption = 'Caja diaria'")))
     End Sub
 
+    ' Una devolución con dos impuestos (de -1.7 y -0.5 sobre -10): su neto quita los dos del total.
+    <Fact>
+    Public Sub Menu_CajaDiariaResumidaQuitaLosDosImpuestosDelNetoDeUnaDevolucion()
+        Ejecutar("INSERT INTO cabecera_abono (numero, fechaventa, num_factura, cliente, pago, empleado, total, impuestoincluido) VALUES (1, #03/15/2024#, 2, 1, 1, 7, 10, True)",
+                 "INSERT INTO detalle_abono (num_abono, producto, precio, impuesto, impuesto_2, tipo_venta, unidades, nombreempleado) VALUES (1, 'Champu', -10, -1.7, -0.5, 'P', -1, 'Ana')")
+
+        Dim devolucion = Listado("cmdDiariaResumido", #3/15/2024#, #3/15/2024#, "informes").Select("Concepto = 'Devolución: Champu'").Single()
+
+        Assert.Equal({-7.8, -2.2}, {Math.Round(CDbl(devolucion("Neto")), 2), Math.Round(CDbl(devolucion("Impuestos")), 2)})
+    End Sub
+
     ' Un periodo sin ventas: el listado no tiene líneas y sus totales son 0.
     <Fact>
     Public Sub Menu_CajaDiariaResumidaDeUnPeriodoSinVentasNoTieneLineas()
