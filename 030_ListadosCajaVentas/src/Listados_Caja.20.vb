@@ -139,16 +139,16 @@ Partial Public Class Listados_Caja
             ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA4, ",", "."))
             ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA7, ",", "."))
         Else
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(partidas, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_conIva4, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_sinIva4, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_reducidoIva4, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(primera_partida2, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(contador_partida2, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_sinIva7, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_conIva7, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA4, ",", "."))
-            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA7, ",", "."))
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(partidas, ",", ".") & "'," & Replace(partidas, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_conIva4, ",", ".") & "'," & Replace(subtotal_conIva4, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_sinIva4, ",", ".") & "'," & Replace(subtotal_sinIva4, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_reducidoIva4, ",", ".") & "'," & Replace(subtotal_reducidoIva4, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(primera_partida2, ",", ".") & "'," & Replace(primera_partida2, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(contador_partida2, ",", ".") & "'," & Replace(contador_partida2, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_sinIva7, ",", ".") & "'," & Replace(subtotal_sinIva7, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(subtotal_conIva7, ",", ".") & "'," & Replace(subtotal_conIva7, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA4, ",", ".") & "'," & Replace(importeIVA4, ",", ".") & ")")
+            ins = bdInformes.GrabacionBD("INSERT INTO Bases (Bases,Totales) VALUES ('" & Replace(importeIVA7, ",", ".") & "'," & Replace(importeIVA7, ",", ".") & ")")
         End If
 
         ' The header row holds the company name and a title with both dates, and single quotes are
