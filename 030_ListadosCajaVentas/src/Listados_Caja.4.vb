@@ -20,7 +20,7 @@ Partial Public Class Listados_Caja
         Dim FilasC As Integer = da.Fill(tablaVales)
 
         ' Dates go between # marks in formatoFecha, and BETWEEN includes both Desde and Hasta.
-        Dim strDesc As String = "SELECT DESCRIPCION, TRABAJO, CAJA, CLIE_DEVO, TICK_CLIE, FECHA, VENT_VALE, CANT_VALE, VALE_USADO, 'VENTA' AS TIPO_TRAN, N_TICKET, TIPO_DESCU, VALOR_DESCU " &
+        Dim strDesc As String = "SELECT DESCRIPCION, TRABAJO, CAJA, CLIE_DEVO, TICK_CLIE, FECHA, VENT_VALE, CANT_VALE, VALE_USADO, 'VENTA' AS TIPO_TRAN, N_TICKET, N_ETIQUETA, TIPO_DESCU, VALOR_DESCU " &
             "FROM VC_VALE_EMITIDO INNER JOIN VC_VALE_DESCU ON VC_VALE_EMITIDO.COD_VALE= VC_VALE_DESCU.COD_VALE " &
             "WHERE CLIE_DEVO ='VENTA' AND FECHA BETWEEN #" & Format(Desde, formatoFecha) & "# AND #" & Format(Hasta, formatoFecha) & "#"
         ' tipoVale 3 keeps only gestionado vouchers with VALOR_DESCU of zero or more; any other
@@ -78,7 +78,7 @@ Partial Public Class Listados_Caja
 
         ' Second pass: vouchers taken back, read from VC_VALE_DEVUELTO. It uses the same filters
         ' as the first pass, so both must be changed together.
-        strDesc = "SELECT DESCRIPCION, TRABAJO, CAJA, CLIE_DEVO, TICK_CLIE, FECHA, VENT_VALE, CANT_VALE, VALE_USADO, 'DEVOLUCION' AS TIPO_TRAN, N_TICKET, TIPO_DESCU, VALOR_DESCU " &
+        strDesc = "SELECT DESCRIPCION, TRABAJO, CAJA, CLIE_DEVO, TICK_CLIE, FECHA, VENT_VALE, CANT_VALE, VALE_USADO, 'DEVOLUCION' AS TIPO_TRAN, N_TICKET, N_ETIQUETA, TIPO_DESCU, VALOR_DESCU " &
             "FROM VC_VALE_DEVUELTO INNER JOIN VC_VALE_DESCU ON VC_VALE_DEVUELTO.COD_VALE = VC_VALE_DESCU.COD_VALE " &
             "WHERE CLIE_DEVO <> 'VENTA' AND FECHA BETWEEN #" & Format(Desde, formatoFecha) & "# AND #" & Format(Hasta, formatoFecha) & "#"
         If tipoVale = 3 Then
@@ -145,30 +145,30 @@ Partial Public Class Listados_Caja
         ' Labels are rewritten only when a translation language is set. These UPDATEs have no
         ' WHERE, so they change every row in Listado_Espe.
         If idiomaTrad <> "" Then
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia1=" & "'" & Principal.traducirTexto(bd, "Tipo") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia2=" & "'" & Principal.traducirTexto(bd, "TRABAJO") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia3=" & "'" & Principal.traducirTexto(bd, "Emitido") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia4=" & "'" & Principal.traducirTexto(bd, "Devuelto") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia5=" & "'" & Principal.traducirTexto(bd, "FECHA") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia6=" & "'" & Principal.traducirTexto(bd, "Descuento") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia9=" & "'" & Principal.traducirTexto(bd, "Caja") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia10=" & "'" & Principal.traducirTexto(bd, "P. Venta") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia11=" & "'" & Principal.traducirTexto(bd, "Anonimo") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia12=" & "'" & Principal.traducirTexto(bd, "Num cliente") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia13=" & "'" & Principal.traducirTexto(bd, "Num vale") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia14=" & "'" & Principal.traducirTexto(bd, "Num ticket") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia18=" & "'" & Principal.traducirTexto(bd, "Nombre") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia19=" & "'" & Principal.traducirTexto(bd, "Fecha") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia20=" & "'" & Principal.traducirTexto(bd, "Fecha") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia21=" & "'" & Principal.traducirTexto(bd, "Estado") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia22=" & "'" & Principal.traducirTexto(bd, "Vencido") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia23=" & "'" & Principal.traducirTexto(bd, "Vigente") & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia27=" & "'" & Principal.traducirTexto(bd, "Total") & "'")
-            ' vigencia24 joins its label with Desde, and vigencia25 joins its label with Hasta,
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia1=" & "'" & Replace(Principal.traducirTexto(bd, "Tipo"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia2=" & "'" & Replace(Principal.traducirTexto(bd, "TRABAJO"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia3=" & "'" & Replace(Principal.traducirTexto(bd, "Emitido"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia4=" & "'" & Replace(Principal.traducirTexto(bd, "Devuelto"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia5=" & "'" & Replace(Principal.traducirTexto(bd, "FECHA"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia6=" & "'" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia9=" & "'" & Replace(Principal.traducirTexto(bd, "Caja"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia10=" & "'" & Replace(Principal.traducirTexto(bd, "P. Venta"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia11=" & "'" & Replace(Principal.traducirTexto(bd, "Anonimo"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia12=" & "'" & Replace(Principal.traducirTexto(bd, "Num cliente"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia13=" & "'" & Replace(Principal.traducirTexto(bd, "Num vale"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia14=" & "'" & Replace(Principal.traducirTexto(bd, "Num ticket"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia18=" & "'" & Replace(Principal.traducirTexto(bd, "Nombre"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia19=" & "'" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia20=" & "'" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia21=" & "'" & Replace(Principal.traducirTexto(bd, "Estado"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia22=" & "'" & Replace(Principal.traducirTexto(bd, "Vencido"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia23=" & "'" & Replace(Principal.traducirTexto(bd, "Vigente"), "'", "''") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia27=" & "'" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "'")
+            ' vigencia24 joins its label with Hasta, and vigencia25 joins its label with Desde,
             ' both as short dates.
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia24=" & "'" & Principal.traducirTexto(bd, "Vigente hasta") & " " & Desde.ToShortDateString & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia25=" & "'" & Principal.traducirTexto(bd, "Vigente a partir del") & " " & Hasta.ToShortDateString & "'")
-            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia26=" & "'" & Principal.traducirTexto(bd, "Resumen del período") & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia24=" & "'" & Replace(Principal.traducirTexto(bd, "Vigente hasta"), "'", "''") & " " & Hasta.ToShortDateString & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia25=" & "'" & Replace(Principal.traducirTexto(bd, "Vigente a partir del"), "'", "''") & " " & Desde.ToShortDateString & "'")
+            ok = bdInformes.GrabacionBD("UPDATE Listado_Espe SET vigencia26=" & "'" & Replace(Principal.traducirTexto(bd, "Resumen del período"), "'", "''") & "'")
         End If
 
     End Sub
