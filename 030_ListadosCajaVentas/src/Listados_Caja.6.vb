@@ -67,7 +67,7 @@ Partial Public Class Listados_Caja
             If Desc_Telefonos.Length > 0 Then
                 ' Keeps the text through the first character after the first space, e.g. "Juan
                 ' Perez" becomes "Juan P:"; with no space IndexOf gives -1, so "Ana" becomes "A:".
-                Desc_Telefonos = Desc_Telefonos.Substring(0, Desc_Telefonos.IndexOf(" ") + 2) & ":"
+                Desc_Telefonos = Desc_Telefonos.Substring(0, Math.Min(Desc_Telefonos.IndexOf(" ") + 2, Desc_Telefonos.Length)) & ":"
             End If
 
             ' A null cliente counts as an amount of 0.
@@ -78,12 +78,12 @@ Partial Public Class Listados_Caja
                 ' Values map to the column list by position, so reordering either list moves data
                 ' into other columns.
                 Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
-                                                                   "color_fondo) values (" & registros.Item("fecha") & ", '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
+                                                                   "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "1" & "')")
             Else
                 bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
-                                       "color_fondo) values (" & registros.Item("fecha") & ", '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
+                                       "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                        importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                        TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "1" & "')")
             End If
@@ -125,7 +125,7 @@ Partial Public Class Listados_Caja
 
             Dim Desc_Telefonos As String = IIf(IsDBNull(registros.Item("descrip_cliente")), "", registros.Item("descrip_cliente"))
             If Desc_Telefonos.Length > 0 Then
-                Desc_Telefonos = Desc_Telefonos.Substring(0, Desc_Telefonos.IndexOf(" ") + 2) & ":"
+                Desc_Telefonos = Desc_Telefonos.Substring(0, Math.Min(Desc_Telefonos.IndexOf(" ") + 2, Desc_Telefonos.Length)) & ":"
             End If
 
             Dim importe As Double = IIf(IsDBNull(registros.Item("cliente")), 0, registros.Item("cliente"))
@@ -134,12 +134,12 @@ Partial Public Class Listados_Caja
             If NumLineasVale = 1 Then
                 ' color_fondo "2" marks this second group.
                 Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
-                                                                   "color_fondo) values (" & registros.Item("fecha") & ", '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
+                                                                   "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "2" & "')")
             Else
                 Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
-                                                                   "color_fondo) values (" & registros.Item("fecha") & ", '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
+                                                                   "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "2" & "')")
             End If
