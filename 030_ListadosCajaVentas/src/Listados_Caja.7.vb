@@ -7,7 +7,7 @@ Partial Public Class Listados_Caja
         Dim sql As String
         bdInformes.GrabacionBD("Delete from Lis_Caja_Abonos")
         sql = "SELECT Serie, Numero, Sum(Importe) as Importe from Facturas_TarjetaRegalo where Not Serie Is Null and " _
-            & "Fecha>= #" & Desde & "# and Fecha<= #" & Hasta & "# group by Serie, Numero"
+            & "Fecha>= #" & Format(Desde, formatoFecha) & "# and Fecha<= #" & Format(Hasta, formatoFecha) & "# group by Serie, Numero"
 
         Dim dr As DataTableReader
         dr = bd.ConsultaBD_DataTableReader(sql)
@@ -29,7 +29,7 @@ Partial Public Class Listados_Caja
         sql = "SELECT Max(Codigo) as NumAbono, Serie, Numero, Sum (Importe - ImporteGastosBanco)  as Importe, Primer_Nombre,Segundo_Nombre, Apellidos " _
             & "from Facturas_TarjetaRegalo left join Usuarios on Usuarios.Codigo= Facturas_TarjetaRegalo.Cliente where " _
             & "Not Serie Is Null and " _
-            & "Fecha >= #" & Desde & "# and Fecha <= #" & Hasta & "# group by Serie, Numero, Primer_Nombre,Segundo_Nombre, Apellidos"
+            & "Fecha >= #" & Format(Desde, formatoFecha) & "# and Fecha <= #" & Format(Hasta, formatoFecha) & "# group by Serie, Numero, Primer_Nombre,Segundo_Nombre, Apellidos"
         dr = bd.ConsultaBD_DataTableReader(sql)
         Dim importe As Double
         Dim Nombre As String, Nombre2 As String, Apellido As String, numAbono As Integer
@@ -38,9 +38,9 @@ Partial Public Class Listados_Caja
             serie = dr("Serie")
             Numero = dr("Numero")
             importe = dr("Importe")
-            Nombre = dr("Primer_Nombre")
-            Nombre2 = dr("Segundo_Nombre")
-            Apellido = dr("Apellidos")
+            Nombre = IIf(IsDBNull(dr("Primer_Nombre")), "", dr("Primer_Nombre"))
+            Nombre2 = IIf(IsDBNull(dr("Segundo_Nombre")), "", dr("Segundo_Nombre"))
+            Apellido = IIf(IsDBNull(dr("Apellidos")), "", dr("Apellidos"))
             ' Doubling apostrophes keeps the SQL literal valid, so O'Neil is written as 'O''Neil'.
             bdInformes.GrabacionBD("insert into Lis_Caja_Abonos(NumAbono,Serie,Numero,ImporteGeneraAbono,NomAsociado,Apellido1Asociado,Apellido2Asociado) values (" _
                                    & numAbono & "," & serie & "," & Numero & "," & importe & ",'" _
@@ -237,7 +237,7 @@ Partial Public Class Listados_Caja
         If dr.Read Then codAbono = IIf(IsDBNull(dr("NUM_ABONO")), 0, dr("NUM_ABONO"))
 
         sql = "insert into Lis_Caja_Usuarios (Usuario_NomMaq,Espacio,Desde,Hasta,Efectivo,Tarjeta,Vale,NumAbono) values ('" _
-            & Emp_Nombre & "', " & espacio & ",#" & Desde.ToShortDateString & "#," _
+            & Emp_Nombre.Replace("'", "") & "', '" & espacio & "',#" & Desde.ToShortDateString & "#," _
             & "#" & Hasta.ToShortDateString & "#," _
             & Efectivo & "," & Tarjeta & "," & Vale & "," & codAbono & ")"
         bdInformes.GrabacionBD(sql)
