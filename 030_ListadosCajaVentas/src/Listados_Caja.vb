@@ -124,7 +124,7 @@ Partial Public Class Listados_Caja
             secuenciacorte = IIf(IsDBNull(Leer("SecuenciaCorteImpTik")), "", Leer("SecuenciaCorteImpTik"))
             puerto = IIf(IsDBNull(Leer("puerto")), "", Leer("puerto"))
         End If
-        sql = sql.Replace("disco", "ListadosDisco")
+        sql = sql.Replace("where Disco=", "where ListadosDisco=")
         Leer = bd.ConsultaBD_DataTableReader(sql)
         If Leer.Read Then impListados = Leer("imp_tiket")
         Leer.Close()
