@@ -40,7 +40,11 @@ Partial Public Class Listados_Ventas
         If Desde = Hasta Then
             sSQL = "select sum(totalefec) as total from tickets " &
             "where (fechahora ='" & Format(Desde, formatoFecha) & "' and " &
-            "Anulada=0 and Pendiente_Cobro=0 and tipodoc<=2 and liquidada = 0" & tiendaSel & ")"
+            "Anulada=0 and Pendiente_Cobro=0 and tipodoc<=2 and liquidada = 0"
+            If tiendaSel <> "" Then
+                sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
+            End If
+            sSQL += ")"
             dr = bd.ConsultaBD_DataTableReader(sSQL)
             If dr.Read Then
                 If Not IsDBNull(dr.Item("total")) Then Total_efectivo = dr.Item("total")
@@ -48,13 +52,13 @@ Partial Public Class Listados_Ventas
         End If
 
         'GRABAR TOTAL EFECTIVO DEL DIA
-        sSQL = "select fechahora, formaspago, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades from tickets " &
+        sSQL = "select fechahora, formaspago, tipodoc, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades, sum(Devolucion) as Devolucion, sum(ValesDescuento) as ValesDescuento, sum(ValesGift) as ValesGift from tickets " &
                 "where fechahora >= '" & Format(Desde, formatoFecha) & "' and fechahora <= '" & Format(Hasta, formatoFecha) & "' and " &
                 "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=2 or tipodoc=1) and liquidada=0 "
         If tiendaSel <> "" Then
             sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
         End If
-        sSQL += " group by formaspago"
+        sSQL += " group by fechahora, formaspago, tipodoc"
         sSQL += " order by fechahora"
 
         dr = bd.ConsultaBD_DataTableReader(sSQL)   '<- ACTUALIZADO <--
@@ -111,10 +115,9 @@ Partial Public Class Listados_Ventas
                 filaResumen.Item("fechahora") = dr("fechahora")
                 If FacturasPeruChile Or Doblenumeracion Then filaResumen.Item("numfactura") = filaResumen.Item("numfactura") & " PEDIDO "
                 filaResumen.Item("formaspago") = dr("formaspago")
-                ' The row starts at totalefec. Each adjustment below recomputes the total from
-                ' totalefec minus only its own amount, so the last positive adjustment decides the
-                ' value. For example, totalefec 100, devolucion 10 and ValesGift 5 leave a total
-                ' of 95, not 85.
+                ' The row starts at totalefec. Each adjustment below subtracts its own amount from
+                ' the running total. For example, totalefec 100, devolucion 10 and ValesGift 5
+                ' leave a total of 85.
                 filaResumen.Item("total") = dr("totalefec")
 
                 If Not IsDBNull(dr.Item("devolucion")) Then
@@ -141,7 +144,7 @@ Partial Public Class Listados_Ventas
                     Dim Val_Descuento As Double = 0
                     If Not IsDBNull(dr.Item("ValesDescuento")) Then Val_Descuento = dr.Item("ValesDescuento")
                     If Val_Descuento > 0 And dr.Item("tipodoc") > -1 Then
-                        filaResumen.Item("total") = dr.Item("totalefec") - Val_Descuento
+                        filaResumen.Item("total") = filaResumen.Item("total") - Val_Descuento
                         Dim filafp2desc As DataRow
                         filafp2desc = TablaRespuesta.NewRow
                         filafp2desc.Item("fechahora") = dr("fechahora")
@@ -153,7 +156,7 @@ Partial Public Class Listados_Ventas
                     Dim Val_Gift As Double = 0
                     If Not IsDBNull(dr.Item("ValesGift")) Then Val_Gift = dr.Item("ValesGift")
                     If Val_Gift > 0 And dr.Item("tipodoc") > -1 Then
-                        filaResumen.Item("total") = dr.Item("totalefec") - Val_Gift
+                        filaResumen.Item("total") = filaResumen.Item("total") - Val_Gift
                         Dim filafp2gift As DataRow
                         filafp2gift = TablaRespuesta.NewRow
                         filafp2gift.Item("fechahora") = dr("fechahora")
@@ -176,13 +179,13 @@ Partial Public Class Listados_Ventas
         '***************** DETALLE POR FECHA *****************
 
         'TOTAL DEVOLUCION
-        sSQL = "select fechahora, formaspago, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades, sum(Devolucion) as Devolucion from tickets " &
+        sSQL = "select fechahora, formaspago, tipodoc, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades, sum(Devolucion) as Devolucion, sum(ValesDescuento) as ValesDescuento, sum(ValesGift) as ValesGift from tickets " &
                 "where fechahora >= '" & Format(Desde, formatoFecha) & "' and fechahora <= '" & Format(Hasta, formatoFecha) & "' and " &
                 "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=2 or tipodoc=1) and liquidada=0 "
         If tiendaSel <> "" Then
             sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
         End If
-        sSQL += " group by formaspago"
+        sSQL += " group by fechahora, formaspago, tipodoc"
         sSQL += " order by fechahora"
 
         dr = bd.ConsultaBD_DataTableReader(sSQL)   '<- ACTUALIZADO <--
@@ -235,8 +238,8 @@ Partial Public Class Listados_Ventas
                 filaResumen.Item("fechahora") = dr("fechahora")
                 If FacturasPeruChile Or Doblenumeracion Then filaResumen.Item("numfactura") = filaResumen.Item("numfactura") & " PEDIDO "
                 filaResumen.Item("formaspago") = dr("formaspago")
-                ' Same rule as the first pass: each adjustment recomputes from totalefec rather
-                ' than accumulating, so the last positive deduction decides the row total.
+                ' As in the first pass, each adjustment subtracts its own amount from the running
+                ' total.
                 filaResumen.Item("total") = dr("totalefec")
 
                 If Not IsDBNull(dr.Item("devolucion")) Then
@@ -258,7 +261,7 @@ Partial Public Class Listados_Ventas
                     Dim Val_Descuento As Double = 0
                     If Not IsDBNull(dr.Item("ValesDescuento")) Then Val_Descuento = dr.Item("ValesDescuento")
                     If Val_Descuento > 0 And dr.Item("tipodoc") > -1 Then
-                        filaResumen.Item("total") = dr.Item("totalefec") - Val_Descuento
+                        filaResumen.Item("total") = filaResumen.Item("total") - Val_Descuento
                         Dim filafp2desc As DataRow
                         filafp2desc = TablaRespuesta.NewRow
                         filafp2desc.Item("fechahora") = dr("fechahora")
@@ -270,7 +273,7 @@ Partial Public Class Listados_Ventas
                     Dim Val_Gift As Double = 0
                     If Not IsDBNull(dr.Item("ValesGift")) Then Val_Gift = dr.Item("ValesGift")
                     If Val_Gift > 0 And dr.Item("tipodoc") > -1 Then
-                        filaResumen.Item("total") = dr.Item("totalefec") - Val_Gift
+                        filaResumen.Item("total") = filaResumen.Item("total") - Val_Gift
                         Dim filafp2gift As DataRow
                         filafp2gift = TablaRespuesta.NewRow
                         filafp2gift.Item("fechahora") = dr("fechahora")
@@ -290,13 +293,13 @@ Partial Public Class Listados_Ventas
         'IMPORTE TOTAL F.PAGO
         '-----------------------
         If List_Completo Then
-            sSQL = "select fechahora, formaspago, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades from tickets " &
+            sSQL = "select fechahora, formaspago, tipodoc, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades from tickets " &
         "where fechahora >= '" & Format(Desde, formatoFecha) & "' and fechahora <= '" & Format(Hasta, formatoFecha) & "' and " &
         "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=2 or tipodoc=1 or tipodoc=3) and liquidada=0 "
             If tiendaSel <> "" Then
                 sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
             End If
-            sSQL += " group by formaspago"
+            sSQL += " group by fechahora, formaspago, tipodoc"
             sSQL += " order by fechahora"
 
             dr = bd.ConsultaBD_DataTableReader(sSQL)    '<- ACTUALIZADO <--
@@ -333,7 +336,7 @@ Partial Public Class Listados_Ventas
                 filaPago.Item("total") = dr("efectivo")
                 TablaRespuesta.Rows.Add(filaPago)
                 filaPago = TablaRespuesta.NewRow
-                filaPago.Item("fechahora") = dr("fechahora")
+                filaPago.Item("fechahora") = dr("fecha")
                 filaPago.Item("formaspago") = Principal.obtenerNomFormaPagoXCodigo(bd, 2)
                 filaPago.Item("total") = dr("tarjeta")
                 TablaRespuesta.Rows.Add(filaPago)
@@ -512,6 +515,9 @@ Partial Public Class Listados_Ventas
         '------------------------
         sSQL = "select * from [_cobrosclientescab] where " &
             "fecha >='" & Format(Desde, formatoFecha) & "' and fecha<='" & Format(Hasta, formatoFecha) & "'"
+        If tiendaSel <> "" Then
+            sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
+        End If
         dr = bd.ConsultaBD_DataTableReader(sSQL)
         While dr.Read
             Total_Giro += dr("devolucion")
@@ -523,30 +529,31 @@ Partial Public Class Listados_Ventas
             TablaRespuesta.Rows.Add(filafp2)
         End While
         dr.Close()
+        dataMostrador3.Update(TablaRespuesta)
 
         ' Grabar Efectivo Caja
         Dim grabarEfectivo_dia = bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,Total) VALUES ('" &
                                            Chr(34) & Chr(34) & "','" &
                                            "Efectivo Caja" & "','" &
-                                           Replace(Total_efectivo, ",", "."))
+                                           Replace(Total_efectivo, ",", ".") & "')")
 
         'Grabar Unidades
         bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,Total) VALUES ('" &
                                            Chr(34) & Chr(34) & "','" &
                                            "Unidades" & "','" &
-                                           Replace(Unidades, ",", "."))
+                                           Replace(Unidades, ",", ".") & "')")
 
         'Grabar Total Cupon
         Dim grabar_dia2 = bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,Total) VALUES ('" &
                                            Chr(34) & Chr(34) & "','" &
                                            "Total Cupon" & "','" &
-                                           Replace(Total_cupon, ",", "."))
+                                           Replace(Total_cupon, ",", ".") & "')")
 
         'Grabar Base Imponible en ticket
         bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,total) VALUES ('" &
                                            Chr(34) & Chr(34) & "','" &
                                            "Base Imponible" & "','" &
-                                           Replace(Base, ",", "."))
+                                           Replace(Base, ",", ".") & "')")
 
         'Grabar cabecera del listado
         bdInformes.GrabacionBD("UPDATE ConsultaVentasFormasPago set Empresa='" & Replace(Emp_Nombre, "'", "''") & "', Espacio='" & Replace(espacio, "'", "''") &
@@ -562,7 +569,7 @@ Partial Public Class Listados_Ventas
         Dim grabar_dia1 = bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,Total) VALUES ('" &
                                            Chr(34) & Chr(34) & "','" &
                                            "Resumen" & "','" &
-                                           "Del Dia" & Chr(34))
+                                           "Del Dia" & "')")
 
         'Grabar Sin Detallar 
         Dim total_sinDetallar As Double = -Base - Total_cupon + Total_efectivo + Total_cupon_papel - Total_cheque
@@ -608,7 +615,7 @@ Partial Public Class Listados_Ventas
         Dim grabarsindetallar_dias = bdInformes.GrabacionBD("INSERT into [ConsultaVentasFormasPago] (fechahora,formaspago,total) VALUES ('" &
                                                            Chr(34) & Chr(34) & "','" &
                                                            "sin detallar" & "','" &
-                                                           Replace(total_sinDetallar, ",", "."))
+                                                           Replace(total_sinDetallar, ",", ".") & "')")
 
         ' Titles are only written when a translation language is set (idiomaTrad is not "NO").
         ' Each UPDATE has no WHERE clause, so every row gets the same translated title. Quotes in

@@ -67,14 +67,14 @@ Partial Public Class ListadosPrincipalTests
         Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
 
         Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
-        Assert.Equal({"Cupon Descuento 7.5", "Tarjetas Regalo 20"},
+        Assert.Equal({"Cupon Descuento 7.5", "Tarjetas Regalo 20", "sin detallar -27.5"},
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     ' Formas de pago por días (030) en un solo día: la base, el efectivo y los cheques de los tickets de ese día, no los del
-    ' siguiente (sus consultas comparan la fecha con el texto 'dd/MM/yyyy', que Access lee como fecha); tickets de tipo 0,
-    ' pues los de tipos 1 y 2 paran el listado al leer tipodoc, que su consulta no selecciona.
+    ' siguiente (sus consultas comparan la fecha con el texto 'dd/MM/yyyy', que Access lee como fecha), y las filas del
+    ' resumen del día (efectivo de caja, base imponible, sin detallar).
     <Fact>
     Public Sub Menu_FormasDePagoPorDiasEnUnDiaSumaLaBaseElEfectivoYLosChequesDeEseDia()
         For Each v In {"#03/13/2024#, 'EFECTIVO', 12, 12, 10", "#03/13/2024#, 'CHEQUE', 30, 0, 25",
@@ -87,7 +87,7 @@ Partial Public Class ListadosPrincipalTests
         Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/13/2024#))
 
         Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
-        Assert.Equal({"Base 35", "Efectivo 12", "Cheque 30"},
+        Assert.Equal({"Efectivo Caja 12", "Base Imponible 35", "Base 35", "Efectivo 12", "Cheque 30", "sin detallar -53"},
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub

@@ -137,4 +137,21 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal({"10 Luis Gil Corte Efectivo 12.1"}, Filas(t.Select("cuenta <> 'Totales'").CopyToDataTable(), "idF", "nombre", "concepto", "formapago", "totalmasimpuesto"))
         Assert.Equal(12.1, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Efectivo'")(0)("totalmasimpuesto")), 4)
     End Sub
+
+    ' Un día con un ticket al contado que tuvo un giro de 10 y se pagó 5 con vale regalo: su fila de efectivo lleva lo que
+    ' queda, 85, y el efectivo (de caja y del resumen) del día es 100.
+    <Fact>
+    Public Sub VentasXFormasPagoXDias_DeUnDiaRestaDelEfectivoElGiroYElVale()
+        Ejecutar("INSERT INTO tickets (fechahora, idTienda, tipodoc, formaspago, total, totalefec, unidades, base, Devolucion, ValesDescuento, ValesGift, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'T1', 1, 'Efectivo', 100, 100, 1, 80, 10, 0, 5, 0, 0, 0)")
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoVentasXFormasPagoXDias(#3/14/2024#, #3/14/2024#, False, "")
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT formaspago, total FROM ConsultaVentasFormasPago WHERE formaspago IN ('Efectivo', 'Efectivo Caja')", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"Efectivo 85", "Efectivo Caja 100", "Efectivo 100"}, Filas(t, "formaspago", "total").Distinct())
+    End Sub
 End Class
