@@ -287,6 +287,14 @@ Partial Public Class Listados_Ventas
             End While
         End While
         '----------------------- Listado completo -----------------------------------
+        ' The listing only adds rows; the summary totals keep the values from the passes above.
+        Dim Guard_Ventas_Articulos As Double = Total_Ventas_Articulos
+        Dim Guard_Ventas_MenosTara As Double = Total_Ventas_MenosTara
+        Dim Guard_Devoluciones_entradas As Double = Devoluciones_entradas
+        Dim Guard_Devoluciones_salidas As Double = Devoluciones_salidas
+        Dim Guard_Garantias As Double = Garantias
+        Dim Guard_Total_A_Pagar As Double = Total_A_Pagar
+        Dim Guard_Paquetes_Remunerados As Double = Paquetes_Remunerados
         If List_Completo = True Then
             consulta = "SELECT Fecha,tipo,id_proveedor,id_articulo,item FROM movimientosTpv WHERE  fecha>=#" & Format(Desde, formatoFecha) & "# AND fecha<=#" & Format(Hasta, formatoFecha) & "#"
 
@@ -392,6 +400,13 @@ Partial Public Class Listados_Ventas
 
                 End While
             End While
+            Total_Ventas_Articulos = Guard_Ventas_Articulos
+            Total_Ventas_MenosTara = Guard_Ventas_MenosTara
+            Devoluciones_entradas = Guard_Devoluciones_entradas
+            Devoluciones_salidas = Guard_Devoluciones_salidas
+            Garantias = Guard_Garantias
+            Total_A_Pagar = Guard_Total_A_Pagar
+            Paquetes_Remunerados = Guard_Paquetes_Remunerados
         End If
 
 
