@@ -12,8 +12,8 @@ Partial Public Class Listados_Ventas
         Dim sSQL As String = ""
 
         Dim sum_ticketsDia As Double = 0
-        ' Declared Long, so each addition of a service amount is converted to a whole number.
-        Dim sum_pagosCobrosServ As Long = 0
+        ' Declared Double, so each service amount keeps its cents when added.
+        Dim sum_pagosCobrosServ As Double = 0
         Dim sum_facturas As Double = 0
         ' Kept apart from sum_facturas_rectificativas. This one comes from the
         ' Cadena_Clave(114593) query and is added to total. The other comes from the
@@ -566,7 +566,7 @@ Partial Public Class Listados_Ventas
                     If impuestoincluido Then
                         sum_tickets = sum_tickets - myReader(Cadena_Clave(18633))
                     Else
-                        sum_tickets = sum_tickets - myReader(Cadena_Clave(18633)) + myReader(Cadena_Clave(18646))
+                        sum_tickets = sum_tickets - myReader(Cadena_Clave(18633)) - myReader(Cadena_Clave(18646))
                     End If
                 End If
                 If tipo_Programa.Contains(Cadena_Clave(18756)) Or tipo_Programa.Contains(Cadena_Clave(18777)) Or tipo_Programa.Contains(Cadena_Clave(18796)) Or tipo_Programa.Contains(Cadena_Clave(107379)) Then
@@ -579,7 +579,7 @@ Partial Public Class Listados_Ventas
                 If impuestoincluido Then
                     sum_cobros_pendientes = sum_cobros_pendientes - myReader(Cadena_Clave(18633))
                 Else
-                    sum_cobros_pendientes = sum_cobros_pendientes - myReader(Cadena_Clave(18633)) + myReader(Cadena_Clave(18646))
+                    sum_cobros_pendientes = sum_cobros_pendientes - myReader(Cadena_Clave(18633)) - myReader(Cadena_Clave(18646))
                 End If
             End If
             If myReader(Cadena_Clave(25753)) = Cadena_Clave(164204) Then
