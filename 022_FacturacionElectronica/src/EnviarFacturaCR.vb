@@ -343,6 +343,7 @@ Public Class EnviarFacturaCR
             Receptor = New ReceptorCR(fD.getFinalInicioFactura(7999), fD.getFinalInicioFactura(7242), fD.getFinalInicioFactura(7890),
                        fD.getFinalInicioFactura(7300), fD.getFinalInicioFactura(7952), fD.getFinalInicioFactura(7980))
         End If
+        dt2.Close()
 
         Return Receptor
     End Function
