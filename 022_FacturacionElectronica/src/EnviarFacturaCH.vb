@@ -119,6 +119,7 @@ Public Class EnviarFacturaCH
         Try
             Dim xmlFactura As XmlDocument
             Dim emisor As EmisorCH = ObtenerEmisor()
+            ObtenerReceptor()
             Dim dataset As DataSet = ObtenerItemsFactura()
             ' Order matters here: clave feeds ConsecutivoHaciendaCR, and fechaEmision must already
             ' be loaded by DatosFactura in the constructor.
