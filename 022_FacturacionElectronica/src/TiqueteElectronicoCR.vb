@@ -157,31 +157,31 @@ Public Class TiqueteElectronicoCR
                 ' ToString on these values follows the current culture. Under a culture with a
                 ' comma decimal separator, "12,50" is rewritten as "12.50", the point the XML
                 ' expects.
-                w.WriteElementString("MontoTotal", String.Format("{0:#0.00}", CurrentRow("MontoTotal").ToString.Replace(",", ".")))
-                w.WriteElementString("SubTotal", String.Format("{0:#0.00}", CurrentRow("SubTotal").ToString.Replace(",", ".")))
+                w.WriteElementString("MontoTotal", String.Format("{0:#0.00}", Val(CurrentRow("MontoTotal").ToString.Replace(",", "."))).Replace(",", "."))
+                w.WriteElementString("SubTotal", String.Format("{0:#0.00}", Val(CurrentRow("SubTotal").ToString.Replace(",", "."))).Replace(",", "."))
 
                 ' The Descuento block is written only when MontoDescuento's leading digits read
                 ' above zero through Val. A zero, empty or non-numeric value leaves the whole
                 ' block out.
                 If Val(CurrentRow("MontoDescuento").ToString().Replace(",", ".")) > 0 Then
                     w.WriteStartElement("Descuento")
-                    w.WriteElementString("MontoDescuento", String.Format("{0:#0.00}", CurrentRow("MontoDescuento").ToString.Replace(",", ".")))
+                    w.WriteElementString("MontoDescuento", String.Format("{0:#0.00}", Val(CurrentRow("MontoDescuento").ToString.Replace(",", "."))).Replace(",", "."))
                     w.WriteElementString("Naturaleza", CurrentRow("NaturalezaDescuento").ToString())
                     w.WriteEndElement()
                 End If
 
-                w.WriteElementString("MontoTotalLinea", String.Format("{0:#0.00}", CurrentRow("MontoTotalLinea").ToString.Replace(",", ".")))
-                w.WriteElementString("BaseImponible", String.Format("{0:#0.00}", CurrentRow("BaseImponible").ToString.Replace(",", ".")))
+                w.WriteElementString("MontoTotalLinea", String.Format("{0:#0.00}", Val(CurrentRow("MontoTotalLinea").ToString.Replace(",", "."))).Replace(",", "."))
+                w.WriteElementString("BaseImponible", String.Format("{0:#0.00}", Val(CurrentRow("BaseImponible").ToString.Replace(",", "."))).Replace(",", "."))
 
                 'Impuestos
                 w.WriteStartElement("Impuesto")
                 w.WriteElementString("Codigo", CurrentRow("CodigoImpuesto").ToString())
                 w.WriteElementString("CodigoTarifa", CurrentRow("CodigoTarifa").ToString())
-                w.WriteElementString("Tarifa", String.Format("{0:#0.##}", CurrentRow("Tarifa").ToString.Replace(",", ".")))
-                w.WriteElementString("Monto", String.Format("{0:#0.00}", CurrentRow("Monto").ToString.Replace(",", ".")))
+                w.WriteElementString("Tarifa", String.Format("{0:#0.##}", Val(CurrentRow("Tarifa").ToString.Replace(",", "."))).Replace(",", "."))
+                w.WriteElementString("Monto", String.Format("{0:#0.00}", Val(CurrentRow("Monto").ToString.Replace(",", "."))).Replace(",", "."))
                 w.WriteEndElement() 'cerrando elemento impuestos
                 '-- # impuestos
-                w.WriteElementString("ImpuestoNeto", String.Format("{0:#0.00}", CurrentRow("ImpuestoNeto").ToString.Replace(",", ".")))
+                w.WriteElementString("ImpuestoNeto", String.Format("{0:#0.00}", Val(CurrentRow("ImpuestoNeto").ToString.Replace(",", "."))).Replace(",", "."))
                 w.WriteEndElement() ' Cierra elemento LineaDetalle
             Next
             ' -- #detalleservicio
@@ -195,17 +195,17 @@ Public Class TiqueteElectronicoCR
             ' turned into a point here.
             w.WriteElementString("TipoCambio", CStr(mTipoCambio).Replace(",", "."))
 
-            w.WriteElementString("TotalServGravados", String.Format("{0:#0.00}", TotServGravados.ToString.Replace(",", ".")))
-            w.WriteElementString("TotalServExentos", String.Format("{0:#0.00}", TotServExentos.ToString.Replace(",", ".")))
-            w.WriteElementString("TotalMercanciasGravadas", String.Format("{0:#0.00}", TotMercanciasGravadas.ToString.Replace(",", ".")))
+            w.WriteElementString("TotalServGravados", String.Format("{0:#0.00}", TotServGravados).Replace(",", "."))
+            w.WriteElementString("TotalServExentos", String.Format("{0:#0.00}", TotServExentos).Replace(",", "."))
+            w.WriteElementString("TotalMercanciasGravadas", String.Format("{0:#0.00}", TotMercanciasGravadas).Replace(",", "."))
             w.WriteElementString("TotalMercanciasExentas", String.Format("{0:#0.00}", TotMercanciasExentas).ToString().Replace(",", "."))
-            w.WriteElementString("TotalGravado", String.Format("{0:#0.00}", TotGravado.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalExento", String.Format("{0:#0.00}", TotExento.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalVenta", String.Format("{0:#0.00}", TotVenta.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalDescuentos", String.Format("{0:#0.00}", TotDescuentos.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalVentaNeta", String.Format("{0:#0.00}", TotVentaNeta.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalImpuesto", String.Format("{0:#0.00}", TotalImpuesto.ToString().Replace(",", ".")))
-            w.WriteElementString("TotalComprobante", String.Format("{0:#0.00}", TotComprobante.ToString().Replace(",", ".")))
+            w.WriteElementString("TotalGravado", String.Format("{0:#0.00}", TotGravado).Replace(",", "."))
+            w.WriteElementString("TotalExento", String.Format("{0:#0.00}", TotExento).Replace(",", "."))
+            w.WriteElementString("TotalVenta", String.Format("{0:#0.00}", TotVenta).Replace(",", "."))
+            w.WriteElementString("TotalDescuentos", String.Format("{0:#0.00}", TotDescuentos).Replace(",", "."))
+            w.WriteElementString("TotalVentaNeta", String.Format("{0:#0.00}", TotVentaNeta).Replace(",", "."))
+            w.WriteElementString("TotalImpuesto", String.Format("{0:#0.00}", TotalImpuesto).Replace(",", "."))
+            w.WriteElementString("TotalComprobante", String.Format("{0:#0.00}", TotComprobante).Replace(",", "."))
             w.WriteEndElement() ' cerrando elemento Resumen_factura
 
             w.WriteStartElement("Normativa")
