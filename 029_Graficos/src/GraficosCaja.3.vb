@@ -212,10 +212,7 @@ Partial Public Class GraficosCaja
 
                     While dtrHistoria.Read()
                         durHistoria = dtHistoria.NewRow
-                        ' The unary minus on an Object field is resolved at run time, and a DBNull
-                        ' value throws instead of giving zero. The same holds in the main-database
-                        ' block.
-                        durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
+                        durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
                         durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                         durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15012)).Year.ToString()
                         dtHistoria.Rows.Add(durHistoria)
@@ -387,7 +384,7 @@ Partial Public Class GraficosCaja
 
             While dtrHistoria.Read()
                 durHistoria = dtHistoria.NewRow
-                durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
+                durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
                 durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                 durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15444)).Year.ToString()
                 dtHistoria.Rows.Add(durHistoria)
