@@ -205,8 +205,8 @@ Partial Public Class GraficosCaja
                     Drd = Cn.ConsultaBD_DataTableReader(Sql)
                     While Drd.Read
                         Dim Dr9 As DataRow = Dt.NewRow
-                        Dr9(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
-                                CType(NumberTable.Get(15920), TriState), CType(NumberTable.Get(15924), TriState), CType(NumberTable.Get(15928), TriState)))
+                        Dr9(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
+                                CType(NumberTable.Get(15920), TriState), CType(NumberTable.Get(15924), TriState), CType(NumberTable.Get(15928), TriState))
                         Dr9(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
                         Dr9(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15932)).Year.ToString
                         Dt.Rows.Add(Dr9)
@@ -362,8 +362,8 @@ Partial Public Class GraficosCaja
             Drd = QueryConnection.ConsultaBD_DataTableReader(Sql)
             While Drd.Read
                 Dim Dr19 As DataRow = Dt.NewRow
-                Dr19(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
-                        CType(NumberTable.Get(16412), TriState), CType(NumberTable.Get(16416), TriState), CType(NumberTable.Get(16420), TriState)))
+                Dr19(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
+                        CType(NumberTable.Get(16412), TriState), CType(NumberTable.Get(16416), TriState), CType(NumberTable.Get(16420), TriState))
                 Dr19(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
                 Dr19(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16424)).Year.ToString
                 Dt.Rows.Add(Dr19)
