@@ -183,7 +183,7 @@ Partial Public Class GraficosCaja
                     Dim nd As DataRow
                     nd = tab.NewRow()
 
-                    nd(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16628), NumberTable.GetNumber(16632), NumberTable.GetNumber(16636)))
+                    nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16628), NumberTable.GetNumber(16632), NumberTable.GetNumber(16636))
                     nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo2
                     tab.Rows.Add(nd)
@@ -314,7 +314,7 @@ Partial Public Class GraficosCaja
 
         Do While dr.Read
             nfila = tab.NewRow()
-            nfila(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16772), NumberTable.GetNumber(16776), NumberTable.GetNumber(16780)))
+            nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16772), NumberTable.GetNumber(16776), NumberTable.GetNumber(16780))
             nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nfila)
