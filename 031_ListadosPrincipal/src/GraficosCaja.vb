@@ -1186,7 +1186,7 @@ Public Class GraficosCaja
         dt = bd.ConsultaBD_DataTableReader(consulta)
         While dt.Read
             fila = dtFinal.NewRow
-            fila.Item("numerico2") = -1 * FormatNumber(dt.Item("valor"), numDecimales)
+            fila.Item("numerico2") = FormatNumber(dt.Item("valor"), numDecimales)
             fila.Item("texto4") = ObtenerNombreMesXNumero(dt.Item("mesventa"))
             fila.Item("texto5") = anyo2
             dtFinal.Rows.Add(fila)
@@ -1340,7 +1340,7 @@ Public Class GraficosCaja
         dt = bd.ConsultaBD_DataTableReader(consulta)
         While dt.Read
             fila = dtFinal.NewRow
-            fila.Item("numerico2") = -1 * FormatNumber(dt.Item("valor"), numDecimales)
+            fila.Item("numerico2") = FormatNumber(dt.Item("valor"), numDecimales)
             fila.Item("texto4") = Format(dt.Item("fecha"), "dd/MMMM")
             fila.Item("texto5") = ObtenerNombreMesXNumero(mes2) & " / " & anyo2
             dtFinal.Rows.Add(fila)
