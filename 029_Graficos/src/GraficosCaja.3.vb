@@ -399,7 +399,7 @@ Partial Public Class GraficosCaja
 
         ' ToShortDateString follows the current culture, so the dates in this record use that
         ' culture's short date pattern, not DateFormat.
-        Dim resultadoConsulta As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6165) & NombreTienda & StringTable.GetString(6226) & StartDate.ToShortDateString & StringTable.GetString(6291) & EndDate.ToShortDateString & StringTable.GetString(53734) & StartDate.ToShortDateString & StringTable.GetString(53801) & EndDate.ToShortDateString & StringTable.GetString(39354))
+        Dim resultadoConsulta As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6165) & Replace(NombreTienda, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString & StringTable.GetString(6291) & EndDate.ToShortDateString & StringTable.GetString(53734) & StartDate.ToShortDateString & StringTable.GetString(53801) & EndDate.ToShortDateString & StringTable.GetString(39354))
 
         ' This runs after the update, so an exception from the inserts skips both records written
         ' here.
