@@ -377,7 +377,7 @@ Partial Public Class GraficosCaja
 
         ' This entry is logged only after Update returns, so it marks a run whose rows were
         ' saved. It records the store name and the start and end dates.
-        WriteConnection.GrabacionBD(StringTable.Get(6165) & NombreTienda & StringTable.Get(6226) & StartDate.ToShortDateString &
+        WriteConnection.GrabacionBD(StringTable.Get(6165) & Replace(NombreTienda, "'", "''") & StringTable.Get(6226) & StartDate.ToShortDateString &
                                     StringTable.Get(6291) & EndDate.ToShortDateString & StringTable.Get(53734) & StartDate.ToShortDateString &
                                     StringTable.Get(53801) & EndDate.ToShortDateString & StringTable.Get(39354))
 
