@@ -254,7 +254,7 @@ Partial Public Class GraficosCaja
 
         ' This runs only after the rows are saved, so it is recorded only for a run whose rows
         ' were written.
-        WriteConnection.GrabacionBD(StringTable.GetString(6165) & NombreTienda & StringTable.GetString(6226) & StartDate.ToShortDateString() &
+        WriteConnection.GrabacionBD(StringTable.GetString(6165) & Replace(NombreTienda, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString() &
                         StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(53734) & StartDate.ToShortDateString() &
                         StringTable.GetString(53801) & EndDate.ToShortDateString() & StringTable.GetString(39354))
         WriteConnection.GrabacionBD(StringTable.GetString(6359) & RecordCode & StringTable.GetString(58232))
