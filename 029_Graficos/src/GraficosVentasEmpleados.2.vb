@@ -178,7 +178,7 @@ Partial Public Class GraficosVentasEmpleados
         Dim bdcontrol As ConexionBD = ConexionSecundaria
         Dim stgr As String() = StringArrays.CreateArray(NumberTable.GetNumber(224))
         stgr(NumberTable.GetNumber(228)) = StringTable.GetString(6165)
-        stgr(NumberTable.GetNumber(232)) = TextoCabecera
+        stgr(NumberTable.GetNumber(232)) = Replace(TextoCabecera, "'", "''")
         stgr(NumberTable.GetNumber(236)) = StringTable.GetString(6226)
         stgr(NumberTable.GetNumber(240)) = FechaDesde.ToShortDateString()
         stgr(NumberTable.GetNumber(244)) = StringTable.GetString(6291)
