@@ -532,7 +532,7 @@ Partial Public Class GraficosVentasEmpleados
         Dim nreg As Integer = dadp.Update(df_Dias)
 
         ConexionSecundaria.GrabacionBD(My.Resources.Recursos.sqlActualizaCabecera &
-                                       TextoCabecera &
+                                       Replace(TextoCabecera, "'", "''") &
                                        My.Resources.Recursos.sqlActualizaDesde &
                                        FechaDesde.ToShortDateString() &
                                        My.Resources.Recursos.sqlActualizaHasta &
