@@ -465,6 +465,7 @@ Public Class GraficosVentasXFormaPago
                         cc.Rows.Add(row)
                     Loop
                 End If
+                conexMig.Close()
             End If
         End If
 
