@@ -17,7 +17,7 @@ Partial Public Class Venta
         Dim horaventa As Date = Date.Now.ToShortTimeString
 
         SQL = SQL + "INSERT INTO tblVentas(nVenta,FechaVenta,cCliente,empleado,HoraVenta,cempleadoLogeado) VALUES (" & AppGlobals.LicenseLimit & ","
-        SQL = SQL + "#" & Date.Now.ToShortDateString & "#,"
+        SQL = SQL + "#" & Date.Now.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,"
         SQL = SQL + " " & codCliente & ","
         ' Doubling single quotes keeps a name with an apostrophe inside the SQL string literal;
         ' O'Neil is sent as O''Neil.
