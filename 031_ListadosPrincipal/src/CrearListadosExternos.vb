@@ -353,8 +353,8 @@ Public Class GraficosVentasZonas
         ' These updates have no WHERE clause, so they must run after both Updates to stamp the
         ' header on every inserted row. Doubling quotes keeps a name like Bar's valid as 'Bar''s'.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         If mes1 > -1 Then
             ' The month name is added only when one month was chosen; otherwise only the year goes
