@@ -569,7 +569,7 @@ Public Class GraficosCaja
 
         ' This runs after Update so every inserted row receives the company name and the date
         ' range. The update has no WHERE clause, and when there are no rows it changes nothing.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Horas', texto32= 'Importe'")
     End Sub
@@ -740,7 +740,7 @@ Public Class GraficosCaja
 
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Dias', texto32= 'Importe'")
     End Sub
@@ -1044,7 +1044,7 @@ Public Class GraficosCaja
         End If
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Meses', texto32= 'Importe'")
     End Sub
@@ -1196,7 +1196,7 @@ Public Class GraficosCaja
 
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Meses', texto32= 'Importe'")
     End Sub
@@ -1350,7 +1350,7 @@ Public Class GraficosCaja
 
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Meses', texto32= 'Importe'")
     End Sub
@@ -1434,7 +1434,7 @@ Public Class GraficosCaja
         End While
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Meses', texto32= 'Importe'")
     End Sub
@@ -1512,7 +1512,7 @@ Public Class GraficosCaja
 
         da.Update(dtFinal)
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Clientes', texto32= 'Importe'")
     End Sub
