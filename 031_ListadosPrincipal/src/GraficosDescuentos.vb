@@ -386,10 +386,11 @@ finEsChilePeru:
         ' rows already being in the table.
         dadInforme.Update(dtInforme)
 
-        ' These dates use the current culture's short date, not formatoFecha.
+        ' fecha1 and fecha2 are written month/day/year, as Access reads # dates; texto28 and texto29
+        ' use the current culture's short date.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") &
-                    "',                     fecha1= #" & desde.ToShortDateString &
-                    "#,                     fecha2= #" & hasta.ToShortDateString &
+                    "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) &
+                    "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) &
                     "#,                     texto28= '" & desde.ToShortDateString &
                     "',                     texto29= '" & hasta.ToShortDateString & "'")
 
@@ -544,8 +545,8 @@ finEsChilePeru:
         dadInforme.Update(dtInforme)
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") &
-                    "',                     fecha1= #" & desde.ToShortDateString &
-                    "#,                     fecha2= #" & hasta.ToShortDateString &
+                    "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) &
+                    "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) &
                     "#,                     texto28= '" & desde.ToShortDateString &
                     "',                     texto29= '" & hasta.ToShortDateString & "'")
 
