@@ -187,8 +187,8 @@ Public Class GraficosReservas
         ' These updates have no WHERE clause, so every row written above gets the company, period
         ' and titles. Single quotes are doubled to keep the SQL literals intact.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                                   "fecha1= #" & desde.ToShortDateString & "#, " & _
-                                   "fecha2= #" & hasta.ToShortDateString & "#, " & _
+                                   "fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                   "fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
                                    "texto28= '" & desde.ToShortDateString & "', " & _
                                    "texto29= '" & hasta.ToShortDateString & "'")
 
