@@ -290,7 +290,7 @@ Public Class GraficosRetiradas
         'finales
 
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         ' The title's quotes are doubled so the SQL literal stays intact. texto31 and texto32 hold
         ' the axis captions.
@@ -430,7 +430,7 @@ Public Class GraficosRetiradas
         'finales
 
 
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     texto28= '" & desde.ToShortDateString & "',                     texto29= '" & hasta.ToShortDateString & "'")
 
         ' The axis caption here is Dias instead of Meses. Everything else matches the monthly
         ' header update.
