@@ -410,8 +410,8 @@ Public Class GraficosVentasEmpleados
         ' Quotes are doubled so the name fits inside a SQL string literal. A name such as O'Neil
         ' is written as O''Neil.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString() & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString() & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If mes1 > -1 Then
             ' With a month chosen, the title becomes titulo, then "(", the name returned for mes1,
             ' " - ", the year and ")". Titulo "Ventas" with year 2024 gives "Ventas (<month name>
@@ -682,8 +682,8 @@ Public Class GraficosVentasEmpleados
 
         dadInformes.Update(dtInformes)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString() & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString() & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         ' In a comparison the title shows only the employee, because the two years come from
         ' texto5.
         If anyo2 > -1 Then
@@ -932,8 +932,8 @@ Public Class GraficosVentasEmpleados
 
         dadInformes.Update(dtInformes)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString() & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString() & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Empleados', texto32= 'Importe'")
 
     End Sub
