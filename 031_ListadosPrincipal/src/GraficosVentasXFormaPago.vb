@@ -442,8 +442,8 @@ Public Class GraficosVentasXFormaPago
         ' quotes are doubled to keep the SQL literal intact, and dates are written between #
         ' delimiters.
         bdInformes.GrabacionBD("update informes set texto35= '" & Emp_Nombre.Replace("'", "''") & "', " & _
-                               "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                               "                    fecha2= #" & hasta.ToShortDateString & "#")
+                               "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                               "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         ' If(titulo, "") turns a missing title into an empty string. texto31 and texto32 label the
         ' name and amount columns.
