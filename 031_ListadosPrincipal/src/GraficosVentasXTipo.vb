@@ -255,8 +255,8 @@ Public Class GraficosVentasXTipo
         ' Every row gets the same company name and date range. Single quotes are doubled to keep
         ' the SQL literal intact, and dates go between # as the database expects.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "'," &
-        "                     fecha1= #" & desde.ToShortDateString & "#," &
-        "                     fecha2= #" & hasta.ToShortDateString & "#")
+        "                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#," &
+        "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         bdInformes.GrabacionBD("update informes set texto30= '" & Replace(titulo, "'", "''") & "', texto31= 'Tipo de Venta', texto32= 'Importe'")
 
     End Sub
