@@ -579,8 +579,8 @@ Partial Public Class Ventas
         ' the SQL string literal.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                     "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         ' Headings are written to every row of informes. Any language other than CASTELLANO goes
         ' through traducirTexto, with quotes doubled in each result. texto16 is set twice in both
         ' branches, and the later Total Gastos value is the one that remains.
