@@ -416,11 +416,11 @@ Partial Public Class Ventas
         dataAdapter.Update(dataTable)
 
         ' Quotes in the company name and address are doubled for the SQL literal. fecha1 and
-        ' fecha2 use the current culture's short date, not formatoFecha.
+        ' fecha2 are written month/day/year, the order Access reads between #.
         bdInformes.GrabacionBD("update informes set texto35= '" + Replace(Principal.Emp_Nombre, "'", "''") + "', " & _
             "                    TEXTO34= '" + Replace(Principal.Emp_Dir, "'", "''") + "', " & _
-            "                    fecha1= #" + desde.ToShortDateString + "#, " & _
-            "                    fecha2= #" + hasta.ToShortDateString + "#")
+            "                    fecha1= #" + desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) + "#, " & _
+            "                    fecha2= #" + hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) + "#")
 
         ' ToUpper makes the language check ignore case. Any other language gets each column label
         ' through traducirTexto.
