@@ -137,8 +137,8 @@ Partial Public Class Ventas
         ' string early.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " &
                                 "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " &
-                                "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
 
         ' Any language other than Castellano, in any letter case, gets its labels through
