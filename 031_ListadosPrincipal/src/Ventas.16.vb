@@ -102,11 +102,11 @@ Partial Public Class Ventas
         daAlta.Update(dtAlta)
         ' This update has no filter, so company name, address and the date range go on every row,
         ' migrated ones included. Single quotes are doubled to keep the names valid SQL literals.
-        ' The dates here use the current culture's short format, not formatoFecha.
+        ' The dates here are written month/day/year, the order Access reads between #.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                     "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         ' Labels are written to every row. Any language other than Castellano goes through
         ' traducirTexto; Castellano uses fixed text.
@@ -399,8 +399,8 @@ Partial Public Class Ventas
         daAlta.Update(dtAlta)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                     "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
