@@ -99,9 +99,9 @@ Partial Public Class Ventas
         da.Update(tablaInf)
 
         ' There is no WHERE clause, so heading and range values are written on every row,
-        ' including archived ones. ToShortDateString follows the current culture, unlike
-        ' formatoFecha.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToShortDateString & "#,                     fecha2= #" & Me.hasta.ToShortDateString & "#")
+        ' including archived ones. The dates go month/day/year, the order Access reads between
+        ' #.
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
@@ -424,7 +424,7 @@ Partial Public Class Ventas
 
 
         ' This runs after the insert, so the company, address and range reach all rows.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToShortDateString & "#,                     fecha2= #" & Me.hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
