@@ -291,8 +291,8 @@ Partial Public Class Ventas
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                     "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
         bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
