@@ -286,8 +286,8 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
                                 & "                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " _
-                                & "                     fecha1= #" & desde.ToShortDateString & "#, " _
-                                & "                     fecha2= #" & hasta.ToShortDateString & "#")
+                                & "                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " _
+                                & "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
         bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
     End Sub
@@ -437,8 +437,8 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
                                 & "                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " _
-                                & "                     fecha1= #" & desde.ToShortDateString & "#, " _
-                                & "                     fecha2= #" & hasta.ToShortDateString & "#")
+                                & "                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " _
+                                & "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
     End Sub
     ''' <summary>
     ''' This works like the launcher above: a separate instance gets a copy of the range and store,
