@@ -288,11 +288,11 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico11= " & Replace(gastos, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico13= " & Replace(retiradas, ",", "."))
         ' Doubling apostrophes keeps a name containing a quote from ending the SQL literal. These
-        ' dates use ToShortDateString, which follows the current culture rather than formatoFecha.
+        ' dates are written month/day/year, the order Access reads between #, whatever the culture.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                                 "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
 
         ' Any language other than CASTELLANO, compared without regard to case, gets its labels
