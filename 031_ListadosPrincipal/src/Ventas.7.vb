@@ -449,8 +449,8 @@ Partial Public Class Ventas
         ' row gets the same company, address and period.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                     "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         ' Labels are translated with traducirTexto for any language other than Castellano,
         ' compared case-insensitively. In Castellano the literals are written as they stand.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
