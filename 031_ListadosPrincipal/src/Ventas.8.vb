@@ -161,8 +161,8 @@ Partial Public Class Ventas
         ' keep the literal valid.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                                 "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                           "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                           "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
 
         ' Column headings are stored in every row of informes rather than in the report layout.
