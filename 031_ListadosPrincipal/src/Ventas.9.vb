@@ -190,12 +190,12 @@ Partial Public Class Ventas
         ' changed to a dot for the SQL literal, for example 1234,5 becomes 1234.5. Every row in
         ' informes gets the same expense total.
         bdInformes.GrabacionBD("update informes set numerico5= " & Replace(totalgastos, ",", "."))
-        ' Single quotes are doubled so the names fit inside SQL string literals. Dates use the
-        ' current culture's short format inside the # delimiters.
+        ' Single quotes are doubled so the names fit inside SQL string literals. Dates go inside the
+        ' # delimiters month/day/year, the order Access reads there.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                                 "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                                "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         ' Labels are translated only when the language is not Castellano, compared
         ' case-insensitively. Each label is a separate UPDATE over every row in informes.
         If Not (idiomaTrad.ToUpper = "CASTELLANO") Then
@@ -448,8 +448,8 @@ Partial Public Class Ventas
         ' date data.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
                                "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                               "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                               "                    fecha2= #" & hasta.ToShortDateString & "#")
+                               "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                               "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If Not (idiomaTrad.ToUpper = "CASTELLANO") Then
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd, "Fecha"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd, "Numero"), "'", "''") & "'")
