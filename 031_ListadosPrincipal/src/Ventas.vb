@@ -430,12 +430,12 @@ Partial Public Class Ventas
         ' every row already stored in informes.
         da.Update(dta)
         ' Single quotes are doubled so that a company name or address containing an apostrophe
-        ' stays inside the SQL string literal. fecha1 and fecha2 use the current culture's short
-        ' date format, not formatoFecha.
+        ' stays inside the SQL string literal. fecha1 and fecha2 are written month/day/year, the
+        ' order Access reads between #.
         bdInformes.GrabacionBD("update informes set texto35= '" + Replace(Emp_Nombre, "'", "''") + "', " &
                                     "                    TEXTO34= '" + Replace(Emp_Dir, "'", "''") + "', " &
-                                    "                    fecha1= #" + desde.ToShortDateString + "#, " &
-                                    "                    fecha2= #" + hasta.ToShortDateString + "#")
+                                    "                    fecha1= #" + desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) + "#, " &
+                                    "                    fecha2= #" + hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) + "#")
         ' texto14 to texto17 hold the fixed report captions, repeated on every row.
         bdInformes.GrabacionBD("update informes set texto14='Desde " + desde.ToShortDateString + "'")
         bdInformes.GrabacionBD("update informes set texto15='Hasta " + hasta.ToShortDateString + "'")
