@@ -923,8 +923,8 @@ Partial Public Class Ventas
         ' literal.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
                                 "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                                "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         ' Any language other than "CASTELLANO" (case ignored) gets its labels through
         ' traducirTexto. Both branches fill the same label columns on every row, so the report can
