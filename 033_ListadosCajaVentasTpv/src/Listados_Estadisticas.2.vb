@@ -132,8 +132,8 @@ Partial Public Class Listados_Estadisticas
 
         Dim z As Integer = cmd.Update(tabla)
 
-        ' desde and hasta are written with the short date pattern of the current culture.
-        Dim w As Integer = bdInformes.GrabacionBD("INSERT INTO Estadisticas_Listados(empresa,parte,desde,hasta) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "',#" & desde.ToShortDateString & "#,#" & hasta.ToShortDateString & "#)")
+        ' desde and hasta are written month/day/year, the order Access reads between #.
+        Dim w As Integer = bdInformes.GrabacionBD("INSERT INTO Estadisticas_Listados(empresa,parte,desde,hasta) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "',#" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,#" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
         ' A migrated shop is marked as having its statistics and listings done.
         If migracion Then
             Dim v As Integer = bdInformes.GrabacionBD("UPDATE TIENDAS_MIGRADAS SET ESTADISTICAS_y_LISTADOS=True WHERE Tienda='" & Replace(tiendaSel, "'", "''") & "'")
@@ -205,7 +205,7 @@ Partial Public Class Listados_Estadisticas
 
         cmd.Update(tabla)
         ' hasta is stored as Null because this report only has a cutoff date.
-        bdInformes.GrabacionBD("INSERT INTO Estadisticas_Listados(empresa,parte,desde,hasta) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "',#" & desde.ToShortDateString & "#,Null)")
+        bdInformes.GrabacionBD("INSERT INTO Estadisticas_Listados(empresa,parte,desde,hasta) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "',#" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,Null)")
 
 
     End Sub
