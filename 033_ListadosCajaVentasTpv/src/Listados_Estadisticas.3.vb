@@ -152,8 +152,8 @@ Partial Public Class Listados_Estadisticas
         i = DA_lRVF.Update(Listado_RVF)
         bdInformes.GrabacionBD("INSERT INTO informes (empresa,nombre,fechaEjecucion)" &
                                "values('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "',now())")
-        i = bdInformes.GrabacionBD("UPDATE ListadoTotalRankingVendidos SET Fecha_Desde=#" & desde.ToShortDateString & "#, " &
-                                        "Fecha_Hasta=#" & hasta.ToShortDateString & "#")
+        i = bdInformes.GrabacionBD("UPDATE ListadoTotalRankingVendidos SET Fecha_Desde=#" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " &
+                                        "Fecha_Hasta=#" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         ' If tiendaSel is empty, N_Tienda is set to an empty string.
         If migracion Then
             i = bdInformes.GrabacionBD("UPDATE ListadoTotalRankingVendidos SET N_Tienda='" & Replace(tiendaSel, "'", "''") & "'")
