@@ -79,6 +79,8 @@ Partial Public Class GraficosVentasEmpleados
         InstanciaVentas = New GraficosVentasEmpleados(PosicionEspera, TamanioEspera, IdiomaTraduccion, EsMigracion)
         InstanciaVentas.Anio = _anyo
         InstanciaVentas.Mes = _mes
+        InstanciaVentas.FechaDesde = New DateTime(_anyo, If(_mes > 0, _mes, 1), 1)
+        InstanciaVentas.FechaHasta = If(_mes > 0, InstanciaVentas.FechaDesde.AddMonths(1).AddDays(-1), InstanciaVentas.FechaDesde.AddYears(1).AddDays(-1))
         InstanciaVentas.ListaCompleta = List_Completo
         InstanciaVentas.Titulo = _titulo
         InstanciaVentas.EmpleadoSeleccionado = _empleado
@@ -131,6 +133,8 @@ Partial Public Class GraficosVentasEmpleados
         InstanciaVentas.Anio = _anyo1
         InstanciaVentas.AnioComparado = _anyo2
         InstanciaVentas.Mes = _mes
+        InstanciaVentas.FechaDesde = New DateTime(_anyo1, If(_mes > 0, _mes, 1), 1)
+        InstanciaVentas.FechaHasta = If(_mes > 0, InstanciaVentas.FechaDesde.AddMonths(1).AddDays(-1), InstanciaVentas.FechaDesde.AddYears(1).AddDays(-1))
         InstanciaVentas.ListaCompleta = List_Completo
         InstanciaVentas.Titulo = _titulo
         InstanciaVentas.EmpleadoSeleccionado = _emp
