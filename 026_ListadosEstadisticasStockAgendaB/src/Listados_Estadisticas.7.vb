@@ -136,7 +136,7 @@ Partial Public Class Listados_Estadisticas
                     "  from cabecera_abono inner join " & _
                     "(detalle_abono inner join " & _
                     "(productos inner join marcas on productos.marca = marcas.codigo) on detalle_abono.codigo = productos.codigo) " & _
-                    "on detalle_abono.num_factura = cabecera_abono.numero " & _
+                    "on detalle_abono.num_abono = cabecera_abono.numero " & _
                     " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
         ' This must stay in step with the condition in the refund loop, which reads
@@ -155,7 +155,7 @@ Partial Public Class Listados_Estadisticas
                         "  from cabecera_abono inner join " & _
                         "(detalle_abono inner join " & _
                         "(productos inner join marcas on productos.marca = marcas.codigo) on detalle_abono.codigo = productos.codigo) " & _
-                        "on detalle_abono.num_factura = cabecera_abono.numero " & _
+                        "on detalle_abono.num_abono = cabecera_abono.numero " & _
                         " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
         End If
