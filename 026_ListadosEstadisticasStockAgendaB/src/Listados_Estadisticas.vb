@@ -372,8 +372,8 @@ Partial Public Class Listados_Estadisticas
         da.Update(tInformes)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
             "                    TEXTO34= '" & Replace(espacio, "'", "''") & "', " &
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " &
+                    "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
         If migracion Then bdInformes.GrabacionBD("update informes set texto33= 'Tienda = " & Replace(tiendaSel, "'", "''") & "'")
 
     End Sub
