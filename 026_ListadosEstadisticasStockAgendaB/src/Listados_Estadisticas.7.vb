@@ -217,10 +217,10 @@ Partial Public Class Listados_Estadisticas
         If migracion Then
             bdInformes.GrabacionBD("update informes set texto33='Tienda = " & Replace(tiendaSel, "'", "''") & "'")
         End If
-        ' The report dates use ToShortDateString in the current culture, while the queries use
+        ' The report dates are month/day/year literals whatever the culture, while the queries use
         ' formatoFecha.
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                                    "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                                    "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -323,8 +323,8 @@ Partial Public Class Listados_Estadisticas
         da.Update(dt)
 
         bdInformes.GrabacionBD("update informes set texto35='" & Replace(Emp_Nombre, "'", "''") & "', texto34='" & Replace(espacio, "'", "''") & "'")
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                               "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                               "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -405,8 +405,8 @@ Partial Public Class Listados_Estadisticas
         bdInformes.GrabacionBD("update informes set texto35='" & Replace(Emp_Nombre, "'", "''") & "', texto34='" & Replace(espacio, "'", "''") & "'")
         ' The threshold is stored on every row so the report can print it.
         bdInformes.GrabacionBD("update informes set numerico20=" & FacturacionSuperior.ToString.Replace(",", "."))
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                                "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                                "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -607,8 +607,8 @@ Partial Public Class Listados_Estadisticas
         Dim hasta As New DateTime(anyo2, Month2, DateTime.DaysInMonth(anyo2, Month2))
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                               "fecha1= #" & desde.ToShortDateString & "#, " & _
-                               "fecha2= #" & hasta.ToShortDateString & "#, " & _
+                               "fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                               "fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & _
                                "texto28= '" & desde.ToShortDateString & "', " & _
                                "texto29= '" & hasta.ToShortDateString & "'")
 
