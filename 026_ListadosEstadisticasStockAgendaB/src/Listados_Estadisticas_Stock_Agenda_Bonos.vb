@@ -518,7 +518,7 @@ Partial Public Class Listados_Estadisticas
             bdInformes.GrabacionBD("update informes set texto33='Tienda = " & tiendaSQL & "'")
         End If
 
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#, " & "                    fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
     End Sub
 #End Region
 
