@@ -138,7 +138,7 @@ Partial Public Class Listados_Estadisticas
                 End If
                 ' Appending the variant code makes each size and colour a separate key. Outside
                 ' variant programs, texto5 is just the product code.
-                rw.Item("texto5") = drInformes("codprod") & drInformes("codproductotextil")
+                rw.Item("texto5") = drInformes("codprod") & "|" & drInformes("codproductotextil")
             End If
 
             dt.Rows.Add(rw)
@@ -214,7 +214,7 @@ Partial Public Class Listados_Estadisticas
                         rw.Item("numerico3") = Coste_Prod_TyC
                     End If
                 End If
-                rw.Item("texto5") = drInformes("codprod") & drInformes("codproductotextil")
+                rw.Item("texto5") = drInformes("codprod") & "|" & drInformes("codproductotextil")
             End If
 
             dt.Rows.Add(rw)
@@ -318,7 +318,7 @@ Partial Public Class Listados_Estadisticas
                     If drInformes("codproductotextil").ToString.Length > 0 And drInformes("codproductotextil") <> "-1" Then
                         rw.Item("numerico3") = Coste_Prod_TyC
                     End If
-                    rw.Item("texto5") = drInformes("codprod") & drInformes("codproductotextil")
+                    rw.Item("texto5") = drInformes("codprod") & "|" & drInformes("codproductotextil")
                 End If
             End If
 
