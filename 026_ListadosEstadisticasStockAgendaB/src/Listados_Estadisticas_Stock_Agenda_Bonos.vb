@@ -361,10 +361,10 @@ Partial Public Class Listados_Estadisticas
                         dw("numerico3") = costeadicional
                     End If
                 End If
-                ' The key joins product code and variant code with no separator, so each
+                ' The key joins product code and variant code with a "|" between, so each
                 ' variant gets its own key. For example, product 120 with variant "7" gives
-                ' "1207".
-                dw("texto5") = dr("codprod") & dr("codproductotextil")
+                ' "120|7".
+                dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
             End If
             dt.Rows.Add(dw)
         End While
@@ -433,7 +433,7 @@ Partial Public Class Listados_Estadisticas
                         dw("numerico3") = costeadicional
                     End If
                 End If
-                dw("texto5") = dr("codprod") & dr("codproductotextil")
+                dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
             End If
             dt.Rows.Add(dw)
         End While
@@ -504,7 +504,7 @@ Partial Public Class Listados_Estadisticas
                         dw("numerico3") = costeadicional
                     End If
                 End If
-                dw("texto5") = dr("codprod") & dr("codproductotextil")
+                dw("texto5") = dr("codprod") & "|" & dr("codproductotextil")
             End If
             dt.Rows.Add(dw)
         End While
