@@ -502,9 +502,9 @@ Public Class Listados_Stock
                         dtrInforme("numerico3") = precioTallaColor_
                     End If
                 End If
-                ' The key is the product code followed by the size/colour code, with no separator.
-                ' Example: 125 and 7 give "1257".
-                dtrInforme("texto5") = dtrConsulta("codprod") & dtrConsulta("codproductotextil")
+                ' The key is the product code followed by the size/colour code, with a "|" between.
+                ' Example: 125 and 7 give "125|7".
+                dtrInforme("texto5") = dtrConsulta("codprod") & "|" & dtrConsulta("codproductotextil")
             End If
             tablaInforme1.Rows.Add(dtrInforme)
         Loop
@@ -570,7 +570,7 @@ Public Class Listados_Stock
                         dtrInforme("numerico3") = precioTallaColor_
                     End If
                 End If
-                dtrInforme("texto5") = dtrConsulta("codprod") & dtrConsulta("codproductotextil")
+                dtrInforme("texto5") = dtrConsulta("codprod") & "|" & dtrConsulta("codproductotextil")
             End If
             tablaInforme1.Rows.Add(dtrInforme)
         Loop
@@ -662,7 +662,7 @@ Public Class Listados_Stock
                     Dim descTallaColor As String = Principal.ObtenerDescTallaColorXCodigoyCoste(bd, dtrConsulta("codprod"), dtrConsulta("codproductotextil"), precioTallaColor_)
                     dtrInforme("texto2") = dtrConsulta("nomprod") & " " & descTallaColor
                     dtrInforme("numerico3") = IIf(IsDBNull(dtrConsulta("precio_unit")), 0, dtrConsulta("precio_unit"))
-                    dtrInforme("texto5") = dtrConsulta("codprod") & dtrConsulta("codproductotextil")
+                    dtrInforme("texto5") = dtrConsulta("codprod") & "|" & dtrConsulta("codproductotextil")
                 End If
             End If
             tablaInforme1.Rows.Add(dtrInforme)
