@@ -113,8 +113,8 @@ Partial Public Class Listados_Estadisticas
                 End If
 
                 ' Product code and variant code are joined so each variant forms its own key. For
-                ' example, product 120 with variant 5 gives "1205".
-                dr.Item("texto5") = dtr.Item("codprod") & dtr.Item("codproductotextil")
+                ' example, product 120 with variant 5 gives "120|5".
+                dr.Item("texto5") = dtr.Item("codprod") & "|" & dtr.Item("codproductotextil")
             End If
 
             dt.Rows.Add(dr)
@@ -200,7 +200,7 @@ Partial Public Class Listados_Estadisticas
                 If Not IsDBNull(dtr.Item("codproductotextil")) Then
                     If dtr.Item("codproductotextil").ToString.Length > 0 And dtr.Item("codproductotextil") <> "-1" Then dr.Item("numerico3") = precio
                 End If
-                dr.Item("texto5") = dtr.Item("codprod") & dtr.Item("codproductotextil")
+                dr.Item("texto5") = dtr.Item("codprod") & "|" & dtr.Item("codproductotextil")
             End If
             dt.Rows.Add(dr)
 
