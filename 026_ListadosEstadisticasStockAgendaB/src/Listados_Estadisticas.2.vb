@@ -605,8 +605,9 @@ Partial Public Class Listados_Estadisticas
         mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.desde = desde
         mCargarDatos.hasta = hasta
+        mCargarDatos.list_completo = List_Completo
 
-        ' Only the store and the two dates reach the worker instance.
+        ' The store, the two dates and the full-listing flag reach the worker instance.
         mThreadCarga = New Threading.Thread(AddressOf mCargarDatos.CrearListadoRankingFacturacion)
         mThreadCarga.Start()
         Dim fespera As New frmEspera(conexion, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, migracion)
