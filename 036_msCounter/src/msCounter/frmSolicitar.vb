@@ -380,6 +380,7 @@ Public Class frmSolicitar
         ' The gradient is vertical, from white at the top to frHijo's colour at the bottom.
         Dim Brocha As New Drawing2D.LinearGradientBrush(New Point(left, top), New Point(left, top + auxH), C1, c2)
         e.Graphics.FillRectangle(Brocha, left, top, auxW, auxH)
+        Brocha.Dispose()
         top += auxH - 3
     End Sub
 
