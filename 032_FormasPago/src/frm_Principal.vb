@@ -134,7 +134,7 @@ Public Class frm_Principal
         CargarDatosIniciales()
         CargarItems()
         MostrarFormaPago()
-        If fichero_entrada_BD.Contains("Migracion") Then
+        If fichero_entrada_BD.Contains("MIGRACION") Then
             Frame4.Visible = True
         End If
         Panel3.Location = New Point(0, 0)
@@ -182,7 +182,7 @@ Public Class frm_Principal
     Private Sub cmd_Ayuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Ayuda.Click
         Dim nombrehelp As String = ""
 
-        If fichero_entrada_BD = "Zallenia" Then nombrehelp = "Puntos de Venta/Cuentas"
+        If fichero_entrada_BD = "ZALLENIA" Then nombrehelp = "Puntos de Venta/Cuentas"
 
         ' The help page name is the title with "Forma de Pago" removed and then lower-cased.
         oRedimensionar.AbrirAyuda(nombrehelp, Application.StartupPath & "/FuncionesZallenia/Puntos_de_venta/Formas_pago/" & LCase(Replace(lblTitulo.Text, "Forma de Pago", "")) & ".htm")
