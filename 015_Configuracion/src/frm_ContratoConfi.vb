@@ -167,8 +167,10 @@ Partial Public Class frm_ContratoConfi
     End Sub
 
 
+    Private redimensionando As Boolean
     Private Sub frm_ContratoConfi_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
 
+        redimensionando = True
         Me.left_boton = Me.Width
         Me.top_boton = Me.Height
 
@@ -190,6 +192,7 @@ Partial Public Class frm_ContratoConfi
 
         Me.left_boton = Me.Width
         Me.top_boton = Me.Height
+        redimensionando = False
 
     End Sub
 
@@ -197,7 +200,8 @@ Partial Public Class frm_ContratoConfi
 
         ' Minimising and maximising are skipped, so only a normal window is rescaled and its size
         ' recorded.
-        If Me.WindowState = FormWindowState.Normal Then
+        If Me.WindowState = FormWindowState.Normal AndAlso Not redimensionando Then
+            redimensionando = True
 
             Dim TamaxAnterior As Double = Me.Width
             Dim TamaYAnterior As Double = Me.Height
@@ -209,6 +213,7 @@ Partial Public Class frm_ContratoConfi
 
             Me.left_boton = Me.Width
             Me.top_boton = Me.Height
+            redimensionando = False
         End If
 
     End Sub
