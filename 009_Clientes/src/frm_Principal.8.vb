@@ -13,7 +13,9 @@ Partial Class frm_Principal
     Friend WithEvents lblInfo_bandera As System.Windows.Forms.Label
     Friend WithEvents cmd_Ayuda As System.Windows.Forms.Button
     Friend WithEvents cmd_Salir As System.Windows.Forms.Button
+    Private redimensionando As Boolean
     Private Sub RememberFormSize(sender As System.Object, e As System.EventArgs) Handles Me.ResizeBegin
+        redimensionando = True
         ' _currentBalance holds the width and _depositBalance the height from before the drag. The
         ' scaling handlers use them as the starting size.
         _currentBalance = Me.Width
@@ -33,6 +35,7 @@ Partial Class frm_Principal
         _resizer.CambiarTamaño(Me, _currentBalance, _depositBalance, ancho_act, alto_act, True)
         _currentBalance = Me.Width
         _depositBalance = Me.Height
+        redimensionando = False
     End Sub
 
     ''' <summary>
@@ -40,7 +43,8 @@ Partial Class frm_Principal
     ''' is rescaled, so the baseline keeps the restored size.
     ''' </summary>
     Private Sub ScaleFormOnWindowStateChange(sender As System.Object, e As System.EventArgs) Handles Me.Resize
-        If WindowState = FormWindowState.Normal Then
+        If WindowState = FormWindowState.Normal AndAlso Not redimensionando Then
+            redimensionando = True
             Dim ancho_act, alto_act As Double
             ancho_act = Me.Width
             alto_act = Me.Height
@@ -49,6 +53,7 @@ Partial Class frm_Principal
             _resizer.CambiarTamaño(Me, _currentBalance, _depositBalance, ancho_act, alto_act, False)
             _currentBalance = Me.Width
             _depositBalance = Me.Height
+            redimensionando = False
         End If
     End Sub
 
