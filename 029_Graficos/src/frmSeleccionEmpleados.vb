@@ -254,7 +254,9 @@ Public Class frmSeleccionEmpleados
     ''' <summary>
     ''' The size at drag start is kept so that ResizeEnd scales from it.
     ''' </summary>
+    Private redimensionando As Boolean
     Private Sub frmSeleccionEmpleados_ResizeBegin(sender As Object, e As EventArgs) Handles MyBase.ResizeBegin
+        redimensionando = True
         FORMULARIO_ANCHO = Me.Width
         FORMULARIO_ALTO = Me.Height
     End Sub
@@ -268,6 +270,7 @@ Public Class frmSeleccionEmpleados
 
         FORMULARIO_ANCHO = Me.Width
         FORMULARIO_ALTO = Me.Height
+        redimensionando = False
     End Sub
 
     ''' <summary>
@@ -275,7 +278,8 @@ Public Class frmSeleccionEmpleados
     ''' size. Then the new size is stored for the next change.
     ''' </summary>
     Private Sub frmSeleccionEmpleados_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Normal Then
+        If Me.WindowState = FormWindowState.Normal AndAlso Not redimensionando Then
+            redimensionando = True
             Dim ANCHO_ACTUAL As Double = Me.Width
             Dim ALTO_ACTUAL As Double = Me.Height
             Me.Width = FORMULARIO_ANCHO
@@ -284,6 +288,7 @@ Public Class frmSeleccionEmpleados
 
             FORMULARIO_ANCHO = Me.Width
             FORMULARIO_ALTO = Me.Height
+            redimensionando = False
         End If
 
     End Sub
