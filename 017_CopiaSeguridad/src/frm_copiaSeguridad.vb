@@ -267,7 +267,7 @@ Public Class frm_copiaSeguridad
 
     Private Sub frm_copiaSeguridad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         conBD = New Utilidades.ConexionBD(conex)
-        If nom_base_datos.Contains("frances") Then
+        If nom_base_datos.Contains("FRANCES") Then
             Frame4.Visible = False
         End If
         ' Quotes are doubled so disc and proces cannot break out of the SQL literal.
