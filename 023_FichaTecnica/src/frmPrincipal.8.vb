@@ -121,15 +121,19 @@ Partial Public Class frmPrincipal
         ConexionActiva = New OleDb.OleDbConnection(ConectarAccess)
         ConexionActiva.Open()
 
-        Dim bd As New Utilidades.ConexionBD(ConexionActiva)
-        Dim Rs As DataTableReader = bd.ConsultaBD_DataTableReader(sblTipoDisco_Procesador)
+        Dim Rs As DataTableReader = Nothing
+        Try
+            Dim bd As New Utilidades.ConexionBD(ConexionActiva)
+            Rs = bd.ConsultaBD_DataTableReader(sblTipoDisco_Procesador)
 
-        If Rs.Read Then
-            disco = Rs(STblDisco)
-            procesador = Rs(STblProcesador)
-        End If
-
-        ConexionActiva.Close()
+            If Rs.Read Then
+                disco = Rs(STblDisco)
+                procesador = Rs(STblProcesador)
+            End If
+        Finally
+            If Rs IsNot Nothing Then Rs.Close()
+            ConexionActiva.Close()
+        End Try
     End Sub
 
 #Region "ELEMENTOS VISUALES CREADOS EN DISEÑO"
