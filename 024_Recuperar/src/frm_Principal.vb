@@ -529,15 +529,18 @@ Public Class frm_Principal
         Dim conexion As OleDbConnection
         conexion = New OleDbConnection(rutaDLL)
         conexion.Open()
-        Dim Conexiones As ConexionBD
-        Conexiones = New ConexionBD(conexion)
-        Dim resultado As DataTableReader
-        resultado = Conexiones.ConsultaBD_DataTableReader(Tablas.CtrConectionDisco_processor)
-        If resultado.Read = True Then
-            disco = resultado(dbFields.Disco)
-            procesador = resultado(dbFields.Procesador)
-        End If
-        conexion.Close()
+        Try
+            Dim Conexiones As ConexionBD
+            Conexiones = New ConexionBD(conexion)
+            Dim resultado As DataTableReader
+            resultado = Conexiones.ConsultaBD_DataTableReader(Tablas.CtrConectionDisco_processor)
+            If resultado.Read = True Then
+                disco = resultado(dbFields.Disco)
+                procesador = resultado(dbFields.Procesador)
+            End If
+        Finally
+            conexion.Close()
+        End Try
     End Sub
 
 End Class
