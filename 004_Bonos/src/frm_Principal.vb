@@ -274,16 +274,19 @@ Partial Public Class frm_Principal
         cadena = StringTable.GetString(21642) & Application.StartupPath & StringTable.GetString(21735)
         Dim newconBD As New OleDbConnection(cadena)
         newconBD.Open()
-        ' en el MDB obtenemos el ultimo acceso
-        Dim rs As DataTableReader
-        Dim conBD As New ConexionBD(newconBD)
-        rs = conBD.ConsultaBD_DataTableReader(StringTable.GetString(32719))
-        If rs.Read Then
-            disco = rs.Item(StringTable.GetString(32780))
-            procesador = rs.Item(StringTable.GetString(32791))
-        End If
+        Try
+            ' en el MDB obtenemos el ultimo acceso
+            Dim rs As DataTableReader
+            Dim conBD As New ConexionBD(newconBD)
+            rs = conBD.ConsultaBD_DataTableReader(StringTable.GetString(32719))
+            If rs.Read Then
+                disco = rs.Item(StringTable.GetString(32780))
+                procesador = rs.Item(StringTable.GetString(32791))
+            End If
 
-        newconBD.Close()
+        Finally
+            newconBD.Close()
+        End Try
     End Sub
 
     Private Sub frm_Principal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
