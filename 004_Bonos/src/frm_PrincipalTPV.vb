@@ -177,16 +177,19 @@ Public Class frm_PrincipalTPV
         'Creamos una conexion
         Dim Conexionfich As New OleDbConnection(Cadena)
         Conexionfich.Open() 'Abrimos la conexion 
-        Dim UnaConexion As New Utilidades.ConexionBD(Conexionfich) 'instanciamos
-        Dim Datos As DataTableReader
-        Datos = UnaConexion.ConsultaBD_DataTableReader(StringTable.GetString(32719))
+        Try
+            Dim UnaConexion As New Utilidades.ConexionBD(Conexionfich) 'instanciamos
+            Dim Datos As DataTableReader
+            Datos = UnaConexion.ConsultaBD_DataTableReader(StringTable.GetString(32719))
 
-        If Datos.Read Then    ' si hay datos
-            disco = Datos(StringTable.GetString(32780))
-            procesador = Datos(StringTable.GetString(32791))
-        End If
+            If Datos.Read Then    ' si hay datos
+                disco = Datos(StringTable.GetString(32780))
+                procesador = Datos(StringTable.GetString(32791))
+            End If
 
-        Conexionfich.Close()
+        Finally
+            Conexionfich.Close()
+        End Try
 
     End Sub
 
