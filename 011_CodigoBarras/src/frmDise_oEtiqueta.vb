@@ -141,13 +141,16 @@ Public Class frmDiseñoEtiqueta
         Dim cadena As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Informes.mdb"
         Dim conexionLocal As New OleDbConnection(cadena)
         conexionLocal.Open()
-        Dim conexionBDLocal As New ConexionBD(conexionLocal)
-        Dim reader As DataTableReader = conexionBDLocal.ConsultaBD_DataTableReader("SELECT DISCO, PROCESADOR FROM T_CONFIGURACION;")
-        If reader.Read Then
-            disco = reader("DISCO")
-            procesador = reader("PROCESADOR")
-        End If
-        conexionLocal.Close()
+        Try
+            Dim conexionBDLocal As New ConexionBD(conexionLocal)
+            Dim reader As DataTableReader = conexionBDLocal.ConsultaBD_DataTableReader("SELECT DISCO, PROCESADOR FROM T_CONFIGURACION;")
+            If reader.Read Then
+                disco = reader("DISCO")
+                procesador = reader("PROCESADOR")
+            End If
+        Finally
+            conexionLocal.Close()
+        End Try
     End Sub
 
     Private Sub CargarIdioma()
