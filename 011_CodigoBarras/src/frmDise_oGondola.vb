@@ -159,14 +159,17 @@ Public Class frmDiseñoGondola
         Dim conex As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Application.StartupPath & "\Datos.mdb"
         conAux = New OleDbConnection(conex)
         conAux.Open()
-        Dim c As New ConexionBD(conAux)
-        Dim dt As DataTableReader
-        dt = c.ConsultaBD_DataTableReader("SELECT DISCO,PROCESADOR FROM CONFDISCO")
-        If dt.Read() Then
-            disco = dt.Item("DISCO")
-            procesador = dt.Item("PROCESADOR")
-        End If
-        conAux.Close()
+        Try
+            Dim c As New ConexionBD(conAux)
+            Dim dt As DataTableReader
+            dt = c.ConsultaBD_DataTableReader("SELECT DISCO,PROCESADOR FROM CONFDISCO")
+            If dt.Read() Then
+                disco = dt.Item("DISCO")
+                procesador = dt.Item("PROCESADOR")
+            End If
+        Finally
+            conAux.Close()
+        End Try
     End Sub
 #End Region
 
