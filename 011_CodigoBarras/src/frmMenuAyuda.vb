@@ -95,16 +95,19 @@ Public Class frmMenuAyuda
         Try
             conexion = New OleDbConnection(str)
             conexion.Open()
+            Try
 
-            Dim _reader As DataTableReader
-            Dim _conec As New ConexionBD(conexion)
+                Dim _reader As DataTableReader
+                Dim _conec As New ConexionBD(conexion)
 
-            _reader = _conec.ConsultaBD_DataTableReader(My.Resources.ConsultaDiscoProcesador)
-            If _reader.Read Then
-                disco = _reader.Item("DISCO")
-                procesador = _reader.Item("PROCESADOR")
-            End If
-            conexion.Close()
+                _reader = _conec.ConsultaBD_DataTableReader(My.Resources.ConsultaDiscoProcesador)
+                If _reader.Read Then
+                    disco = _reader.Item("DISCO")
+                    procesador = _reader.Item("PROCESADOR")
+                End If
+            Finally
+                conexion.Close()
+            End Try
         Catch ex As Exception
             If conexion IsNot Nothing Then conexion.Close()
             ' On any failure the first-run process is started and both values stay empty.
