@@ -157,18 +157,21 @@ Public Class frm_principal
         Dim Conex As New OleDbConnection(cadinf)
 
         Conex.Open()
+        Try
 
-        Dim conexionLocal As New ConexionBD(Conex)
-        Dim d_datos As DataTableReader
+            Dim conexionLocal As New ConexionBD(Conex)
+            Dim d_datos As DataTableReader
 
-        d_datos = conexionLocal.ConsultaBD_DataTableReader(Encriptar.Desencriptar(7520))
+            d_datos = conexionLocal.ConsultaBD_DataTableReader(Encriptar.Desencriptar(7520))
 
-        If d_datos.Read Then
-            disco = d_datos.Item(Encriptar.Desencriptar(7581))
-            procesador = d_datos.Item(Encriptar.Desencriptar(7592))
-        End If
+            If d_datos.Read Then
+                disco = d_datos.Item(Encriptar.Desencriptar(7581))
+                procesador = d_datos.Item(Encriptar.Desencriptar(7592))
+            End If
 
-        Conex.Close()
+        Finally
+            Conex.Close()
+        End Try
 
     End Sub
 
