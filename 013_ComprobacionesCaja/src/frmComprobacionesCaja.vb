@@ -331,14 +331,17 @@ Public Class frmComprobacionesCaja
         cConexionInformes = StringResources.ReadString(366)
         conexAux = New OleDb.OleDbConnection(cConexionInformes)
         conexAux.Open()
-        ConAuxDisco = New ConexionBD(conexAux)
-        rs = ConAuxDisco.ConsultaBD_DataTableReader(StringResources.ReadString(1474))
-        If rs.Read Then
-            disco = CStr(rs(StringResources.ReadString(1535)))
-            procesador = CStr(rs(StringResources.ReadString(1546)))
-        End If
-        '//Cierro la conexion
-        conexAux.Close()
+        Try
+            ConAuxDisco = New ConexionBD(conexAux)
+            rs = ConAuxDisco.ConsultaBD_DataTableReader(StringResources.ReadString(1474))
+            If rs.Read Then
+                disco = CStr(rs(StringResources.ReadString(1535)))
+                procesador = CStr(rs(StringResources.ReadString(1546)))
+            End If
+            '//Cierro la conexion
+        Finally
+            conexAux.Close()
+        End Try
     End Sub
 
 #End Region
