@@ -227,13 +227,16 @@ Public Class Listados_Caja
         Dim cad As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + Application.StartupPath + "\Informes.accdb"
         Dim cn As OleDb.OleDbConnection = New OleDb.OleDbConnection(cad)
         cn.Open()
-        Dim bdInformes As ConexionNet = New ConexionNet(cn)
-        Dim dt As DataTableReader = bdInformes.ConsultaBD_DataTableReader("select * from listadostemporal")
-        If dt.Read Then
-            disco = dt("list2")
-            procesador = dt("list1")
-        End If
-        cn.Close()
+        Try
+            Dim bdInformes As ConexionNet = New ConexionNet(cn)
+            Dim dt As DataTableReader = bdInformes.ConsultaBD_DataTableReader("select * from listadostemporal")
+            If dt.Read Then
+                disco = dt("list2")
+                procesador = dt("list1")
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' bCierreCiego works the opposite way to its name. True runs the _nuevo report with every
