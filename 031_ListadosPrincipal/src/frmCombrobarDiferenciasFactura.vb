@@ -118,14 +118,17 @@ Public Class frmCombrobarDiferenciasFactura
         Dim conn As System.Data.OleDb.OleDbConnection
         conn = New System.Data.OleDb.OleDbConnection(strConn)
         conn.Open()
-        Dim bd As New ConexionNet(conn)
-        Dim dr As DataTableReader
-        dr = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
-        If dr.Read Then
-            disco = dr.Item("list2")
-            procesador = dr.Item("list1")
-        End If
-        conn.Close()
+        Try
+            Dim bd As New ConexionNet(conn)
+            Dim dr As DataTableReader
+            dr = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
+            If dr.Read Then
+                disco = dr.Item("list2")
+                procesador = dr.Item("list1")
+            End If
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Private Sub frmCombrobarDiferenciasFactura_Load(sender As Object, e As EventArgs) Handles Me.Load
