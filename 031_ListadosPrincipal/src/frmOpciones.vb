@@ -129,15 +129,18 @@ Public Class frmOpciones
 
 		Dim cn As New OleDb.OleDbConnection(c)
 		cn.Open()
-		Dim bd As ConexionNet
-		bd = New ConexionNet(cn)
-		Dim r As DataTableReader
-		r = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
-		If r.Read Then
-			disco = r("list2")
-			procesador = r("list1")
-		End If
-		cn.Close()
+		Try
+			Dim bd As ConexionNet
+			bd = New ConexionNet(cn)
+			Dim r As DataTableReader
+			r = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
+			If r.Read Then
+				disco = r("list2")
+				procesador = r("list1")
+			End If
+		Finally
+			cn.Close()
+		End Try
 	End Sub
 
 	Private Sub frmOpciones_Load(sender As Object, e As EventArgs) Handles Me.Load
