@@ -167,13 +167,16 @@ Public Class frmVentasEstadisticas
         cadenaConexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Informes.accdb"
         con_Info = New OleDbConnection(cadenaConexion)
         con_Info.Open()
-        Dim bd As ConexionNet = New ConexionNet(con_Info)
-        Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
-        If rs.Read Then
-            disco = rs("list2")
-            procesador = rs("list1")
-        End If
-        con_Info.Close()
+        Try
+            Dim bd As ConexionNet = New ConexionNet(con_Info)
+            Dim rs As DataTableReader = bd.ConsultaBD_DataTableReader("select * from listadostemporal")
+            If rs.Read Then
+                disco = rs("list2")
+                procesador = rs("list1")
+            End If
+        Finally
+            con_Info.Close()
+        End Try
     End Sub
     Private Sub cmd_Salir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
