@@ -1009,17 +1009,20 @@ Public Class frm_Principal
 
         cnConex4 = New System.Data.OleDb.OleDbConnection(ficherobd)
         cnConex4.Open()
+        Try
 
-        bs4 = New Utilidades.ConexionBD(cnConex4)
+            bs4 = New Utilidades.ConexionBD(cnConex4)
 
-        lector4 = bs4.ConsultaBD_DataTableReader("select * from Config")
+            lector4 = bs4.ConsultaBD_DataTableReader("select * from Config")
 
-        If lector4.Read Then
-            disco = lector4("Disco")
-            procesador = lector4("Procesador")
-        End If
+            If lector4.Read Then
+                disco = lector4("Disco")
+                procesador = lector4("Procesador")
+            End If
 
-        cnConex4.Close()
+        Finally
+            cnConex4.Close()
+        End Try
 
     End Sub
 
