@@ -176,17 +176,20 @@ Partial Public Class Listados_Caja
         End If
         Dim _conexion_config As New OleDb.OleDbConnection(fichero_config)
         _conexion_config.Open()
-        Dim CBD_config As New ConexionBD(_conexion_config)
+        Try
+            Dim CBD_config As New ConexionBD(_conexion_config)
 
-        Dim dtr As DataTableReader
-        consulta = StringPool.DecodeString(5141)
-        dtr = CBD_config.ConsultaBD_DataTableReader(consulta)
-        If dtr.Read Then
-            disco = dtr(StringPool.DecodeString(5202))
-            procesador = dtr(StringPool.DecodeString(5213))
-        End If
-        ' This closes the config connection only after a successful read. An exception from Open
-        ' or the query propagates to the constructor.
-        _conexion_config.Close()
+            Dim dtr As DataTableReader
+            consulta = StringPool.DecodeString(5141)
+            dtr = CBD_config.ConsultaBD_DataTableReader(consulta)
+            If dtr.Read Then
+                disco = dtr(StringPool.DecodeString(5202))
+                procesador = dtr(StringPool.DecodeString(5213))
+            End If
+        Finally
+            ' The config connection is closed even when the query or a field read throws. An
+            ' exception from Open or the query propagates to the constructor.
+            _conexion_config.Close()
+        End Try
     End Sub
 End Class
