@@ -167,12 +167,15 @@ Partial Public Class Listados_Ventas
         End If
         Dim conDatos As OleDb.OleDbConnection = New OleDb.OleDbConnection(Conexionstring)
         conDatos.Open()
-        Dim bdDatos As ConexionBD = New ConexionBD(conDatos)
-        Dim reader As DataTableReader = bdDatos.ConsultaBD_DataTableReader("select * from Datos_equipo")
-        If reader.Read Then
-            disco = reader("Nombre_equipo")
-            procesador = reader("procesador")
-        End If
-        conDatos.Close()
+        Try
+            Dim bdDatos As ConexionBD = New ConexionBD(conDatos)
+            Dim reader As DataTableReader = bdDatos.ConsultaBD_DataTableReader("select * from Datos_equipo")
+            If reader.Read Then
+                disco = reader("Nombre_equipo")
+                procesador = reader("procesador")
+            End If
+        Finally
+            conDatos.Close()
+        End Try
     End Sub
 End Class
