@@ -379,15 +379,18 @@ Public Class frmPrincipal
         Dim conexionTemp As String = "Provider =Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Cfg\Config_Herramientas.ACCDB"
         Dim miConexionTemp As New OleDbConnection(conexionTemp)
         miConexionTemp.Open()
-        Dim connBDTemp As New ConexionBD(miConexionTemp)
-        Dim Reader As DataTableReader
-        Reader = connBDTemp.ConsultaBD_DataTableReader("select * from LP_Disco_Procesador_tbl")
-        If Reader.Read() Then
-            disco = Reader("disco")
-            procesador = Reader("procesador")
-        End If
+        Try
+            Dim connBDTemp As New ConexionBD(miConexionTemp)
+            Dim Reader As DataTableReader
+            Reader = connBDTemp.ConsultaBD_DataTableReader("select * from LP_Disco_Procesador_tbl")
+            If Reader.Read() Then
+                disco = Reader("disco")
+                procesador = Reader("procesador")
+            End If
 
-        miConexionTemp.Close()
+        Finally
+            miConexionTemp.Close()
+        End Try
 
     End Sub
 
