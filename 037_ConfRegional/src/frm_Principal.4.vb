@@ -179,16 +179,19 @@ Partial Public Class frm_Principal
         Dim cadena_conex As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Utilidades\BD\Conf_PTactil.accdb"
         Dim cn As OleDbConnection = New OleDbConnection(cadena_conex)
         cn.Open()
+        Try
 
-        conf = New ConexionBD(cn)
-        Dim dr As OleDbDataReader = conf.ConsultaBD("SELECT * FROM Activacion")
+            conf = New ConexionBD(cn)
+            Dim dr As OleDbDataReader = conf.ConsultaBD("SELECT * FROM Activacion")
 
-        If dr.Read Then
-            disco = dr("Unidad")
-            procesador = dr("PC")
-        End If
+            If dr.Read Then
+                disco = dr("Unidad")
+                procesador = dr("PC")
+            End If
 
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
 #End Region
 
