@@ -946,15 +946,18 @@ Public Class frmPrincipal
         Dim conn As OleDbConnection
         conn = New OleDb.OleDbConnection(cad)
         conn.Open()
-        Dim _ConexionBD As New ConexionBD(conn)
-        ' Jet stores True as -1. With no matching row, both outputs stay empty.
-        sql = "select * from disco where facturacion=-1"
-        Dim dr As OleDbDataReader = _ConexionBD.ConsultaBD(sql)
-        If dr.Read Then
-            disco = dr("discodatos")
-            procesador = dr("procesador")
-        End If
-        conn.Close()
+        Try
+            Dim _ConexionBD As New ConexionBD(conn)
+            ' Jet stores True as -1. With no matching row, both outputs stay empty.
+            sql = "select * from disco where facturacion=-1"
+            Dim dr As OleDbDataReader = _ConexionBD.ConsultaBD(sql)
+            If dr.Read Then
+                disco = dr("discodatos")
+                procesador = dr("procesador")
+            End If
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Private Sub frmPrincipal_ResizeBegin(sender As Object, e As EventArgs) Handles MyBase.ResizeBegin
