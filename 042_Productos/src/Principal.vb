@@ -1038,18 +1038,21 @@ Public Class Principal
 
         conexionInforme2 = New OleDbConnection(Str_Conn2)
         conexionInforme2.Open()
+        Try
 
-        Dim bd2 As New ConexionBD(conexionInforme2)
-        Dim dtrDisco As DataTableReader
+            Dim bd2 As New ConexionBD(conexionInforme2)
+            Dim dtrDisco As DataTableReader
 
-        dtrDisco = bd2.ConsultaBD_DataTableReader("Select Disco, Procesador from Licencia")
+            dtrDisco = bd2.ConsultaBD_DataTableReader("Select Disco, Procesador from Licencia")
 
-        If dtrDisco.Read Then
-            disco = dtrDisco("Disco")
-            procesador = dtrDisco("Procesador")
-        End If
+            If dtrDisco.Read Then
+                disco = dtrDisco("Disco")
+                procesador = dtrDisco("Procesador")
+            End If
 
-        conexionInforme2.Close()
+        Finally
+            conexionInforme2.Close()
+        End Try
     End Sub
 
     ''' <summary>
