@@ -18,19 +18,22 @@ Partial Class frm_Principal
         Dim path As String = "provider= Microsoft.ACE.OLEDB.12.0;Data Source=" + Application.StartupPath + "\DatosCentro.mdf"
         Dim cn = New OleDb.OleDbConnection(path)
         cn.Open()
-        Dim cnn As Utilidades.ConexionBD = New Utilidades.ConexionBD(cn)
-        Dim dt As DataTableReader
+        Try
+            Dim cnn As Utilidades.ConexionBD = New Utilidades.ConexionBD(cn)
+            Dim dt As DataTableReader
 
-        dt = cnn.ConsultaBD_DataTableReader("Select * From datoscentro")
-        ' Only the first row is used; any further rows are ignored.
-        If dt.Read Then
+            dt = cnn.ConsultaBD_DataTableReader("Select * From datoscentro")
+            ' Only the first row is used; any further rows are ignored.
+            If dt.Read Then
 
-            disco = dt.Item("Disco")
-            procesador = dt.Item("Procesador")
+                disco = dt.Item("Disco")
+                procesador = dt.Item("Procesador")
 
-        End If
+            End If
 
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 
