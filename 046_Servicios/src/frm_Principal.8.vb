@@ -16,15 +16,18 @@ Partial Class frm_Principal
 
         Dim conn As OleDb.OleDbConnection = New OleDb.OleDbConnection(cadena)
         conn.Open()
-        Dim objConexio As New Utilidades.ConexionBD(conn)
-        ' Only the first row read is used. The query has no ORDER BY, so with several rows it does
-        ' not fix which machine's identifiers come back.
-        Dim valoresred As DataTableReader = objConexio.ConsultaBD_DataTableReader("SELECT * from equipos ")
-        If valoresred.Read Then
-            disco = valoresred("disco")
-            procesador = valoresred("procesador")
-        End If
-        conn.Close()
+        Try
+            Dim objConexio As New Utilidades.ConexionBD(conn)
+            ' Only the first row read is used. The query has no ORDER BY, so with several rows it does
+            ' not fix which machine's identifiers come back.
+            Dim valoresred As DataTableReader = objConexio.ConsultaBD_DataTableReader("SELECT * from equipos ")
+            If valoresred.Read Then
+                disco = valoresred("disco")
+                procesador = valoresred("procesador")
+            End If
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
 
