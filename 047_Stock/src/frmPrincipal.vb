@@ -663,14 +663,17 @@ Public Class frmPrincipal
         Dim cadena As String = StringPool.GetString(16478) & Application.StartupPath & StringPool.GetString(16571)
         Dim cn As New OleDbConnection(cadena)
         cn.Open()
-        Dim conexLocal As New ConexionBD(cn)
-        Dim lector As DataTableReader = conexLocal.ConsultaBD_DataTableReader(StringPool.GetString(28664))
-        If lector.Read() Then
-            disco = CStr(lector(StringPool.GetString(28725)))
-            procesador = CStr(lector(StringPool.GetString(28736)))
-        End If
-        lector.Close()
-        cn.Close()
+        Try
+            Dim conexLocal As New ConexionBD(cn)
+            Dim lector As DataTableReader = conexLocal.ConsultaBD_DataTableReader(StringPool.GetString(28664))
+            If lector.Read() Then
+                disco = CStr(lector(StringPool.GetString(28725)))
+                procesador = CStr(lector(StringPool.GetString(28736)))
+            End If
+            lector.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
 End Class
