@@ -61,25 +61,28 @@ Partial Public Class frmPrincipalTPV
         '------ Creo conexión a la BD, y la abro ------------------------
         Dim CN As New OleDbConnection(strConexion)
         CN.Open()
+        Try
 
-        '------ Declaro y creo objeto consultas ------------------------
-        Dim Consultas As New Utilidades.ConexionBD(CN)
+            '------ Declaro y creo objeto consultas ------------------------
+            Dim Consultas As New Utilidades.ConexionBD(CN)
 
-        '------ Obtener datos  ------------------------
-        Dim DTR As DataTableReader = Consultas.ConsultaBD_DataTableReader(Core.StringPool.GetString(28664))
+            '------ Obtener datos  ------------------------
+            Dim DTR As DataTableReader = Consultas.ConsultaBD_DataTableReader(Core.StringPool.GetString(28664))
 
-        ' Only the first row is used; with no rows both outputs stay empty.
-        If DTR.Read = True Then
+            ' Only the first row is used; with no rows both outputs stay empty.
+            If DTR.Read = True Then
 
-            '------ Asignar valores leidos ------------------------
-            disco = CStr(DTR(Core.StringPool.GetString(28725)))
-            procesador = CStr(DTR(Core.StringPool.GetString(28736)))
+                '------ Asignar valores leidos ------------------------
+                disco = CStr(DTR(Core.StringPool.GetString(28725)))
+                procesador = CStr(DTR(Core.StringPool.GetString(28736)))
 
-        End If
+            End If
 
-        '------ Cerrar conexion y DataTableReader ------------------------
-        DTR.Close()
-        CN.Close()
+            '------ Cerrar conexion y DataTableReader ------------------------
+            DTR.Close()
+        Finally
+            CN.Close()
+        End Try
 
     End Sub
 
