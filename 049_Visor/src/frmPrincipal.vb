@@ -497,18 +497,21 @@ Public Class frmPrincipal
         stConexion = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\informes.mdb"
         Dim coneccion As OleDbConnection = New OleDbConnection(stConexion)
         coneccion.Open()
+        Try
 
-        ' This local connection wrapper shadows the form field and closes with the method.
-        Dim c As ConexionBD = New ConexionBD(coneccion)
+            ' This local connection wrapper shadows the form field and closes with the method.
+            Dim c As ConexionBD = New ConexionBD(coneccion)
 
-        Dim rVar As DataTableReader = c.ConsultaBD_DataTableReader("select * from T_PANEL_HMI")
+            Dim rVar As DataTableReader = c.ConsultaBD_DataTableReader("select * from T_PANEL_HMI")
 
-        If rVar.Read Then
-            disco = rVar("Disco")
-            procesador = rVar("Procesador")
-        End If
+            If rVar.Read Then
+                disco = rVar("Disco")
+                procesador = rVar("Procesador")
+            End If
 
-        coneccion.Close()
+        Finally
+            coneccion.Close()
+        End Try
     End Sub
 #End Region
 
