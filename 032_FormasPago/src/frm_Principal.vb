@@ -844,6 +844,7 @@ Public Class frm_Principal
                     Try
                         conexion.Open()
                     Catch ex As Exception
+                        Throw
                     End Try
                 End If
             Catch ex As Exception
