@@ -107,13 +107,16 @@ Public Class frm_copiaSeguridad
         Dim conexion5 As OleDbConnection
         conexion5 = New OleDbConnection(cadenaConexion)
         conexion5.Open()
-        Dim conBDUtilidades As Utilidades.ConexionBD = New Utilidades.ConexionBD(conexion5)
-        Dim rs10 = conBDUtilidades.ConsultaBD_DataTableReader("select DISCO,AÑO_BD from mapa_rioja")
-        If rs10.Read Then
-            disco = rs10("DISCO")
-            procesador = rs10("AÑO_BD")
-        End If
-        conexion5.Close()
+        Try
+            Dim conBDUtilidades As Utilidades.ConexionBD = New Utilidades.ConexionBD(conexion5)
+            Dim rs10 = conBDUtilidades.ConsultaBD_DataTableReader("select DISCO,AÑO_BD from mapa_rioja")
+            If rs10.Read Then
+                disco = rs10("DISCO")
+                procesador = rs10("AÑO_BD")
+            End If
+        Finally
+            conexion5.Close()
+        End Try
     End Sub
 
     ''' <summary>
