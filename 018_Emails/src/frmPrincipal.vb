@@ -452,19 +452,22 @@ Public Class frmPrincipal
         cnn = New OleDbConnection(numConex)
 
         cnn.Open()
+        Try
 
-        Dim con As ConexionBD = New ConexionBD(cnn)
+            Dim con As ConexionBD = New ConexionBD(cnn)
 
-        Dim rs As DataTableReader
-        rs = con.ConsultaBD_DataTableReader(consulta:=SELECTPROCESAIDCAMPOSPARTICULARES)
+            Dim rs As DataTableReader
+            rs = con.ConsultaBD_DataTableReader(consulta:=SELECTPROCESAIDCAMPOSPARTICULARES)
 
-        If rs.Read Then
-            disco = rs.Item(CAMPODISCO)
-            proc = rs.Item(CAMPOPROCESADOR)
+            If rs.Read Then
+                disco = rs.Item(CAMPODISCO)
+                proc = rs.Item(CAMPOPROCESADOR)
 
-        End If
+            End If
 
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
     End Sub
 
