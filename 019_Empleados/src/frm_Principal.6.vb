@@ -14,16 +14,19 @@ Partial Public Class frm_Principal
         Dim cadenaConexion As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/bas_datos/basDatos_Empleados.accdb;Persist Security Info=False;"
         Dim conBD As New OleDb.OleDbConnection(cadenaConexion)
         conBD.Open()
-        Dim cBD As New Utilidades.ConexionBD(conBD)
+        Try
+            Dim cBD As New Utilidades.ConexionBD(conBD)
 
-        Dim dr As DataTableReader
-        Dim txtSql As String = "Select * from Parametro "
-        dr = cBD.ConsultaBD_DataTableReader(txtSql)
-        ' Only the first row is used; any further rows are ignored.
-        If dr.Read Then
-            disco = dr.Item("disco")
-            procesador = dr.Item("procesador")
-        End If
-        conBD.Close()
+            Dim dr As DataTableReader
+            Dim txtSql As String = "Select * from Parametro "
+            dr = cBD.ConsultaBD_DataTableReader(txtSql)
+            ' Only the first row is used; any further rows are ignored.
+            If dr.Read Then
+                disco = dr.Item("disco")
+                procesador = dr.Item("procesador")
+            End If
+        Finally
+            conBD.Close()
+        End Try
     End Sub
 End Class
