@@ -241,17 +241,20 @@ Public Class frmPrincipal
         connectionstring = traducir(607) & Application.StartupPath & traducir(35228)
         Dim conexion As New OleDbConnection(connectionstring)
         conexion.Open()
+        Try
 
-        Dim conexBBDD As New ConexionBD(conexion)
+            Dim conexBBDD As New ConexionBD(conexion)
 
-        Dim dt As DataTableReader = conexBBDD.ConsultaBD_DataTableReader(traducir(35616))
+            Dim dt As DataTableReader = conexBBDD.ConsultaBD_DataTableReader(traducir(35616))
 
-        If dt.Read Then
-            disco = dt.Item(traducir(35677))
-            procesador = dt.Item(traducir(35688))
-        End If
+            If dt.Read Then
+                disco = dt.Item(traducir(35677))
+                procesador = dt.Item(traducir(35688))
+            End If
 
-        conexion.Close()
+        Finally
+            conexion.Close()
+        End Try
     End Sub
 
 
