@@ -127,9 +127,8 @@ Partial Public Class frmPrincipal
         ' With no previous button, the first click only grows the chosen button.
         botonActual = Nothing
         botonAnterior = Nothing
-        ' The check is case-sensitive, so only a database name containing lower-case "frances"
-        ' hides Frame4.
-        If databaseg.Contains("frances") Then Frame4.Visible = False
+        ' obtenerNombreBD upper-cases the name, so it is compared in upper case.
+        If databaseg.Contains("FRANCES") Then Frame4.Visible = False
     End Sub
 
     Public Sub CargarDatosIniciales()
