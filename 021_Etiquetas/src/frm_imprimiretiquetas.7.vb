@@ -45,6 +45,7 @@ Partial Public Class frm_imprimiretiquetas
 
         Dim numetiquetas As Integer = 1
         numetiquetas = Val(Me.txt_empezar.Text)
+        If numetiquetas < 1 Then numetiquetas = 1
         ' Model values are scaled by 3.78, and assigning to Integer rounds. For example, 10 * 3.78
         ' = 37.8, which is stored as 38.
         margenes_columnas = _currentLabel.VerticalSpacing * 3.78
@@ -246,13 +247,13 @@ Partial Public Class frm_imprimiretiquetas
                                 If fila >= 0 Then
                                     e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
                                 Else
-                                    e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
+                                    e.Graphics.DrawString(pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
                                 End If
                             Else
                                 If fila >= 0 Then
                                     e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta, Brushes.Black, xp, codigobarras)
                                 Else
-                                    e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
+                                    e.Graphics.DrawString(pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
                                 End If
 
                             End If
@@ -338,8 +339,15 @@ Partial Public Class frm_imprimiretiquetas
             ' This moves exactly one row of slots forward, however far each band advanced its
             ' counter.
             cont_fila = cont_fila_inicio + ncolumnas
+            sf.Dispose()
 
         End While
+        Font_nombre_etiqueta.Dispose()
+        Font_nombre_etiqueta_normal.Dispose()
+        Font_nombre_etiqueta_negrita.Dispose()
+        Font_nombre_etiqueta_negrita_gr.Dispose()
+        CodeFont.Dispose()
+        CodeFont_bold.Dispose()
 
         ' The whole sheet goes on one page. Rows that run past the page bottom are not carried to
         ' a second page.
@@ -504,7 +512,7 @@ Partial Public Class frm_imprimiretiquetas
             If _currentLabel.Pvp_negrita Then
                 e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
             Else
-                e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta_negrita_gr, Brushes.Black, xp, codigobarras)
+                e.Graphics.DrawString("PVP:" & pvp, Font_nombre_etiqueta, Brushes.Black, xp, codigobarras)
             End If
 
         End If
@@ -561,6 +569,13 @@ Partial Public Class frm_imprimiretiquetas
         End If
         If secuenciaCorte.Length > 0 Then
         End If
+        sf.Dispose()
+        Font_nombre_etiqueta.Dispose()
+        Font_nombre_etiqueta_normal.Dispose()
+        Font_nombre_etiqueta_negrita.Dispose()
+        Font_nombre_etiqueta_negrita_gr.Dispose()
+        CodeFont.Dispose()
+        CodeFont_bold.Dispose()
         e.HasMorePages = False
 
     End Sub
