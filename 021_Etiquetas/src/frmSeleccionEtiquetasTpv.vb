@@ -187,6 +187,7 @@ Public Class frmSeleccionEtiquetasTpv
         Dim rutaConexionComun As String = EncodedStrings.ReadEncodedString(496) & Application.StartupPath & EncodedStrings.ReadEncodedString(589)
         Dim conectComun As New OleDbConnection(rutaConexionComun)
         conectComun.Open()
+        Try
         Dim librecon_BD_Comun As New ConexionBD(conectComun)
         Dim reader As OleDbDataReader
         reader = librecon_BD_Comun.ConsultaBD(EncodedStrings.ReadEncodedString(647))
@@ -194,7 +195,9 @@ Public Class frmSeleccionEtiquetasTpv
             disco = reader(EncodedStrings.ReadEncodedString(708))
             procesador = reader(EncodedStrings.ReadEncodedString(719))
         End If
+        Finally
         conectComun.Close()
+        End Try
 
     End Sub
 
