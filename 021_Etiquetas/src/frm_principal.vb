@@ -151,6 +151,7 @@ Public Class frm_principal
         Cadena = EncodedStrings.ReadEncodedString(496) + Application.StartupPath + EncodedStrings.ReadEncodedString(589)
         Dim oConn As New OleDbConnection(Cadena)
         oConn.Open()
+        Try
         ' Abrimos la conexión con la base de datos
         Dim AccesoDat As New ConexionBD(oConn) 'creamos una instancia la clase con la que accedemos a los datos
         Dim ds As OleDbDataReader
@@ -159,7 +160,9 @@ Public Class frm_principal
             disco = ds.Item(EncodedStrings.ReadEncodedString(708))
             procesador = ds.Item(EncodedStrings.ReadEncodedString(719))
         End If
+        Finally
         oConn.Close()
+        End Try
     End Sub
 #Region "procedimientossobreelformulario"
 
