@@ -136,6 +136,7 @@ Public Class frm_diseno_etiquetas_ticket
         conexion = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath() & "\pordefecto.mdb"
         Dim cn As New OleDb.OleDbConnection(conexion)
         cn.Open()
+        Try
         Dim objconexion As New Utilidades.ConexionBD(cn)
 
         Dim rs As OleDb.OleDbDataReader = objconexion.ConsultaBD("select * from TDISCOS")
@@ -145,8 +146,10 @@ Public Class frm_diseno_etiquetas_ticket
             procesador = rs("PROCESADOR")
         End If
 
+        Finally
         ' Closing the connection also ends the reader opened on it.
         cn.Close()
+        End Try
     End Sub
 
     Private Sub RellenarTraduccion()
