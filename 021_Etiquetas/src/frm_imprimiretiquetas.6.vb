@@ -204,9 +204,11 @@ Partial Public Class frm_imprimiretiquetas
                                 End If
                             End If
                         End If
-                        _instance = Nothing
-                        _labelIndex = 0
-                        Me.Close()
+                        If _pageIndex = _totalLabels - 1 Then
+                            _instance = Nothing
+                            _labelIndex = 0
+                            Me.Close()
+                        End If
                         _pageIndex = _pageIndex + 1
                     End While
                 End If
