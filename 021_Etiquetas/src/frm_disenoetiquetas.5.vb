@@ -308,6 +308,10 @@ Partial Public Class frm_disenoetiquetas
             Return _instance
         End Get
     End Property
+    Private Sub ClearInstanceOnClose(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Shown with ShowDialog, a closed form is hidden, not disposed, so the cache is cleared here.
+        _instance = Nothing
+    End Sub
 
     Public Sub lanzarPrincipal()
         ' _initializing stays False while the designer builds the controls and the colorizer is
