@@ -69,9 +69,9 @@ Partial Public Class Listados_Caja
         Linea += "ENTRADAS" & Chr(13)
 
         Dim QA As String = ""
-        ' The loop runs from 0 to numCaracteresImp, so the separator has one dash more than the
-        ' width, for example 41 dashes for 40 characters.
-        For ValorColumna As Integer = 0 To numCaracteresImp
+        ' The loop runs from 0 to numCaracteresImp - 1, so the separator is as wide as the
+        ' ticket, for example 40 dashes for 40 characters.
+        For ValorColumna As Integer = 0 To numCaracteresImp - 1
             QA += "-"
         Next
         Linea += QA & Chr(13)
