@@ -1856,8 +1856,8 @@ Public Class Listados_Caja
         totTicket = totTicket & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        ' Loops from 0 to the width inclusive, so a 29 width gives 30 dashes.
-        For i = 0 To numCaracteresImp
+        ' Loops from 0 to the width - 1, so a 29 width gives 29 dashes.
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         totTicket = totTicket + cadMenos + vbNewLine
@@ -2098,7 +2098,7 @@ Public Class Listados_Caja
         totTicket = totTicket & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         totTicket = totTicket + cadMenos + vbNewLine
@@ -2267,7 +2267,7 @@ Public Class Listados_Caja
         resultado = resultado & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         resultado = resultado + cadMenos + vbNewLine
@@ -2431,7 +2431,7 @@ Public Class Listados_Caja
         resultado = resultado + vbNewLine
         resultado = resultado & "I N G R E S O S" & vbNewLine
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         resultado = resultado + cadMenos + vbNewLine
