@@ -337,7 +337,7 @@ Partial Public Class Listados_Ventas
         a = bdInformes.GrabacionBD("UPDATE INFORMES SET GRUPO5=" & Replace(NumVentas, ",", ".", 1, -1, vbBinaryCompare))
         a = bdInformes.GrabacionBD("UPDATE INFORMES SET GRUPO6=" & Replace(DtoWeb, ",", ".", 1, -1, vbBinaryCompare))
         a = bdInformes.GrabacionBD("UPDATE INFORMES SET GRUPO7=" & Replace(CargosWeb, ",", ".", 1, -1, vbBinaryCompare))
-        a = bdInformes.GrabacionBD("INSERT INTO INFORMES (OBSERVACIONES,DESCLIN,FECHA,FECHAEF) VALUES ('" & Emp_Nombre & "','" & espacio & "', '" & Desde.ToShortDateString & "','" & Hasta.ToShortDateString & "')")
+        a = bdInformes.GrabacionBD("INSERT INTO INFORMES (OBSERVACIONES,DESCLIN,FECHA,FECHAEF) VALUES ('" & Replace(Emp_Nombre, "'", "''") & "','" & espacio & "', '" & Desde.ToShortDateString & "','" & Hasta.ToShortDateString & "')")
         a = bdInformes.GrabacionBD("UPDATE INFORMES SET GRUPO8=" & Replace(-VentasCreditoAbono, ",", ".", 1, -1, vbBinaryCompare))
 
         If migracion Then
