@@ -50,7 +50,7 @@ Partial Public Class Listados_Caja
                     ' Ordering by series and then number lists the documents in numbering order.
                     strConsulta = strConsulta & " order by docventas.serie,docventas.numfac"
                     tr = bd_acc.ConsultaBD_DataTableReader(strConsulta)
-
+                    Dim clientesDeuda As New List(Of Object)
                     While tr.Read
 
                         ' With tax included the gross total is listed and added, otherwise the net
@@ -64,8 +64,9 @@ Partial Public Class Listados_Caja
                         End If
                         Dim deudaAnt As Double = 0
                         ' tiene_deuda fills deudaAnt by reference. The debt is printed as a
-                        ' negative amount and subtracted from the day total.
-                        If Principal.tiene_deuda(bd_acc, tr("cliente"), deudaAnt, False) Then
+                        ' negative amount and subtracted from the day total, once per customer.
+                        If Not clientesDeuda.Contains(tr("cliente")) AndAlso Principal.tiene_deuda(bd_acc, tr("cliente"), deudaAnt, False) Then
+                            clientesDeuda.Add(tr("cliente"))
                             strVentas = strVentas & TextoDetalle(tr("numfac"), "DEUDA", -deudaAnt, numCaracteresImp, False, CierreCiego) & vbCrLf
                             totalDia = totalDia - deudaAnt
                         End If
@@ -138,7 +139,7 @@ Partial Public Class Listados_Caja
         End If
         strConsulta = strConsulta & " order by docventas.serie,docventas.numfac"
         tr = bd.ConsultaBD_DataTableReader(strConsulta)
-
+        Dim clientesDeuda2 As New List(Of Object)
         While tr.Read
 
             If impuestoincluido Then
@@ -149,7 +150,8 @@ Partial Public Class Listados_Caja
                 totalDia = totalDia + tr("totalneto")
             End If
             Dim deudaAnt As Double = 0
-            If Principal.tiene_deuda(bd, tr("cliente"), deudaAnt, False) Then
+            If Not clientesDeuda2.Contains(tr("cliente")) AndAlso Principal.tiene_deuda(bd, tr("cliente"), deudaAnt, False) Then
+                clientesDeuda2.Add(tr("cliente"))
                 strVentas = strVentas & TextoDetalle(tr("numfac"), "DEUDA", -deudaAnt, numCaracteresImp, False, CierreCiego) & vbCrLf
                 totalDia = totalDia - deudaAnt
             End If
