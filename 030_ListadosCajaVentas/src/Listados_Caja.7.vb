@@ -49,8 +49,8 @@ Partial Public Class Listados_Caja
         End While
         ' Here apostrophes in the employee name are removed rather than doubled.
         bdInformes.GrabacionBD("INSERT INTO Lis_Caja_Usuarios (Usuario_NomMaq, Espacio, Desde, Hasta) VALUES " _
-           & "('" & Emp_Nombre.Replace("'", "") & "', '" & espacio & "', #" & Desde.ToShortDateString & "#, #" _
-           & Hasta.ToShortDateString & "#)")
+           & "('" & Emp_Nombre.Replace("'", "") & "', '" & espacio & "', #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, #" _
+           & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
     End Sub
 
     Public Sub CrearListadoAbonos(desde As Date, hasta As Date, tiendaSel As String)
@@ -237,8 +237,8 @@ Partial Public Class Listados_Caja
         If dr.Read Then codAbono = IIf(IsDBNull(dr("NUM_ABONO")), 0, dr("NUM_ABONO"))
 
         sql = "insert into Lis_Caja_Usuarios (Usuario_NomMaq,Espacio,Desde,Hasta,Efectivo,Tarjeta,Vale,NumAbono) values ('" _
-            & Emp_Nombre.Replace("'", "") & "', '" & espacio & "',#" & Desde.ToShortDateString & "#," _
-            & "#" & Hasta.ToShortDateString & "#," _
+            & Emp_Nombre.Replace("'", "") & "', '" & espacio & "',#" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#," _
+            & "#" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#," _
             & Efectivo & "," & Tarjeta & "," & Vale & "," & codAbono & ")"
         bdInformes.GrabacionBD(sql)
     End Sub
