@@ -120,7 +120,7 @@ Partial Public Class Listados_Ventas
         Dim Consultas As Integer
         ' Stamps company, space and date range on every row at once. It must run after all
         ' inserts, or later rows miss these values.
-        Consultas = bdInformes.GrabacionBD("UPDATE TbTmpConsumoBono set Empresa='" & Replace(Emp_Nombre, "'", "''") & "',espacio= '" & Replace(espacio, "'", "''") & "',FechaDesde= #" & Desde.ToShortDateString & "#,FechaHasta= #" & Hasta.ToShortDateString & "#")
+        Consultas = bdInformes.GrabacionBD("UPDATE TbTmpConsumoBono set Empresa='" & Replace(Emp_Nombre, "'", "''") & "',espacio= '" & Replace(espacio, "'", "''") & "',FechaDesde= #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,FechaHasta= #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
 
         If migracion Then
