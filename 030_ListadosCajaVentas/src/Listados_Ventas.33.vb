@@ -265,9 +265,9 @@ Partial Public Class Listados_Ventas
             bdInformes.GrabacionBD("UPDATE ListadosTotales SET Total = " & Replace(totalGeneral, ",", "."))
         End If
 
-        ' The header dates use ToShortDateString, which follows the current culture, not
-        ' formatoFecha.
-        bdInformes.GrabacionBD("insert into ListadosConsulta (Empresa, Listado, Espacio, Desde, Hasta) values('" & Replace(Emp_Nombre, "'", "''") & "', 'VentasTotalesDia', '" & Replace(espacio, "'", "''") & "', #" & Desde.ToShortDateString & "#, #" & Hasta.ToShortDateString & "#)")
+        ' The header dates go month/day/year, the order Access reads between #, whatever the
+        ' culture.
+        bdInformes.GrabacionBD("insert into ListadosConsulta (Empresa, Listado, Espacio, Desde, Hasta) values('" & Replace(Emp_Nombre, "'", "''") & "', 'VentasTotalesDia', '" & Replace(espacio, "'", "''") & "', #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
 
         ' In migration mode the selected shop is also recorded in ParamTpv.
         If migracion Then
