@@ -210,7 +210,7 @@ Partial Public Class Listados_Ventas
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Total_Coste=" & Replace(sumacosteFin, ",", "."))
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Total_Plan=" & Replace(sumaPlan, ",", "."))
             bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Emp='" & Replace(Emp_Nombre, "'", "''") & "', Titulo='" & espacio _
-                & "', Desde=#" & Desde.ToShortDateString() & "#, Hasta=#" & Hasta.ToShortDateString() & "#")
+                & "', Desde=#" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, Hasta=#" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
             bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Total_Arreglos=" & Replace(-sumaarreglos, ",", "."))
         Else
             ' Replace turns the Double into text in the current culture and swaps a decimal comma
@@ -223,7 +223,7 @@ Partial Public Class Listados_Ventas
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET PlanServicio=" & Replace(sumaPlan, ",", "."))
             ' The dates go into the # literals using the short date format of the current culture.
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Emp='" & Replace(Emp_Nombre, "'", "''") & "', Titulo='" & espacio _
-                & "', Desde=#" & Desde.ToShortDateString() & "#, Hasta=#" & Hasta.ToShortDateString() & "#")
+                & "', Desde=#" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, Hasta=#" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
             ' Arreglos are stored negated, so 40 becomes -40.
             bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Devoluciones=" & Replace(-sumaarreglos, ",", "."))
         End If
