@@ -182,14 +182,17 @@ Partial Public Class Listados_Caja
         End If
         Dim conex As New OleDbConnection(ruta)
         conex.Open()
-        Dim bd As New ConexionBD(conex)
-        Dim Leer As DataTableReader
-        Leer = bd.ConsultaBD_DataTableReader("select * from DiscoProcesador")
-        If Leer.Read Then
-            disco = Leer("Disco")
-            procesador = Leer("Procesador")
-        End If
-        conex.Close()
+        Try
+            Dim bd As New ConexionBD(conex)
+            Dim Leer As DataTableReader
+            Leer = bd.ConsultaBD_DataTableReader("select * from DiscoProcesador")
+            If Leer.Read Then
+                disco = Leer("Disco")
+                procesador = Leer("Procesador")
+            End If
+        Finally
+            conex.Close()
+        End Try
     End Sub
     Private Sub MostrarReport(rpt As String, Optional impresora As String = "")
         Dim esperaDisco As New frmEspera(conexion, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad)
