@@ -158,14 +158,17 @@ Partial Public Class Listados_Ventas
         End If
         Dim conexionAux As New OleDb.OleDbConnection(bda)
         conexionAux.Open()
-        Dim bdAux As New ConexionBD(conexionAux)
-        Dim dr As DataTableReader = bdAux.ConsultaBD_DataTableReader("Select * from cdp_items")
-        ' With no row, both values remain empty.
-        If dr.Read Then
-            disco = dr("inic")
-            procesador = dr("result")
-        End If
-        conexionAux.Close()
+        Try
+            Dim bdAux As New ConexionBD(conexionAux)
+            Dim dr As DataTableReader = bdAux.ConsultaBD_DataTableReader("Select * from cdp_items")
+            ' With no row, both values remain empty.
+            If dr.Read Then
+                disco = dr("inic")
+                procesador = dr("result")
+            End If
+        Finally
+            conexionAux.Close()
+        End Try
 
     End Sub
     Sub MostrarReport(ByVal rpt As String, Optional impresora As String = "")
