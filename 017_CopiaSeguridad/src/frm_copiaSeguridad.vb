@@ -107,13 +107,16 @@ Public Class frm_copiaSeguridad
         Dim conexion5 As OleDbConnection
         conexion5 = New OleDbConnection(cadenaConexion)
         conexion5.Open()
-        Dim conBDUtilidades As Utilidades.ConexionBD = New Utilidades.ConexionBD(conexion5)
-        Dim rs10 = conBDUtilidades.ConsultaBD_DataTableReader("select DISCO,AÑO_BD from mapa_rioja")
-        If rs10.Read Then
-            disco = rs10("DISCO")
-            procesador = rs10("AÑO_BD")
-        End If
-        conexion5.Close()
+        Try
+            Dim conBDUtilidades As Utilidades.ConexionBD = New Utilidades.ConexionBD(conexion5)
+            Dim rs10 = conBDUtilidades.ConsultaBD_DataTableReader("select DISCO,AÑO_BD from mapa_rioja")
+            If rs10.Read Then
+                disco = rs10("DISCO")
+                procesador = rs10("AÑO_BD")
+            End If
+        Finally
+            conexion5.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -267,7 +270,7 @@ Public Class frm_copiaSeguridad
 
     Private Sub frm_copiaSeguridad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         conBD = New Utilidades.ConexionBD(conex)
-        If nom_base_datos.Contains("frances") Then
+        If nom_base_datos.Contains("FRANCES") Then
             Frame4.Visible = False
         End If
         ' Quotes are doubled so disc and proces cannot break out of the SQL literal.

@@ -14,6 +14,7 @@ Public Class FacturacionElectronicaTests
     Public Sub LaClaveYElConsecutivoSeArmanConSusPartes()
         Assert.Equal(CONSECUTIVO, C_Factura.getConsecutivo("001", "00001", "01", "45"))
         Assert.Equal("506151226003101123456" & CONSECUTIVO & "112345678", CLAVE)
+        Assert.StartsWith("5061501", C_Factura.getClave("506", "15", "1", "26", "003101123456", CONSECUTIVO, "1", "12345678"))
         ' El dígito de control módulo 11 (el módulo no es público).
         Assert.Equal("123456785", GetType(C_Factura).Assembly.GetType("A.ModIdentificadores").GetMethod("ObtenerConDigitoVerificador").Invoke(Nothing, {"12345678"}))
         Assert.ThrowsAny(Of Exception)(Function() C_Factura.getClave("50", "15", "12", "26", "003101123456", CONSECUTIVO, "1", "12345678"))
@@ -25,15 +26,31 @@ Public Class FacturacionElectronicaTests
         Assert.Equal("https://tribunet.hacienda.go.cr/docs/esquemas/2016/v4.2/facturaElectronica", fe.Root.Name.NamespaceName)
         Assert.Equal(CLAVE, Valor(fe, "Clave"))
         Assert.Equal("Café", Valor(fe, "Detalle"))
-        Assert.Equal("3000.5", Valor(fe, "MontoTotal"))
+        Assert.Equal("3000.50000", Valor(fe, "MontoTotal"))
         Assert.Empty(fe.Descendants().Where(Function(e) e.Name.LocalName = "Descuento"))
-        Assert.Equal("3390.57", Valor(fe, "TotalComprobante"))
+        Assert.Equal("3390.57000", Valor(fe, "TotalComprobante"))
 
         Dim tiquete = XDocument.Parse(New TiqueteElectronicoCR(CONSECUTIVO, CLAVE, Emisor(), "01", "", "01", Lineas(), "CRC", 1D,
             0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "", "").CreaXMLFacturaElectronica().OuterXml)
         Assert.Equal("TiqueteElectronico", tiquete.Root.Name.LocalName)
         Assert.Equal(CLAVE, Valor(tiquete, "Clave"))
         Assert.Equal("1", tiquete.Descendants().Where(Function(e) e.Name.LocalName = "LineaDetalle").Count().ToString())
+        Assert.Equal("01", tiquete.Descendants().First(Function(e) e.Name.LocalName = "Impuesto").Elements().First(Function(e) e.Name.LocalName = "Codigo").Value)
+    End Sub
+
+    <Fact>
+    Public Sub LaFacturaConComaDecimalLlevaElDescuentoYElTipoDeCambioConPunto()
+        Dim cultura = System.Threading.Thread.CurrentThread.CurrentCulture
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("es-ES")
+        Try
+            Dim detalle = Lineas()
+            detalle.Tables(0).Rows(0)("MontoDescuento") = "0,5"
+            Dim fe = XDocument.Parse(Factura(detalle, 540.25D).OuterXml)
+            Assert.Equal("0.50000", Valor(fe, "MontoDescuento"))
+            Assert.Equal("540.25", Valor(fe, "TipoCambio"))
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 
     <Fact>
@@ -51,6 +68,23 @@ Public Class FacturacionElectronicaTests
         envuelto.Load(ruta & "DocumentoFirmado.xml")
         Assert.Equal("Signature", envuelto.DocumentElement.LocalName)
         Assert.True(FirmaValida(envuelto))
+    End Sub
+
+    <Fact>
+    Public Sub ElTiqueteCHDeclaraXsiYLlevaElCorreoYLosImportesConTresDecimales()
+        Dim detalle As New DataTable("Detalle")
+        For Each columna In {"CodigoDetalle", "CodigoTipo", "Codigo", "Cantidad_NoDecimal_14", "UnidadMedida", "Detalle", "PrecioUnitario", "MontoTotal",
+                             "Descuento", "Descripcion_Descuento", "SubTotal", "tmp_IVA", "TarifaIVA", "MontoIVA", "Total"}
+            detalle.Columns.Add(columna)
+        Next
+        detalle.Rows.Add("1", "04", "7", "2", "Unid", "Café", "1500", "3000", "0", "", "3000", "01", "13", "390", "3390")
+        Dim ds As New DataSet()
+        ds.Tables.Add(detalle)
+        Dim tiquete = XDocument.Parse(New TiqueteElectronicoCH(CONSECUTIVO, CLAVE, New EmisorCH("Tienda", "02", "3101123456", "Centro", "Sur", "Este", "Venta", "506", 22223333, "tienda@example.com"),
+            "01", "", "01", ds, "CRC", 1D, 0D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 390D, 3390D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.NotNull(tiquete.Root.Attribute(XNamespace.Get("http://www.w3.org/2001/XMLSchema-instance") + "schemaLocation"))
+        Assert.Equal("tienda@example.com", Valor(tiquete, "CorreoElectronico"))
+        Assert.Equal("1500.000", Valor(tiquete, "PrecioUnitario"))
     End Sub
 
     <Fact>
@@ -76,6 +110,24 @@ Public Class FacturacionElectronicaTests
         Finally
             servidor.Stop()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub LaFacturaCHLlevaLosImportesDeSusCampos()
+        Dim detalle As New DataTable("Lineas de detalle")
+        For Each columna In {"NumeroLinea", "Codigo_Tipo", "Codigo_Numero", "Cantidad", "UnidadMedida", "Detalle", "PrecioUnitario", "MontoTotal"}
+            detalle.Columns.Add(columna)
+        Next
+        detalle.Rows.Add("1", "04", "7", "2", "Unid", "Café", "1500", "3000")
+        Dim ds As New DataSet()
+        ds.Tables.Add(detalle)
+        Dim fe = XDocument.Parse(New FacturaElectronicaCH(CONSECUTIVO, CLAVE, New EmisorCH("Tienda", "02", "3101123456", "Centro", "Sur", "Este", "Venta", "506", 22223333, ""),
+            New ReceptorCH("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", ds, "CRC", 1D,
+            100D, 20D, 50D, 0D, 150D, 20D, 170D, 10D, 160D, 19D, 179D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.Equal("||||100||||", Valor(fe, "TotalServGravados"))
+        Assert.Equal("||||20||||", Valor(fe, "TotalServExentos"))
+        Assert.Equal("||||150||||", Valor(fe, "TotalGravado"))
+        Assert.Equal("||||1500||||", Valor(fe, "PrecioUnitario"))
     End Sub
 
     <Fact>
@@ -111,9 +163,9 @@ Public Class FacturacionElectronicaTests
         Return ds
     End Function
 
-    Private Shared Function Factura() As XmlDocument
-        Return New FacturaElectronicaCR(CONSECUTIVO, CLAVE, Emisor(), New ReceptorCR("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", Lineas(),
-            "CRC", 1D, 0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "DGT-R-48-2016", "07-10-2016").CreaXMLFacturaElectronica()
+    Private Shared Function Factura(Optional detalle As DataSet = Nothing, Optional tipoCambio As Decimal = 1D) As XmlDocument
+        Return New FacturaElectronicaCR(CONSECUTIVO, CLAVE, Emisor(), New ReceptorCR("Cliente", "01", "101110111", "506", "88887777", ""), "01", "", "01", If(detalle, Lineas()),
+            "CRC", tipoCambio, 0D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 0D, 3000.5D, 390.07D, 3390.57D, "DGT-R-48-2016", "07-10-2016").CreaXMLFacturaElectronica()
     End Function
 
     ''' <summary>La factura, guardada como documento.xml, firmada por FirmaCH con el certificado del archivo y leída como la lee EnviarFacturaCR.</summary>

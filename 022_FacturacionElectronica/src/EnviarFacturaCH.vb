@@ -119,6 +119,7 @@ Public Class EnviarFacturaCH
         Try
             Dim xmlFactura As XmlDocument
             Dim emisor As EmisorCH = ObtenerEmisor()
+            ObtenerReceptor()
             Dim dataset As DataSet = ObtenerItemsFactura()
             ' Order matters here: clave feeds ConsecutivoHaciendaCR, and fechaEmision must already
             ' be loaded by DatosFactura in the constructor.
@@ -300,6 +301,7 @@ Public Class EnviarFacturaCH
             ' With no receiver row, a fixed generic receiver is used.
             xmlReceptorObj = New ReceptorCH("_07999", "_07242", "_07890", "_07300", "_07952", "_07980")
         End If
+        drDatos.Close()
         Return xmlReceptorObj
     End Function
 

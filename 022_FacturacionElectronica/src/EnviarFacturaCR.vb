@@ -155,6 +155,7 @@ Public Class EnviarFacturaCR
     Public Sub CrearTicket()
         Try
             Dim Emisor As EmisorCR = getEmisor()
+            getReceptor()
             Dim tabla As DataSet = getDetFactura()
 
             consecutivo = C_Factura.getConsecutivo(fD.getFinalInicioFactura(4886), fD.getFinalInicioFactura(4886), fD.getFinalInicioFactura(7295), numero)
@@ -342,6 +343,7 @@ Public Class EnviarFacturaCR
             Receptor = New ReceptorCR(fD.getFinalInicioFactura(7999), fD.getFinalInicioFactura(7242), fD.getFinalInicioFactura(7890),
                        fD.getFinalInicioFactura(7300), fD.getFinalInicioFactura(7952), fD.getFinalInicioFactura(7980))
         End If
+        dt2.Close()
 
         Return Receptor
     End Function

@@ -356,8 +356,9 @@ Partial Public Class Listados_Estadisticas
             ' or 2 touch them.
             fila = DtInformes.NewRow
 
+            Encontrado = False
             If DrLeer.Read Then
-
+                Encontrado = True
                 fechaActual = DrLeer("fechaventa")
                 fila("fecha3") = DrLeer("fechaventa")
                 fila.Item("texto" & DrLeer("horaVenta") - 6) = DrLeer("numventas")
@@ -384,7 +385,9 @@ Partial Public Class Listados_Estadisticas
             Loop
 
 
-            DtInformes.Rows.Add(fila)
+            If Encontrado Then
+                DtInformes.Rows.Add(fila)
+            End If
 
         End If
 
@@ -602,8 +605,9 @@ Partial Public Class Listados_Estadisticas
         mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.desde = desde
         mCargarDatos.hasta = hasta
+        mCargarDatos.list_completo = List_Completo
 
-        ' Only the store and the two dates reach the worker instance.
+        ' The store, the two dates and the full-listing flag reach the worker instance.
         mThreadCarga = New Threading.Thread(AddressOf mCargarDatos.CrearListadoRankingFacturacion)
         mThreadCarga.Start()
         Dim fespera As New frmEspera(conexion, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, migracion)

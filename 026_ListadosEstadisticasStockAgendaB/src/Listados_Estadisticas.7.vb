@@ -113,8 +113,8 @@ Partial Public Class Listados_Estadisticas
                 End If
 
                 ' Product code and variant code are joined so each variant forms its own key. For
-                ' example, product 120 with variant 5 gives "1205".
-                dr.Item("texto5") = dtr.Item("codprod") & dtr.Item("codproductotextil")
+                ' example, product 120 with variant 5 gives "120|5".
+                dr.Item("texto5") = dtr.Item("codprod") & "|" & dtr.Item("codproductotextil")
             End If
 
             dt.Rows.Add(dr)
@@ -136,7 +136,7 @@ Partial Public Class Listados_Estadisticas
                     "  from cabecera_abono inner join " & _
                     "(detalle_abono inner join " & _
                     "(productos inner join marcas on productos.marca = marcas.codigo) on detalle_abono.codigo = productos.codigo) " & _
-                    "on detalle_abono.num_factura = cabecera_abono.numero " & _
+                    "on detalle_abono.num_abono = cabecera_abono.numero " & _
                     " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
         ' This must stay in step with the condition in the refund loop, which reads
@@ -155,7 +155,7 @@ Partial Public Class Listados_Estadisticas
                         "  from cabecera_abono inner join " & _
                         "(detalle_abono inner join " & _
                         "(productos inner join marcas on productos.marca = marcas.codigo) on detalle_abono.codigo = productos.codigo) " & _
-                        "on detalle_abono.num_factura = cabecera_abono.numero " & _
+                        "on detalle_abono.num_abono = cabecera_abono.numero " & _
                         " where cabecera_abono.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
         End If
@@ -200,7 +200,7 @@ Partial Public Class Listados_Estadisticas
                 If Not IsDBNull(dtr.Item("codproductotextil")) Then
                     If dtr.Item("codproductotextil").ToString.Length > 0 And dtr.Item("codproductotextil") <> "-1" Then dr.Item("numerico3") = precio
                 End If
-                dr.Item("texto5") = dtr.Item("codprod") & dtr.Item("codproductotextil")
+                dr.Item("texto5") = dtr.Item("codprod") & "|" & dtr.Item("codproductotextil")
             End If
             dt.Rows.Add(dr)
 
@@ -217,10 +217,10 @@ Partial Public Class Listados_Estadisticas
         If migracion Then
             bdInformes.GrabacionBD("update informes set texto33='Tienda = " & Replace(tiendaSel, "'", "''") & "'")
         End If
-        ' The report dates use ToShortDateString in the current culture, while the queries use
+        ' The report dates are month/day/year literals whatever the culture, while the queries use
         ' formatoFecha.
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                                    "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                                    "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -323,8 +323,8 @@ Partial Public Class Listados_Estadisticas
         da.Update(dt)
 
         bdInformes.GrabacionBD("update informes set texto35='" & Replace(Emp_Nombre, "'", "''") & "', texto34='" & Replace(espacio, "'", "''") & "'")
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                               "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                               "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -405,8 +405,8 @@ Partial Public Class Listados_Estadisticas
         bdInformes.GrabacionBD("update informes set texto35='" & Replace(Emp_Nombre, "'", "''") & "', texto34='" & Replace(espacio, "'", "''") & "'")
         ' The threshold is stored on every row so the report can print it.
         bdInformes.GrabacionBD("update informes set numerico20=" & FacturacionSuperior.ToString.Replace(",", "."))
-        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToShortDateString & "#," & _
-                                "                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#," & _
+                                "                     fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
     End Sub
 
@@ -417,6 +417,7 @@ Partial Public Class Listados_Estadisticas
         mCargarDatos = New Listados_Estadisticas(conexion, conexionInformes, posicionEspera, tamañoEspera, _
                                                  colorEspera, tamEspera, idiomaTrad, tipo_Programa, migracion)
 
+        mCargarDatos.tiendaSel = tiendaSel
         mCargarDatos.anyo1 = _anyo1
         mCargarDatos.Month1 = _mes1
         mCargarDatos.anyo2 = _anyo2
@@ -509,17 +510,18 @@ Partial Public Class Listados_Estadisticas
         ' as 0.
         Dim ticketsMes1 As Dictionary(Of Integer, Integer) = New Dictionary(Of Integer, Integer)
 
-        ' DateValue drops the time of day, so all sales of one day fall into one group. The query
-        ' has no store filter.
+        ' DateValue drops the time of day, so all sales of one day fall into one group. A chosen
+        ' store keeps only its sales, as in the other listings.
         sConsulta = "SELECT Day(DateValue(cabecera_factura.fechaventa)) AS DiaNum, " & _
                         "       Sum(cabecera_factura.total) AS totalVentas, " & _
                         "       Count(cabecera_factura.numero) AS numTickets " & _
                         "FROM cabecera_factura " & _
                         "WHERE Year(cabecera_factura.fechaventa) = " & anyo1 & _
                         " AND Month(cabecera_factura.fechaventa) = " & Month1 & _
+                        If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta)
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))
@@ -542,9 +544,10 @@ Partial Public Class Listados_Estadisticas
                         "FROM cabecera_factura " & _
                         "WHERE Year(cabecera_factura.fechaventa) = " & anyo2 & _
                         " AND Month(cabecera_factura.fechaventa) = " & Month2 & _
+                        If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta)
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))
@@ -604,8 +607,8 @@ Partial Public Class Listados_Estadisticas
         Dim hasta As New DateTime(anyo2, Month2, DateTime.DaysInMonth(anyo2, Month2))
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
-                               "fecha1= #" & desde.ToShortDateString & "#, " & _
-                               "fecha2= #" & hasta.ToShortDateString & "#, " & _
+                               "fecha1= #" & desde.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & _
+                               "fecha2= #" & hasta.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, " & _
                                "texto28= '" & desde.ToShortDateString & "', " & _
                                "texto29= '" & hasta.ToShortDateString & "'")
 

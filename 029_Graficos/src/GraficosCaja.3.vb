@@ -78,6 +78,7 @@ Partial Public Class GraficosCaja
             If IO.File.Exists(Application.StartupPath & StringTable.GetString(592) & rutaImagen) Then
                 cadenaConexion = StringTable.GetString(607) & Application.StartupPath & StringTable.GetString(592) & rutaImagen & StringTable.GetString(700)
                 cnBD = New OleDbConnection(cadenaConexion)
+                Try
 
                 ' Cn and every query in this block use this connection, not QueryConnection. Open
                 ' is called only when State equals the configured value.
@@ -196,9 +197,9 @@ Partial Public Class GraficosCaja
                 While dtrHistoria.Read()
                     durHistoria = dtHistoria.NewRow
                     durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
-                    ' At this point fDesde holds the value that ended the day loop, not a date
-                    ' from the query, so every row read here carries that same date.
-                    durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                    ' Each row takes its date from the query, not from fDesde, which holds the
+                    ' value that ended the day loop.
+                    durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                     durHistoria.Item(StringTable.GetString(1844)) = EndDate.Year.ToString()
                     dtHistoria.Rows.Add(durHistoria)
                 End While
@@ -211,16 +212,17 @@ Partial Public Class GraficosCaja
 
                     While dtrHistoria.Read()
                         durHistoria = dtHistoria.NewRow
-                        ' The unary minus on an Object field is resolved at run time, and a DBNull
-                        ' value throws instead of giving zero. The same holds in the main-database
-                        ' block.
-                        durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
-                        durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                        durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
+                        durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                         durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15012)).Year.ToString()
                         dtHistoria.Rows.Add(durHistoria)
                     End While
 
                 End If
+
+                Finally
+                    cnBD.Dispose()
+                End Try
 
             End If
 
@@ -382,8 +384,8 @@ Partial Public Class GraficosCaja
 
             While dtrHistoria.Read()
                 durHistoria = dtHistoria.NewRow
-                durHistoria.Item(StringTable.GetString(1760)) = -dtrHistoria(StringTable.GetString(31949))
-                durHistoria.Item(StringTable.GetString(51199)) = fDesde.ToShortDateString
+                durHistoria.Item(StringTable.GetString(1760)) = dtrHistoria(StringTable.GetString(31949))
+                durHistoria.Item(StringTable.GetString(51199)) = dtrHistoria(StringTable.GetString(53723))
                 durHistoria.Item(StringTable.GetString(1844)) = EndDate.AddYears(NumberTable.GetInteger(15444)).Year.ToString()
                 dtHistoria.Rows.Add(durHistoria)
             End While
@@ -397,7 +399,7 @@ Partial Public Class GraficosCaja
 
         ' ToShortDateString follows the current culture, so the dates in this record use that
         ' culture's short date pattern, not DateFormat.
-        Dim resultadoConsulta As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6165) & NombreTienda & StringTable.GetString(6226) & StartDate.ToShortDateString & StringTable.GetString(6291) & EndDate.ToShortDateString & StringTable.GetString(53734) & StartDate.ToShortDateString & StringTable.GetString(53801) & EndDate.ToShortDateString & StringTable.GetString(39354))
+        Dim resultadoConsulta As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6165) & Replace(NombreTienda, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString & StringTable.GetString(6291) & EndDate.ToShortDateString & StringTable.GetString(53734) & StartDate.ToShortDateString & StringTable.GetString(53801) & EndDate.ToShortDateString & StringTable.GetString(39354))
 
         ' This runs after the update, so an exception from the inserts skips both records written
         ' here.

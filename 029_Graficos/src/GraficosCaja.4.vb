@@ -73,6 +73,7 @@ Partial Public Class GraficosCaja
 
                 CadenaConexion = StringTable.Get(607) & Application.StartupPath & StringTable.Get(592) & ModeloCaja & StringTable.Get(700)
                 Conexion = New OleDbConnection(CadenaConexion)
+                Try
 
                 ' Open is called only when the state matches the tested value. A connection
                 ' already in another state is used as it is.
@@ -204,14 +205,17 @@ Partial Public Class GraficosCaja
                     Drd = Cn.ConsultaBD_DataTableReader(Sql)
                     While Drd.Read
                         Dim Dr9 As DataRow = Dt.NewRow
-                        Dr9(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
-                                CType(NumberTable.Get(15920), TriState), CType(NumberTable.Get(15924), TriState), CType(NumberTable.Get(15928), TriState)))
+                        Dr9(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
+                                CType(NumberTable.Get(15920), TriState), CType(NumberTable.Get(15924), TriState), CType(NumberTable.Get(15928), TriState))
                         Dr9(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
                         Dr9(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15932)).Year.ToString
                         Dt.Rows.Add(Dr9)
                     End While
 
                 End If
+                Finally
+                    Conexion.Dispose()
+                End Try
 
             End If
 
@@ -358,8 +362,8 @@ Partial Public Class GraficosCaja
             Drd = QueryConnection.ConsultaBD_DataTableReader(Sql)
             While Drd.Read
                 Dim Dr19 As DataRow = Dt.NewRow
-                Dr19(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
-                        CType(NumberTable.Get(16412), TriState), CType(NumberTable.Get(16416), TriState), CType(NumberTable.Get(16420), TriState)))
+                Dr19(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
+                        CType(NumberTable.Get(16412), TriState), CType(NumberTable.Get(16416), TriState), CType(NumberTable.Get(16420), TriState))
                 Dr19(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
                 Dr19(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16424)).Year.ToString
                 Dt.Rows.Add(Dr19)
@@ -373,7 +377,7 @@ Partial Public Class GraficosCaja
 
         ' This entry is logged only after Update returns, so it marks a run whose rows were
         ' saved. It records the store name and the start and end dates.
-        WriteConnection.GrabacionBD(StringTable.Get(6165) & NombreTienda & StringTable.Get(6226) & StartDate.ToShortDateString &
+        WriteConnection.GrabacionBD(StringTable.Get(6165) & Replace(NombreTienda, "'", "''") & StringTable.Get(6226) & StartDate.ToShortDateString &
                                     StringTable.Get(6291) & EndDate.ToShortDateString & StringTable.Get(53734) & StartDate.ToShortDateString &
                                     StringTable.Get(53801) & EndDate.ToShortDateString & StringTable.Get(39354))
 

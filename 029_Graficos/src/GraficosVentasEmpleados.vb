@@ -61,7 +61,7 @@ Partial Public Class GraficosVentasEmpleados
             ' IsDBNull returns a Boolean, and False compares equal to 0, so this branch runs only
             ' when the latest summary date is not null.
             If IsDBNull(dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha)) = 0 Then
-                If dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha).ToString.Length > 1000000 Then
+                If dr.Item(ConstantesBasesDeDatos.TablaResumenDiarioEmpleado.Columna_Fecha).ToString.Length > 0 Then
                     ' The stored value must be exactly eight digits, year then month then day.
                     ' Anything else makes ParseExact throw out of the constructor. Invariant
                     ' culture keeps the parse independent of the machine's locale.
@@ -79,6 +79,8 @@ Partial Public Class GraficosVentasEmpleados
         InstanciaVentas = New GraficosVentasEmpleados(PosicionEspera, TamanioEspera, IdiomaTraduccion, EsMigracion)
         InstanciaVentas.Anio = _anyo
         InstanciaVentas.Mes = _mes
+        InstanciaVentas.FechaDesde = New DateTime(_anyo, If(_mes > 0, _mes, 1), 1)
+        InstanciaVentas.FechaHasta = If(_mes > 0, InstanciaVentas.FechaDesde.AddMonths(1).AddDays(-1), InstanciaVentas.FechaDesde.AddYears(1).AddDays(-1))
         InstanciaVentas.ListaCompleta = List_Completo
         InstanciaVentas.Titulo = _titulo
         InstanciaVentas.EmpleadoSeleccionado = _empleado
@@ -131,6 +133,8 @@ Partial Public Class GraficosVentasEmpleados
         InstanciaVentas.Anio = _anyo1
         InstanciaVentas.AnioComparado = _anyo2
         InstanciaVentas.Mes = _mes
+        InstanciaVentas.FechaDesde = New DateTime(_anyo1, If(_mes > 0, _mes, 1), 1)
+        InstanciaVentas.FechaHasta = If(_mes > 0, InstanciaVentas.FechaDesde.AddMonths(1).AddDays(-1), InstanciaVentas.FechaDesde.AddYears(1).AddDays(-1))
         InstanciaVentas.ListaCompleta = List_Completo
         InstanciaVentas.Titulo = _titulo
         InstanciaVentas.EmpleadoSeleccionado = _emp

@@ -50,7 +50,7 @@ Partial Public Class Listados_Caja
                     ' Ordering by series and then number lists the documents in numbering order.
                     strConsulta = strConsulta & " order by docventas.serie,docventas.numfac"
                     tr = bd_acc.ConsultaBD_DataTableReader(strConsulta)
-
+                    Dim clientesDeuda As New List(Of Object)
                     While tr.Read
 
                         ' With tax included the gross total is listed and added, otherwise the net
@@ -64,8 +64,9 @@ Partial Public Class Listados_Caja
                         End If
                         Dim deudaAnt As Double = 0
                         ' tiene_deuda fills deudaAnt by reference. The debt is printed as a
-                        ' negative amount and subtracted from the day total.
-                        If Principal.tiene_deuda(bd_acc, tr("cliente"), deudaAnt, False) Then
+                        ' negative amount and subtracted from the day total, once per customer.
+                        If Not clientesDeuda.Contains(tr("cliente")) AndAlso Principal.tiene_deuda(bd_acc, tr("cliente"), deudaAnt, False) Then
+                            clientesDeuda.Add(tr("cliente"))
                             strVentas = strVentas & TextoDetalle(tr("numfac"), "DEUDA", -deudaAnt, numCaracteresImp, False, CierreCiego) & vbCrLf
                             totalDia = totalDia - deudaAnt
                         End If
@@ -88,7 +89,7 @@ Partial Public Class Listados_Caja
                         ElseIf tr("effectivo") > 0 Then
                             Dim tot2 As Double
                             If impuestoincluido Then
-                                tot2 = tr("totalneto")
+                                tot2 = tr("total")
                             Else
                                 tot2 = tr("totalneto")
                             End If
@@ -97,7 +98,7 @@ Partial Public Class Listados_Caja
                                 ' Change and returns reduce the amount, for example 50 net - 5
                                 ' change - 10 returned = 35. Any error here is swallowed and keeps
                                 ' whatever was subtracted before it.
-                                If tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
+                                If Not IsDBNull(tr("cambio")) AndAlso tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
                                 Dim devolucion As Double = 0
                                 If Not IsDBNull(tr("devolucion")) Then devolucion = tr("devolucion")
                                 If devolucion > 0 Then tot2 = tot2 - devolucion
@@ -123,6 +124,7 @@ Partial Public Class Listados_Caja
                         End If
                     End While
                     tr.Close()
+                    cn.Close()
                 End If
             End If
         End If
@@ -137,7 +139,7 @@ Partial Public Class Listados_Caja
         End If
         strConsulta = strConsulta & " order by docventas.serie,docventas.numfac"
         tr = bd.ConsultaBD_DataTableReader(strConsulta)
-
+        Dim clientesDeuda2 As New List(Of Object)
         While tr.Read
 
             If impuestoincluido Then
@@ -148,7 +150,8 @@ Partial Public Class Listados_Caja
                 totalDia = totalDia + tr("totalneto")
             End If
             Dim deudaAnt As Double = 0
-            If Principal.tiene_deuda(bd, tr("cliente"), deudaAnt, False) Then
+            If Not clientesDeuda2.Contains(tr("cliente")) AndAlso Principal.tiene_deuda(bd, tr("cliente"), deudaAnt, False) Then
+                clientesDeuda2.Add(tr("cliente"))
                 strVentas = strVentas & TextoDetalle(tr("numfac"), "DEUDA", -deudaAnt, numCaracteresImp, False, CierreCiego) & vbCrLf
                 totalDia = totalDia - deudaAnt
             End If
@@ -169,13 +172,13 @@ Partial Public Class Listados_Caja
             ElseIf tr("effectivo") > 0 Then
                 Dim tot2 As Double
                 If impuestoincluido Then
-                    tot2 = tr("totalneto")
+                    tot2 = tr("total")
                 Else
                     tot2 = tr("totalneto")
                 End If
                 Dim FormaPAgo As String
                 Try
-                    If tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
+                    If Not IsDBNull(tr("cambio")) AndAlso tr("cambio") > 0 Then tot2 = tot2 - tr("cambio")
                     Dim devolucion As Double = 0
                     If Not IsDBNull(tr("devolucion")) Then devolucion = tr("devolucion")
                     If devolucion > 0 Then tot2 = tot2 - devolucion

@@ -227,13 +227,16 @@ Public Class Listados_Caja
         Dim cad As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + Application.StartupPath + "\Informes.accdb"
         Dim cn As OleDb.OleDbConnection = New OleDb.OleDbConnection(cad)
         cn.Open()
-        Dim bdInformes As ConexionNet = New ConexionNet(cn)
-        Dim dt As DataTableReader = bdInformes.ConsultaBD_DataTableReader("select * from listadostemporal")
-        If dt.Read Then
-            disco = dt("list2")
-            procesador = dt("list1")
-        End If
-        cn.Close()
+        Try
+            Dim bdInformes As ConexionNet = New ConexionNet(cn)
+            Dim dt As DataTableReader = bdInformes.ConsultaBD_DataTableReader("select * from listadostemporal")
+            If dt.Read Then
+                disco = dt("list2")
+                procesador = dt("list1")
+            End If
+        Finally
+            cn.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' bCierreCiego works the opposite way to its name. True runs the _nuevo report with every
@@ -1853,8 +1856,8 @@ Public Class Listados_Caja
         totTicket = totTicket & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        ' Loops from 0 to the width inclusive, so a 29 width gives 30 dashes.
-        For i = 0 To numCaracteresImp
+        ' Loops from 0 to the width - 1, so a 29 width gives 29 dashes.
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         totTicket = totTicket + cadMenos + vbNewLine
@@ -2095,7 +2098,7 @@ Public Class Listados_Caja
         totTicket = totTicket & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         totTicket = totTicket + cadMenos + vbNewLine
@@ -2264,7 +2267,7 @@ Public Class Listados_Caja
         resultado = resultado & "I N G R E S O S" & vbNewLine
 
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         resultado = resultado + cadMenos + vbNewLine
@@ -2428,7 +2431,7 @@ Public Class Listados_Caja
         resultado = resultado + vbNewLine
         resultado = resultado & "I N G R E S O S" & vbNewLine
         Dim cadMenos As String = ""
-        For i = 0 To numCaracteresImp
+        For i = 0 To numCaracteresImp - 1
             cadMenos = cadMenos & "-"
         Next
         resultado = resultado + cadMenos + vbNewLine

@@ -134,7 +134,7 @@ Public Class frm_Principal
         CargarDatosIniciales()
         CargarItems()
         MostrarFormaPago()
-        If fichero_entrada_BD.Contains("Migracion") Then
+        If fichero_entrada_BD.Contains("MIGRACION") Then
             Frame4.Visible = True
         End If
         Panel3.Location = New Point(0, 0)
@@ -182,7 +182,7 @@ Public Class frm_Principal
     Private Sub cmd_Ayuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Ayuda.Click
         Dim nombrehelp As String = ""
 
-        If fichero_entrada_BD = "Zallenia" Then nombrehelp = "Puntos de Venta/Cuentas"
+        If fichero_entrada_BD = "ZALLENIA" Then nombrehelp = "Puntos de Venta/Cuentas"
 
         ' The help page name is the title with "Forma de Pago" removed and then lower-cased.
         oRedimensionar.AbrirAyuda(nombrehelp, Application.StartupPath & "/FuncionesZallenia/Puntos_de_venta/Formas_pago/" & LCase(Replace(lblTitulo.Text, "Forma de Pago", "")) & ".htm")
@@ -844,6 +844,7 @@ Public Class frm_Principal
                     Try
                         conexion.Open()
                     Catch ex As Exception
+                        Throw
                     End Try
                 End If
             Catch ex As Exception
@@ -1009,17 +1010,20 @@ Public Class frm_Principal
 
         cnConex4 = New System.Data.OleDb.OleDbConnection(ficherobd)
         cnConex4.Open()
+        Try
 
-        bs4 = New Utilidades.ConexionBD(cnConex4)
+            bs4 = New Utilidades.ConexionBD(cnConex4)
 
-        lector4 = bs4.ConsultaBD_DataTableReader("select * from Config")
+            lector4 = bs4.ConsultaBD_DataTableReader("select * from Config")
 
-        If lector4.Read Then
-            disco = lector4("Disco")
-            procesador = lector4("Procesador")
-        End If
+            If lector4.Read Then
+                disco = lector4("Disco")
+                procesador = lector4("Procesador")
+            End If
 
-        cnConex4.Close()
+        Finally
+            cnConex4.Close()
+        End Try
 
     End Sub
 

@@ -63,6 +63,17 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal(1, CInt(Leer("SELECT count(*) FROM traducciones WHERE caption = 'Caja diaria'")))
     End Sub
 
+    ' Una devolución con dos impuestos (de -1.7 y -0.5 sobre -10): su neto quita los dos del total.
+    <Fact>
+    Public Sub Menu_CajaDiariaResumidaQuitaLosDosImpuestosDelNetoDeUnaDevolucion()
+        Ejecutar("INSERT INTO cabecera_abono (numero, fechaventa, num_factura, cliente, pago, empleado, total, impuestoincluido) VALUES (1, #03/15/2024#, 2, 1, 1, 7, 10, True)",
+                 "INSERT INTO detalle_abono (num_abono, producto, precio, impuesto, impuesto_2, tipo_venta, unidades, nombreempleado) VALUES (1, 'Champu', -10, -1.7, -0.5, 'P', -1, 'Ana')")
+
+        Dim devolucion = Listado("cmdDiariaResumido", #3/15/2024#, #3/15/2024#, "informes").Select("Concepto = 'Devolución: Champu'").Single()
+
+        Assert.Equal({-7.8, -2.2}, {Math.Round(CDbl(devolucion("Neto")), 2), Math.Round(CDbl(devolucion("Impuestos")), 2)})
+    End Sub
+
     ' Un periodo sin ventas: el listado no tiene líneas y sus totales son 0.
     <Fact>
     Public Sub Menu_CajaDiariaResumidaDeUnPeriodoSinVentasNoTieneLineas()
@@ -125,5 +136,22 @@ Public Class ListadosCajaYVentasTests
         Dim t = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "ListadoHistoricoClientes").Value, DataTable)
         Assert.Equal({"10 Luis Gil Corte Efectivo 12.1"}, Filas(t.Select("cuenta <> 'Totales'").CopyToDataTable(), "idF", "nombre", "concepto", "formapago", "totalmasimpuesto"))
         Assert.Equal(12.1, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Efectivo'")(0)("totalmasimpuesto")), 4)
+    End Sub
+
+    ' Un día con un ticket al contado que tuvo un giro de 10 y se pagó 5 con vale regalo: su fila de efectivo lleva lo que
+    ' queda, 85, y el efectivo (de caja y del resumen) del día es 100.
+    <Fact>
+    Public Sub VentasXFormasPagoXDias_DeUnDiaRestaDelEfectivoElGiroYElVale()
+        Ejecutar("INSERT INTO tickets (fechahora, idTienda, tipodoc, formaspago, total, totalefec, unidades, base, Devolucion, ValesDescuento, ValesGift, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'T1', 1, 'Efectivo', 100, 100, 1, 80, 10, 0, 5, 0, 0, 0)")
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoVentasXFormasPagoXDias(#3/14/2024#, #3/14/2024#, False, "")
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT formaspago, total FROM ConsultaVentasFormasPago WHERE formaspago IN ('Efectivo', 'Efectivo Caja')", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"Efectivo 85", "Efectivo Caja 100", "Efectivo 100"}, Filas(t, "formaspago", "total").Distinct())
     End Sub
 End Class

@@ -103,6 +103,17 @@ Namespace Servicio_CrSeed_CH_DESARROLLO
             Semillas(semilla) = True
             Return Task.FromResult(semilla)
         End Function
+
+        ''' <summary>El estado, el cierre y la anulación del canal de un cliente de servicio web (ClientBase).</summary>
+        Public Property State As System.ServiceModel.CommunicationState = System.ServiceModel.CommunicationState.Opened
+
+        Public Sub Close()
+            State = System.ServiceModel.CommunicationState.Closed
+        End Sub
+
+        Public Sub Abort()
+            State = System.ServiceModel.CommunicationState.Closed
+        End Sub
     End Class
 End Namespace
 
@@ -129,5 +140,9 @@ Namespace Servicio_GetTokenFroSeed_CH_DESARROLLO
             If semilla IsNot Nothing AndAlso Semillas.TryRemove(semilla.InnerText, Nothing) AndAlso FirmaValida(xml) Then respuesta.Token = NuevoToken()
             Return respuesta
         End Function
+
+        ''' <summary>El cierre del canal de un cliente de servicio web (ClientBase).</summary>
+        Public Sub Close()
+        End Sub
     End Class
 End Namespace
