@@ -287,14 +287,6 @@ Partial Public Class Listados_Ventas
             End While
         End While
         '----------------------- Listado completo -----------------------------------
-        ' The listing only adds rows; the summary totals keep the values from the passes above.
-        Dim Guard_Ventas_Articulos As Double = Total_Ventas_Articulos
-        Dim Guard_Ventas_MenosTara As Double = Total_Ventas_MenosTara
-        Dim Guard_Devoluciones_entradas As Double = Devoluciones_entradas
-        Dim Guard_Devoluciones_salidas As Double = Devoluciones_salidas
-        Dim Guard_Garantias As Double = Garantias
-        Dim Guard_Total_A_Pagar As Double = Total_A_Pagar
-        Dim Guard_Paquetes_Remunerados As Double = Paquetes_Remunerados
         If List_Completo = True Then
             consulta = "SELECT Fecha,tipo,id_proveedor,id_articulo,item FROM movimientosTpv WHERE  fecha>=#" & Format(Desde, formatoFecha) & "# AND fecha<=#" & Format(Hasta, formatoFecha) & "#"
 
@@ -318,9 +310,8 @@ Partial Public Class Listados_Ventas
                 TblRes2 = bd.ConsultaBD_DataTableReader(consulta)
 
                 While TblRes2.Read
-                    If TblRes2.Item("item") = 2 And TblRes2.Item("id_concepto") = "6" Then
-                        Paquetes_Remunerados += TblRes2.Item("precio")
-                    Else
+                    ' The summary totals were summed by the passes above: this pass only adds the rows.
+                    If Not (TblRes2.Item("item") = 2 And TblRes2.Item("id_concepto") = "6") Then
                         Dim row1 As DataRow = TablaVentasTemporada.NewRow
 
                         row1("NombreEmpresa") = Emp_Nombre
@@ -353,26 +344,9 @@ Partial Public Class Listados_Ventas
                         Select Case TblRes2.Item("id_concepto")
 
                             Case "6", PagoBono, "2"
-                                If TblRes2.Item("item") <> 2 Then
-                                    If TblRes.Item("tipo") <> 4 Then Total_Ventas_Articulos += TblRes2.Item("precio")
-                                    Total_Ventas_MenosTara += 1 * (TblRes2.Item("cantidad"))
-                                End If
                                 If tipo_Programa.Contains(TEXTIL) Or tipo_Programa.Contains(TPV_TXT) Or tipo_Programa.Contains(CONFITERIA) Or tipo_Programa.Contains(ZAPATERIAS) Then
                                     row1("temporada") = "COSTE"
                                 End If
-                            Case "5"
-                                If TblRes.Item("tipo") <> 4 Then Devoluciones_entradas += TblRes2.Item("precio")
-                                If tipo_Programa.Contains(TEXTIL) Or tipo_Programa.Contains(TPV_TXT) Or tipo_Programa.Contains(CONFITERIA) Or tipo_Programa.Contains(ZAPATERIAS) Then
-                                    Total_A_Pagar = Total_A_Pagar + Principal.obtenerCosteProdxCodigo_textil(bd, TblRes2.Item("item"), IIf(IsDBNull(TblRes2.Item("fecha_hora_Ent")), "0", TblRes2.Item("fecha_hora_Ent"))) * TblRes2.Item("cantidad")
-                                Else
-                                    Total_A_Pagar = Total_A_Pagar + Principal.ObtenerCosteProdXCodigo(bd, TblRes2.Item("item")) * TblRes2.Item("cantidad")
-                                End If
-                            Case "7", "3", "12"
-                                If TblRes.Item("tipo") <> 4 Then Devoluciones_salidas += TblRes2.Item("precio")
-
-                            Case "13"
-                                If TblRes.Item("tipo") <> 4 Then Garantias += TblRes2.Item("precio")
-
                         End Select
                         Select Case TblRes2.Item("id_concepto")
                             Case "5", "7", "6", "2", "12", "14", "13", ALQUILER
@@ -400,13 +374,6 @@ Partial Public Class Listados_Ventas
 
                 End While
             End While
-            Total_Ventas_Articulos = Guard_Ventas_Articulos
-            Total_Ventas_MenosTara = Guard_Ventas_MenosTara
-            Devoluciones_entradas = Guard_Devoluciones_entradas
-            Devoluciones_salidas = Guard_Devoluciones_salidas
-            Garantias = Guard_Garantias
-            Total_A_Pagar = Guard_Total_A_Pagar
-            Paquetes_Remunerados = Guard_Paquetes_Remunerados
         End If
 
 
