@@ -512,6 +512,7 @@ Partial Public Class Listados_Estadisticas
 
         ' DateValue drops the time of day, so all sales of one day fall into one group. A chosen
         ' store keeps only its sales, as in the other listings.
+        Dim parametrosTienda As Utilidades.ClaveValor() = If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {})
         sConsulta = "SELECT Day(DateValue(cabecera_factura.fechaventa)) AS DiaNum, " & _
                         "       Sum(cabecera_factura.total) AS totalVentas, " & _
                         "       Count(cabecera_factura.numero) AS numTickets " & _
@@ -521,7 +522,7 @@ Partial Public Class Listados_Estadisticas
                         If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, parametrosTienda)
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))
@@ -547,7 +548,7 @@ Partial Public Class Listados_Estadisticas
                         If(tiendaSel <> "", " AND cabecera_factura.tienda like @tienda", "") & _
                         " GROUP BY Day(DateValue(cabecera_factura.fechaventa))"
 
-        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, If(tiendaSel <> "", {New Utilidades.ClaveValor With {.clave = "tienda", .valor = "%" & tiendaSel}}, New Utilidades.ClaveValor() {}))
+        dtr = DataConnection.ConsultaBD_DataTableReader(sConsulta, parametrosTienda)
 
         While dtr.Read
             Dim diaMes As Integer = CInt(dtr.Item("DiaNum"))
