@@ -40,6 +40,19 @@ Public Class RecuperarBaseDatosTests
             Invoke(grid, {New DataGridViewCellEventArgs(0, fila)})
     End Sub
 
+    ' Clicks Aceptar, closing the message boxes it opens as the user would.
+    Private Shared Sub AceptarCerrandoAvisos(f As Form1)
+        Dim cerrarAviso As New Timer() With {.Interval = 100}
+        AddHandler cerrarAviso.Tick, Sub()
+                                         For Each abierto As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If abierto IsNot f Then abierto.Close()
+                                         Next
+                                     End Sub
+        cerrarAviso.Start()
+        Control(Of Button)(f, "cmdAceptar").PerformClick()
+        cerrarAviso.Stop()
+    End Sub
+
     <Fact>
     Public Sub Cargar_ListaLasCopiasSinLasDeAviso()
         Dim f = Abrir()
@@ -53,16 +66,7 @@ Public Class RecuperarBaseDatosTests
         Dim f = Abrir()
         ElegirFila(f, "BASEDATOS[01-12-2026].zip")
         Assert.True(Control(Of Panel)(f, "Panel1").Visible)
-        ' The confirmation message box is closed as the user would.
-        Dim cerrarAviso As New Timer() With {.Interval = 100}
-        AddHandler cerrarAviso.Tick, Sub()
-                                         For Each abierto As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                             If abierto IsNot f Then abierto.Close()
-                                         Next
-                                     End Sub
-        cerrarAviso.Start()
-        Control(Of Button)(f, "cmdAceptar").PerformClick()
-        cerrarAviso.Stop()
+        AceptarCerrandoAvisos(f)
         Assert.Equal("copia del día 1", File.ReadAllText(Path.Combine(backups, "BASEDATOS.zip")))
         Assert.Equal("actual", File.ReadAllText(Path.Combine(backupsAdv, "BASEDATOS[Antes de restaurar].zip")))
         Assert.False(f.Visible)
@@ -84,15 +88,7 @@ Public Class RecuperarBaseDatosTests
     Public Sub AceptarUnaCopiaSinCorchete_AvisaYNoTocaLasCopias()
         Dim f = Abrir()
         ElegirFila(f, "BASEDATOS.zip")
-        Dim cerrarAviso As New Timer() With {.Interval = 100}
-        AddHandler cerrarAviso.Tick, Sub()
-                                         For Each abierto As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                             If abierto IsNot f Then abierto.Close()
-                                         Next
-                                     End Sub
-        cerrarAviso.Start()
-        Control(Of Button)(f, "cmdAceptar").PerformClick()
-        cerrarAviso.Stop()
+        AceptarCerrandoAvisos(f)
         Assert.Equal("actual", File.ReadAllText(Path.Combine(backups, "BASEDATOS.zip")))
         Assert.False(Directory.Exists(backupsAdv))
         f.Close()
