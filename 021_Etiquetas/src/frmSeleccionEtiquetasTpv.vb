@@ -188,15 +188,15 @@ Public Class frmSeleccionEtiquetasTpv
         Dim conectComun As New OleDbConnection(rutaConexionComun)
         conectComun.Open()
         Try
-        Dim librecon_BD_Comun As New ConexionBD(conectComun)
-        Dim reader As OleDbDataReader
-        reader = librecon_BD_Comun.ConsultaBD(EncodedStrings.ReadEncodedString(647))
-        If reader.Read = True Then
-            disco = reader(EncodedStrings.ReadEncodedString(708))
-            procesador = reader(EncodedStrings.ReadEncodedString(719))
-        End If
+            Dim librecon_BD_Comun As New ConexionBD(conectComun)
+            Dim reader As OleDbDataReader
+            reader = librecon_BD_Comun.ConsultaBD(EncodedStrings.ReadEncodedString(647))
+            If reader.Read = True Then
+                disco = reader(EncodedStrings.ReadEncodedString(708))
+                procesador = reader(EncodedStrings.ReadEncodedString(719))
+            End If
         Finally
-        conectComun.Close()
+            conectComun.Close()
         End Try
 
     End Sub

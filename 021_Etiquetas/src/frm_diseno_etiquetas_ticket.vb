@@ -137,18 +137,18 @@ Public Class frm_diseno_etiquetas_ticket
         Dim cn As New OleDb.OleDbConnection(conexion)
         cn.Open()
         Try
-        Dim objconexion As New Utilidades.ConexionBD(cn)
+            Dim objconexion As New Utilidades.ConexionBD(cn)
 
-        Dim rs As OleDb.OleDbDataReader = objconexion.ConsultaBD("select * from TDISCOS")
+            Dim rs As OleDb.OleDbDataReader = objconexion.ConsultaBD("select * from TDISCOS")
 
-        If rs.Read() = True Then
-            disco = rs("DISCO")
-            procesador = rs("PROCESADOR")
-        End If
+            If rs.Read() = True Then
+                disco = rs("DISCO")
+                procesador = rs("PROCESADOR")
+            End If
 
         Finally
-        ' Closing the connection also ends the reader opened on it.
-        cn.Close()
+            ' Closing the connection also ends the reader opened on it.
+            cn.Close()
         End Try
     End Sub
 

@@ -152,16 +152,16 @@ Public Class frm_principal
         Dim oConn As New OleDbConnection(Cadena)
         oConn.Open()
         Try
-        ' Abrimos la conexión con la base de datos
-        Dim AccesoDat As New ConexionBD(oConn) 'creamos una instancia la clase con la que accedemos a los datos
-        Dim ds As OleDbDataReader
-        ds = AccesoDat.ConsultaBD(EncodedStrings.ReadEncodedString(647))
-        If ds.Read() Then
-            disco = ds.Item(EncodedStrings.ReadEncodedString(708))
-            procesador = ds.Item(EncodedStrings.ReadEncodedString(719))
-        End If
+            ' Abrimos la conexión con la base de datos
+            Dim AccesoDat As New ConexionBD(oConn) 'creamos una instancia la clase con la que accedemos a los datos
+            Dim ds As OleDbDataReader
+            ds = AccesoDat.ConsultaBD(EncodedStrings.ReadEncodedString(647))
+            If ds.Read() Then
+                disco = ds.Item(EncodedStrings.ReadEncodedString(708))
+                procesador = ds.Item(EncodedStrings.ReadEncodedString(719))
+            End If
         Finally
-        oConn.Close()
+            oConn.Close()
         End Try
     End Sub
 #Region "procedimientossobreelformulario"
