@@ -172,7 +172,7 @@ Partial Public Class Listados_Ventas
                             If tipo_Programa.Contains(Cadenas.Leer(18756)) Or tipo_Programa.Contains(Cadenas.Leer(18777)) Or tipo_Programa.Contains(Cadenas.Leer(18796)) Then nuevaFila(Cadenas.Leer(16289)) = Cadenas.Leer(160369)
                         Case Cadenas.Leer(25785)
                             If dr1(Cadenas.Leer(18578)) <> 4 Then importeProductos += dr2(Cadenas.Leer(18633))
-                            If tipo_Programa.Contains(Cadenas.Leer(18756)) Or tipo_Programa.Contains(Cadenas.Leer(18777)) Or tipo_Programa.Contains(Cadenas.Leer(18796)) Then
+                            If tipo_Programa.Contains(Cadenas.Leer(18756)) Or tipo_Programa.Contains(Cadenas.Leer(18777)) Or tipo_Programa.Contains(Cadenas.Leer(18796)) Or tipo_Programa.Contains(Cadenas.Leer(107379)) Then
                                 costeProductos += Principal.obtenerCosteProdxCodigo_textil(bd, dr2(Cadenas.Leer(25740)), IIf(IsDBNull(dr2(Cadenas.Leer(25788))), Cadenas.Leer(25823), dr2(Cadenas.Leer(25788)))) * dr2(Cadenas.Leer(25664))
                             Else
                                 costeProductos += Principal.ObtenerCosteProdXCodigo(bd, dr2(Cadenas.Leer(25740))) * dr2(Cadenas.Leer(25664))
