@@ -77,9 +77,9 @@ Partial Public Class Listados_Ventas
                     dr("IMPUESTO_LINEA") = dr("IMPORTE_LINEA") - dr("BASE_IMPONIBLE")
                 Else
                     If Dtoporcentaje > 0 Then
-                        dr("IMPORTE_LINEA") = Imp
-                        dr("BASE_IMPONIBLE") = Imp * (dr1("IVA") / 100)
-                        dr("IMPUESTO_LINEA") = dr("IMPORTE_LINEA") - dr("BASE_IMPONIBLE")
+                        dr("BASE_IMPONIBLE") = Imp
+                        dr("IMPUESTO_LINEA") = Imp * (dr1("IVA") / 100)
+                        dr("IMPORTE_LINEA") = dr("BASE_IMPONIBLE") + dr("IMPUESTO_LINEA")
                     Else
                         dr("BASE_IMPONIBLE") = Imp
                         dr("IMPUESTO_LINEA") = dr1("IMPORTE_DEPOSITO")
@@ -130,9 +130,9 @@ Partial Public Class Listados_Ventas
                     dr("IMPUESTO_LINEA") = dr("IMPORTE_LINEA") - dr("BASE_IMPONIBLE")
                 Else
                     If Dtoporcentaje > 0 Then
-                        dr("IMPORTE_LINEA") = Imp
-                        dr("BASE_IMPONIBLE") = Imp * (dr1("IVA") / 100)
-                        dr("IMPUESTO_LINEA") = dr("IMPORTE_LINEA") - dr("BASE_IMPONIBLE")
+                        dr("BASE_IMPONIBLE") = Imp
+                        dr("IMPUESTO_LINEA") = Imp * (dr1("IVA") / 100)
+                        dr("IMPORTE_LINEA") = dr("BASE_IMPONIBLE") + dr("IMPUESTO_LINEA")
                     Else
                         dr("BASE_IMPONIBLE") = Imp
                         dr("IMPUESTO_LINEA") = dr1("IMPORTE_DEPOSITO")
@@ -171,7 +171,8 @@ Partial Public Class Listados_Ventas
                 ' always negative. Other lines follow the sign of the sale. Example with tax
                 ' included: sale -30, deposit 5 gives line -30, base -25, tax -5.
                 Dim iImporte As Double = Math.Abs(dr1("IMPORTE_VENTA"))
-                Dim iDeposito As Double = Math.Abs(dr1("IMPORTE_DEPOSITO"))
+                Dim iDeposito As Double = 0
+                If Not IsDBNull(dr1("IMPORTE_DEPOSITO")) Then iDeposito = Math.Abs(dr1("IMPORTE_DEPOSITO"))
                 If impuestoincluido Then
                     If Ind_Consumo = "N" Then
                         If dr1("IMPORTE_VENTA") > 0 Then
@@ -258,7 +259,8 @@ Partial Public Class Listados_Ventas
         ' Daily count amounts exist per date, so they are read only for a single-day range and
         ' otherwise stay 0.
         If Desde = Hasta Then
-            Sql = "select Sum(IMPORTE) as IMPORTE from Arqueos_Diarios where Fecha= '" & Format(Desde, formatoFecha) & "' and Web='" & TextoSql(tiendaSel) & "'"
+            Sql = "select Sum(IMPORTE) as IMPORTE from Arqueos_Diarios where Fecha= '" & Format(Desde, formatoFecha) & "'"
+            If tiendaSel <> "" Then Sql = Sql & " and Web='" & TextoSql(tiendaSel) & "'"
             dr1 = bd.ConsultaBD_DataTableReader(Sql)
             If dr1.Read Then
                 EntradaCambio = IIf(IsDBNull(dr1("IMPORTE")), 0, dr1("IMPORTE"))
