@@ -27,6 +27,7 @@ Partial Public Class Listados_Ventas
         Dim totalPendiente As Double = 0
         Dim totalRegalos As Double = 0
         Dim totaldeuda As Double = 0
+        Dim clientesDeuda As New System.Collections.Generic.HashSet(Of String)
 
 
         ' This statement runs before anything else, including the TPV listing, and every pass
@@ -187,11 +188,11 @@ Partial Public Class Listados_Ventas
             ' The sales passes do not add to it.
             totalclientes = totalclientes + 1
             Dim deuda As Double = 0
-            ' deuda is read after the call as the amount to show. The check runs once per row
-            ' read, so a customer that comes back on several rows gets a debt row each time. The
+            ' deuda is read after the call as the amount to show. The check runs once per
+            ' customer, so a customer that comes back on several rows gets a single debt row. The
             ' row shows the debt negated while totaldeuda keeps it positive: a debt of 40 gives
             ' −40 in the row and +40 in totaldeuda.
-            If Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
+            If clientesDeuda.Add(dr.Item(Traduccion.traduccion.clientes_Codigo).ToString()) AndAlso Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
                 Dim drSel As DataRow = dtaux.NewRow
                 drSel(Traduccion.traduccion.idF) = dr.Item(Traduccion.traduccion.facturas_Numero)
                 drSel(Traduccion.traduccion.cliente) = dr.Item(Traduccion.traduccion.clientes_Codigo)
@@ -318,7 +319,7 @@ Partial Public Class Listados_Ventas
         While dr.Read
             totalclientes = totalclientes + 1
             Dim deuda As Double = 0
-            If Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
+            If clientesDeuda.Add(dr.Item(Traduccion.traduccion.clientes_Codigo).ToString()) AndAlso Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
                 Dim drSel As DataRow = dtaux.NewRow
                 drSel(Traduccion.traduccion.idF) = dr.Item(Traduccion.traduccion.facturas_Numero)
                 drSel(Traduccion.traduccion.cliente) = dr.Item(Traduccion.traduccion.clientes_Codigo)
@@ -521,10 +522,11 @@ Partial Public Class Listados_Ventas
                     dtaux.Rows.Add(drSel)
                 End While
 
-                ' Each customer row gets one debt row, added after its lines. It is not added to
-                ' totaldeuda, so the debt summary below counts only the two debt passes.
+                ' A customer gets one debt row, added after its lines, unless an earlier pass gave it
+                ' one. It is not added to totaldeuda, so the debt summary below counts only the two
+                ' debt passes.
                 Dim deuda As Double = 0
-                If Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
+                If clientesDeuda.Add(dr.Item(Traduccion.traduccion.clientes_Codigo).ToString()) AndAlso Principal.tiene_deuda(bd, dr.Item(Traduccion.traduccion.clientes_Codigo), deuda, False) Then
                     Dim drSel As DataRow = dtaux.NewRow
                     drSel(Traduccion.traduccion.idF) = dr.Item(Traduccion.traduccion.facturas_Numero)
                     drSel(Traduccion.traduccion.cliente) = dr.Item(Traduccion.traduccion.clientes_Codigo)

@@ -138,6 +138,26 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal(12.1, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Efectivo'")(0)("totalmasimpuesto")), 4)
     End Sub
 
+    ' Un cliente con una deuda de 40 y una factura de dos líneas: su deuda sale una vez, no una por línea.
+    <Fact>
+    Public Sub HistoricoXClientes_CuentaLaDeudaDelClienteUnaVez()
+        Ejecutar("INSERT INTO formasPago (Codigo, descripcion) VALUES (1, 'F')", "INSERT INTO ARTICULOS (IDARTICULO, Tipo_Produ) VALUES (5, 1)",
+                 "INSERT INTO FACTURAS (Numero, Cliente, Tienda, Fecha, Tipo_Factura, FormaPago, Iva, Rec_Eq) VALUES (1, 1, 'T1', #03/14/2024#, 'Factura', 1, 0, 0)",
+                 "INSERT INTO lineasfactura (Factura, codigo, Concepto, Cantidad, Subtotal, Empleado) VALUES (1, 5, 'Corte', 1, 20, 'Ana')",
+                 "INSERT INTO lineasfactura (Factura, codigo, Concepto, Cantidad, Subtotal, Empleado) VALUES (1, 5, 'Tinte', 1, 30, 'Ana')",
+                 "INSERT INTO cabecera_pago (num_factura, importe) VALUES (1, 40)")
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoHistoricoXClientes(#3/14/2024#, #3/15/2024#, False, "", 1, "", "")
+
+        inf.Close()
+        Dim t = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "ListadoHistoricoClientes").Value, DataTable)
+        Assert.Equal({"1 Deuda -40"}, Filas(t.Select("cuenta = 'Deudas'").CopyToDataTable(), "idF", "concepto", "totalmasimpuesto"))
+        Assert.Equal(-40, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Deuda'")(0)("totalmasimpuesto")), 4)
+    End Sub
+
     ' Un día con un ticket al contado que tuvo un giro de 10 y se pagó 5 con vale regalo: su fila de efectivo lleva lo que
     ' queda, 85, y el efectivo (de caja y del resumen) del día es 100.
     <Fact>
