@@ -46,7 +46,7 @@ Partial Public Class Listados_Ventas
                 "GROUP BY  prodImpuestoIncluido, LDV.CodTipoIVA;"
         'filtra por tiendas
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = Replace(sql, "GROUP BY", "and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null) GROUP BY")
         End If
         sql = sql & ""
         ' Dates are written between # delimiters as Jet date literals, so formatoFecha must
@@ -99,7 +99,7 @@ Partial Public Class Listados_Ventas
                 "WHERE LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado & " " &
                 "GROUP BY prodImpuestoIncluido, LDV.CodTipoIVA;"
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = Replace(sql, "GROUP BY", "and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null) GROUP BY")
         End If
         sql = sql & ""
         resultado = bd.ConsultaBD_DataTableReader(sql)
@@ -139,7 +139,7 @@ Partial Public Class Listados_Ventas
                 "WHERE LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado & " AND LDV.prodImpuestoIncluido " &
                 "GROUP BY LDV.CodTipoIVA;"
             If tiendaSel <> "" Then
-                sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+                sql = Replace(sql, "GROUP BY", "and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null) GROUP BY")
             End If
             sql = sql & ""
             ' This pass only takes lines with prodImpuestoIncluido set. Here ImpBaseDGT uses the
@@ -182,7 +182,7 @@ Partial Public Class Listados_Ventas
                 "FROM LDV " &
                 "WHERE LDV.CodTipoIVA=" & campos.ItemIVATipo.cIntracomunitarias & " AND LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL)"
+            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null)"
         End If
         resultado = bd.ConsultaBD_DataTableReader(sql)
         While resultado.Read()
@@ -206,7 +206,7 @@ Partial Public Class Listados_Ventas
                 "FROM LDV " &
                 "WHERE LDV.CodTipoIVA=" & campos.ItemIVATipo.cIntracomunitarias & " AND LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL)"
+            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null)"
         End If
         resultado = bd.ConsultaBD_DataTableReader(sql)
         While resultado.Read()
@@ -229,7 +229,7 @@ Partial Public Class Listados_Ventas
                 "GROUP BY LDV.CodTipoIVA;"
         sql = sql & ""
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = Replace(sql, "GROUP BY", "and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null) GROUP BY")
         End If
         sql = sql & ""
         resultado = bd.ConsultaBD_DataTableReader(sql)
@@ -269,7 +269,7 @@ Partial Public Class Listados_Ventas
                 "FROM LDV " &
                 "WHERE LDV.importe_Descuento<>0 AND LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null);"
         End If
         ' Each discounted line produces its own row, labelled with the product name in brackets.
         ' The discount is negated so it reduces DE_suma2.
@@ -290,7 +290,7 @@ Partial Public Class Listados_Ventas
                 "FROM LDV " &
                 "WHERE LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null);"
         End If
         ' One row per sale line, not grouped. The query already multiplies precio_compra by -1, so
         ' DE_suma2 receives the cost as a negative value with no further sign change.
@@ -310,7 +310,7 @@ Partial Public Class Listados_Ventas
                 "FROM LDV " &
                 "WHERE LDV.selPagoComisionGeneral=1 AND LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado
         If tiendaSel <> "" Then
-            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+            sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null);"
         End If
         ' Commission is Subtotal times PorcentajeRepercutir percent, only over lines marked with
         ' selPagoComisionGeneral=1. For example, 200 at 5 gives 10, which is stored as -10.
@@ -336,7 +336,7 @@ Partial Public Class Listados_Ventas
                     "WHERE LDV.FechaVenta Between #" & Format(desde, formatoFecha) & "# And  #" & Format(hasta, formatoFecha) & "# AND LDV.CodEmpleado=" & codEmpleado & " " &
                     "GROUP BY LDV.CodTipoIVA;"
             If tiendaSel <> "" Then
-                sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda=NULL);"
+                sql = Replace(sql, "GROUP BY", "and (LDV.Nombre_Tienda='" & tiendaSql & "' OR LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null) GROUP BY")
             End If
             sql = sql & ""
             resultado = bd.ConsultaBD_DataTableReader(sql)
