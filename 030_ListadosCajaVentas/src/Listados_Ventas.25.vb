@@ -67,7 +67,7 @@ Partial Public Class Listados_Ventas
 
         strs = "SELECT RESUMEN_CIERRE_Venta.fecha_posterior, LIN_CIE_VENTAS.N_TICKET, LIN_CIE_VENTAS.LIQUIDOFF FROM RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja) WHERE (((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND ((RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "'))"
         End If
         strs &= "))"
 
@@ -91,7 +91,7 @@ Partial Public Class Listados_Ventas
         strs = "SELECT RESUMEN_CIERRE_Venta.fecha_posterior, LIN_CIE_VENTAS.Descuento_Red FROM RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja) WHERE (((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND ((RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
             ' This also drops lines whose DESTINO equals the selected store code.
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.DESTINO)<>'" & tiendaSql & "' AND (Cajas.ModoVentas)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "' AND ModoVentas='" & tiendaSql & "')) AND (LIN_CIE_VENTAS.DESTINO)<>'" & tiendaSql & "'"
         End If
         strs &= "))"
 
@@ -122,7 +122,7 @@ Partial Public Class Listados_Ventas
 
         strs = "SELECT RESUMEN_CIERRE_Venta.fecha_posterior, LIN_CIE_VENTAS.N_TICKET, LIN_CIE_VENTAS.LIQUIDOFF FROM RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja) WHERE (((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND ((RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "'))"
         End If
         strs &= "))"
 
@@ -150,7 +150,7 @@ Partial Public Class Listados_Ventas
             ' date-time from the ticket date and hour.
             strs = "SELECT   Sum((CASE WHEN ISNULL(LIN_CIE_VENTAS.COSTE,0) > 0 THEN LIN_CIE_VENTAS.COSTE ELSE LIN_CIE_VENTAS.CANTIDAD_TOTAL*LIN_CIE_VENTAS.PVP/(1+LIN_CIE_VENTAS.VVACASH/100) END)) AS TotalBaseTarifa,Nombre, LIN_CIE_VENTAS.Cod_Caja FROM LIN_CIE_VENTAS INNER JOIN (AreaVenta, Socios) ON LIN_CIE_VENTAS.CodCliente = Socios.IdSocio WHERE (((LIN_CIE_VENTAS.Cod_Venta) Like 'VENTA%') AND ((CDate([LIN_CIE_VENTAS].[FECHA_TICKET] & "" "" & Format([LIN_CIE_VENTAS].[HORA_TICKET], ""Medium Time""))) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND ((LIN_CIE_VENTAS.IdEmpleado)=" & codEmpleado
             If tiendaSel <> "" Then
-                strs &= " AND (LIN_CIE_VENTAS.Cod_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Codigo_Tienda)='" & tiendaSql & "' AND (Cajas.ModoVentas)='" & tiendaSql & "'"
+                strs &= " AND (LIN_CIE_VENTAS.Cod_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Codigo_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Cod_Caja IN (SELECT Codigo_Caja FROM Cajas WHERE ModoVentas='" & tiendaSql & "'))"
             End If
             ' GROUP BY gives one row per Nombre and Cod_Caja pair.
             strs &= ")) GROUP BY [Nombre], [Cod_Caja];"
@@ -189,7 +189,7 @@ Partial Public Class Listados_Ventas
             'mira si hay traspasos
             strs = "SELECT RESUMEN_CIERRE_Venta.fecha_posterior, LIN_CIE_VENTAS.N_TICKET, LIN_CIE_VENTAS.IdEmpleado, LIN_CIE_VENTAS.Codigo_Tienda, LIN_CIE_VENTAS.Destino,  LIN_CIE_VENTAS.Descripcion,  LIN_CIE_VENTAS.Cantidad_Total*LIN_CIE_VENTAS.PVP as Valor FROM (RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja)) LEFT JOIN ALBARANES ON LIN_CIE_VENTAS.IdAlbaran = ALBARANES.IdLinPedido WHERE (((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND ((LIN_CIE_VENTAS.Destino) Like 'ASC*') AND ((LIN_CIE_VENTAS.IdEmpleado)=" & codEmpleado
             If tiendaSel <> "" Then
-                strs &= " AND (LIN_CIE_VENTAS.Destino)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Codigo_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Cod_Tienda)='" & tiendaSql & "'"
+                strs &= " AND (LIN_CIE_VENTAS.Codigo_Tienda)='" & tiendaSql & "' AND (LIN_CIE_VENTAS.Cod_Tienda)='" & tiendaSql & "'"
             End If
             strs &= "))"
             TReader = bd.ConsultaBD_DataTableReader(strs)
@@ -290,9 +290,9 @@ Partial Public Class Listados_Ventas
 
         Dim es As DataRow
         '---------------------------------cobros
-        strs = "SELECT Sum(LIN_CIE_VENTAS.PVP) AS [Suma] FROM RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja) WHERE ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
+        strs = "SELECT Sum(LIN_CIE_VENTAS.PVP) AS [Suma], Max(RESUMEN_CIERRE_Venta.fecha_posterior) AS Fecha FROM RESUMEN_CIERRE_Venta INNER JOIN LIN_CIE_VENTAS ON (RESUMEN_CIERRE_Venta.ID_CIERRE = LIN_CIE_VENTAS.ID_CIERRE) AND (RESUMEN_CIERRE_Venta.CODIGOCAJA = LIN_CIE_VENTAS.Cod_Caja) WHERE ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "'))"
         End If
         TReader = bd.ConsultaBD_DataTableReader(strs)
         While TReader.Read
@@ -307,9 +307,9 @@ Partial Public Class Listados_Ventas
         End While
 
         '----devoluciones----
-        strs = "SELECT Sum(CIERRE_VENTA.TOTALPVPARTICULO) AS [Suma], Sum(CIERRE_VENTA.UNIDADES) AS CANTIDAD, Sum(CIERRE_VENTA.BASETOTALARTICULO) AS [SUBTOTAL] FROM CIERRE_VENTA INNER JOIN RESUMEN_CIERRE_Venta ON CIERRE_VENTA.ID_CIERRE = RESUMEN_CIERRE_Venta.ID_CIERRE WHERE CIERRE_VENTA.UNIDADES<=0 AND ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
+        strs = "SELECT Sum(CIERRE_VENTA.TOTALPVPARTICULO) AS [Suma], Sum(CIERRE_VENTA.UNIDADES) AS CANTIDAD, Sum(CIERRE_VENTA.BASETOTALARTICULO) AS [SUBTOTAL], Max(RESUMEN_CIERRE_Venta.fecha_posterior) AS Fecha FROM CIERRE_VENTA INNER JOIN RESUMEN_CIERRE_Venta ON CIERRE_VENTA.ID_CIERRE = RESUMEN_CIERRE_Venta.ID_CIERRE WHERE CIERRE_VENTA.UNIDADES<=0 AND ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "'))"
         End If
         TReader = bd.ConsultaBD_DataTableReader(strs)
         Dim ev As DataRow
@@ -329,10 +329,11 @@ Partial Public Class Listados_Ventas
 
         ' No unit filter here, so this sum covers sales and returns together. It is stored
         ' negated.
-        strs = "SELECT Sum(CIERRE_VENTA.TOTALPVPARTICULO) AS [Suma] FROM CIERRE_VENTA INNER JOIN RESUMEN_CIERRE_Venta ON CIERRE_VENTA.ID_CIERRE = RESUMEN_CIERRE_Venta.ID_CIERRE WHERE ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
+        strs = "SELECT Sum(CIERRE_VENTA.TOTALPVPARTICULO) AS [Suma], Max(RESUMEN_CIERRE_Venta.fecha_posterior) AS Fecha, RESUMEN_CIERRE_Venta.CODIGOCAJA AS Cod_Caja, Sum(CIERRE_VENTA.UNIDADES) AS CANTIDAD FROM CIERRE_VENTA INNER JOIN RESUMEN_CIERRE_Venta ON CIERRE_VENTA.ID_CIERRE = RESUMEN_CIERRE_Venta.ID_CIERRE WHERE ((RESUMEN_CIERRE_Venta.fecha_posterior) Between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "#) AND (RESUMEN_CIERRE_Venta.IDEMPLEADO)=" & codEmpleado
         If tiendaSel <> "" Then
-            strs &= " AND (Cajas.Codigo_Tienda)='" & tiendaSql & "'"
+            strs &= " AND (RESUMEN_CIERRE_Venta.CODIGOCAJA IN (SELECT Codigo_Caja FROM Cajas WHERE Codigo_Tienda='" & tiendaSql & "'))"
         End If
+        strs &= " GROUP BY RESUMEN_CIERRE_Venta.CODIGOCAJA"
         TReader = bd.ConsultaBD_DataTableReader(strs)
         Dim ey As DataRow
         While TReader.Read
@@ -343,7 +344,7 @@ Partial Public Class Listados_Ventas
             ey.Item("Descuento") = -TReader.Item("Suma")
             ey.Item("Total") = 0
             ey.Item("SubTotal") = -TReader.Item("Suma")
-            ey.Item("Cantidad") = TReader.Item("UNIDADES")
+            ey.Item("Cantidad") = TReader.Item("CANTIDAD")
             TD_Trabajo.Rows.Add(ey)
         End While
 
