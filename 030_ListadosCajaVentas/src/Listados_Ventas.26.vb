@@ -44,8 +44,8 @@ Partial Public Class Listados_Ventas
             ' codfinanciacion = 0 and differs from the sum of the other payments. coalesce turns
             ' an invoice with no payments into 0 rather than NULL.
             consulta = consulta & " and join_cabfac_lin.codtienda =" & codTiendaSel _
-            & " AND join_cabfac.importetotal = (select coalesce(sum(cobro.importe),0) from cobro where cobro.codtienda=" & codTiendaSel & " and cobro.codcabfac=join_cabfac.codcabfac and cobro.codfinanciacion=0 )" _
-                & " AND join_cabfac.importetotal <> (select coalesce(sum(cobro.importe),0) from cobro where cobro.codtienda=" & codTiendaSel & " and cobro.codcabfac=join_cabfac.codcabfac and cobro.codfinanciacion<>0 )"
+            & " AND join_cabfac_lin.importe = (select coalesce(sum(cobro.importe),0) from cobro where cobro.codtienda=" & codTiendaSel & " and cobro.codcabfac=join_cabfac_lin.codcabfac and cobro.codfinanciacion=0 )" _
+                & " AND join_cabfac_lin.importe <> (select coalesce(sum(cobro.importe),0) from cobro where cobro.codtienda=" & codTiendaSel & " and cobro.codcabfac=join_cabfac_lin.codcabfac and cobro.codfinanciacion<>0 )"
         End If
 
         dr = bd.ConsultaBD_DataTableReader(consulta)
@@ -158,8 +158,8 @@ Partial Public Class Listados_Ventas
         While (dr.Read)
             Dim fila As DataRow = dt.NewRow
 
-            If migracion Then fila("emp_nombre") = "tienda: " & tiendaSel
             fila("emp_Nombre") = Emp_Nombre
+            If migracion Then fila("emp_nombre") = "tienda: " & tiendaSel
             fila("espacio") = espacio
             fila("codCliente") = dr("codFactura") 'codigo de la factura
             fila("codArt") = dr("codPais") 'pais de la factura
