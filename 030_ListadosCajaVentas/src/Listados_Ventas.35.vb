@@ -13,7 +13,7 @@ Partial Public Class Listados_Ventas
     ''' the end.
     ''' </summary>
     Public Sub CrearInformeResumenContable()
-        Dim TipoVentasMINI As Integer = 0
+        Dim TipoVentasMINI As Decimal = 0
 
         ' Removes the summary rows from an earlier run so this run starts from an empty set.
         bdInformes.GrabacionBD("DELETE * FROM EncabFacSinListar WHERE tipoventa='Agrupados para contabilidad'")
@@ -107,6 +107,7 @@ Partial Public Class Listados_Ventas
             nom = Principal.ObtenerNomClienteYNIFxCodigo(bd, lector.Item("Cod_Clientes"), nif)
             Dim row As DataRow = dt.NewRow()
             row.Item("DescripAgrupaciones") = "Sin Recargo de Equivalencia"
+            row.Item("tipoventa") = "Agrupados para contabilidad"
             row.Item("Proveedor") = cliant
             row.Item("Telefono") = tlf
             row.Item("Poblacion") = pob
@@ -160,6 +161,7 @@ Partial Public Class Listados_Ventas
             Dim row1 As DataRow = dt.NewRow()
             ' The group label depends on FacturasPeruChile.
             row1.Item("DescripAgrupaciones") = IIf(FacturasPeruChile, "Con Recargo Equivalencia Peru", "Con Recargo de Equivalencia")
+            row1.Item("tipoventa") = "Agrupados para contabilidad"
             row1.Item("Proveedor") = cliant1
             row1.Item("Telefono") = tlf1
             row1.Item("Poblacion") = pob1
@@ -184,7 +186,7 @@ Partial Public Class Listados_Ventas
         lector.Close()
 
         'Ahora Facturas con Iva Rectificativas 
-        cadenaSQL = $"SELECT Cod_Clientes, Cod_Empresa, N_Factura, Tipo_Venta, Fecha_Venta, cod_forma_pago, Subtotal_Siva, Efec_Devuelto, Subtotal_Civa, iif(Cantidad_Iva is null,0,Cantidad_Iva) cantidad_iva FROM F_Facturas" + _
+        cadenaSQL = $"SELECT Cod_Clientes, Cod_Empresa, N_Factura, Tipo_Venta, Fecha_Venta, cod_forma_pago, Subtotal_Siva, Efec_Devuelto, Subtotal_Civa, iif(Cantidad_Iva is null,0,Cantidad_Iva) cantidad_iva, Null AS DescripAgrupaciones FROM F_Facturas" + _
                                     $" WHERE Tipo_factura='R' AND Fecha_Venta BETWEEN #{Format(Desde, formatoFecha)}# AND #{Format(Hasta, formatoFecha)}#"
         cadenaSQL += " ORDER BY Tipo_Venta Desc, Cod_Clientes"
 
@@ -203,6 +205,7 @@ Partial Public Class Listados_Ventas
 
             Dim row3 As DataRow = dt.NewRow()
             row3.Item("DescripAgrupaciones") = "Facturas Rectificativas y Abonos con IVA"
+            row3.Item("tipoventa") = "Agrupados para contabilidad"
             row3.Item("Proveedor") = cliant3
             row3.Item("Telefono") = tlf3
             row3.Item("Poblacion") = pob3
@@ -268,7 +271,7 @@ Partial Public Class Listados_Ventas
         ' Stamps the company name, the spacing value, the ticket total and the range onto every
         ' summary row. Quotes in the company name are doubled so the name stays inside its SQL
         ' literal.
-        Dim filas_grabadas As Integer = bdInformes.GrabacionBD("UPDATE EncabFacSinListar SET Nom_Empresa = '" & Replace(Emp_Nombre, "'", "''") & "', Espacio = '" & espacio & "', Ventas_Mini = " & CStr(TipoVentasMINI) & ", Desde = '" & Desde.ToString("000                    ") & "', Hasta = '" & Hasta.ToString("000                    ") & "' WHERE tipoventa='Agrupados para contabilidad'")
+        Dim filas_grabadas As Integer = bdInformes.GrabacionBD("UPDATE EncabFacSinListar SET Nom_Empresa = '" & Replace(Emp_Nombre, "'", "''") & "', Espacio = '" & espacio & "', Ventas_Mini = " & Str(TipoVentasMINI) & ", Desde = '" & Desde.ToShortDateString() & "', Hasta = '" & Hasta.ToShortDateString() & "' WHERE tipoventa='Agrupados para contabilidad'")
 
     End Sub
 

@@ -53,6 +53,22 @@ Public Class ListadosCajaVentasTpvTests
         Assert.Equal(1, abonos.Rows.Count)
         Assert.Equal({"Champu", "Efectivo", "-20"}, {abonos.Rows(0)("CODIGO_Articulo"), abonos.Rows(0)("TipoPago"), CStr(abonos.Rows(0)("Precio_CREDITO"))})
     End Sub
+    ' Una factura rectificativa en el periodo y el resumen pedido dos veces: cada factura una vez, la rectificativa con su
+    ' signo, y el periodo en la cabecera.
+    <Fact>
+    Public Sub ResumenContable_DosVecesConUnaRectificativa_ListaCadaFacturaUnaVez()
+        Ejecutar("INSERT INTO F_Facturas (Cod_Clientes, Cod_Empresa, N_Factura, Tipo_Venta, Tipo_factura, Fecha_Venta, cod_forma_pago, Efec_Devuelto, Subtotal_Civa) VALUES (0, 'T1', 8, 'A', 'R', #03/06/2024#, 1, -60.5, -50)")
+        Dim f = Inicio.Programa.AbrirParte("Listados", cn)
+        f.Show()
+
+        Pulsar(f, "cmdResumenContable")
+        Pulsar(f, "cmdResumenContable")
+
+        Dim resumen = Tabla("EncabFacSinListar")
+        Assert.Equal({"Sin Recargo de Equivalencia 100 121", "Facturas Rectificativas y Abonos con IVA -50 -60.5"},
+                     resumen.Rows.Cast(Of DataRow).Select(Function(r) r("DescripAgrupaciones") & " " & CDbl(r("Base_Imponible")).ToString(Globalization.CultureInfo.InvariantCulture) & " " & CDbl(r("Cuota_Iva")).ToString(Globalization.CultureInfo.InvariantCulture)))
+        Assert.All(resumen.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(#3/1/2024#.ToShortDateString, r("Desde")))
+    End Sub
     <Fact>
     Public Sub ResumenContable_TiendaMigrada_PasaPorElListadoDeAntesYListaSusFacturas()
         ' La fecha de migración cae en el periodo: el listado crea antes el de 033, que lee la tienda y el equipo (la fila
