@@ -49,9 +49,9 @@ Partial Public Class Listados_Ventas
         ''
         '' Mostramos el informe con los datos cargados en el dataset
         If formato_tipo = "DETALLES" Then
-            MostrarReport("Lista_Ventas_Uservicio.rpt", "")
-        Else
             MostrarReport("Lista_Ventas_Uservicio_Det.rpt", impTicket)
+        Else
+            MostrarReport("Lista_Ventas_Uservicio.rpt", "")
         End If
     End Sub
 #End Region
