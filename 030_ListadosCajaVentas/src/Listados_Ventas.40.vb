@@ -73,7 +73,7 @@ Partial Public Class Listados_Ventas
         rs2 = bd.ConsultaBD_DataTableReader("select sum(totaltotal) as suma1 FROM Cabecera_Albaranes_Venta_Cliente where  tipo_factura <> 2 and fecha >= #" & Format(Desde, formatoFecha) & "# and fecha <= #" & Format(Hasta, formatoFecha) & "#")
         tcarga = 0
         While rs2.Read
-            tcarga = tcarga + IIf(IsDBNull(rs2("suma1")), 0, CDbl(rs2("suma1"))) + IIf(IsDBNull(rs2("Total_Iva")), 0, CDbl(rs2("Total_Iva")))
+            tcarga = tcarga + IIf(IsDBNull(rs2("suma1")), 0, CDbl(rs2("suma1")))
         End While
         rs2.Close()
         On Error GoTo 0
