@@ -72,7 +72,7 @@ Partial Public Class Listados_Ventas
             dtRow("CodAccion") = "A"
             dtRow("N_S") = dts("Numero_Serie")
             dtRow("Numero_Factura") = dts("Numero_Factura")
-            dtRow("FechaHora") = Format(dts("FechaHora"), "FORMATO_FECHA_HORA")
+            dtRow("FechaHora") = Format(dts("FechaHora"), "dd/MM/yyyy HH:mm")
             dtRow("Usuario") = dts("Usuario")
             dtRow("Columna6") = dts("Campo6")
             dtRow("Columna7") = dts("Campo7")
@@ -95,7 +95,7 @@ Partial Public Class Listados_Ventas
             dtRow("CodAccion") = "D"
             dtRow("N_S") = dts("Numero_Serie")
             dtRow("Numero_Factura") = dts("Numero_Factura")
-            dtRow("FechaHora") = Format(dts("FechaHora"), "FORMATO_FECHA_HORA")
+            dtRow("FechaHora") = Format(dts("FechaHora"), "dd/MM/yyyy HH:mm")
             dtRow("Usuario") = dts("Usuario")
             dtRow("Columna6") = dts("Campo6")
             dtRow("Columna7") = dts("Campo7")
