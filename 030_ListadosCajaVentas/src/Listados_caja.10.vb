@@ -126,7 +126,7 @@ Partial Public Class Listados_Caja
                 ' Commission lines carry Bruto with the sign reversed.
                 rowinformes.Item("Total") = -v("Bruto")
             Else
-                rowinformes.Item("Total") = -v("Bruto") + v("Impuesto")
+                rowinformes.Item("Total") = -(v("Bruto") + v("Impuesto"))
             End If
 
             dtinformes.Rows.Add(rowinformes)
@@ -212,20 +212,20 @@ Partial Public Class Listados_Caja
         If Desde = Hasta Then
             ' Cash is recognised by the payment-method description containing Efectivo, Metalico
             ' or Cash.
-            sql = "Select Sum(vencimTip.Bruto) as TotalBruto from vencimtip LEFT JOIN formasPago ON vencimtip.idPago = formasPago.Codigo where (FormasPago.Descripcion like '%Efectivo%' or FormasPago.Descripcion like '%Metalico%' or FormasPago.Descripcion like '%Cash%') and vencimtip.informeTK=" & Format(Desde, formatoFecha) & " AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
+            sql = "Select Sum(vencimTip.Bruto) as TotalBruto from vencimtip LEFT JOIN formasPago ON vencimtip.idPago = formasPago.Codigo where (FormasPago.Descripcion like '%Efectivo%' or FormasPago.Descripcion like '%Metalico%' or FormasPago.Descripcion like '%Cash%') and vencimtip.informeTK=#" & Format(Desde, formatoFecha) & "# AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
             If tiendaSel <> "" Then sql = sql & " AND vencimTip.Tienda = '" & TextoSql(tiendaSel) & "'"
             v = bd.ConsultaBD_DataTableReader(sql)
             If v.Read Then
                 If Not IsDBNull(v("TotalBruto")) Then TotalEfect = v("TotalBruto")
             End If
-            sql = "Select Sum(vencimTip.Bruto) as TotalBruto from vencimtip LEFT JOIN formasPago ON vencimtip.idPago = formasPago.Codigo where FormasPago.tarjeta = TRUE and vencimtip.informeTK=" & Format(Desde, formatoFecha) & " AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
+            sql = "Select Sum(vencimTip.Bruto) as TotalBruto from vencimtip LEFT JOIN formasPago ON vencimtip.idPago = formasPago.Codigo where FormasPago.tarjeta = TRUE and vencimtip.informeTK=#" & Format(Desde, formatoFecha) & "# AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
             If tiendaSel <> "" Then sql = sql & " AND vencimTip.Tienda = '" & TextoSql(tiendaSel) & "'"
             v = bd.ConsultaBD_DataTableReader(sql)
             If v.Read Then
                 If Not IsDBNull(v("TotalBruto")) Then TotalTarj = v("TotalBruto")
             End If
 
-            sql = "Select Sum(vencimTip.recargotarjeta) as TotalRecargoTarjeta from vencimTip WHERE vencimtip.informeTK=" & Format(Desde, formatoFecha) & " AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
+            sql = "Select Sum(vencimTip.recargotarjeta) as TotalRecargoTarjeta from vencimTip WHERE vencimtip.informeTK=#" & Format(Desde, formatoFecha) & "# AND vencimtip.tipoInforme='" & TerminalListado & "'" & IIf(TerminalListado > -1, " AND vencimtip.Terminal = '" & TerminalListado & "'", "")
             If tiendaSel <> "" Then sql = sql & " AND Tienda = '" & TextoSql(tiendaSel) & "'"
             ' Only the surcharge total is narrowed to the selected closing.
             If numCierre > -1 Then sql = sql & " AND EnCierre = " & numCierre & " AND Terminal='" & TextoSql(Terminal) & "'"
@@ -261,7 +261,7 @@ Partial Public Class Listados_Caja
             If v.Read Then
                 ' Closing-document data is added only when numCierre points to an existing
                 ' listados row. A missing TerminalDoc becomes 0 and a missing series becomes "".
-                Dim numDocTerm As String = v("NumDocTerminal")
+                Dim numDocTerm As String = IIf(IsDBNull(v("NumDocTerminal")), "", v("NumDocTerminal"))
                 Dim TerminalDoc As Double = IIf(IsDBNull(v("TerminalDoc")), 0, v("TerminalDoc"))
                 Dim serieDocTerm As String = IIf(IsDBNull(v("SerieDocTerminal")), "", v("SerieDocTerminal"))
                 bdInformes.GrabacionBD("Update listcaj SET ds_numTicket='" & Replace(TerminalDoc, ",", ".") & "',ds_numCierre='" & TextoSql(numDocTerm) & "',ds_terminalDoc = " & TerminalListado & ",ds_serieDoc='" & TextoSql(serieDocTerm) & "'")
