@@ -270,6 +270,7 @@ Public Class GraficosVentasZonas
                 ' Saves the archived rows now. Update leaves them Unchanged, so the later Update
                 ' on the same table inserts only the rows added after this point.
                 da.Update(dt)
+                conexionAnt.Dispose()
 
             End If
 
