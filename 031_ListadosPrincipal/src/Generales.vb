@@ -50,9 +50,9 @@ Partial Public Class Generales
             Dim listadias As String = ""
             Dim dia_it As Integer
             For i = 0 To rdif_dias
-                ' The day number wraps after 31 regardless of month length. A start on day 30 with
-                ' rdif_dias = 3 gives 30, 31, 1, 2.
-                dia_it = Fecha1.Day + i
+                ' The day number follows the calendar, so each month's length is respected. A start
+                ' on 30 April with rdif_dias = 3 gives 30, 1, 2, 3.
+                dia_it = Fecha1.AddDays(i).Day
                 If dia_it > 31 Then
                     dia_it = Fecha1.Day + (i - 31)
                 End If
