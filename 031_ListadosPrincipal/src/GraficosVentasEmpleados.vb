@@ -213,6 +213,10 @@ Public Class GraficosVentasEmpleados
         Return nombreBD
     End Function
 
+    Private Function FiltroEmpleado() As String
+        Return " and empleados.codigo = " & Val(empleado.codigo)
+    End Function
+
 
     ''' <summary>
     ''' Writes one row per employee per source for anyo1, and for mes1 too when it is &gt; -1.
@@ -333,6 +337,7 @@ Public Class GraficosVentasEmpleados
                 ' This first Update inserts the rows read from the old database. After it they
                 ' count as unchanged, and later Updates leave them alone.
                 dadInformes.Update(dtInformes)
+                coneccion_ant.Close()
 
             End If
         End If
@@ -471,6 +476,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((detalle_factura inner join empleados on detalle_factura.codEmpleado = empleados.codigo) " & _
             "inner join cabecera_factura on detalle_factura.num_factura = cabecera_factura.numero) " & _
             " where year(cabecera_Factura.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_factura.fechaventa) = " & mes1 & _
                 " group by cabecera_factura.fechaventa"
@@ -531,6 +537,7 @@ Public Class GraficosVentasEmpleados
                 "inner join cabecera_factura_anulaciones on detalle_Factura_anulaciones.num_factura = cabecera_factura_anulaciones.numero) " & _
                 " where (cabecera_factura_anulaciones.numero <=0 or cabecera_factura_anulaciones.borrar = -1 ) " & _
                 "  and year(cabecera_factura_anulaciones.fechaventa) = " & anyo1
+            sql = sql & FiltroEmpleado()
             If mes1 > -1 Then
                 sql = sql & " and month(cabecera_factura_anulaciones.fechaventa) = " & mes1 & _
                 " group by cabecera_factura_anulaciones.fechaventa"
@@ -583,6 +590,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((detalle_abono inner join empleados on detalle_abono.codEmpleado = empleados.codigo) " & _
                 "inner join cabecera_abono on detalle_abono.num_abono = cabecera_abono.numero) " & _
                 " where year(cabecera_abono.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_abono.fechaventa) = " & mes1 & _
                 " group by cabecera_abono.fechaventa"
@@ -637,6 +645,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((ventas_compartidas inner join empleados on ventas_compartidas.cod_Empleado = empleados.codigo) " & _
        "       inner join cabecera_factura on ventas_compartidas.num_factura = cabecera_factura.numero) " & _
             " where year(cabecera_Factura.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_factura.fechaventa) = " & mes1
             sql = sql & " group by cabecera_factura.fechaventa"
