@@ -70,6 +70,8 @@ Public Class GraficosVentasXFormaPago
         mCargarDatos.anyo1 = _anyo
         mCargarDatos.anyo2 = _anyo2
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
 
         mCargarDatos.listadoCompleto = List_Completo
         mCargarDatos.titulo = _titulo
@@ -144,9 +146,9 @@ Public Class GraficosVentasXFormaPago
         If Me.mes1 > -1 Then
             sqL = sqL & " and month(cabecera_Factura.fechaventa) = " & Me.mes1
         End If
-        ' Grouping also by efectivo and tarjeta returns one row per distinct pair. A single
+        ' Grouping also by the invoice number returns one row per invoice. A single
         ' payment method can therefore add several rows to the table; they are not merged here.
-        sqL = sqL & " group by formapago.nombre, formapago.codigo, cabecera_factura.efectivo, cabecera_factura.tarjeta"
+        sqL = sqL & " group by formapago.nombre, formapago.codigo, cabecera_factura.efectivo, cabecera_factura.tarjeta, cabecera_factura.numero"
 
         Dr = bd.ConsultaBD_DataTableReader(sqL)
         Dim FilaNueva As DataRow
@@ -159,6 +161,10 @@ Public Class GraficosVentasXFormaPago
 
                 FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                 FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                FilaNueva("texto5") = Me.anyo1
+                If Me.mes1 > -1 Then
+                    FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo1
+                End If
                 temporalTabla.Rows.Add(FilaNueva)
                 FilaNueva = temporalTabla.NewRow
                 FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -190,6 +196,10 @@ Public Class GraficosVentasXFormaPago
                 If Dr.Item("codigo") = 3 Then
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                     FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                    FilaNueva("texto5") = Me.anyo2
+                    If Me.mes1 > -1 Then
+                        FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo2
+                    End If
                     temporalTabla.Rows.Add(FilaNueva)
                     FilaNueva = temporalTabla.NewRow
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -228,7 +238,7 @@ Public Class GraficosVentasXFormaPago
             If Me.mes1 > -1 Then
                 sqL = sqL & " and month(cabecera_factura_anulaciones.fechaventa) = " & Me.mes1
             End If
-            sqL = sqL & " group by formapago.nombre,formapago.codigo, cabecera_factura_anulaciones.efectivo, cabecera_factura_anulaciones.tarjeta"
+            sqL = sqL & " group by formapago.nombre,formapago.codigo, cabecera_factura_anulaciones.efectivo, cabecera_factura_anulaciones.tarjeta, cabecera_factura_anulaciones.numero"
 
             Dr = bd.ConsultaBD_DataTableReader(sqL)
 
@@ -238,6 +248,10 @@ Public Class GraficosVentasXFormaPago
 
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                     FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                    FilaNueva("texto5") = Me.anyo1
+                    If Me.mes1 > -1 Then
+                        FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo1
+                    End If
                     temporalTabla.Rows.Add(FilaNueva)
                     FilaNueva = temporalTabla.NewRow
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -267,6 +281,10 @@ Public Class GraficosVentasXFormaPago
                     If Dr.Item("codigo") = 3 Then
                         FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                         FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                        FilaNueva("texto5") = Me.anyo2
+                        If Me.mes1 > -1 Then
+                            FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo2
+                        End If
                         temporalTabla.Rows.Add(FilaNueva)
                         FilaNueva = temporalTabla.NewRow
                         FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -301,7 +319,7 @@ Public Class GraficosVentasXFormaPago
         If Me.mes1 > -1 Then
             sqL = sqL & " and month(cabecera_abono.fechaventa) = " & Me.mes1
         End If
-        sqL = sqL & " group by formapago.nombre, formapago.codigo, cabecera_abono.efectivo, cabecera_abono.tarjeta"
+        sqL = sqL & " group by formapago.nombre, formapago.codigo, cabecera_abono.efectivo, cabecera_abono.tarjeta, cabecera_abono.numero"
 
         Dr = bd.ConsultaBD_DataTableReader(sqL)
         While Dr.Read
@@ -313,6 +331,10 @@ Public Class GraficosVentasXFormaPago
                 ' makes it a number again, e.g. 12.5 with two decimals gives "12.50", then -12.5.
                 FilaNueva("numerico2") = -FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                 FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                FilaNueva("texto5") = Me.anyo1
+                If Me.mes1 > -1 Then
+                    FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo1
+                End If
                 temporalTabla.Rows.Add(FilaNueva)
                 FilaNueva = temporalTabla.NewRow
                 FilaNueva("numerico2") = -FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -342,6 +364,10 @@ Public Class GraficosVentasXFormaPago
                 If Dr.Item("codigo") = 3 Then
                     FilaNueva("numerico2") = -FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                     FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                    FilaNueva("texto5") = Me.anyo2
+                    If Me.mes1 > -1 Then
+                        FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo2
+                    End If
                     temporalTabla.Rows.Add(FilaNueva)
                     FilaNueva = temporalTabla.NewRow
                     FilaNueva("numerico2") = -FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -383,6 +409,10 @@ Public Class GraficosVentasXFormaPago
             If Dr.Item("codigo") = 3 Then
                 FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                 FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                FilaNueva("texto5") = Me.anyo1
+                If Me.mes1 > -1 Then
+                    FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo1
+                End If
                 temporalTabla.Rows.Add(FilaNueva)
                 FilaNueva = temporalTabla.NewRow
                 FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
@@ -414,6 +444,10 @@ Public Class GraficosVentasXFormaPago
                 If Dr.Item("codigo") = 3 Then
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("efectivo"), Principal.numDecimales)
                     FilaNueva("texto4") = Principal.obtenerNomFormaPagoXCodigo(bd, 1)
+                    FilaNueva("texto5") = Me.anyo2
+                    If Me.mes1 > -1 Then
+                        FilaNueva("texto5") = Principal.ObtenerNombreMesXNumero(Me.mes1) & " " & Me.anyo2
+                    End If
                     temporalTabla.Rows.Add(FilaNueva)
                     FilaNueva = temporalTabla.NewRow
                     FilaNueva("numerico2") = FormatNumber(Dr.Item("tarjeta"), Principal.numDecimales)
