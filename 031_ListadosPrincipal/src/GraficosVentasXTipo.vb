@@ -158,6 +158,7 @@ Public Class GraficosVentasXTipo
         ventas = bd.ConsultaBD_DataTableReader(cadena)
         While ventas.Read
             drv = tabla.NewRow()
+            drv("TEXTO4") = ventas.Item("tipo_venta")
             ' Sums are rounded to the configured number of decimals before being stored.
             drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
             drv("texto5") = anyo1
@@ -174,6 +175,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                 drv("texto5") = anyo2
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2
@@ -197,6 +199,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                 drv("texto5") = anyo1
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo1
@@ -208,6 +211,7 @@ Public Class GraficosVentasXTipo
                 ventas = bd.ConsultaBD_DataTableReader(cadena)
                 While ventas.Read
                     drv = tabla.NewRow()
+                    drv("TEXTO4") = ventas.Item("tipo_venta")
                     drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                     drv("texto5") = anyo2
                     If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2
@@ -228,6 +232,7 @@ Public Class GraficosVentasXTipo
         ventas = bd.ConsultaBD_DataTableReader(cadena)
         While ventas.Read
             drv = tabla.NewRow()
+            drv("TEXTO4") = ventas.Item("tipo_venta")
             ' Credit note totals are stored negated so that they subtract from the invoice and
             ' cancellation amounts for the same period.
             drv("numerico2") = -CDbl(FormatNumber(ventas.Item("totalventas"), Principal.numDecimales))
@@ -241,6 +246,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = -CDbl(FormatNumber(ventas.Item("totalventas"), Principal.numDecimales))
                 drv("texto5") = anyo2
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2
