@@ -157,7 +157,7 @@ Public Class Listados_Caja
         cad = cad.Replace("tipo = 'T'", "tipo = 'L'")
         dt = bd.ConsultaBD_DataTableReader(cad)
         If dt.Read Then
-            impListados = dt("impresora")
+            impListados = IIf(IsDBNull(dt("impresora")), "", dt("impresora"))
         End If
         dt.Close()
 
@@ -215,6 +215,7 @@ Public Class Listados_Caja
                 End If
             End If
         End If
+        EsChilePeru = encontrado
         On Error GoTo 0
     End Function
     ''' <summary>
@@ -290,11 +291,13 @@ Public Class Listados_Caja
         If enviarCierre Then
             If correo.Length > 1 Then
                 ' The company name is bolded before spaces become &nbsp;. Doing it the other way
-                ' round would stop a name containing spaces from matching. String.Replace throws
-                ' when Emp_Nombre is empty, so the email can only be built with a non-empty
-                ' company name. The font wrapper is added after the replacements, so its own space
+                ' round would stop a name containing spaces from matching. An empty Emp_Nombre is
+                ' not bolded, because String.Replace does not accept an empty search value.
+                ' The font wrapper is added after the replacements, so its own space
                 ' is kept.
-                Dim html As String = "<p><font face='Consolas'>" + mCargarDatos.ListadoTextoPlano.Replace(vbNewLine, "<br>").Replace(Emp_Nombre, "<b>" + Emp_Nombre + "</b>").Replace(" ", "&nbsp;") + "</font></p>"
+                Dim texto As String = mCargarDatos.ListadoTextoPlano.Replace(vbNewLine, "<br>")
+                If Emp_Nombre.Length > 0 Then texto = texto.Replace(Emp_Nombre, "<b>" + Emp_Nombre + "</b>")
+                Dim html As String = "<p><font face='Consolas'>" + texto.Replace(" ", "&nbsp;") + "</font></p>"
                 ' The same address is used as sender and recipient. The result of EnviarSendGrid
                 ' is not checked, and the ticket window opens either way.
                 Dim envCorreo As New ServicioCorreos.EnviarCorreo(bd, correo, "Cierre Caja " + Date.Now.ToShortDateString + " " + Date.Now.ToShortTimeString, html, correo, Nothing, "", "Puntual")
@@ -412,6 +415,7 @@ Public Class Listados_Caja
                         gastos = IIf(IsDBNull(dtM("valor")), 0, dtM("valor"))
                     End If
                     dtM.Close()
+                    cn1.Close()
                 End If
             End If
         End If
@@ -618,6 +622,7 @@ Public Class Listados_Caja
                         End While
                         rd.Close()
                     End If  'Fin Chile-Perú
+                    cn1.Close()
                 End If
             End If
         End If
@@ -873,6 +878,7 @@ Public Class Listados_Caja
                         End While
                         rd.Close()
                     End If
+                    cn1.Close()
                 End If
             End If
         End If
@@ -1100,7 +1106,7 @@ Public Class Listados_Caja
                         fPago(nombreFPago) = fPago(nombreFPago) + importeLineaImp
                     End If
                 Else
-                    fPago.Add(nombreFPago, rd("total"))
+                    fPago.Add(nombreFPago, IIf(impincluido, rd("total"), importeLineaImp))
                 End If
             End If
 
@@ -1240,6 +1246,7 @@ Public Class Listados_Caja
                         End While
                         rd.Close()
                     End If  'Fin Chile-Perú
+                    cn1.Close()
                 End If
             End If
         End If
@@ -1440,6 +1447,7 @@ Public Class Listados_Caja
                         End While
                         rd.Close()
                     End If
+                    cn1.Close()
                 End If
             End If
         End If
