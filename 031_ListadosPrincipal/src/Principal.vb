@@ -605,10 +605,12 @@ Public Module Principal
     Public Function ObtenerNomClienteYCodigoxCodigo(bd As UtilidadesNet.ConexionNet, cod As Long, ByRef codigo As String) As String
         ' "Cliente Generico" is returned when the client code does not exist.
         Dim nombre As String = "Cliente Generico"
+        codigo = ""
         Dim sql As String = "Select Nombre,Apellidos from clientes where codigo = " & cod
         Dim tabla As DataTableReader = bd.ConsultaBD_DataTableReader(sql)
         If tabla.Read Then
             nombre = tabla.Item("nombre") & " " & tabla.Item("apellidos")
+            codigo = cod.ToString
 
         End If
         tabla.Close()
