@@ -279,6 +279,34 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"Ticket" & vbTab & "7" & vbTab, "Ticket" & vbTab & "3" & vbTab}, Ticket.Imprimir.Impresos.Skip(tickets))
         Assert.Equal({"Factura" & vbTab & "7", "Abono" & vbTab & "3" & vbTab & "A4"}, Ticket.ImprimirFactura.Impresos.Skip(facturas))
     End Sub
+    ' Con boletas (Chile): la boleta con el impuesto incluido se lista por su total; tras ver los abonos y las boletas y
+    ' volver a las facturas, el 7 se imprime como factura (no como el abono 7) y en A5, el tamaño elegido después del A4.
+    <Fact>
+    Public Sub Menu_ReimpresionTrasAbonosYBoletasImprimeLaFacturaEnElTamanoElegido()
+        Ejecutar("INSERT INTO ConfiguracionRegional (nombre) VALUES ('Chile')", "INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, cliente, pago, total, descuento, recargo, impuesto, impuestoincluido) VALUES (7, #03/05/2024#, 0, 1, 20, 0, 0, 3.5, True)",
+                 "INSERT INTO cabecera_abono (numero, fechaventa, cliente, pago, total, descuento, recargo, impuesto, impuestoincluido) VALUES (7, #03/06/2024#, 0, 1, 10, 0, 0, 1.7, True)",
+                 "INSERT INTO cabecera_boleta (numero, fechaventa, cliente, pago, total, descuento, recargo, impuesto, impuestoincluido) VALUES (4, #03/05/2024#, 0, 1, 10, 0, 0, 1.9, True)")
+        Dim f = Menu()
+        Dim facturas = Ticket.ImprimirFactura.Impresos.Count
+        Dim boletas As List(Of Double) = Nothing
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdReImpresion").PerformClick(),
+             Sub(d)
+                 Ctl(Of RadioButton)(d, "Rb_a4").Checked = True
+                 Ctl(Of RadioButton)(d, "rb_a5").Checked = True
+                 Ctl(Of Button)(d, "Button3").PerformClick()
+                 Ctl(Of Button)(d, "btVerBoletas").PerformClick()
+                 boletas = Ctl(Of DataGridView)(d, "grid_ventas").Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CDbl(r.Cells("total").Value)).ToList()
+                 Ctl(Of Button)(d, "btnVerFacturas").PerformClick()
+                 Ctl(Of TextBox)(d, "txtNumFactura").Text = "7"
+                 Ctl(Of Button)(d, "CmdAceptar").PerformClick()
+                 Ctl(Of Button)(d, "cmd_salir").PerformClick()
+             End Sub)
+
+        Assert.Equal({10.0}, boletas)
+        Assert.Equal({"FacturaA5" & vbTab & "7"}, Ticket.ImprimirFactura.Impresos.Skip(facturas))
+    End Sub
     ''' <summary>Una base con dos días de ventas de marzo (y una de abril), tres clientes y tres productos.</summary>
     Private Sub DosDiasDeVentasYTresClientes()
         Ejecutar("INSERT INTO clientes (Codigo, Nombre, Apellidos, Telefono) VALUES (1, 'Ana', 'Ruiz', '600111222')",

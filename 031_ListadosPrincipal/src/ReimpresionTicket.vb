@@ -156,6 +156,7 @@ Public Class ReimpresionTicket
             " cabecera_boleta.FechaVenta, " &
             " cabecera_boleta.ClienteLlevar, " &
             " Cabecera_boleta.impuesto, " &
+            " Cabecera_boleta.impuestoincluido, " &
             " (cabecera_boleta.Total - cabecera_boleta.descuento + cabecera_boleta.recargo) as Total, " &
             " FormaPago.Nombre as fPago, " &
             " cabecera_boleta.Camarero as Empleado " &
@@ -643,6 +644,9 @@ Public Class ReimpresionTicket
                         End If
                     End If
                 End If
+                If conexion IsNot Principal.con Then
+                    conexion.Close()
+                End If
             Else
                 ' This is reached when the number is in neither the current nor the older
                 ' database.
@@ -653,6 +657,7 @@ Public Class ReimpresionTicket
     End Sub
     Private Function ExisteNumFactura(numeroticket As String, Optional esBoleta As Boolean = False) As Boolean
         Dim resp = False
+        EsBDAnterior = False
         ' This normalises the typed text to a whole number before it is put into the query. For
         ' example, "007" becomes "7" and "12abc" becomes "12". Only digits reach the SQL string.
         numeroticket = CLng(Val(numeroticket)).ToString
@@ -714,6 +719,7 @@ Public Class ReimpresionTicket
                             End If
                         End If
                         dr1.Close()
+                        con1.Close()
 
                     End If
                 End If
@@ -735,6 +741,7 @@ Public Class ReimpresionTicket
 
     Private Sub btnVerFacturas_Click(sender As Object, e As EventArgs) Handles btnVerFacturas.Click
 
+        EsAbono = False
         esBoleta = False
         cargarVentas()
 
@@ -744,6 +751,7 @@ Public Class ReimpresionTicket
     ''' The boleta list also sets the table that ExisteNumFactura checks.
     ''' </summary>
     Private Sub btVerBoletas_Click(sender As Object, e As EventArgs) Handles btVerBoletas.Click
+        EsAbono = False
         esBoleta = True
         cargarVentasBoleta()
     End Sub
@@ -752,18 +760,21 @@ Public Class ReimpresionTicket
     ''' Keeps at most one invoice size selected and ticks checkfactura.
     ''' </summary>
     Private Sub Rb_a4_CheckedChanged(sender As Object, e As EventArgs) Handles Rb_a4.CheckedChanged
+        If Not Rb_a4.Checked Then Return
         checkfactura.Checked = True
         rb_10.Checked = False
         rb_a5.Checked = False
     End Sub
 
     Private Sub rb_a5_CheckedChanged(sender As Object, e As EventArgs) Handles rb_a5.CheckedChanged
+        If Not rb_a5.Checked Then Return
         checkfactura.Checked = True
         rb_10.Checked = False
         Rb_a4.Checked = False
     End Sub
 
     Private Sub rb_10_CheckedChanged(sender As Object, e As EventArgs) Handles rb_10.CheckedChanged
+        If Not rb_10.Checked Then Return
         checkfactura.Checked = True
         Rb_a4.Checked = False
         rb_a5.Checked = False
@@ -779,6 +790,7 @@ Public Class ReimpresionTicket
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Button2.BackColor = Principal.col.ObtenerColor_Foco
         Button3.BackColor = Principal.col.ObtenercolorFondoBoton
+        EsAbono = False
         esBoleta = False
         cargarVentas()
     End Sub
