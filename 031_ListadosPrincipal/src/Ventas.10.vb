@@ -82,11 +82,12 @@ Partial Public Class Ventas
 
         ' The inner menu loop advances this same reader, so each pass here resumes wherever that
         ' loop stopped.
-        While dtrVentas.Read
+        While fin OrElse dtrVentas.Read
 
             ' A row reaches dtInf only through Rows.Add, so a row created here for a line whose
             ' orden is not 0 is dropped.
             drInf = dtInf.NewRow
+            fin = False
 
             '''ROW PADRE '''
             If dtrVentas.Item("orden") = 0 Then
@@ -172,10 +173,10 @@ Partial Public Class Ventas
                     codigoProducto = dtrVentas.Item("codigo")
 
                     ''''''''''''''''''TRATAMIENTO HIJOS MENÚ''''''''''''''''''''
-                    If dtrVentas.Read = True Then
+                    If fin = False Then
                         fin = False
                         ' The loop ends at the first line whose orden is not above 0.
-                        While fin = False And dtrVentas.Read = True
+                        While fin = False AndAlso dtrVentas.Read = True
 
                             If dtrVentas.Item("orden") > 0 Then
 
@@ -330,9 +331,10 @@ Partial Public Class Ventas
         dtrVentas = bd.ConsultaBD_DataTableReader(strSql)
 
 
-        While dtrVentas.Read
+        While fin OrElse dtrVentas.Read
 
             drInf = dtInf.NewRow
+            fin = False
 
             '''ROW PADRE '''
             If dtrVentas.Item("orden") = 0 Then
@@ -393,7 +395,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico11") = 0
 
                     If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("Numerico2") = dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo") + dtrVentas.Item("detImpuesto")
+                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
                     Else
                         drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
                     End If
@@ -404,9 +406,9 @@ Partial Public Class Ventas
                     codigoProducto = dtrVentas.Item("codigo")
 
                     ''''''''''''''''''TRATAMIENTO HIJOS MENÚ''''''''''''''''''''
-                    If dtrVentas.Read = True Then
+                    If fin = False Then
                         fin = False
-                        While fin = False And dtrVentas.Read = True
+                        While fin = False AndAlso dtrVentas.Read = True
 
                             If dtrVentas.Item("orden") > 0 Then
 
@@ -557,9 +559,10 @@ Partial Public Class Ventas
         dtrVentas = bd.ConsultaBD_DataTableReader(strSql)
 
 
-        While dtrVentas.Read
+        While fin OrElse dtrVentas.Read
 
             drInf = dtInf.NewRow
+            fin = False
 
             '''ROW PADRE '''
             If dtrVentas.Item("orden") = 0 Then
@@ -619,7 +622,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico11") = dtrVentas.Item("pPrecio")
 
                     If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("Numerico2") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo") + dtrVentas.Item("detImpuesto")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
+                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
                     Else
                         drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
                     End If
@@ -630,9 +633,9 @@ Partial Public Class Ventas
                     codigoProducto = dtrVentas.Item("codigo")
 
                     ''''''''''''''''''TRATAMIENTO HIJOS MENÚ''''''''''''''''''''
-                    If dtrVentas.Read = True Then
+                    If fin = False Then
                         fin = False
-                        While fin = False And dtrVentas.Read = True
+                        While fin = False AndAlso dtrVentas.Read = True
 
                             If dtrVentas.Item("orden") > 0 Then
 
@@ -750,7 +753,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico11") = dtrVentas.Item("pPrecio")
 
                     If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("Numerico2") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo") + dtrVentas.Item("detImpuesto")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
+                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
                     Else
                         drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
                     End If
@@ -783,9 +786,10 @@ Partial Public Class Ventas
         ' below.
         dtrVentas = bd.ConsultaBD_DataTableReader(strSql)
 
-        While dtrVentas.Read
+        While fin OrElse dtrVentas.Read
 
             drInf = dtInf.NewRow
+            fin = False
 
             '''ROW PADRE '''
             If dtrVentas.Item("orden") = 0 Then
@@ -846,7 +850,7 @@ Partial Public Class Ventas
 
 
                     If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("Numerico2") = dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo") + dtrVentas.Item("detImpuesto")
+                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (0 * dtrVentas.Item("unidades"))
                     Else
                         drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (0 * dtrVentas.Item("unidades"))
                     End If
@@ -857,9 +861,9 @@ Partial Public Class Ventas
                     codigoProducto = dtrVentas.Item("codigo")
 
                     ''''''''''''''''''TRATAMIENTO HIJOS MENÚ''''''''''''''''''''
-                    If dtrVentas.Read = True Then
+                    If fin = False Then
                         fin = False
-                        While fin = False And dtrVentas.Read = True
+                        While fin = False AndAlso dtrVentas.Read = True
 
                             If dtrVentas.Item("orden") > 0 Then
 
@@ -977,7 +981,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico11") = 0
 
                     If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("Numerico2") = dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo") + dtrVentas.Item("detImpuesto")
+                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
                     Else
                         drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
                     End If
@@ -1014,9 +1018,10 @@ Partial Public Class Ventas
         ' query.
         dtrVentas = bd.ConsultaBD_DataTableReader(strSql)
 
-        While dtrVentas.Read
+        While fin OrElse dtrVentas.Read
 
             drInf = dtInf.NewRow
+            fin = False
 
             '''ROW PADRE '''
             If dtrVentas.Item("orden") = 0 Then
@@ -1104,9 +1109,9 @@ Partial Public Class Ventas
                     codigoProducto = dtrVentas.Item("codigo")
 
                     ''''''''''''''''''TRATAMIENTO HIJOS MENÚ''''''''''''''''''''
-                    If dtrVentas.Read = True Then
+                    If fin = False Then
                         fin = False
-                        While fin = False And dtrVentas.Read = True
+                        While fin = False AndAlso dtrVentas.Read = True
 
                             If dtrVentas.Item("orden") > 0 Then
 
