@@ -43,7 +43,7 @@ Partial Public Class Ventas
         ' whatever had been summed so far, and the report goes on.
         On Error Resume Next
         totX = bd.ConsultaBD_DataTableReader("Select * from gastos where fecha between #" + Format$(desde, formatoFecha) + "# and #" + Format$(hasta, formatoFecha) + "#")
-        While totX.Read
+        While leerSinError(totX)
             ' Both amount columns are added, and a null counts as 0. Example: importe 10 and
             ' importe_Decimal null give 10.
             totGasto = totGasto + CDbl(IIf(IsDBNull(totX("importe")), 0, totX("importe"))) + CDbl(IIf(IsDBNull(totX("importe_Decimal")), 0, totX("importe_Decimal")))
@@ -54,7 +54,7 @@ Partial Public Class Ventas
         totRetirada = 0
         On Error Resume Next
         totCajaIni = bd.ConsultaBD_DataTableReader("Select * from retiradas where fecha between #" + Format$(desde, formatoFecha) + "# and #" + Format$(hasta, formatoFecha) + "#")
-        While totCajaIni.Read
+        While leerSinError(totCajaIni)
             totRetirada = totRetirada + CDbl(IIf(IsDBNull(totCajaIni.Item("importe")), 0, totCajaIni.Item("importe")))
         End While
         totCajaIni.Close()
@@ -65,7 +65,7 @@ Partial Public Class Ventas
         ' Opening cash is only summed for a single-day report. Any longer range leaves it at 0.
         If (desde = hasta) Then
             totCajaIni = bd.ConsultaBD_DataTableReader("Select * from cierre_caja where fecha between #" + Format$(desde, formatoFecha) + "# and #" + Format$(hasta, formatoFecha) + "#")
-            While totCajaIni.Read
+            While leerSinError(totCajaIni)
                 totCajaInicial = totCajaInicial + CDbl(IIf(IsDBNull(totCajaIni.Item("CajaInicialSiguienteDia")), 0, totCajaIni.Item("CajaInicialSiguienteDia")))
             End While
             totCajaIni.Close()
@@ -122,9 +122,9 @@ Partial Public Class Ventas
             ' If any field is null, the assignment fails and Numerico2 is left unset instead of
             ' stopping the report.
             mRow("Numerico2") = registroG("total") + registroG("recargo") - registroG("descuento") - registroG("impuesto")
-            On Error GoTo 0
             mRow("Numerico4") = registroG("descuento")
             mRow("numerico1") = registroG("total") + registroG("recargo") - registroG("descuento")
+            On Error GoTo 0
             mRow("Numerico3") = registroG("recargo")
             mRow("numerico5") = 0
             If Not IsDBNull(registroG("propina")) Then
@@ -149,23 +149,23 @@ Partial Public Class Ventas
                                 "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'")
         ' Both branches must write the same columns, or one language loses a heading.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & Principal.traducirTexto(bd, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & Principal.traducirTexto(bd, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & Principal.traducirTexto(bd, "Propina") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & Principal.traducirTexto(bd, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & Principal.traducirTexto(bd, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & Principal.traducirTexto(bd, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & Principal.traducirTexto(bd, "Total Gastos") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & Principal.traducirTexto(bd, "C. Inicial") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & Principal.traducirTexto(bd, "Total Retiradas") & "'")
-            bdInformes.GrabacionBD("update informes set texto20='" & Principal.traducirTexto(bd, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Principal.traducirTexto(bd, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & Principal.traducirTexto(bd, "recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & Principal.traducirTexto(bd, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & Principal.traducirTexto(bd, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Ventas Generales por Dia") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(Principal.traducirTexto(bd, "Propina"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(Principal.traducirTexto(bd, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(Principal.traducirTexto(bd, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(Principal.traducirTexto(bd, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(Principal.traducirTexto(bd, "C. Inicial"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(Principal.traducirTexto(bd, "Total Retiradas"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto20='" & Replace(Principal.traducirTexto(bd, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(Principal.traducirTexto(bd, "recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(Principal.traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Ventas Generales por Dia"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
@@ -187,6 +187,14 @@ Partial Public Class Ventas
         End If
 
     End Sub
+
+    Private Function leerSinError(lector As DataTableReader) As Boolean
+        Try
+            Return lector IsNot Nothing AndAlso lector.Read()
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Copies the settings into a separate Ventas, runs the parameterless overload on a background
@@ -315,6 +323,7 @@ Partial Public Class Ventas
 
         cmd = New OleDbCommand(SqlString, connInformes)
         cmd.ExecuteNonQuery()
+        cmd.Dispose()
 
     End Sub
 
