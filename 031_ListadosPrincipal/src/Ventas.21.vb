@@ -342,7 +342,7 @@ Partial Public Class Ventas
             ' This relies on the query's order by fechaventa. Each new date adds the finished row
             ' and starts another, so there is one row per date.
             If fecha = dr("fechaventa") Then
-                row("texto" & HoraVenta - 6) = dr("numventas")
+                row("texto" & HoraVenta - 6) = Val(row("texto" & HoraVenta - 6).ToString) + dr("numventas")
                 row("numerico1") = row("numerico1") + dr("totalimporte")
                 row("numerico2") = 1
             Else
@@ -415,7 +415,7 @@ Partial Public Class Ventas
                     HoraVenta = 27
             End Select
             If fecha = dr("fechaventa") Then
-                row("texto" & HoraVenta - 6) = dr("numventas")
+                row("texto" & HoraVenta - 6) = Val(row("texto" & HoraVenta - 6).ToString) + dr("numventas")
                 row("numerico1") = row("numerico1") + dr("totalimporte")
                 row("numerico2") = 2
             Else
@@ -526,18 +526,18 @@ Partial Public Class Ventas
         ' date. The condition text numerico2=1 targets invoice rows. Zero or negative totals are
         ' skipped.
         If totalAbono > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbono & "|", "", False, "numerico2=1", False, "", "", "", -1)
+            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbono.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=1", False, "", "", "", -1)
         End If
         If totalAbonoPERU > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbonoPERU & "|", "", False, "numerico2=2", False, "", "", "", -1)
+            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbonoPERU.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=2", False, "", "", "", -1)
         End If
         ' Totals from the MV query are added to the rows, while the DV totals above are
         ' subtracted.
         If totalMObra > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObra & "|", "", False, "numerico2=1", False, "", "", "", -1)
+            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObra.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=1", False, "", "", "", -1)
         End If
         If totalMObraPERU > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObraPERU & "|", "", False, "numerico2=2", False, "", "", "", -1)
+            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObraPERU.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=2", False, "", "", "", -1)
         End If
 
 
