@@ -58,12 +58,12 @@ Partial Public Class Listados_Ventas
             If RsConsulta("TiendaVenta") = "1" Then filasRes("Nombre_Articulo") = "Recreativos - " & RsConsulta("Nombre_Linea_Ventas")
 
             filasRes("cantidad") = RsConsulta("Cantidad_Linea_Ventas")
-            ' CInt rounds each part to a whole number before adding, so a base of 10.40 and a tax
-            ' of 2.18 give 10 + 2 = 12.
+            ' CDec keeps the cents of each part before adding, so a base of 10.40 and a tax
+            ' of 2.18 give 12.58.
             If impuestoincluido Then
                 filasRes("importe") = RsConsulta("Base_Imponible_Linea_Ventas")
             Else
-                filasRes("importe") = CInt(RsConsulta("Base_Imponible_Linea_Ventas")) + CInt(RsConsulta("Cuota_Iva_Linea_Ventas"))
+                filasRes("importe") = CDec(RsConsulta("Base_Imponible_Linea_Ventas")) + CDec(RsConsulta("Cuota_Iva_Linea_Ventas"))
             End If
             TbResultado.Rows.Add(filasRes)
 
@@ -161,7 +161,7 @@ Partial Public Class Listados_Ventas
         ' Voucher sales are matched to lines through Cod_BonoAcumulado and limited to this
         ' employee and the date range.
         SQL = "Select * from Tbvendedores_bonos inner join TbLineasVentas on Bono_Venta_Bono = Cod_BonoAcumulado where Fecha_Venta_Linea_Ventas between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "# and Cod_Empleado_Venta_Bono = " & codEmpleado
-        If tiendaSel <> "" Then SQL = SQL & " and TbLineasVentas.Tienda_Venta= '" & Replace(tiendaSel, "'", "''") & "' and Tienda_Venta_Linea_Ventas= '" & Replace(tiendaSel, "'", "''") & "' and Tbvendedores_bonos.Tienda_Venta_Bono= '" & Replace(tiendaSel, "'", "''") & "'"
+        If tiendaSel <> "" Then SQL = SQL & " and Tienda_Venta_Linea_Ventas= '" & Replace(tiendaSel, "'", "''") & "' and Tbvendedores_bonos.Tienda_Venta_Bono= '" & Replace(tiendaSel, "'", "''") & "'"
         SQL = SQL & " order by Cod_Empleado_Venta_Bono,fecha_Venta_Bono"
 
         RsConsulta = bd.ConsultaBD_DataTableReader(SQL)
