@@ -157,8 +157,8 @@ Partial Public Class Listados_Ventas
                 dr("Totalimpuesto") = dr("TotalTicket") - dr("Totalbase")
             Else
                 dr("Totalbase") = dr1("ImporteBase")
-                dr("Totalimpuesto") = dr1("ImporteTotal")
-                dr("TotalTicket") = dr("Totalimpuesto") + dr("Totalbase")
+                dr("TotalTicket") = dr1("ImporteTotal")
+                dr("Totalimpuesto") = dr("TotalTicket") - dr("Totalbase")
             End If
             dt.Rows.Add(dr)
         End While
