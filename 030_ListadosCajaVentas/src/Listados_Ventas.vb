@@ -58,7 +58,7 @@ Partial Public Class Listados_Ventas
         Dim dr As DataTableReader
         dr = bd.ConsultaBD_DataTableReader("Select * from empresa")
         If dr.Read Then
-            Emp_Nombre = IIf(IsDBNull(dr("CGl_PeruChile")), "", dr("CGl_PeruChile"))
+            Emp_Nombre = IIf(IsDBNull(dr("Emp_Nombre")), "", dr("Emp_Nombre"))
             Emp_Dir = IIf(IsDBNull(dr("Emp_Dir")), "", dr("Emp_Dir"))
             Emp_Cif = IIf(IsDBNull(dr("Emp_CIF")), "", dr("Emp_CIF"))
             ' A null column counts as tax included.

@@ -98,6 +98,18 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal(200.0, CDbl(CType(ReportViewer.Mostrados.Last().DataSources.First(Function(s) s.Name = "ListadosTotales").Value, DataTable).Rows(0)("Total")))
     End Sub
 
+    ' Con la empresa dada de alta, el listado de formas de pago por días lleva su nombre.
+    <Fact>
+    Public Sub Menu_FormasDePagoPorDiasLlevaElNombreDeLaEmpresa()
+        Ejecutar("ALTER TABLE Empresa ADD COLUMN Emp_Nombre TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_Dir TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_CIF TEXT",
+                 "ALTER TABLE Empresa ADD COLUMN Emp_ImpInc BOOLEAN", "INSERT INTO Empresa (Emp_Nombre, Emp_Dir, Emp_CIF, Emp_ImpInc) VALUES ('Peluqueria Ana', 'Mayor 1', 'B12345678', True)",
+                 "INSERT INTO cobrostarjetasregalo (Fecha, importe) VALUES (#03/14/2024#, 20)")
+
+        Dim t = Listado("cmdFPagoXDias", #3/14/2024#, #3/14/2024#, "ConsultaVentasFormasPago")
+
+        Assert.Contains("Peluqueria Ana", Filas(t, "Empresa"))
+    End Sub
+
     ' Los cobros de las cajas del periodo, uno por forma de pago, con las iniciales de quien cobró, y el total.
     <Fact>
     Public Sub Menu_VentasPorFormasDePagoListaLosCobrosDeLasCajasDelPeriodo()
