@@ -42,10 +42,10 @@ Partial Public Class Listados_Ventas
             ConsultaSQL = "SELECT SUM(pago) as Pagado_Original FROM Pagos " _
             & "INNER JOIN Fecha_Hora ON Pagos.FechaHora=Fecha_Hora.idFecha_Hora " _
             & "WHERE (Fecha=#" & Format(Desde, formatoFecha) _
-            & "# And Act_Fech_Hora and fpago=' " & Replace(tiendaSel, "'", "''") & "')"
+            & "# And Act_Fech_Hora and fpago='" & Replace(tiendaSel, "'", "''") & "')"
             rs = bd.ConsultaBD_DataTableReader(ConsultaSQL)
             If rs.Read Then
-                TICKETSOriginal = rs("Pagado_Original")
+                TICKETSOriginal = IIf(IsDBNull(rs("Pagado_Original")), 0, rs("Pagado_Original"))
             End If
         End If
 
@@ -107,7 +107,7 @@ Partial Public Class Listados_Ventas
         While rs.Read = True
             Dim filaActual As DataRow = tablaDatos.NewRow
             filaActual("fechaHora") = rs("fechaHora")
-            filaActual("Tienda") = rs("TicketID")
+            filaActual("Tienda") = rs("tienda")
             filaActual("TicketID") = rs("TicketID")
             ' The " NV" suffix makes TicketID text, so the report column cannot be numeric.
             If FacturasPeruChile Or Doblenumeracion Then filaActual("TicketID") = filaActual("TicketID") & " NV"
@@ -140,6 +140,7 @@ Partial Public Class Listados_Ventas
                         filaActual("codigoBarras") = Codigo_barras
                     End If
                 Else
+                    filaActual("codigoBarras") = Codigo_barras
                     filaActual("Descripcion") = rs("referencia")
                 End If
 
@@ -221,7 +222,7 @@ Partial Public Class Listados_Ventas
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Gestora=" & Replace(sumaGESTORA, ",", "."))
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET CosteTotal=" & Replace(sumacosteFin, ",", "."))
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET PlanServicio=" & Replace(sumaPlan, ",", "."))
-            ' The dates go into the # literals using the short date format of the current culture.
+            ' The dates go into the # literals month first, as Access reads them.
             result_Grabacion = bdInformes.GrabacionBD("UPDATE datosInformeVentas SET Emp='" & Replace(Emp_Nombre, "'", "''") & "', Titulo='" & espacio _
                 & "', Desde=#" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, Hasta=#" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
             ' Arreglos are stored negated, so 40 becomes -40.
