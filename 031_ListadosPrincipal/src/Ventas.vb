@@ -104,7 +104,7 @@ Partial Public Class Ventas
     Private Function EsChilePeru() As Boolean
         ' Any failure here, such as a missing ConfiguracionRegional table, skips the remaining
         ' steps and returns False.
-        On Error Resume Next
+        On Error GoTo Fallo
 
         Dim out As Boolean
         Dim chile As Boolean = False
@@ -124,6 +124,8 @@ Partial Public Class Ventas
         End If
         On Error GoTo 0
         Return chile
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' The work runs on a separate Ventas instance, so the worker thread never writes this
