@@ -257,13 +257,17 @@ Partial Public Class Ventas
                 dr.Item("Fecha3") = rsd.Item("fechaventa")
                 dr.Item("texto10") = rsd.Item("contador")
                 dr.Item("texto4") = "Tarjeta"
-                dr.Item("numerico2") = 0
+                If importeSinImpuesto <> 0 Then
+                    dr.Item("numerico2") = CDbl(rsd.Item("importeventaTarjeta")) * importeImpuesto / importeSinImpuesto
+                Else
+                    dr.Item("numerico2") = 0
+                End If
 
                 If rsd.Item("impuestoIncluido") = False Then
                     dr.Item("numerico3") = rsd.Item("importeventaTarjeta")
-                    dr.Item("numerico1") = rsd.Item("importeVentaTarjeta")
+                    dr.Item("numerico1") = rsd.Item("importeVentaTarjeta") + dr.Item("numerico2")
                 Else
-                    dr.Item("numerico3") = rsd.Item("importeventaTarjeta")
+                    dr.Item("numerico3") = rsd.Item("importeventaTarjeta") - dr.Item("numerico2")
                     dr.Item("numerico1") = rsd.Item("importeVentaTarjeta")
                 End If
                 rs.Rows.Add(dr)
