@@ -146,7 +146,7 @@ Partial Public Class Ventas
                 fila("numerico6") = dr("total") + dr("recargo") - dr("descuento")
             Else
                 On Error Resume Next
-                fila("Numerico2") = dr("total") - dr("impuesto")
+                fila("Numerico2") = dr("total") - dr("impuesto") + dr("recargo") - dr("descuento")
                 On Error GoTo 0
                 Dim Sdescuentos As Double = 0
                 Sdescuentos = Principal.obtenerDescuentoXNumero(bd, CLng(dr("Numero")))
