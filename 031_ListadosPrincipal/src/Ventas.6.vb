@@ -357,7 +357,7 @@ Partial Public Class Ventas
         ' This runs after the rows are inserted, so every row carries the period's total expenses
         ' in numerico5. The number is converted with the current culture, and a decimal comma is
         ' swapped for a point so the SQL parses it. Example: 12,5 becomes 12.5.
-        bdInformes.GrabacionBD("update informes set numerico5=numerico5 + " & Replace(gastos, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico5=IIf(numerico5 Is Null, 0, numerico5) + " & Replace(gastos, ",", "."))
 
         ' Company name, address and date range are stored on every row, with quotes doubled in the
         ' texts.
@@ -372,30 +372,30 @@ Partial Public Class Ventas
         If idiomaTrad.ToUpper() <> "CASTELLANO" Then
             ' Column labels are written on every row. They are translated only when the language
             ' is not CASTELLANO.
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd, "Hora Cierre") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd, "Zona") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd, "Recargo") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd, "Hora Cierre"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd, "Zona"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd, "Recargo"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
 
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd, "RESUMEN DE VENTAS TOTALES POR COMANDERO") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & traducirTexto(bd, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & traducirTexto(bd, "Total Recargos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd, "RESUMEN DE VENTAS TOTALES POR COMANDERO"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd, "Total Recargos"), "'", "''") & "'")
             ' texto16 was already set to the translation of "Cantidad". This later update
             ' overwrites it, so the final value is the translation of "Total Gastos".
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
