@@ -74,9 +74,10 @@ Partial Public Class Ventas
         ' Any error while reading expenses is skipped and leaves totalGastos at 0, so the report
         ' is still built. Error trapping is switched back off right after.
         On Error Resume Next
-        ' Dates go into # literals in formatoFecha, and between includes both ends. This filter is
-        ' applied for any employee code, including -1.
-        q = "Select sum(importe) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and codigoempleado = " & codEmpleado
+        ' Dates go into # literals in formatoFecha, and between includes both ends. The employee
+        ' filter is applied only for a positive employee code, as for sales.
+        q = "Select sum(importe) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
+        If codEmpleado > 0 Then q = q & " and codigoempleado = " & codEmpleado
         reader = bd.ConsultaBD_DataTableReader(q)
         If reader.Read Then
             totalGastos = IIf(IsDBNull(reader.Item("valor")), 0, reader.Item("valor"))
@@ -293,7 +294,7 @@ Partial Public Class Ventas
                 fila.Item("Numerico2") = reader.Item("total") - reader.Item("impuesto") - reader.Item("descuento") + reader.Item("recargo")
                 fila.Item("Numerico3") = reader.Item("recargo")
 
-                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + d + reader.Item("recargo")
+                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo")
 
             End If
 
