@@ -27,10 +27,10 @@ Partial Public Class Ventas
 
         If HaMigrado = True Then
             ' Archived sales are only read when the range starts on or before three months before
-            ' the migration date. That call always ends at that cutoff, whatever hasta is. A
+            ' the migration date. That call ends at that cutoff, or at hasta when hasta is earlier. A
             ' migration on the 15th gives a cutoff on the 15th three months earlier.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", codCliente, nombreCliente, False, False, False, False, -1, -1)
+                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", codCliente, nombreCliente, False, False, False, False, -1, -1)
                 If mVentasHasta.continuar Then
                     mVentasHasta.crearInformeVentasXCliente()
                 End If
@@ -70,7 +70,7 @@ Partial Public Class Ventas
         "       cabecera_factura.fechaventa, " &
         "       mesas.NumMesa  " &
         " FROM cabecera_factura LEFT JOIN mesas ON cabecera_factura.Mesa = mesas.codigo " &
-        " where cliente = " & codCliente & " and fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) &
+        " where " & If(codCliente = -1, "", "cliente = " & codCliente & " and ") & "fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) &
         "#  and cabecera_factura.borrar=0 order by cabecera_factura.numero asc"
 
 
@@ -86,7 +86,7 @@ Partial Public Class Ventas
                 row.Item("Numerico1") = rs.Item("impuesto")
             End If
             row.Item("numerico20") = rs.Item("cliente")
-            row.Item("Texto21") = nombreCliente
+            row.Item("Texto21") = nom
 
             row.Item("numerico10") = rs.Item("Numero")
             ' When modoCaja is 1, texto11 comes from modoventa. Values outside 0 to 4 leave
@@ -141,9 +141,9 @@ Partial Public Class Ventas
             If rs.Item("impuestoIncluido") = False Then
                 row.Item("Numerico2") = rs.Item("total")
                 row.Item("Numerico3") = rs.Item("recargo")
-                row.Item("Numerico9") = rs.Item("total") + rs.Item("impuesto")
+                row.Item("Numerico9") = rs.Item("total") + row.Item("Numerico1")
             Else
-                row.Item("Numerico2") = rs.Item("total") - rs.Item("impuesto")
+                row.Item("Numerico2") = rs.Item("total") - row.Item("Numerico1")
                 row.Item("Numerico3") = rs.Item("recargo")
                 row.Item("Numerico9") = rs.Item("total")
             End If
@@ -385,6 +385,7 @@ Partial Public Class Ventas
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='Cantidad'")
             bdInformes.GrabacionBD("update informes set texto17='VENTA DE MENUS'")
         End If
 
