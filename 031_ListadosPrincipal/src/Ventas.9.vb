@@ -98,10 +98,10 @@ Partial Public Class Ventas
         ' In cash mode 1, only sales with modoventa 3 are listed; otherwise zones 100 and 200 are
         ' listed.
         If modoCaja = 1 Then
-            sql = sql & "and cabecera_factura.modoventa = 3"
+            sql = sql & " and cabecera_factura.modoventa = 3"
         Else
 
-            sql = sql & "and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
+            sql = sql & " and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
         End If
         TablaDatos = bd.ConsultaBD_DataTableReader(sql)
         i = 0
@@ -182,7 +182,7 @@ Partial Public Class Ventas
 
             TablaInformes.Rows.Add(nuevaLinea)
         Loop
-        TablaDatos.Read()
+        TablaDatos.Close()
 
         AdaptadorInformes.Update(TablaInformes)
 
