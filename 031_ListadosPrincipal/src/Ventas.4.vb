@@ -32,10 +32,10 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("Delete from informes")
         If HaMigrado = True Then
             ' Dates up to three months before the migration go to the pre-migration listing, whose
-            ' range ends at fechaMigracion minus three months. The queries below still use the
-            ' full desde to hasta range.
+            ' range ends at fechaMigracion minus three months, or at hasta when hasta is earlier.
+            ' The queries below still use the full desde to hasta range.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim v As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
+                Dim v As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
                 If v.continuar = True Then
                     v.CrearListadoVentasXDia()
                 End If
@@ -89,19 +89,19 @@ Partial Public Class Ventas
                 ' use just the header descuento.
                 Sdescuentos = Principal.obtenerDescuentoXNumero(bd, CLng(dr("Numero")))
                 fila("Numerico4") = dr("descuento") + Sdescuentos
-                fila("numerico1") = dr("total") - dr("descuento") + dr("recargo") + dr("impuesto")
+                fila("numerico1") = dr("total") - dr("descuento") + dr("recargo") + fila("doble1")
                 fila("Numerico3") = dr("recargo")
                 fila("numerico6") = dr("total") + dr("recargo") - dr("descuento")
             Else
                 On Error Resume Next
-                fila("Numerico2") = dr("total") - dr("impuesto") + dr("recargo") - dr("descuento")
+                fila("Numerico2") = dr("total") - fila("doble1") + dr("recargo") - dr("descuento")
                 On Error GoTo 0
                 Dim Sdescuentos As Double = 0
                 Sdescuentos = Principal.obtenerDescuentoXNumero(bd, CLng(dr("Numero")))
                 fila("Numerico4") = dr("descuento") + Sdescuentos
                 fila("numerico1") = dr("total") - dr("descuento") + dr("recargo")
                 fila("Numerico3") = dr("recargo")
-                fila("numerico6") = dr("total") - dr("impuesto") + dr("recargo") - dr("descuento")
+                fila("numerico6") = dr("total") - fila("doble1") + dr("recargo") - dr("descuento")
             End If
             fila("numerico5") = 0
             ' With no tip row, or a tip of zero or less, numerico5 stays 0.
@@ -141,19 +141,19 @@ Partial Public Class Ventas
                 Dim Sdescuentos As Double = 0
                 Sdescuentos = Principal.obtenerDescuentoXNumero(bd, CLng(dr("Numero")))
                 fila("Numerico4") = dr("descuento") + Sdescuentos
-                fila("numerico1") = dr("total") - dr("descuento") + dr("recargo") + dr("impuesto")
+                fila("numerico1") = dr("total") - dr("descuento") + dr("recargo") + fila("doble1")
                 fila("Numerico3") = dr("recargo")
                 fila("numerico6") = dr("total") + dr("recargo") - dr("descuento")
             Else
                 On Error Resume Next
-                fila("Numerico2") = dr("total") - dr("impuesto") + dr("recargo") - dr("descuento")
+                fila("Numerico2") = dr("total") - fila("doble1") + dr("recargo") - dr("descuento")
                 On Error GoTo 0
                 Dim Sdescuentos As Double = 0
                 Sdescuentos = Principal.obtenerDescuentoXNumero(bd, CLng(dr("Numero")))
                 fila("Numerico4") = dr("descuento") + Sdescuentos
                 fila("numerico1") = dr("total") - dr("descuento") + dr("recargo")
                 fila("Numerico3") = dr("recargo")
-                fila("numerico6") = dr("total") - dr("impuesto") + dr("recargo") - dr("descuento")
+                fila("numerico6") = dr("total") - fila("doble1") + dr("recargo") - dr("descuento")
             End If
             fila("numerico5") = 0
             If Not IsDBNull(dr("propina")) Then
