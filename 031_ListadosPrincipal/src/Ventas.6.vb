@@ -200,10 +200,10 @@ Partial Public Class Ventas
                     If dt.Item("impuestoIncluido") = False Then
                         fila.Item("Numerico2") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec")
                         fila.Item("Numerico3") = dt.Item("rec")
-                        fila.Item("numerico9") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec") + dt.Item("IMP")
+                        fila.Item("numerico9") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec") + fila.Item("Numerico1")
 
                     Else
-                        fila.Item("Numerico2") = dt.Item("prec") - dt.Item("IMP") - dt.Item("descuento") + dt.Item("rec")
+                        fila.Item("Numerico2") = dt.Item("prec") - fila.Item("Numerico1") - dt.Item("descuento") + dt.Item("rec")
                         fila.Item("Numerico3") = dt.Item("rec")
                         fila.Item("numerico9") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec")
 
@@ -322,14 +322,14 @@ Partial Public Class Ventas
                     If dt.Item("impuestoIncluido") = False Then
                         fila.Item("Numerico2") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec")
                         fila.Item("Numerico3") = dt.Item("rec")
-                        fila.Item("numerico9") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec") + dt.Item("IMP")
+                        fila.Item("numerico9") = dt.Item("prec") - dt.Item("descuento") + dt.Item("rec") + fila.Item("Numerico1")
 
                     Else
 
                         ' Same amounts as the invoice branch with the terms in a different order.
                         ' Example: prec 121, rec 5, IMP 21, descuento 10 give net 95 and gross
                         ' 116.
-                        fila.Item("Numerico2") = dt.Item("prec") + dt.Item("rec") - dt.Item("IMP") - dt.Item("descuento")
+                        fila.Item("Numerico2") = dt.Item("prec") + dt.Item("rec") - fila.Item("Numerico1") - dt.Item("descuento")
                         fila.Item("Numerico3") = dt.Item("rec")
                         fila.Item("numerico9") = dt.Item("prec") + dt.Item("rec") - dt.Item("descuento")
 
