@@ -42,12 +42,13 @@ Partial Public Class Ventas
         Dim reader As System.Data.DataTableReader
 
         ' When a migration took place and desde is not later than three months before
-        ' fechaMigracion, the older stretch (desde up to fechaMigracion minus three months) is
-        ' handed to Listados_Caja_Ventas.Ventas. This must run before the Fill below.
+        ' fechaMigracion, the older stretch (desde up to fechaMigracion minus three months, or up
+        ' to hasta when hasta is earlier) is handed to Listados_Caja_Ventas.Ventas. This must run
+        ' before the Fill below.
         If HaMigrado = True Then
             'Ventas Anteriores
             If Not (Date.Compare(desde, fechaMigracion.AddMonths(-3)) > 0) Then
-                Dim objAnt As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, codEmpleado, nombreEmpleado)
+                Dim objAnt As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, codEmpleado, nombreEmpleado)
                 If objAnt.continuar Then
                     objAnt.crearInformeCierreDeCaja()
                 End If
@@ -184,10 +185,10 @@ Partial Public Class Ventas
                 fila.Item("Numerico2") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo")
                 fila.Item("Numerico3") = reader.Item("recargo")
 
-                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo") + reader.Item("impuesto")
+                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo") + fila.Item("Numerico1")
 
             Else
-                fila.Item("Numerico2") = reader.Item("total") - reader.Item("impuesto") - reader.Item("descuento") + reader.Item("recargo")
+                fila.Item("Numerico2") = reader.Item("total") - fila.Item("Numerico1") - reader.Item("descuento") + reader.Item("recargo")
                 fila.Item("Numerico3") = reader.Item("recargo")
 
                 fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo")
@@ -288,10 +289,10 @@ Partial Public Class Ventas
                 fila.Item("Numerico2") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo")
                 fila.Item("Numerico3") = reader.Item("recargo")
 
-                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo") + reader.Item("impuesto")
+                fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo") + fila.Item("Numerico1")
 
             Else
-                fila.Item("Numerico2") = reader.Item("total") - reader.Item("impuesto") - reader.Item("descuento") + reader.Item("recargo")
+                fila.Item("Numerico2") = reader.Item("total") - fila.Item("Numerico1") - reader.Item("descuento") + reader.Item("recargo")
                 fila.Item("Numerico3") = reader.Item("recargo")
 
                 fila.Item("Numerico9") = reader.Item("total") - reader.Item("descuento") + reader.Item("recargo")
