@@ -36,7 +36,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeResumenVentasTotalesTelefonicas()
                 End If
@@ -144,7 +144,7 @@ Partial Public Class Ventas
 
             ' Net amount is total - impuesto, for example 22 - 2 = 20. For mixed payments it is
             ' overwritten below by the cash or card part.
-            nuevaLinea("Numerico2") = TablaDatos("total") - TablaDatos("impuesto")
+            nuevaLinea("Numerico2") = TablaDatos("total") - nuevaLinea("Numerico1")
             nuevaLinea("Numerico3") = TablaDatos("recargo")
 
             ' Only a driver code above zero is looked up; otherwise the driver name is blank.
@@ -291,7 +291,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeRepartosPorEmpleado()
                 End If
