@@ -555,14 +555,6 @@ Partial Public Class Ventas
             DT.Rows.Add(NewrowDestino)
         End While
 
-        If Principal.modoCaja = 1 Then
-            bd.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(totBarra, 2) & "', " & _
-                           "  texto34 = 'Para Llevar                         " & FormatNumber(totLlevar, 2) & "', " & _
-                           "  texto33 = 'Recogidas en local              " & FormatNumber(totRecoger, 2) & "', " & _
-                           "  texto32 = 'A domicilio                         " & FormatNumber(totDomicilio, 2) & "', " & _
-                           " texto31 = 'Con Atencion en mesa                " & FormatNumber(totEn_Mesas, 2) & "'")
-        End If
-
         ' Fill marked the rows already in informes as Unchanged, so Update inserts only the rows
         ' added by the three loops and nothing is written twice. The UPDATE statements below come
         ' after it so that they reach the new rows as well as any rows written through bdInformes
@@ -626,6 +618,14 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto18='Total Descuentos'")
             bdInformes.GrabacionBD("update informes set texto19='Total Recargos'")
             bdInformes.GrabacionBD("update informes set texto16='Total Gastos'")
+        End If
+
+        If Principal.modoCaja = 1 Then
+            bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(totBarra, 2) & "', " & _
+                           "  texto34 = 'Para Llevar                         " & FormatNumber(totLlevar, 2) & "', " & _
+                           "  texto33 = 'Recogidas en local              " & FormatNumber(totRecoger, 2) & "', " & _
+                           "  texto32 = 'A domicilio                         " & FormatNumber(totDomicilio, 2) & "', " & _
+                           " texto31 = 'Con Atencion en mesa                " & FormatNumber(totEn_Mesas, 2) & "'")
         End If
 
     End Sub
