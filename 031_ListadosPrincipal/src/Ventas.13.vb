@@ -41,7 +41,7 @@ Partial Public Class Ventas
         Dim nCont As Integer
         ' "-1" means no customer was found for the table label.
         Dim mesa As String = "-1"
-        ' Cash/card alternation flag for mixed-payment receipts; it is not reset between rows.
+        ' Cash/card flag for mixed-payment receipts; each mixed receipt sets it and clears it again.
         Dim tmpFP As Integer = 0
 
         ' Every run starts from an empty informes table. This must stay before the migrated-period
@@ -163,9 +163,9 @@ Partial Public Class Ventas
             If dtrConsulta.Item("impuestoIncluido") = False Then
                 drDatos("numerico2") = (dtrConsulta.Item("total") + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
 
-                drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento") + dtrConsulta.Item("impuesto")
+                drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento") + drDatos("numerico1")
             Else
-                drDatos("numerico2") = ((dtrConsulta.Item("total") - dtrConsulta.Item("impuesto")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
+                drDatos("numerico2") = ((dtrConsulta.Item("total") - drDatos("numerico1")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
                 drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
             End If
             drDatos("Numerico3") = dtrConsulta.Item("recargo")
@@ -256,17 +256,17 @@ Partial Public Class Ventas
             If dtrConsulta.Item("impuestoIncluido") = False Then
                 drDatos("numerico2") = (dtrConsulta.Item("total") + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
 
-                drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento") + dtrConsulta.Item("impuesto")
+                drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento") + drDatos("numerico1")
             Else
-                drDatos("numerico2") = ((dtrConsulta.Item("total") - dtrConsulta.Item("impuesto")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
+                drDatos("numerico2") = ((dtrConsulta.Item("total") - drDatos("numerico1")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
                 drDatos("Numerico9") = (CDbl(dtrConsulta.Item("total")) + dtrConsulta.Item("recargo")) - dtrConsulta.Item("descuento")
             End If
             drDatos("Numerico3") = dtrConsulta.Item("recargo")
 
             ' A single payment method applies when either the cash or the card amount is zero, and
-            ' Pago 0 leaves Texto4 empty. Otherwise tmpFP carries over from one row to the next.
-            ' The first such receipt is shown as "Efectivo" with its cash amount, the next with
-            ' its card amount, and so on, replacing the Numerico2 set above.
+            ' Pago 0 leaves Texto4 empty. Otherwise the receipt gives two rows: one shown as
+            ' "Efectivo" with its cash amount, then one with its card amount, each replacing the
+            ' Numerico2 set above.
             If dtrConsulta.Item("efectivo") = 0 Or dtrConsulta.Item("tarjeta") = 0 Then
                 If dtrConsulta.Item("Pago") <> 0 Then
                     Dim strFP As String
@@ -275,10 +275,14 @@ Partial Public Class Ventas
                 End If
             Else
                 If tmpFP = 0 Then
-                    drDatos("Texto4") = "Efectivo"
-                    drDatos("Numerico2") = dtrConsulta.Item("efectivo")
+                    Dim drEfectivo As DataRow = dataTable.NewRow
+                    drEfectivo.ItemArray = drDatos.ItemArray
+                    drEfectivo("Texto4") = "Efectivo"
+                    drEfectivo("Numerico2") = dtrConsulta.Item("efectivo")
+                    dataTable.Rows.Add(drEfectivo)
                     tmpFP = 1
-                Else
+                End If
+                If tmpFP = 1 Then
                     If dtrConsulta.Item("Pago") = 1 Then
                         drDatos("Texto4") = "Tarjeta/Mixto"
                     Else
@@ -425,26 +429,26 @@ Partial Public Class Ventas
         ' ToUpper makes the language check ignore case. Any other language gets each column label
         ' through traducirTexto.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" + traducirTexto(bd, "Fecha") + "'") 'Fecha
-            bdInformes.GrabacionBD("update informes set texto25='" + traducirTexto(bd, "Numero") + "'") 'Numero
-            bdInformes.GrabacionBD("update informes set texto22='" + traducirTexto(bd, "Mesa") + "'") 'Mesa
-            bdInformes.GrabacionBD("update informes set texto27='" + traducirTexto(bd, "Hora Ap.") + "'") 'Hora Ap.
-            bdInformes.GrabacionBD("update informes set texto28='" + traducirTexto(bd, "Hora Cierre") + "'") 'Hora Ci
-            bdInformes.GrabacionBD("update informes set texto29='" + traducirTexto(bd, "F. Pago") + "'") 'F. Pago
-            bdInformes.GrabacionBD("update informes set texto30='" + traducirTexto(bd, "Importe") + "'") 'Importe
-            bdInformes.GrabacionBD("update informes set texto31='" + traducirTexto(bd, "Impuesto") + "'") 'Impuesto
-            bdInformes.GrabacionBD("update informes set texto32='" + traducirTexto(bd, "Total") + "'") 'Total
-            bdInformes.GrabacionBD("update informes set texto2='" + traducirTexto(bd, "Zona") + "'") 'Zona
-            bdInformes.GrabacionBD("update informes set texto23='" + traducirTexto(bd, "Descuento") + "'") 'Descuento
-            bdInformes.GrabacionBD("update informes set texto24='" + traducirTexto(bd, "Recargo") + "'") 'Recargo
-            bdInformes.GrabacionBD("update informes set texto13='" + traducirTexto(bd, "Totalizado por Forma de Pago") + "'") 'Totalizado por Forma de Pago
-            bdInformes.GrabacionBD("update informes set texto14='" + traducirTexto(bd, "Desde") + " " + desde.ToShortDateString + "'") 'Desde (fecha)
-            bdInformes.GrabacionBD("update informes set texto15='" + traducirTexto(bd, "Hasta") + " " + hasta.ToShortDateString + "'") 'Hasta (fecha)
-            bdInformes.GrabacionBD("update informes set texto16='" + traducirTexto(bd, "Cantidad") + "'") 'Cantidad
-            bdInformes.GrabacionBD("update informes set texto17='" + traducirTexto(bd, "VENTAS POR HORAS") + "'") 'Ventas por horas
-            bdInformes.GrabacionBD("update informes set texto18='" + traducirTexto(bd, "Total Descuentos") + "'") 'Total Descuentos
-            bdInformes.GrabacionBD("update informes set texto19='" + traducirTexto(bd, "Total Recargos") + "'") 'Total Recargos
-            bdInformes.GrabacionBD("update informes set texto16='" + traducirTexto(bd, "Total Gastos") + "'") 'Total Gasto
+            bdInformes.GrabacionBD("update informes set texto26='" + Replace(traducirTexto(bd, "Fecha"), "'", "''") + "'") 'Fecha
+            bdInformes.GrabacionBD("update informes set texto25='" + Replace(traducirTexto(bd, "Numero"), "'", "''") + "'") 'Numero
+            bdInformes.GrabacionBD("update informes set texto22='" + Replace(traducirTexto(bd, "Mesa"), "'", "''") + "'") 'Mesa
+            bdInformes.GrabacionBD("update informes set texto27='" + Replace(traducirTexto(bd, "Hora Ap."), "'", "''") + "'") 'Hora Ap.
+            bdInformes.GrabacionBD("update informes set texto28='" + Replace(traducirTexto(bd, "Hora Cierre"), "'", "''") + "'") 'Hora Ci
+            bdInformes.GrabacionBD("update informes set texto29='" + Replace(traducirTexto(bd, "F. Pago"), "'", "''") + "'") 'F. Pago
+            bdInformes.GrabacionBD("update informes set texto30='" + Replace(traducirTexto(bd, "Importe"), "'", "''") + "'") 'Importe
+            bdInformes.GrabacionBD("update informes set texto31='" + Replace(traducirTexto(bd, "Impuesto"), "'", "''") + "'") 'Impuesto
+            bdInformes.GrabacionBD("update informes set texto32='" + Replace(traducirTexto(bd, "Total"), "'", "''") + "'") 'Total
+            bdInformes.GrabacionBD("update informes set texto2='" + Replace(traducirTexto(bd, "Zona"), "'", "''") + "'") 'Zona
+            bdInformes.GrabacionBD("update informes set texto23='" + Replace(traducirTexto(bd, "Descuento"), "'", "''") + "'") 'Descuento
+            bdInformes.GrabacionBD("update informes set texto24='" + Replace(traducirTexto(bd, "Recargo"), "'", "''") + "'") 'Recargo
+            bdInformes.GrabacionBD("update informes set texto13='" + Replace(traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") + "'") 'Totalizado por Forma de Pago
+            bdInformes.GrabacionBD("update informes set texto14='" + Replace(traducirTexto(bd, "Desde"), "'", "''") + " " + desde.ToShortDateString + "'") 'Desde (fecha)
+            bdInformes.GrabacionBD("update informes set texto15='" + Replace(traducirTexto(bd, "Hasta"), "'", "''") + " " + hasta.ToShortDateString + "'") 'Hasta (fecha)
+            bdInformes.GrabacionBD("update informes set texto16='" + Replace(traducirTexto(bd, "Cantidad"), "'", "''") + "'") 'Cantidad
+            bdInformes.GrabacionBD("update informes set texto17='" + Replace(traducirTexto(bd, "VENTAS POR HORAS"), "'", "''") + "'") 'Ventas por horas
+            bdInformes.GrabacionBD("update informes set texto18='" + Replace(traducirTexto(bd, "Total Descuentos"), "'", "''") + "'") 'Total Descuentos
+            bdInformes.GrabacionBD("update informes set texto19='" + Replace(traducirTexto(bd, "Total Recargos"), "'", "''") + "'") 'Total Recargos
+            bdInformes.GrabacionBD("update informes set texto16='" + Replace(traducirTexto(bd, "Total Gastos"), "'", "''") + "'") 'Total Gasto
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'") 'Fecha
