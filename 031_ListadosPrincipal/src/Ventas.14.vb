@@ -117,7 +117,9 @@ Partial Public Class Ventas
             DrInf("Numerico3") = DtBD("recargo")
             ' This is the net amount with the surcharge removed and the discount added back. For
             ' example, total 121, impuesto 21, recargo 5 and descuento 10 give 100 - 5 + 10 = 105.
+            On Error Resume Next
             DrInf("numerico6") = (DtBD("total") - DtBD("impuesto")) - DtBD("recargo") + DtBD("descuento")
+            On Error GoTo 0
             DrInf("numerico5") = 0
 
             DtInformes.Rows.Add(DrInf)
@@ -144,24 +146,24 @@ Partial Public Class Ventas
         ' Any language other than Castellano, in any letter case, gets its labels through
         ' traducirTexto. Castellano writes the literals directly.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & Principal.traducirTexto(bd, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & Principal.traducirTexto(bd, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & Principal.traducirTexto(bd, "Propina") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & Principal.traducirTexto(bd, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & Principal.traducirTexto(bd, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & Principal.traducirTexto(bd, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & Principal.traducirTexto(bd, "Total Gastos") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & Principal.traducirTexto(bd, "C. Inicial") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & Principal.traducirTexto(bd, "Total Retiradas") & "'")
-            bdInformes.GrabacionBD("update informes set texto20='" & Principal.traducirTexto(bd, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Principal.traducirTexto(bd, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & Principal.traducirTexto(bd, "recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & Principal.traducirTexto(bd, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & Principal.traducirTexto(bd, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Ventas Generales por Dia") & "'")
-            bdInformes.GrabacionBD("update informes set texto8='" & Principal.traducirTexto(bd, "Neto") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(Principal.traducirTexto(bd, "Propina"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(Principal.traducirTexto(bd, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(Principal.traducirTexto(bd, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(Principal.traducirTexto(bd, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(Principal.traducirTexto(bd, "C. Inicial"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(Principal.traducirTexto(bd, "Total Retiradas"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto20='" & Replace(Principal.traducirTexto(bd, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(Principal.traducirTexto(bd, "recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(Principal.traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Ventas Generales por Dia"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto8='" & Replace(Principal.traducirTexto(bd, "Neto"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
