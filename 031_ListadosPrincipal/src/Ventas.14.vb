@@ -277,8 +277,8 @@ Partial Public Class Ventas
                                 "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'")
 
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
