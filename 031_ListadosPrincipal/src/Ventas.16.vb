@@ -314,9 +314,9 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                    "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Empleado Del Mes") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Empleado Del Mes"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
@@ -402,9 +402,9 @@ Partial Public Class Ventas
                     "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
                     "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Gastos"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
