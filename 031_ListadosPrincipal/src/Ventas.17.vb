@@ -105,7 +105,7 @@ Partial Public Class Ventas
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Cant."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Cant."), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto2='" & Replace(Principal.traducirTexto(bd, "Hora"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Producto"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Empleado"), "'", "''") & "'")
@@ -360,7 +360,7 @@ Partial Public Class Ventas
 
 
         'FACTURAS
-        querySql = "Select numfactura from cocifac where numfactura <> null"
+        querySql = "Select numfactura from cocifac where numfactura is not null"
 
 
         ' Headers linked to an order are excluded because their amount was already added to total
@@ -387,7 +387,7 @@ Partial Public Class Ventas
         End While
         dr.Close()
 
-        querySql = "Select numfactura from cocifac where numfactura <> null"
+        querySql = "Select numfactura from cocifac where numfactura is not null"
 
 
         sqlAuxiliar = "Select * from cabecera_boleta where numero not in (" & querySql & ")   " & _
@@ -411,16 +411,16 @@ Partial Public Class Ventas
         End While
         dr.Close()
 
+        ' New rows are inserted before the totals are written, so they carry numerico18-20 from
+        ' the statements below.
+        da.Update(tablaInf)
+
         ' Replacing the comma lets the value work as a SQL number under a comma-decimal culture,
-        ' for example 12,5 becomes 12.5. These updates run before da.Update, so they reach only
-        ' rows already stored in informes, not the rows still in tablaInf.
+        ' for example 12,5 becomes 12.5. These updates run after da.Update, so they reach every
+        ' row stored in informes.
         bdInformes.GrabacionBD("update informes set numerico18=" & Replace(totalPendCobrar, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico19=" & Replace(totalAnular, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20=" & Replace(total, ",", "."))
-
-        ' New rows are inserted after the totals were written, so they carry no numerico18-20 from
-        ' the statements above.
-        da.Update(tablaInf)
 
 
         ' This runs after the insert, so the company, address and range reach all rows.
