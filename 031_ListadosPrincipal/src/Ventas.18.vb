@@ -56,7 +56,7 @@ Partial Public Class Ventas
         'boletas
         sql = "select count(*) as numero from cabecera_boleta " &
                 " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
-        If tiendaSel <> "" Then sql = sql & " and cabecera_factura_1.tienda like '%" & Replace(tiendaSel, "'", "''") & "' "
+        If tiendaSel <> "" Then sql = sql & " and cabecera_boleta.tienda like '%" & Replace(tiendaSel, "'", "''") & "' "
         drInf = bd.ConsultaBD_DataTableReader(sql)
         If drInf.Read Then
             numServicios = numServicios + IIf(IsDBNull(drInf("numero")), 0, drInf("numero"))
@@ -284,7 +284,7 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(numServicios, ",", "."))
         ' numerico16 is increased, not replaced, so a value already in a row is kept and the
         ' expenses are added to it.
-        bdInformes.GrabacionBD("update informes set numerico16=numerico16 + " & Replace(Gastos2030, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16=IIf(numerico16 Is Null, 0, numerico16) + " & Replace(Gastos2030, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(PropinasT, ",", "."))
         ' The amount is stored negated.
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(ImporteRegalo, ",", "."))
