@@ -281,7 +281,7 @@ Partial Public Class Ventas
         ' archived pass are not included.
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(cuenta, ",", "."))
         ' Expenses are added to the value each row already holds rather than replacing it.
-        bdInformes.GrabacionBD("update informes set numerico16= numerico16 + " & Replace(importe, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16= IIf(IsNull(numerico16), 0, numerico16) + " & Replace(importe, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(imponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
