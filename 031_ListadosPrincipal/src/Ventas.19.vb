@@ -432,7 +432,7 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico13 = " & Replace(baseImponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico14 = " & Replace(valorImpuesto1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(cuenta, ",", "."))
-        bdInformes.GrabacionBD("update informes set numerico16= numerico16 + " & Replace(importe, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16= IIf(IsNull(numerico16), 0, numerico16) + " & Replace(importe, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(imponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
