@@ -37,7 +37,7 @@ Partial Public Class Ventas
             ' The cutoff is the migration date minus three months; a desde on or before the cutoff
             ' runs the earlier period from desde up to the cutoff.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim g As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim g As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 ' When continuar is False the earlier period is left out and only the queries
                 ' below run.
                 If g.continuar Then
@@ -917,7 +917,7 @@ Partial Public Class Ventas
         ' Adds the expense total to numerico5 on every row in informes, including rows that were
         ' there before the Fill. Replace turns a decimal comma from the current culture into the
         ' dot SQL expects: "12,5" becomes "12.5".
-        bdInformes.GrabacionBD("update informes set numerico5=numerico5 + " & Replace(TotalGastos, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico5=IIf(numerico5 Is Null, 0, numerico5) + " & Replace(TotalGastos, ",", "."))
 
         ' Company name and address go into every row, with single quotes doubled for the SQL
         ' literal.
@@ -931,24 +931,24 @@ Partial Public Class Ventas
         ' read its headings from any row.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
 
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd, "Hora Cierre") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto20='" & traducirTexto(bd, "Total Caja") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd, "recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd, "Totalizado por Forma de Pago") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd, "Hora Cierre"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto20='" & Replace(traducirTexto(bd, "Total Caja"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd, "recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
             ' Only the word is translated; the date is appended after it as it stands.
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd, "Ventas x Formas de Pago") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd, "Ventas x Formas de Pago"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
