@@ -276,13 +276,13 @@ Partial Public Class Listados_Ventas
 
         'Textos de idiomas
         If idiomaTrad <> "Español" Then
-            Dim Codigo As Integer = bdInformes.GrabacionBD("INSERT INTO Listados14 values('" & Principal.traducirTexto(bd, "Forma de pago") & "')")
-            Dim Codigo2 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados15 values('" & Principal.traducirTexto(bd, "Resumen diario") & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados16 values('" & Principal.traducirTexto(bd, "Concepto") & "')")
-            Dim Codigo4 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados17 values('" & Principal.traducirTexto(bd, "Total") & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados18 values('" & Principal.traducirTexto(bd, "Desde") & ": " & Desde.ToShortDateString & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados19 values('" & Principal.traducirTexto(bd, "Hasta") & ": " & Hasta.ToShortDateString & "')")
-            Dim Codigo7 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados20 values('" & Principal.traducirTexto(bd, "Total general") & "')")
+            Dim Codigo As Integer = bdInformes.GrabacionBD("INSERT INTO Listados14 values('" & Replace(Principal.traducirTexto(bd, "Forma de pago"), "'", "''") & "')")
+            Dim Codigo2 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados15 values('" & Replace(Principal.traducirTexto(bd, "Resumen diario"), "'", "''") & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados16 values('" & Replace(Principal.traducirTexto(bd, "Concepto"), "'", "''") & "')")
+            Dim Codigo4 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados17 values('" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados18 values('" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & ": " & Desde.ToShortDateString & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados19 values('" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & ": " & Hasta.ToShortDateString & "')")
+            Dim Codigo7 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados20 values('" & Replace(Principal.traducirTexto(bd, "Total general"), "'", "''") & "')")
         End If
 
     End Sub
