@@ -45,6 +45,8 @@ Public Class GraficosVentasXTipo
         mCargarDatos.anyo1 = _anyo
         mCargarDatos.anyo2 = _anyo2
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.listadoCompleto = List_Completo
         mCargarDatos.titulo = _titulo
         mThreadCarga = New Threading.Thread(AddressOf mCargarDatos.CrearListadoVentasXTipoVenta)
