@@ -103,6 +103,8 @@ Public Class GraficosVentasEmpleados
         ' second-year queries when anyo2 > -1.
         mCargarDatos.anyo2 = -1
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _empleado
@@ -150,6 +152,8 @@ Public Class GraficosVentasEmpleados
         mCargarDatos.anyo1 = _anyo1
         mCargarDatos.anyo2 = _anyo2
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo1, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _emp
