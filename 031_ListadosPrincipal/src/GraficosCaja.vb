@@ -480,7 +480,7 @@ Public Class GraficosCaja
                     End While
                     dt.Close()
                 End If
-
+                conL.Close()
             End If
 
         End If
@@ -680,6 +680,7 @@ Public Class GraficosCaja
                 ' final Update therefore inserts only the rows added after this point, and no row
                 ' is inserted twice.
                 da.Update(dtFinal)
+                conL.Close()
             End If
 
         End If
@@ -901,6 +902,7 @@ Public Class GraficosCaja
 
                     End If
                 End If
+                conL.Close()
             End If
 
         End If
@@ -1231,7 +1233,7 @@ Public Class GraficosCaja
             primeraVuelta = primeraVuelta.AddDays(1)
         End While
 
-        Dim segundaVuelta As DateTime = CDate("1/" & mes2 & "/" & anyo2)
+        Dim segundaVuelta As DateTime = New DateTime(anyo2, mes2, 1)
         While segundaVuelta.Month = mes2
 
             fila = dtFinal.NewRow
