@@ -247,9 +247,9 @@ finEsChilePeru:
         dadInforme.Fill(dtInforme)
 
         ' Zero rows are seeded per month for hasta's year and the year before, so months with no
-        ' discounts still appear. For 1 Jan to 31 Mar 2024 that is 6 rows. Stepping keeps desde's
-        ' day, so with 15 Jan to 10 Mar, March gets no seed rows.
-        Dim i As Date = desde
+        ' discounts still appear. For 1 Jan to 31 Mar 2024 that is 6 rows. Stepping starts on the
+        ' first day of desde's month, so with 15 Jan to 10 Mar, March still gets seed rows.
+        Dim i As Date = New Date(desde.Year, desde.Month, 1)
         Dim nuevaFila As DataRow
         Do While i <= hasta
             nuevaFila = dtInforme.NewRow
@@ -317,6 +317,7 @@ finEsChilePeru:
                     Loop
                     reg.Close()
                 End If
+                conexionBDMigrada.Close()
             End If
         End If
         'FACTURA 
@@ -480,6 +481,7 @@ finEsChilePeru:
                     Loop
                     reg.Close()
                 End If
+                conexionBDMigrada.Close()
             End If
         End If
         'FACTURA 
