@@ -173,7 +173,7 @@ Public Class GraficosReservas
                 Fila("texto4") = Format(CDate(dr("hora")), "HH:mm")
 
             Else
-                Fila("texto4") = dr("horaVenta") & ":00"
+                Fila("texto4") = Right("0" & dr("horaVenta"), 2) & ":00"
 
             End If
             Fila("texto5") = hasta.Year.ToString
