@@ -425,4 +425,17 @@ Public Class ListadosPrincipalTests
         Dim t = Informe(antes)
         Assert.Equal({"10:00 19", "17:00 6"}, t.Rows.Cast(Of DataRow).Where(Function(r) CDbl(r("Numerico2")) <> 0).Select(Function(r) r("Texto4") & " " & CDbl(r("Numerico2"))))
     End Sub
+
+    ' Una venta antes de las diez va a la hora de dos cifras de su fila en blanco ("09:00"), no a otra "9:00".
+    <Fact>
+    Public Sub Menu_VentasPorHorasUnaVentaAntesDeLasDiezVaASuHora()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, total, hora) VALUES (1, #03/05/2024#, 8, #03/05/2024 09:30:00#)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXHoras").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Dim t = Informe(antes)
+        Assert.Equal({"09:00 0", "09:00 8"}, t.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("Texto4")).TrimStart("0"c) = "9:00").Select(Function(r) r("Texto4") & " " & CDbl(r("Numerico2"))))
+    End Sub
 End Class

@@ -444,7 +444,7 @@ Public Class GraficosCaja
                         ' 14:35 is grouped under "... 14:00:00" and shown as "14:00".
                         fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
                     Else
-                        fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                        fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
                     End If
                     fila.Item("texto5") = hasta.Year.ToString
@@ -471,7 +471,7 @@ Public Class GraficosCaja
                         If bdAzure Then
                             fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
                         Else
-                            fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                            fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
                         End If
                         fila.Item("texto5") = hasta.Year.ToString
@@ -502,7 +502,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
             fila.Item("texto5") = hasta.Year.ToString
@@ -528,7 +528,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
             fila.Item("texto5") = hasta.Year.ToString
@@ -554,7 +554,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
 
