@@ -763,11 +763,10 @@ Public Class GraficosCaja
         da.Fill(dtFinal)
         Dim fila As DataRow
 
-        ' This adds one pair of zero rows per month from desde to hasta. AddMonths keeps the day,
-        ' so a range from the 15th of one month to the 10th of the month two later covers only the
-        ' first two months. Starting on the 31st, the day drops to 28 or 29 after February and
-        ' stays there.
-        Dim i As DateTime = desde
+        ' This adds one pair of zero rows per month from desde to hasta. Stepping starts on the
+        ' first day of desde's month, so a range from the 15th of one month to the 10th of the
+        ' month two later still covers all three months.
+        Dim i As DateTime = New DateTime(desde.Year, desde.Month, 1)
         While i <= hasta
             fila = dtFinal.NewRow
             fila.Item("numerico2") = 0
