@@ -188,6 +188,19 @@ Public Class GraficosRetiradas
         Return retval
     End Function
 
+    Private Sub AñadirRetiradasXMeses(bdOrigen As UtilidadesNet.ConexionNet, dtv As DataTable, d1 As DateTime, d2 As DateTime, anyo As String)
+        Dim rs As DataTableReader = bdOrigen.ConsultaBD_DataTableReader("Select sum(importe) as totalVentas, month(fecha) as mesventa   from retiradas " & _
+            " where fecha between #" & Format(d1, formatoFecha) & "# and #" & Format(d2, formatoFecha) & "# group by month(fecha)")
+        While rs.Read
+            Dim drv As DataRow = dtv.NewRow
+            drv.Item("numerico2") = FormatNumber(FormatNumber(rs("totalVentas"), Principal.numDecimales), Principal.numDecimales)
+            drv.Item("texto4") = Principal.ObtenerNombreMesXNumero(CInt(rs("mesventa")))
+            drv.Item("texto5") = anyo
+            dtv.Rows.Add(drv)
+        End While
+        rs.Close()
+    End Sub
+
     Private Sub CrearListadRetiradasXMeses()
 
         Dim sql As String = ""
@@ -264,6 +277,10 @@ Public Class GraficosRetiradas
                     dtv.Rows.Add(drv)
                 End While
                 rs.Close()
+                If comparacion Then
+                    AñadirRetiradasXMeses(bdAnt, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
+                End If
+                con.Close()
 
 
             End If
@@ -283,6 +300,9 @@ Public Class GraficosRetiradas
             dtv.Rows.Add(drv)
         End While
         rs.Close()
+        If comparacion Then
+            AñadirRetiradasXMeses(bd, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
+        End If
 
         ' Update inserts all the added rows in one batch, and only after both sources have been
         ' read.
@@ -407,6 +427,7 @@ Public Class GraficosRetiradas
                     dtv.Rows.Add(drv)
                 End While
                 rs.Close()
+                con.Close()
 
 
             End If
