@@ -220,10 +220,10 @@ Public Class GraficosRetiradas
         dav.Fill(dtv)
 
 
-        Dim aux As DateTime = desde
+        Dim aux As DateTime = New DateTime(desde.Year, desde.Month, 1)
         ' Zero rows for both years make every month in the range show up even when nothing was
-        ' withdrawn. Stepping keeps the day of desde: 15 Jan to 10 Mar gives Jan and Feb only,
-        ' because 15 Mar is past hasta.
+        ' withdrawn. Stepping starts on the first day of desde's month, so 15 Jan to 10 Mar still
+        ' gives Jan, Feb and Mar.
         While aux <= hasta
             drv = dtv.NewRow
             drv.Item("numerico2") = 0
