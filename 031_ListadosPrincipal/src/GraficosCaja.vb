@@ -91,7 +91,7 @@ Public Class GraficosCaja
     ''' compared without regard to case. Errors raised here are not passed to the caller.
     ''' </summary>
     Private Function EsChilePeru() As Boolean
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim existe As Boolean = False
         Dim consulta As String = "Select bandera,nombre from ConfiguracionRegional"
 
@@ -105,6 +105,8 @@ Public Class GraficosCaja
         End If
         On Error GoTo 0
         Return existe
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' Daily totals as bars or points; comparado selects the template with a second series.
