@@ -83,7 +83,7 @@ Public Class GraficosRetiradas
     Private Function EsChilePeru() As Boolean
         ' Any error while reading the regional settings is swallowed here, so a failed read leaves
         ' the result False. Only the first row is checked.
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim RetVal As Boolean
         Dim Chile_peru As Boolean = False
         Dim sql1 As String
@@ -99,6 +99,8 @@ Public Class GraficosRetiradas
         RetVal = Chile_peru
         On Error GoTo 0
         Return RetVal
+Fallo:
+        Return False
     End Function
 
 
