@@ -77,7 +77,7 @@ Public Class GraficosVentasEmpleados
     Private Function EsChilePeru() As Boolean
         ' Any error while reading ConfiguracionRegional is ignored, and the result stays False.
         ' The name is compared after UCase, so "Chile" and "chile" both match.
-        On Error Resume Next
+        On Error GoTo Fallo
         EsChilePeru = False
         Dim sql As String = "Select bandera,nombre from ConfiguracionRegional"
         Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader(sql)
@@ -87,6 +87,9 @@ Public Class GraficosVentasEmpleados
             End If
         End If
         On Error GoTo 0
+        Exit Function
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' Builds a one-year chart. mes -1 covers the whole year, and _empleado Nothing charts all
