@@ -346,6 +346,11 @@ Public Class frmImprimirEtiquetas
 
         End If
 
+        textFont.Dispose()
+        pfc.Dispose()
+        fontArial.Dispose()
+        fontArialFecha.Dispose()
+
 
     End Sub
 
@@ -928,7 +933,7 @@ Public Class frmImprimirEtiquetas
                     If valor <> "" Then
                         ' Prefix match: "ca" keeps names starting with "ca". Single quotes are
                         ' doubled for the filter syntax.
-                        FiltroLike = "[Nombre]" & " like '" & Replace(valor, "'", "''") & "*'"
+                        FiltroLike = "[nombre_producto]" & " like '" & Replace(valor, "'", "''") & "*'"
                     End If
                 Case "CODIGO"
                     If valor <> "" Then
@@ -1026,6 +1031,7 @@ Public Class frmImprimirEtiquetas
         Dim idfila As Integer
         Dim dtrp As DataTableReader = bd.ConsultaBD_DataTableReader(sentencia0)
 
+        grid_productos.DataSource = Nothing
         While dtrp.Read
             codigocliente = dtrp("codigocliente")
             nombre = dtrp("nombreproducto")
