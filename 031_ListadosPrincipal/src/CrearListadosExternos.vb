@@ -76,11 +76,11 @@ Public Class GraficosVentasZonas
         datosEmpresa.Close()
     End Sub
     ''' <summary>
-    ''' With On Error Resume Next, any failure (missing table, empty result) leaves the result
+    ''' Any failure (missing table, empty result) leaves the result
     ''' False. Only the first row of ConfiguracionRegional is checked, and case is ignored.
     ''' </summary>
     Private Function EsChilePeru() As Boolean
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim resultado As Boolean
         Dim resul As Boolean = False
         Dim NombreTablaTraduccion As String
@@ -97,6 +97,8 @@ Public Class GraficosVentasZonas
         On Error GoTo 0
         resultado = resul
         Return resultado
+Fallo:
+        Return False
     End Function
     Sub MostrarVentasXZonas(ByVal _titulo As String, ByVal _empleado As Empleado, ByVal _anyo As Integer, _mes As Integer, ByVal List_Completo As Boolean, ByVal tiendaSel As String, ByVal formato As String)
 
