@@ -201,7 +201,7 @@ Public Class Listados_Caja
     Private Function EsChilePeru() As Boolean
         ' Any error reading ConfiguracionRegional is not raised, and the result keeps its False
         ' start value.
-        On Error Resume Next
+        On Error GoTo Fallo
         EsChilePeru = False
         Dim encontrado As Boolean = False
 
@@ -217,6 +217,9 @@ Public Class Listados_Caja
         End If
         EsChilePeru = encontrado
         On Error GoTo 0
+        Exit Function
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' Reads list2 as disk and list1 as processor from the first listadostemporal row. If the row
