@@ -103,11 +103,13 @@ Fallo:
     Sub MostrarVentasXZonas(ByVal _titulo As String, ByVal _empleado As Empleado, ByVal _anyo As Integer, _mes As Integer, ByVal List_Completo As Boolean, ByVal tiendaSel As String, ByVal formato As String)
 
         ' A fresh instance does the loading so the worker thread reads only its own fields; its
-        ' constructor queries the company name and migration date again. Fields not set here, such
-        ' as desde and hasta, keep their defaults.
+        ' constructor queries the company name and migration date again. Fields not set here keep
+        ' their defaults.
         mCargarDatos = New GraficosVentasZonas(posicionEspera, tamañoEspera, idiomaTrad, migracion)
         mCargarDatos.anyo1 = _anyo
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _empleado
