@@ -180,13 +180,9 @@ Public Class frmPrincipal
             Dim dia As Integer
             Dim listadias As String = ""
             For d = 0 To dias
-                dia = desde.Day + d
-
-                ' Day numbers wrap after 31. Starting on day 30 with d = 3 gives 33, which becomes
-                ' 30 + (3 - 31) = 2.
-                If dia > 31 Then
-                    dia = desde.Day + (d - 31)
-                End If
+                ' The day number follows the calendar, so each month's length is respected. Starting
+                ' on 30 April with d = 3 gives 3.
+                dia = desde.AddDays(d).Day
 
                 listadias = listadias & ", " & dia
             Next
