@@ -92,7 +92,7 @@ Partial Public Class Listados_Caja
                         fPago(nombreFPago) = fPago(nombreFPago) + importeLineaImp
                     End If
                 Else
-                    fPago.Add(nombreFPago, rd("total"))
+                    fPago.Add(nombreFPago, IIf(impincluido, rd("total"), importeLineaImp))
                 End If
             End If
 
