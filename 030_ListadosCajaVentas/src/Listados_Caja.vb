@@ -126,7 +126,7 @@ Partial Public Class Listados_Caja
         End If
         sql = sql.Replace("where Disco=", "where ListadosDisco=")
         Leer = bd.ConsultaBD_DataTableReader(sql)
-        If Leer.Read Then impListados = Leer("imp_tiket")
+        If Leer.Read Then impListados = IIf(IsDBNull(Leer("imp_tiket")), "", Leer("imp_tiket"))
         Leer.Close()
         sql = "select * from Empresa"
         Leer = bd.ConsultaBD_DataTableReader(sql)
