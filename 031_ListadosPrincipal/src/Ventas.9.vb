@@ -163,10 +163,14 @@ Partial Public Class Ventas
             Else
                 'Forma de pago efectivo mixto
                 If pago = 0 Then
-                    nuevaLinea("Texto4") = "Efectivo"
-                    nuevaLinea("Numerico2") = TablaDatos("efectivo")
+                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                    lineaEfectivo("Texto4") = "Efectivo"
+                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                    TablaInformes.Rows.Add(lineaEfectivo)
                     pago = 1
-                Else
+                End If
+                If pago = 1 Then
                     If TablaDatos("Pago") = 1 Then
                         nuevaLinea("Texto4") = "Tarjeta/Mixto"
                     Else
@@ -378,10 +382,14 @@ Partial Public Class Ventas
             Else
                 'Forma de pago efectivo mixto
                 If pago = 0 Then
-                    nuevaLinea("Texto4") = "Efectivo"
-                    nuevaLinea("Numerico2") = TablaDatos("efectivo")
+                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                    lineaEfectivo("Texto4") = "Efectivo"
+                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                    TablaInformes.Rows.Add(lineaEfectivo)
                     pago = 1
-                Else
+                End If
+                If pago = 1 Then
                     If TablaDatos("Pago") = 1 Then
                         nuevaLinea("Texto4") = "Tarjeta/Mixto"
                     Else
