@@ -76,11 +76,11 @@ Public Class GraficosVentasZonas
         datosEmpresa.Close()
     End Sub
     ''' <summary>
-    ''' With On Error Resume Next, any failure (missing table, empty result) leaves the result
+    ''' Any failure (missing table, empty result) leaves the result
     ''' False. Only the first row of ConfiguracionRegional is checked, and case is ignored.
     ''' </summary>
     Private Function EsChilePeru() As Boolean
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim resultado As Boolean
         Dim resul As Boolean = False
         Dim NombreTablaTraduccion As String
@@ -97,15 +97,19 @@ Public Class GraficosVentasZonas
         On Error GoTo 0
         resultado = resul
         Return resultado
+Fallo:
+        Return False
     End Function
     Sub MostrarVentasXZonas(ByVal _titulo As String, ByVal _empleado As Empleado, ByVal _anyo As Integer, _mes As Integer, ByVal List_Completo As Boolean, ByVal tiendaSel As String, ByVal formato As String)
 
         ' A fresh instance does the loading so the worker thread reads only its own fields; its
-        ' constructor queries the company name and migration date again. Fields not set here, such
-        ' as desde and hasta, keep their defaults.
+        ' constructor queries the company name and migration date again. Fields not set here keep
+        ' their defaults.
         mCargarDatos = New GraficosVentasZonas(posicionEspera, tamañoEspera, idiomaTrad, migracion)
         mCargarDatos.anyo1 = _anyo
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _empleado
@@ -270,6 +274,7 @@ Public Class GraficosVentasZonas
                 ' Saves the archived rows now. Update leaves them Unchanged, so the later Update
                 ' on the same table inserts only the rows added after this point.
                 da.Update(dt)
+                conexionAnt.Dispose()
 
             End If
 

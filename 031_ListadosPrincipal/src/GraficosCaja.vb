@@ -91,7 +91,7 @@ Public Class GraficosCaja
     ''' compared without regard to case. Errors raised here are not passed to the caller.
     ''' </summary>
     Private Function EsChilePeru() As Boolean
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim existe As Boolean = False
         Dim consulta As String = "Select bandera,nombre from ConfiguracionRegional"
 
@@ -105,6 +105,8 @@ Public Class GraficosCaja
         End If
         On Error GoTo 0
         Return existe
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' Daily totals as bars or points; comparado selects the template with a second series.
@@ -444,7 +446,7 @@ Public Class GraficosCaja
                         ' 14:35 is grouped under "... 14:00:00" and shown as "14:00".
                         fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
                     Else
-                        fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                        fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
                     End If
                     fila.Item("texto5") = hasta.Year.ToString
@@ -471,7 +473,7 @@ Public Class GraficosCaja
                         If bdAzure Then
                             fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
                         Else
-                            fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                            fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
                         End If
                         fila.Item("texto5") = hasta.Year.ToString
@@ -480,7 +482,7 @@ Public Class GraficosCaja
                     End While
                     dt.Close()
                 End If
-
+                conL.Close()
             End If
 
         End If
@@ -502,7 +504,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
             fila.Item("texto5") = hasta.Year.ToString
@@ -528,7 +530,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
             fila.Item("texto5") = hasta.Year.ToString
@@ -554,7 +556,7 @@ Public Class GraficosCaja
             If bdAzure Then
                 fila.Item("texto4") = Format(CType(dt.Item("hora"), DateTime), "HH:mm")
             Else
-                fila.Item("texto4") = dt.Item("horaVenta") & ":00"
+                fila.Item("texto4") = Right("0" & dt.Item("horaVenta"), 2) & ":00"
 
             End If
 
@@ -680,6 +682,7 @@ Public Class GraficosCaja
                 ' final Update therefore inserts only the rows added after this point, and no row
                 ' is inserted twice.
                 da.Update(dtFinal)
+                conL.Close()
             End If
 
         End If
@@ -762,11 +765,10 @@ Public Class GraficosCaja
         da.Fill(dtFinal)
         Dim fila As DataRow
 
-        ' This adds one pair of zero rows per month from desde to hasta. AddMonths keeps the day,
-        ' so a range from the 15th of one month to the 10th of the month two later covers only the
-        ' first two months. Starting on the 31st, the day drops to 28 or 29 after February and
-        ' stays there.
-        Dim i As DateTime = desde
+        ' This adds one pair of zero rows per month from desde to hasta. Stepping starts on the
+        ' first day of desde's month, so a range from the 15th of one month to the 10th of the
+        ' month two later still covers all three months.
+        Dim i As DateTime = New DateTime(desde.Year, desde.Month, 1)
         While i <= hasta
             fila = dtFinal.NewRow
             fila.Item("numerico2") = 0
@@ -901,6 +903,7 @@ Public Class GraficosCaja
 
                     End If
                 End If
+                conL.Close()
             End If
 
         End If
@@ -1231,7 +1234,7 @@ Public Class GraficosCaja
             primeraVuelta = primeraVuelta.AddDays(1)
         End While
 
-        Dim segundaVuelta As DateTime = CDate("1/" & mes2 & "/" & anyo2)
+        Dim segundaVuelta As DateTime = New DateTime(anyo2, mes2, 1)
         While segundaVuelta.Month = mes2
 
             fila = dtFinal.NewRow

@@ -83,7 +83,7 @@ Public Class GraficosRetiradas
     Private Function EsChilePeru() As Boolean
         ' Any error while reading the regional settings is swallowed here, so a failed read leaves
         ' the result False. Only the first row is checked.
-        On Error Resume Next
+        On Error GoTo Fallo
         Dim RetVal As Boolean
         Dim Chile_peru As Boolean = False
         Dim sql1 As String
@@ -99,6 +99,8 @@ Public Class GraficosRetiradas
         RetVal = Chile_peru
         On Error GoTo 0
         Return RetVal
+Fallo:
+        Return False
     End Function
 
 
@@ -188,6 +190,19 @@ Public Class GraficosRetiradas
         Return retval
     End Function
 
+    Private Sub AñadirRetiradasXMeses(bdOrigen As UtilidadesNet.ConexionNet, dtv As DataTable, d1 As DateTime, d2 As DateTime, anyo As String)
+        Dim rs As DataTableReader = bdOrigen.ConsultaBD_DataTableReader("Select sum(importe) as totalVentas, month(fecha) as mesventa   from retiradas " & _
+            " where fecha between #" & Format(d1, formatoFecha) & "# and #" & Format(d2, formatoFecha) & "# group by month(fecha)")
+        While rs.Read
+            Dim drv As DataRow = dtv.NewRow
+            drv.Item("numerico2") = FormatNumber(FormatNumber(rs("totalVentas"), Principal.numDecimales), Principal.numDecimales)
+            drv.Item("texto4") = Principal.ObtenerNombreMesXNumero(CInt(rs("mesventa")))
+            drv.Item("texto5") = anyo
+            dtv.Rows.Add(drv)
+        End While
+        rs.Close()
+    End Sub
+
     Private Sub CrearListadRetiradasXMeses()
 
         Dim sql As String = ""
@@ -207,10 +222,10 @@ Public Class GraficosRetiradas
         dav.Fill(dtv)
 
 
-        Dim aux As DateTime = desde
+        Dim aux As DateTime = New DateTime(desde.Year, desde.Month, 1)
         ' Zero rows for both years make every month in the range show up even when nothing was
-        ' withdrawn. Stepping keeps the day of desde: 15 Jan to 10 Mar gives Jan and Feb only,
-        ' because 15 Mar is past hasta.
+        ' withdrawn. Stepping starts on the first day of desde's month, so 15 Jan to 10 Mar still
+        ' gives Jan, Feb and Mar.
         While aux <= hasta
             drv = dtv.NewRow
             drv.Item("numerico2") = 0
@@ -264,6 +279,10 @@ Public Class GraficosRetiradas
                     dtv.Rows.Add(drv)
                 End While
                 rs.Close()
+                If comparacion Then
+                    AñadirRetiradasXMeses(bdAnt, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
+                End If
+                con.Close()
 
 
             End If
@@ -283,6 +302,9 @@ Public Class GraficosRetiradas
             dtv.Rows.Add(drv)
         End While
         rs.Close()
+        If comparacion Then
+            AñadirRetiradasXMeses(bd, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
+        End If
 
         ' Update inserts all the added rows in one batch, and only after both sources have been
         ' read.
@@ -407,6 +429,7 @@ Public Class GraficosRetiradas
                     dtv.Rows.Add(drv)
                 End While
                 rs.Close()
+                con.Close()
 
 
             End If

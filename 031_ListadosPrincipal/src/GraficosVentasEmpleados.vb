@@ -77,7 +77,7 @@ Public Class GraficosVentasEmpleados
     Private Function EsChilePeru() As Boolean
         ' Any error while reading ConfiguracionRegional is ignored, and the result stays False.
         ' The name is compared after UCase, so "Chile" and "chile" both match.
-        On Error Resume Next
+        On Error GoTo Fallo
         EsChilePeru = False
         Dim sql As String = "Select bandera,nombre from ConfiguracionRegional"
         Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader(sql)
@@ -87,6 +87,9 @@ Public Class GraficosVentasEmpleados
             End If
         End If
         On Error GoTo 0
+        Exit Function
+Fallo:
+        Return False
     End Function
     ''' <summary>
     ''' Builds a one-year chart. mes -1 covers the whole year, and _empleado Nothing charts all
@@ -103,6 +106,8 @@ Public Class GraficosVentasEmpleados
         ' second-year queries when anyo2 > -1.
         mCargarDatos.anyo2 = -1
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _empleado
@@ -150,6 +155,8 @@ Public Class GraficosVentasEmpleados
         mCargarDatos.anyo1 = _anyo1
         mCargarDatos.anyo2 = _anyo2
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo1, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.list_completo = List_Completo
         mCargarDatos.titulo = _titulo
         mCargarDatos.empleado = _emp
@@ -211,6 +218,10 @@ Public Class GraficosVentasEmpleados
         End Select
         nombreBD = BDAnterior
         Return nombreBD
+    End Function
+
+    Private Function FiltroEmpleado() As String
+        Return " and empleados.codigo = " & Val(empleado.codigo)
     End Function
 
 
@@ -333,6 +344,7 @@ Public Class GraficosVentasEmpleados
                 ' This first Update inserts the rows read from the old database. After it they
                 ' count as unchanged, and later Updates leave them alone.
                 dadInformes.Update(dtInformes)
+                coneccion_ant.Close()
 
             End If
         End If
@@ -471,6 +483,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((detalle_factura inner join empleados on detalle_factura.codEmpleado = empleados.codigo) " & _
             "inner join cabecera_factura on detalle_factura.num_factura = cabecera_factura.numero) " & _
             " where year(cabecera_Factura.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_factura.fechaventa) = " & mes1 & _
                 " group by cabecera_factura.fechaventa"
@@ -531,6 +544,7 @@ Public Class GraficosVentasEmpleados
                 "inner join cabecera_factura_anulaciones on detalle_Factura_anulaciones.num_factura = cabecera_factura_anulaciones.numero) " & _
                 " where (cabecera_factura_anulaciones.numero <=0 or cabecera_factura_anulaciones.borrar = -1 ) " & _
                 "  and year(cabecera_factura_anulaciones.fechaventa) = " & anyo1
+            sql = sql & FiltroEmpleado()
             If mes1 > -1 Then
                 sql = sql & " and month(cabecera_factura_anulaciones.fechaventa) = " & mes1 & _
                 " group by cabecera_factura_anulaciones.fechaventa"
@@ -583,6 +597,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((detalle_abono inner join empleados on detalle_abono.codEmpleado = empleados.codigo) " & _
                 "inner join cabecera_abono on detalle_abono.num_abono = cabecera_abono.numero) " & _
                 " where year(cabecera_abono.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_abono.fechaventa) = " & mes1 & _
                 " group by cabecera_abono.fechaventa"
@@ -637,6 +652,7 @@ Public Class GraficosVentasEmpleados
         sql = sql & "  from ((ventas_compartidas inner join empleados on ventas_compartidas.cod_Empleado = empleados.codigo) " & _
        "       inner join cabecera_factura on ventas_compartidas.num_factura = cabecera_factura.numero) " & _
             " where year(cabecera_Factura.fechaventa) = " & anyo1
+        sql = sql & FiltroEmpleado()
         If mes1 > -1 Then
             sql = sql & " and month(cabecera_factura.fechaventa) = " & mes1
             sql = sql & " group by cabecera_factura.fechaventa"

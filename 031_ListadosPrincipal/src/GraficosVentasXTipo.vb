@@ -45,6 +45,8 @@ Public Class GraficosVentasXTipo
         mCargarDatos.anyo1 = _anyo
         mCargarDatos.anyo2 = _anyo2
         mCargarDatos.mes1 = _mes
+        mCargarDatos.desde = New Date(_anyo, If(_mes > -1, _mes, 1), 1)
+        mCargarDatos.hasta = mCargarDatos.desde.AddMonths(If(_mes > -1, 1, 12)).AddDays(-1)
         mCargarDatos.listadoCompleto = List_Completo
         mCargarDatos.titulo = _titulo
         mThreadCarga = New Threading.Thread(AddressOf mCargarDatos.CrearListadoVentasXTipoVenta)
@@ -158,6 +160,7 @@ Public Class GraficosVentasXTipo
         ventas = bd.ConsultaBD_DataTableReader(cadena)
         While ventas.Read
             drv = tabla.NewRow()
+            drv("TEXTO4") = ventas.Item("tipo_venta")
             ' Sums are rounded to the configured number of decimals before being stored.
             drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
             drv("texto5") = anyo1
@@ -174,6 +177,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                 drv("texto5") = anyo2
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2
@@ -197,6 +201,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                 drv("texto5") = anyo1
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo1
@@ -208,6 +213,7 @@ Public Class GraficosVentasXTipo
                 ventas = bd.ConsultaBD_DataTableReader(cadena)
                 While ventas.Read
                     drv = tabla.NewRow()
+                    drv("TEXTO4") = ventas.Item("tipo_venta")
                     drv("numerico2") = FormatNumber(ventas.Item("totalventas"), Principal.numDecimales)
                     drv("texto5") = anyo2
                     If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2
@@ -228,6 +234,7 @@ Public Class GraficosVentasXTipo
         ventas = bd.ConsultaBD_DataTableReader(cadena)
         While ventas.Read
             drv = tabla.NewRow()
+            drv("TEXTO4") = ventas.Item("tipo_venta")
             ' Credit note totals are stored negated so that they subtract from the invoice and
             ' cancellation amounts for the same period.
             drv("numerico2") = -CDbl(FormatNumber(ventas.Item("totalventas"), Principal.numDecimales))
@@ -241,6 +248,7 @@ Public Class GraficosVentasXTipo
             ventas = bd.ConsultaBD_DataTableReader(cadena)
             While ventas.Read
                 drv = tabla.NewRow()
+                drv("TEXTO4") = ventas.Item("tipo_venta")
                 drv("numerico2") = -CDbl(FormatNumber(ventas.Item("totalventas"), Principal.numDecimales))
                 drv("texto5") = anyo2
                 If mes1 > -1 Then drv("texto5") = Principal.ObtenerNombreMesXNumero(mes1) & " - " & anyo2

@@ -36,7 +36,7 @@ Partial Public Class Ventas
             ' the full desde..hasta range.
             If desde <= fechaMigracion.AddMonths(-3) Then
                 Dim v As Listados_Caja_Ventas.Ventas
-                v = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, Me.idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                v = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, Me.idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If v.continuar = True Then v.crearInformeVentasPorZonas()
             End If
         End If
@@ -555,14 +555,6 @@ Partial Public Class Ventas
             DT.Rows.Add(NewrowDestino)
         End While
 
-        If Principal.modoCaja = 1 Then
-            bd.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(totBarra, 2) & "', " & _
-                           "  texto34 = 'Para Llevar                         " & FormatNumber(totLlevar, 2) & "', " & _
-                           "  texto33 = 'Recogidas en local              " & FormatNumber(totRecoger, 2) & "', " & _
-                           "  texto32 = 'A domicilio                         " & FormatNumber(totDomicilio, 2) & "', " & _
-                           " texto31 = 'Con Atencion en mesa                " & FormatNumber(totEn_Mesas, 2) & "'")
-        End If
-
         ' Fill marked the rows already in informes as Unchanged, so Update inserts only the rows
         ' added by the three loops and nothing is written twice. The UPDATE statements below come
         ' after it so that they reach the new rows as well as any rows written through bdInformes
@@ -626,6 +618,14 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto18='Total Descuentos'")
             bdInformes.GrabacionBD("update informes set texto19='Total Recargos'")
             bdInformes.GrabacionBD("update informes set texto16='Total Gastos'")
+        End If
+
+        If Principal.modoCaja = 1 Then
+            bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(totBarra, 2) & "', " & _
+                           "  texto34 = 'Para Llevar                         " & FormatNumber(totLlevar, 2) & "', " & _
+                           "  texto33 = 'Recogidas en local              " & FormatNumber(totRecoger, 2) & "', " & _
+                           "  texto32 = 'A domicilio                         " & FormatNumber(totDomicilio, 2) & "', " & _
+                           " texto31 = 'Con Atencion en mesa                " & FormatNumber(totEn_Mesas, 2) & "'")
         End If
 
     End Sub

@@ -44,7 +44,7 @@ Partial Public Class Ventas
             ' qualifies, because the test is Not >.
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtasMigradas As Listados_Caja_Ventas.Ventas
-                vtasMigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtasMigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtasMigradas.continuar Then
                     vtasMigradas.CrearInformePedidosAProveedor()
                 End If
@@ -111,28 +111,28 @@ Partial Public Class Ventas
         ' Labels are written to every row. Any language other than Castellano goes through
         ' traducirTexto; Castellano uses fixed text.
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & Principal.traducirTexto(bd, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & Principal.traducirTexto(bd, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & Principal.traducirTexto(bd, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & Principal.traducirTexto(bd, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & Principal.traducirTexto(bd, "Hora Cierre") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & Principal.traducirTexto(bd, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & Principal.traducirTexto(bd, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & Principal.traducirTexto(bd, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & Principal.traducirTexto(bd, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & Principal.traducirTexto(bd, "Zona") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Principal.traducirTexto(bd, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & Principal.traducirTexto(bd, "Recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & Principal.traducirTexto(bd, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & Principal.traducirTexto(bd, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Ventas Detalladas por Empleados") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & Principal.traducirTexto(bd, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & Principal.traducirTexto(bd, "Total Recargos") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(Principal.traducirTexto(bd, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(Principal.traducirTexto(bd, "Hora Cierre"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(Principal.traducirTexto(bd, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(Principal.traducirTexto(bd, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(Principal.traducirTexto(bd, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(Principal.traducirTexto(bd, "Zona"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(Principal.traducirTexto(bd, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(Principal.traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Ventas Detalladas por Empleados"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(Principal.traducirTexto(bd, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(Principal.traducirTexto(bd, "Total Recargos"), "'", "''") & "'")
             ' This overwrites the Cantidad label set on texto16 above, so texto16 ends as Total
             ' Gastos.
-            bdInformes.GrabacionBD("update informes set texto16='" & Principal.traducirTexto(bd, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
@@ -185,7 +185,7 @@ Partial Public Class Ventas
         If HaMigrado Then
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtamigradas As Listados_Caja_Ventas.Ventas
-                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtamigradas.continuar Then
                     vtamigradas.CrearInformeEmpleadodelMes()
                 End If
@@ -314,9 +314,9 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                    "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Empleado Del Mes") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Empleado Del Mes"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
@@ -352,7 +352,7 @@ Partial Public Class Ventas
         If HaMigrado Then
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtamigradas As Listados_Caja_Ventas.Ventas
-                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtamigradas.continuar Then
                     vtamigradas.CrearInformeGastosPorEmpleados()
                 End If
@@ -402,9 +402,9 @@ Partial Public Class Ventas
                     "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
                     "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Principal.traducirTexto(bd, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Principal.traducirTexto(bd, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Principal.traducirTexto(bd, "Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Gastos"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")

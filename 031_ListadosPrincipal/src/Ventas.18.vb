@@ -25,7 +25,7 @@ Partial Public Class Ventas
             ' below, so anything it writes to informes is loaded with the table.
             If desde <= fechaMigracion.AddMonths(-3) Then
                 Dim c_ventas As Listados_Caja_Ventas.Ventas
-                c_ventas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                c_ventas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If c_ventas.continuar Then
                     c_ventas.CrearInformeResumenContable()
                 End If
@@ -56,7 +56,7 @@ Partial Public Class Ventas
         'boletas
         sql = "select count(*) as numero from cabecera_boleta " &
                 " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
-        If tiendaSel <> "" Then sql = sql & " and cabecera_factura_1.tienda like '%" & Replace(tiendaSel, "'", "''") & "' "
+        If tiendaSel <> "" Then sql = sql & " and cabecera_boleta.tienda like '%" & Replace(tiendaSel, "'", "''") & "' "
         drInf = bd.ConsultaBD_DataTableReader(sql)
         If drInf.Read Then
             numServicios = numServicios + IIf(IsDBNull(drInf("numero")), 0, drInf("numero"))
@@ -284,7 +284,7 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(numServicios, ",", "."))
         ' numerico16 is increased, not replaced, so a value already in a row is kept and the
         ' expenses are added to it.
-        bdInformes.GrabacionBD("update informes set numerico16=numerico16 + " & Replace(Gastos2030, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16=IIf(numerico16 Is Null, 0, numerico16) + " & Replace(Gastos2030, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(PropinasT, ",", "."))
         ' The amount is stored negated.
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(ImporteRegalo, ",", "."))

@@ -38,7 +38,7 @@ Partial Public Class Ventas
             ' the migration date, and only up to that cutoff. The nested report runs only when its
             ' constructor leaves continuar set.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim w_ventas_migradas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim w_ventas_migradas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If w_ventas_migradas.continuar Then w_ventas_migradas.CrearInformeResumenContableTotalizado()
             End If
         End If
@@ -281,7 +281,7 @@ Partial Public Class Ventas
         ' archived pass are not included.
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(cuenta, ",", "."))
         ' Expenses are added to the value each row already holds rather than replacing it.
-        bdInformes.GrabacionBD("update informes set numerico16= numerico16 + " & Replace(importe, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16= IIf(IsNull(numerico16), 0, numerico16) + " & Replace(importe, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(imponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
@@ -432,7 +432,7 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico13 = " & Replace(baseImponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico14 = " & Replace(valorImpuesto1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(cuenta, ",", "."))
-        bdInformes.GrabacionBD("update informes set numerico16= numerico16 + " & Replace(importe, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico16= IIf(IsNull(numerico16), 0, numerico16) + " & Replace(importe, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(imponible1, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " & Replace(numerototal, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _

@@ -36,7 +36,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeResumenVentasTotalesTelefonicas()
                 End If
@@ -98,10 +98,10 @@ Partial Public Class Ventas
         ' In cash mode 1, only sales with modoventa 3 are listed; otherwise zones 100 and 200 are
         ' listed.
         If modoCaja = 1 Then
-            sql = sql & "and cabecera_factura.modoventa = 3"
+            sql = sql & " and cabecera_factura.modoventa = 3"
         Else
 
-            sql = sql & "and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
+            sql = sql & " and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
         End If
         TablaDatos = bd.ConsultaBD_DataTableReader(sql)
         i = 0
@@ -144,7 +144,7 @@ Partial Public Class Ventas
 
             ' Net amount is total - impuesto, for example 22 - 2 = 20. For mixed payments it is
             ' overwritten below by the cash or card part.
-            nuevaLinea("Numerico2") = TablaDatos("total") - TablaDatos("impuesto")
+            nuevaLinea("Numerico2") = TablaDatos("total") - nuevaLinea("Numerico1")
             nuevaLinea("Numerico3") = TablaDatos("recargo")
 
             ' Only a driver code above zero is looked up; otherwise the driver name is blank.
@@ -163,10 +163,14 @@ Partial Public Class Ventas
             Else
                 'Forma de pago efectivo mixto
                 If pago = 0 Then
-                    nuevaLinea("Texto4") = "Efectivo"
-                    nuevaLinea("Numerico2") = TablaDatos("efectivo")
+                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                    lineaEfectivo("Texto4") = "Efectivo"
+                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                    TablaInformes.Rows.Add(lineaEfectivo)
                     pago = 1
-                Else
+                End If
+                If pago = 1 Then
                     If TablaDatos("Pago") = 1 Then
                         nuevaLinea("Texto4") = "Tarjeta/Mixto"
                     Else
@@ -182,7 +186,7 @@ Partial Public Class Ventas
 
             TablaInformes.Rows.Add(nuevaLinea)
         Loop
-        TablaDatos.Read()
+        TablaDatos.Close()
 
         AdaptadorInformes.Update(TablaInformes)
 
@@ -291,7 +295,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, fechaMigracion.AddMonths(-3), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeRepartosPorEmpleado()
                 End If
@@ -378,10 +382,14 @@ Partial Public Class Ventas
             Else
                 'Forma de pago efectivo mixto
                 If pago = 0 Then
-                    nuevaLinea("Texto4") = "Efectivo"
-                    nuevaLinea("Numerico2") = TablaDatos("efectivo")
+                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                    lineaEfectivo("Texto4") = "Efectivo"
+                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                    TablaInformes.Rows.Add(lineaEfectivo)
                     pago = 1
-                Else
+                End If
+                If pago = 1 Then
                     If TablaDatos("Pago") = 1 Then
                         nuevaLinea("Texto4") = "Tarjeta/Mixto"
                     Else

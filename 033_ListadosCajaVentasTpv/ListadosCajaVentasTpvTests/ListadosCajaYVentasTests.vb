@@ -98,6 +98,18 @@ Public Class ListadosCajaYVentasTests
         Assert.Equal(200.0, CDbl(CType(ReportViewer.Mostrados.Last().DataSources.First(Function(s) s.Name = "ListadosTotales").Value, DataTable).Rows(0)("Total")))
     End Sub
 
+    ' Con la empresa dada de alta, el listado de formas de pago por días lleva su nombre.
+    <Fact>
+    Public Sub Menu_FormasDePagoPorDiasLlevaElNombreDeLaEmpresa()
+        Ejecutar("ALTER TABLE Empresa ADD COLUMN Emp_Nombre TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_Dir TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_CIF TEXT",
+                 "ALTER TABLE Empresa ADD COLUMN Emp_ImpInc BOOLEAN", "INSERT INTO Empresa (Emp_Nombre, Emp_Dir, Emp_CIF, Emp_ImpInc) VALUES ('Peluqueria Ana', 'Mayor 1', 'B12345678', True)",
+                 "INSERT INTO cobrostarjetasregalo (Fecha, importe) VALUES (#03/14/2024#, 20)")
+
+        Dim t = Listado("cmdFPagoXDias", #3/14/2024#, #3/14/2024#, "ConsultaVentasFormasPago")
+
+        Assert.Contains("Peluqueria Ana", Filas(t, "Empresa"))
+    End Sub
+
     ' Los cobros de las cajas del periodo, uno por forma de pago, con las iniciales de quien cobró, y el total.
     <Fact>
     Public Sub Menu_VentasPorFormasDePagoListaLosCobrosDeLasCajasDelPeriodo()
@@ -136,6 +148,26 @@ Public Class ListadosCajaYVentasTests
         Dim t = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "ListadoHistoricoClientes").Value, DataTable)
         Assert.Equal({"10 Luis Gil Corte Efectivo 12.1"}, Filas(t.Select("cuenta <> 'Totales'").CopyToDataTable(), "idF", "nombre", "concepto", "formapago", "totalmasimpuesto"))
         Assert.Equal(12.1, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Efectivo'")(0)("totalmasimpuesto")), 4)
+    End Sub
+
+    ' Un cliente con una deuda de 40 y una factura de dos líneas: su deuda sale una vez, no una por línea.
+    <Fact>
+    Public Sub HistoricoXClientes_CuentaLaDeudaDelClienteUnaVez()
+        Ejecutar("INSERT INTO formasPago (Codigo, descripcion) VALUES (1, 'F')", "INSERT INTO ARTICULOS (IDARTICULO, Tipo_Produ) VALUES (5, 1)",
+                 "INSERT INTO FACTURAS (Numero, Cliente, Tienda, Fecha, Tipo_Factura, FormaPago, Iva, Rec_Eq) VALUES (1, 1, 'T1', #03/14/2024#, 'Factura', 1, 0, 0)",
+                 "INSERT INTO lineasfactura (Factura, codigo, Concepto, Cantidad, Subtotal, Empleado) VALUES (1, 5, 'Corte', 1, 20, 'Ana')",
+                 "INSERT INTO lineasfactura (Factura, codigo, Concepto, Cantidad, Subtotal, Empleado) VALUES (1, 5, 'Tinte', 1, 30, 'Ana')",
+                 "INSERT INTO cabecera_pago (num_factura, importe) VALUES (1, 40)")
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+
+        Dim listado As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, New Drawing.Size(300, 200), Nothing, Nothing, "Español", "", False)
+        listado.CrearListadoHistoricoXClientes(#3/14/2024#, #3/15/2024#, False, "", 1, "", "")
+
+        inf.Close()
+        Dim t = CType(ReportViewer.Mostrados.Last().DataSources.First(Function(d) d.Name = "ListadoHistoricoClientes").Value, DataTable)
+        Assert.Equal({"1 Deuda -40"}, Filas(t.Select("cuenta = 'Deudas'").CopyToDataTable(), "idF", "concepto", "totalmasimpuesto"))
+        Assert.Equal(-40, CDbl(t.Select("cuenta = 'Totales' AND concepto = 'Deuda'")(0)("totalmasimpuesto")), 4)
     End Sub
 
     ' Un día con un ticket al contado que tuvo un giro de 10 y se pagó 5 con vale regalo: su fila de efectivo lleva lo que
