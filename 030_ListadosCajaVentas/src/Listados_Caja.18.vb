@@ -162,32 +162,32 @@ Partial Public Class Listados_Caja
         If idiomaTrad <> "ESPAÑOL" Then
             ' Each UPDATE has no WHERE, so every row of ARRINFORMES_INFORMES receives the
             ' translated label.
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO1='" & Replace(Principal.traducirTexto(bd, "Listado de Albaranes"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO1='" & TextoSql(Principal.traducirTexto(bd, "Listado de Albaranes")) & "'")
             'coordenadas del cliente
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET DOMICILIO1='" & Replace(Principal.traducirTexto(bd, "NUMSER"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET DOMICILIO1='" & TextoSql(Principal.traducirTexto(bd, "NUMSER")) & "'")
             'TELEFONO1
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET TELEFONO1='" & Replace(Principal.traducirTexto(bd, "HASTA"), "'", "''") & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET TELEFONO1='" & TextoSql(Principal.traducirTexto(bd, "HASTA")) & "'")
             'PROVINCIA1
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PROVINCIA1='" & Replace(Principal.traducirTexto(bd, "Albarán"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PROVINCIA1='" & TextoSql(Principal.traducirTexto(bd, "Albarán")) & "'")
             'CIF1/PAIS1/EMAIL1
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PAIS1='" & Replace(Principal.traducirTexto(bd, "Cantidad"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET EMAIL1='" & Replace(Principal.traducirTexto(bd, "Descripción"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET CIF1='" & Replace(Principal.traducirTexto(bd, "PVP"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE1='" & Replace(Principal.traducirTexto(bd, "Total Vendido"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE2='" & Replace(Principal.traducirTexto(bd, "Coste Total"), "'", "''") & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PAIS1='" & TextoSql(Principal.traducirTexto(bd, "Cantidad")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET EMAIL1='" & TextoSql(Principal.traducirTexto(bd, "Descripción")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET CIF1='" & TextoSql(Principal.traducirTexto(bd, "PVP")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE1='" & TextoSql(Principal.traducirTexto(bd, "Total Vendido")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE2='" & TextoSql(Principal.traducirTexto(bd, "Coste Total")) & "'")
             'Pais2: Total Importe
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PAIS2='" & Replace(Principal.traducirTexto(bd, "TOTAL IMPORTE"), "'", "''") & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PAIS2='" & TextoSql(Principal.traducirTexto(bd, "TOTAL IMPORTE")) & "'")
             'Cif2: Total Coste
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET CIF2='" & Replace(Principal.traducirTexto(bd, "Total Coste"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET DOMICILIO2='" & Replace(Principal.traducirTexto(bd, "Empleado"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET TELEFONO2='" & Replace(Principal.traducirTexto(bd, "Tienda"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PROVINCIA2='" & Replace(Principal.traducirTexto(bd, "Neto"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET EMAIL2='" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE3='" & Replace(Principal.traducirTexto(bd, "Cliente"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET CIF2='" & TextoSql(Principal.traducirTexto(bd, "Total Coste")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET DOMICILIO2='" & TextoSql(Principal.traducirTexto(bd, "Empleado")) & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET TELEFONO2='" & TextoSql(Principal.traducirTexto(bd, "Tienda")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET PROVINCIA2='" & TextoSql(Principal.traducirTexto(bd, "Neto")) & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET EMAIL2='" & TextoSql(Principal.traducirTexto(bd, "Descuento")) & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE3='" & TextoSql(Principal.traducirTexto(bd, "Cliente")) & "'")
             ' The dates use the current culture's short date format.
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO2='" & Replace(Principal.traducirTexto(bd, "Período DESDE"), "'", "''") & " " & Desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO3='" & Replace(Principal.traducirTexto(bd, "Período HASTA"), "'", "''") & " " & Hasta.ToShortDateString & "'")
-            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE4='" & Replace(Principal.traducirTexto(bd, "Venta"), "'", "''") & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO2='" & TextoSql(Principal.traducirTexto(bd, "Período DESDE")) & " " & Desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET COMENTARIO3='" & TextoSql(Principal.traducirTexto(bd, "Período HASTA")) & " " & Hasta.ToShortDateString & "'")
+            filas = bdInformes.GrabacionBD("UPDATE ARRINFORMES_INFORMES SET MENSAJE4='" & TextoSql(Principal.traducirTexto(bd, "Venta")) & "'")
         End If
 
 

@@ -521,7 +521,7 @@ Partial Public Class Listados_Caja
                 If Not IsDBNull(DataTableReader_SQL.Item(DameFrase(40293))) Then StrDetalle = DameFrase(40276) & DataTableReader_SQL.Item(DameFrase(40293))
                 Dim StrNombre As String = DataTableReader_SQL.Item(DameFrase(40332)) & DameFrase(40345) & DataTableReader_SQL.Item(DameFrase(40348))
                 If Trim(StrNombre) = "" Then StrNombre = DameFrase(40367)
-                bdInformes.GrabacionBD(DameFrase(40400) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(40653) & DataTableReader_SQL.Item(DameFrase(40660)) & DameFrase(40677) & Replace(StrNombre, "'", "''") & DameFrase(40684) & DataTableReader_SQL.Item(DameFrase(27797)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(40728)) & DameFrase(40721) & StrDetalle & DameFrase(40721) & DameFrase(40747) & DameFrase(40764))
+                bdInformes.GrabacionBD(DameFrase(40400) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(40653) & DataTableReader_SQL.Item(DameFrase(40660)) & DameFrase(40677) & TextoSql(StrNombre) & DameFrase(40684) & DataTableReader_SQL.Item(DameFrase(27797)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(40728)) & DameFrase(40721) & StrDetalle & DameFrase(40721) & DameFrase(40747) & DameFrase(40764))
             End While
             SQL_Str = DameFrase(40769) & Format$(Desde, formatoFecha) & DameFrase(18096) & Format$(Hasta, formatoFecha) & DameFrase(41891)
             DataTableReader_SQL = bd.ConsultaBD_DataTableReader(SQL_Str)
@@ -533,7 +533,7 @@ Partial Public Class Listados_Caja
                 If Not IsDBNull(DataTableReader_SQL.Item(DameFrase(40293))) Then StrDetalle = DameFrase(40276) & DataTableReader_SQL.Item(DameFrase(40293))
                 Dim StrNombre As String = DataTableReader_SQL.Item(DameFrase(40332)) & DameFrase(40345) & DataTableReader_SQL.Item(DameFrase(40348))
                 If Trim(StrNombre) = "" Then StrNombre = DameFrase(40367)
-                Dim Grabadas As Integer = bdInformes.GrabacionBD(DameFrase(40400) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(40653) & DataTableReader_SQL.Item(DameFrase(40660)) & DameFrase(40677) & Replace(StrNombre, "'", "''") & DameFrase(40684) & DataTableReader_SQL.Item(DameFrase(27797)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(40728)) & DameFrase(40721) & StrDetalle & DameFrase(40721) & DameFrase(42045) & DameFrase(40764))
+                Dim Grabadas As Integer = bdInformes.GrabacionBD(DameFrase(40400) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(40653) & DataTableReader_SQL.Item(DameFrase(40660)) & DameFrase(40677) & TextoSql(StrNombre) & DameFrase(40684) & DataTableReader_SQL.Item(DameFrase(27797)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(40728)) & DameFrase(40721) & StrDetalle & DameFrase(40721) & DameFrase(42045) & DameFrase(40764))
             End While
             SQL_Str = DameFrase(42060) & Format$(Desde, formatoFecha) & DameFrase(18096) & Format$(Hasta, formatoFecha) & DameFrase(18111)
             DataTableReader_SQL = bd.ConsultaBD_DataTableReader(SQL_Str)
@@ -542,7 +542,7 @@ Partial Public Class Listados_Caja
                 If Not IsDBNull(DataTableReader_SQL.Item(DameFrase(40194))) Then StrDetalle = DameFrase(40276) & DataTableReader_SQL.Item(DameFrase(40194))
                 Dim StrNombre As String = DataTableReader_SQL.Item(DameFrase(40332)) & DameFrase(40345) & DataTableReader_SQL.Item(DameFrase(40348))
                 If Trim(StrNombre) = "" Then StrNombre = DameFrase(40367)
-                Dim Grabadas As Integer = bdInformes.GrabacionBD(DameFrase(43020) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(43240) & DataTableReader_SQL.Item(DameFrase(29110)) & DameFrase(43240) & Replace(StrNombre, "'", "''") & DameFrase(43249) & DataTableReader_SQL.Item(DameFrase(29110)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(43292)) & DameFrase(40721) & StrDetalle & DameFrase(40764))
+                Dim Grabadas As Integer = bdInformes.GrabacionBD(DameFrase(43020) & DataTableReader_SQL.Item(DameFrase(40642)) & DameFrase(43240) & DataTableReader_SQL.Item(DameFrase(29110)) & DameFrase(43240) & TextoSql(StrNombre) & DameFrase(43249) & DataTableReader_SQL.Item(DameFrase(29110)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(25896)) & DameFrase(40721) & DataTableReader_SQL.Item(DameFrase(43292)) & DameFrase(40721) & StrDetalle & DameFrase(40764))
             End While
         End If
 

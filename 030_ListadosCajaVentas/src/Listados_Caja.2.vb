@@ -788,7 +788,7 @@ Partial Public Class Listados_Caja
         Dim xCajas As Integer = bdInformes.GrabacionBD(My.Resources.insert_caja_importe & Replace(cajas, My.Resources.dosComillas, My.Resources.Uno_comilla, 1, -1))
         Dim id As Integer = bdInformes.GrabacionBD(My.Resources.insert_salidas & Replace(GTtotal, My.Resources.dosComillas, My.Resources.Uno_comilla, 1, -1))
         Dim id2 As Integer = bdInformes.GrabacionBD(My.Resources.insert_entradas & Replace(GTtarj, My.Resources.dosComillas, My.Resources.Uno_comilla, 1, -1))
-        Dim xta1 As Integer = bdInformes.GrabacionBD(My.Resources.insert_cajas_Realizadas & Replace(Emp_Nombre, "'", "''") & My.Resources.replace_espacio & espacio & My.Resources.and8 & Desde.ToShortDateString & My.Resources.AndUp & Hasta.ToShortDateString & My.Resources.Fin_Parentesis)
+        Dim xta1 As Integer = bdInformes.GrabacionBD(My.Resources.insert_cajas_Realizadas & TextoSql(Emp_Nombre) & My.Resources.replace_espacio & espacio & My.Resources.and8 & Desde.ToShortDateString & My.Resources.AndUp & Hasta.ToShortDateString & My.Resources.Fin_Parentesis)
         If migracion Then
             bdInformes.GrabacionBD(My.Resources.Select_Importes_Totales_2 & tiendaSel & My.Resources.comillaAbuelo)
         End If

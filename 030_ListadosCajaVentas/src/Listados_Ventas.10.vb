@@ -42,7 +42,7 @@ Partial Public Class Listados_Ventas
             "where (fechahora ='" & Format(Desde, formatoFecha) & "' and " &
             "Anulada=0 and Pendiente_Cobro=0 and tipodoc<=2 and liquidada = 0"
             If tiendaSel <> "" Then
-                sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
+                sSQL += " and (idTienda='" & TextoSql(tiendaSel) & "')"
             End If
             sSQL += ")"
             dr = bd.ConsultaBD_DataTableReader(sSQL)
@@ -516,7 +516,7 @@ Partial Public Class Listados_Ventas
         sSQL = "select * from [_cobrosclientescab] where " &
             "fecha >='" & Format(Desde, formatoFecha) & "' and fecha<='" & Format(Hasta, formatoFecha) & "'"
         If tiendaSel <> "" Then
-            sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
+            sSQL += " and (idTienda='" & TextoSql(tiendaSel) & "')"
         End If
         dr = bd.ConsultaBD_DataTableReader(sSQL)
         While dr.Read

@@ -120,7 +120,7 @@ Partial Public Class Listados_Ventas
         Dim Consultas As Integer
         ' Stamps company, space and date range on every row at once. It must run after all
         ' inserts, or later rows miss these values.
-        Consultas = bdInformes.GrabacionBD("UPDATE TbTmpConsumoBono set Empresa='" & Replace(Emp_Nombre, "'", "''") & "',espacio= '" & Replace(espacio, "'", "''") & "',FechaDesde= #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,FechaHasta= #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
+        Consultas = bdInformes.GrabacionBD("UPDATE TbTmpConsumoBono set Empresa='" & TextoSql(Emp_Nombre) & "',espacio= '" & TextoSql(espacio) & "',FechaDesde= #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,FechaHasta= #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
 
         If migracion Then
@@ -161,7 +161,7 @@ Partial Public Class Listados_Ventas
         ' Voucher sales are matched to lines through Cod_BonoAcumulado and limited to this
         ' employee and the date range.
         SQL = "Select * from Tbvendedores_bonos inner join TbLineasVentas on Bono_Venta_Bono = Cod_BonoAcumulado where Fecha_Venta_Linea_Ventas between #" & Format(desde, formatoFecha) & "# And #" & Format(hasta, formatoFecha) & "# and Cod_Empleado_Venta_Bono = " & codEmpleado
-        If tiendaSel <> "" Then SQL = SQL & " and Tienda_Venta_Linea_Ventas= '" & Replace(tiendaSel, "'", "''") & "' and Tbvendedores_bonos.Tienda_Venta_Bono= '" & Replace(tiendaSel, "'", "''") & "'"
+        If tiendaSel <> "" Then SQL = SQL & " and Tienda_Venta_Linea_Ventas= '" & TextoSql(tiendaSel) & "' and Tbvendedores_bonos.Tienda_Venta_Bono= '" & TextoSql(tiendaSel) & "'"
         SQL = SQL & " order by Cod_Empleado_Venta_Bono,fecha_Venta_Bono"
 
         RsConsulta = bd.ConsultaBD_DataTableReader(SQL)

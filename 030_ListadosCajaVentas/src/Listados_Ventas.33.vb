@@ -267,7 +267,7 @@ Partial Public Class Listados_Ventas
 
         ' The header dates go month/day/year, the order Access reads between #, whatever the
         ' culture.
-        bdInformes.GrabacionBD("insert into ListadosConsulta (Empresa, Listado, Espacio, Desde, Hasta) values('" & Replace(Emp_Nombre, "'", "''") & "', 'VentasTotalesDia', '" & Replace(espacio, "'", "''") & "', #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
+        bdInformes.GrabacionBD("insert into ListadosConsulta (Empresa, Listado, Espacio, Desde, Hasta) values('" & TextoSql(Emp_Nombre) & "', 'VentasTotalesDia', '" & TextoSql(espacio) & "', #" & Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, #" & Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
 
         ' In migration mode the selected shop is also recorded in ParamTpv.
         If migracion Then
@@ -276,13 +276,13 @@ Partial Public Class Listados_Ventas
 
         'Textos de idiomas
         If idiomaTrad <> "Español" Then
-            Dim Codigo As Integer = bdInformes.GrabacionBD("INSERT INTO Listados14 values('" & Replace(Principal.traducirTexto(bd, "Forma de pago"), "'", "''") & "')")
-            Dim Codigo2 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados15 values('" & Replace(Principal.traducirTexto(bd, "Resumen diario"), "'", "''") & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados16 values('" & Replace(Principal.traducirTexto(bd, "Concepto"), "'", "''") & "')")
-            Dim Codigo4 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados17 values('" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados18 values('" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & ": " & Desde.ToShortDateString & "')")
-            bdInformes.GrabacionBD("INSERT INTO Listados19 values('" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & ": " & Hasta.ToShortDateString & "')")
-            Dim Codigo7 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados20 values('" & Replace(Principal.traducirTexto(bd, "Total general"), "'", "''") & "')")
+            Dim Codigo As Integer = bdInformes.GrabacionBD("INSERT INTO Listados14 values('" & TextoSql(Principal.traducirTexto(bd, "Forma de pago")) & "')")
+            Dim Codigo2 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados15 values('" & TextoSql(Principal.traducirTexto(bd, "Resumen diario")) & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados16 values('" & TextoSql(Principal.traducirTexto(bd, "Concepto")) & "')")
+            Dim Codigo4 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados17 values('" & TextoSql(Principal.traducirTexto(bd, "Total")) & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados18 values('" & TextoSql(Principal.traducirTexto(bd, "Desde")) & ": " & Desde.ToShortDateString & "')")
+            bdInformes.GrabacionBD("INSERT INTO Listados19 values('" & TextoSql(Principal.traducirTexto(bd, "Hasta")) & ": " & Hasta.ToShortDateString & "')")
+            Dim Codigo7 As Integer = bdInformes.GrabacionBD("INSERT INTO Listados20 values('" & TextoSql(Principal.traducirTexto(bd, "Total general")) & "')")
         End If
 
     End Sub

@@ -271,7 +271,7 @@ Partial Public Class Listados_Ventas
         ' Stamps the company name, the spacing value, the ticket total and the range onto every
         ' summary row. Quotes in the company name are doubled so the name stays inside its SQL
         ' literal.
-        Dim filas_grabadas As Integer = bdInformes.GrabacionBD("UPDATE EncabFacSinListar SET Nom_Empresa = '" & Replace(Emp_Nombre, "'", "''") & "', Espacio = '" & espacio & "', Ventas_Mini = " & Str(TipoVentasMINI) & ", Desde = '" & Desde.ToShortDateString() & "', Hasta = '" & Hasta.ToShortDateString() & "' WHERE tipoventa='Agrupados para contabilidad'")
+        Dim filas_grabadas As Integer = bdInformes.GrabacionBD("UPDATE EncabFacSinListar SET Nom_Empresa = '" & TextoSql(Emp_Nombre) & "', Espacio = '" & espacio & "', Ventas_Mini = " & Str(TipoVentasMINI) & ", Desde = '" & Desde.ToShortDateString() & "', Hasta = '" & Hasta.ToShortDateString() & "' WHERE tipoventa='Agrupados para contabilidad'")
 
     End Sub
 

@@ -92,7 +92,7 @@ Partial Public Class Listados_Ventas
         DT_Lineas.Close()
         num = da.Update(ctaElim)
         ' NUMCUENTAS counts only the rows read by this query, not the old-store rows.
-        bdInformes.GrabacionBD("INSERT INTO INFORMES(EMPRESA,TIENDA,NUMCUENTAS,FECHA_DESDE,FECHA_HASTA) VALUES('" & Replace(Emp_Nombre, "'", "''") & "','" & Replace(espacio, "'", "''") & "'," & numelem & ",#" & Me.Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,#" & Me.Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
+        bdInformes.GrabacionBD("INSERT INTO INFORMES(EMPRESA,TIENDA,NUMCUENTAS,FECHA_DESDE,FECHA_HASTA) VALUES('" & TextoSql(Emp_Nombre) & "','" & TextoSql(espacio) & "'," & numelem & ",#" & Me.Desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,#" & Me.Hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)")
     End Sub
     Public Sub CrearListadoVentasUnProducto(desde As Date, hasta As Date, List_Completo As Boolean, tiendaSel As String, formato_tipo As String, cod_Producto As Long)
         mCargarDatos = New Listados_Ventas(conexion, conexionInformes, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, tipo_Programa, migracion)

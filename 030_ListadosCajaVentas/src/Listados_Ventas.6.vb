@@ -366,32 +366,32 @@ Partial Public Class Listados_Ventas
 
         ' Headings are translated only when the language is not "Ingles".
         If idiomaTrad <> "Ingles" Then
-            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo1='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo2='" & Replace(Principal.traducirTexto(bd, "Subfamilia"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo3='" & Replace(Principal.traducirTexto(bd, "Competición"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo4='" & Replace(Principal.traducirTexto(bd, "Productos"), "'", "''") & "'")
+            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo1='" & TextoSql(Principal.traducirTexto(bd, "Fecha")) & "'")
+            bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo2='" & TextoSql(Principal.traducirTexto(bd, "Subfamilia")) & "'")
+            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo3='" & TextoSql(Principal.traducirTexto(bd, "Competición")) & "'")
+            bdInformes.GrabacionBD("update ListadoVentasSpa set subtitulo4='" & TextoSql(Principal.traducirTexto(bd, "Productos")) & "'")
             ' Subtitulo2 to 4 were set just above. These later updates win, so the sales table
             ' keeps Hora, Producto and Cant.
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo2 ='" & Replace(Principal.traducirTexto(bd, "Hora"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo3 ='" & Replace(Principal.traducirTexto(bd, "Producto"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo4 ='" & Replace(Principal.traducirTexto(bd, "Cant"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo2 ='" & TextoSql(Principal.traducirTexto(bd, "Hora")) & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo3 ='" & TextoSql(Principal.traducirTexto(bd, "Producto")) & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpa SET Subtitulo4 ='" & TextoSql(Principal.traducirTexto(bd, "Cant")) & "'")
 
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo1 ='" & Replace(Principal.traducirTexto(bd, "Factura"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo2 ='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo3 ='" & Replace(Principal.traducirTexto(bd, "HLf."), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo4 ='" & Replace(Principal.traducirTexto(bd, "Art. Ensamblados"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo5 ='" & Replace(Principal.traducirTexto(bd, "Ud."), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo6 ='" & Replace(Principal.traducirTexto(bd, "Id"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo7 ='" & Replace(Principal.traducirTexto(bd, "Art."), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo8 ='" & Replace(Principal.traducirTexto(bd, "Hora"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo9 ='" & Replace(Principal.traducirTexto(bd, "Base"), "'", "''") & "'")
-            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo10 ='" & Replace(Principal.traducirTexto(bd, "Impuestos"), "'", "''") & "'")
-            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo11 ='" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo1 ='" & TextoSql(Principal.traducirTexto(bd, "Factura")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo2 ='" & TextoSql(Principal.traducirTexto(bd, "Fecha")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo3 ='" & TextoSql(Principal.traducirTexto(bd, "HLf.")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo4 ='" & TextoSql(Principal.traducirTexto(bd, "Art. Ensamblados")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo5 ='" & TextoSql(Principal.traducirTexto(bd, "Ud.")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo6 ='" & TextoSql(Principal.traducirTexto(bd, "Id")) & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo7 ='" & TextoSql(Principal.traducirTexto(bd, "Art.")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo8 ='" & TextoSql(Principal.traducirTexto(bd, "Hora")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo9 ='" & TextoSql(Principal.traducirTexto(bd, "Base")) & "'")
+            bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo10 ='" & TextoSql(Principal.traducirTexto(bd, "Impuestos")) & "'")
+            Resultat = bdInformes.GrabacionBD("UPDATE ListadoVentasSpaDetalle SET Subtitulo11 ='" & TextoSql(Principal.traducirTexto(bd, "Total")) & "'")
             ' The period labels join the translated word with the date in the current culture's
             ' short format.
-            bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Subtitulo12='" & Replace(Principal.traducirTexto(bd, "Fecha Desde:"), "'", "''") & " " & Desde.ToShortDateString & "'")
-            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Subtitulo13='" & Replace(Principal.traducirTexto(bd, "Hasta:"), "'", "''") & " " & Hasta.ToShortDateString & "'")
-            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Totales='" & Replace(Principal.traducirTexto(bd, "Totales"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Subtitulo12='" & TextoSql(Principal.traducirTexto(bd, "Fecha Desde:")) & " " & Desde.ToShortDateString & "'")
+            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Subtitulo13='" & TextoSql(Principal.traducirTexto(bd, "Hasta:")) & " " & Hasta.ToShortDateString & "'")
+            Resultat = bdInformes.GrabacionBD("update ListadoVentasSpaDetalle set Totales='" & TextoSql(Principal.traducirTexto(bd, "Totales")) & "'")
         End If
 
     End Sub

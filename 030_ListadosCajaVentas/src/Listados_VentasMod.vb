@@ -42,7 +42,7 @@ Partial Public Class Listados_Ventas
             ConsultaSQL = "SELECT SUM(pago) as Pagado_Original FROM Pagos " _
             & "INNER JOIN Fecha_Hora ON Pagos.FechaHora=Fecha_Hora.idFecha_Hora " _
             & "WHERE (Fecha=#" & Format(Desde, formatoFecha) _
-            & "# And Act_Fech_Hora and fpago='" & Replace(tiendaSel, "'", "''") & "')"
+            & "# And Act_Fech_Hora and fpago='" & TextoSql(tiendaSel) & "')"
             rs = bd.ConsultaBD_DataTableReader(ConsultaSQL)
             If rs.Read Then
                 TICKETSOriginal = IIf(IsDBNull(rs("Pagado_Original")), 0, rs("Pagado_Original"))

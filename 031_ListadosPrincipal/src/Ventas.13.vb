@@ -429,26 +429,26 @@ Partial Public Class Ventas
         ' ToUpper makes the language check ignore case. Any other language gets each column label
         ' through traducirTexto.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" + Replace(traducirTexto(bd, "Fecha"), "'", "''") + "'") 'Fecha
-            bdInformes.GrabacionBD("update informes set texto25='" + Replace(traducirTexto(bd, "Numero"), "'", "''") + "'") 'Numero
-            bdInformes.GrabacionBD("update informes set texto22='" + Replace(traducirTexto(bd, "Mesa"), "'", "''") + "'") 'Mesa
-            bdInformes.GrabacionBD("update informes set texto27='" + Replace(traducirTexto(bd, "Hora Ap."), "'", "''") + "'") 'Hora Ap.
-            bdInformes.GrabacionBD("update informes set texto28='" + Replace(traducirTexto(bd, "Hora Cierre"), "'", "''") + "'") 'Hora Ci
-            bdInformes.GrabacionBD("update informes set texto29='" + Replace(traducirTexto(bd, "F. Pago"), "'", "''") + "'") 'F. Pago
-            bdInformes.GrabacionBD("update informes set texto30='" + Replace(traducirTexto(bd, "Importe"), "'", "''") + "'") 'Importe
-            bdInformes.GrabacionBD("update informes set texto31='" + Replace(traducirTexto(bd, "Impuesto"), "'", "''") + "'") 'Impuesto
-            bdInformes.GrabacionBD("update informes set texto32='" + Replace(traducirTexto(bd, "Total"), "'", "''") + "'") 'Total
-            bdInformes.GrabacionBD("update informes set texto2='" + Replace(traducirTexto(bd, "Zona"), "'", "''") + "'") 'Zona
-            bdInformes.GrabacionBD("update informes set texto23='" + Replace(traducirTexto(bd, "Descuento"), "'", "''") + "'") 'Descuento
-            bdInformes.GrabacionBD("update informes set texto24='" + Replace(traducirTexto(bd, "Recargo"), "'", "''") + "'") 'Recargo
-            bdInformes.GrabacionBD("update informes set texto13='" + Replace(traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") + "'") 'Totalizado por Forma de Pago
-            bdInformes.GrabacionBD("update informes set texto14='" + Replace(traducirTexto(bd, "Desde"), "'", "''") + " " + desde.ToShortDateString + "'") 'Desde (fecha)
-            bdInformes.GrabacionBD("update informes set texto15='" + Replace(traducirTexto(bd, "Hasta"), "'", "''") + " " + hasta.ToShortDateString + "'") 'Hasta (fecha)
-            bdInformes.GrabacionBD("update informes set texto16='" + Replace(traducirTexto(bd, "Cantidad"), "'", "''") + "'") 'Cantidad
-            bdInformes.GrabacionBD("update informes set texto17='" + Replace(traducirTexto(bd, "VENTAS POR HORAS"), "'", "''") + "'") 'Ventas por horas
-            bdInformes.GrabacionBD("update informes set texto18='" + Replace(traducirTexto(bd, "Total Descuentos"), "'", "''") + "'") 'Total Descuentos
-            bdInformes.GrabacionBD("update informes set texto19='" + Replace(traducirTexto(bd, "Total Recargos"), "'", "''") + "'") 'Total Recargos
-            bdInformes.GrabacionBD("update informes set texto16='" + Replace(traducirTexto(bd, "Total Gastos"), "'", "''") + "'") 'Total Gasto
+            bdInformes.GrabacionBD("update informes set texto26='" + TextoSQL(traducirTexto(bd, "Fecha")) + "'") 'Fecha
+            bdInformes.GrabacionBD("update informes set texto25='" + TextoSQL(traducirTexto(bd, "Numero")) + "'") 'Numero
+            bdInformes.GrabacionBD("update informes set texto22='" + TextoSQL(traducirTexto(bd, "Mesa")) + "'") 'Mesa
+            bdInformes.GrabacionBD("update informes set texto27='" + TextoSQL(traducirTexto(bd, "Hora Ap.")) + "'") 'Hora Ap.
+            bdInformes.GrabacionBD("update informes set texto28='" + TextoSQL(traducirTexto(bd, "Hora Cierre")) + "'") 'Hora Ci
+            bdInformes.GrabacionBD("update informes set texto29='" + TextoSQL(traducirTexto(bd, "F. Pago")) + "'") 'F. Pago
+            bdInformes.GrabacionBD("update informes set texto30='" + TextoSQL(traducirTexto(bd, "Importe")) + "'") 'Importe
+            bdInformes.GrabacionBD("update informes set texto31='" + TextoSQL(traducirTexto(bd, "Impuesto")) + "'") 'Impuesto
+            bdInformes.GrabacionBD("update informes set texto32='" + TextoSQL(traducirTexto(bd, "Total")) + "'") 'Total
+            bdInformes.GrabacionBD("update informes set texto2='" + TextoSQL(traducirTexto(bd, "Zona")) + "'") 'Zona
+            bdInformes.GrabacionBD("update informes set texto23='" + TextoSQL(traducirTexto(bd, "Descuento")) + "'") 'Descuento
+            bdInformes.GrabacionBD("update informes set texto24='" + TextoSQL(traducirTexto(bd, "Recargo")) + "'") 'Recargo
+            bdInformes.GrabacionBD("update informes set texto13='" + TextoSQL(traducirTexto(bd, "Totalizado por Forma de Pago")) + "'") 'Totalizado por Forma de Pago
+            bdInformes.GrabacionBD("update informes set texto14='" + TextoSQL(traducirTexto(bd, "Desde")) + " " + desde.ToShortDateString + "'") 'Desde (fecha)
+            bdInformes.GrabacionBD("update informes set texto15='" + TextoSQL(traducirTexto(bd, "Hasta")) + " " + hasta.ToShortDateString + "'") 'Hasta (fecha)
+            bdInformes.GrabacionBD("update informes set texto16='" + TextoSQL(traducirTexto(bd, "Cantidad")) + "'") 'Cantidad
+            bdInformes.GrabacionBD("update informes set texto17='" + TextoSQL(traducirTexto(bd, "VENTAS POR HORAS")) + "'") 'Ventas por horas
+            bdInformes.GrabacionBD("update informes set texto18='" + TextoSQL(traducirTexto(bd, "Total Descuentos")) + "'") 'Total Descuentos
+            bdInformes.GrabacionBD("update informes set texto19='" + TextoSQL(traducirTexto(bd, "Total Recargos")) + "'") 'Total Recargos
+            bdInformes.GrabacionBD("update informes set texto16='" + TextoSQL(traducirTexto(bd, "Total Gastos")) + "'") 'Total Gasto
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'") 'Fecha

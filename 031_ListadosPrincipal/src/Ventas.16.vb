@@ -111,28 +111,28 @@ Partial Public Class Ventas
         ' Labels are written to every row. Any language other than Castellano goes through
         ' traducirTexto; Castellano uses fixed text.
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & Replace(Principal.traducirTexto(bd, "Mesa"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Hora Ap."), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & Replace(Principal.traducirTexto(bd, "Hora Cierre"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & Replace(Principal.traducirTexto(bd, "F. Pago"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & Replace(Principal.traducirTexto(bd, "Importe"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & Replace(Principal.traducirTexto(bd, "Impuesto"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & Replace(Principal.traducirTexto(bd, "Total"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & Replace(Principal.traducirTexto(bd, "Zona"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Descuento"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & Replace(Principal.traducirTexto(bd, "Recargo"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & Replace(Principal.traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Cantidad"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Ventas Detalladas por Empleados"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & Replace(Principal.traducirTexto(bd, "Total Descuentos"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & Replace(Principal.traducirTexto(bd, "Total Recargos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & TextoSQL(Principal.traducirTexto(bd, "Fecha")) & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & TextoSQL(Principal.traducirTexto(bd, "Numero")) & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & TextoSQL(Principal.traducirTexto(bd, "Mesa")) & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & TextoSQL(Principal.traducirTexto(bd, "Hora Ap.")) & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & TextoSQL(Principal.traducirTexto(bd, "Hora Cierre")) & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & TextoSQL(Principal.traducirTexto(bd, "F. Pago")) & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & TextoSQL(Principal.traducirTexto(bd, "Importe")) & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & TextoSQL(Principal.traducirTexto(bd, "Impuesto")) & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & TextoSQL(Principal.traducirTexto(bd, "Total")) & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & TextoSQL(Principal.traducirTexto(bd, "Zona")) & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & TextoSQL(Principal.traducirTexto(bd, "Descuento")) & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & TextoSQL(Principal.traducirTexto(bd, "Recargo")) & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & TextoSQL(Principal.traducirTexto(bd, "Totalizado por Forma de Pago")) & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & TextoSQL(Principal.traducirTexto(bd, "Desde")) & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & TextoSQL(Principal.traducirTexto(bd, "Hasta")) & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & TextoSQL(Principal.traducirTexto(bd, "Cantidad")) & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & TextoSQL(Principal.traducirTexto(bd, "Ventas Detalladas por Empleados")) & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & TextoSQL(Principal.traducirTexto(bd, "Total Descuentos")) & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & TextoSQL(Principal.traducirTexto(bd, "Total Recargos")) & "'")
             ' This overwrites the Cantidad label set on texto16 above, so texto16 ends as Total
             ' Gastos.
-            bdInformes.GrabacionBD("update informes set texto16='" & Replace(Principal.traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & TextoSQL(Principal.traducirTexto(bd, "Total Gastos")) & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
@@ -314,9 +314,9 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                    "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Empleado Del Mes"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & TextoSQL(Principal.traducirTexto(bd, "Desde")) & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & TextoSQL(Principal.traducirTexto(bd, "Hasta")) & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & TextoSQL(Principal.traducirTexto(bd, "Empleado Del Mes")) & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
@@ -402,9 +402,9 @@ Partial Public Class Ventas
                     "                    fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, " & _
                     "                    fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If Not idiomaTrad.ToUpper = "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Replace(Principal.traducirTexto(bd, "Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & TextoSQL(Principal.traducirTexto(bd, "Desde")) & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & TextoSQL(Principal.traducirTexto(bd, "Hasta")) & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & TextoSQL(Principal.traducirTexto(bd, "Gastos")) & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")

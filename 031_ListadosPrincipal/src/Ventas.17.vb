@@ -101,11 +101,11 @@ Partial Public Class Ventas
         ' There is no WHERE clause, so heading and range values are written on every row,
         ' including archived ones. The dates go month/day/year, the order Access reads between
         ' #.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & TextoSQL(Principal.Emp_Nombre) & "',                     TEXTO34= '" & TextoSQL(Principal.Emp_Dir) & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Fecha"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto25='" & Replace(Principal.traducirTexto(bd, "Numero"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Replace(Principal.traducirTexto(bd, "Cant."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & TextoSQL(Principal.traducirTexto(bd, "Cant.")) & "'")
             bdInformes.GrabacionBD("update informes set texto2='" & Replace(Principal.traducirTexto(bd, "Hora"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto26='" & Replace(Principal.traducirTexto(bd, "Producto"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto27='" & Replace(Principal.traducirTexto(bd, "Empleado"), "'", "''") & "'")
@@ -424,7 +424,7 @@ Partial Public Class Ventas
 
 
         ' This runs after the insert, so the company, address and range reach all rows.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & TextoSQL(Principal.Emp_Nombre) & "',                     TEXTO34= '" & TextoSQL(Principal.Emp_Dir) & "',                     fecha1= #" & Me.desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & Me.hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & Replace(Principal.traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & Replace(Principal.traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")

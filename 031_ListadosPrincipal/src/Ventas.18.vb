@@ -56,7 +56,7 @@ Partial Public Class Ventas
         'boletas
         sql = "select count(*) as numero from cabecera_boleta " &
                 " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
-        If tiendaSel <> "" Then sql = sql & " and cabecera_boleta.tienda like '%" & Replace(tiendaSel, "'", "''") & "' "
+        If tiendaSel <> "" Then sql = sql & " and cabecera_boleta.tienda like '%" & TextoSQL(tiendaSel) & "' "
         drInf = bd.ConsultaBD_DataTableReader(sql)
         If drInf.Read Then
             numServicios = numServicios + IIf(IsDBNull(drInf("numero")), 0, drInf("numero"))

@@ -312,7 +312,7 @@ Partial Public Class Ventas
         ' run after Update. Single quotes are doubled so a name with an apostrophe stays inside
         ' the SQL literal. With no sales in the range there are no rows, and these updates change
         ' nothing.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & TextoSQL(Principal.Emp_Nombre) & "',                     TEXTO34= '" & TextoSQL(Principal.Emp_Dir) & "',                     fecha1= #" & desde.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,                     fecha2= #" & hasta.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#")
 
         ' Header captions for the printed report are repeated on every row, just like the company
         ' fields.

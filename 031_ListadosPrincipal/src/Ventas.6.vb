@@ -372,30 +372,30 @@ Partial Public Class Ventas
         If idiomaTrad.ToUpper() <> "CASTELLANO" Then
             ' Column labels are written on every row. They are translated only when the language
             ' is not CASTELLANO.
-            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd, "Fecha"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd, "Numero"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd, "Mesa"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd, "Hora Ap."), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd, "Hora Cierre"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd, "F. Pago"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd, "Importe"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd, "Impuesto"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd, "Total"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd, "Zona"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd, "Descuento"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & TextoSQL(traducirTexto(bd, "Fecha")) & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & TextoSQL(traducirTexto(bd, "Numero")) & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & TextoSQL(traducirTexto(bd, "Mesa")) & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & TextoSQL(traducirTexto(bd, "Hora Ap.")) & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & TextoSQL(traducirTexto(bd, "Hora Cierre")) & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & TextoSQL(traducirTexto(bd, "F. Pago")) & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & TextoSQL(traducirTexto(bd, "Importe")) & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & TextoSQL(traducirTexto(bd, "Impuesto")) & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & TextoSQL(traducirTexto(bd, "Total")) & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & TextoSQL(traducirTexto(bd, "Zona")) & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & TextoSQL(traducirTexto(bd, "Descuento")) & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & TextoSQL(traducirTexto(bd, "Recargo")) & "'")
 
-            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd, "Totalizado por Forma de Pago"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & TextoSQL(traducirTexto(bd, "Totalizado por Forma de Pago")) & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & TextoSQL(traducirTexto(bd, "Desde")) & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & TextoSQL(traducirTexto(bd, "Hasta")) & " " & hasta.ToShortDateString & "'")
 
-            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd, "Cantidad"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd, "RESUMEN DE VENTAS TOTALES POR COMANDERO"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd, "Total Descuentos"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd, "Total Recargos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & TextoSQL(traducirTexto(bd, "Cantidad")) & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & TextoSQL(traducirTexto(bd, "RESUMEN DE VENTAS TOTALES POR COMANDERO")) & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & TextoSQL(traducirTexto(bd, "Total Descuentos")) & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & TextoSQL(traducirTexto(bd, "Total Recargos")) & "'")
             ' texto16 was already set to the translation of "Cantidad". This later update
             ' overwrites it, so the final value is the translation of "Total Gastos".
-            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd, "Total Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & TextoSQL(traducirTexto(bd, "Total Gastos")) & "'")
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
