@@ -191,6 +191,7 @@ Fallo:
     End Function
 
     Private Sub AñadirRetiradasXMeses(bdOrigen As UtilidadesNet.ConexionNet, dtv As DataTable, d1 As DateTime, d2 As DateTime, anyo As String)
+        ' '#' delimits a date literal here, in the format chosen in New.
         Dim rs As DataTableReader = bdOrigen.ConsultaBD_DataTableReader("Select sum(importe) as totalVentas, month(fecha) as mesventa   from retiradas " & _
             " where fecha between #" & Format(d1, formatoFecha) & "# and #" & Format(d2, formatoFecha) & "# group by month(fecha)")
         While rs.Read
@@ -205,9 +206,6 @@ Fallo:
 
     Private Sub CrearListadRetiradasXMeses()
 
-        Dim sql As String = ""
-
-        Dim rs As DataTableReader
         Dim dtv As New DataTable
         Dim dav As New OleDb.OleDbDataAdapter("Select * from informes", Principal.conexionInformes)
         Dim dcb As New OleDb.OleDbCommandBuilder(dav)
@@ -261,24 +259,12 @@ Fallo:
 
                 Dim bdAnt As New UtilidadesNet.ConexionNet(con)
 
-                ' '#' delimits a date literal here, in the format chosen in New.
-                sql = "Select sum(importe) as totalVentas, month(fecha) as mesventa   from retiradas " & _
-           " where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fecha)"
-                rs = bdAnt.ConsultaBD_DataTableReader(sql)
                 ' Old-database totals become separate rows. A month that has data in both
                 ' databases gets two rows, not one summed row.
-                While rs.Read
-                    drv = dtv.NewRow
-                    drv.Item("numerico2") = FormatNumber(FormatNumber(rs("totalVentas"), Principal.numDecimales), Principal.numDecimales)
-                    drv.Item("texto4") = Principal.ObtenerNombreMesXNumero(CInt(rs("mesventa")))
-                    ' Grouping is by month number alone and every row is tagged with hasta's year.
-                    ' Dec 2023 to Jan 2024 therefore puts both months under 2024, and the same
-                    ' month from different years would merge.
-                    drv.Item("texto5") = hasta.Year.ToString
-
-                    dtv.Rows.Add(drv)
-                End While
-                rs.Close()
+                ' Grouping is by month number alone and every row is tagged with hasta's year.
+                ' Dec 2023 to Jan 2024 therefore puts both months under 2024, and the same
+                ' month from different years would merge.
+                AñadirRetiradasXMeses(bdAnt, dtv, desde, hasta, hasta.Year.ToString)
                 If comparacion Then
                     AñadirRetiradasXMeses(bdAnt, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
                 End If
@@ -290,18 +276,7 @@ Fallo:
         End If
 
 
-        sql = "Select sum(importe) as totalVentas, month(fecha) as mesventa   from retiradas " & _
-            " where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fecha)"
-        rs = bd.ConsultaBD_DataTableReader(sql)
-        While rs.Read
-            drv = dtv.NewRow
-            drv.Item("numerico2") = FormatNumber(FormatNumber(rs("totalVentas"), Principal.numDecimales), Principal.numDecimales)
-            drv.Item("texto4") = Principal.ObtenerNombreMesXNumero(CInt(rs("mesventa")))
-            drv.Item("texto5") = hasta.Year.ToString
-
-            dtv.Rows.Add(drv)
-        End While
-        rs.Close()
+        AñadirRetiradasXMeses(bd, dtv, desde, hasta, hasta.Year.ToString)
         If comparacion Then
             AñadirRetiradasXMeses(bd, dtv, desde.AddYears(-1), hasta.AddYears(-1), hasta.AddYears(-1).Year.ToString)
         End If
