@@ -214,8 +214,8 @@ Public Class frmBuscarCliente
         dr = bd.ConsultaBD_DataTableReader(strSql)
         If dr.Read Then
             codcliente = dr.Item("daton")
-            TelCliente = dr.Item("datoa")
-            nomCliente = dr.Item("otros")
+            TelCliente = IIf(IsDBNull(dr.Item("datoa")), "", dr.Item("datoa"))
+            nomCliente = IIf(IsDBNull(dr.Item("otros")), "", dr.Item("otros"))
         End If
         dr.Close()
 
