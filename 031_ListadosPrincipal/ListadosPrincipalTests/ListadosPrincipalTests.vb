@@ -225,6 +225,17 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"2"}, filas.Select(Function(r) CStr(r.Cells("numfactura").Value)))
         Assert.Equal({20D, 30D}, {CDec(filas(0).Cells("total").Value), CDec(filas(0).Cells("total_cab").Value)})
     End Sub
+    ' El menú de listados que abre 004 (frmOpciones): cerrado con la X, Instance da otro menú.
+    <Fact>
+    Public Sub Opciones_CerradoInstanceDaOtroMenuQueSeMuestra()
+        Dim f = frmOpciones.Instance(cn, "D1", "P1", "Castellano")
+        f.Show()
+        f.Close()
+        Dim g = frmOpciones.Instance(cn, "D1", "P1", "Castellano")
+        Assert.False(g.IsDisposed)
+        g.Show()
+        g.Close()
+    End Sub
     <Fact>
     Public Sub Menu_HistoricoDeClienteBuscaElClienteEntreLosQueNoEstanBorrados()
         Ejecutar("ALTER TABLE clientes ADD COLUMN movil TEXT", "ALTER TABLE clientes ADD COLUMN poblacion TEXT",

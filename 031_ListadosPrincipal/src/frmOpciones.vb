@@ -56,7 +56,7 @@ Public Class frmOpciones
 	Public Shared ReadOnly Property Instance(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, idiomaTrad As String) As frmOpciones
 		Get
 			' An existing menu is only activated, so the arguments are ignored on reuse.
-			If singleInstance Is Nothing Then
+			If singleInstance Is Nothing OrElse singleInstance.IsDisposed Then
 				singleInstance = New frmOpciones(conexion, disco, proc, idiomaTrad)
 			Else
 				singleInstance.Activate()
@@ -103,8 +103,10 @@ Public Class frmOpciones
 		' Informes.accdb must sit beside the executable, and the ACE OLEDB 12.0 provider must be
 		' installed.
 		c = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Informes.accdb"
-		conexionInformes = New OleDb.OleDbConnection(c)
-		conexionInformes.Open()
+		If conexionInformes Is Nothing OrElse conexionInformes.State <> ConnectionState.Open Then
+			conexionInformes = New OleDb.OleDbConnection(c)
+			conexionInformes.Open()
+		End If
 		bdInformes = New ConexionNet(conexionInformes)
 	End Sub
 	Function obtenerNombreBD() As String
