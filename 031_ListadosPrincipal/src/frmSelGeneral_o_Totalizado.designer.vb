@@ -171,7 +171,7 @@ Partial Class frmSelGeneral_o_Totalizado
         Me.LineaHorizontal1.ColorLinea = System.Drawing.Color.WhiteSmoke
         Me.LineaHorizontal1.Location = New System.Drawing.Point(0, 67)
         Me.LineaHorizontal1.Name = "LineaHorizontal1"
-        Me.LineaHorizontal1.Size = New System.Drawing.Size(1, 1024)
+        Me.LineaHorizontal1.Size = New System.Drawing.Size(1024, 1)
         Me.LineaHorizontal1.TabIndex = 17
         '
         'frmSelGeneral_o_Totalizado
