@@ -107,7 +107,7 @@ Partial Public Class Listados_Caja
                 Dim etiquetaformapago As String
 
                 Try
-                    If lector("cmartivadevolver") > 0 Then importefecha = importefecha - lector("cmartivadevolver")
+                    If Not IsDBNull(lector("cmartivadevolver")) AndAlso lector("cmartivadevolver") > 0 Then importefecha = importefecha - lector("cmartivadevolver")
                     Dim importevueltas As Double = 0
                     If Not IsDBNull(lector("importeentregado")) Then
                         importevueltas = lector("importeentregado")
