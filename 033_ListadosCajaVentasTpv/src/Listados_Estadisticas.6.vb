@@ -42,7 +42,7 @@ Partial Public Class Listados_Estadisticas
         ' For Ventas_ and Vtsd_ program types the whole query is replaced by one on the layaway
         ' table T_Ventas_Separar. The T_Ventas query above is discarded.
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta" _
+            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta" _
             & " FROM    ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio ON T_Desglose_VentasSepar.CodoperacionVenta = T_Operacio.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion) " _
@@ -63,7 +63,9 @@ Partial Public Class Listados_Estadisticas
             ' conError holds shop codes separated by ", ". The four patterns match the code alone,
             ' first, in the middle or last. For example, with code T2 the value "T1, T2, T3"
             ' matches '% T2,%'.
-            strFecha = strFecha & " AND (t_ventas.conError Like '" & tiendaFiltro & "' Or t_ventas.conError Like '" & tiendaFiltro & ",%' Or t_ventas.conError Like '% " & tiendaFiltro & ",%' Or t_ventas.conError Like '% " & tiendaFiltro & "')" ' Que empiece por ese cod.Tda,....... Que esté seguido por una coma .....Que el código vaya precedido por espacio y siga una coma...
+            Dim tablaTda As String = "t_ventas"
+            If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then tablaTda = "t_ventas_Separar"
+            strFecha = strFecha & " AND (" & tablaTda & ".conError Like '" & tiendaFiltro & "' Or " & tablaTda & ".conError Like '" & tiendaFiltro & ",%' Or " & tablaTda & ".conError Like '% " & tiendaFiltro & ",%' Or " & tablaTda & ".conError Like '% " & tiendaFiltro & "')" ' Que empiece por ese cod.Tda,....... Que esté seguido por una coma .....Que el código vaya precedido por espacio y siga una coma...
         End If
 
         dtAux = bd_anterior.ConsultaBD_DataTableReader(strFecha)
@@ -129,7 +131,7 @@ Partial Public Class Listados_Estadisticas
         & " WHERE (((T_Operacio_Pres.fecha)>=#" & Format(desde, _dateFormat) & "# And" _
         & " (T_Operacio_Pres.fecha)<=#" & Format(hasta, _dateFormat) & "#) "
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio_Pres.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta" _
+            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio_Pres.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta" _
             & " FROM    ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio_Pres ON T_Desglose_VentasSepar.CodoperacionVenta = T_Operacio_Pres.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion) " _
@@ -144,7 +146,9 @@ Partial Public Class Listados_Estadisticas
             strFecha = strFecha & " AND t_Libros.codInt=" & codAutor
         End If
         If tiendaSel <> "" Then
-            strFecha = strFecha & " AND (t_ventas.conError Like '" & tiendaFiltro & "' Or t_ventas.conError Like '" & tiendaFiltro & ",%' Or t_ventas.conError Like '% " & tiendaFiltro & ",%' Or t_ventas.conError Like '% " & tiendaFiltro & "')" ' Que empiece por ese cod.Tda,....... Que esté seguido por una coma .....Que el código vaya precedido por espacio y siga una coma...
+            Dim tablaTda As String = "t_ventas"
+            If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then tablaTda = "t_ventas_Separar"
+            strFecha = strFecha & " AND (" & tablaTda & ".conError Like '" & tiendaFiltro & "' Or " & tablaTda & ".conError Like '" & tiendaFiltro & ",%' Or " & tablaTda & ".conError Like '% " & tiendaFiltro & ",%' Or " & tablaTda & ".conError Like '% " & tiendaFiltro & "')" ' Que empiece por ese cod.Tda,....... Que esté seguido por una coma .....Que el código vaya precedido por espacio y siga una coma...
         End If
         dtAux = bd_anterior.ConsultaBD_DataTableReader(strFecha)
         ' This pass maps rows exactly like the first one, but the date comes from T_Operacio_Pres.
@@ -193,7 +197,7 @@ Partial Public Class Listados_Estadisticas
         'AHORA PARA LAS RESERVAS...todo la cantidad del resto q aguarda...
         ' T_operacio_res y T_ventas_separar.fechaAlta
 
-        strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta" _
+        strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta" _
         & " FROM (((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
         & " INNER JOIN T_Operacio_Res ON T_Desglose_VentasSepar.CodOper_Res_Dev = T_Operacio_Res.codigo)" _
         & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion)" _
@@ -202,7 +206,7 @@ Partial Public Class Listados_Estadisticas
         & " WHERE (((T_Operacio_Res.fecha)>=#" & Format(desde, _dateFormat) & "# And" _
         & " (T_Operacio_Res.fecha)<=#" & Format(hasta, _dateFormat) & "#) "
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta" _
+            strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta" _
             & " FROM (((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio_Res ON T_Desglose_VentasSepar.CodOper_Res_Dev = T_Operacio_Res.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion)" _
@@ -278,7 +282,7 @@ Partial Public Class Listados_Estadisticas
 
         ' The period label uses ToShortDateString, which follows the current culture. The queries
         ' use _dateFormat instead, so the two formats can differ.
-        Dim ty As Integer = bdInformes.GrabacionBD("INSERT INTO TextosInformes (codigo, Poblacion) VALUES (, '" & desde.ToShortDateString & " - " & hasta.ToShortDateString & "')")
+        Dim ty As Integer = bdInformes.GrabacionBD("INSERT INTO TextosInformes (codigo, Poblacion) VALUES ('" & tiendaFiltro & "', '" & desde.ToShortDateString & " - " & hasta.ToShortDateString & "')")
 
     End Sub
 
