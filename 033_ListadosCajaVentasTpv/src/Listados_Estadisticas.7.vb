@@ -51,7 +51,7 @@ Partial Public Class Listados_Estadisticas
         If tiendaSel <> "" Then
             ' Besides the exact store key, rows whose store is the key followed by _1, _2 or _3
             ' are also matched; an empty tiendaSel adds no store filter.
-            consulta = consulta & " AND tienda = '" & EscaparTextoSQL(tiendaSel) & "' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_1' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_2' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_3'"
+            consulta = consulta & " AND (tienda = '" & EscaparTextoSQL(tiendaSel) & "' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_1' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_2' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_3')"
         End If
         readerVentas = bd_anterior.ConsultaBD_DataTableReader(consulta)
         While readerVentas.Read
@@ -102,7 +102,7 @@ Partial Public Class Listados_Estadisticas
             consulta = consulta & " AND codMarca = " & codMarca
         End If
         If tiendaSel <> "" Then
-            consulta = consulta & " AND tienda = '" & EscaparTextoSQL(tiendaSel) & "' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_1' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_2' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_3'"
+            consulta = consulta & " AND (tienda = '" & EscaparTextoSQL(tiendaSel) & "' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_1' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_2' OR tienda = '" & EscaparTextoSQL(tiendaSel) & "_3')"
         End If
         readerVentas = bd_anterior.ConsultaBD_DataTableReader(consulta)
         While readerVentas.Read
@@ -200,6 +200,7 @@ Partial Public Class Listados_Estadisticas
             rw_art.Item(StringPool.DecodeString(37484)) = readerVentas.Item(StringPool.DecodeString(116800))
             tabla.Rows.Add(rw_art)
         End While
+        tabla.Clear()
         consulta = "SELECT * FROM LineaFacturaCliente INNER JOIN FacturasClientes ON FacturasClientes.contador = LineaFacturaCliente.numfac WHERE " &
                         "FacturasClientes.fecha>= #" & Format(desde, _dateFormat) & "# AND FacturasClientes.fecha<= #" & Format(hasta, _dateFormat) & "#"
         readerVentas = bd_anterior.ConsultaBD_DataTableReader(consulta)
