@@ -61,7 +61,7 @@ Partial Public Class Listados_Estadisticas
 
         ' Connection strings naming the Jet or ACE provider switch the CTOD date literals to the
         ' Access format. Every other provider keeps Cadenas.formaFecha.
-        If LCase(bd._conexion.ConnectionString).Contains("microsoft.acemnd") Or LCase(bd._conexion.ConnectionString).Contains("microsoft.jet") Then
+        If LCase(bd._conexion.ConnectionString).Contains("microsoft.ace") Or LCase(bd._conexion.ConnectionString).Contains("microsoft.jet") Then
             _isLegacyProvider = True
             _dateFormat = Cadenas.formaFechaAccess
         End If
