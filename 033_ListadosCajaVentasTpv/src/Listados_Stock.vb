@@ -148,7 +148,12 @@ Public Class Listados_Stock
         sentencia = Resources.StringPool.DecodeString(118136) & TDesde & Resources.StringPool.DecodeString(119040) & Format(fDesde, dateFormat) & Resources.StringPool.DecodeString(1021) & Format(fHasta, dateFormat) & Resources.StringPool.DecodeString(7637)
 
         Dim reader As System.Data.DataTableReader
-        reader = bd_anterior.ConsultaBD_DataTableReader(sentencia)
+        If Me.con_anterior.State = ConnectionState.Closed Then Me.con_anterior.Open()
+        Try
+            reader = bd_anterior.ConsultaBD_DataTableReader(sentencia)
+        Finally
+            Me.con_anterior.Close()
+        End Try
         While reader.Read
             Dim drAux As DataRow
             drAux = dt.NewRow
