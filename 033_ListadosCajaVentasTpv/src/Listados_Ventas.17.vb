@@ -40,19 +40,19 @@ Partial Public Class Listados_Ventas
                                          " sum(lin.unidades * lin.PVPCOMBINADOIVA) AS ingresos " & _
                                          " FROM cabeceracomanda comandas, (productos LEFT JOIN LINEACOMANDA lin ON lin.LPDCODIGO = productos.CODIGO) LEFT JOIN FAMILIAS ON familias.FAMILIACODIGO = productos.FAMILIA, " & _
                                          " personal" & _
-                                        " WHERE " & _
+                                        " WHERE lin.COMANDA = comandas.COMANDAS_CODIGO AND " & _
                                          "(Comandas_EmpleadoFactura = personal.CODIGO OR comandas_Empleado = personal.CODIGO) AND " & _
                                          "(comandas_fechahorafactura>=#" & Format(Desde, _dateFormat) & "# AND comandas_fechahorafactura<=#" & Format(Hasta, _dateFormat) & _
-                                         "# AND LIN.ESTADO<>0 and comandas_terminada<>0 "
+                                         "# AND LIN.ESTADO<>0 and comandas_terminada<>0) "
 
         If codEmpleado = -1 Then
         Else
-            SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado
+            SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado & ")"
         End If
 
         If codProveedor = -1 Then
         Else
-            SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor
+            SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor & ")"
         End If
 
         ' A sale matches the store through any of four columns.
@@ -70,7 +70,7 @@ Partial Public Class Listados_Ventas
             row("FechaFin") = Hasta
             row("Empleado") = EmpleadoVen
             row("FechaT") = DrVentas.Item("tickFec")
-            row("Producto") = Left(CStr(DrVentas.Item("famCod")), 50)
+            row("Producto") = Left(DrVentas.Item("famCod").ToString(), 50)
             row("Cantidad") = DrVentas.Item("cantidad")
             ' When prices exclude tax, the tax column is added to the amount.
             If impuestoincluido = False Then
@@ -95,21 +95,21 @@ Partial Public Class Listados_Ventas
         ' avg returns that line's amount once however many product lines it was joined with. For
         ' example, a 20.00 payment joined to 3 lines gives avg 20.00, where sum would give 60.00.
         SqlVentas = " SELECT personal.apellido1, FORMAT(comandas_fechahorafactura, 'dd/MM/yyyy') AS tickFec, formas.pag_nombrecorto AS fpago," & _
-                        " sum(lin.unidades) AS cantidad, avg(forpag.imparen) AS ingresos, lin.PVPCOMBINADOIVA " & _
+                        " sum(lin.unidades) AS cantidad, avg(forpag.imparen) AS ingresos, max(lin.PVPCOMBINADOIVA) " & _
                          " FROM cabeceracomanda comandas, productos, lineacomanda lin, personal, linpagoscomanda forpag INNER JOIN formas ON forpag.FORMAPAGO = formas.PAG_CODIGO" & _
-                        " WHERE lin.BANDA=0 AND forpag.imparen<>0 AND lin.LPDCODIGO=productos.CODIGO AND " & _
+                        " WHERE lin.BANDA=0 AND forpag.imparen<>0 AND lin.LPDCODIGO=productos.CODIGO AND lin.COMANDA = comandas.COMANDAS_CODIGO AND comandas_codigo = forpag.idcomanda AND " & _
                         " (Comandas_EmpleadoFactura = personal.CODIGO OR comandas_Empleado = personal.CODIGO) AND " & _
                         "(comandas_fechahorafactura>=#" & Format(Desde, _dateFormat) & "# AND comandas_fechahorafactura<=#" & Format(Hasta, _dateFormat) & _
-                        "# AND LIN.ESTADO<>0 and comandas_terminada<>0 "
+                        "# AND LIN.ESTADO<>0 and comandas_terminada<>0) "
 
         If codEmpleado = -1 Then
         Else
-            SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado
+            SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado & ")"
         End If
 
         If codProveedor = -1 Then
         Else
-            SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor
+            SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor & ")"
         End If
 
         If Not tiendaSel = "" Then SqlVentas = SqlVentas & " and (Comandas.comandas_Tienda=" & TiendaSql() & "or lin.lpdTenC=" & TiendaSql() & " or comandas.cliente=" & TiendaSql() & " or comandas.comandas_pendiente=" & TiendaSql() & ")"
@@ -126,7 +126,7 @@ Partial Public Class Listados_Ventas
             row("FechaFin") = Hasta
             row("Empleado") = EmpleadoVen
             row("FechaT") = DrVentas.Item("tickFec")
-            row("Producto") = Left(CStr(DrVentas.Item("famCod")), 50)
+            row("Producto") = Left(CStr(DrVentas.Item("fpago")), 50)
             row("Cantidad") = DrVentas.Item("cantidad")
             If impuestoincluido = False Then
                 row("Importe") = DrVentas.Item("ingresos") + DrVentas.Item("Impuestos")
@@ -148,26 +148,26 @@ Partial Public Class Listados_Ventas
             ' The 'RESUMEN ' prefix keeps these rows apart from the per-day rows of the earlier
             ' passes. COUNT(*) counts joined line and payment combinations, not tickets. For
             ' example, a ticket with 2 lines and 1 payment adds 2.
-            SqlVentas = "SELECT personal.apellido1, 'RESUMEN ' & FORMAT(comandas_fechahorafactura, 'dd/MM/yyyy') AS tickFec, cabeceracomanda.COMANDAS_COMENTARIOFACTURA AS tipo," & _
+            SqlVentas = "SELECT personal.apellido1, 'RESUMEN ' & FORMAT(comandas_fechahorafactura, 'dd/MM/yyyy') AS tickFec, comandas.COMANDAS_COMENTARIOFACTURA AS tipo," & _
                          " COUNT(*) AS cantidad, SUM(linpagoscomanda.imparen) AS ingresos " & _
                          " FROM cabeceracomanda comandas, productos, lineacomanda lin, personal, linpagoscomanda" & _
                         " WHERE lin.BANDA=0 AND lin.COMANDA = comandas.COMANDAS_CODIGO AND comandas_codigo = linpagoscomanda.idcomanda AND " & _
                         " (Comandas_EmpleadoFactura = personal.CODIGO OR comandas_Empleado = personal.CODIGO) AND " & _
                         "(comandas_fechahorafactura>=#" & Format(Desde, _dateFormat) & "# AND comandas_fechahorafactura<=#" & Format(Hasta, _dateFormat) & _
-                        "# AND LIN.ESTADO<>0 and comandas_terminada<>0"
+                        "# AND LIN.ESTADO<>0 and comandas_terminada<>0)"
             If tiendaSel <> "" Then
-                SqlVentas = SqlVentas & " and (cabeceracomanda.comandas_Tienda=" & TiendaSql() & "or lin.lpdTenC=" & TiendaSql() & " or comandas.cliente=" & TiendaSql() & " or comandas.comandas_pendiente=" & TiendaSql() & ")"
+                SqlVentas = SqlVentas & " and (comandas.comandas_Tienda=" & TiendaSql() & "or lin.lpdTenC=" & TiendaSql() & " or comandas.cliente=" & TiendaSql() & " or comandas.comandas_pendiente=" & TiendaSql() & ")"
             End If
             If codEmpleado = -1 Then
             Else
-                SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado
+                SqlVentas = SqlVentas & " AND (Comandas_EmpleadoFactura =" & codEmpleado & ")"
             End If
 
             If codProveedor = -1 Then
             Else
-                SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor
+                SqlVentas = SqlVentas & " and (productos.PROVEEDOR=" & codProveedor & ")"
             End If
-            SqlVentas = SqlVentas & " GROUP BY personal.apellido1, cabeceracomanda.COMANDAS_COMENTARIOFACTURA,FORMAT(comandas_fechahorafactura, 'dd/MM/yyyy')"
+            SqlVentas = SqlVentas & " GROUP BY personal.apellido1, comandas.COMANDAS_COMENTARIOFACTURA,FORMAT(comandas_fechahorafactura, 'dd/MM/yyyy')"
             DrVentas = SalesDatabase.ConsultaBD_DataTableReader(SqlVentas)
             While DrVentas.Read
                 Dim row As DataRow = tabla.NewRow
@@ -178,7 +178,7 @@ Partial Public Class Listados_Ventas
                 row("FechaFin") = Hasta
                 row("Empleado") = EmpleadoVen
                 row("FechaT") = DrVentas.Item("tickFec")
-                row("Producto") = Left(CStr(DrVentas.Item("famCod")), 50)
+                row("Producto") = Left(DrVentas.Item("tipo").ToString(), 50)
                 row("Cantidad") = DrVentas.Item("cantidad")
                 ' Summary amounts are taken as summed, with no tax adjustment.
                 row("Importe") = DrVentas.Item("ingresos")
