@@ -32,7 +32,7 @@ Partial Public Class Listados_Ventas
         Dim num As Integer = da.Fill(dt)
 
         'populate your dataset!
-        sSQL = "SELECT TiposGasto.Desc_TG AS Tipo, Gastos.Importe, Gastos.Tienda "
+        sSQL = "SELECT TiposGasto.Desc_TG AS Tipo, Gastos.Importe, Gastos.Tienda, Gastos.CodGasto "
         sSQL = sSQL & "FROM Gastos INNER JOIN TiposGasto ON Gastos.CodGasto = TiposGasto.CodGasto "
         ' Both bounds are inclusive and compared as text formatted with _dateFormat.
         sSQL = sSQL & "WHERE (Gastos.FechaGasto >= '" & Format(Desde, _dateFormat) & "') AND (Gastos.FechaGasto <= '" & Format(Hasta, _dateFormat) & "') "
@@ -46,11 +46,11 @@ Partial Public Class Listados_Ventas
             dw("Linea") = dr.Item("Tipo")
             dw("Importe") = dr.Item("Importe")
             dw("CodUsu") = dr.Item("Tienda")
-            If dr.Item("Tipo") = 4 Then dw("CodUsu") = 0
+            If dr.Item("CodGasto") = 4 Then dw("CodUsu") = 0
             dt.Rows.Add(dw)
         End While
 
-        sSQL = "SELECT Movimientos.Descripcion, Movimientos.Total, Movimientos.Tienda "
+        sSQL = "SELECT Movimientos.Descripcion, Movimientos.Total, Movimientos.Tienda, Movimientos.Forma_Pago AS Tipo "
         sSQL = sSQL & "FROM Movimientos "
         sSQL = sSQL & "WHERE (Movimientos.Fecha >= '" & Format(Desde, _dateFormat) & "') AND (Movimientos.Fecha <= '" & Format(Hasta, _dateFormat) & "') "
         If tiendaSel <> "" Then
@@ -67,12 +67,12 @@ Partial Public Class Listados_Ventas
             dt.Rows.Add(dw)
         End While
 
-        If List_Completo = True Then
-            sSQL = "SELECT Movimientos.Descripcion, Movimientos.Total, Movimientos.Tienda "
+        If List_Completo = True AndAlso tiendaSel <> "" Then
+            sSQL = "SELECT Movimientos.Descripcion, Movimientos.Total, Movimientos.Tienda, Movimientos.Forma_Pago AS Tipo "
             sSQL = sSQL & "FROM Movimientos "
-            sSQL = sSQL & "WHERE (Movimientos.Fecha >= '" & Format(Desde, _dateFormat) & "') AND (Movimientos.Fecha <= '" & Format(Hasta, _dateFormat) & "') AND Movimientos.Tienda <> " & TiendaSQL() & " "
+            sSQL = sSQL & "WHERE (Movimientos.Fecha >= '" & Format(Desde, _dateFormat) & "') AND (Movimientos.Fecha <= '" & Format(Hasta, _dateFormat) & "') "
             If tiendaSel <> "" Then
-                sSQL = sSQL & "AND (Movimientos.Tienda = " & TiendaSQL() & ") "
+                sSQL = sSQL & "AND (Movimientos.Tienda <> " & TiendaSQL() & ") "
             End If
 
             dr = SalesDatabase.ConsultaBD_DataTableReader(sSQL)
@@ -139,7 +139,7 @@ Partial Public Class Listados_Ventas
                 sSQL = sSQL & "AND (Movimientos.Tienda = " & TiendaSQL() & " or Movimientos.Tienda=-1) "
             End If
             dr = SalesDatabase.ConsultaBD_DataTableReader(sSQL)
-            If dr.Read Then imp_ant = dr.Item("Total")
+            If dr.Read Then imp_ant = IIf(IsDBNull(dr.Item("Total")), 0, dr.Item("Total"))
         End If
 
         Dim imp_garajes As Double = 0
@@ -183,7 +183,7 @@ Partial Public Class Listados_Ventas
         ' dates use the current culture's short format.
         Dim num_reg As Integer = bdInformes.GrabacionBD("INSERT INTO VentasCaja(Descripcion, Entrada, Salida, Saldo, Empresa, Espacio, FechaDesde, FechaHasta) " _
                                                         & "VALUES ('Ventas por patrones guardados' , 0, 0, 0,'" & Replace(Emp_Nombre, "'", "''") & "', '" & Replace(espacio, "'", "''") & "', '" & Desde.ToShortDateString & "', '" & Hasta.ToShortDateString & "')")
-        If migracion Then
+        If migracion AndAlso tiendaSel <> "" Then
             ' Has no WHERE, so every row in VentasCaja gets the store.
             num_reg = bdInformes.GrabacionBD("UPDATE VentasCaja set Tienda=" & TiendaSQL() & " ")
         End If
