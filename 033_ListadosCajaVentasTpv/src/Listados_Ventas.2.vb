@@ -7,7 +7,7 @@ Partial Public Class Listados_Ventas
         Dim Registro As DataTableReader
 
         Dim T_VentasImpTotLOC As Double = 0
-        Dim T_VentasImpDesLOC As Long = 0
+        Dim T_VentasImpDesLOC As Double = 0
         Dim T_NumArticulosLOC As Double = 0
         Dim T_VentasImpNetoLOC As Double = 0
         Dim T_VentasDevuLOC As Double = 0
