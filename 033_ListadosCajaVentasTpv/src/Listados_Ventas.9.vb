@@ -181,7 +181,7 @@ Partial Public Class Listados_Ventas
         If List_Completo = True Then
 
 
-            VLSQL = "SELECT Tot_Lin_Dev, Tic_Lin_Uni, Tic_Lin_Imp,Tic_Lin_Dto,Tic_Lin_iva, Tic_Lin_Prc,Ven_Tot, Ven_Rec, Ven_Nfact, Fecha, Ven_Serie, Ven_Est, Ven_Tip,Ven_NFccnt,Ven_ticket " &
+            VLSQL = "SELECT Tot_Lin_Dev, Tic_Lin_Uni, Tic_Lin_Imp,Tic_Lin_Dto,Tic_Lin_iva, Tic_Lin_Prc,Ven_IVA, Ven_Imp, Ven_Tot, Ven_Rec, Ven_Nfact, Fecha, Ven_Serie, Ven_Est, Ven_Tip,Ven_NFccnt,Ven_ticket " &
                 "FROM VENTAS " &
                 "WHERE FECHA Between #" & Format(Desde, _dateFormat) & _
                 "# And #" & Format(Hasta, _dateFormat) & "# and NOT (Ven_Est = 'ANU' AND Ven_Tip=2) "
@@ -243,7 +243,7 @@ Partial Public Class Listados_Ventas
             VLSQL = "SELECT SUM(CadImporte) AS TOT_DESCAJAS " &
                         "FROM CAJADIA " &
                         "WHERE CadFecha Between #" & Format(Desde, _dateFormat) &
-                        "# AND CadEstado<>'ANU' " &
+                        "# And #" & Format(Hasta, _dateFormat) & "# AND CadEstado<>'ANU' " &
                         "AND CadTipo=1 " &
                         " AND CadTienda = '" & Replace(tiendaSel, "'", "''") & StringPool.DecodeString(1098)
             reader = SalesDatabase.ConsultaBD_DataTableReader(VLSQL)
@@ -260,7 +260,7 @@ Partial Public Class Listados_Ventas
                         "FROM VENTAS " &
                         "WHERE Ven_Fecha Between #" & Format(Desde, _dateFormat) &
                         "# And #" & Format(Hasta, _dateFormat) & "# " &
-                        "AND Ven_Est<'ANU' " &
+                        "AND Ven_Est<>'ANU' " &
                         "AND Ven_Tip<=2 "
         If tiendaSel <> "" Then
             VLSQL = VLSQL & StringPool.DecodeString(40327) & Replace(tiendaSel, "'", "''") & StringPool.DecodeString(16924) & Replace(tiendaSel, "'", "''") & StringPool.DecodeString(1098)
