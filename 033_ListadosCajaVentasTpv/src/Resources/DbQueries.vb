@@ -106,7 +106,7 @@ Module DbQueries
         Return resultado
     End Function
 
-    Public Function ReadRecordDetails(cBase As ConexionBD, idRegistro As Long, ByRef segundoValor As String, cuartoValor As String, ByRef tercerValor As String) As String
+    Public Function ReadRecordDetails(cBase As ConexionBD, idRegistro As Long, ByRef segundoValor As String, ByRef cuartoValor As String, ByRef tercerValor As String) As String
         Dim dtAux As DataTableReader
         Dim resultado As String = ""
         segundoValor = ""
@@ -280,6 +280,7 @@ Module DbQueries
         Else
             CreateValue(cBase, valor)
         End If
+        dtAux.Close()
         Return resultado
     End Function
 
