@@ -77,4 +77,20 @@ Public Class ListasPreciosTests
         Assert.Equal("1 10 10", Leer("SELECT idDescuento & ' ' & IdProducto & ' ' & Codigo FROM Condiciones"))
         Assert.Equal(1.0, CDbl(Leer("SELECT Precio FROM Condiciones")))
     End Sub
+
+    ' La ventana ve las teclas antes que sus campos: una letra llega al campo, las flechas no.
+    <Fact>
+    Public Sub NuevaTarifa_SeEscribeEnSusCampos()
+        Dim f = Abrir()
+        Dim letra As New KeyEventArgs(Keys.A), flecha As New KeyEventArgs(Keys.Down)
+        Usar(Sub() Ctl(Of Button)(f, "cmdNueva").PerformClick(),
+             Sub(d)
+                 Pulsar(d, "OnKeyDown", letra)
+                 Pulsar(d, "OnKeyDown", flecha)
+                 d.Close()
+             End Sub)
+
+        Assert.False(letra.SuppressKeyPress)
+        Assert.True(flecha.SuppressKeyPress)
+    End Sub
 End Class

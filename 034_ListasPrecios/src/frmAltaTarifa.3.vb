@@ -19,7 +19,7 @@ Partial Public Class frmAltaTarifa
                 ct_buscar_c.Focus()
                 Exit Sub
         End Select
-        e.SuppressKeyPress = (VK_CONTROL <> 0)
+        e.SuppressKeyPress = False
     End Sub
     Private Sub frmProductosTarifas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -39,8 +39,7 @@ Partial Public Class frmAltaTarifa
         Dim Posicion As New Point(0, CInt(frProductos.Height / PANEL_AJUSTES.CAPTION))
         Dim tamaño As New Size(frProductos.Width, PANEL_AJUSTES.MARGIN)
 
-        CargaElementos()
-        mThreadCarga = New Threading.Thread(AddressOf CargaElementos)
+        mThreadCarga = New Threading.Thread(Sub() Me.Invoke(New MethodInvoker(AddressOf CargaElementos)))
         mThreadCarga.Start()
 
         Dim oAppThread As New frmEspera(FrmAppWeb.conn_inicio, Posicion, tamaño,
