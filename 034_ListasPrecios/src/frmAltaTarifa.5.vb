@@ -125,8 +125,8 @@ Partial Public Class frmAltaTarifa
         Dim num = 0
         Dim elementos As New List(Of Object)
         Dim reader As DataTableReader = conexion_bd.ConsultaBD_DataTableReader(Consulta_ProveedorEnPanel)
-        ' num grows by MIS_PANELTACTIL_MAX_BTN_ROW for each button, so num Mod that constant is 0
-        ' each time; with 4, the values 0, 4 and 8 all give column 0.
+        ' num grows by 1 for each button, so num Mod MIS_PANELTACTIL_MAX_BTN_ROW cycles through
+        ' the columns; with 4, the values 0, 1, 2, 3 repeat.
         Dim col_ind = (num) Mod Constantes.MIS_PANELTACTIL_MAX_BTN_ROW
         Dim color_ = ColorSegunColumna(col_ind)
         objpanel_Prov = CrearObjetoPanelProveedores(Nothing, color_, Constantes.titulo_general_panel_prov)
@@ -137,7 +137,7 @@ Partial Public Class frmAltaTarifa
         AddHandler objpanel_Prov.ClickBoton, AddressOf ClickEnBtnProveedorPanel
         elementos.Add(objpanel_Prov)
 
-        num += Constantes.MIS_PANELTACTIL_MAX_BTN_ROW
+        num += 1
 
         While reader.Read()
 
@@ -159,7 +159,7 @@ Partial Public Class frmAltaTarifa
             objpanel_Prov.Valor = nuevo_proveedor
             AddHandler objpanel_Prov.ClickBoton, AddressOf ClickEnBtnProveedorPanel
             elementos.Add(objpanel_Prov)
-            num += Constantes.MIS_PANELTACTIL_MAX_BTN_ROW
+            num += 1
         End While
         ' The "all suppliers" button is always first in the list, ahead of the suppliers in query
         ' order.
