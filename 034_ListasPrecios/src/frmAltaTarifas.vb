@@ -77,6 +77,8 @@ Partial Public Class frmAltaTarifa
         ' Cleared on every click so the codhijoSeleccionado column does not inherit the colour number of a
         ' previously chosen product.
         frTallas.Tag = ""
+        lblTalla.Text = ""
+        lblColor.Text = ""
         ' Size and colour are only offered when one of these types is in Lista_Tipos.
         If Lista_Tipos.Contains("Tallas") Or Lista_Tipos.Contains("Material_Deportivo") Or Lista_Tipos.Contains("Cubierto") Or Lista_Tipos.Contains("Complementos") Then
             If registro.Cells("ta_pro").Value.ToString.Length > 0 Then
