@@ -8,9 +8,9 @@ Public Class frmEspera
     Sub New(con As OleDb.OleDbConnection, posicion As Point, tamaño As Size, _col As Colorear, _tam As Redimensionar, _idioma As String)
         Me._col = _col
         Me._tam = _tam
-        ' The "False" string converts to False, so _fin becomes True and this window closes once
+        ' _fin is True, so this window closes once
         ' the bar fills.
-        Me._fin = Not Boolean.FalseString
+        Me._fin = True
         Me._idioma = _idioma
         ' Controls are created here, so this must run before the translation.
         lanzarPrincipal(tamaño, posicion)
@@ -50,8 +50,8 @@ Public Class frmEspera
         ' restarts.
         If progreso.Value = 100 Then
             If _fin Then
-                ' Evaluates to False, stopping the timer so no tick runs after Close.
-                tmrEspera.Enabled = Not Boolean.TrueString
+                ' Set to False, stopping the timer so no tick runs after Close.
+                tmrEspera.Enabled = False
                 Me.Close()
             Else
                 progreso.Value = 0
@@ -62,7 +62,7 @@ Public Class frmEspera
     End Sub
 
     Friend Sub salir()
-        tmrEspera.Enabled = Not Boolean.TrueString
+        tmrEspera.Enabled = False
         Me.Close()
     End Sub
 
