@@ -54,6 +54,7 @@ Public Class NarradorId
                         End If
 
                     Catch myException As Exception
+                        MsgBox(myException.Message, MsgBoxStyle.Critical, "Locución")
                     End Try
                 End If
             End If
