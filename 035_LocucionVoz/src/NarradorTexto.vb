@@ -77,7 +77,7 @@ Public Class NarradorTexto
 
     Public Sub Reproducir()
         Try
-            If sec.Length > 0 Then
+            If Not String.IsNullOrEmpty(sec) Then
                 Dim resultadoAudio As Boolean = ejecutarComando()
 
                 Dim speak As New SpeechSynthesizer
@@ -149,6 +149,7 @@ Public Class NarradorTexto
                 result = IIf(IsDBNull(dr.Item("ConsNom")), "", dr.Item("ConsNom"))
             End If
             dr.Close()
+            oleconec.Close()
         End If
         Return result
     End Function
@@ -184,7 +185,7 @@ Public Class NarradorTexto
             If CInt(oleCmd.ExecuteScalar()) > 0 Then
                 result = True
             End If
-
+            oleconec.Close()
         End If
         Return result
     End Function
