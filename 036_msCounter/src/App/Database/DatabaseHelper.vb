@@ -293,6 +293,8 @@ Module DatabaseHelper
 
         End If
 
+        reader.Close()
+
         Return result
 
     End Function
