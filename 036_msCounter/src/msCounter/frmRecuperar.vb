@@ -187,10 +187,12 @@ Public Class frmRecuperar
                 FechaCaducidad = IIf(IsDBNull(consulta.Item(campoFechaCaducidad)), "", consulta.Item(campoFechaCaducidad))
                 FechaUltimo = IIf(IsDBNull(consulta.Item(campoFechaUltimo)), "", consulta.Item(campoFechaUltimo))
             End If
+            consulta.Close()
             consulta = Utilidades.ConsultaBD(String.Format(tablainirestaurador, disc, proc, constRestaurarNumeros))
             If consulta.Read Then
                 NumDisponibles = consulta.Item(campoNumerosDisponibles)
             End If
+            consulta.Close()
 
             FechaDisponibles = constSinLimite
 
@@ -223,6 +225,7 @@ Public Class frmRecuperar
             Dim X As String() = New String() {URL_GOOGLE, pais_id1, SEPARADOR_COND, identificador, parametro1, fecha_reparacion, parametro2, mot, parametro4, FechaActivacion, parametro12, FechaCaducidad, parametro13, FechaUltimo, parametro5b, id_lic, parametro19, nombrebdMail, parametro20, nombreCodMail, parametro21, Now, parametro13, FechaCaducidadMail, parametro22, codigopro}
             fecha_actual = String.Concat(X)
             Dim WebB As New System.Windows.Forms.WebBrowser
+            AddHandler WebB.DocumentCompleted, Sub(s, ev) DirectCast(s, System.Windows.Forms.WebBrowser).Dispose()
             WebB.Navigate(fecha_actual)
         Else
             MsgBox(constNoConexionWinCounter, MsgBoxStyle.OkOnly)
