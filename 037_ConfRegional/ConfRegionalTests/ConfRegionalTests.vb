@@ -99,4 +99,18 @@ Public Class ConfRegionalTests
         Assert.Equal("B02", Leer("SELECT DESDE FROM rep_dom WHERE COD_FAC = 2 AND NROFAC = 7 AND CANTIDADFAC = 50"))
         Assert.Equal("00000007", Ctl(Of TextBox)(f, "txtNroInicial2").Text)
     End Sub
+
+    <Fact>
+    Public Sub UnNumeroInicialNoNumericoNoBorraElRango()
+        Ejecutar("INSERT INTO rep_dom (DESDE, NROFAC, PRIMERFAC, CANTIDADFAC, COD_FAC) VALUES ('B01', 42, 42, 100, 1)",
+                 "INSERT INTO rep_dom (DESDE, NROFAC, PRIMERFAC, CANTIDADFAC, COD_FAC) VALUES ('B02', 7, 7, 50, 2)")
+        Dim f As New frmParametrosRepDom(cn, "D1", "P1")
+        f.Show()
+
+        Ctl(Of TextBox)(f, "txtNroInicial").Text = "4A"
+        Ctl(Of Button)(f, "bt_aceptar").PerformClick()
+
+        Assert.Equal(42L, CLng(Leer("SELECT NROFAC FROM rep_dom WHERE COD_FAC = 1")))
+        Assert.Equal(7L, CLng(Leer("SELECT NROFAC FROM rep_dom WHERE COD_FAC = 2")))
+    End Sub
 End Class

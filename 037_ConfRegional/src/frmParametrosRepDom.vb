@@ -100,6 +100,15 @@ Public Class frmParametrosRepDom
         Me.txtCodInicial.Text = ""
         Me.txtNroInicial.Text = ""
         Me.txtCantidadFac.Text = ""
+        Me.txtCodInicial2.Text = ""
+        Me.txtNroInicial2.Text = ""
+        Me.txtCantidadFac2.Text = ""
+        Me.txtCodInicial3.Text = ""
+        Me.txtNroInicial3.Text = ""
+        Me.txtCantidadFac3.Text = ""
+        Me.txtCodInicial4.Text = ""
+        Me.txtNroInicial4.Text = ""
+        Me.txtCantidadFac4.Text = ""
     End Sub
 
     ''' <summary>
@@ -111,6 +120,7 @@ Public Class frmParametrosRepDom
         Dim graba As Integer
         ' The batch row is deleted first, so leaving any of its three boxes empty removes that
         ' batch from the table.
+        If Len(Me.txtNroInicial.Text) > 0 And Not IsNumeric(Me.txtNroInicial.Text) Then Exit Sub
         lar = Me.database.GrabacionBD("DELETE FROM rep_dom WHERE COD_FAC = " & CStr(1))
 
         If Len(Me.txtCodInicial.Text) > 0 And Len(Me.txtNroInicial.Text) > 0 And Len(Me.txtCantidadFac.Text) > 0 Then
@@ -128,6 +138,7 @@ Public Class frmParametrosRepDom
     End Sub
 
     Private Sub grabarNueva2()
+        If Len(Me.txtNroInicial2.Text) > 0 And Not IsNumeric(Me.txtNroInicial2.Text) Then Exit Sub
         Me.database.GrabacionBD("DELETE FROM rep_dom WHERE COD_FAC = " & CStr(2))
         If Len(Me.txtCodInicial2.Text) > 0 And Len(Me.txtNroInicial2.Text) > 0 And Len(Me.txtCantidadFac2.Text) > 0 Then
             Me.database.GrabacionBD("INSERT INTO rep_dom(DESDE, NROFAC, PRIMERFAC, CANTIDADFAC, COD_FAC, FECHA) " & _
@@ -143,6 +154,7 @@ Public Class frmParametrosRepDom
     Private Sub grabarNueva3()
         Dim lar As Integer
         Dim graba As Integer
+        If Len(Me.txtNroInicial3.Text) > 0 And Not IsNumeric(Me.txtNroInicial3.Text) Then Exit Sub
         lar = Me.database.GrabacionBD("DELETE FROM rep_dom WHERE COD_FAC = " & CStr(3))
 
         If Len(Me.txtCodInicial3.Text) > 0 And Len(Me.txtNroInicial3.Text) > 0 And Len(Me.txtCantidadFac3.Text) > 0 Then
@@ -160,6 +172,7 @@ Public Class frmParametrosRepDom
 
         Dim lar As Integer
         Dim graba As Integer
+        If Len(Me.txtNroInicial4.Text) > 0 And Not IsNumeric(Me.txtNroInicial4.Text) Then Exit Sub
         lar = Me.database.GrabacionBD("DELETE FROM rep_dom WHERE COD_FAC = " & CStr(4))
 
         If Len(Me.txtCodInicial4.Text) > 0 And Len(Me.txtNroInicial4.Text) > 0 And Len(Me.txtCantidadFac4.Text) > 0 Then
