@@ -143,6 +143,7 @@ Partial Public Class frm_Principal
         Dim frm = New frmParametrosRepDom(_mainConnection, _databaseName, _pendingStatus)
         Dim Res As DialogResult
         Res = frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub OnNumericOnlyKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtNumDecimales.KeyPress
