@@ -150,6 +150,7 @@ Partial Public Class frm_Principal
             ' default.
             _helpText = IIf(IsDBNull(dr("Idioma_Act")), "About", dr("Idioma_Act"))
         End If
+        dr.Close()
 
         ' "About" means no language is set, so the form keeps its built-in texts and no
         ' translation is attempted.
