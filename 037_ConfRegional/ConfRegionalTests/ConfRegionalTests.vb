@@ -113,4 +113,13 @@ Public Class ConfRegionalTests
         Assert.Equal(42L, CLng(Leer("SELECT NROFAC FROM rep_dom WHERE COD_FAC = 1")))
         Assert.Equal(7L, CLng(Leer("SELECT NROFAC FROM rep_dom WHERE COD_FAC = 2")))
     End Sub
+
+    <Fact>
+    Public Sub ConLaMigracionActivaLaPantallaSeAbre()
+        Ejecutar("INSERT INTO MINI (tabla, campo, valor, valor1) VALUES ('Parametros Usuario', 'Migrar Datos a Informes', 'Migrar', 'E1')")
+
+        Dim f = Abrir()
+
+        Assert.True(f.Visible)
+    End Sub
 End Class

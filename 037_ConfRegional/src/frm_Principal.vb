@@ -70,7 +70,7 @@ Partial Public Class frm_Principal
         ' Reset first so that a missing MINI row, a null value or an empty value all leave
         ' migration off with no company id.
         _companyId = "" : _isRegionalChanged = False
-        rs = _database.ConsultaBD_DataTableReader("select valor FROM MINI WHERE tabla= 'Parametros Usuario' AND campo = 'Migrar Datos a Informes'")
+        rs = _database.ConsultaBD_DataTableReader("select valor, valor1 FROM MINI WHERE tabla= 'Parametros Usuario' AND campo = 'Migrar Datos a Informes'")
         If rs.Read Then
             If IsDBNull(rs.Item("valor")) Then
                 _isRegionalChanged = False : _companyId = ""
