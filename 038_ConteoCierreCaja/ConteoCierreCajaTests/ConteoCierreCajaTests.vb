@@ -175,6 +175,18 @@ Public Class ConteoCierreCajaTests
         Assert.Contains("CIERRE DE CAJA", ticket)
     End Sub
 
+    <Fact>
+    Public Sub CajaInicial_SinCifraAvisaYSigueAbierta()
+        Dim caja As New frmCajaInicial(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "ES", 2)
+        caja.Show()
+        Ctl(Of TextBox)(caja, "txtCajaInicial").Text = "-"
+
+        Assert.Single(PulsarCerrandoAvisos(Ctl(Of Button)(caja, "cmd_Aceptar")))
+
+        Assert.True(caja.Visible)
+        Assert.Equal(0.0, CDbl(GetType(frmCajaInicial).GetField("cajaInicial", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(caja)))
+    End Sub
+
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
     End Function

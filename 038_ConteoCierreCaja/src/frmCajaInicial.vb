@@ -96,13 +96,14 @@ Public Class frmCajaInicial
 
     Private Sub cmd_Aceptar_Click(sender As Object, e As EventArgs) Handles cmd_Aceptar.Click
         'si hay datos cargados que los guarde
-        If txtCajaInicial.Text.Length > 0 Then
+        Dim valor As Double
+        If txtCajaInicial.Text.Length > 0 AndAlso Double.TryParse(txtCajaInicial.Text, valor) Then
             ' The conversion uses the current culture's decimal separator.
-            cajaInicial = CType(txtCajaInicial.Text, Double)
+            cajaInicial = valor
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Else
-            ' Empty text shows Label1's text without colons as the message and leaves the dialog
+            ' Empty or non-numeric text shows Label1's text without colons as the message and leaves the dialog
             ' open.
             MsgBox(Me.Label1.Text.Replace(":", ""), MsgBoxStyle.Information, Me.Text)
             txtCajaInicial.Focus()
