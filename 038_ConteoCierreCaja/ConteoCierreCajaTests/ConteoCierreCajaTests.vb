@@ -187,6 +187,32 @@ Public Class ConteoCierreCajaTests
         Assert.Equal(0.0, CDbl(GetType(frmCajaInicial).GetField("cajaInicial", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(caja)))
     End Sub
 
+    <Fact>
+    Public Sub VariosValesYComprobantes_SumanTodos()
+        Ejecutar("INSERT INTO COMPROBAR (TOTALFACTURA, formadepago, verifactu_Emisor, fecha) VALUES (10, 'TARJETA', '3', " & Hace2Dias & ")",
+                 "INSERT INTO COMPROBAR (TOTALFACTURA, formadepago, verifactu_Emisor, fecha) VALUES (20, 'TARJETA', '3', " & Hace2Dias & ")",
+                 "INSERT INTO VALE_VF (importetotal, formadepago, verifactu_Emisor, fecha) VALUES (2, 'TARJETA', '3', " & Hace2Dias & ")",
+                 "INSERT INTO VALE_VF (importetotal, formadepago, verifactu_Emisor, fecha) VALUES (3, 'TARJETA', '3', " & Hace2Dias & ")")
+
+        Dim f = Abrir()
+
+        Assert.Equal("25.00", Texto(f, "ct_tarjeta"))   ' 10 + 20 - 2 - 3
+        Assert.Equal("25.00", Texto(f, "txtFactTotal"))
+    End Sub
+
+    <Fact>
+    Public Sub Cierre_NoQuitaLosDocumentosDeUnCierreAnteriorYTomaLosTickets()
+        Ejecutar("INSERT INTO CAJA (codcaja) VALUES (41)",
+                 "INSERT INTO FACTURA_VF (TOTALFACTURA, formadepago, verifactu_Emisor, FECHA_FACTURA, idcaja) VALUES (100, 'TARJETA', '3', " & Hace2Dias & ", 41)",
+                 "INSERT INTO TICKET_VF (TOTALTICKET, formadepago, verifactu_Emisor, fecha) VALUES (10, 'TARJETA', '3', " & Hace2Dias & ")")
+        Dim f = Abrir()
+
+        GetType(frmPrincipal).GetMethod("controlCierre", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {7L, 60.0})
+
+        Assert.Equal(41L, CLng(Leer("SELECT idcaja FROM FACTURA_VF")))
+        Assert.Equal(42L, CLng(Leer("SELECT idcaja FROM TICKET_VF")))
+    End Sub
+
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Todos(h)))
     End Function

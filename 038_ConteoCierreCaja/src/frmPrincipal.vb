@@ -40,7 +40,7 @@ Public Class frmPrincipal
     ''' </summary>
     Public Shared ReadOnly Property Instance(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Redimensionar, ByVal idiomaTrad As String) As frmPrincipal
         Get
-            If _instancia Is Nothing Then
+            If _instancia Is Nothing OrElse _instancia.IsDisposed Then
                 _instancia = New frmPrincipal(conexion, disco, proc, tamaño, idiomaTrad)
             Else
                 _instancia.Activate()
@@ -111,6 +111,7 @@ Public Class frmPrincipal
         If DrIdioma.Read Then
             idiomaGlobal = IIf(IsDBNull(DrIdioma("idiomaultimo")), "ES", DrIdioma("idiomaultimo"))
         End If
+        DrIdioma.Close()
 
         lanzarPrincipal()
 
@@ -539,7 +540,7 @@ Public Class frmPrincipal
             End If
         End If
 
-        sql = "select VALE_VF.importetotal " _
+        sql = "select sum(VALE_VF.importetotal) " _
             & "from VALE_VF where VALE_VF.formadepago='TARJETA' and VALE_VF.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and VALE_VF.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
 
@@ -554,7 +555,7 @@ Public Class frmPrincipal
 
 
 
-        sql = "SELECT COMPROBAR.TOTALFACTURA " _
+        sql = "SELECT sum(COMPROBAR.TOTALFACTURA) " _
                     & "FROM COMPROBAR where COMPROBAR.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and COMPROBAR.formadepago='TARJETA' and COMPROBAR.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
         dr = _ConexionBD.ConsultaBD_DataTableReader(sql)
@@ -567,7 +568,7 @@ Public Class frmPrincipal
         End If
 
 
-        sql = "SELECT comp_restau.TOTALFACTURA " _
+        sql = "SELECT sum(comp_restau.TOTALFACTURA) " _
            & "FROM comp_restau where comp_restau.formadepago='TARJETA' and comp_restau.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and comp_restau.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
         dr = _ConexionBD.ConsultaBD_DataTableReader(sql)
@@ -617,7 +618,7 @@ Public Class frmPrincipal
         End If
 
 
-        sql = "select VALE_VF.importetotal " _
+        sql = "select sum(VALE_VF.importetotal) " _
             & "from VALE_VF where VALE_VF.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and VALE_VF.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
 
@@ -632,7 +633,7 @@ Public Class frmPrincipal
 
 
 
-        sql = "SELECT COMPROBAR.TOTALFACTURA " _
+        sql = "SELECT sum(COMPROBAR.TOTALFACTURA) " _
                     & "FROM COMPROBAR where COMPROBAR.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and COMPROBAR.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
         dr = _ConexionBD.ConsultaBD_DataTableReader(sql)
@@ -645,7 +646,7 @@ Public Class frmPrincipal
         End If
 
 
-        sql = "SELECT comp_restau.TOTALFACTURA " _
+        sql = "SELECT sum(comp_restau.TOTALFACTURA) " _
            & "FROM comp_restau where comp_restau.verifactu_Emisor='" & EscaparSQL(numcaja) & "' and comp_restau.fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
 
         dr = _ConexionBD.ConsultaBD_DataTableReader(sql)
@@ -754,12 +755,12 @@ Public Class frmPrincipal
     ''' pairs, each ending in a semicolon.
     ''' </summary>
     Public Sub GuardarCajaInicial(ByVal codigoEmp As Long, ByVal importe As Double)
-        Dim dr As DataTableReader = _ConexionBD.ConsultaBD_DataTableReader("select * from cajadiaria where fecha=#" & CStr(Date.Now.Date) & "# and idverifactu='" & EscaparSQL(numcaja) & "'")
+        Dim dr As DataTableReader = _ConexionBD.ConsultaBD_DataTableReader("select * from cajadiaria where fecha=#" & CStr(Date.Now.Date) & "# and verifactu_Emisor='" & EscaparSQL(numcaja) & "'")
         If dr.Read Then
             Dim campos As String = "hora=" & Date.Now.ToShortTimeString & ";"
             campos = campos & "empleado=" & CStr(codigoEmp) & ";"
             campos = campos & "apertura=" & CStr(importe) & ";"
-            _ConexionBD.Update_BD_Local("cajadiaria", campos, CadenaMigracion, DeclararTotal, "fecha=#" & CStr(Date.Now.Date) & "# and idverifactu='" & EscaparSQL(numcaja) & "'", False, "", "", "", -1)
+            _ConexionBD.Update_BD_Local("cajadiaria", campos, CadenaMigracion, DeclararTotal, "fecha=#" & CStr(Date.Now.Date) & "# and verifactu_Emisor='" & EscaparSQL(numcaja) & "'", False, "", "", "", -1)
         Else
             Dim campos As String = "fecha=" & CStr(Date.Now.Date) & ";"
             campos = campos & "hora=" & Date.Now.ToShortTimeString & ";"
@@ -849,26 +850,26 @@ Public Class frmPrincipal
         _ConexionBD.Insert_BD_Local("CAJA", sql, CadenaMigracion, DeclararTotal, "")
 
         Dim campos As String = "idcaja=" & CStr(codigoEntrada) & ";"
-        ' Every document of this till from the last seven days, counted back from now, is stamped
-        ' with the new closing code. This is the same window used by CargarTotalTarjetas and
-        ' CargarFacturacionTotal; FACTURA_VF and TICKET_VF are filtered on FECHA_FACTURA, the
-        ' others on fecha.
-        Dim condicion As String = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        ' Every document of this till from the last seven days, counted back from now, that no
+        ' earlier closing has taken is stamped with the new closing code. This is the same window
+        ' used by CargarTotalTarjetas and CargarFacturacionTotal; FACTURA_VF is filtered on
+        ' FECHA_FACTURA, the others on fecha.
+        Dim condicion As String = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("facturacion", campos, "", False, condicion, False, "", "", "", -1)
         campos = "idcaja=" & CStr(codigoEntrada) & ";"
-        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("VALE_VF", campos, "", False, condicion, False, "", "", "", -1)
         campos = "idcaja=" & CStr(codigoEntrada) & ";"
-        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("COMPROBAR", campos, "", False, condicion, False, "", "", "", -1)
         campos = "idcaja=" & CStr(codigoEntrada) & ";"
-        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("comp_restau", campos, "", False, condicion, False, "", "", "", -1)
         campos = "idcaja=" & CStr(codigoEntrada) & ";"
-        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and FECHA_FACTURA>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and FECHA_FACTURA>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("FACTURA_VF", campos, "", False, condicion, False, "", "", "", -1)
         campos = "idcaja=" & CStr(codigoEntrada) & ";"
-        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and FECHA_FACTURA>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# "
+        condicion = "verifactu_Emisor='" & EscaparSQL(numcaja) & "' and fecha>=#" & Format(Date.Now.AddDays(-7), FormatoHora_Minuto) & "# and (idcaja is null or idcaja=0)"
         _ConexionBD.Update_BD_Local("TICKET_VF", campos, "", False, condicion, False, "", "", "", -1)
 
         Return codigoEntrada
@@ -923,6 +924,12 @@ Public Class frmPrincipal
             & "\Datos\utilidades.mdb;Jet OLEDB:Engine Type=5"
         connInformes = New OleDbConnection(cad)
         connInformes.Open()
+    End Sub
+
+    Private Sub frmPrincipal_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If connInformes IsNot Nothing Then
+            connInformes.Close()
+        End If
     End Sub
 
     Public Function obtenerNombreBD() As String
