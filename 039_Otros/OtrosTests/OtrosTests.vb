@@ -84,7 +84,7 @@ Public Class OtrosTests
 
     <Fact>
     Public Sub AlAbrirEncuentraLaBaseDelClienteYMuestraSusBotones()
-        Cliente("Prueba", "INSERT INTO CElemental (Ticketbai) VALUES (False)")
+        Cliente("Prueba", "INSERT INTO CElemental (Ticketbai) VALUES (True)")
 
         Dim f = Abrir()
 
@@ -154,7 +154,7 @@ Public Class OtrosTests
 
     <Fact>
     Public Sub AbonosTpvNumeraYCopiaLaBaseEnLasLineasDeReferencia()
-        Cliente("Prueba", "INSERT INTO CElemental (Ticketbai) VALUES (False)", "INSERT INTO Empresa (NumFraCabono) VALUES (55)",
+        Cliente("Prueba", "INSERT INTO CElemental (Ticketbai) VALUES (True)", "INSERT INTO Empresa (NumFraCabono) VALUES (55)",
                 "INSERT INTO tmeans (NumFra, Referencia, NumFactAlbar) VALUES (2252470, 900, 12)",
                 "INSERT INTO tmeans (NumFra, liquido) VALUES (900, 5)")
         Dim f = Abrir()
@@ -175,6 +175,18 @@ Public Class OtrosTests
 
         Assert.Equal(-1.0, CDbl(Leer("Prueba", "SELECT PRECIO_SALIDA FROM tmeans WHERE NumFra=3101105")))
         Assert.Equal(-1.0, CDbl(Leer("Prueba", "SELECT TOTAL FROM tmeans WHERE NumFra=3101105")))
+    End Sub
+
+    <Fact>
+    Public Sub DineroDepositoNoTocaLasLineasFueraDelRango()
+        Cliente("Prueba", "INSERT INTO tmeans (NumFra, PRECIO_SALIDA, TOTAL) VALUES (3101105, 0, 0)",
+                "INSERT INTO tmeans (NumFra, PRECIO_SALIDA, TOTAL) VALUES (7, 12, 12)")
+        Dim f = Abrir()
+
+        Pulsar(Boton(f, "btnDindep"))
+
+        Assert.Equal(12.0, CDbl(Leer("Prueba", "SELECT PRECIO_SALIDA FROM tmeans WHERE NumFra=7")))
+        Assert.Equal(12.0, CDbl(Leer("Prueba", "SELECT TOTAL FROM tmeans WHERE NumFra=7")))
     End Sub
 
     <Fact>

@@ -43,7 +43,7 @@ Public Class Form1
     ''' returns the value left by the previous call.
     ''' </summary>
     Public Function TieneActivadoTicketbai() As Boolean
-        Dim conexion As OleDbConnection
+        Dim conexion As OleDbConnection = Nothing
         Dim cadenaConexionConAcces As String
         ' nombreEmpresaBD already ends in ".mdb". When it is empty the Open fails, the error is
         ' swallowed, and the current value of TieneTicketbai is returned.
@@ -61,15 +61,17 @@ Public Class Form1
                 dr = myCommand.ExecuteReader()
                 If dr.Read Then
                     If dr("Ticketbai") = "False" Then
-                        TieneTicketbai = True
-                    Else
                         TieneTicketbai = False
+                    Else
+                        TieneTicketbai = True
                     End If
                 End If
                 dr.Close()
             End If
             conexion.Close()
         Catch ex As Exception
+        Finally
+            If conexion IsNot Nothing Then conexion.Close()
         End Try
         Return TieneTicketbai
     End Function
@@ -585,13 +587,13 @@ Public Class Form1
         Label3.Refresh()
         Panel5.Visible = True
         Dim contnumero As Integer = 0
-        Dim conexion As OleDbConnection
+        Dim conexion As OleDbConnection = Nothing
         Dim cadenaConexionConAcces As String
         cadenaConexionConAcces = "Provider=Microsoft.ACE.OLEDB.12.0;" & _
           "Data Source=" & Application.StartupPath & "\" & nombreEmpresaBD & ";Jet OLEDB:Database Password=" & nombreConjuntoBases & ";"
         Dim myCommand As New OleDbCommand
         Dim SQL As String = ""
-        Dim drr As OleDbDataReader
+        Dim drr As OleDbDataReader = Nothing
         Try
             conexion = New OleDbConnection(cadenaConexionConAcces)
             conexion.Open()
@@ -661,6 +663,9 @@ Public Class Form1
             conexion.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If drr IsNot Nothing AndAlso Not drr.IsClosed Then drr.Close()
+            If conexion IsNot Nothing Then conexion.Close()
         End Try
         pgbEliminando.Value = 100
         If contnumero > 0 Then
@@ -673,15 +678,15 @@ Public Class Form1
 
     ''' <summary>
     ''' Sums the tax of every tmeans line of sale numventa and writes each line's tax back into
-    ''' ImporCosteSiva. The caller compares the sum with DCoste. Any error is swallowed, and the sum
-    ''' reached so far is returned.
+    ''' ImporCosteSiva. The caller compares the sum with DCoste. Any error is passed on to the
+    ''' caller.
     ''' </summary>
     Function RecalcularImpuestosDetalles(ByVal numventa As Long, ByVal impuestoIncluido As Boolean) As Double
 
         Dim baseImponible As Double = 0
         Dim base, descuentoTotal, dFfpImpo2, dFfpImpo3, importeImpuesto, Dffpimp1, Coste2, importeDescuentoIncluido, impuesto, base_cargodescuentos As Double
         Dim contnumero As Integer = 0
-        Dim conexion As OleDbConnection
+        Dim conexion As OleDbConnection = Nothing
         Dim cadenaConexionConAcces As String
         cadenaConexionConAcces = "Provider=Microsoft.ACE.OLEDB.12.0;" & _
           "Data Source=" & Application.StartupPath & "\" & nombreEmpresaBD & ";Jet OLEDB:Database Password=" & nombreConjuntoBases & ";"
@@ -757,7 +762,9 @@ Public Class Form1
             conexion.Close()
             conexion.Dispose()
         Catch ex As Exception
-
+            Throw
+        Finally
+            If conexion IsNot Nothing Then conexion.Close()
         End Try
 
         RecalcularImpuestosDetalles = baseImponible
@@ -942,11 +949,11 @@ Public Class Form1
                 ' There is a single Read, so the updates run at most once whatever the number of
                 ' rows found.
                 If dr.Read Then
-                    Dim myCommand1 As New OleDbCommand("update tmeans set PRECIO_SALIDA =" & CStr(-1), conexion)
+                    Dim myCommand1 As New OleDbCommand("update tmeans set PRECIO_SALIDA =" & CStr(-1) & " where (NumFra>3101102 And NumFra<3101113) and PRECIO_SALIDA =0", conexion)
                     Dim cont As Integer = myCommand1.ExecuteNonQuery
                     myCommand1.Dispose()
 
-                    Dim myCommand2 As New OleDbCommand("update tmeans set TOTAL =" & CStr(-1), conexion)
+                    Dim myCommand2 As New OleDbCommand("update tmeans set TOTAL =" & CStr(-1) & " where (NumFra>3101102 And NumFra<3101113) and PRECIO_SALIDA =" & CStr(-1), conexion)
                     myCommand2.ExecuteNonQuery()
                     myCommand2.Dispose()
                     pgbEliminando.Value = pgbEliminando.Value + 5
