@@ -63,15 +63,15 @@ Partial Public Class frm_Precios
                 ' Sin redondeo
                 fPrecioVta = rsArticulo(StringConstants.GetString(4277)) + (rsArticulo(StringConstants.GetString(4277)) * pvp_euros)
                 fPrecioVtaTarifa = rsArticulo(StringConstants.GetString(4290)) + (rsArticulo(StringConstants.GetString(4290)) * margen_euros)
-                ' The Double is turned into text with the current culture, so its decimal
-                ' separator follows the machine settings.
-                Cadena = StringConstants.GetString(4321) & fPrecioVta & StringConstants.GetString(4336)
-                Cadena = Cadena & StringConstants.GetString(4339) & fPrecioVtaTarifa & StringConstants.GetString(4336)
+                ' The Double is turned into text with the invariant culture, so its decimal
+                ' separator is always a point.
+                Cadena = StringConstants.GetString(4321) & fPrecioVta.ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
+                Cadena = Cadena & StringConstants.GetString(4339) & fPrecioVtaTarifa.ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
                 ' The third price column is only recalculated in the first mode, using the cost
                 ' factor.
                 If _priceMode = StringConstants.GetString(3501) Then
                     fPrecioVta3Decimal = rsArticulo(StringConstants.GetString(4372)) + (rsArticulo(StringConstants.GetString(4372)) * coste_euros)
-                    Cadena = Cadena & StringConstants.GetString(4383) & fPrecioVta3Decimal & StringConstants.GetString(4336)
+                    Cadena = Cadena & StringConstants.GetString(4383) & fPrecioVta3Decimal.ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
                 End If
             Else
 
@@ -80,11 +80,11 @@ Partial Public Class frm_Precios
                 fPrecioVtaTarifa = rsArticulo(StringConstants.GetString(4290)) + (rsArticulo(StringConstants.GetString(4290)) * margen_euros)
                 ' Math.Round uses banker's rounding here, so an exact midpoint goes to the even
                 ' digit. For example, 2.125 becomes 2.12.
-                Cadena = StringConstants.GetString(4321) & Math.Round(fPrecioVta, 2) & StringConstants.GetString(4336)
-                Cadena = Cadena & StringConstants.GetString(4339) & Math.Round(fPrecioVtaTarifa, 2) & StringConstants.GetString(4336)
+                Cadena = StringConstants.GetString(4321) & Math.Round(fPrecioVta, 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
+                Cadena = Cadena & StringConstants.GetString(4339) & Math.Round(fPrecioVtaTarifa, 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
                 If _priceMode = StringConstants.GetString(3501) Then
                     fPrecioVta3Decimal = rsArticulo(StringConstants.GetString(4372)) + (rsArticulo(StringConstants.GetString(4372)) * coste_euros)
-                    Cadena = Cadena & StringConstants.GetString(4383) & Math.Round(fPrecioVta3Decimal, 2) & StringConstants.GetString(4336)
+                    Cadena = Cadena & StringConstants.GetString(4383) & Math.Round(fPrecioVta3Decimal, 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & StringConstants.GetString(4336)
                 End If
 
             End If
