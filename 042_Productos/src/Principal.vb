@@ -169,7 +169,8 @@ Public Class Principal
                     filtro = "Editorial = " & editorial
                 End If
                 If proveedor <> "Todos" Then
-                    filtro = "Proveedor = " & proveedor
+                    If filtro <> String.Empty Then filtro = filtro & " AND "
+                    filtro = filtro & "Proveedor = " & proveedor
                 End If
                 BindingSource.Filter = filtro
                 DataGridView.DataSource = BindingSource.DataSource
@@ -752,6 +753,7 @@ Public Class Principal
 
                     If rows.Any Then
                         grid.Rows(rows.FirstOrDefault.Index).Selected = True
+                        encontrado = True
                     End If
 
                 Else
@@ -974,7 +976,7 @@ Public Class Principal
 
             EsAccesRuntime = ((bd._conexion.ConnectionString.ToLower().Contains("provider=microsoft.jet")) Or _
                     (bd._conexion.ConnectionString.ToLower().Contains("provider=microsoft.ace")))
-            If EsAccesRuntime Then sql = "select Codigo from cbarras where (DataLength(TRIM(Codigo))=13) AND (Codigo NOT LIKE '%[A-Z]%') ORDER BY LEN(Codigo) desc,Codigo desc"
+            If EsAccesRuntime Then sql = "select Codigo from cbarras where (DataLength(TRIM(Codigo))<13) AND (Codigo NOT LIKE '%[A-Z]%') ORDER BY LEN(Codigo) desc,Codigo desc"
             dtrcod = bd.ConsultaBD_DataTableReader(sql)
             dtrcodr = dtrcod
 
