@@ -152,6 +152,7 @@ Partial Public Class frm_Principal
                     estaEnCR = True
                 End If
             End If
+            rs.Close()
             Return estaEnCR
         End If
         rs.Close()
