@@ -162,4 +162,16 @@ Public Class ProductosTests
         End Try
     End Sub
 
+    ' Un separador decimal solo en el precio, con el coste puesto, no es un número: el margen queda como estaba.
+    <Fact>
+    Public Sub Margen_PrecioSinNumeroAunNoRompeLaFicha()
+        Using f = Abrir()
+            Dim coste = Ctl(Of TextBox)(f, "txtCoste"), precio = Ctl(Of TextBox)(f, "txtPrecio"), margen = Ctl(Of TextBox)(f, "txtmargen")
+            coste.Text = "8"
+            Dim antes = margen.Text
+            Assert.Null(Record.Exception(Sub() precio.Text = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
+            Assert.Equal(antes, margen.Text)
+        End Using
+    End Sub
+
 End Class

@@ -138,8 +138,8 @@ Partial Public Class frm_Principal
 
     Private Sub UpdateMargin(sender As Object, e As EventArgs) Handles txtStockMinimo.TextChanged, txtSegundoImpuesto.TextChanged, txtmargen.TextChanged, txtImpuesto.TextChanged, txtPrecio.TextChanged, txtnombre.TextChanged, txtcodigo.TextChanged, txtPrecioXMedida.TextChanged
         ' The margin is price minus cost, for example 12.50 - 8.00 = 4.50. It is recomputed only
-        ' when both fields have text. CDbl throws if either holds non-numeric text.
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1504), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1508), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1512), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1516))
+        ' when both fields hold numeric text. Otherwise the margin is left as it is.
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1504), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1508), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1512), IntConstants.c436e23e632df4be7bb944aba621bcdbb(1516))
         ' The change mode is entered only when modification is allowed and _changeMode is set.
         If _canModify Then
             If _changeMode Then ModoCambios()
@@ -164,6 +164,7 @@ Partial Public Class frm_Principal
     ''' which OnAddProduct overrode.
     ''' </summary>
     Private Sub OnFormLoad3(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+        txtStock.ReadOnly = IntConstants.c436e23e632df4be7bb944aba621bcdbb(1568) <> 0
         ApplyViewMode()
         _canModify = _colorPalette.ObtenerRestriccionModificar(Me.Name)
     End Sub
