@@ -44,6 +44,7 @@ Partial Public Class frm_ProdElaborado
     End Sub
 
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Productos.CellClick
+        If grid_Productos.RowCount = 0 Then Exit Sub
         Dim fila As Long = e.RowIndex
         ' Clicking a header gives RowIndex -1, and any index outside the rows is sent to row 0.
         If fila < 0 Or (fila < grid_Productos.Rows.Count) = False Then fila = 0
@@ -96,7 +97,7 @@ Partial Public Class frm_ProdElaborado
     Private Sub CalculateMargin(sender As Object, e As EventArgs) Handles txtSegundoImpuesto.TextChanged, txtImpuesto.TextChanged, txtPrecio.TextChanged, txtCoste.TextChanged, txtmargen.TextChanged
         ' The margin is price minus cost to two decimals. For example, price 12.50 and cost 8.20
         ' give 4.30.
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2)
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), 2)
         If _canEdit Then
             If _isEditing Then
                 ModoCambios()
