@@ -174,4 +174,23 @@ Public Class ProductosTests
         End Using
     End Sub
 
+    ' Con coma decimal, la cantidad de un ingrediente se graba como un solo valor; si no, la fila no entraba tras
+    ' borrar las que había. La rejilla de ingredientes perdió su diseño: sus siete columnas se ponen aquí.
+    <Fact>
+    Public Sub Ingredientes_CantidadConComaDecimalSeGraba()
+        Dim f = Productos.frm_ProdElaborado.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim ingredientes = Ctl(Of DataGridView)(f, "gridIngredientes")
+        Record.Exception(Sub() f.Show())
+        ingredientes.ColumnCount = 7
+        ingredientes.Rows.Add(Nothing, "1,5", Nothing, Nothing, Nothing, Nothing, 6)
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            f.GuardarIngredientes()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.Equal(1.5, CDbl(Leer("SELECT Cantidad FROM Ingredientes WHERE CodigoHijo = 6")))
+    End Sub
+
 End Class

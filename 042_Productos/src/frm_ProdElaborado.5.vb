@@ -107,7 +107,7 @@ Partial Public Class frm_ProdElaborado
         lblMensajeEliminar.Visible = False
         ChildPanel.Enabled = True
         fr_botones.Visible = True
-        frCantidad.Visible = True
+        frCantidad.Visible = False
 
         If txtCantidad.Text.Length > 0 Then
             ' The text is converted to a number for the comparison, so zero or a negative quantity
@@ -160,7 +160,7 @@ Partial Public Class frm_ProdElaborado
         For i = 0 To gridIngredientes.Rows.Count - 1
             ' Column 6 holds the ingredient code copied from column 7 of the stock grid, and
             ' column 1 holds the quantity typed in txtCantidad.
-            SqlInsert = "INSERT INTO Ingredientes (CodigoPadre,CodigoHijo,Cantidad) VALUES (" & _currentCode & "," & (gridIngredientes.Rows(i).Cells(6).Value) & "," & CDbl(gridIngredientes.Rows(i).Cells(1).Value) & ")"
+            SqlInsert = "INSERT INTO Ingredientes (CodigoPadre,CodigoHijo,Cantidad) VALUES (" & _currentCode & "," & (gridIngredientes.Rows(i).Cells(6).Value) & "," & CDbl(gridIngredientes.Rows(i).Cells(1).Value).ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
             _database.GrabacionBD(SqlInsert)
         Next i
     End Sub
@@ -175,7 +175,7 @@ Partial Public Class frm_ProdElaborado
 
         If _canEdit Then
             NuevoRegistro = False
-            If _isEditing Then
+            If _isEditing AndAlso e.RowIndex > -1 AndAlso gridIngredientes.CurrentRow IsNot Nothing Then
                 gridIngredientes.Rows.Remove(gridIngredientes.CurrentRow)
                 ModoCambios()
             End If
