@@ -262,7 +262,7 @@ Partial Public Class frm_ProductoLibro
 
                 Else
                     Dim r
-                    r = MsgBox("Ya existe otro producto con este código" + MainForm.obtenernomProdXCodigo(DatabaseHelper, Str(codigoBueno)), MsgBoxStyle.YesNo, "Atención")
+                    r = MsgBox("Ya existe otro producto con este código" + MainForm.obtenernomProdXCodigo(DatabaseHelper, Str(codigoBueno)), MsgBoxStyle.OkOnly, "Atención")
 
                 End If
 
