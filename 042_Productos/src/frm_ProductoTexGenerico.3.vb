@@ -34,12 +34,12 @@ Partial Public Class frm_ProductoTexGenerico
         AddHandler objpanel_Prov.ClickBoton, AddressOf ClickObjetoProveedor
         listObj.Add(objpanel_Prov)
         While result.Read
-            If result("Color").ToString.Length > 100 Then
+            If result("Color").ToString.Length > 0 Then
                 ' Alpha is forced to 255, so the stored ARGB integer always gives an opaque
                 ' button.
                 colorBoton = Color.FromArgb(255, Color.FromArgb(CInt(result("Color"))))
             Else
-                colorBoton = ObtenerColor(cont Mod 5)
+                colorBoton = ObtenerColor(cont Mod 4)
             End If
             Dim objProveedor As New Principal.Proveedor(result("Código").ToString, result("Nombre").ToString, result("NIF").ToString, result("Direccion").ToString, result("Telefono").ToString)
             CargarProveedor(objpanel_Prov, colorBoton, result("Nombre"), "", objProveedor)
@@ -61,7 +61,7 @@ Partial Public Class frm_ProductoTexGenerico
         AddHandler objpanel_Secc.ClickBoton, AddressOf ClickObjetoSeccion
         listObj.Add(objpanel_Secc)
         While result.Read
-            If result("Color").ToString.Length > 100 Then
+            If result("Color").ToString.Length > 0 Then
                 colorBoton = Color.FromArgb(255, Color.FromArgb(CInt(result("Color"))))
             Else
                 ' Cycles the four fixed colours: rows 0..3 get Aquamarine, Khaki, Coral and Beige,
