@@ -72,10 +72,10 @@ Partial Public Class frm_ProductoTexGenerico
     End Sub
 
     Private Sub UpdateMargin(sender As Object, e As System.EventArgs) Handles txtCoste.TextChanged
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             ' Margin is price minus cost, e.g. 12.50 - 8.00 = 4.50, formatted to
             ' NUMERODECIMALESPRECIODEVENTAARTICULO decimals; it is recalculated only when the cost
-            ' changes, and only when both fields hold text.
+            ' changes, and only when both fields hold numbers.
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), NUMERODECIMALESPRECIODEVENTAARTICULO, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         End If
         If _formReady = True Then
