@@ -79,9 +79,9 @@ Partial Public Class frm_ProductoTexTallaColor
 
             For Each objetoGridPrecios_actual As ProductVariant In _colorEntries
                 obtenerPosicionGrid(fil, col, objetoGridPrecios_actual.PanelValue, objetoGridPrecios_actual.Code)
-                ' A 0 from obtenerPosicionGrid is taken as no match, and the cell is then left
-                ' empty.
-                If col > 0 And fil > 0 Then
+                ' obtenerPosicionGrid also gives 0 when nothing matches, so the position is checked
+                ' against the variant's colour and size, and an unmatched variant leaves the cell empty.
+                If fil < gridPrecios.Rows.Count AndAlso gridPrecios.Rows(fil).HeaderCell.Tag = CLng(objetoGridPrecios_actual.Code) AndAlso gridPrecios.Columns(col).Name = CLng(objetoGridPrecios_actual.PanelValue) Then
                     If Precio Then
                         gridPrecios.Item(col, fil).Value = objetoGridPrecios_actual.Cost
                     Else
