@@ -32,11 +32,11 @@ Partial Public Class frm_ProductoTexTallaColor
             ' loop stops at the first match.
             If p.Code = lblColorInfo.Tag And p.PanelValue = lblTallaInfo.Tag Then
                 p.Notes = txtCodBarrasTC.Text
-                p.Cost = txtPrecioTC.Text
-                p.Sequence = txtStockTC.Text
-                p.SalePrice = txtCosteTC.Text
-                p.WholesalePrice = txtImpTC.Text
-                p.Discount = txtmargen.Text
+                If txtPrecioTC.Text <> "" Then p.Cost = txtPrecioTC.Text
+                If txtStockTC.Text <> "" Then p.Sequence = txtStockTC.Text
+                If txtCosteTC.Text <> "" Then p.SalePrice = txtCosteTC.Text
+                If txtImpTC.Text <> "" Then p.WholesalePrice = txtImpTC.Text
+                If txtmargen.Text <> "" Then p.Discount = txtmargen.Text
                 Exit For
             End If
         Next
