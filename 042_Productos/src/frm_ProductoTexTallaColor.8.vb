@@ -192,7 +192,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
         Dim dr As DataTableReader = _database.ConsultaBD_DataTableReader("SELECT codigoPadre FROM " & nombreTablaBD & " WHERE codigo = " & LiteralCodigo(codigoProducto))
         If dr.Read Then
-            nombre = IIf(IsDBNull(dr(campoNombre)), "", dr(campoNombre))
+            nombre = IIf(IsDBNull(dr("codigoPadre")), "", dr("codigoPadre"))
         End If
 
         Return nombre
