@@ -37,7 +37,7 @@ Partial Public Class frm_Retiradas
                 salEfectivo = TPV.reglasPrograma.num0
                 If IsDBNull(Tabla("Entrada")) = False Then entEfectivo = CDbl(Tabla("Entrada"))
                 If IsDBNull(Tabla("Salida")) = False Then salEfectivo = CDbl(Tabla("Salida"))
-                nEfectivo_Ayer = entEfectivo - salEfectivo
+                nEfectivo_Ayer += (entEfectivo - salEfectivo)
             End If
 
             'Sacamos el efectivo del día (en caja), con llevadas de cocina

@@ -83,7 +83,7 @@ Partial Public Class frm_Retiradas
 
     ''' <summary>
     ''' What the till held before the day. The tables it is kept in are not named in this repository, so it starts
-    ''' at zero; ObtenerEfectivo replaces it with the day's own cash row when it reads one.
+    ''' at zero; ObtenerEfectivo adds the day's own cash rows to it.
     ''' </summary>
     Private Function SacarEfectivo_Ayer() As Double
         Return 0
