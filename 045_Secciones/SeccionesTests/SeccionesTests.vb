@@ -53,6 +53,15 @@ Public Class SeccionesTests
         Assert.Equal("3 Bebidas 1", Mostrada(Mostrar(New frm_Principal(cn, disco, proc, New Utilidades.Redimensionar(cn, disco, proc), "es"))))
     End Sub
 
+    ' La opción 386 sin texto (ValorCadena Null): la pantalla se abre igual.
+    <Fact>
+    Public Sub Abrir_ConLaOpcion386SinTexto()
+        Ejecutar("INSERT INTO Opciones (CodOpcion, Valor) VALUES (386, 1)")
+        Dim f = Abrir()
+        Assert.False(f.IsDisposed)
+        Assert.Equal("3 Bebidas 1", Mostrada(f))
+    End Sub
+
     <Fact>
     Public Sub Instance_DevuelveLaMismaVentanaMientrasEstaAbierta()
         Dim tamaño As New Utilidades.Redimensionar(cn, "1", "2")

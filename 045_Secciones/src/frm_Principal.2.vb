@@ -63,7 +63,7 @@ Partial Public Class frm_Principal
         Dim rsOpciones As DataTableReader
         rsOpciones = _database.ConsultaBD_DataTableReader("Select Valor, ValorCadena from Opciones where CodOpcion = 386")
         If rsOpciones.Read Then
-            _settingC = CBool(IIf(rsOpciones("ValorCadena") = 1, True, False))
+            _settingC = If(IsDBNull(rsOpciones("ValorCadena")), False, CBool(IIf(rsOpciones("ValorCadena") = 1, True, False)))
             _isEditAllowed = CBool(IIf(rsOpciones("Valor") = 1, True, False))
             _maxRecords = CInt(IIf(IsDBNull(rsOpciones("ValorCadena")), 0, rsOpciones("ValorCadena")))
         End If
