@@ -156,9 +156,9 @@ Public Class SeccionesTests
 
         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
 
-        Assert.Equal("Helados|4|0", Leer("SELECT Nombre & '|' & codContexto & '|' & descargada FROM Secciones WHERE Codigo = 4"))
+        Assert.Equal("Helados|9|0", Leer("SELECT Nombre & '|' & codContexto & '|' & descargada FROM Secciones WHERE Codigo = 9"))
         Assert.Contains("Helados", Recuadros(f).Select(Function(r) r.TextoLabel))
-        Assert.StartsWith("4 Helados", Mostrada(f))
+        Assert.StartsWith("9 Helados", Mostrada(f))
     End Sub
 
     <Fact>

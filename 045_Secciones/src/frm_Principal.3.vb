@@ -4,35 +4,34 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Proposes a code for a new group: the first code read plus one, stepped past any value
+    ''' Proposes a code for a new group: the highest code plus one, stepped past any value
     ''' already used as a group name in context _currentRecordId.
     ''' </summary>
     Private Sub BuscarCodSec()
 
-        Dim instruccion As String = "Select min(codigo) as min from Secciones"
+        Dim instruccion As String = "Select max(codigo) as maximo from Secciones"
         Dim tablaTmp As DataTableReader = _database.ConsultaBD_DataTableReader(instruccion)
 
         If tablaTmp.Read Then
-            ' A null minimum counts as 0, so an empty table gives _currentRecordId = 1, as does no
+            ' A null maximum counts as 0, so an empty table gives _currentRecordId = 1, as does no
             ' row at all.
-            _currentRecordId = Long.Parse(IIf(IsDBNull(tablaTmp("min")), 0, tablaTmp("min"))) + 1
+            _currentRecordId = Long.Parse(IIf(IsDBNull(tablaTmp("maximo")), 0, tablaTmp("maximo"))) + 1
         Else
             _currentRecordId = 1
         End If
 
-        instruccion = "Select codigo From Secciones"
+        instruccion = "Select max(codigo) as maximo From Secciones"
         If LCase(_connection.ConnectionString).Contains("microsoft.jet.oledb") Or LCase(_connection.ConnectionString).Contains("=http://") Then
             instruccion = "Select Id_Secciones From Secciones"
         End If
 
         tablaTmp = _database.ConsultaBD_DataTableReader(instruccion)
         If tablaTmp.Read Then
-            If IsNumeric(tablaTmp("codigo")) = False Then
+            If IsNumeric(tablaTmp("maximo")) = False Then
                 txtcodigo.Text = ""
             Else
-                ' Only the first row read is used; a numeric 7 becomes "8", a non-numeric value
-                ' leaves the box empty.
-                Me.txtcodigo.Text = tablaTmp("codigo") + 1
+                ' The highest code plus one, as for _currentRecordId: 7 becomes "8".
+                Me.txtcodigo.Text = tablaTmp("maximo") + 1
             End If
         Else
             txtcodigo.Text = ""
