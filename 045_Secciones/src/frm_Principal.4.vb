@@ -215,7 +215,7 @@ Partial Public Class frm_Principal
         Try
             _connection.Open()
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
