@@ -63,6 +63,16 @@ Public Class ServiciosTests
         Assert.Equal("Corte", Ctl(Of TextBox)(f, "txtnombre").Text)
     End Sub
 
+    ' Sin servicios (una base nueva), un clic en la cabecera de la rejilla no hace nada. La rejilla de Mono no
+    ' avisa del clic en la cabecera (fila -1), como la de Windows: la prueba llama a su manejador.
+    <Fact>
+    Public Sub ClicEnLaCabeceraSinServicios()
+        Ejecutar("DELETE FROM SERVICIOS")
+        Dim f = Abrir()
+        GetType(frm_Principal).GetMethod("GridServiciosCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Ctl(Of DataGridView)(f, "grid_Servicios"), New DataGridViewCellEventArgs(0, -1)})
+        Assert.Equal("", Ctl(Of TextBox)(f, "txtnombre").Text)
+    End Sub
+
     <Fact>
     Public Sub Buscar_SinElegirNadaDejaLaPantallaComoEstaba()
         Dim f = Abrir()

@@ -17,6 +17,7 @@ Partial Public Class frm_Principal
         Dim fila As Long
         fila = e.RowIndex
         ' Header clicks give -1; those fall back to the first row.
+        If grid_Servicios.Rows.Count = 0 Then Exit Sub
         If fila < 0 Or fila >= grid_Servicios.Rows.Count Then
             fila = 0
         End If
@@ -37,6 +38,7 @@ Partial Public Class frm_Principal
         txtnombre.Focus()
         ' Set last because ModoCambios keeps an action that is already set.
         _currentAction = "nuevo"
+        _canModify = True
     End Sub
 
     Private Sub LoadNextCode()
