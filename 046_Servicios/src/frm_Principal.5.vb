@@ -273,8 +273,13 @@ Resultado:
             ' The path is stored in Tag together with the loaded picture. HandleClearImageClick
             ' resets both together, so Tag and Image stay in step.
             If ficheroconRuta.Length > IntConstants.GenerarInt(1404) Then
+                Try
+                    picImagenTPV.Load(ficheroconRuta)
+                Catch exImg As Exception
+                    MessageBox.Show(exImg.Message)
+                    Exit Sub
+                End Try
                 picImagenTPV.Tag = ficheroconRuta
-                picImagenTPV.Load(ficheroconRuta)
                 If _canModify Then
                     If _isEditing2 Then
                         ModoCambios()
@@ -380,13 +385,16 @@ Resultado:
                 If ficheroconRuta.Length > IntConstants.GenerarInt(1436) Then
 
                     Dim DataSource2 As String = StringConstants.GenerarString(3687) & ficheroconRuta
-                    ' If Open fails, the error is swallowed and the new closed connection still
-                    ' replaces the old one. Only errors raised outside Open reach the message box.
-                    _oleDbConnection = New OleDb.OleDbConnection(DataSource2)
+                    ' The new connection replaces the old one only if Open succeeds; otherwise the
+                    ' error reaches the message box and the old connection is kept.
+                    Dim nuevaConexion As New OleDb.OleDbConnection(DataSource2)
                     Try
-                        _oleDbConnection.Open()
+                        nuevaConexion.Open()
                     Catch exAccc As Exception
+                        nuevaConexion.Dispose()
+                        Throw
                     End Try
+                    _oleDbConnection = nuevaConexion
 
                 End If
             Catch ex As Exception
