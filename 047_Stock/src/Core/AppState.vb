@@ -171,7 +171,7 @@ Friend Module AppState
     ''' </summary>
     Friend Function GetLookupValue(ByVal db As Utilidades.ConexionBD, ByVal productCode As Long, ByVal tableCode As String) As String
         Dim result As String = ""
-        Dim sql As String = "SELECT Tablas.Nombre  FROM TCodigos Codigos " &
+        Dim sql As String = "SELECT Codigos.CODIGO, Tablas.Nombre  FROM TCodigos Codigos " &
             " JOIN TCodigosTablas CodigosTablas ON Codigos.CODIGO=CodigosTablas.CODIGO " &
             " JOIN TTablas Tablas ON CodigosTablas.CODTABLA= Tablas.CODTABLA " &
             " WHERE Codigos.CODIGO = " & productCode &
@@ -190,7 +190,7 @@ Friend Module AppState
         ' Reset first so the caller gets 0 when no row matches.
         averageCost = 0
         Dim result As String = ""
-        Dim sql As String = "SELECT Tablas.Nombre,codigos_total.imp_coste_medio  FROM TCodigos Codigos, codigos_total " &
+        Dim sql As String = "SELECT Codigos.CODIGO, Tablas.Nombre,codigos_total.imp_coste_medio  FROM TCodigos Codigos " &
             " JOIN TCodigosTablas CodigosTablas ON Codigos.CODIGO=CodigosTablas.CODIGO " &
             " JOIN codigos_total ON codigos.codigo = codigos_total.cod_producto and CodigosTablas.Empresa=codigos_total.empresa  " &
             " JOIN TTablas Tablas ON CodigosTablas.CODTABLA= Tablas.CODTABLA" &
