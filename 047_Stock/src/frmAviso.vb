@@ -115,4 +115,11 @@ Public Class frmAviso
         Me.Close()
     End Sub
 
+    Private Sub frmAviso_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        For Each PN As PanelTactil.ObjetoPanel In AppState.PendingItems
+            RemoveHandler PN.ClickBoton, AddressOf Gestionar_Click
+            PN.Parent = Nothing
+        Next
+    End Sub
+
 End Class
