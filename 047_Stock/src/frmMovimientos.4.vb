@@ -46,7 +46,7 @@ Partial Public Class frmMovimientos
                 Case "cmdOpcion4"
                     _ColorBoton = Color.PaleGreen
                     tipoBot = 4
-                Case "cmdOpcion5"
+                Case "cmdOpcion5", "cmdInventarios"
                     _ColorBoton = Color.Turquoise
                     tipoBot = 5
                 Case "cmdOpcion6"
