@@ -40,10 +40,6 @@ Partial Public Class frmMovimientos
         miAdapatadorArt.Fill(miTablaGrid, StringPool.GetString(15387))
         gridInv.DataSource = miTablaGrid.Tables(StringPool.GetString(15387))
 
-        miAdapatadorArt = New OleDb.OleDbDataAdapter(consulta, AppState.MainConnection)
-        miAdapatadorArt.Fill(miTablaGrid, StringPool.GetString(15387))
-        gridInv.DataSource = miTablaGrid.Tables(StringPool.GetString(15387))
-
         gridInv.Columns(StringPool.GetString(16155)).DefaultCellStyle.BackColor = Label8.BackColor
         gridInv.Columns(StringPool.GetString(16180)).DefaultCellStyle.BackColor = Label8.BackColor
         gridInv.Columns(StringPool.GetString(16211)).DefaultCellStyle.BackColor = Label8.BackColor
@@ -77,7 +73,7 @@ Partial Public Class frmMovimientos
 
     Private Sub OnStockCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridStock.CellClick
         If e.RowIndex > EmbeddedResourceReader.ReadInt32(5912) And e.ColumnIndex > EmbeddedResourceReader.ReadInt32(5916) Then
-            FilterGridRows(CStr(gridStock.Rows(e.RowIndex).Cells(e.ColumnIndex).Value),
+            FilterGridRows(Convert.ToString(gridStock.Rows(e.RowIndex).Cells(e.ColumnIndex).Value),
                         gridStock.Columns(e.ColumnIndex).Name, gridStock)
         End If
     End Sub
@@ -165,6 +161,7 @@ Partial Public Class frmMovimientos
         Dim RutaBD As String
         RutaBD = StringPool.GetString(16478) & Application.StartupPath & StringPool.GetString(16571)
         ' This replaces the shared AppState.BackupConnection for the rest of the application.
+        If AppState.BackupConnection IsNot Nothing Then AppState.BackupConnection.Dispose()
         AppState.BackupConnection = New OleDbConnection(RutaBD)
         AppState.BackupConnection.Open()
 
