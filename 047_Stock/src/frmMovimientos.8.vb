@@ -23,6 +23,7 @@ Partial Public Class frmMovimientos
 
         ' Each call replaces AppState.BackupConnection with a new open connection to Datos.mdb in
         ' the application folder.
+        If AppState.BackupConnection IsNot Nothing Then AppState.BackupConnection.Close()
         AppState.BackupConnection = New OleDb.OleDbConnection(cnBD_Hist)
         AppState.BackupConnection.Open()
 
@@ -65,6 +66,7 @@ Partial Public Class frmMovimientos
 
         ' Only rows in the Added state are written; the count returned is the number inserted.
         Dim regsUpd As Integer = DA_CtaProv.Update(TablaAp)
+        AppState.BackupConnection.Close()
 
     End Sub
 
@@ -78,6 +80,7 @@ Partial Public Class frmMovimientos
 
         cnBD_Hist = _ConexionOleDB & Application.StartupPath & "\Datos.mdb;"
 
+        If AppState.BackupConnection IsNot Nothing Then AppState.BackupConnection.Close()
         AppState.BackupConnection = New OleDb.OleDbConnection(cnBD_Hist)
         AppState.BackupConnection.Open()
 
@@ -120,6 +123,7 @@ Partial Public Class frmMovimientos
         Next
 
         Dim regsUpd As Integer = DA_CtaProv.Update(TablaAp)
+        AppState.BackupConnection.Close()
 
     End Sub
 
@@ -206,7 +210,7 @@ Partial Public Class frmMovimientos
             cmdDevVentas.PerformClick()
             cmdInventarios.PerformClick()
             cmdDevProv.PerformClick()
-            If AppState.CurrentLocale <> NIVEL_GERENTE Or AppState.CurrentLocale.Contains(NIVEL_AB) = False Or AppState.CurrentLocale <> NIVEL_SUPERVISOR Or AppState.CurrentLocale.Contains(NIVEL_BAZAR) = False Or AppState.CurrentLocale.Contains(NIVEL_1) = False Or AppState.CurrentLocale.Contains(NIVEL_2) = False Or AppState.CurrentLocale.Contains(StringPool.GetString(891)) = False Or AppState.CurrentLocale.Contains(StringPool.GetString(876)) = False Then
+            If AppState.CurrentLocale <> NIVEL_GERENTE AndAlso AppState.CurrentLocale.Contains(NIVEL_AB) = False AndAlso AppState.CurrentLocale <> NIVEL_SUPERVISOR AndAlso AppState.CurrentLocale.Contains(NIVEL_BAZAR) = False AndAlso AppState.CurrentLocale.Contains(NIVEL_1) = False AndAlso AppState.CurrentLocale.Contains(NIVEL_2) = False AndAlso AppState.CurrentLocale.Contains(StringPool.GetString(891)) = False AndAlso AppState.CurrentLocale.Contains(StringPool.GetString(876)) = False Then
                 cmdDevConsumo.PerformClick()
                 cmdTraspasos.PerformClick()
                 cmdBajaConsumo.PerformClick()
