@@ -102,7 +102,7 @@ Partial Class frmPrincipalTPV
 
             ' Each row needs a non-empty TextoLabel, because Substring(0, 1) throws on an empty
             ' string and a DBNull value also converts to an empty string.
-            Dim ObjetoPanel1 As PanelTactil.ObjetoPanel = CrearObjetoPanel(ObjetoDatos, "", IIf(IsDBNull(Dr0("TextoBoton")), "", Dr0("TextoBoton")), AppState.PrimaryColor, AppState.SecondaryColor, ColorDelFondo, Dr0("Caja") & " " & Dr0("TextoLabel").ToString.Substring(0, 1) & ")", True)
+            Dim ObjetoPanel1 As PanelTactil.ObjetoPanel = CrearObjetoPanel(ObjetoDatos, IIf(IsDBNull(Dr0("TextoBoton")), "", Dr0("TextoBoton")), IIf(IsDBNull(Dr0("imagen")), "", Dr0("imagen")), AppState.PrimaryColor, AppState.SecondaryColor, ColorDelFondo, Dr0("Caja") & " " & Dr0("TextoLabel").ToString.Substring(0, 1) & ")", True)
             Lista.Add(ObjetoPanel1)
             Contador += 1
         End While
