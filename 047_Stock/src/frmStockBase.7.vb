@@ -81,6 +81,7 @@ Partial Public Class frmStockBase
                     End If
                     SaveStockMovement()
                 End If
+                frAwDescontar.Dispose()
 
                 Me.Refresh()
 
@@ -137,14 +138,14 @@ Partial Public Class frmStockBase
     End Function
 
     ''' <summary>
-    ''' Only emptiness is checked here; the CDbl conversions happen afterwards. On failure a message
-    ''' is shown and focus moves to the empty box.
+    ''' Each required box must hold a number here; the CDbl conversions happen afterwards. On failure
+    ''' a message is shown and focus moves to the box that failed.
     ''' </summary>
     Private Function ValidateInputs() As Boolean
         Dim bEstablecido As Boolean = False
 
         If _currentMode = Core.EmbeddedResourceReader.ReadInt32(13592) Or _currentMode = Core.EmbeddedResourceReader.ReadInt32(13596) Or _currentMode = Core.EmbeddedResourceReader.ReadInt32(13600) Then
-            If txt_udCI.Text.Length > 0 Then
+            If IsNumeric(txt_udCI.Text) Then
                 bEstablecido = True
             Else
                 Dim resultadoAviso As MsgBoxResult = MsgBox("El formato de la cantidad del stock no es correcto", MsgBoxStyle.Critical, "Reporte de Stock Final")
@@ -155,8 +156,8 @@ Partial Public Class frmStockBase
         Else
             ' In these modes both boxes are required, with text_Unidades checked first.
             If _currentMode = Core.EmbeddedResourceReader.ReadInt32(13616) Or _currentMode = Core.EmbeddedResourceReader.ReadInt32(13620) Then
-                If text_Unidades.Text.Length > 0 Then
-                    If txt_udCI.Text.Length > 0 Then
+                If IsNumeric(text_Unidades.Text) Then
+                    If IsNumeric(txt_udCI.Text) Then
                         bEstablecido = True
 
                     Else
@@ -171,7 +172,7 @@ Partial Public Class frmStockBase
 
                 End If
             Else
-                If text_Unidades.Text.Length > 0 Then
+                If IsNumeric(text_Unidades.Text) Then
                     bEstablecido = True
                 Else
                     Dim resultadoAviso As MsgBoxResult = MsgBox("El formato de la cantidad del stock no es correcto", MsgBoxStyle.Critical, "Reporte de Stock Final")
