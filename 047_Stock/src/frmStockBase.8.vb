@@ -225,8 +225,8 @@ Partial Public Class frmStockBase
             AppState.CurrentLocale.Contains(StringPool.GetText(891)) Or AppState.CurrentLocale.Contains(StringPool.GetText(876))) And
             _captionText <> StringPool.GetText(3608) Then
 
-            Dim precio As Double = CDbl(IIf(txtPrecio.Text = "", EmbeddedResourceReader.GetConfigNumber(13972), CDbl(txtPrecio.Text)))
-            Dim coste As Double = CDbl(IIf(txtCoste.Text = "", EmbeddedResourceReader.GetConfigNumber(13984), CDbl(txtCoste.Text)))
+            Dim precio As Double = CDbl(If(txtPrecio.Text = "", CDbl(EmbeddedResourceReader.GetConfigNumber(13972)), CDbl(txtPrecio.Text)))
+            Dim coste As Double = CDbl(If(txtCoste.Text = "", CDbl(EmbeddedResourceReader.GetConfigNumber(13984)), CDbl(txtCoste.Text)))
 
             update &= String.Concat(StringPool.GetText(36041), FormatNumber(precio - coste, EmbeddedResourceReader.GetConfigNumber(13988), CType(EmbeddedResourceReader.GetConfigNumber(13992), TriState), CType(EmbeddedResourceReader.GetConfigNumber(13996), TriState), CType(EmbeddedResourceReader.GetConfigNumber(14000), TriState)), StringPool.GetText(10540))
 
