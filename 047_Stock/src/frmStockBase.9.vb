@@ -162,10 +162,9 @@ Partial Public Class frmStockBase
     Private Sub ClearPositiveCounter(sender As Object, e As EventArgs) _
         Handles txt_udCI.TextChanged, text_Unidades.TextChanged
         ' Both property reads are late-bound, so any control wired to this handler must expose
-        ' these members, and its value must convert with CDbl or an InvalidCastException is
-        ' raised.
+        ' these members; a value that does not convert to a number is left as it is.
         If CallByName(CallByName(sender, StringPool.GetString(38966), CallType.Get), StringPool.GetString(38975), CallType.Get) > EmbeddedResourceReader.ReadInt32(14204) Then
-            If CDbl(CallByName(sender, StringPool.GetString(38966), CallType.Get)) > EmbeddedResourceReader.ReadDouble(14216) Then
+            If IsNumeric(CallByName(sender, StringPool.GetString(38966), CallType.Get)) AndAlso CDbl(CallByName(sender, StringPool.GetString(38966), CallType.Get)) > EmbeddedResourceReader.ReadDouble(14216) Then
                 CallByName(sender, StringPool.GetString(38966), CallType.Let, "")
             End If
         End If
