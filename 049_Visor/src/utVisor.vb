@@ -36,6 +36,7 @@ Public Class utVisor
                 ' Closed after each message; Controlpuerto reopens it next call.
                 serial.Close()
             Catch ex As Exception
+                serial.Close()
                 resultado = 1    'Verdadero
             End Try
         Else
@@ -56,6 +57,7 @@ Public Class utVisor
                 serial.Write(AjustarLinea(textolinea2))
                 serial.Close()
             Catch ex As Exception
+                serial.Close()
                 resultado = 1    'Verdadero
             End Try
         Else
