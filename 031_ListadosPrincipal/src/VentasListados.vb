@@ -377,7 +377,7 @@ Partial Public Class Ventas
             End If
             registroInforme("texto23") = registro("camarero")
             registroInforme("texto10") = CLng((registro("Numero")))
-            registroInforme("numerico18") = IIf(IsDBNull(registro("numcierre")), 0, registro("numcierre"))
+            registroInforme("numerico18") = IIf(IsDBNull(registro("numcierre")), -1, registro("numcierre"))
             If modoCaja = 1 Then
                 Select Case registro("modoventa")
                     Case 0
@@ -425,9 +425,9 @@ Partial Public Class Ventas
                 registroInforme("Numerico3") = registro("recargo")
             Else
                 On Error Resume Next
-                ' For tickets with tax included, doble1 is total minus tax only, with no discount
-                ' or surcharge: total 100 and tax 19 give 81.
-                registroInforme("doble1") = registro("total") - registro("impuesto")
+                ' For tickets with tax included, doble1 is total minus tax and discount plus
+                ' surcharge: total 100 and tax 19 with no discount or surcharge give 81.
+                registroInforme("doble1") = registro("total") - registro("impuesto") - CDbl(registro("descuento")) + registro("recargo")
                 On Error GoTo 0
                 registroInforme("fecha4") = registro("Hora_Inicio")
                 registroInforme("Texto5") = Format(registro("fechaVenta"), "dd/MM/yyyy")
@@ -490,7 +490,7 @@ Partial Public Class Ventas
                     dt.Rows.Add(registroInforme)
 
                     registroInforme = dt.NewRow()
-                    registroInforme("texto3") = "F"
+                    registroInforme("texto3") = "T"
                     If IsDBNull(registro("impuesto")) Then
                         registroInforme("Numerico2") = 0
                     Else
@@ -623,7 +623,7 @@ Partial Public Class Ventas
             ' Shows the credit note number together with the invoice it refers to: Numero 12 and
             ' num_factura 345 give "12 / 345". Numero must convert to Long.
             registroInforme("texto10") = CLng((registro("Numero"))) & " / " & registro("num_factura")
-            registroInforme("numerico18") = IIf(IsDBNull(registro("numcierre")), 0, registro("numcierre"))
+            registroInforme("numerico18") = IIf(IsDBNull(registro("numcierre")), -1, registro("numcierre"))
 
             If modoCaja = 1 Then
                 ' A null modoventa counts as 0, so such credit notes show "Local".
@@ -781,11 +781,12 @@ Partial Public Class Ventas
                         registroInforme("Numerico1") = registro("efectivo") + registroInforme("Numerico3") - registroInforme("Numerico4")
                     End If
 
+                    On Error GoTo 0
 
                     dt.Rows.Add(registroInforme)
 
                     registroInforme = dt.NewRow()
-                    registroInforme("texto3") = "F"
+                    registroInforme("texto3") = "R"
                     If IsDBNull(registro("impuesto")) Then
                         registroInforme("Numerico2") = 0
                     Else
