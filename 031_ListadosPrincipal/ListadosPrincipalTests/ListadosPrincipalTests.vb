@@ -225,6 +225,17 @@ Public Class ListadosPrincipalTests
         Assert.Equal({"2"}, filas.Select(Function(r) CStr(r.Cells("numfactura").Value)))
         Assert.Equal({20D, 30D}, {CDec(filas(0).Cells("total").Value), CDec(filas(0).Cells("total_cab").Value)})
     End Sub
+    ' Cerrado con la X, Instance da otro formulario, y no el ya desechado.
+    <Fact>
+    Public Sub ComprobarFacturas_CerradoInstanceDaOtroQueSeMuestra()
+        Dim f = frmCombrobarDiferenciasFactura.Instance(cn, "D1", "P1", "Castellano", #3/1/2024#, #3/31/2024#)
+        f.Show()
+        f.Close()
+        Dim g = frmCombrobarDiferenciasFactura.Instance(cn, "D1", "P1", "Castellano", #3/1/2024#, #3/31/2024#)
+        Assert.False(g.IsDisposed)
+        g.Show()
+        g.Close()
+    End Sub
     ' El menú de listados que abre 004 (frmOpciones): cerrado con la X, Instance da otro menú.
     <Fact>
     Public Sub Opciones_CerradoInstanceDaOtroMenuQueSeMuestra()

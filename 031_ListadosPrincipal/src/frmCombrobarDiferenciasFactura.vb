@@ -48,7 +48,7 @@ Public Class frmCombrobarDiferenciasFactura
     ''' </summary>
     Public Shared ReadOnly Property Instance(conexion As OleDb.OleDbConnection, disco As String, proc As String, idiomaTrad As String, _fechaDesde As Date, _fechaHasta As Date) As frmCombrobarDiferenciasFactura
         Get
-            If singleInstance Is Nothing Then
+            If singleInstance Is Nothing OrElse singleInstance.IsDisposed Then
                 singleInstance = New frmCombrobarDiferenciasFactura(conexion, disco, proc, idiomaTrad, _fechaDesde, _fechaHasta)
             Else
                 singleInstance.Activate()
