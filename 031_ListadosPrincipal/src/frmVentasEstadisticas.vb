@@ -186,6 +186,12 @@ Public Class frmVentasEstadisticas
         ' activating a closed one.
         singleInstance = Nothing
     End Sub
+    Private Sub frmVentasEstadisticas_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The reports connection opened by AbroConexionInformes for this form is released with it.
+        If bdInformes IsNot Nothing AndAlso bdInformes._conexion IsNot Nothing Then
+            bdInformes._conexion.Close()
+        End If
+    End Sub
 
     Private Sub frm_Principal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Load wraps con again and builds cr from the terminal and program type resolved in the
@@ -564,6 +570,8 @@ Public Class frmVentasEstadisticas
                 End Select
                 Dim fechaDesde As Date = New Date(sel.AÑO1, sel.mes1, 1)
                 Dim fechaHasta As Date = New Date(sel.AÑO1, sel.mes1, diaMaximo)
+                posicionEspera = New Point(0, 0)
+                tamañoEspera = New Size(0, 0)
                 Dim gr As New GraficosReservas(posicionEspera, tamañoEspera, idioma, migracion)
                 gr.MostrarReportReservas(cmdReservasHora.Text, fechaDesde, fechaHasta, True, "", sel.formato, False)
             Else
