@@ -91,8 +91,10 @@ Public Class frmCombrobarDiferenciasFactura
     Sub AbroConexionInformes()
         Dim strConn As String
         strConn = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Informes.accdb"
-        Principal.conexionInformes = New System.Data.OleDb.OleDbConnection(strConn)
-        Principal.conexionInformes.Open()
+        If Principal.conexionInformes Is Nothing OrElse Principal.conexionInformes.State <> ConnectionState.Open Then
+            Principal.conexionInformes = New System.Data.OleDb.OleDbConnection(strConn)
+            Principal.conexionInformes.Open()
+        End If
     End Sub
     Function obtenerNombreBD() As String
         obtenerNombreBD = ""
