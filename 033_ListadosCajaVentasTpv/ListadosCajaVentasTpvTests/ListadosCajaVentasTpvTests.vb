@@ -92,6 +92,51 @@ Public Class ListadosCajaVentasTpvTests
         File.Delete(datos)
         Assert.Equal({"100"}, Tabla("EncabFacSinListar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Base_Imponible"))))
     End Sub
+    ''' <summary>Pone junto al programa la base de antes de la migración (PREDMT, con su marca en RESTAURA), con las
+    ''' sentencias dadas, llama a la prueba y la quita.</summary>
+    Private Shared Sub ConBaseAnterior(sentencias As String(), prueba As Action)
+        Dim restaura = Path.Combine(Application.StartupPath, "RESTAURA"), predmt = Path.Combine(Application.StartupPath, "PREDMT")
+        Directory.CreateDirectory(restaura)
+        Directory.CreateDirectory(predmt)
+        File.WriteAllBytes(Path.Combine(restaura, "PREDETERMINADO.MDT"), {})
+        File.WriteAllBytes(Path.Combine(predmt, "PREDETERMINADO.MDT"), {})
+        Try
+            Using anterior As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(predmt, "PREDETERMINADO.MDT"))
+                anterior.Open()
+                For Each sentencia In sentencias
+                    Call New OleDb.OleDbCommand(sentencia, anterior).ExecuteNonQuery()
+                Next
+            End Using
+            prueba()
+        Finally
+            Directory.Delete(restaura, True)
+            Directory.Delete(predmt, True)
+        End Try
+    End Sub
+
+    ' Trabajos de antes de la migración en dos días (dos horas el primero): una fila por día, con los trabajos de cada hora
+    ' y los del día, también en el listado completo.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub OcupacionXHorasDeAntes_UnaFilaPorDia(completo As Boolean)
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("CREATE TABLE est_trabajosXHx (Fecha DATETIME, [00-06] INTEGER, H3 INTEGER, H4 INTEGER)", inf).ExecuteNonQuery()
+        ConBaseAnterior({"CREATE TABLE est_trabajosxh (Fecha DATETIME, Hora INTEGER, Horas INTEGER, Nombre_Tienda TEXT)",
+                         "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 9, 1, 'T1')", "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 9, 1, 'T1')",
+                         "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 10, 1, 'T1')", "INSERT INTO est_trabajosxh VALUES (#03/06/2024#, 9, 1, 'T1')"},
+                        Sub()
+                            Dim listado As New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, inf, "Español", "TPV", False, #3/1/2024#, #3/31/2024#, completo)
+                            listado.CrearListadoOcupacionXHoras()
+                        End Sub)
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT * FROM est_trabajosXHx ORDER BY Fecha", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"05/03 3 2 1", "06/03 1 1 "},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Fecha")).ToString("dd/MM") & " " & String.Join(" ", {"00-06", "H3", "H4"}.Select(Function(c) CStr(If(IsDBNull(r(c)), "", r(c)))))))
+    End Sub
     <Fact>
     Public Sub VentasXTemporadas_ListaLasVentasDelPeriodoConLaTemporadaDeSuArticulo()
         Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",

@@ -67,6 +67,7 @@ Partial Public Class Listados_Estadisticas
         End If
         sql = sql & " group by fecha,hora order by fecha,hora"
 
+        tabla.Rows.Clear()
         lector = bd_anterior.ConsultaBD_DataTableReader(sql)
 
         If lector.Read Then
@@ -102,6 +103,7 @@ Partial Public Class Listados_Estadisticas
                 sql = sql & " And est_trabajosxh.Nombre_Tienda='" & Replace(tiendaSel, "'", "''") & "'"
             End If
             sql = sql & " group by fecha,hora order by fecha,hora"
+            tabla.Rows.Clear()
             lector = bd_anterior.ConsultaBD_DataTableReader(sql)
             fila = tabla.NewRow
             If lector.Read Then
@@ -158,7 +160,7 @@ Partial Public Class Listados_Estadisticas
         cmd.InsertCommand = cb.GetInsertCommand(True)
 
         Dim s As Integer = cmd.Fill(tabla)
-        sql = "select Nombre_Tiend,FechaU,Codigo,Telefono1,Telefono2 from clientes where [FechaU]<#01/01/2011#"
+        sql = "select Nombre_Tiend,FechaU,Codigo,Telefono1,Telefono2 from clientes where [FechaU]<#" & Format(desde, _dateFormat) & "#"
         If tiendaSel <> "" Then
             sql = sql & " and clientes.Nombre_Tiend='" & Replace(tiendaSel, "'", "''") & "' and clientes.Nombre_Tiend='" & Replace(tiendaSel, "'", "''") & "'"
         End If
