@@ -114,6 +114,32 @@ Public Class ListadosCajaVentasTpvTests
         End Try
     End Sub
 
+    ' Dos clientes con ventas de antes de la migración en el periodo, uno de dos formatos (uno "TIPO"), y otra fuera: una
+    ' fila por cliente, con su mayor formato, cuántos, su total, el de "TIPO" y el del resto.
+    <Fact>
+    Public Sub RankingFacturacionDeAntes_UnaFilaPorClienteConSusTotales()
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("CREATE TABLE ListadoTotalRankingVendidos (Cliente TEXT, Precio_Lin REAL, Repeticiones INTEGER, Producto REAL, Id REAL, Ventas_Pendientes REAL, Fecha_Desde DATETIME, Fecha_Hasta DATETIME, N_Tienda TEXT)", inf).ExecuteNonQuery()
+        ConBaseAnterior({"CREATE TABLE Clientes (Id INTEGER, Tienda TEXT)", "CREATE TABLE Ventas (ID INTEGER, ClienteID INTEGER, Fecha_Ven DATETIME, N_Tienda TEXT)",
+                         "CREATE TABLE FormatoVentas (VentaID INTEGER, Descripcion TEXT, Venta_Precio REAL)",
+                         "INSERT INTO Clientes VALUES (1, 'T1')", "INSERT INTO Clientes VALUES (2, 'T1')",
+                         "INSERT INTO Ventas VALUES (10, 1, #03/05/2024#, 'T1')", "INSERT INTO Ventas VALUES (11, 2, #03/06/2024#, 'T1')", "INSERT INTO Ventas VALUES (12, 1, #04/20/2024#, 'T1')",
+                         "INSERT INTO FormatoVentas VALUES (10, 'TIPO', 30)", "INSERT INTO FormatoVentas VALUES (10, 'Corte', 20)",
+                         "INSERT INTO FormatoVentas VALUES (11, 'Corte', 10)", "INSERT INTO FormatoVentas VALUES (12, 'Corte', 99)"},
+                        Sub()
+                            Dim listado As New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, inf, "Español", "TPV", False, #3/1/2024#, #3/31/2024#)
+                            Assert.True(listado.continuar)
+                            listado.CrearListadoRankingFacturacion()
+                        End Sub)
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT * FROM ListadoTotalRankingVendidos ORDER BY Cliente", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"1 30 2 50 30 20", "2 10 1 10  10"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"Cliente", "Precio_Lin", "Repeticiones", "Producto", "Id", "Ventas_Pendientes"}.Select(Function(c) CStr(If(IsDBNull(r(c)), "", r(c)))))))
+    End Sub
+
     ' Trabajos de antes de la migración en dos días (dos horas el primero): una fila por día, con los trabajos de cada hora
     ' y los del día, también en el listado completo.
     <Theory>

@@ -45,11 +45,11 @@ Partial Public Class Listados_Estadisticas
         If RegistrosTablaVentas.Read Then
             Vendedor = RegistrosTablaVentas("Id")
             tabla = Listado_RVF.NewRow
-            tabla.Item("Cliente") = RegistrosTablaVentas("Descripcion")
+            tabla.Item("Cliente") = RegistrosTablaVentas("Id")
             tabla.Item("Precio_Lin") = RegistrosTablaVentas("Total_Precio")
             tabla.Item("Repeticiones") = 1
-            tabla.Item("Producto") = RegistrosTablaVentas("Id")
-            If RegistrosTablaVentas("Id") = "TIPO" Then
+            tabla.Item("Producto") = RegistrosTablaVentas("Total_Precio")
+            If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                 tabla.Item("Id") = RegistrosTablaVentas("Total_Precio")
             Else
                 tabla.Item("Ventas_Pendientes") = RegistrosTablaVentas("Total_Precio")
@@ -62,8 +62,8 @@ Partial Public Class Listados_Estadisticas
             If RegistrosTablaVentas("Id") = Vendedor Then
                 tabla.Item("Precio_Lin") = IIf(RegistrosTablaVentas("Total_Precio") > tabla.Item("Precio_Lin"), RegistrosTablaVentas("Total_Precio"), tabla.Item("Precio_Lin"))
                 tabla.Item("Repeticiones") += 1
-                tabla.Item("Producto") += RegistrosTablaVentas("Id")
-                If RegistrosTablaVentas("Id") = "TIPO" Then
+                tabla.Item("Producto") += RegistrosTablaVentas("Total_Precio")
+                If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                     ' A new row's column is DBNull until first set, so it counts as 0 here.
                     tabla.Item("Id") = IIf(IsDBNull(tabla.Item("Id")), 0, tabla.Item("Id")) + RegistrosTablaVentas("Total_Precio")
                 Else
@@ -76,11 +76,11 @@ Partial Public Class Listados_Estadisticas
                 tabla = Listado_RVF.NewRow
                 Vendedor = RegistrosTablaVentas("Id")
                 tabla = Listado_RVF.NewRow
-                tabla.Item("Cliente") = RegistrosTablaVentas("Descripcion")
+                tabla.Item("Cliente") = RegistrosTablaVentas("Id")
                 tabla.Item("Precio_Lin") = RegistrosTablaVentas("Total_Precio")
                 tabla.Item("Repeticiones") = 1
-                tabla.Item("Producto") = RegistrosTablaVentas("Id")
-                If RegistrosTablaVentas("Id") = "TIPO" Then
+                tabla.Item("Producto") = RegistrosTablaVentas("Total_Precio")
+                If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                     tabla.Item("Id") = RegistrosTablaVentas("Total_Precio")
                 Else
                     tabla.Item("Ventas_Pendientes") = RegistrosTablaVentas("Total_Precio")
@@ -109,11 +109,11 @@ Partial Public Class Listados_Estadisticas
             If RegistrosTablaVentas.Read Then
                 Vendedor = RegistrosTablaVentas("Id")
                 tabla = Listado_RVF.NewRow
-                tabla.Item("Cliente") = RegistrosTablaVentas("Descripcion")
+                tabla.Item("Cliente") = RegistrosTablaVentas("Id")
                 tabla.Item("Precio_Lin") = RegistrosTablaVentas("Total_Precio")
                 tabla.Item("Repeticiones") = 1
-                tabla.Item("Producto") = RegistrosTablaVentas("Id")
-                If RegistrosTablaVentas("Id") = "TIPO" Then
+                tabla.Item("Producto") = RegistrosTablaVentas("Total_Precio")
+                If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                     tabla.Item("Id") = RegistrosTablaVentas("Total_Precio")
                 Else
                     tabla.Item("Ventas_Pendientes") = RegistrosTablaVentas("Total_Precio")
@@ -124,8 +124,8 @@ Partial Public Class Listados_Estadisticas
                 If RegistrosTablaVentas("Id") = Vendedor Then
                     tabla.Item("Precio_Lin") = IIf(RegistrosTablaVentas("Total_Precio") > tabla.Item("Precio_Lin"), RegistrosTablaVentas("Total_Precio"), tabla.Item("Precio_Lin"))
                     tabla.Item("Repeticiones") += 1
-                    tabla.Item("Producto") += RegistrosTablaVentas("Id")
-                    If RegistrosTablaVentas("Id") = "TIPO" Then
+                    tabla.Item("Producto") += RegistrosTablaVentas("Total_Precio")
+                    If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                         tabla.Item("Id") = IIf(IsDBNull(tabla.Item("Id")), 0, tabla.Item("Id")) + RegistrosTablaVentas("Total_Precio")
                     Else
                         tabla.Item("Ventas_Pendientes") = IIf(IsDBNull(tabla.Item("Ventas_Pendientes")), 0, tabla.Item("Ventas_Pendientes")) + RegistrosTablaVentas("Total_Precio")
@@ -135,11 +135,11 @@ Partial Public Class Listados_Estadisticas
                     tabla = Listado_RVF.NewRow
                     Vendedor = RegistrosTablaVentas("Id")
                     tabla = Listado_RVF.NewRow
-                    tabla.Item("Cliente") = RegistrosTablaVentas("Descripcion")
+                    tabla.Item("Cliente") = RegistrosTablaVentas("Id")
                     tabla.Item("Precio_Lin") = RegistrosTablaVentas("Total_Precio")
                     tabla.Item("Repeticiones") = 1
-                    tabla.Item("Producto") = RegistrosTablaVentas("Id")
-                    If RegistrosTablaVentas("Id") = "TIPO" Then
+                    tabla.Item("Producto") = RegistrosTablaVentas("Total_Precio")
+                    If RegistrosTablaVentas("Descripcion") = "TIPO" Then
                         tabla.Item("Id") = RegistrosTablaVentas("Total_Precio")
                     Else
                         tabla.Item("Ventas_Pendientes") = RegistrosTablaVentas("Total_Precio")
