@@ -92,6 +92,28 @@ Public Class ListadosCajaVentasTpvTests
         File.Delete(datos)
         Assert.Equal({"100"}, Tabla("EncabFacSinListar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Base_Imponible"))))
     End Sub
+    ' Una tienda dada de alta y las impresoras de este equipo, de nombre con letras: el listado de antes de la migración se
+    ' construye y lee las dos impresoras y la tienda.
+    <Fact>
+    Public Sub ListadoDeAntes_ConUnaTiendaYSuEquipo_LeeSusImpresorasYLaTienda()
+        Ejecutar("INSERT INTO tiendas (EMP_NOMBRE, EMP_DIR, EMP_CIF, Facturastickets, SerieTicket) VALUES ('Express', 'Mayor 1', 'B12345678', 'S', 'T')",
+                 "INSERT INTO empresas_ps (Disco, tienda, ImpTicket, ImpListado) VALUES ('PC-01CPU-9', '', 'Tickets', 'Listados')")
+        Dim datos = Path.Combine(Application.StartupPath, "Datos.mdb")
+        Using equipo As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & datos)
+            equipo.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO Datos_equipo (Nombre_equipo, procesador) VALUES ('PC-01', 'CPU-9')", equipo).ExecuteNonQuery()
+        End Using
+        Dim listado As Listados_Caja_Ventas_Tpv.Listados_Ventas
+        Try
+            listado = New Listados_Caja_Ventas_Tpv.Listados_Ventas(cn, cn, "Español", "", False, #3/1/2024#, #3/31/2024#)
+        Finally
+            File.Delete(datos)
+        End Try
+
+        Assert.Equal({"Tickets", "Listados", "Express"}, {listado.impTicket, listado.impListados, listado.Emp_Nombre})
+        Assert.True(listado.FacturasPeruChile)
+    End Sub
+
     ''' <summary>Pone junto al programa la base de antes de la migración (PREDMT, con su marca en RESTAURA), con las
     ''' sentencias dadas, llama a la prueba y la quita.</summary>
     Private Shared Sub ConBaseAnterior(sentencias As String(), prueba As Action)

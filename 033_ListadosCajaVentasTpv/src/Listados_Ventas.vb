@@ -75,7 +75,7 @@ Partial Public Class Listados_Ventas
             Emp_Nombre = IIf(IsDBNull(readerCoop("EMP_NOMBRE")), "", readerCoop("EMP_NOMBRE"))
             Emp_Dir = IIf(IsDBNull(readerCoop("EMP_DIR")), "", readerCoop("EMP_DIR"))
             Emp_Cif = IIf(IsDBNull(readerCoop("EMP_CIF")), "", readerCoop("EMP_CIF"))
-            impuestoincluido = IIf(IsDBNull(readerCoop("IMPUESTOINCLUIDO")), "SI", readerCoop("IMPUESTOINCLUIDO"))
+            impuestoincluido = IIf(IsDBNull(readerCoop("IMPUESTOINCLUIDO")), True, readerCoop("IMPUESTOINCLUIDO"))
         End If
         ' For example, Cif "B123" and Dir "Main St" give "B123   Main St".
         espacio = Emp_Cif + "   " + Emp_Dir
@@ -87,7 +87,7 @@ Partial Public Class Listados_Ventas
 
         ' The machine key is the disk name followed by the processor, with single quotes doubled.
         ' Only rows with an empty tienda match.
-        Dim Consulta = "select ImpTicket from empresas_ps where Disco = " + disco.Replace("'", "''") + procesador.Replace("'", "''") + " and tienda=''"
+        Dim Consulta = "select ImpTicket from empresas_ps where Disco = '" + disco.Replace("'", "''") + procesador.Replace("'", "''") + "' and tienda=''"
         readerCoop = bd.ConsultaBD_DataTableReader(Consulta)
         If readerCoop.Read Then
             impTicket = readerCoop("ImpTicket")
@@ -98,11 +98,11 @@ Partial Public Class Listados_Ventas
         Consulta = Consulta.Replace("ImpTicket", "ImpListado")
         readerCoop = bd.ConsultaBD_DataTableReader(Consulta)
         If readerCoop.Read Then
-            impListados = readerCoop("ImpTicket")
+            impListados = readerCoop("ImpListado")
         End If
         readerCoop.Close()
 
-        consulta = "select Facturastickets from tiendas"
+        consulta = "select EMP_NOMBRE,Facturastickets from tiendas"
         readerCoop = bd.ConsultaBD_DataTableReader(consulta)
         If readerCoop.Read Then
             If Not IsDBNull(readerCoop("EMP_NOMBRE")) Then
