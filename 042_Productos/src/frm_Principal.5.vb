@@ -329,9 +329,9 @@ Partial Public Class frm_Principal
     ''' </summary>
     Private Sub UpdateMargin2(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
         ' This runs on cost changes, and the margin is price minus cost. For example, 10.50 − 7.25
-        ' with num_decimales = 2 shows 3.25, formatted for the current culture. CDbl throws on
-        ' text that does not parse as a number.
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then
+        ' with num_decimales = 2 shows 3.25, formatted for the current culture. It is recomputed
+        ' only when both fields hold numeric text.
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
 
             ' Diferencia entre coste y precio, nos indica el margen.
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), num_decimales, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
