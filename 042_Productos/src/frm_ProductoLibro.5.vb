@@ -115,7 +115,7 @@ Partial Public Class frm_ProductoLibro
         e.KeyChar = util.textoSoloNumeros(e.KeyChar)
     End Sub
     Private Sub OnPriceOrCostChanged(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
-        If txtCoste.Text <> "" And txtPrecio.Text <> "" Then
+        If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             ' Only cost edits recalculate the margin. Margin is price minus cost, shown with
             ' SelectedIndex decimals, e.g. 12.50 - 8.00 with 2 decimals gives 4.50.
             txtmargen.Text = FormatNumber(CDbl(txtPrecio.Text) - CDbl(txtCoste.Text), SelectedIndex, TriState.True, TriState.False, TriState.True)
