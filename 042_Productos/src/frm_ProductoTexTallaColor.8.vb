@@ -305,10 +305,10 @@ Partial Public Class frm_ProductoTexTallaColor
 
     ''' <summary>
     ''' The margin is the absolute difference, not a percentage. For example, price 25 and cost 10
-    ''' give 15.00, formatted with the current culture. CDbl throws on text that is not numeric.
+    ''' give 15.00, formatted with the current culture. Text that is not numeric leaves it as it is.
     ''' </summary>
     Private Sub UpdateMargin(sender As Object, e As EventArgs)
-        If (txtCosteTC.Text <> "") And (txtPrecioTC.Text <> "") Then
+        If IsNumeric(txtCosteTC.Text) And IsNumeric(txtPrecioTC.Text) Then
             txtmargen.Text = FormatNumber(CDbl(txtPrecioTC.Text) - CDbl(txtCosteTC.Text), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
         End If
