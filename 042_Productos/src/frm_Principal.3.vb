@@ -35,6 +35,7 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub SelectClickedRow(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Productos.CellClick
+        If grid_Productos.RowCount = 0 Then Exit Sub
         Dim fila As Long = e.RowIndex
         ' A header click gives a RowIndex of -1. That, or an index past the last row, falls back
         ' to a fixed row so Rows() is not indexed out of range.
