@@ -30,6 +30,7 @@ Partial Public Class frm_ProductoTexGenerico
     End Sub
 
     Private Sub GridProductosCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Productos.CellClick
+        If grid_Productos.RowCount = 0 Then Exit Sub
         Dim valor As Long = e.RowIndex
         ' A header click gives RowIndex -1, and any out-of-range index falls back to row 0. The
         ' grid must have at least one row.
