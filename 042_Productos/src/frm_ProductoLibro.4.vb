@@ -68,6 +68,7 @@ Partial Public Class frm_ProductoLibro
     End Sub
 
     Private Sub SelectProductRow(sender As Object, e As DataGridViewCellEventArgs) Handles grid_Productos.CellClick
+        If grid_Productos.RowCount = 0 Then Exit Sub
         Dim filagrid As Long
 
         filagrid = e.RowIndex
