@@ -116,6 +116,7 @@ Partial Public Class frm_ProductoTexTallaColor
     'FIN ANHADIR CODIGOS DE BARRAS
 
     Private Sub HandleGridCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If grid_Productos.RowCount = 0 Then Exit Sub
         Dim linea As Long = e.RowIndex
         ' Rows(CInt(linea)) throws for any index outside 0 to Rows.Count - 1, for example the -1 a
         ' header click reports. The index is checked against both bounds and replaced by a fixed
