@@ -120,6 +120,7 @@ Public Class NarradorTexto
                         End If
 
                     Catch myException As Exception
+                        MsgBox(myException.Message, MsgBoxStyle.Critical, "Locución")
                     End Try
                 End If
             End If
