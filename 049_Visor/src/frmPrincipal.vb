@@ -12,6 +12,8 @@ Public Class frmPrincipal
     Dim puerto_serie As String
     Dim ConexionBD_Informes As OleDbConnection
     Dim ConEsucWyc_PanHmiProc1 As OleDbConnection
+    ' True when the form opened ConEsucWyc_PanHmiProc1 itself (parameterless constructor); it releases it when disposed.
+    Private conexionPropia As Boolean
     Dim m As Utilidades.Redimensionar
     Dim objColores As Utilidades.Colorear
     Dim variablesIniciales As New Utilidades.VariablesIniciales
@@ -210,6 +212,10 @@ Public Class frmPrincipal
         instancia = Nothing
     End Sub
 
+    Private Sub frmPrincipal_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If conexionPropia AndAlso ConEsucWyc_PanHmiProc1 IsNot Nothing Then ConEsucWyc_PanHmiProc1.Dispose()
+    End Sub
+
 #Region "Logo en la idiomas"
     Private Sub Logo1_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         lblDll.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
@@ -343,6 +349,7 @@ Public Class frmPrincipal
         Dim stConexion As String
         stConexion = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\baseConfig.mdb"
         ConEsucWyc_PanHmiProc1 = New OleDbConnection(stConexion)
+        conexionPropia = True
 
         Try
             ConEsucWyc_PanHmiProc1.Open()
