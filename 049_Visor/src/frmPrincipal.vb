@@ -267,7 +267,7 @@ Public Class frmPrincipal
 
     ''' <summary>
     ''' Reads the disk and processor from informes.mdb and opens baseConfig.mdb itself. A failed
-    ''' open is swallowed, so later queries run on a closed connection.
+    ''' open is thrown to the caller.
     ''' </summary>
     Public Sub New()
 
@@ -355,6 +355,7 @@ Public Class frmPrincipal
             ConEsucWyc_PanHmiProc1.Open()
 
         Catch err As Exception
+            Throw
         End Try
 
     End Sub
