@@ -48,7 +48,7 @@ Public Class frmCombrobarDiferenciasFactura
     ''' </summary>
     Public Shared ReadOnly Property Instance(conexion As OleDb.OleDbConnection, disco As String, proc As String, idiomaTrad As String, _fechaDesde As Date, _fechaHasta As Date) As frmCombrobarDiferenciasFactura
         Get
-            If singleInstance Is Nothing Then
+            If singleInstance Is Nothing OrElse singleInstance.IsDisposed Then
                 singleInstance = New frmCombrobarDiferenciasFactura(conexion, disco, proc, idiomaTrad, _fechaDesde, _fechaHasta)
             Else
                 singleInstance.Activate()
@@ -91,8 +91,10 @@ Public Class frmCombrobarDiferenciasFactura
     Sub AbroConexionInformes()
         Dim strConn As String
         strConn = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Application.StartupPath & "\Informes.accdb"
-        Principal.conexionInformes = New System.Data.OleDb.OleDbConnection(strConn)
-        Principal.conexionInformes.Open()
+        If Principal.conexionInformes Is Nothing OrElse Principal.conexionInformes.State <> ConnectionState.Open Then
+            Principal.conexionInformes = New System.Data.OleDb.OleDbConnection(strConn)
+            Principal.conexionInformes.Open()
+        End If
     End Sub
     Function obtenerNombreBD() As String
         obtenerNombreBD = ""

@@ -92,6 +92,99 @@ Public Class ListadosCajaVentasTpvTests
         File.Delete(datos)
         Assert.Equal({"100"}, Tabla("EncabFacSinListar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Base_Imponible"))))
     End Sub
+    ' Una tienda dada de alta y las impresoras de este equipo, de nombre con letras: el listado de antes de la migración se
+    ' construye y lee las dos impresoras y la tienda.
+    <Fact>
+    Public Sub ListadoDeAntes_ConUnaTiendaYSuEquipo_LeeSusImpresorasYLaTienda()
+        Ejecutar("INSERT INTO tiendas (EMP_NOMBRE, EMP_DIR, EMP_CIF, Facturastickets, SerieTicket) VALUES ('Express', 'Mayor 1', 'B12345678', 'S', 'T')",
+                 "INSERT INTO empresas_ps (Disco, tienda, ImpTicket, ImpListado) VALUES ('PC-01CPU-9', '', 'Tickets', 'Listados')")
+        Dim datos = Path.Combine(Application.StartupPath, "Datos.mdb")
+        Using equipo As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & datos)
+            equipo.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO Datos_equipo (Nombre_equipo, procesador) VALUES ('PC-01', 'CPU-9')", equipo).ExecuteNonQuery()
+        End Using
+        Dim listado As Listados_Caja_Ventas_Tpv.Listados_Ventas
+        Try
+            listado = New Listados_Caja_Ventas_Tpv.Listados_Ventas(cn, cn, "Español", "", False, #3/1/2024#, #3/31/2024#)
+        Finally
+            File.Delete(datos)
+        End Try
+
+        Assert.Equal({"Tickets", "Listados", "Express"}, {listado.impTicket, listado.impListados, listado.Emp_Nombre})
+        Assert.True(listado.FacturasPeruChile)
+    End Sub
+
+    ''' <summary>Pone junto al programa la base de antes de la migración (PREDMT, con su marca en RESTAURA), con las
+    ''' sentencias dadas, llama a la prueba y la quita.</summary>
+    Private Shared Sub ConBaseAnterior(sentencias As String(), prueba As Action)
+        Dim restaura = Path.Combine(Application.StartupPath, "RESTAURA"), predmt = Path.Combine(Application.StartupPath, "PREDMT")
+        Directory.CreateDirectory(restaura)
+        Directory.CreateDirectory(predmt)
+        File.WriteAllBytes(Path.Combine(restaura, "PREDETERMINADO.MDT"), {})
+        File.WriteAllBytes(Path.Combine(predmt, "PREDETERMINADO.MDT"), {})
+        Try
+            Using anterior As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(predmt, "PREDETERMINADO.MDT"))
+                anterior.Open()
+                For Each sentencia In sentencias
+                    Call New OleDb.OleDbCommand(sentencia, anterior).ExecuteNonQuery()
+                Next
+            End Using
+            prueba()
+        Finally
+            Directory.Delete(restaura, True)
+            Directory.Delete(predmt, True)
+        End Try
+    End Sub
+
+    ' Dos clientes con ventas de antes de la migración en el periodo, uno de dos formatos (uno "TIPO"), y otra fuera: una
+    ' fila por cliente, con su mayor formato, cuántos, su total, el de "TIPO" y el del resto.
+    <Fact>
+    Public Sub RankingFacturacionDeAntes_UnaFilaPorClienteConSusTotales()
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("CREATE TABLE ListadoTotalRankingVendidos (Cliente TEXT, Precio_Lin REAL, Repeticiones INTEGER, Producto REAL, Id REAL, Ventas_Pendientes REAL, Fecha_Desde DATETIME, Fecha_Hasta DATETIME, N_Tienda TEXT)", inf).ExecuteNonQuery()
+        ConBaseAnterior({"CREATE TABLE Clientes (Id INTEGER, Tienda TEXT)", "CREATE TABLE Ventas (ID INTEGER, ClienteID INTEGER, Fecha_Ven DATETIME, N_Tienda TEXT)",
+                         "CREATE TABLE FormatoVentas (VentaID INTEGER, Descripcion TEXT, Venta_Precio REAL)",
+                         "INSERT INTO Clientes VALUES (1, 'T1')", "INSERT INTO Clientes VALUES (2, 'T1')",
+                         "INSERT INTO Ventas VALUES (10, 1, #03/05/2024#, 'T1')", "INSERT INTO Ventas VALUES (11, 2, #03/06/2024#, 'T1')", "INSERT INTO Ventas VALUES (12, 1, #04/20/2024#, 'T1')",
+                         "INSERT INTO FormatoVentas VALUES (10, 'TIPO', 30)", "INSERT INTO FormatoVentas VALUES (10, 'Corte', 20)",
+                         "INSERT INTO FormatoVentas VALUES (11, 'Corte', 10)", "INSERT INTO FormatoVentas VALUES (12, 'Corte', 99)"},
+                        Sub()
+                            Dim listado As New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, inf, "Español", "TPV", False, #3/1/2024#, #3/31/2024#)
+                            Assert.True(listado.continuar)
+                            listado.CrearListadoRankingFacturacion()
+                        End Sub)
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT * FROM ListadoTotalRankingVendidos ORDER BY Cliente", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"1 30 2 50 30 20", "2 10 1 10  10"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"Cliente", "Precio_Lin", "Repeticiones", "Producto", "Id", "Ventas_Pendientes"}.Select(Function(c) CStr(If(IsDBNull(r(c)), "", r(c)))))))
+    End Sub
+
+    ' Trabajos de antes de la migración en dos días (dos horas el primero): una fila por día, con los trabajos de cada hora
+    ' y los del día, también en el listado completo.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub OcupacionXHorasDeAntes_UnaFilaPorDia(completo As Boolean)
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        Call New OleDb.OleDbCommand("CREATE TABLE est_trabajosXHx (Fecha DATETIME, [00-06] INTEGER, H3 INTEGER, H4 INTEGER)", inf).ExecuteNonQuery()
+        ConBaseAnterior({"CREATE TABLE est_trabajosxh (Fecha DATETIME, Hora INTEGER, Horas INTEGER, Nombre_Tienda TEXT)",
+                         "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 9, 1, 'T1')", "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 9, 1, 'T1')",
+                         "INSERT INTO est_trabajosxh VALUES (#03/05/2024#, 10, 1, 'T1')", "INSERT INTO est_trabajosxh VALUES (#03/06/2024#, 9, 1, 'T1')"},
+                        Sub()
+                            Dim listado As New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, inf, "Español", "TPV", False, #3/1/2024#, #3/31/2024#, completo)
+                            listado.CrearListadoOcupacionXHoras()
+                        End Sub)
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT * FROM est_trabajosXHx ORDER BY Fecha", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"05/03 3 2 1", "06/03 1 1 "},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Fecha")).ToString("dd/MM") & " " & String.Join(" ", {"00-06", "H3", "H4"}.Select(Function(c) CStr(If(IsDBNull(r(c)), "", r(c)))))))
+    End Sub
     <Fact>
     Public Sub VentasXTemporadas_ListaLasVentasDelPeriodoConLaTemporadaDeSuArticulo()
         Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",

@@ -77,7 +77,7 @@ Public Class NarradorTexto
 
     Public Sub Reproducir()
         Try
-            If sec.Length > 0 Then
+            If Not String.IsNullOrEmpty(sec) Then
                 Dim resultadoAudio As Boolean = ejecutarComando()
 
                 Dim speak As New SpeechSynthesizer
@@ -120,6 +120,7 @@ Public Class NarradorTexto
                         End If
 
                     Catch myException As Exception
+                        MsgBox(myException.Message, MsgBoxStyle.Critical, "Locución")
                     End Try
                 End If
             End If
@@ -149,6 +150,7 @@ Public Class NarradorTexto
                 result = IIf(IsDBNull(dr.Item("ConsNom")), "", dr.Item("ConsNom"))
             End If
             dr.Close()
+            oleconec.Close()
         End If
         Return result
     End Function
@@ -184,7 +186,7 @@ Public Class NarradorTexto
             If CInt(oleCmd.ExecuteScalar()) > 0 Then
                 result = True
             End If
-
+            oleconec.Close()
         End If
         Return result
     End Function

@@ -162,4 +162,35 @@ Public Class ProductosTests
         End Try
     End Sub
 
+    ' Un separador decimal solo en el precio, con el coste puesto, no es un número: el margen queda como estaba.
+    <Fact>
+    Public Sub Margen_PrecioSinNumeroAunNoRompeLaFicha()
+        Using f = Abrir()
+            Dim coste = Ctl(Of TextBox)(f, "txtCoste"), precio = Ctl(Of TextBox)(f, "txtPrecio"), margen = Ctl(Of TextBox)(f, "txtmargen")
+            coste.Text = "8"
+            Dim antes = margen.Text
+            Assert.Null(Record.Exception(Sub() precio.Text = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
+            Assert.Equal(antes, margen.Text)
+        End Using
+    End Sub
+
+    ' Con coma decimal, la cantidad de un ingrediente se graba como un solo valor; si no, la fila no entraba tras
+    ' borrar las que había. La rejilla de ingredientes perdió su diseño: sus siete columnas se ponen aquí.
+    <Fact>
+    Public Sub Ingredientes_CantidadConComaDecimalSeGraba()
+        Dim f = Productos.frm_ProdElaborado.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim ingredientes = Ctl(Of DataGridView)(f, "gridIngredientes")
+        Record.Exception(Sub() f.Show())
+        ingredientes.ColumnCount = 7
+        ingredientes.Rows.Add(Nothing, "1,5", Nothing, Nothing, Nothing, Nothing, 6)
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            f.GuardarIngredientes()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.Equal(1.5, CDbl(Leer("SELECT Cantidad FROM Ingredientes WHERE CodigoHijo = 6")))
+    End Sub
+
 End Class

@@ -53,6 +53,15 @@ Public Class SeccionesTests
         Assert.Equal("3 Bebidas 1", Mostrada(Mostrar(New frm_Principal(cn, disco, proc, New Utilidades.Redimensionar(cn, disco, proc), "es"))))
     End Sub
 
+    ' La opción 386 sin texto (ValorCadena Null): la pantalla se abre igual.
+    <Fact>
+    Public Sub Abrir_ConLaOpcion386SinTexto()
+        Ejecutar("INSERT INTO Opciones (CodOpcion, Valor) VALUES (386, 1)")
+        Dim f = Abrir()
+        Assert.False(f.IsDisposed)
+        Assert.Equal("3 Bebidas 1", Mostrada(f))
+    End Sub
+
     <Fact>
     Public Sub Instance_DevuelveLaMismaVentanaMientrasEstaAbierta()
         Dim tamaño As New Utilidades.Redimensionar(cn, "1", "2")
@@ -147,9 +156,9 @@ Public Class SeccionesTests
 
         Ctl(Of Button)(f, "cmdAceptar").PerformClick()
 
-        Assert.Equal("Helados|4|0", Leer("SELECT Nombre & '|' & codContexto & '|' & descargada FROM Secciones WHERE Codigo = 4"))
+        Assert.Equal("Helados|9|0", Leer("SELECT Nombre & '|' & codContexto & '|' & descargada FROM Secciones WHERE Codigo = 9"))
         Assert.Contains("Helados", Recuadros(f).Select(Function(r) r.TextoLabel))
-        Assert.StartsWith("4 Helados", Mostrada(f))
+        Assert.StartsWith("9 Helados", Mostrada(f))
     End Sub
 
     <Fact>
