@@ -1,5 +1,5 @@
 ' Recursos de texto de Listados_Caja (fragmentos de SQL y nombres de columna del listado diario de ventas,
-' Listados_Caja.2.vb): las consultas leen las ventas, abonos, deudas, pedidos, movimientos y gastos del esquema, y el
+' Listados_Caja.TotalizadoClientes.vb): las consultas leen las ventas, abonos, deudas, pedidos, movimientos y gastos del esquema, y el
 ' listado se escribe en la tabla informes de la base de informes (sus totales, con TipoDocumento 'Totales').
 Namespace My.Resources
     Friend Module Resources
@@ -284,7 +284,7 @@ Namespace My.Resources
         Friend ReadOnly Property Upd_Etiqueta_20 As String = "UPDATE informes SET Texto20 = ('"
         Friend ReadOnly Property Upd_Etiqueta_21 As String = "UPDATE informes SET Texto21 = ('"
         Friend ReadOnly Property Upd_Etiqueta_22 As String = "UPDATE informes SET Texto22 = ('"
-        ' De los listados de ventas (Listados_Ventas.23, .25, .36).
+        ' De los listados de ventas (Listados_Ventas.EmpleadoTotalizado, .EmpleadoDetallado, .Eliminadas).
         Friend ReadOnly Property SQLAuxiliar_SelTodos As String = "SELECT * FROM Auxiliar"
         Friend ReadOnly Property DT_Trabajo As String = "SELECT * FROM Trabajo"
         Friend ReadOnly Property Listados As String = "Listados_Caja_Ventas.ListadoVentasEliminadas.rdlc"

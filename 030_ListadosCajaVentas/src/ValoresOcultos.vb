@@ -66,7 +66,7 @@ Friend Module ValoresOcultos
     Friend Function leerIdioma(texto As WDI, idioma As String) As String
         Return "Listados_Caja_Ventas.ListadoVentasTemporadas.rdlc"
     End Function
-    ' The line break of the plain-text cash ticket (Listados_Caja.16).
+    ' The line break of the plain-text cash ticket (Listados_Caja.TicketDirecto).
     Friend Const enter As Char = ControlChars.Lf
 End Module
 
@@ -104,7 +104,7 @@ Friend NotInheritable Class Cadenas
     End Function
 End Class
 
-' The customer history listing's SQL pieces, column names and texts (Listados_Ventas.22): it reads the customer's invoices,
+' The customer history listing's SQL pieces, column names and texts (Listados_Ventas.HistoricoClientes): it reads the customer's invoices,
 ' tickets, debts and returns (FACTURAS, lineasfactura, formasPago, clientes, articulos) and writes ListadoHistoricoClientes.
 Friend NotInheritable Class Traduccion
     Friend NotInheritable Class traduccion
