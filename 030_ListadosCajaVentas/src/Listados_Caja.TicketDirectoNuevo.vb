@@ -23,27 +23,27 @@ Partial Public Class Listados_Caja
         Dim Texto5 As String
         Dim Texto6 As String '-----> Iniciamos variable, calculos para el conteo de caja en efectivo
         Dim Linea As String
-        Dim a17 As Double = 0
-        Dim a18 As Double = 0
-        Dim a19 As Double = 0
+        Dim gastos As Double = 0
+        Dim retiradas As Double = 0
+        Dim cajaInicial As Double = 0
         Dim TotalEntradas As Double = 0
         Dim TotalSalidas As Double = 0
         Dim ImporteConteoFinal As Double = 0
         Dim importe As Double = 0
 
-        a17 = ObtenerGastos()
-        a18 = ObtenerRetiradas()
+        gastos = ObtenerGastos()
+        retiradas = ObtenerRetiradas()
 
         ' With a closing number above zero, the day opens with the previous closing amount.
         ' Otherwise it uses the counted opening cash when counting is active, or the stored
         ' opening cash.
         If numCierre > 0 Then
-            a19 = importeCierreAnteriror
+            cajaInicial = importeCierreAnteriror
         Else
             If ConteoActivado() Then
-                a19 = CargarCajaInicialconteo()
+                cajaInicial = CargarCajaInicialconteo()
             Else
-                a19 = ObtenerCajaInicial()
+                cajaInicial = ObtenerCajaInicial()
             End If
         End If
 
@@ -96,7 +96,7 @@ Partial Public Class Listados_Caja
 
         End If
 
-        Texto = TextoDetalle(0, "  Caja al Inicio del Día", a19, numCaracteresImp, True, False)
+        Texto = TextoDetalle(0, "  Caja al Inicio del Día", cajaInicial, numCaracteresImp, True, False)
 
 
         ' With Peru/Chile invoices or double numbering, boleta sales are listed apart from the
@@ -115,7 +115,7 @@ Partial Public Class Listados_Caja
 
         Linea += CadenaDeudas
 
-        TotalEntradas += a19 + totalDia
+        TotalEntradas += cajaInicial + totalDia
 
         Linea += textoDerecha("Subtotal Entradas", numCaracteresImp) & Chr(13)
         Linea += TextoDetalle(0, "   TOTAL ENTRADAS", TotalEntradas, numCaracteresImp, False, CierreCiego) & Chr(13)
@@ -123,8 +123,8 @@ Partial Public Class Listados_Caja
         Linea += "SALIDAS" & Chr(13)
         Linea += QA & Chr(13)
         ' Amounts are printed negated here but added as positive values in TOTAL SALIDAS.
-        Texto = TextoDetalle(0, "  Salidas de Caja", -a17, numCaracteresImp, False, CierreCiego)
-        Texto2 = TextoDetalle(0, "  Retiradas de Caja", -a18, numCaracteresImp, False, CierreCiego)
+        Texto = TextoDetalle(0, "  Salidas de Caja", -gastos, numCaracteresImp, False, CierreCiego)
+        Texto2 = TextoDetalle(0, "  Retiradas de Caja", -retiradas, numCaracteresImp, False, CierreCiego)
 
         Linea += Texto & Chr(13) & Texto2
 
@@ -150,7 +150,7 @@ Partial Public Class Listados_Caja
 
         ' Outflows add expenses, withdrawals, refunds, returned deposits and gift card payments,
         ' minus voucher charges. For example 10 + 50 + 20 + 0 - 5 + 15 gives 90.
-        TotalSalidas = a17 + a18 + totalDevoluciones + totalDeposito - Me.cobroVales + TotalPagadoConTarjetasRegalo
+        TotalSalidas = gastos + retiradas + totalDevoluciones + totalDeposito - Me.cobroVales + TotalPagadoConTarjetasRegalo
 
         Linea += textoDerecha("Subtotal Entradas", numCaracteresImp) & Chr(13)
 
