@@ -212,7 +212,7 @@ Partial Public Class Listados_Ventas
             Dim myNewRow As DataRow
             myNewRow = dsInforme.NewRow()
             ' A receipt with no tipo is handled as a credit note.
-            Dim tipo_collejon As String = IIf(IsDBNull(dr.Item("Nombre")), "NOTA CREDITO", dr.Item("Nombre"))
+            Dim tipoRecibo As String = IIf(IsDBNull(dr.Item("Nombre")), "NOTA CREDITO", dr.Item("Nombre"))
             If migracion Then
                 myNewRow.Item("Fijo_Gerencia") = "MIGRACION " & tiendaSel
             End If
@@ -227,7 +227,7 @@ Partial Public Class Listados_Ventas
             ' Credit notes keep positive figures and get the Devolucion suffix that the
             ' translation step looks for. Other receipts are negated, e.g. 3 receipts for 45 give
             ' Cantidad1 -3 and Precio1 -45.
-            If tipo_collejon = "NOTA CREDITO" Then
+            If tipoRecibo = "NOTA CREDITO" Then
                 myNewRow.Item("Nombre1") = dr.Item("Nombre") & " *** Devolucion"
                 myNewRow.Item("Cantidad1") = dr.Item("Cantidad")
                 myNewRow.Item("Precio1") = dr.Item("Precio")

@@ -103,9 +103,9 @@ Partial Public Class Listados_Ventas
         End While
         dts.Close()
 
-        Dim aa As Integer
+        Dim filasInsertadas As Integer
         ' Every row was added through NewRow and Rows.Add, so Update sends one insert per row.
-        aa = cmd.Update(dtDatos)
+        filasInsertadas = cmd.Update(dtDatos)
 
         dtDatos.Dispose()
         cmdBuilder.Dispose()

@@ -19,13 +19,13 @@ Partial Public Class Listados_Ventas
 
         Dim espera As New frmEspera(conexion, posicionEspera, tamañoEspera, colorEspera, tamEspera, idiomaTrad, False)
         espera.Show()
-        Dim bv As Boolean = True
+        Dim vivo As Boolean = True
         ' Polls the thread while DoEvents keeps the window responsive; the waiting window closes
         ' on the pass that sees the thread finished.
-        While (bv)
-            bv = mThreadCarga.IsAlive
+        While (vivo)
+            vivo = mThreadCarga.IsAlive
             Application.DoEvents()
-            If Not bv Then
+            If Not vivo Then
                 espera.Cerrar()
             End If
         End While
