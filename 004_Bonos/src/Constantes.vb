@@ -27,7 +27,7 @@ Friend Module Constantes
     Friend Const cyyPuntoComa As String = ";"
     Friend Const cPorcentaje As Double = 100
     Friend Const _vFuente11 As Single = 11
-    ' "Si el devuelto es 0 poner vale descuento" (frm_VenderBono.8).
+    ' "Si el devuelto es 0 poner vale descuento" (frm_VenderBono.Vales).
     Friend Const c_ValorFichero_ValeDescuento As Double = 0
 
     ' Numbers and codes.

@@ -1,4 +1,4 @@
-' The current company and the corrective flag that the refund writes with its credit note (frm_DevolucionBono.6):
+' The current company and the corrective flag that the refund writes with its credit note (frm_DevolucionBono.BaseDatos):
 ' the program sets them from its installation, which is not in this repository; here they keep their empty values.
 Namespace Global.Utilidades
     Friend Module EmpresaActiva
