@@ -348,9 +348,7 @@ Public Class Colorear
         Get
             Try
                 Dim split_datos As String() = Split(Me.cad_campo3, ";")
-                Dim c As Color
-                c = Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
-                Return c
+                Return Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
 
             Catch ex As Exception
                 Return Color.White
@@ -361,9 +359,7 @@ Public Class Colorear
         Get
             Try
                 Dim split_datos As String() = Split(Me.cad_campo4, ";")
-                Dim c As Color
-                c = Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
-                Return c
+                Return Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
 
             Catch ex As Exception
                 Return Color.White
