@@ -17,8 +17,8 @@ Partial Public Class frmStockBase
 
     Private Sub UpdatePanelVisibility(sender As Object, e As EventArgs) Handles cmdCancelar.Click
 
-        Me.frDatos.Visible = CBool(False)
-        Me.frBotones.Visible = CBool(True)
+        Me.frDatos.Visible = False
+        Me.frBotones.Visible = True
         ' CLng(False) is 0, which clears the selected article.
         _articleId = CLng(False)
     End Sub
