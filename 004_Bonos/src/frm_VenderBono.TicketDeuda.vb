@@ -175,7 +175,6 @@ Partial Public Class frm_VenderBono
 
     Private Function CalculateBalance() As Double
 
-        Dim ok As Double = 0.0
         Dim importe As Double
 
         If lblNomFPago.Tag = FORMA_PAGO_MIXTO Then
@@ -195,8 +194,7 @@ Partial Public Class frm_VenderBono
             End If
         End If
 
-        ok = If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0.0) - importe
-        Return ok
+        Return If(txtPrecio.Text.Length > 0, CDbl(txtPrecio.Text), 0.0) - importe
 
     End Function
 
