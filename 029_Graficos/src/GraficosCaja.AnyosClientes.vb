@@ -53,7 +53,7 @@ Partial Public Class GraficosCaja
         ReporteActual.RecordCode = _titulo
 
 
-        HiloReporte = New Threading.Thread(New Threading.ThreadStart(AddressOf ReporteActual.PersistTicketReport))
+        HiloReporte = New Threading.Thread(New Threading.ThreadStart(AddressOf ReporteActual.FillTopCustomersData))
 
         HiloReporte.Start()
 

@@ -6,7 +6,7 @@ Imports Utilidades
 Imports Avisos.ClaseAvisos
 
 Partial Public Class GraficosCaja
-    Private Sub PersistTicketReport()
+    Private Sub FillTopCustomersData()
 
         Dim sConsultaD As String = ""
         Dim idTConsulta As Integer
@@ -99,7 +99,7 @@ Partial Public Class GraficosCaja
         ReporteActual.FullList = List_Completo
         ReporteActual.RecordCode = _titulo
         ReporteActual.Comparado = bComparado
-        HiloReporte = New System.Threading.Thread(AddressOf ReporteActual.ExportRecords)
+        HiloReporte = New System.Threading.Thread(AddressOf ReporteActual.FillAverageTicketData)
         HiloReporte.Start()
 
         Dim frmEsp As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, False)

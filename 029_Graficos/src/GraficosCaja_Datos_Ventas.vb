@@ -12,7 +12,7 @@ Partial Public Class GraficosCaja
     ''' Rebuilds the sales table for StartDate to EndDate, then records the period and clears the
     ''' old status rows.
     ''' </summary>
-    Private Sub ExportRecords()
+    Private Sub FillAverageTicketData()
         Dim sqlCaja As String = ""
         Dim nReg As Integer
 

@@ -26,7 +26,7 @@ Friend Module ValoresOcultos
     Friend ReadOnly AGENDA_devuelveNumDiasMes As String = "NumCitas"
     Friend ReadOnly FORMATO_NUMERO_DECIMALES As String = "#,##0.00"
     Friend ReadOnly CAD_CONSULTA_OpciCOn_Agenda As String = " (por días)"
-    ' Los clientes que más compran (GraficosCaja.PersistTicketReport), en la base de informes.
+    ' Los clientes que más compran (GraficosCaja.FillTopCustomersData), en la base de informes.
     Friend ReadOnly gIdLinea As String = "DELETE FROM "
     Friend ReadOnly WR_LISTADO_DIA As String = "ListadoDia"
     ' Las ventas por tipo (GraficosVentasXTipo): la firma es el nombre y el CIF de la empresa; las filas, de TotalesXTipoMes.
@@ -69,7 +69,7 @@ Friend NotInheritable Class DatosIniciales
     Friend Shared ReadOnly sinMes As Integer = 0
     Friend Shared ReadOnly sinValor As Integer = 0
 End Class
-' Las ventas de caja por meses (GraficosCaja.ExportRecords), en VentasLinea; la base importada es una de Access.
+' Las ventas de caja por meses (GraficosCaja.FillAverageTicketData), en VentasLinea; la base importada es una de Access.
 Friend NotInheritable Class RecursosTexto
     Friend Shared ReadOnly Barra As String = "\"
     Friend Shared ReadOnly CampoImporte As String = "Importe"
