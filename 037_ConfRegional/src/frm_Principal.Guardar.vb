@@ -169,7 +169,7 @@ Partial Public Class frm_Principal
             ' be higher than the highest invoice number already used. CType throws if the field is
             ' not numeric.
             If (oData2("PROXFACTURA") <> txtFactInicial.Text) Then
-                If CType(UltimoNumFactura(), Long) < CType(txtFactInicial.Text, Long) Then
+                If UltimoNumFactura() < CType(txtFactInicial.Text, Long) Then
                     Dim respSino = MsgBox("Se va a actualizar el sufijo de Numero Factura a partir del próximo número, ¿Desea continuar?", MsgBoxStyle.YesNo, "Confirmación")
                     If respSino = vbYes Then
                         Dim Sql1 As String = "PROXFACTURA='" & txtFactInicial.Text & "',"
@@ -184,7 +184,7 @@ Partial Public Class frm_Principal
         oData2 = _database.ConsultaBD_DataTableReader("SELECT PROXALBARAN FROM TIENDA")
         If oData2.Read Then
             If (oData2("PROXALBARAN") <> txtAlbInicial.Text) Then
-                If CType(UltimoNumAlbaran(), Long) < CType(txtAlbInicial.Text, Long) Then
+                If UltimoNumAlbaran() < CType(txtAlbInicial.Text, Long) Then
                     Dim respSino = MsgBox("Se va a actualizar el sufijo de Numero Albaran a partir del próximo número, ¿Desea continuar?", MsgBoxStyle.YesNo, "Confirmación")
                     If respSino = vbYes Then
                         Dim Sql1 As String = "PROXALBARAN='" & txtAlbInicial.Text & "',"
@@ -199,7 +199,7 @@ Partial Public Class frm_Principal
         oData2 = _database.ConsultaBD_DataTableReader("SELECT PROXBOLETA FROM TIENDA")
         If oData2.Read Then
             If (oData2("PROXBOLETA") <> txtBoletaInicial.Text) Then
-                If CType(UltimoNumBoleta(), Long) < CType(txtBoletaInicial.Text, Long) Then
+                If UltimoNumBoleta() < CType(txtBoletaInicial.Text, Long) Then
                     Dim respSino = MsgBox("Se va a actualizar el sufijo de Numero Boleta a partir del próximo número, ¿Desea continuar?", MsgBoxStyle.YesNo, "Confirmación")
                     If respSino = vbYes Then
                         Dim Sql1 As String = "PROXBOLETA='" & txtBoletaInicial.Text & "',"
