@@ -81,7 +81,6 @@ Public Class GraficosVentasZonas
     ''' </summary>
     Private Function EsChilePeru() As Boolean
         On Error GoTo Fallo
-        Dim resultado As Boolean
         Dim resul As Boolean = False
         Dim NombreTablaTraduccion As String
         NombreTablaTraduccion = "Select bandera,nombre from ConfiguracionRegional"
@@ -95,8 +94,7 @@ Public Class GraficosVentasZonas
             End If
         End If
         On Error GoTo 0
-        resultado = resul
-        Return resultado
+        Return resul
 Fallo:
         Return False
     End Function
@@ -379,7 +377,6 @@ Fallo:
     ''' empty string.
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim nombreBD As String = ""
         Dim ficheroAnt As String = ""
         Select Case tipo_programa
             Case "TPVHOSTELERIA"
@@ -395,8 +392,7 @@ Fallo:
             Case "SCOPAS"
                 ficheroAnt = "hosteleria.mdb"
         End Select
-        nombreBD = ficheroAnt
-        Return nombreBD
+        Return ficheroAnt
     End Function
 End Class
 Public Class CrearListadoExternos

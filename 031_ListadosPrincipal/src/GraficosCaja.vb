@@ -580,7 +580,6 @@ Fallo:
     ''' listed returns an empty string.
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim resu As String = ""
         Dim bdHosteleria As String = ""
         Select Case Principal.tipo_programa
             Case "TPVHOSTELERIA"
@@ -596,8 +595,7 @@ Fallo:
             Case "SCOPAS"
                 bdHosteleria = "hosteleria.mdb"
         End Select
-        resu = bdHosteleria
-        Return resu
+        Return bdHosteleria
     End Function
     ''' <summary>
     ''' Daily totals for desde to hasta, with placeholder rows for the same days labelled with the

@@ -203,7 +203,6 @@ finEsChilePeru:
 
 #Region "Cargar Datos"
     Private Function ObtenerNombreBDAnterior() As String
-        Dim nombre As String = ""
         Dim nombre_bd As String = ""
         ' An unlisted tipo_programa returns "". The path then names the fotos folder itself,
         ' File.Exists returns False, and the migrated database is skipped.
@@ -221,8 +220,7 @@ finEsChilePeru:
             Case "SCOPAS"
                 nombre_bd = "hosteleria.mdb"
         End Select
-        nombre = nombre_bd
-        Return nombre
+        Return nombre_bd
     End Function
 
     ''' <summary>

@@ -199,7 +199,6 @@ Fallo:
     ''' Maps the program type to the file name of the old database. An unknown type returns "".
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim nombreBD As String = ""
         Dim BDAnterior As String = ""
 
         Select Case Principal.tipo_programa
@@ -216,8 +215,7 @@ Fallo:
             Case "SCOPAS"
                 BDAnterior = "hosteleria.mdb"
         End Select
-        nombreBD = BDAnterior
-        Return nombreBD
+        Return BDAnterior
     End Function
 
     Private Function FiltroEmpleado() As String

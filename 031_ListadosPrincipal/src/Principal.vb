@@ -701,12 +701,10 @@ Public Module Principal
     End Sub
 
     Friend Function ObtenerNombreMesXNumero(mes As Integer) As String
-        Dim nombre As String = ""
         ' mes must be 1 to 12, or the Date constructor throws ArgumentOutOfRangeException. The
         ' name is formatted in the current culture.
         Dim fecha As New Date(2000, mes, 1)
-        nombre = Format(fecha, "MMMM")
-        Return nombre
+        Return Format(fecha, "MMMM")
     End Function
 
     Public Function obtenerDescuentoXNumero(bd As UtilidadesNet.ConexionNet, numventa As Long) As Double

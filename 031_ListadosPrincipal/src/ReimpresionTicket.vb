@@ -267,7 +267,6 @@ Public Class ReimpresionTicket
     ''' other type returns an empty string.
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim nombreBase As String = ""
         Dim res As String = ""
         Select Case Principal.tipo_programa
             Case "TPVHOSTELERIA"
@@ -283,8 +282,7 @@ Public Class ReimpresionTicket
             Case "SCOPAS"
                 res = "hosteleria.mdb"
         End Select
-        nombreBase = res
-        Return nombreBase
+        Return res
 
     End Function
     ''' <summary>
