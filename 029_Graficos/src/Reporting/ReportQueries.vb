@@ -356,10 +356,8 @@ Module ReportQueries
   ''' </summary>
   Friend Function FormatMonthYear(ByVal month As Integer) As String
 
-    Dim monthName As String = ""
     Dim monthDate As New Date(2000, month, 1)
-    monthName = Format(monthDate, "MMMM")
-    Return monthName
+    Return Format(monthDate, "MMMM")
   End Function
 
 End Module
