@@ -370,7 +370,7 @@ Public Class ReimpresionTicket
             ' BORRAR is the only multi-character tag on the keypad, and it acts as backspace (8).
             If tec.Tag.Length > 1 Then
                 If tec.Tag = "BORRAR" Then
-                    KeyAscii = 8
+                    KeyAscii = Keys.Back
                 End If
             Else
                 Dim resultado As Char = comp.textoNumerico(tec.Tag, CajaTexto, Numdecimales)
@@ -379,11 +379,11 @@ Public Class ReimpresionTicket
             ' Errors while editing the text are ignored.
             On Error Resume Next
             If CajaTexto.ReadOnly = False Then
-                If KeyAscii = 8 And Len(CajaTexto.Text) > 0 Then
+                If KeyAscii = Keys.Back And Len(CajaTexto.Text) > 0 Then
                     CajaTexto.Text = CajaTexto.Text.Substring(0, Len(CajaTexto.Text) - 1)
                 Else
                     ' Carriage return (13) is never written into the box.
-                    If KeyAscii <> 8 And KeyAscii <> 13 Then
+                    If KeyAscii <> Keys.Back And KeyAscii <> Keys.Enter Then
                         CajaTexto.Text = CajaTexto.Text & Chr(KeyAscii)
                     End If
                 End If
