@@ -1,4 +1,0 @@
-Partial Public Class frmPrincipal
-    Inherits System.Windows.Forms.Form
-
-End Class
