@@ -182,7 +182,7 @@ Partial Public Class frmAltaTarifa
     Private Sub ct_buscar_c_TextChanged(sender As Object, e As EventArgs) Handles ct_buscar_c.TextChanged
         ' The search runs by itself once exactly 13 characters are typed. Shorter codes need
         ' Enter.
-        If ct_buscar_c.Text.Length = 13 Then
+        If ct_buscar_c.Text.Length = Constantes.ObroRio.Longitudes.Articulo_Parametro4_Caracteres Then
             CargarDatos_ListaArticulosFiltrados()
         End If
     End Sub
