@@ -7,8 +7,8 @@ Public Class frmPrincipal
     ''' <summary>
     ''' Width and height last applied to the form. They start as the designer resolution.
     ''' </summary>
-    Dim primerResize As Double
-    Dim segundoResize As Double
+    Dim anchoBase As Double
+    Dim altoBase As Double
     Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Private Shared Instance4 As frmPrincipal
 
@@ -62,10 +62,10 @@ Public Class frmPrincipal
         ' Loads the designer width and height into the two fields, then scales the form from them.
         ' The fields are then overwritten with the real size, which the resize handlers use as
         ' their baseline.
-        Resizer.ObtenerDimensiones(primerResize, segundoResize) 'resolucion formulario diseñador
-        Resizer.CambiarTamaño(Me, Width, Height, primerResize, segundoResize, True)
-        primerResize = Me.Width
-        segundoResize = Me.Height
+        Resizer.ObtenerDimensiones(anchoBase, altoBase) 'resolucion formulario diseñador
+        Resizer.CambiarTamaño(Me, Width, Height, anchoBase, altoBase, True)
+        anchoBase = Me.Width
+        altoBase = Me.Height
 
         traduccion()
 
@@ -262,8 +262,8 @@ Public Class frmPrincipal
     ''' Saves the size before a drag so ResizeEnd knows where it started.
     ''' </summary>
     Private Sub frmPrincipal_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
-        primerResize = Me.Width
-        segundoResize = Me.Height
+        anchoBase = Me.Width
+        altoBase = Me.Height
     End Sub
 
     ''' <summary>
@@ -274,11 +274,11 @@ Public Class frmPrincipal
     Private Sub frmPrincipal_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Dim anchoAnt As Double = Me.Width
         Dim altoAnt As Double = Me.Height
-        Me.Width = CInt(primerResize)
-        Me.Height = CInt(segundoResize)
-        Resizer.CambiarTamaño(Me, primerResize, segundoResize, anchoAnt, altoAnt, True)
-        primerResize = Me.Width
-        segundoResize = Me.Height
+        Me.Width = CInt(anchoBase)
+        Me.Height = CInt(altoBase)
+        Resizer.CambiarTamaño(Me, anchoBase, altoBase, anchoAnt, altoAnt, True)
+        anchoBase = Me.Width
+        altoBase = Me.Height
     End Sub
 
     ''' <summary>
@@ -291,11 +291,11 @@ Public Class frmPrincipal
         If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             Dim anchoAnt As Double = Me.Width
             Dim altoAnt As Double = Me.Height
-            Me.Width = CInt(primerResize)
-            Me.Height = CInt(segundoResize)
-            Resizer.CambiarTamaño(Me, primerResize, segundoResize, anchoAnt, altoAnt, True)
-            primerResize = Me.Width
-            segundoResize = Me.Height
+            Me.Width = CInt(anchoBase)
+            Me.Height = CInt(altoBase)
+            Resizer.CambiarTamaño(Me, anchoBase, altoBase, anchoAnt, altoAnt, True)
+            anchoBase = Me.Width
+            altoBase = Me.Height
         End If
     End Sub
 
