@@ -2,12 +2,12 @@ Partial Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Stores the width in _totalAmount and the height in _discountAmount. The scaling handlers
+    ''' Stores the width in _scaleWidth and the height in _scaleHeight. The scaling handlers
     ''' read these as the previous size, so this must run before either of them.
     ''' </summary>
     Private Sub RememberSize(ByVal sender As Object, ByVal e As System.EventArgs)
-        _totalAmount = Me.Width
-        _discountAmount = Me.Height
+        _scaleWidth = Me.Width
+        _scaleHeight = Me.Height
     End Sub
 
     ''' <summary>
@@ -18,13 +18,13 @@ Partial Class frmPrincipal
         Dim altoActual As Double = Me.Height
         ' The form goes back to the remembered size before the call, and the new size is passed as
         ' the target. For example, going from 800x600 to 1000x750 passes 800, 600, 1000 and 750.
-        Me.Width = CInt(_totalAmount)
-        Me.Height = CInt(_discountAmount)
-        ProgramSupport.AppSettings.ScreenLayout.CambiarTamaño(Me, _totalAmount, _discountAmount, anchoActual, altoActual, True)
+        Me.Width = CInt(_scaleWidth)
+        Me.Height = CInt(_scaleHeight)
+        ProgramSupport.AppSettings.ScreenLayout.CambiarTamaño(Me, _scaleWidth, _scaleHeight, anchoActual, altoActual, True)
         ' The result becomes the new baseline, so the next resize is measured from this size
         ' rather than from the first one.
-        _totalAmount = Me.Width
-        _discountAmount = Me.Height
+        _scaleWidth = Me.Width
+        _scaleHeight = Me.Height
     End Sub
 
     ''' <summary>
@@ -34,11 +34,11 @@ Partial Class frmPrincipal
         If WindowState = FormWindowState.Maximized Then
             Dim anchoActual As Double = Me.Width
             Dim altoActual As Double = Me.Height
-            Me.Width = CInt(_totalAmount)
-            Me.Height = CInt(_discountAmount)
-            ProgramSupport.AppSettings.ScreenLayout.CambiarTamaño(Me, _totalAmount, _discountAmount, anchoActual, altoActual, True)
-            _totalAmount = Me.Width
-            _discountAmount = Me.Height
+            Me.Width = CInt(_scaleWidth)
+            Me.Height = CInt(_scaleHeight)
+            ProgramSupport.AppSettings.ScreenLayout.CambiarTamaño(Me, _scaleWidth, _scaleHeight, anchoActual, altoActual, True)
+            _scaleWidth = Me.Width
+            _scaleHeight = Me.Height
         End If
     End Sub
 

@@ -33,8 +33,8 @@ Partial Public Class frmPrincipal
     ''' </summary>
     Dim _currentText As String
     Dim _selectedDate As Date
-    Dim _totalAmount As Double
-    Dim _discountAmount As Double
+    Dim _scaleWidth As Double
+    Dim _scaleHeight As Double
 
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
