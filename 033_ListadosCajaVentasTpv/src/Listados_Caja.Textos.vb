@@ -1,5 +1,6 @@
-' TextoCentro, textoDerecha, TextoDetalle, CorteTexto y CortarTextoLargo, los del ticket de 030 (Listados_Caja.17.vb),
-' que el ticket de cierre de esta parte (Listados_Caja.6-.10.vb) usa y ningún fichero suyo tiene.
+' TextoCentro, textoDerecha, TextoDetalle, CorteTexto y CortarTextoLargo, los del ticket de Listados_Caja en 030,
+' que el ticket de cierre de esta parte (Listados_Caja.ImportesCaja, .VentasTotalizado, .CierreCaja,
+' .TicketNuevo y .TicketDirecto) usa y ningún fichero suyo tiene.
 Partial Public Class Listados_Caja
     ''' <summary>
     ''' Establece un texto para poder generar el ticket, centrado con la longitud 

@@ -1,4 +1,4 @@
-' The strings of the missing Resources.resx that Listados_Caja.6.vb reads (SQL fragments and separators of the
+' The strings of the missing Resources.resx that Listados_Caja.ImportesCaja.vb reads (SQL fragments and separators of the
 ' closing ticket): the opening cash, withdrawals, expenses and sales by payment method of the period.
 Namespace My.Resources
     Friend Module Resources
