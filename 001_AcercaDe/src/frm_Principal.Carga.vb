@@ -33,9 +33,9 @@ Partial Public Class frm_Principal
 
         _coloreador = New Colorear(_conexionOleDb, _driveName, _processor, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & ".frm." & Me.GetType.ToString)
         _redimensionador = tamaño
-        _cadenaUno = idiomaTrad
+        _idiomaTrad = idiomaTrad
         ' Drive name followed by processor, joined with no separator.
-        _cadenaDos = _driveName & _processor
+        _discoProcesador = _driveName & _processor
 
         AbroConexionInformes()
 
@@ -56,19 +56,19 @@ Partial Public Class frm_Principal
         _redimensionador = New Utilidades.Redimensionar(_conexionOleDb, _driveName, _processor)
         _coloreador = New Utilidades.Colorear(_conexionOleDb, _driveName, _processor, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & ".frm." & Me.GetType.ToString)
 
-        _cadenaDos = _driveName & _processor
+        _discoProcesador = _driveName & _processor
 
         AbroConexionInformes()
 
         _cadenaTres = obtenerNombreBD()
 
         ' This default stays when parconfgeneral returns no row; only the first row is read.
-        _cadenaUno = "castellano"
+        _idiomaTrad = "castellano"
         Dim rsIdioma As DataTableReader = _conexionBD.ConsultaBD_DataTableReader("select * from parconfgeneral")
         If rsIdioma.Read Then
             ' IIf evaluates both branches, but the column is only converted after the choice, so a
             ' DBNull value falls back to "castellano" without a cast error.
-            _cadenaUno = IIf(IsDBNull(rsIdioma("IdiomaPorDefecto")), "castellano", rsIdioma("IdiomaPorDefecto"))
+            _idiomaTrad = IIf(IsDBNull(rsIdioma("IdiomaPorDefecto")), "castellano", rsIdioma("IdiomaPorDefecto"))
         End If
 
         lanzarPrincipal()

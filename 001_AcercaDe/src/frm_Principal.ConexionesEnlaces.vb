@@ -15,13 +15,13 @@ Partial Public Class frm_Principal
         _coloreador.ColorearFormulario(Me)
 
         'Tamaño del formulario
-        _redimensionador.ObtenerDimensiones(_valorDoble1, _valorDoble2)
-        _redimensionador.CambiarTamaño(Me, Me.Width, Me.Height, _valorDoble1, _valorDoble2, False)
-        _valorDoble1 = Me.Width
-        _valorDoble2 = Me.Height
+        _redimensionador.ObtenerDimensiones(_ancho, _alto)
+        _redimensionador.CambiarTamaño(Me, Me.Width, Me.Height, _ancho, _alto, False)
+        _ancho = Me.Width
+        _alto = Me.Height
 
         'Idioma secundario
-        If _cadenaUno <> "castellano" Then
+        If _idiomaTrad <> "castellano" Then
             _idiomas = New Idiomas
             _idiomas.TraducirFormulario(_conexionOleDb, Me)
         End If
@@ -107,17 +107,17 @@ Partial Public Class frm_Principal
     End Sub
 
     Private Sub AbrirConfRegional(sender As Object, e As EventArgs) Handles Bandera.Click
-        Dim frm As New ConfRegional.frm_Principal(_conexionOleDb, _driveName, _processor, _redimensionador, _cadenaUno)
+        Dim frm As New ConfRegional.frm_Principal(_conexionOleDb, _driveName, _processor, _redimensionador, _idiomaTrad)
         frm.Show()
     End Sub
 
     Private Sub AbrirCondiciones(sender As Object, e As EventArgs) Handles cmdCondiciones.Click
-        Dim frm As New CondicionesUso.frmPrincipal(_conexionOleDb, _driveName, _processor, _redimensionador, _cadenaUno)
+        Dim frm As New CondicionesUso.frmPrincipal(_conexionOleDb, _driveName, _processor, _redimensionador, _idiomaTrad)
         frm.Show()
     End Sub
 
     Private Sub AbrirRegistro(sender As Object, e As EventArgs) Handles cmdRegistro.Click
-        Dim frm As New msCounter.frmSolicitar(_conexionOleDb, _driveName, _processor, _redimensionador, _cadenaUno)
+        Dim frm As New msCounter.frmSolicitar(_conexionOleDb, _driveName, _processor, _redimensionador, _idiomaTrad)
         frm.Show()
     End Sub
 

@@ -8,8 +8,8 @@ Partial Public Class frm_Principal
     ''' dimensions on.
     ''' </summary>
     Private Sub SaveFormSize(sender As Object, e As EventArgs) Handles Me.ResizeBegin
-        _valorDoble1 = Me.Width
-        _valorDoble2 = Me.Height
+        _ancho = Me.Width
+        _alto = Me.Height
     End Sub
 
     ''' <summary>
@@ -22,13 +22,13 @@ Partial Public Class frm_Principal
 
         ' The form is set back to the recorded size before the call, so the call starts from the
         ' old size and receives both old and new sizes.
-        Me.Width = CInt(_valorDoble1)
-        Me.Height = CInt(_valorDoble2)
+        Me.Width = CInt(_ancho)
+        Me.Height = CInt(_alto)
 
-        Call _redimensionador.CambiarTamaño(Me, _valorDoble1, _valorDoble2, AnchoActual, AltoActual, True)
+        Call _redimensionador.CambiarTamaño(Me, _ancho, _alto, AnchoActual, AltoActual, True)
         ' The resulting size becomes the starting point for the next resize.
-        _valorDoble1 = Me.Width
-        _valorDoble2 = Me.Height
+        _ancho = Me.Width
+        _alto = Me.Height
     End Sub
 
 
@@ -49,12 +49,12 @@ Partial Public Class frm_Principal
             AltoActual = Me.Height
 
             ' The last recorded size is restored first, as in ApplyScaledResize.
-            Me.Width = CInt(_valorDoble1)
-            Me.Height = CInt(_valorDoble2)
+            Me.Width = CInt(_ancho)
+            Me.Height = CInt(_alto)
 
-            Call _redimensionador.CambiarTamaño(Me, _valorDoble1, _valorDoble2, AnchoActual, AltoActual, True)
-            _valorDoble1 = Me.Width
-            _valorDoble2 = Me.Height
+            Call _redimensionador.CambiarTamaño(Me, _ancho, _alto, AnchoActual, AltoActual, True)
+            _ancho = Me.Width
+            _alto = Me.Height
         End If
 
     End Sub

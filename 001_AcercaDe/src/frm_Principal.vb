@@ -33,10 +33,10 @@ Partial Public Class frm_Principal
     ''' </summary>
     Private _driveName, _azureProcessor, _processor As String
 
-    Private _valorDoble1, _valorDoble2 As Double
+    Private _ancho, _alto As Double
 
-    Dim _cadenaUno          As String
-    Dim _cadenaDos          As String
+    Dim _idiomaTrad         As String
+    Dim _discoProcesador    As String
     Dim _cadenaTres         As String
     Dim _idiomas            As Idiomas
 
