@@ -132,10 +132,10 @@ Public Class Listados_Agenda_Bonos
             End If
         End While
 
-        Dim foo As Integer = da.Update(dt)
+        Dim filasInsertadas As Integer = da.Update(dt)
         DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & reportName & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(fechaDesde, StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(fechaHasta, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
         If printDetail Then
-            Dim foo2 As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
+            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
         End If
     End Sub
 
@@ -204,10 +204,10 @@ Public Class Listados_Agenda_Bonos
                 dt.Rows.Add(nueva_dr)
             End If
         End While
-        Dim foo As Integer = da.Update(dt)
-        Dim foo1 As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & reportName & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(Date.Now.AddDays(-365), StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(Date.Now, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
+        Dim filasInsertadas As Integer = da.Update(dt)
+        Dim filasRango As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & reportName & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(Date.Now.AddDays(-365), StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(Date.Now, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
         If printDetail Then
-            Dim foo2 As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
+            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
         End If
     End Sub
 End Class
