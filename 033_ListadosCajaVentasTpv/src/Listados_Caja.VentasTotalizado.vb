@@ -73,25 +73,25 @@ Partial Public Class Listados_Caja
         End While
 
       ElseIf lintemrecord.Item(StringPool.DecodeString(66959)) > 0 Then
-        Dim dio As Double
+        Dim importeFormaPago As Double
         If impuestoincluido Then
-          dio = lintemrecord.Item(StringPool.DecodeString(73426))
+          importeFormaPago = lintemrecord.Item(StringPool.DecodeString(73426))
         Else
-          dio = lintemrecord.Item(StringPool.DecodeString(73426))
+          importeFormaPago = lintemrecord.Item(StringPool.DecodeString(73426))
         End If
 
         'Dtos
         Try
           If lintemrecord.Item(StringPool.DecodeString(66968)) > 0 Then
-            dio -= lintemrecord.Item(StringPool.DecodeString(66968))
+            importeFormaPago -= lintemrecord.Item(StringPool.DecodeString(66968))
           End If
-          Dim ddf As Double = 0
+          Dim descuentoExtra As Double = 0
           If IsDBNull(lintemrecord.Item(StringPool.DecodeString(21614))) = False Then
-            ddf = lintemrecord.Item(StringPool.DecodeString(21614))
+            descuentoExtra = lintemrecord.Item(StringPool.DecodeString(21614))
           End If
-          If ddf > 0 Then
+          If descuentoExtra > 0 Then
             ' Example: amount 100, first deduction 10, second 5 gives 85 for this method.
-            dio -= ddf
+            importeFormaPago -= descuentoExtra
           End If
         Catch ex As Exception
 
@@ -112,11 +112,11 @@ Partial Public Class Listados_Caja
           While totl2.Read
             Totallin = totl2.Item(StringPool.DecodeString(74460)) + Totallin
           End While
-          dio += Totallin
+          importeFormaPago += Totallin
 
-          PaymentTotals.Add(nomd, dio)
+          PaymentTotals.Add(nomd, importeFormaPago)
         Else
-          PaymentTotals(nomd) += dio
+          PaymentTotals(nomd) += importeFormaPago
         End If
       End If  ' dtos descontados en cobro
     End While     'fin de facturas
@@ -215,26 +215,26 @@ Partial Public Class Listados_Caja
         End While
 
       ElseIf lintemrecord.Item(StringPool.DecodeString(66959)) > 0 Then
-        Dim dio As Double
+        Dim importeFormaPago As Double
         If impuestoincluido Then
           ' Here the amount column depends on whether tax is included, matching the text line
           ' above.
-          dio = lintemrecord.Item(StringPool.DecodeString(37752))
+          importeFormaPago = lintemrecord.Item(StringPool.DecodeString(37752))
         Else
-          dio = lintemrecord.Item(StringPool.DecodeString(73426))
+          importeFormaPago = lintemrecord.Item(StringPool.DecodeString(73426))
         End If
 
         'Dtos
         Try
           If lintemrecord.Item(StringPool.DecodeString(66968)) > 0 Then
-            dio -= lintemrecord.Item(StringPool.DecodeString(66968))
+            importeFormaPago -= lintemrecord.Item(StringPool.DecodeString(66968))
           End If
-          Dim ddf As Double = 0
+          Dim descuentoExtra As Double = 0
           If IsDBNull(lintemrecord.Item(StringPool.DecodeString(21614))) = False Then
-            ddf = lintemrecord.Item(StringPool.DecodeString(21614))
+            descuentoExtra = lintemrecord.Item(StringPool.DecodeString(21614))
           End If
-          If ddf > 0 Then
-            dio -= ddf
+          If descuentoExtra > 0 Then
+            importeFormaPago -= descuentoExtra
           End If
         Catch ex As Exception
 
@@ -243,9 +243,9 @@ Partial Public Class Listados_Caja
         If PaymentTotals.Keys.Contains(nomd) = False Then
           ' No extra query total is added on first sight of a method. Only this receipt's net
           ' amount is used.
-          PaymentTotals.Add(nomd, dio)
+          PaymentTotals.Add(nomd, importeFormaPago)
         Else
-          PaymentTotals(nomd) += dio
+          PaymentTotals(nomd) += importeFormaPago
         End If
       End If
     End While
