@@ -28,13 +28,13 @@ Public Class frmEspera
         Call Traducir(con)
     End Sub
 
-    Private Sub Traducir(c2con As Object)
+    Private Sub Traducir(conexion As Object)
 
         ' Hay que traducir
         If Idioma <> Comunes.COD_IDIOMA_DEFECTO Then
             ' Creamos objeto idioma
             Dim objIdioma As New Idiomas
-            objIdioma.TraducirFormulario(CType(c2con, OleDbConnection), Me)
+            objIdioma.TraducirFormulario(CType(conexion, OleDbConnection), Me)
         End If
 
     End Sub
