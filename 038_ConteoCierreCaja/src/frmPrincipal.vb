@@ -6,7 +6,7 @@ Imports Utilidades
 
 Public Class frmPrincipal
     Dim _ConexionBD As ConexionBD
-    Dim EnteroGlobal As Integer = 2
+    Dim NumDecimales As Integer = 2
     Dim numcaja As String = ""
     Dim DeclararTotal As Boolean = False
     Dim CadenaMigracion As String = ""
@@ -30,7 +30,7 @@ Public Class frmPrincipal
     Dim ColorFormularios As Color
     Dim ColorLetraFormularios As Color
     Dim FormatoHora_Minuto As String = ""
-    Dim puntero As Boolean = False
+    Dim esHistorico As Boolean = False
 
     Private Shared _instancia As frmPrincipal
 
@@ -80,7 +80,7 @@ Public Class frmPrincipal
             ' FormatoHora_Minuto is the date format used in the seven-day filters and in
             ' CargarCajaInicial. It changes only for these connection strings and stays empty
             ' otherwise.
-            puntero = True
+            esHistorico = True
             FormatoHora_Minuto = ";HISTORICO=SI"
         End If
 
@@ -117,7 +117,7 @@ Public Class frmPrincipal
 
         Dim cadenacon As String = LCase(_ConexionBD._conexion.ConnectionString)
         If cadenacon.Contains("facturacioncuenta") = True Or cadenacon.Contains("facturacioncopia") = True Then
-            puntero = True
+            esHistorico = True
             FormatoHora_Minuto = ";HISTORICO=SI"
         End If
 
@@ -144,10 +144,10 @@ Public Class frmPrincipal
 
         Dim drEmp = _ConexionBD.ConsultaBD_DataTableReader("select * from informacionempresa")
         If drEmp.Read Then
-            ' EnteroGlobal starts at 2 and is replaced here, or set to 0 when CODIGOEMPRESA is
+            ' NumDecimales starts at 2 and is replaced here, or set to 0 when CODIGOEMPRESA is
             ' null. It is the decimal count for every FormatNumber call and for the key-press
             ' check.
-            EnteroGlobal = IIf(IsDBNull(drEmp("CODIGOEMPRESA")), 0, drEmp("CODIGOEMPRESA"))
+            NumDecimales = IIf(IsDBNull(drEmp("CODIGOEMPRESA")), 0, drEmp("CODIGOEMPRESA"))
         End If
 
         ' numcaja stays empty when no personal row matches the disk and processor key, and every
@@ -345,7 +345,7 @@ Public Class frmPrincipal
         End While
         ' Setting txt_total raises txt_total_TextChanged, which refreshes the counted and the
         ' combined totals.
-        txt_total.Text = FormatNumber(total, EnteroGlobal, , , )
+        txt_total.Text = FormatNumber(total, NumDecimales, , , )
 
     End Sub
 
@@ -425,7 +425,7 @@ Public Class frmPrincipal
 
     Private Sub completarpuntocoma_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Dim cm As New Comprobaciones
-        e.KeyChar = cm.textoNumerico(e.KeyChar, sender, EnteroGlobal)
+        e.KeyChar = cm.textoNumerico(e.KeyChar, sender, NumDecimales)
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
@@ -472,7 +472,7 @@ Public Class frmPrincipal
 
         Dim dr As DataTableReader = _ConexionBD.ConsultaBD_DataTableReader(sql)
         If dr.Read Then
-            ct_inicial.Text = FormatNumber(dr("Apertura"), EnteroGlobal, , , )
+            ct_inicial.Text = FormatNumber(dr("Apertura"), NumDecimales, , , )
         Else
             ct_inicial.Text = "-"
         End If
@@ -520,9 +520,9 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    ' FormatNumber rounds each part to EnteroGlobal decimals before it is added.
+                    ' FormatNumber rounds each part to NumDecimales decimals before it is added.
                     ' With 0 decimals, 2.6 and 2.6 add as 3 + 3 = 6 rather than 5.2.
-                    total = FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -535,7 +535,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -548,7 +548,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total - FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total - FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -562,7 +562,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -575,7 +575,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -588,13 +588,13 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
 
 
-        ct_tarjeta.Text = FormatNumber(total, EnteroGlobal, , , )
+        ct_tarjeta.Text = FormatNumber(total, NumDecimales, , , )
 
     End Sub
 
@@ -612,7 +612,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -626,7 +626,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total - FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total - FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -640,7 +640,7 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
@@ -653,13 +653,13 @@ Public Class frmPrincipal
         If dr.Read Then
             If IsDBNull(dr(0)) = False Then
                 If dr(0) > 0 Then
-                    total = total + FormatNumber(dr(0), EnteroGlobal, , , )
+                    total = total + FormatNumber(dr(0), NumDecimales, , , )
                 End If
             End If
         End If
 
 
-        txtFactTotal.Text = FormatNumber(total, EnteroGlobal, , , )
+        txtFactTotal.Text = FormatNumber(total, NumDecimales, , , )
 
     End Sub
 
@@ -672,7 +672,7 @@ Public Class frmPrincipal
             Dim emplSel As Long = FrmSelempleado.codEmpleadoSel
 
             'pedir la caja inicial
-            Dim frmcaja = New frmCajaInicial(conn, DiscoGlobal, ProcGlobal, _redimensionar, idiomaGlobal, EnteroGlobal)
+            Dim frmcaja = New frmCajaInicial(conn, DiscoGlobal, ProcGlobal, _redimensionar, idiomaGlobal, NumDecimales)
             If frmcaja.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim importeInicial As Double = frmcaja.cajaInicial
 
@@ -784,7 +784,7 @@ Public Class frmPrincipal
             t_rec = CDbl(ct_recuento.Text)
         End If
 
-        txtInicialEfectivo.Text = FormatNumber(t_tar + t_rec, EnteroGlobal, , , )
+        txtInicialEfectivo.Text = FormatNumber(t_tar + t_rec, NumDecimales, , , )
     End Sub
 
 
