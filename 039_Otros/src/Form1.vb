@@ -622,30 +622,30 @@ Public Class Form1
                     DCoste = TruncarATresDecimales(DCoste)
                     DffpImpo = TruncarATresDecimales(DffpImpo)
                     ImporCosteSiva = TruncarATresDecimales(ImporCosteSiva)
-                    Dim costauano As String
+                    Dim costeTexto As String
                     Dim myCommand1 As OleDbCommand
 
                     'Cuando descuadra la base, actualizo tambien el Dcoste por si la linea no tiene descuento, ya que al aplicar a nivel de cabecera, cuadra, pero al listar precio_salida y total, descuadra
                     If Dffpor <> DCoste Then
-                        costauano = Dffpor
+                        costeTexto = Dffpor
                         ' Converting the Double to String follows the current culture, which may
                         ' write a decimal comma. The SQL literal needs a dot, so 12,5 must become
                         ' 12.5 before it goes into the statement.
-                        costauano = costauano.Replace(",", ".")
-                        myCommand1 = New OleDbCommand("update tdetallefra set Dcoste=" & costauano & " where Dnumfra=" & numfactalbar, conexion)
+                        costeTexto = costeTexto.Replace(",", ".")
+                        myCommand1 = New OleDbCommand("update tdetallefra set Dcoste=" & costeTexto & " where Dnumfra=" & numfactalbar, conexion)
                         myCommand1.ExecuteNonQuery()
                         myCommand1.Dispose()
                         contnumero = contnumero + 1
                     End If
 
-                    Dim costauanocomp As String
+                    Dim costeSinIvaTexto As String
                     Dim myCommand2 As OleDbCommand
                     If DffpImpo <> ImporCosteSiva Then
-                        costauanocomp = DffpImpo
+                        costeSinIvaTexto = DffpImpo
                         ' Same culture conversion as above: the amount must reach the SQL text
                         ' with a dot as the decimal separator.
-                        costauanocomp = costauanocomp.Replace(",", ".")
-                        myCommand2 = New OleDbCommand("update tmeans set ImporCosteSiva=" & costauanocomp & _
+                        costeSinIvaTexto = costeSinIvaTexto.Replace(",", ".")
+                        myCommand2 = New OleDbCommand("update tmeans set ImporCosteSiva=" & costeSinIvaTexto & _
                                                 " where Dnumfra=" & numfactalbar, conexion)
                         Dim cont As Integer = myCommand2.ExecuteNonQuery()
                         myCommand2.Dispose()
@@ -722,7 +722,7 @@ Public Class Form1
                     ' Rounded to four decimals. With both percentages at 0 this leaves
                     ' importeImpuesto unchanged.
                     importeImpuesto = Math.Round(importeImpuesto - dFfpImpo2 + dFfpImpo3, 4)
-                    Dim cuotaIvaAsuno As String
+                    Dim cuotaIvaTexto As String
                     Dim myCommand1 As OleDbCommand
                     If impuestoIncluido Then
 
@@ -744,14 +744,14 @@ Public Class Form1
                     ' caller compares with DCoste.
                     baseImponible = baseImponible + importeImpuesto
                     'Actualizo el importe de la linea de tmeans
-                    cuotaIvaAsuno = importeImpuesto
+                    cuotaIvaTexto = importeImpuesto
                     ' Same culture conversion as above: the amount must reach the SQL text with a
                     ' dot as the decimal separator.
-                    cuotaIvaAsuno = cuotaIvaAsuno.Replace(",", ".")
+                    cuotaIvaTexto = cuotaIvaTexto.Replace(",", ".")
                     ' Rows are matched by NumFra, civa and Ffac618. Lines of the same sale that
                     ' share civa and quantity all receive the amount of whichever of them is
                     ' processed last.
-                    myCommand1 = New OleDbCommand("update tmeans set ImporCosteSiva=" & cuotaIvaAsuno & _
+                    myCommand1 = New OleDbCommand("update tmeans set ImporCosteSiva=" & cuotaIvaTexto & _
                                                  " where NumFra=" & numventa & " and civa=" & unidadMedida & " and Ffac618=" & cantidad, conexion)
                     Dim cont As Integer = myCommand1.ExecuteNonQuery()
                     myCommand1.Dispose()
