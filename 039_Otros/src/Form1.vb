@@ -5,7 +5,7 @@ Public Class Form1
     ''' <summary>
     ''' Set to True while the recovery batch runs, and back to False when it ends.
     ''' </summary>
-    Dim fin As Boolean
+    Dim enEjecucion As Boolean
     Dim nombreEmpresaBD As String = ""
     Dim nombreConjuntoBases As String = ""
     ''' <summary>
@@ -539,13 +539,13 @@ Public Class Form1
                 MiProcess.StartInfo.FileName = Application.StartupPath & "\recuperar_base_de_datos.bat"
                 AddHandler MiProcess.Exited, AddressOf MiProcess_Exited
                 Dim iniciado As Boolean = MiProcess.Start()
-                fin = True
+                enEjecucion = True
                 ' The loop ends once HasExited turns True. It is checked every 10 ms.
-                While fin = True
+                While enEjecucion = True
                     MiProcess.Refresh()
                     System.Threading.Thread.Sleep(10)
                     If MiProcess.HasExited Then
-                        fin = False
+                        enEjecucion = False
                     End If
                 End While
                 If File.Exists(Application.StartupPath & "\valnero.bat") Then
@@ -557,7 +557,7 @@ Public Class Form1
     End Sub
 
     Private Sub MiProcess_Exited(ByVal sender As Object, ByVal e As System.EventArgs)
-        fin = False
+        enEjecucion = False
     End Sub
 
     ''' <summary>
