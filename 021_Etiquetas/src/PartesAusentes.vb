@@ -1,6 +1,5 @@
 ' Stand-in for the screens of parts that are not in this repository, opened from the sheet-label designer:
 ' SMS and HistorialClinico. Each is a plain empty window opened the way the caller opens it; nothing is read or saved.
-' (Belongs in stubs/PartesAusentes; kept here until the lead moves it.)
 Imports System.Data.OleDb
 
 Namespace SMS
