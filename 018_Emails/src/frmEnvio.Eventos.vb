@@ -142,14 +142,12 @@ Partial Public Class frmEnvio
     End Sub
 
     Private Function dimeTiempo() As String
-        Dim cTiempo As String = ""
         Dim tiem As Double = tmrEnvios.Interval / 1000 / 60
         Dim indFin As Integer = mListDestinatarios.Count - cuenta_procesados
         Dim totTime As Double = (indFin / mCuentaEnvios * tiem)
         Dim miMinutos As Integer = Math.Round(totTime) \ 60
         Dim miSegundos As Integer = totTime Mod 60
-        cTiempo = IIf(miMinutos.ToString.Length = 1, "0" & miMinutos, miMinutos) & ":" & IIf(miSegundos.ToString.Length = 1, "0" & miSegundos, miSegundos)
-        Return cTiempo
+        Return IIf(miMinutos.ToString.Length = 1, "0" & miMinutos, miMinutos) & ":" & IIf(miSegundos.ToString.Length = 1, "0" & miSegundos, miSegundos)
     End Function
 
 End Class
