@@ -114,7 +114,7 @@ Partial Public Class frm_Principal
         ' Byte mode accepts every character of the link, not just alphanumerics.
         qrCodificador.QRCodeEncodeMode = QRCodeEncoder.ENCODE_MODE.BYTE
         ' Each QR module is drawn 4 pixels wide.
-        qrCodificador.QRCodeScale = Integer.Parse("4")
+        qrCodificador.QRCodeScale = 4
         qrCodificador.QRCodeVersion = 0    '<== Importante que sea cero para que 
         ' calcule la mejor opcion,caso contrario si elijo un numero muy pequeño, si 
         ' la data es grande no codifica el texto ingresado entonces almacenao accepto
