@@ -6,7 +6,7 @@ Imports Utilidades
 Partial Public Class Listados_Ventas
 
     ''' <summary>
-    ''' The deleted sales of the old database that 030's listing (Listados_Ventas.36) asks for: the voided
+    ''' The deleted sales of the old database that 030's listing (its CrearListadoVentasEliminada) asks for: the voided
     ''' invoices (Ven_Est 'ANU') of the period, added to VentasEliminada, which the caller has emptied.
     ''' </summary>
     Public Sub CrearListadoVentasEliminada()
