@@ -16,32 +16,32 @@ Partial Public Class frmDiseñoFolio
 
     Private ReadOnly Property TG_NOMBRECONEXIONBD As OleDb.OleDbConnection
         Get
-            Return c7ded48e0dd64183c762fd81463c6f8c4
+            Return conex
         End Get
     End Property
 
     Private ReadOnly Property colores As Colorear
         Get
-            Return c4d1a7b2d158dda2f28c85f03de529994
+            Return objColorear
         End Get
     End Property
 
     ' Disk and processor joined: the prefix of the company's own tables.
     Private ReadOnly Property tabla_empresa As String
         Get
-            Return c949564c40ffa4dce331df24a1660dd44
+            Return NombreBD
         End Get
     End Property
 
     Private ReadOnly Property codigo_etiqueta As Integer
         Get
-            Return cda3e04aafab4945e359c87cc47afbc0a
+            Return siCodigoLista
         End Get
     End Property
 
     Private ReadOnly Property DisenoElegido As String
         Get
-            Return c5c3f04d1c3169150af9a5e8de2d548b7
+            Return _disenoElegido
         End Get
     End Property
 

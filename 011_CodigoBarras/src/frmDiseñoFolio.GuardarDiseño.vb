@@ -354,7 +354,7 @@ Partial Public Class frmDiseñoFolio
         ' ran.
         cmdGuardarDiseño.Visible = False
         cmd_modificar.Visible = True
-        c5957625d8d7a34166d48ba6fa005ef4e = Nothing
+        instancia = Nothing
         ' Setting DialogResult lets a caller that used ShowDialog see OK.
         DialogResult = DialogResult.OK
         txt_nombreetiqueta.Text = ""
