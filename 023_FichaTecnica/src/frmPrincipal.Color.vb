@@ -2,8 +2,8 @@ Imports System.Data.OleDb
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private cb438dca9a3feca076a4c25ce6517fdd4 As Long
-    Private c9aaf3945922345d3a011e13d4d4db755 As Long
+    Private codigoColorDetalle As Long
+    Private codigoTrabajoColor As Long
 
     Public Sub GrabarColor()
         Dim ultimo As Long
@@ -66,7 +66,7 @@ Partial Public Class frmPrincipal
 
         If e.RowIndex > -1 Then
             Dim row As DataGridViewRow = Me.gridColor.Rows(e.RowIndex)
-            cb438dca9a3feca076a4c25ce6517fdd4 = row.Cells(0).Value
+            codigoColorDetalle = row.Cells(0).Value
 
             Me.txtProducto.Text = row.Cells(2).Value
             Me.txtCantidad.Text = row.Cells(3).Value
@@ -86,7 +86,7 @@ Partial Public Class frmPrincipal
             Me.cmdEliminarColor.Visible = True
 
             Me.cmdEliminarColor.Tag = e.RowIndex
-            c9aaf3945922345d3a011e13d4d4db755 = row.Cells(10).Value
+            codigoTrabajoColor = row.Cells(10).Value
 
         End If
 
@@ -95,7 +95,7 @@ Partial Public Class frmPrincipal
     Private Sub cmdEliminarColor_Click(sender As Object, e As System.EventArgs) Handles cmdEliminarColor.Click
 
         If Me.cmdEliminarColor.Tag > -1 Then
-            baseDeDatos.Delete_BD_Local(cTablaDetalleColor, serial, bd_remota, "FT_COD_COLOR_DETALLE=" & cb438dca9a3feca076a4c25ce6517fdd4)
+            baseDeDatos.Delete_BD_Local(cTablaDetalleColor, serial, bd_remota, "FT_COD_COLOR_DETALLE=" & codigoColorDetalle)
 
 
             Me.gridColor.Rows.RemoveAt(Me.cmdEliminarColor.Tag)

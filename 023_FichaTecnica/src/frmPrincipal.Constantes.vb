@@ -159,8 +159,8 @@ Partial Public Class frmPrincipal
 
     Private Sub AplicarColores()
         CoordinarFuente()
-        c7dc9bb7d37b874d358926e5d58c64a01 = colores.Obtenercolorletra
-        c7f657f9cd15c3a407d8b6037961f1a2b = cmd_Salir.FlatAppearance.BorderColor
+        colorLetra = colores.Obtenercolorletra
+        colorBorde = cmd_Salir.FlatAppearance.BorderColor
     End Sub
 
     ''' <summary>Guarda el texto editado en la fila de la observación elegida (Observacion, Fecha y Empleado en txtobs.Tag).</summary>

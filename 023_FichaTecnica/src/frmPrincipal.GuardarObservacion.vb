@@ -11,18 +11,18 @@ Imports Avisos
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private cbbae7d381e42a542318b50ce3d16535d As Integer
-    Private cdef09bceb589145ce5f4727df21b5b61 As String
+    Private tipoMoldeado As Integer
+    Private impresora As String
     Private c3e68d256603bc9aee2138251d6f75cb3 As String
-    Private c45dbb5a17da5e768d8747942cc459865 As String
-    Private cd72479bf823529de55c25e42e9ea98f6 As Integer
-    Private c33dce359690f5a4d929c09e245a8f778 As OleDbConnection
+    Private puerto As String
+    Private copias As Integer
+    Private conexionInformes As OleDbConnection
     Private AnchoAnterior As Double
     Private AltoAnterior As Double
-    Private c949564c40ffa4dce331df24a1660dd44 As String
-    Private cd97c9029a4a65d47e17565ed7817bfac As Idiomas
-    Private c7f657f9cd15c3a407d8b6037961f1a2b As System.Drawing.Color
-    Private c7dc9bb7d37b874d358926e5d58c64a01 As System.Drawing.Color
+    Private NombreBD As String
+    Private idioma As Idiomas
+    Private colorBorde As System.Drawing.Color
+    Private colorLetra As System.Drawing.Color
 
     Public Sub GuardarObservacion(ByVal empleado As String, ByVal cadena As String, ByVal codCliente As String, FECHA As DateTime)
         Dim numVueltas As Integer
@@ -139,7 +139,7 @@ Partial Public Class frmPrincipal
         If sender.Text.Length > 0 Then
             ' The values 0, 1 and 2 each show two zone buttons; any other value only starts the
             ' highlight timer. Buttons are shown here but never hidden.
-            Select Case cbbae7d381e42a542318b50ce3d16535d
+            Select Case tipoMoldeado
                 Case 0 'barrenado
                     cmdZonaL.Visible = True
                     cmdZonaP.Visible = True
@@ -175,9 +175,9 @@ Partial Public Class frmPrincipal
         Call cmdTrabajosMoldeados_Click(Me.cmdTrabajosMoldeados, e)
     End Sub
     Private Sub ImprimirFicha_Click(sender As System.Object, e As System.EventArgs)
-        If cdef09bceb589145ce5f4727df21b5b61.Length > 0 Then
-            Dim imp As New Imprimir(baseDeDatos, c949564c40ffa4dce331df24a1660dd44)
-            imp.ImprimirFichaTecnica(CStr(cdef09bceb589145ce5f4727df21b5b61), cd72479bf823529de55c25e42e9ea98f6, c9aaf3945922345d3a011e13d4d4db755, c3e68d256603bc9aee2138251d6f75cb3, c45dbb5a17da5e768d8747942cc459865)
+        If impresora.Length > 0 Then
+            Dim imp As New Imprimir(baseDeDatos, NombreBD)
+            imp.ImprimirFichaTecnica(CStr(impresora), copias, codigoTrabajoColor, c3e68d256603bc9aee2138251d6f75cb3, puerto)
         Else
             Dim b As frmAvisoImpresora = frmAvisoImpresora.Instance(conn, disco_g, proc_g, redimens, idiomaTraduccion)
             b.Show()
@@ -232,8 +232,8 @@ Partial Public Class frmPrincipal
         IdiomaPorDefecto()
         ' These colours are read after the form has been coloured, so they reflect the scheme that
         ' was applied.
-        c7dc9bb7d37b874d358926e5d58c64a01 = colores.Obtenercolorletra
-        c7f657f9cd15c3a407d8b6037961f1a2b = cmd_Salir.FlatAppearance.BorderColor
+        colorLetra = colores.Obtenercolorletra
+        colorBorde = cmd_Salir.FlatAppearance.BorderColor
 
     End Sub
     Private Sub CoordinarFuente()
@@ -249,8 +249,8 @@ Partial Public Class frmPrincipal
     Private Sub IdiomaPorDefecto()
         ' Translation only runs when a language string has been given.
         If idiomaTraduccion <> "" Then
-            cd97c9029a4a65d47e17565ed7817bfac = New Idiomas
-            cd97c9029a4a65d47e17565ed7817bfac.TraducirFormulario(conn, Me)
+            idioma = New Idiomas
+            idioma.TraducirFormulario(conn, Me)
         End If
     End Sub
     Public Sub AbroConexionInformes()
@@ -258,7 +258,7 @@ Partial Public Class frmPrincipal
         ' The relative Data Source is resolved against the current working directory, and the
         ' connection is only created here, not opened.
         cadena = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=informes.MDB"
-        c33dce359690f5a4d929c09e245a8f778 = New OleDb.OleDbConnection(cadena)
+        conexionInformes = New OleDb.OleDbConnection(cadena)
     End Sub
     Function obtenerNombreBD() As String
         obtenerNombreBD = ""
