@@ -20,8 +20,7 @@ Public Class FuncionesCH
 
     Public Shared Function DecodeBase64ToString(valor As String) As String
         Dim base64EncodedBytes As Byte() = System.Convert.FromBase64String(valor)
-        Dim originalString As String = System.Text.Encoding.UTF8.GetString(base64EncodedBytes)
-        Return originalString
+        Return System.Text.Encoding.UTF8.GetString(base64EncodedBytes)
     End Function
 
     ''' <summary>
@@ -29,10 +28,8 @@ Public Class FuncionesCH
     ''' </summary>
     Public Shared Function EncodeStrToBase64(valor As String) As String
 
-        Dim stringToDecode As String = valor
-        Dim encStr As Byte() = System.Text.Encoding.UTF8.GetBytes(stringToDecode)
-        Dim encValue As String = System.Convert.ToBase64String(encStr)
-        Return encValue
+        Dim encStr As Byte() = System.Text.Encoding.UTF8.GetBytes(valor)
+        Return System.Convert.ToBase64String(encStr)
     End Function
 
 End Class
