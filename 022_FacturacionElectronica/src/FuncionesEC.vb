@@ -18,8 +18,7 @@ Public Class FuncionesEC
     End Function
     Public Shared Function DecodeBase64ToString(valor As String) As String
         Dim b() As Byte = Convert.FromBase64String(valor)
-        Dim stringData As String = Encoding.UTF8.GetString(b)
-        Return stringData
+        Return Encoding.UTF8.GetString(b)
     End Function
     ''' <summary>
     ''' This is the inverse of DecodeBase64ToString, since both use UTF-8. For example, "A" encodes
@@ -27,7 +26,6 @@ Public Class FuncionesEC
     ''' </summary>
     Public Shared Function EncodeStrToBase64(valor As String) As String
         Dim toEncodeAsBytes As Byte() = Encoding.UTF8.GetBytes(valor)
-        Dim returnValue As String = Convert.ToBase64String(toEncodeAsBytes)
-        Return returnValue
+        Return Convert.ToBase64String(toEncodeAsBytes)
     End Function
 End Class
