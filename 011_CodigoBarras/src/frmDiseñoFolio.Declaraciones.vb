@@ -80,10 +80,10 @@ Partial Public Class frmDiseñoFolio
         ' Here the main connection comes from ConexionBD, not from the caller.
         conexion_BD = ConexionBD.AbrirConexion()
 
-        conex = CType(conexion_BD._conexion, OleDbConnection)
-        conex = CType(conexion_BD._conexion, OleDbConnection)
-        conex = CType(conexion_BD._conexion, OleDbConnection)
-        conex = CType(conexion_BD._conexion, OleDbConnection)
+        conex = conexion_BD._conexion
+        conex = conexion_BD._conexion
+        conex = conexion_BD._conexion
+        conex = conexion_BD._conexion
         varNombreBD = obtenerNombreBD()
         ' No size object is passed to this constructor, so one is built here. It has to exist
         ' before lanzarPrincipal resizes the form.
@@ -133,10 +133,10 @@ Partial Public Class frmDiseñoFolio
 
         Me.bloquearTraduccion = True
 
-        CType(objColorear, Colorear).ColorearFormulario(CType(Me, Form))
+        objColorear.ColorearFormulario(Me)
 
         ' Scales the form to the primary screen's working area.
-        objDimensionar.CambiarTamaño(CType(Me, Form), CType(Me.Width, Integer), CType(Me.Height, Integer),
+        objDimensionar.CambiarTamaño(Me, CType(Me.Width, Integer), CType(Me.Height, Integer),
                                     System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width, System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height, True)
         ' Width and height are saved after resizing, so they hold the scaled size.
         ancho_Grande = Me.Width
@@ -153,7 +153,7 @@ Partial Public Class frmDiseñoFolio
         If varIdioma <> A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(7654) Then
             Me.bloquearTraduccion = False
             idioma = New Idiomas()
-            Me.idioma.TraducirFormulario(conex, CType(Me, Form))
+            Me.idioma.TraducirFormulario(conex, Me)
             Me.bloquearTraduccion = True
         End If
 
