@@ -76,7 +76,7 @@ Partial Public Class frm_imprimiretiquetas
     ''' </summary>
     Private Sub txt_cantidadetiquetas_KeyDown(sender As Object, e As KeyEventArgs) Handles txt_cantidadetiquetas.KeyDown
 
-        If e.KeyCode = 13 Then 'Filtramos Si presionan Enter
+        If e.KeyCode = Keys.Enter Then 'Filtramos Si presionan Enter
 
             ' The text is kept here because the box is cleared right after the rows are added.
             Cantidad_Etiquetas = txt_cantidadetiquetas.Text
