@@ -177,7 +177,7 @@ Partial Public Class frmPrincipal
     Private Sub ImprimirFicha_Click(sender As System.Object, e As System.EventArgs)
         If impresora.Length > 0 Then
             Dim imp As New Imprimir(baseDeDatos, NombreBD)
-            imp.ImprimirFichaTecnica(CStr(impresora), copias, codigoTrabajoColor, c3e68d256603bc9aee2138251d6f75cb3, puerto)
+            imp.ImprimirFichaTecnica(impresora, copias, codigoTrabajoColor, c3e68d256603bc9aee2138251d6f75cb3, puerto)
         Else
             Dim b As frmAvisoImpresora = frmAvisoImpresora.Instance(conn, disco_g, proc_g, redimens, idiomaTraduccion)
             b.Show()
