@@ -1,5 +1,5 @@
-' What the help tree uses and no file of the part held: its controls (there was no InitializeComponent; this
-' one is written from the declared controls), the question class and small helpers.
+' The help tree's controls (an InitializeComponent written from the declared controls), the question class and
+' small helpers.
 Partial Public Class frmArbol
 
     Private Const PROVEEDOR_BD As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source="

@@ -1,5 +1,5 @@
-' What the A4 sheet designer uses and no file of the part held: mostly the fields of its constructor
-' under the names the rest of the form reads them by.
+' The A4 sheet designer's fields: mostly those of its constructor, under the names the rest of the form
+' reads them by.
 Partial Public Class frmDiseñoFolio
 
     Private Consulta As ConexionBD

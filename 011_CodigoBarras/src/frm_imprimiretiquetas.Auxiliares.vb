@@ -1,6 +1,6 @@
 Imports System.Drawing.Printing
 
-' What the print screen uses and no file of the part held.
+' Fields, aliases and small helpers of the print screen.
 Partial Public Class frm_imprimiretiquetas
 
     ' The screen's database link, under the name the search and listing code reads it by.
