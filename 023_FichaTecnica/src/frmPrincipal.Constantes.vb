@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
-' Lo que las demás partes de frmPrincipal llaman y ningún archivo tenía: los nombres de las tablas y
-' campos de la ficha, las columnas de las rejillas y los pasos de carga de cada solapa.
+' Los nombres de las tablas y campos de la ficha, las columnas de las rejillas y los pasos de carga de
+' cada solapa.
 Partial Public Class frmPrincipal
 
     Private Const cTablaDetalleColor As String = "FT_COLOR_DETALLE"
