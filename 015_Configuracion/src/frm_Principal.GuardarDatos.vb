@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-' Members of frm_Principal that the other files use and no file holds.
+' Fields of frm_Principal, the saving of its company data, and stand-ins for two windows it opens.
 Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
