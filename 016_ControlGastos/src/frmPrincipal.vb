@@ -486,7 +486,7 @@ Public Class frmPrincipal
     End Function
 
     Private Sub txtImporte_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImporte.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             cmdGuardar_Click(cmdGuardar, Nothing)
         Else
             Dim cajat As New Comprobaciones
