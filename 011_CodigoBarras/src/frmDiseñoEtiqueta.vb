@@ -296,8 +296,8 @@ Public Class frmDiseñoEtiqueta
         Dim sentencia_consulta As String = "SELECT * FROM T_CONFIGURACIONES_ETIQUETAS_DETALLE WHERE CODIGOCONFIGURACION=" & siCodigoLista
         Dim reader As DataTableReader = conexion_BD.ConsultaBD_DataTableReader(sentencia_consulta)
 
-        Dim lado_impresora_arriba As String
-        Dim lado_impresora_dderecha As String
+        Dim valorMostrando As String
+        Dim valorNegrita As String
 
         ' lb_codigoetiqueta is hidden and holds the loaded code. The update in GuardarDiseño reads
         ' it back with Val.
@@ -309,11 +309,11 @@ Public Class frmDiseñoEtiqueta
             '######################
             '    SOLO NOMBRE
             '######################
-            lado_impresora_arriba = reader("MostrandoNombre")
+            valorMostrando = reader("MostrandoNombre")
             ' These columns hold "1" or "0", as written by GuardarDiseño. CDbl accepts that text
             ' or a number, and anything other than 1 reads as off. A NULL throws before the rest
             ' of the row is read.
-            If CDbl(lado_impresora_arriba) = 1 Then
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_nombre.Valor = True
                 txtLinea_nombre.Visible = True
             Else
@@ -322,8 +322,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '  NEGRITA  NOMBRE
             '######################
-            lado_impresora_dderecha = reader("NegritaNombre")
-            If CDbl(lado_impresora_dderecha) = 1 Then
+            valorNegrita = reader("NegritaNombre")
+            If CDbl(valorNegrita) = 1 Then
                 check_nombre_neg.Checked = True
 
             Else
@@ -333,8 +333,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '    SOLO TALLA
             '######################
-            lado_impresora_arriba = reader("MostrandoTalla")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoTalla")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_talla.Valor = True
                 txtLinea_talla.Visible = True
             Else
@@ -343,8 +343,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             'QUITO  MOSTRANDO CORTE
             '######################
-            lado_impresora_arriba = reader("MostrandoCorte")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoCorte")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_corte.Valor = True
                 lb_distanciaetiquetas.Visible = False
                 txt_e.Visible = False
@@ -360,8 +360,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '  NEGRITA TALLA 
             '######################
-            lado_impresora_dderecha = reader("NegritaTalla")
-            If CDbl(lado_impresora_dderecha) = 1 Then
+            valorNegrita = reader("NegritaTalla")
+            If CDbl(valorNegrita) = 1 Then
                 check_talla_neg.Checked = True
             Else
                 check_talla_neg.Checked = False
@@ -369,8 +369,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '    SOLO COLOR
             '######################
-            lado_impresora_arriba = reader("MostrandoColor")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoColor")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_color.Valor = True
                 txtLinea_color.Visible = True
             Else
@@ -379,8 +379,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '  NEGRITA COLOR
             '######################
-            lado_impresora_dderecha = reader("NegritaColor")
-            If CDbl(lado_impresora_dderecha) = 1 Then
+            valorNegrita = reader("NegritaColor")
+            If CDbl(valorNegrita) = 1 Then
                 check_color_neg.Checked = True
             Else
                 check_color_neg.Checked = False
@@ -388,8 +388,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '    SOLO PVP
             '######################
-            lado_impresora_arriba = reader("MostrandoPVP")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoPVP")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_pvp.Valor = True
                 txtLinea_pvp.Visible = True
             Else
@@ -398,8 +398,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '  NEGRITA pvp
             '######################
-            lado_impresora_dderecha = reader("NegritapvP")
-            If CDbl(lado_impresora_dderecha) = 1 Then
+            valorNegrita = reader("NegritapvP")
+            If CDbl(valorNegrita) = 1 Then
                 check_pvp_neg.Checked = True
             Else
                 check_pvp_neg.Checked = False
@@ -407,8 +407,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '    SOLO COD BARRAS
             '######################
-            lado_impresora_arriba = reader("MostrandoCodBar")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoCodBar")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_codigobarras.Valor = True
                 txtCodBarras.Visible = True
             Else
@@ -417,8 +417,8 @@ Public Class frmDiseñoEtiqueta
             '######################
             '  NEGRITA cod barras
             '######################
-            lado_impresora_dderecha = reader("NegritaCodBar")
-            If CDbl(lado_impresora_dderecha) = 1 Then
+            valorNegrita = reader("NegritaCodBar")
+            If CDbl(valorNegrita) = 1 Then
                 check_codigo_neg.Checked = True
             Else
                 check_codigo_neg.Checked = False
@@ -426,8 +426,8 @@ Public Class frmDiseñoEtiqueta
 
             ' Repeats the MostrandoCorte read above with the same result. Only the visibility of
             ' the spacing controls depends on the earlier block.
-            lado_impresora_arriba = reader("MostrandoCorte")
-            If CDbl(lado_impresora_arriba) = 1 Then
+            valorMostrando = reader("MostrandoCorte")
+            If CDbl(valorMostrando) = 1 Then
                 bt_on_corte.Valor = True
             Else
                 bt_on_corte.Valor = False
