@@ -33,15 +33,15 @@ Partial Public Class frm_Precios
         Dim drLectura As DataTableReader
         drLectura = _database.ConsultaBD_DataTableReader(ACCESO_FTP)
         If drLectura.Read Then
-            ' A NULL first column falls back to NUM_PUERTO_FTP. With no row, _selectedIndex keeps
+            ' A NULL first column falls back to NUM_PUERTO_FTP. With no row, _ftpPort keeps
             ' its previous value.
-            _selectedIndex = CInt(IIf(IsDBNull(drLectura.Item(0)), NUM_PUERTO_FTP, drLectura.Item(0)))
+            _ftpPort = CInt(IIf(IsDBNull(drLectura.Item(0)), NUM_PUERTO_FTP, drLectura.Item(0)))
         End If
 
         drLectura = _database.ConsultaBD_DataTableReader(CONFIGURACION)
         If drLectura.Read Then
-            _isLoaded = CBool(drLectura.Item(CONFIGURACION_JORNADA_LABORAL))
-            _statusText = CStr(IIf(IsDBNull(drLectura.Item(CONFIGURACION_CARPETAS_POR_COLUMNA)), StrCarpetasEnLista, drLectura.Item(CONFIGURACION_CARPETAS_POR_COLUMNA)))
+            _workdayEnabled = CBool(drLectura.Item(CONFIGURACION_JORNADA_LABORAL))
+            _foldersPerColumn = CStr(IIf(IsDBNull(drLectura.Item(CONFIGURACION_CARPETAS_POR_COLUMNA)), StrCarpetasEnLista, drLectura.Item(CONFIGURACION_CARPETAS_POR_COLUMNA)))
         End If
 
         ' Single quotes in _originText are doubled so the value stays inside the SQL string

@@ -9,32 +9,32 @@ Partial Public Class frm_Precios
     ''' in place when the query returns no row.
     ''' </summary>
     Public Sub CargarDatosMigracion()
-        _lastCode = ""
-        _isChanged = NumericConstants.ReadInt32(676) <> 0
+        _storeName = ""
+        _migration = NumericConstants.ReadInt32(676) <> 0
         Dim dtReaderMigra As DataTableReader = _database.ConsultaBD_DataTableReader(StringConstants.GetString(2572))
         ' Only the first row is read; any further rows are ignored.
         If dtReaderMigra.Read Then
             ' The null check comes before the string comparisons below, so those comparisons never
             ' see DBNull.
             If IsDBNull(dtReaderMigra.Item(StringConstants.GetString(2665))) Then
-                _isChanged = NumericConstants.ReadInt32(680) <> 0
-                _lastCode = ""
+                _migration = NumericConstants.ReadInt32(680) <> 0
+                _storeName = ""
             Else
                 ' The three checks are separate If blocks, not ElseIf. A value that matches none
                 ' of them keeps the defaults set at the top.
                 If dtReaderMigra.Item(StringConstants.GetString(2665)) = "" Then
-                    _isChanged = NumericConstants.ReadInt32(688) <> 0
-                    _lastCode = ""
+                    _migration = NumericConstants.ReadInt32(688) <> 0
+                    _storeName = ""
                 End If
                 If dtReaderMigra.Item(StringConstants.GetString(2665)) = StringConstants.GetString(2688) Then
-                    _isChanged = NumericConstants.ReadInt32(696) <> 0
-                    ' _lastCode is taken from a second column only for the two matched key values.
+                    _migration = NumericConstants.ReadInt32(696) <> 0
+                    ' _storeName is taken from a second column only for the two matched key values.
                     ' Those two cases differ only in the flag they set.
-                    _lastCode = dtReaderMigra.Item(StringConstants.GetString(2691))
+                    _storeName = dtReaderMigra.Item(StringConstants.GetString(2691))
                 End If
                 If dtReaderMigra.Item(StringConstants.GetString(2665)) = StringConstants.GetString(2716) Then
-                    _isChanged = NumericConstants.ReadInt32(704) <> 0
-                    _lastCode = dtReaderMigra.Item(StringConstants.GetString(2691))
+                    _migration = NumericConstants.ReadInt32(704) <> 0
+                    _storeName = dtReaderMigra.Item(StringConstants.GetString(2691))
                 End If
             End If
         End If

@@ -14,13 +14,12 @@ Partial Public Class frm_Precios
 
 
     ''' <summary>
-    ''' Stores the current width in _marginPercent and the height in _priceValue. Despite their
-    ''' names, these two fields hold the form size that ResizeForm and ResizeWhenMaximized use as
-    ''' the baseline.
+    ''' Stores the current width in _formWidth and the height in _formHeight: the form size that
+    ''' ResizeForm and ResizeWhenMaximized use as the baseline.
     ''' </summary>
     Private Sub RememberFormSize(sender As System.Object, e As System.EventArgs) Handles Me.ResizeBegin
-        _marginPercent = Me.Width
-        _priceValue = Me.Height
+        _formWidth = Me.Width
+        _formHeight = Me.Height
 
     End Sub
     ''' <summary>
@@ -32,14 +31,14 @@ Partial Public Class frm_Precios
 
         Dim anteriorAncho As Double = Me.Width
         Dim anteriorAlto As Double = Me.Height
-        Me.Width = _marginPercent
-        Me.Height = _priceValue
+        Me.Width = _formWidth
+        Me.Height = _formHeight
         ' The last argument is True whenever the value read is nonzero.
-        _resizer.CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(616) <> 0)
+        _resizer.CambiarTamaño(Me, _formWidth, _formHeight, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(616) <> 0)
         ' Reload the baseline from the form after CambiarTamaño, so the next resize starts from
         ' the size it produced rather than the size before the call.
-        _marginPercent = Me.Width
-        _priceValue = Me.Height
+        _formWidth = Me.Width
+        _formHeight = Me.Height
     End Sub
     Private _previousWindowState As FormWindowState = FormWindowState.Normal
     ''' <summary>
@@ -53,11 +52,11 @@ Partial Public Class frm_Precios
         If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso previousState = FormWindowState.Maximized) Then
             Dim anteriorAncho As Double = Me.Width
             Dim anteriorAlto As Double = Me.Height
-            Me.Width = _marginPercent
-            Me.Height = _priceValue
-            _resizer.CambiarTamaño(Me, _marginPercent, _priceValue, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(624) <> 0)
-            _marginPercent = Me.Width
-            _priceValue = Me.Height
+            Me.Width = _formWidth
+            Me.Height = _formHeight
+            _resizer.CambiarTamaño(Me, _formWidth, _formHeight, anteriorAncho, anteriorAlto, NumericConstants.ReadInt32(624) <> 0)
+            _formWidth = Me.Width
+            _formHeight = Me.Height
         End If
     End Sub
     Private Sub ReduceResolution(sender As System.Object, e As System.EventArgs) Handles fr_Zoom1.Click

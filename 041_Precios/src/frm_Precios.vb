@@ -21,8 +21,8 @@ Partial Public Class frm_Precios
 	Private _colorizer As Utilidades.Colorear
 	Dim _licenseKey As String
 	Dim _defaultLanguage As String
-	Dim _marginPercent As Double
-	Dim _priceValue As Double
+	Dim _formWidth As Double
+	Dim _formHeight As Double
 
     Dim _expirationInfo As String
     Dim _originText As String
@@ -121,16 +121,16 @@ Partial Public Class frm_Precios
     ''' <summary>
     ''' This starts as False, like every Boolean field, until it is set.
     ''' </summary>
-    Private _isLoaded As Boolean
-	Private _statusText As String
+    Private _workdayEnabled As Boolean
+	Private _foldersPerColumn As String
 	''' <summary>
-	''' This starts at 0, which is a valid list index, not -1, which would mean no selection.
+	''' This starts at 0 until CargarDatosIniciales reads the FTP port.
 	''' </summary>
-	Private _selectedIndex As Integer
+	Private _ftpPort As Integer
 
 	Private _database As Utilidades.ConexionBD
-	Private _isChanged As Boolean
-	Private _lastCode As String
+	Private _migration As Boolean
+	Private _storeName As String
 	Private _recordId As Long
 
 	Private _filterText As String

@@ -88,7 +88,7 @@ Partial Public Class frm_Precios
                 End If
 
             End If
-            _database.Update_BD_Local(Precio, Cadena, _lastCode, _isChanged, StringConstants.GetString(4396) & rsArticulo(StringConstants.GetString(4415)), NumericConstants.ReadInt32(1076) <> 0, "", "", "", NumericConstants.ReadInt32(1080))
+            _database.Update_BD_Local(Precio, Cadena, _storeName, _migration, StringConstants.GetString(4396) & rsArticulo(StringConstants.GetString(4415)), NumericConstants.ReadInt32(1076) <> 0, "", "", "", NumericConstants.ReadInt32(1080))
         End While
 
         _activeInstance = Nothing
