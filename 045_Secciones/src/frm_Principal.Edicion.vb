@@ -242,11 +242,11 @@ Partial Public Class frm_Principal
             If _lastMessage = "Añadir" Then
                 ' New rows start with descargada = 0; Eliminar later sets 2.
                 instruccion = instruccion + ", descargada = 0"
-                _database.Insert_BD_Local("Secciones", instruccion, _currentUser, _isNew, "")
+                _database.Insert_BD_Local("Secciones", instruccion, _storeName, _migration, "")
             ElseIf _lastMessage = "Modificar" Then
-                ' For _isNew the update is also limited to rows whose CI equals _currentPath.
-                _database.Update_BD_Local("Secciones", instruccion, _currentUser, _isNew, "codigo = " & _currentRecordId _
-                                            & IIf(_isNew = True, " and CI = '" & _currentPath & "'", ""),
+                ' For _migration the update is also limited to rows whose CI equals _currentPath.
+                _database.Update_BD_Local("Secciones", instruccion, _storeName, _migration, "codigo = " & _currentRecordId _
+                                            & IIf(_migration = True, " and CI = '" & _currentPath & "'", ""),
                                             False, 0, "", "", _logId)
             End If
 
@@ -285,7 +285,7 @@ Partial Public Class frm_Principal
         ' Marks the group deleted with descargada = 2 instead of removing the row.
         Dim tmp As String = "descargada = '" & 2 & "'"
 
-        _database.Update_BD_Local("Secciones", tmp, _currentUser, _isNew, "codigo = " & _currentRecordId, False, 0, "", "", _logId)
+        _database.Update_BD_Local("Secciones", tmp, _storeName, _migration, "codigo = " & _currentRecordId, False, 0, "", "", _logId)
 
         CargarSecciones()
         MostrarSeccion()

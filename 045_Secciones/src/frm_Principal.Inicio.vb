@@ -3,29 +3,29 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     Public Sub CargarDatosMigracion()
-        _currentUser = ""
-        _isNew = False
+        _storeName = ""
+        _migration = False
         Dim rsMigracion As DataTableReader
         rsMigracion = _database.ConsultaBD_DataTableReader("Select Valor, ValorCadena from Opciones where CodOpcion = 142")
         If rsMigracion.Read Then
             ' The null case is checked first so the comparisons below only see non-null values.
             ' Values other than "", "Si" and "No" keep the defaults set above.
             If IsDBNull(rsMigracion("ValorCadena")) Then
-                _isNew = False
-                _currentUser = ""
+                _migration = False
+                _storeName = ""
             Else
                 If rsMigracion("ValorCadena") = "" Then
-                    _isNew = False
-                    _currentUser = ""
+                    _migration = False
+                    _storeName = ""
                 End If
 
                 If rsMigracion("ValorCadena") = "Si" Then
-                    _isNew = True
-                    _currentUser = CStr(rsMigracion("ValorCadena"))
+                    _migration = True
+                    _storeName = CStr(rsMigracion("ValorCadena"))
                 End If
                 If rsMigracion("ValorCadena") = "No" Then
-                    _isNew = False
-                    _currentUser = CStr(rsMigracion("ValorCadena"))
+                    _migration = False
+                    _storeName = CStr(rsMigracion("ValorCadena"))
                 End If
 
             End If

@@ -15,8 +15,8 @@ Partial Public Class frm_Principal
     Private _maxRecords As Integer
     Private _database As Utilidades.ConexionBD
     Private _dataSet As DataSet
-    Private _isNew As Boolean
-    Private _currentUser As String
+    Private _migration As Boolean
+    Private _storeName As String
     Private _logId As Long
     Private _statusText As String
     Private _canModify As Boolean
@@ -126,8 +126,8 @@ Partial Public Class frm_Principal
         'variables que necesita la Libreria utilidades para el menu de manteimientos
 
         _dataSet = New DataSet
-        _isNew = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1164) <> 0
-        _currentUser = String.Empty
+        _migration = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1164) <> 0
+        _storeName = String.Empty
         _logId = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1168)
         '----------
         _statusText = String.Empty
@@ -179,8 +179,8 @@ Partial Public Class frm_Principal
         _maxRecords = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1200)
 
         _dataSet = New DataSet
-        _isNew = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1204) <> 0
-        _currentUser = String.Empty
+        _migration = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1204) <> 0
+        _storeName = String.Empty
         _logId = EmbeddedResources.EmbeddedBinaryReader.ReadInt32(1208)
         '----------
         _statusText = String.Empty
