@@ -97,7 +97,7 @@ Resultado:
         Dim _CompruebaTexto As New Utilidades.Comprobaciones
         ' The character returned replaces the typed one, so the checker can swap or drop a
         ' keystroke.
-        e.KeyChar = _CompruebaTexto.textoNumerico(e.KeyChar, sender, _currentIndex)
+        e.KeyChar = _CompruebaTexto.textoNumerico(e.KeyChar, sender, _rateDecimals)
     End Sub
     Private Sub FilterDigitsKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDuracion.KeyPress
         Dim _CompruebaTexto As New Utilidades.Comprobaciones

@@ -4,12 +4,12 @@ Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
     Dim _isDirty As Boolean = False
-    Dim _isEditing As Boolean = False
-    Dim _isNewRecord As Boolean = False
-    Dim _currentIndex As Integer = 0
+    Dim _priceIncludesTax As Boolean = False
+    Dim _applyTbeFactor As Boolean = False
+    Dim _rateDecimals As Integer = 0
     Dim _dataSet As New DataSet
-    Dim _isLoading As Boolean = False
-    Dim _currentKey As String = ""
+    Dim _migration As Boolean = False
+    Dim _storeName As String = ""
     Dim _currentRecordId As Long = 0
     Dim _serviceName As String = ""
     Dim _canModify As Boolean = False
@@ -64,33 +64,33 @@ Partial Public Class frm_Principal
     End Sub
 
     ''' <summary>
-    ''' Null or empty SQLServer sets _isLoading with no key. "False" clears it and "True" sets it,
+    ''' Null or empty SQLServer sets _migration with no store name. "False" clears it and "True" sets it,
     ''' both taking NombreBDAgora. Any other text, or no row at all, leaves False and "".
     ''' </summary>
     Sub CargarDatosMigracion()
         Dim dra As DataTableReader
-        _currentKey = ""
-        _isLoading = False
+        _storeName = ""
+        _migration = False
         dra = _dbConnection.ConsultaBD_DataTableReader("SELECT SQLServer, NombreBDAgora FROM dbo_Hoteles")
         If dra.Read = True Then
             ' The null check must come before the string comparisons, because comparing a DBNull
             ' item with a string raises an error in Visual Basic.
             Select Case IsDBNull(dra.Item("SQLServer"))
                 Case True
-                    _isLoading = True
-                    _currentKey = ""
+                    _migration = True
+                    _storeName = ""
                 Case False
                     If dra.Item("SQLServer") = "" Then
-                        _isLoading = True
-                        _currentKey = ""
+                        _migration = True
+                        _storeName = ""
                     End If
                     If dra.Item("SQLServer") = "False" Then
-                        _isLoading = False
-                        _currentKey = dra.Item("NombreBDAgora")
+                        _migration = False
+                        _storeName = dra.Item("NombreBDAgora")
                     End If
                     If dra.Item("SQLServer") = "True" Then
-                        _isLoading = True
-                        _currentKey = dra.Item("NombreBDAgora")
+                        _migration = True
+                        _storeName = dra.Item("NombreBDAgora")
                     End If
             End Select
         End If
@@ -155,10 +155,10 @@ Partial Public Class frm_Principal
         If dra.Read = True Then
 
             ' Only the exact codes 2 and 3 turn these flags on. Any other value leaves them off.
-            _isNewRecord = IIf(dra.Item("AplicarFactorTBE") = 2, True, False)
-            _isEditing = IIf(dra.Item("PrecioconIVAporDefecto") = 3, True, False)
+            _applyTbeFactor = IIf(dra.Item("AplicarFactorTBE") = 2, True, False)
+            _priceIncludesTax = IIf(dra.Item("PrecioconIVAporDefecto") = 3, True, False)
             ' A null decimal count becomes 0.
-            _currentIndex = IIf(IsDBNull(dra.Item("NumeroDecimalesTarifa")) = True, 0, dra.Item("NumeroDecimalesTarifa"))
+            _rateDecimals = IIf(IsDBNull(dra.Item("NumeroDecimalesTarifa")) = True, 0, dra.Item("NumeroDecimalesTarifa"))
 
         End If
 

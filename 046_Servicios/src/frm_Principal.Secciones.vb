@@ -96,7 +96,7 @@ Partial Public Class frm_Principal
         strSQL = "EXECUTE P_PasarServiciosACeses '" & IntConstants.GetValue(1052) & "','" & "" & "'"
         ' Saving comes before the reload, so the grid and the shown service reflect the stored
         ' data.
-        _dbConnection.Update_BD_Local(TablaServicios, strSQL, _currentKey, _isLoading, "CATEGORIA=" & _lastRecordId, SinFiltro, CStr(IntConstants.GetValue(1060)), "", "", _currentRecordId)
+        _dbConnection.Update_BD_Local(TablaServicios, strSQL, _storeName, _migration, "CATEGORIA=" & _lastRecordId, SinFiltro, CStr(IntConstants.GetValue(1060)), "", "", _currentRecordId)
         cargarGridServicios()
         MostrarServicio()
 

@@ -56,9 +56,9 @@ Partial Public Class frm_Principal
             ", Posicion = " & Texto(lblPos.Text) & ", MostrarEnCaja = " & IIf(chMostrarEnCaja.Checked, -1, 0) &
             ", CATEGORIA = " & Texto(lblSeccionSeleccionada.Tag) & ", Color = " & Texto(picImagen.Tag) & ", Foto = " & Texto(picImagenTPV.Tag)
         If _currentAction = "nuevo" Then
-            _dbConnection.Insert_BD_Local(TablaServicios, campos, _currentKey, _isLoading)
+            _dbConnection.Insert_BD_Local(TablaServicios, campos, _storeName, _migration)
         Else
-            _dbConnection.Update_BD_Local(TablaServicios, campos, _currentKey, _isLoading, "idservicio = " & _lastRecordId)
+            _dbConnection.Update_BD_Local(TablaServicios, campos, _storeName, _migration, "idservicio = " & _lastRecordId)
         End If
         cargarGridServicios()
         BuscarEnGrid(txtcodigo.Text, txtnombre.Text, GribNumComprobantes, GribId, grid_Servicios)
