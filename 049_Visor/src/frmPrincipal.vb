@@ -11,8 +11,8 @@ Public Class frmPrincipal
     Dim nombre_proyecto As String
     Dim puerto_serie As String
     Dim ConexionBD_Informes As OleDbConnection
-    Dim ConEsucWyc_PanHmiProc1 As OleDbConnection
-    ' True when the form opened ConEsucWyc_PanHmiProc1 itself (parameterless constructor); it releases it when disposed.
+    Dim ConexionBD_Principal As OleDbConnection
+    ' True when the form opened ConexionBD_Principal itself (parameterless constructor); it releases it when disposed.
     Private conexionPropia As Boolean
     Dim m As Utilidades.Redimensionar
     Dim objColores As Utilidades.Colorear
@@ -37,7 +37,7 @@ Public Class frmPrincipal
 
 #Region "carga formulario"
     Private Sub frmPrincipal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        c = New Utilidades.ConexionBD(ConEsucWyc_PanHmiProc1)
+        c = New Utilidades.ConexionBD(ConexionBD_Principal)
         cargarDatos()
         PantallaInicial()
     End Sub
@@ -213,7 +213,7 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub frmPrincipal_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
-        If conexionPropia AndAlso ConEsucWyc_PanHmiProc1 IsNot Nothing Then ConEsucWyc_PanHmiProc1.Dispose()
+        If conexionPropia AndAlso ConexionBD_Principal IsNot Nothing Then ConexionBD_Principal.Dispose()
     End Sub
 
 #Region "Logo en la idiomas"
@@ -248,12 +248,12 @@ Public Class frmPrincipal
     ''' because it uses all of them.
     ''' </summary>
     Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String)
-        ConEsucWyc_PanHmiProc1 = conexion
-        c = New Utilidades.ConexionBD(ConEsucWyc_PanHmiProc1)
+        ConexionBD_Principal = conexion
+        c = New Utilidades.ConexionBD(ConexionBD_Principal)
         discoPrincipal = disco
         procesador = proc
 
-        objColores = New Utilidades.Colorear(ConEsucWyc_PanHmiProc1, discoPrincipal, procesador, Assembly.GetExecutingAssembly.GetName.Name & "." & Me.GetType.ToString)
+        objColores = New Utilidades.Colorear(ConexionBD_Principal, discoPrincipal, procesador, Assembly.GetExecutingAssembly.GetName.Name & "." & Me.GetType.ToString)
         m = tamaño
         idioma = idiomaTrad
 
@@ -274,10 +274,10 @@ Public Class frmPrincipal
         ObtenerDisco_Procesador(discoPrincipal, procesador)
         conectarBD()
 
-        c = New Utilidades.ConexionBD(ConEsucWyc_PanHmiProc1)
+        c = New Utilidades.ConexionBD(ConexionBD_Principal)
 
-        m = New Utilidades.Redimensionar(ConEsucWyc_PanHmiProc1, discoPrincipal, procesador)
-        objColores = New Utilidades.Colorear(ConEsucWyc_PanHmiProc1, discoPrincipal, procesador, Assembly.GetExecutingAssembly.GetName.Name & "." & Me.GetType.ToString)
+        m = New Utilidades.Redimensionar(ConexionBD_Principal, discoPrincipal, procesador)
+        objColores = New Utilidades.Colorear(ConexionBD_Principal, discoPrincipal, procesador, Assembly.GetExecutingAssembly.GetName.Name & "." & Me.GetType.ToString)
         ruta_discoYproc = discoPrincipal & procesador
 
         AbroConexionInformes()
@@ -334,7 +334,7 @@ Public Class frmPrincipal
         ' Translation runs only when the language differs from the default one.
         If idioma <> variablesIniciales.IdiomaTraductor Then
             miIdioma = New Utilidades.Idiomas
-            miIdioma.TraducirFormulario(ConEsucWyc_PanHmiProc1, Me)
+            miIdioma.TraducirFormulario(ConexionBD_Principal, Me)
         End If
 
     End Sub
@@ -348,11 +348,11 @@ Public Class frmPrincipal
     Private Sub conectarBD()
         Dim stConexion As String
         stConexion = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\baseConfig.mdb"
-        ConEsucWyc_PanHmiProc1 = New OleDbConnection(stConexion)
+        ConexionBD_Principal = New OleDbConnection(stConexion)
         conexionPropia = True
 
         Try
-            ConEsucWyc_PanHmiProc1.Open()
+            ConexionBD_Principal.Open()
 
         Catch err As Exception
             Throw
@@ -364,11 +364,11 @@ Public Class frmPrincipal
         Dim nomBD As String = ""
         ' The database file name without extension, upper-cased. For example, baseConfig.mdb
         ' becomes BASECONFIG.
-        nomBD = Split(IO.Path.GetFileName(ConEsucWyc_PanHmiProc1.DataSource), ".")(0)
+        nomBD = Split(IO.Path.GetFileName(ConexionBD_Principal.DataSource), ".")(0)
         ' For these connections the name comes from the Database property instead of the file
         ' name.
-        If LCase(ConEsucWyc_PanHmiProc1.ConnectionString).Contains("panhmipant") Or LCase(ConEsucWyc_PanHmiProc1.ConnectionString).Contains("panhmiproc") Then
-            nomBD = ConEsucWyc_PanHmiProc1.Database
+        If LCase(ConexionBD_Principal.ConnectionString).Contains("panhmipant") Or LCase(ConexionBD_Principal.ConnectionString).Contains("panhmiproc") Then
+            nomBD = ConexionBD_Principal.Database
         End If
 
         Return UCase(nomBD)
