@@ -24,55 +24,55 @@ Public Class utVisor
     End Sub
 
     Public Function MostrarTexto(textolinea1 As String, producto As String, precio As String) As Boolean
-        Dim resultado As Boolean = 0     'Falso
+        Dim resultado As Boolean = False
 
         If Controlpuerto() Then
             Try
-                serial.Write(Chr(13))
-                serial.Write(Chr(12))
+                serial.Write(vbCr)
+                serial.Write(vbFormFeed)
                 serial.Write(AjustarLinea(textolinea1))                               'Linea 1
-                serial.Write(Chr(13) + Chr(10))
+                serial.Write(vbCrLf)
                 serial.Write(Lineaproducto(producto, precio))
                 ' Closed after each message; Controlpuerto reopens it next call.
                 serial.Close()
             Catch ex As Exception
                 serial.Close()
-                resultado = 1    'Verdadero
+                resultado = True
             End Try
         Else
-            resultado = 1    'Verdadero
+            resultado = True
         End If
         Return resultado
     End Function
 
     Public Function MostrarTexto(textolinea1 As String, textolinea2 As String) As Boolean
-        Dim resultado As Boolean = 0     'Falso
+        Dim resultado As Boolean = False
 
         If Controlpuerto() Then
             Try
-                serial.Write(Chr(13))
-                serial.Write(Chr(12))
+                serial.Write(vbCr)
+                serial.Write(vbFormFeed)
                 serial.Write(AjustarLinea(textolinea1))                               'Linea 1
-                serial.Write(Chr(13) + Chr(10))
+                serial.Write(vbCrLf)
                 serial.Write(AjustarLinea(textolinea2))
                 serial.Close()
             Catch ex As Exception
                 serial.Close()
-                resultado = 1    'Verdadero
+                resultado = True
             End Try
         Else
-            resultado = 1    'Verdadero
+            resultado = True
         End If
         Return resultado
     End Function
 
     Private Function Controlpuerto() As Boolean
-        Dim resultado As Boolean = 1     'Verdadero
-        If serial.IsOpen = 0 Then
+        Dim resultado As Boolean = True
+        If serial.IsOpen = False Then
             Try
                 serial.Open()
             Catch ex As Exception
-                resultado = 0    'Falso
+                resultado = False
             End Try
         End If
         Return resultado
