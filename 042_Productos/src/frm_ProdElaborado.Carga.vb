@@ -68,7 +68,7 @@ Partial Public Class frm_ProdElaborado
                         ' The stored value is an ARGB integer; alpha is forced to 255 so the
                         ' colour is always opaque. A null or empty value leaves white with an
                         ' empty Tag.
-                        ColorFondo = Color.FromArgb(CInt(255), Color.FromArgb(.Cells("ColorFondo").Value))
+                        ColorFondo = Color.FromArgb(255, Color.FromArgb(.Cells("ColorFondo").Value))
                         lblEjemploColor.Visible = True
                         picImagen.Tag = .Cells("ColorFondo").Value
                     End If
