@@ -226,9 +226,8 @@ Partial Public Class frm_ProdElaborado
             pos.X = fr_NuevoCodigo_2.Left
             Dim tam As Size = fr_NuevoCodigo_2.Size
             Dim formCod As New frmEliminarCBarras(_dbConnection, pos, tam, _resizer, _colorizer, CStr(grid_Codigos.CurrentRow.Cells(0).Value))
-            ' A result of 1 is DialogResult.OK. The barcode is removed only after the dialog
-            ' confirms it.
-            If formCod.ShowDialog() = 1 Then
+            ' The barcode is removed only after the dialog confirms it.
+            If formCod.ShowDialog() = DialogResult.OK Then
                 _mainForm.EliminarCodigoBarras(_database, _dbConnection, CStr(grid_Codigos.CurrentRow.Cells(0).Value), _currentCode, grid_Codigos, _barcodeTag, _isDirty)
             End If
         End If

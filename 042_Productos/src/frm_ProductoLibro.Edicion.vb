@@ -32,7 +32,7 @@ Partial Public Class frm_ProductoLibro
 
         ' Character code 13 is the Enter key, so the new barcode is only checked and added when
         ' the user presses Enter in the box.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Dim codigoBueno As Long
             ' A result of 0 means no other product uses this code. Any other value is the code of
             ' the product that already has it.

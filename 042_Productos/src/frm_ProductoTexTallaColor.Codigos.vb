@@ -293,8 +293,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
             Dim f As New frmEliminarCBarras(_accessConnection, Posicion, tamano, _resizeHelper, _colorHelper, Me.grid_Codigos.CurrentRow.Cells(cCodigoBarras).Value)
 
-            ' 1 is DialogResult.OK.
-            If f.ShowDialog() = 1 Then
+            If f.ShowDialog() = DialogResult.OK Then
                 _mainForm.EliminarCodigoBarras(_database, _accessConnection, Me.grid_Codigos.CurrentRow.Cells(cCodigoBarras).Value, _productId, Me.grid_Codigos, _localSource, _isDirty)
 
             End If

@@ -162,7 +162,7 @@ Partial Public Class frm_ProductoTexTallaColor
         Dim t As New Comprobaciones
         If sender.Equals(txtPrecioTC) Then
             ' Enter (13) accepts the variant instead of being filtered as a digit.
-            If Asc(e.KeyChar) = 13 Then
+            If Asc(e.KeyChar) = Keys.Enter Then
                 OnVariantLeave(cmdAceptarPrecio, e)
             Else
                 e.KeyChar = t.textoNumerico(e.KeyChar, sender, _numericDigits)
@@ -174,7 +174,7 @@ Partial Public Class frm_ProductoTexTallaColor
 
     Private Sub FiltrarTeclaCodBarras(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         If sender.Equals(txtCodBarrasTC) Then
-            If Asc(e.KeyChar) = 13 Then
+            If Asc(e.KeyChar) = Keys.Enter Then
                 OnVariantLeave(cmdAceptarPrecio, e)
             End If
         End If
