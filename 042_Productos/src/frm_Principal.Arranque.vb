@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports TypeAccess
 Imports Utilidades
 
-' Lo que frm_Principal llama y ningún fichero tenía: su ventana única, los valores del panel táctil de
+' Lo que frm_Principal llama y no está en este repositorio: su ventana única, los valores del panel táctil de
 ' secciones, la carga de un producto en los campos y su grabación, el arranque del formulario.
 Partial Public Class frm_Principal
 
