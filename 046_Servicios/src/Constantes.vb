@@ -24,7 +24,7 @@ Friend NotInheritable Class StringConstants
     End Function
 End Class
 
-''' <summary>Los nombres que frm_Principal lee y que ningún fichero tenía.</summary>
+''' <summary>Los nombres que frm_Principal lee y que no están en este repositorio.</summary>
 Friend Module Constantes
     Public Const TablaServicios As String = "Servicios"
     ' El borrado lleva código de incidencia, así que la genera.
