@@ -224,8 +224,8 @@ Partial Public Class frm_Precios
             lblProv.Text = ""
         Else
             Dim datosLista As AppParameters = panelP.Valor
-            lblProv.Tag = datosLista.FirstValue
-            lblProv.Text = datosLista.SecondValue
+            lblProv.Tag = datosLista.Codigo
+            lblProv.Text = datosLista.Nombre
             lblProv.Visible = True
         End If
         Group_frProveedores.Visible = False

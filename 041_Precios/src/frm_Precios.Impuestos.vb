@@ -66,44 +66,44 @@ Partial Public Class frm_Precios
     ''' Holds five strings that are set only in the constructor and then exposed read-only.
     ''' </summary>
     Private Class AppParameters
-        Private _firstValue As String
-        Private _secondValue As String
-        Private _thirdValue As String
-        Private _fourthValue As String
-        Private _fifthValue As String
+        Private _codigo As String
+        Private _nombre As String
+        Private _codigoProv As String
+        Private _nombreGrupo As String
+        Private _baja As String
 
-        Public Sub New(ByVal camino As String, ByVal extension2 As String, ByVal nombre As String, ByVal ver As String, ByVal licencia As String)
-            _firstValue = camino
-            _secondValue = extension2
-            _thirdValue = nombre
-            _fourthValue = ver
-            _fifthValue = licencia
+        Public Sub New(ByVal codigo As String, ByVal nombre As String, ByVal codigoProv As String, ByVal nombreGrupo As String, ByVal baja As String)
+            _codigo = codigo
+            _nombre = nombre
+            _codigoProv = codigoProv
+            _nombreGrupo = nombreGrupo
+            _baja = baja
 
         End Sub
-        Public ReadOnly Property FirstValue() As String
+        Public ReadOnly Property Codigo() As String
             Get
-                Return _firstValue
+                Return _codigo
             End Get
         End Property
-        Public ReadOnly Property SecondValue() As String
+        Public ReadOnly Property Nombre() As String
             Get
-                Return _secondValue
+                Return _nombre
             End Get
         End Property
-        Public ReadOnly Property ThirdValue() As String
+        Public ReadOnly Property CodigoProv() As String
             Get
-                Return _thirdValue
+                Return _codigoProv
             End Get
 
         End Property
-        Public ReadOnly Property FourthValue() As String
+        Public ReadOnly Property NombreGrupo() As String
             Get
-                Return _fourthValue
+                Return _nombreGrupo
             End Get
         End Property
-        Public ReadOnly Property FifthValue() As String
+        Public ReadOnly Property Baja() As String
             Get
-                Return _fifthValue
+                Return _baja
 
             End Get
 
