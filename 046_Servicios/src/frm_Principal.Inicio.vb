@@ -128,7 +128,7 @@ Partial Public Class frm_Principal
         cargarGridServicios()
 
         MostrarServicio()
-        If _isSearching = True Then
+        If _isHotel = True Then
             Label8.Visible = True
             txtSegundoImpuesto.Visible = True
             Label7.Visible = True
@@ -167,9 +167,9 @@ Partial Public Class frm_Principal
         If dra.Read = True Then
 
             ' EsHotel decides whether the second-tax fields are shown in PantallaInicial.
-            _isSearching = dra.Item("EsHotel")
+            _isHotel = dra.Item("EsHotel")
 
-            _searchText = IIf(IsDBNull(dra.Item("CodigoFiltro")), "-12345", dra.Item("CodigoFiltro"))
+            _filterCode = IIf(IsDBNull(dra.Item("CodigoFiltro")), "-12345", dra.Item("CodigoFiltro"))
 
         End If
 

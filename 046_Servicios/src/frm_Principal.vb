@@ -7,12 +7,12 @@ Partial Public Class frm_Principal
 
     'Variables generales del formulario
     Private _licenseService As Utilidades1
-    Private _isSearching As Boolean
+    Private _isHotel As Boolean
     ''' <summary>
     ''' Until assigned this is Nothing rather than an empty string, so code comparing or measuring
     ''' it must allow for that.
     ''' </summary>
-    Private _searchText As String
+    Private _filterCode As String
 
     Private _dbConnection As ConexionBD
     Private _lastRecordId As Long
