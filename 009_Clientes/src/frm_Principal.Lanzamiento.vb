@@ -43,7 +43,7 @@ Partial Public Class frm_Principal
 #End If
    End Sub
 
-   Private Sub EnableChangesOnEnter(ByVal sender As Object, ByVal e As EventArgs) Handles chkWA.CheckedChanged
+   Private Sub EnableChangesOnWhatsAppChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkWA.CheckedChanged
       ' The record is marked as changed only when modifying is allowed and the pending flag is
       ' set.
       If _canModify Then
@@ -51,7 +51,7 @@ Partial Public Class frm_Principal
       End If
    End Sub
 
-   Private Sub EnableChangesOnLeave(ByVal sender As Object, ByVal e As EventArgs) Handles chkSMS.CheckedChanged
+   Private Sub EnableChangesOnSmsChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkSMS.CheckedChanged
       If _canModify Then
          If _hasPendingChanges Then ModoCambios()
       End If
@@ -60,18 +60,18 @@ Partial Public Class frm_Principal
    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles gridResumen.CellClick
    End Sub
 
-   Private Sub OnFormLoadShowDll(ByVal sender As Object, ByVal e As EventArgs) Handles ImagenTitulo.Click
+   Private Sub ShowDllOnTitleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImagenTitulo.Click
       lblDll.Text = Assembly.GetExecutingAssembly().GetName().Name
       lblDll.Visible = True
    End Sub
 
-   Private Sub EnableChangesOnValidated(ByVal sender As Object, ByVal e As EventArgs) Handles rbNacional.CheckedChanged
+   Private Sub EnableChangesOnNacionalChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbNacional.CheckedChanged
       If _canModify Then
          If _hasPendingChanges Then ModoCambios()
       End If
    End Sub
 
-   Private Sub EnableChangesOnActivate(ByVal sender As Object, ByVal e As EventArgs) Handles rbExtranjero.CheckedChanged
+   Private Sub EnableChangesOnExtranjeroChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbExtranjero.CheckedChanged
       If _canModify Then
          If _hasPendingChanges Then ModoCambios()
       End If

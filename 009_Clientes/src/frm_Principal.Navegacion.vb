@@ -177,7 +177,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub OnCancelClicked(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ResetToBrowseMode() 'REALIZA LAS ACCIONES NECESARIAS PARA SALIR DEL MODO EDICION
         ' Cancelling also undoes the _canModify = True forced by OnNewClicked.
         _canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
@@ -189,7 +189,7 @@ Partial Public Class frm_Principal
         MostrarCliente()
     End Sub
 
-    Private Sub OnVisibleChangedEditMode(sender As Object, e As EventArgs) Handles dpCumpleaños.ValueChanged
+    Private Sub OnBirthdayChangedEditMode(sender As Object, e As EventArgs) Handles dpCumpleaños.ValueChanged
         If _canModify Then
             If _hasPendingChanges Then
                 ModoCambios()
@@ -197,7 +197,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnTabChangedEditMode(sender As Object, e As EventArgs) Handles cbSexo.SelectedIndexChanged
+    Private Sub OnSexChangedEditMode(sender As Object, e As EventArgs) Handles cbSexo.SelectedIndexChanged
         If _canModify Then
             If _hasPendingChanges Then
                 ModoCambios()
@@ -205,7 +205,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnSearchEditMode(sender As Object, e As EventArgs) Handles chkWA.CheckedChanged, chkSMS.CheckedChanged, ch_Etiquetas.CheckedChanged
+    Private Sub OnCheckChangedEditMode(sender As Object, e As EventArgs) Handles chkWA.CheckedChanged, chkSMS.CheckedChanged, ch_Etiquetas.CheckedChanged
         If _canModify Then
             If _hasPendingChanges Then
                 ModoCambios()
@@ -312,7 +312,7 @@ Partial Public Class frm_Principal
 
 #Region "Foto"
 
-    Private Sub OnCancelClicked(sender As Object, e As EventArgs) Handles picFoto.Click
+    Private Sub OnPhotoClicked(sender As Object, e As EventArgs) Handles picFoto.Click
         SelectPhoto()
     End Sub
 #End Region
