@@ -15,7 +15,7 @@ Partial Public Class frmClientesConDeuda
             Dim tieneImporteFinal As Boolean = False
             Dim importeNuevo As Double = 0
 
-            ' frNuevoImporte is hidden by ResetPanelsVisibility, so a hidden panel means this
+            ' frNuevoImporte is hidden by ShowDeletePanel, so a hidden panel means this
             ' accept deletes the debt instead of changing its amount.
             If frNuevoImporte.Visible Then
                 continuar = False
@@ -99,7 +99,7 @@ Partial Public Class frmClientesConDeuda
     ''' Shows the panel in delete mode. Hiding frNuevoImporte is what sends AcceptNewAmount down its
     ''' delete branch.
     ''' </summary>
-    Private Sub ResetPanelsVisibility(sender As Object, e As EventArgs) Handles cmdEliminarDeuda.Click
+    Private Sub ShowDeletePanel(sender As Object, e As EventArgs) Handles cmdEliminarDeuda.Click
         frModificarImporte.Location = frDeudas.Location
         frModificarImporte.Visible = True
         frNuevoImporte.Visible = False

@@ -50,7 +50,7 @@ Partial Public Class frmClientesConDeuda
     ''' <summary>
     ''' Runs on every click of fr_Zoom1.
     ''' </summary>
-    Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+    Private Sub ReduceResolutionOnZoom1Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         ' From maximised, ResizeOnWindowStateChange scales the contents back on the restore; ReducirResolucion would scale them twice.
         If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else AppState.FormResizer.ReducirResolucion(Me)
     End Sub
