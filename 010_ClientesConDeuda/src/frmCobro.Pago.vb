@@ -43,7 +43,7 @@ Partial Public Class frmCobro
         End If
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles txtTotal.TextChanged
+    Private Sub OnTotalTextChanged(sender As Object, e As EventArgs) Handles txtTotal.TextChanged
     End Sub
 
     Private Sub SaveImprimirOption(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged

@@ -249,7 +249,7 @@ Partial Public Class frmCobro
         _focusedTextBox.BackColor = _colorizer.ObtenerColor_Foco
         _focusedTextBox.SelectAll()
     End Sub
-    Private Sub InvokeSenderMember(sender As Object, e As EventArgs) Handles _
+    Private Sub SelectOnClick(sender As Object, e As EventArgs) Handles _
           txtEntrega.Click,
          txtMixtoTarjeta.Click,
          txtMixtoEfectivo.Click
