@@ -14,7 +14,7 @@ Partial Public Class frm_Principal
         Return texto.Replace("'", "''")
     End Function
 
-    Private Sub ValidateProvider()
+    Private Sub SearchProvider()
         ' WHERE 1=1 keeps the query valid with no filter; the filled fields are grouped in one
         ' bracket and joined with OR.
         Dim sqlCmd As String = "SELECT * FROM v_xa_proveedores WHERE 1=1"
@@ -45,7 +45,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "reg_prov")
     End Sub
 
-    Private Sub ValidateBrand()
+    Private Sub SearchBrand()
         Dim sqlCmd As String = "SELECT * FROM v_xa_marcas WHERE 1=1"
 
         If txtNomMarca.Text.Length = 0 And txtCodMarca.Text.Length = 0 Then
@@ -63,7 +63,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "reg_marca")
     End Sub
 
-    Private Sub ValidateSize()
+    Private Sub SearchSize()
         Dim sqlCmd As String = "SELECT * FROM v_xa_tallas WHERE 1=1"
 
         If txtNombreTalla.Text.Length = 0 And txtDescCortaTalla.Text.Length = 0 Then
@@ -80,7 +80,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateColors()
+    Private Sub SearchColors()
         Dim sqlCmd As String = "SELECT * FROM v_xa_filtro_color_textil WHERE 1=1"
 
         If txtColoresTextil.Text.Length = 0 Then
@@ -97,7 +97,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateSection()
+    Private Sub SearchSection()
         Dim sqlCmd As String = "SELECT * FROM v_xa_filtro_seccion WHERE 1=1"
 
         If txtNomSeccion.Text.Length = 0 Then
@@ -112,7 +112,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateSeason()
+    Private Sub SearchSeason()
         Dim sqlCmd As String = "SELECT * FROM v_xa_temporadas WHERE 1=1"
 
         If txtNomTemporada.Text.Length = 0 Then
@@ -127,7 +127,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateAuthor()
+    Private Sub SearchAuthor()
         ' DISTINCT on these three columns returns one row per author even when the view repeats
         ' the same author on several rows.
         Dim sqlCmd As String = "SELECT DISTINCT nombre_autor, apellido_autor, reg_autor FROM v_xa_titulos_autores WHERE 1=1"
@@ -147,7 +147,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "reg_autor")
     End Sub
 
-    Private Sub ValidatePublisher()
+    Private Sub SearchPublisher()
         Dim sqlCmd As String = "SELECT * FROM v_xa_filtro_editorial WHERE 1=1"
 
         If txtNomEditorial.Text.Length = 0 Then
@@ -162,7 +162,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateGenre()
+    Private Sub SearchGenre()
         Dim sqlCmd As String = "SELECT * FROM v_xa_generos WHERE 1=1"
 
         If txtNomGenero.Text.Length = 0 Then
@@ -177,7 +177,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateLanguage()
+    Private Sub SearchLanguage()
         Dim sqlCmd As String = "SELECT * FROM v_xa_lenguas WHERE 1=1"
 
         If txtNomLengua.Text.Length = 0 Then
@@ -192,7 +192,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidateRace()
+    Private Sub SearchRace()
         Dim sqlCmd As String = "SELECT * FROM v_xa_razas WHERE 1=1"
 
         If txtNomRaza.Text.Length = 0 Then
@@ -205,7 +205,7 @@ Partial Public Class frm_Principal
         BuscarResultados(sqlCmd, "")
     End Sub
 
-    Private Sub ValidatePaymentMethod()
+    Private Sub SearchPaymentMethod()
         Dim sqlCmd As String = "SELECT * FROM v_xa_formas_pago WHERE 1=1"
 
         If txtNomFormaPago.Text.Length = 0 Then

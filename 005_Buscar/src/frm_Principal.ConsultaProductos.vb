@@ -3,7 +3,7 @@ Imports Utilidades.My.Resources
 Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
-    Private Sub BuildFullProductLabel()
+    Private Sub BuildFullProductSearch()
 
         Dim str_sqlConsult As String = <a>SELECT productos.*, stock.EXIST , stock.COMPROM , stock.PROVEE FROM productos LEFT JOIN stock ON productos.COD_PROD = stock.COD_PROD WHERE </a>.Value
 
@@ -107,7 +107,7 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub BuildBasicProductLabel()
+    Private Sub BuildBasicProductSearch()
 
         Dim str_sqlConsult As String = <a>SELECT * FROM productos WHERE </a>.Value
 

@@ -180,11 +180,11 @@ Partial Public Class frm_Principal
 
     ' The two targets of buscar() with no routine of their own: the catalogues with a filter panel
     ' and no builder, clients and repairs, are those whose facades hand the form a query.
-    Private Sub ValidateUnit()
+    Private Sub SearchUnit()
         BuscarEnConsulta()
     End Sub
 
-    Private Sub ValidateCategory()
+    Private Sub SearchCategory()
         BuscarEnConsulta()
     End Sub
 

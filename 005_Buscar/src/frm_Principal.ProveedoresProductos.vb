@@ -5,7 +5,7 @@ Imports Buscar.Support
 Partial Public Class frm_Principal
     Inherits System.Windows.Forms.Form
 
-    Private Sub ValidateProviderForm()
+    Private Sub SearchProviderForm()
         Cargaridentificacionregional()
 
         Dim Consulta As String = StringLookup.GetString(2123)
@@ -41,7 +41,7 @@ Partial Public Class frm_Principal
 
     End Sub
 
-    Private Sub ValidateProductForm()
+    Private Sub SearchProductForm()
         Dim Consulta As String = StringLookup.GetString(2482)
         Dim ConsultaAtributos As String = ""
         If txtNomProd.Text.Length = 0 And txtcodProd.Text.Length = 0 And txtPrecioProd.Text.Length = 0 And txtCodBarrasProd.Text.Length = 0 And txtSecProd.SelectedIndex = 0 And txtProvProd.SelectedIndex = 0 And txtIsbn.Text.Length = 0 And txtTipoImpuestoProd.SelectedIndex = 0 And cbMarca.SelectedIndex = 0 Then
