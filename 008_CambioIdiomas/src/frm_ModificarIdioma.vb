@@ -9,8 +9,8 @@ Imports System.Reflection
 ''' </summary>
 Public Class frm_ModificarIdioma
     'VARIABLES PRIVADAS ----------------------------------------
-    Private zz_conexion As OleDbConnection
-    Private zz_conexion_informes As OleDbConnection
+    Private _conexion As OleDbConnection
+    Private _conexionInformes As OleDbConnection
     Private _resol As Utilidades.Redimensionar
     Private _colorear As Utilidades.Colorear
     Private _varIniciales As New Utilidades.VariablesIniciales
@@ -49,13 +49,13 @@ Public Class frm_ModificarIdioma
     End Property
 
     Public Sub New(conexion As OleDbConnection, disco As String, proc As String, tamaño As Utilidades.Redimensionar, idiomaTrad As String)
-        zz_conexion = conexion
+        _conexion = conexion
         ' This must come before obtenerNombreBD at the end of the constructor, which reads
         ' _csBD_local._conexion.
-        _csBD_local = New Utilidades.ConexionBD(zz_conexion)
+        _csBD_local = New Utilidades.ConexionBD(_conexion)
         _disco = disco
         _procedencia = proc
-        _colorear = New Utilidades.Colorear(zz_conexion, _disco, _procedencia, String.Concat(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(3688), Me.GetType().ToString))
+        _colorear = New Utilidades.Colorear(_conexion, _disco, _procedencia, String.Concat(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(3688), Me.GetType().ToString))
         _resol = tamaño
         _idiomaTraducir = idiomaTrad
         ' The two parts are joined with no separator, so disco must already end in whatever
@@ -85,7 +85,7 @@ Public Class frm_ModificarIdioma
     Public Sub AbroConexionInformes()
 
         Dim cadena_Conexion As String = String.Concat(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(150), Application.StartupPath, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(243))
-        zz_conexion_informes = New OleDbConnection(cadena_Conexion)
+        _conexionInformes = New OleDbConnection(cadena_Conexion)
     End Sub
 
     ''' <summary>
@@ -94,11 +94,11 @@ Public Class frm_ModificarIdioma
     ''' </summary>
     Public Function obtenerNombreBD() As String
         Dim devolver As String = ""
-        devolver = (Split(Path.GetFileName(zz_conexion.DataSource), A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(357), A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(952), CType(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(956), CompareMethod))(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(960)))
+        devolver = (Split(Path.GetFileName(_conexion.DataSource), A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(357), A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(952), CType(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(956), CompareMethod))(A.cb6b0561d8f93d78c264a925f7d5f7138.c436e23e632df4be7bb944aba621bcdbb(960)))
 
         If LCase(_csBD_local._conexion.ConnectionString).Contains(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(360)) _
                     Or LCase(_csBD_local._conexion.ConnectionString).Contains(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(369)) Then
-            devolver = zz_conexion.Database
+            devolver = _conexion.Database
         End If
 
         Return UCase(devolver)
@@ -226,7 +226,7 @@ Public Class frm_ModificarIdioma
     Private Sub Traducir_Formulario()
         If _idiomaTraducir <> A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(1524) Then
             _idioma = New Utilidades.Idiomas
-            _idioma.TraducirFormulario(zz_conexion, Me)
+            _idioma.TraducirFormulario(_conexion, Me)
         End If
     End Sub
 
@@ -247,7 +247,7 @@ Public Class frm_ModificarIdioma
     ''' Replaces the helper made in the constructor, on the same connection.
     ''' </summary>
     Private Sub frm_ModificarIdioma_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        _csBD_local = New Utilidades.ConexionBD(zz_conexion)
+        _csBD_local = New Utilidades.ConexionBD(_conexion)
         Call PantallaInicial()
     End Sub
 
@@ -277,7 +277,7 @@ Public Class frm_ModificarIdioma
     Private Sub VisualizarTraducciones()
         Dim sql As String = A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(4228)
         ds = New DataSet
-        Dim adapterClientes As New OleDbDataAdapter(sql, zz_conexion)
+        Dim adapterClientes As New OleDbDataAdapter(sql, _conexion)
         ds.Reset()
         ' The table name given to Fill must be the same key used to read it back on the next line.
         Dim num As Integer = adapterClientes.Fill(ds, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650))
@@ -293,7 +293,7 @@ Public Class frm_ModificarIdioma
     Private Sub VisualizarSinTraducir()
         Dim sql As String = A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(4726)
         ds_2 = New DataSet
-        Dim adapterClientes As New OleDbDataAdapter(sql, zz_conexion)
+        Dim adapterClientes As New OleDbDataAdapter(sql, _conexion)
         ds_2.Reset()
         Dim num As Integer = adapterClientes.Fill(ds_2, A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650))
         grid_SinTraducir.DataSource = ds_2.Tables(A.c3bf6db56e1f1171fa7c8e5c94441e032.c66c9eee658244878be2a5997a234f30d(2650))
@@ -321,7 +321,7 @@ Public Class frm_ModificarIdioma
     ''' A new regional settings form is shown, non-modal, on every click.
     ''' </summary>
     Private Sub Bandera_Click(sender As Object, e As EventArgs) Handles Bandera.Click
-        Dim f_regional As New ConfRegional.frm_Principal(zz_conexion, _disco, _procedencia, _resol, _idiomaTraducir)
+        Dim f_regional As New ConfRegional.frm_Principal(_conexion, _disco, _procedencia, _resol, _idiomaTraducir)
 
         f_regional.Show()
     End Sub
