@@ -24,7 +24,7 @@ Public Class frmAltaClientesCaja
     Dim cod_cliente As Long
 
     Dim ver_mensajes_alta_cliente As Boolean = False
-    Dim codigo_originla_cliente As String = CStr("")
+    Dim codigo_originla_cliente As String = ""
     Dim bEsMigracion As Boolean = False
 
     Dim bRecuperarDespuesAlta As Boolean = False
