@@ -24,7 +24,7 @@ Public Class frmAvisoInfoSqlServer
         ' The key is the assembly name plus the namespace-qualified type name, so renaming this
         ' class or its namespace changes which colour settings are found.
         colorForms = New Utilidades.Colorear(conexionFinal, disco, proc, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name + "/Administration/" + Me.GetType().ToString())
-        colorForms.ColorearFormulario(CType(Me, Form))
+        colorForms.ColorearFormulario(Me)
         'Inicializar colores
         asignacionColores()
         'REdimensionar
@@ -63,7 +63,7 @@ Public Class frmAvisoInfoSqlServer
         ' the form.
         If idioma <> "SP" Then
             traduccion = New Utilidades.Idiomas
-            traduccion.TraducirFormulario(conexionFinal, CType(Me, Form))
+            traduccion.TraducirFormulario(conexionFinal, Me)
         End If
     End Sub
 
