@@ -443,9 +443,7 @@ Public Class frmAviso
     End Function
     Private Function EjercicioGuardado() As Boolean
 
-        Dim Ok As Boolean = EmbeddedData.ReadInt32(732) <> 0
-
-        Return Ok
+        Return EmbeddedData.ReadInt32(732) <> 0
 
     End Function
     ''' <summary>
