@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Reflection
 Imports Utilidades
 
-' Lo que el historial del cliente llama y ningún fichero tenía: su arranque (lanzarPrincipal,
+' Lo que el historial del cliente llama: su arranque (lanzarPrincipal,
 ' AbroConexionInformes, obtenerNombreBD), la grabación de una observación modificada y lo que decide si
 ' se ve el botón de bonos.
 Partial Public Class frmHistorial

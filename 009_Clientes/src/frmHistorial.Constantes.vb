@@ -1,5 +1,5 @@
 ' Los nombres que el historial del cliente (frmHistorial) usa para las columnas de su rejilla, las de
-' las facturas y tickets que lee y sus consultas de configuración; ningún fichero los tenía.
+' las facturas y tickets que lee y sus consultas de configuración.
 
 ' Columnas de la rejilla de consumos (gridConsumo).
 Friend NotInheritable Class Historial
