@@ -1,4 +1,4 @@
-' Los nombres que frm_Principal lee y que ningún fichero tenía: catálogos, consultas, campos,
+' Los nombres que frm_Principal lee: catálogos, consultas, campos,
 ' prefijos de incidencia y textos.
 
 Public NotInheritable Class Constantes
