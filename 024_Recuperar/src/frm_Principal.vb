@@ -329,37 +329,37 @@ Public Class frm_Principal
             campos = dbFields.F_ALTA & Constantes.ValorGeneral & ","
         End If
 
-        Dim QueX As String = ""
+        Dim codIncidencia As String = ""
 
         Select Case queRecupera
             Case Constantes.Tarifas
-                QueX = Prefijos.Tarifas
+                codIncidencia = Prefijos.Tarifas
             Case Constantes.Periodos
-                QueX = Prefijos.Periodos
+                codIncidencia = Prefijos.Periodos
             Case Constantes.Ejercicios
-                QueX = Prefijos.Ejercicios
+                codIncidencia = Prefijos.Ejercicios
             Case Constantes.Provincias
-                QueX = Prefijos.Provincias
+                codIncidencia = Prefijos.Provincias
             Case Constantes.Paises
-                QueX = Prefijos.Paises
+                codIncidencia = Prefijos.Paises
             Case Constantes.Estados
-                QueX = Prefijos.Estados
+                codIncidencia = Prefijos.Estados
             Case Constantes.Idiomas
-                QueX = Prefijos.Idiomas
+                codIncidencia = Prefijos.Idiomas
             Case Constantes.Monedas
-                QueX = Prefijos.Monedas
+                codIncidencia = Prefijos.Monedas
             Case Constantes.Impuestos
-                QueX = Prefijos.Impuestos
+                codIncidencia = Prefijos.Impuestos
             Case Constantes.ZonasListadosLaborales
-                QueX = Prefijos.ZonasListadosLaborales
+                codIncidencia = Prefijos.ZonasListadosLaborales
             Case Constantes.Medios
-                QueX = Prefijos.Medios
+                codIncidencia = Prefijos.Medios
             Case Constantes.MailCampanyas
-                QueX = Prefijos.MailCampanyas
+                codIncidencia = Prefijos.MailCampanyas
             Case Constantes.GruposLaborales
-                QueX = Prefijos.GruposLaborales
+                codIncidencia = Prefijos.GruposLaborales
             Case Constantes.Clientes
-                QueX = Prefijos.Clientes
+                codIncidencia = Prefijos.Clientes
         End Select
 
         ' La tienda es la del usuario de la migración (CargarDatosMigracion), como en las demás fichas.
@@ -371,9 +371,9 @@ Public Class frm_Principal
             miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, "", "", "", 0)
         Else
             If miDescripcion.Length > 0 Then
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, codIncidencia, "", "", Pier)
             Else
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, QueX, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, codIncidencia, "", "", Pier)
             End If
         End If
 
