@@ -7,7 +7,7 @@ Public Class frm_Principal
     Dim miConexionBD As ConexionBD 'La conexion a la BD
     Dim a_Baja As Boolean = False
     Dim Usuario As String = ""
-    Dim Pier As Long = 0
+    Dim clavePadreSocio As Long = 0
 
     Dim dllInicio As New VariablesIniciales
 
@@ -80,7 +80,7 @@ Public Class frm_Principal
         resul = miConexionBD.ConsultaBD_DataTableReader("Select * from " + Constantes.Personal +
                                                         " where " + Constantes.Personal + dbFields.NC + " = '" + Ordenador + "' ")
         If resul.Read = True Then
-            Pier = resul.Item(dbFields.SCP)
+            clavePadreSocio = resul.Item(dbFields.SCP)
         End If
     End Sub
 
@@ -371,9 +371,9 @@ Public Class frm_Principal
             miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, "", "", "", 0)
         Else
             If miDescripcion.Length > 0 Then
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, codIncidencia, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo + EnTabla(Consultas.AndDescripcion) + miDescripcion + "'", True, codIncidencia, "", "", clavePadreSocio)
             Else
-                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, codIncidencia, "", "", Pier)
+                miConexionBD.Update_BD_Local(tablaRecupera, campos, Usuario, a_Baja, EnTabla(Consultas.WhereCodigo) + miCodigo, True, codIncidencia, "", "", clavePadreSocio)
             End If
         End If
 
