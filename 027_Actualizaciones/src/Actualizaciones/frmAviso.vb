@@ -342,7 +342,7 @@ Public Class frmAviso
 
         Try
 
-            Dim KK As Process = Process.Start(lanza_actualizador)
+            Process.Start(lanza_actualizador)
 
         Catch ex As Exception
 
