@@ -196,8 +196,8 @@ Partial Public Class frm_Caja
         Dim ancho, alto As Double
         AppGlobals.FormResizer.ObtenerDimensiones(ancho, alto)
         AppGlobals.FormResizer.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, False)
-        _totalAmount = Me.Width
-        _changeAmount = Me.Height
+        _formWidth = Me.Width
+        _formHeight = Me.Height
         ' Los diálogos de la caja traducen sus textos con AppGlobals.Languages.
         AppGlobals.Languages = New Utilidades.Idiomas
         TranslateForm()

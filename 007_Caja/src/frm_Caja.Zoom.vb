@@ -1,12 +1,9 @@
 Partial Class frm_Caja
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These two fields hold the form's width and height, not money amounts.
-    ''' </summary>
     Private Sub RememberSize(sender As Object, e As EventArgs) Handles Me.ResizeBegin
-        _totalAmount = Me.Width
-        _changeAmount = Me.Height
+        _formWidth = Me.Width
+        _formHeight = Me.Height
     End Sub
 
     ''' <summary>
@@ -17,11 +14,11 @@ Partial Class frm_Caja
     Private Sub ResizeForm(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         Dim newWidth As Double = Me.Width
         Dim newHeight As Double = Me.Height
-        Me.Width = CInt(_totalAmount)
-        Me.Height = CInt(_changeAmount)
-        App.AppGlobals.FormResizer.CambiarTamaño(Me, _totalAmount, _changeAmount, newWidth, newHeight, App.EmbeddedData.ReadInt32(46488) <> 0)
-        _totalAmount = Me.Width
-        _changeAmount = Me.Height
+        Me.Width = CInt(_formWidth)
+        Me.Height = CInt(_formHeight)
+        App.AppGlobals.FormResizer.CambiarTamaño(Me, _formWidth, _formHeight, newWidth, newHeight, App.EmbeddedData.ReadInt32(46488) <> 0)
+        _formWidth = Me.Width
+        _formHeight = Me.Height
     End Sub
 
     ''' <summary>
@@ -32,11 +29,11 @@ Partial Class frm_Caja
         If WindowState = App.EmbeddedData.ReadInt32(46492) Then
             Dim newWidth As Double = Me.Width
             Dim newHeight As Double = Me.Height
-            Me.Width = CInt(_totalAmount)
-            Me.Height = CInt(_changeAmount)
-            App.AppGlobals.FormResizer.CambiarTamaño(Me, _totalAmount, _changeAmount, newWidth, newHeight, App.EmbeddedData.ReadInt32(46496) <> 0)
-            _totalAmount = Me.Width
-            _changeAmount = Me.Height
+            Me.Width = CInt(_formWidth)
+            Me.Height = CInt(_formHeight)
+            App.AppGlobals.FormResizer.CambiarTamaño(Me, _formWidth, _formHeight, newWidth, newHeight, App.EmbeddedData.ReadInt32(46496) <> 0)
+            _formWidth = Me.Width
+            _formHeight = Me.Height
         End If
     End Sub
 

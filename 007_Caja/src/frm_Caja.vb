@@ -33,10 +33,10 @@ Partial Public Class frm_Caja
     ''' </summary>
     Dim _clockStart As DateTime
     ''' <summary>
-    ''' Both amounts are Double and start at 0 for every new form instance.
+    ''' Both sizes are Double and start at 0 for every new form instance.
     ''' </summary>
-    Dim _totalAmount As Double
-    Dim _changeAmount As Double
+    Dim _formWidth As Double
+    Dim _formHeight As Double
     Dim _colorizer As Colorear
 
     ''' <summary>
