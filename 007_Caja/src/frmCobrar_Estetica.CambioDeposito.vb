@@ -31,9 +31,9 @@ Partial Public Class frmCobrar_Estetica
             End If
         Else
             txtCambio.Text = FormatNumber(0, AppGlobals.SessionTimeout)
-            ' The debt button is only changed while something is owed. When _amountDue is 0, its
+            ' The debt button is only changed while a customer is set. When _customerId is 0, its
             ' visibility is left as it was.
-            If _amountDue > 0 Then
+            If _customerId > 0 Then
                 If AppGlobals.ModeText.ToLower = "deuda" And _canDeferPayment Then
                     cmdDeuda.Visible = True
                 Else

@@ -50,16 +50,15 @@ Partial Public Class frmCobrar_Estetica
         lanzarPrincipal(tamaño, posicion)
         ApplyLanguage()
         ' This is a reference comparison. When the caller passes the shared placeholder instance,
-        ' no customer is loaded, so _amountDue stays 0 and _clientFullName stays Nothing.
+        ' no customer is loaded, so _customerId stays 0 and _clientFullName stays Nothing.
         If cliente Is App.ObjectHolder.Instance Then
         Else
             _cachedCustomer = CType(cliente, App.AppGlobals.ReportData)
-            ' This holds the customer's Id, not a money amount.
-            _amountDue = _cachedCustomer.Id
+            _customerId = _cachedCustomer.Id
             _clientFullName = _cachedCustomer.Title & App.StringTable.GetString(5511) & _cachedCustomer.Description
             _directDeposit = ingresoDinDep
             ' The deposit flag becomes 1 or 0 so it can be compared with the stored integer.
-            If _amountDue > App.EmbeddedData.ReadInt32(20896) AndAlso If(_directDeposit, 1, 0) = App.EmbeddedData.ReadInt32(20900) Then
+            If _customerId > App.EmbeddedData.ReadInt32(20896) AndAlso If(_directDeposit, 1, 0) = App.EmbeddedData.ReadInt32(20900) Then
                 cmdDeuda.Visible = App.EmbeddedData.ReadInt32(20904) <> 0
                 cmdDeuda.Location = cmdTerminarVenta.Location
             End If

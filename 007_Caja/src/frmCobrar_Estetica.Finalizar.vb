@@ -88,7 +88,7 @@ Partial Public Class frmCobrar_Estetica
     ''' empleado; la venta se cierra después como cualquier otra.
     ''' </summary>
     Private Sub FinalizarTarjetaRegalo()
-        AppGlobals.CurrentSale.GuardarTarjetaRegalo(AppGlobals.Database, ImporteDe(txtTotal), CInt(Val(lblNomFPago.Tag)), CInt(_amountDue), CInt(Val(_employee.Code)))
+        AppGlobals.CurrentSale.GuardarTarjetaRegalo(AppGlobals.Database, ImporteDe(txtTotal), CInt(Val(lblNomFPago.Tag)), CInt(_customerId), CInt(Val(_employee.Code)))
         FinalizarVenta()
     End Sub
 
@@ -98,8 +98,8 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private Sub FinalizarDineroDeposito()
         Dim importe As Double = ImporteDe(txtTotal)
-        AppGlobals.CurrentSale.GuardarDineroDeposito(AppGlobals.Database, importe, CInt(Val(lblNomFPago.Tag)), CInt(_amountDue), CInt(Val(_employee.Code)))
-        AppGlobals.CurrentSale.AumentarDinDeposito(AppGlobals.Database, _amountDue, importe)
+        AppGlobals.CurrentSale.GuardarDineroDeposito(AppGlobals.Database, importe, CInt(Val(lblNomFPago.Tag)), CInt(_customerId), CInt(Val(_employee.Code)))
+        AppGlobals.CurrentSale.AumentarDinDeposito(AppGlobals.Database, _customerId, importe)
         FinalizarVenta()
     End Sub
 

@@ -115,7 +115,7 @@ Partial Public Class frmCobrar_Estetica
         Dim pSize As New Size(Me.Width - (pPoint.X - Me.Left), Me.Height - fr_SeparacionH1.Height)
         ' The pending amount reflects the fields as they stand when the button is clicked.
         Dim montoPendiente As Double = obtenerValorPendiente()
-        Dim frD As New frmInfoDeuda(pPoint, pSize, _amountDue, _clientFullName, montoPendiente)
+        Dim frD As New frmInfoDeuda(pPoint, pSize, _customerId, _clientFullName, montoPendiente)
         Dim resp = frD.ShowDialog
         If resp = Windows.Forms.DialogResult.OK Then
             ' This flag is set before FinalizarVenta runs.

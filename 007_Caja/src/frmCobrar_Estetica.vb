@@ -6,7 +6,7 @@ Partial Public Class frmCobrar_Estetica
     ''' Converting a Double result back into this Long field with CLng rounds halves to even, so 2.5
     ''' becomes 2 and 3.5 becomes 4.
     ''' </summary>
-    Private _amountDue As Long
+    Private _customerId As Long
     ''' <summary>
     ''' This string starts as Nothing rather than an empty string. In Visual Basic, comparing it
     ''' with "" using = is still True, but calling a method on it throws.
