@@ -87,10 +87,10 @@ Partial Public Class Venta
     ''' DesgloseCajetin is not null.
     ''' </summary>
     Public Sub AbrirCajetin(bd As ConexionBD, con As OleDbConnection)
-        Dim hayQueMostrarFormConf As Boolean = CBool(0)
+        Dim hayQueMostrarFormConf As Boolean = False
         Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT * FROM tblVentas WHERE nVenta='" & AppGlobals.SupportEmail & "'")
         If dtr.Read Then
-            If CBool(IsDBNull(dtr("DesgloseCajetin"))) = CBool(0) Then
+            If IsDBNull(dtr("DesgloseCajetin")) = False Then
                 Dim textoImporte0 As String = ""
                 Dim textoImporte1 As String = ""
                 Dim textoImporte2 As String = ""
@@ -99,25 +99,25 @@ Partial Public Class Venta
                 ' Fields map in reverse order: "10,5,2" fills textoImporte10, textoImporte5 and
                 ' textoImporte2, leaves textoImporte1 and textoImporte0 empty, and ignores any
                 ' fields past the fifth.
-                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > CInt(3) Then
+                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > 3 Then
                     textoImporte0 = Split(dtr("DesgloseCajetin"), ",")(4)
                 End If
-                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > CInt(2) Then
+                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > 2 Then
                     textoImporte1 = Split(dtr("DesgloseCajetin"), ",")(3)
                 End If
-                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > CInt(1) Then
+                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > 1 Then
                     textoImporte2 = Split(dtr("DesgloseCajetin"), ",")(2)
                 End If
-                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > CInt(0) Then
+                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) > 0 Then
                     textoImporte5 = Split(dtr("DesgloseCajetin"), ",")(1)
                 End If
-                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) >= CInt(0) Then
+                If UBound(Split(dtr("DesgloseCajetin"), ","), 1) >= 0 Then
                     textoImporte10 = Split(dtr("DesgloseCajetin"), ",")(0)
                 End If
                 Dim saldoPrevisto As String = IIf(IsDBNull(dtr("SaldoPrevistoEnCaja")), "", dtr("SaldoPrevistoEnCaja"))
                 Dim CajonMonedas As CajonMonedas = New CajonMonedas()
                 CajonMonedas.Abrir(dtr("CajetinMonedas"), saldoPrevisto, textoImporte0, textoImporte1, textoImporte2, textoImporte5, textoImporte10)
-                hayQueMostrarFormConf = CBool(1)
+                hayQueMostrarFormConf = True
             End If
         End If
         dtr.Close()
