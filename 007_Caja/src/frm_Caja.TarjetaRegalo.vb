@@ -18,7 +18,7 @@ Partial Public Class frm_Caja
         AppGlobals.CurrentSale.ObtenerDatosCabecera(AppGlobals.Database, AppGlobals.LicenseLimit, cliente, idcliente, fecha, a_CBoxcuotas)
         ' idcliente starts as "0" and stays there when the sale has no customer, so only a
         ' positive code loads one.
-        If CDbl(idcliente) > CDbl(0) Then
+        If CDbl(idcliente) > 0 Then
             CargarClienteAbono(CLng(idcliente))
         End If
         ' The second argument of FormatNumber is the number of decimal digits, so SessionTimeout
@@ -40,7 +40,7 @@ Partial Public Class frm_Caja
             ' Nothing, that gives 0.
             txtnomCliente.Tag = codigo
             frCliente.Tag = cLiente
-            frCliente.Visible = CBool(True)
+            frCliente.Visible = True
         End If
         readerClientes.Close()
     End Sub
