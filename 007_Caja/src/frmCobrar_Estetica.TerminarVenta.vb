@@ -127,7 +127,6 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     Private Function obtenerValorPendiente() As Double
-        Dim valorPendiente As Double = 0
         Dim valor As Double
         If lblNomFPago.Tag = EmbeddedData.ReadInt32(15032) Then
             'OBTENER PAGO MIXTO
@@ -147,8 +146,7 @@ Partial Public Class frmCobrar_Estetica
         ' A blank or non-numeric total makes this implicit conversion throw. The result goes
         ' negative when more was entered than owed. Example: total 80, cash 30 plus card 20 gives
         ' 30 pending.
-        valorPendiente = txtTotal.Text - valor
-        Return valorPendiente
+        Return txtTotal.Text - valor
     End Function
 
     Private Function verSiCobradoTodoPorId() As Boolean
