@@ -21,8 +21,8 @@ Partial Public Class frm_Caja
             Dim Fecha2 As Date = fila2.Cells("Fecha").Value
 
             Dim CompareResult As Integer = Fecha1.CompareTo(Fecha2)
-            ' 2 is SortOrder.Descending; only that value flips the date order.
-            If _sortDirection = 2 Then CompareResult = -CompareResult
+            ' Only Descending flips the date order.
+            If _sortDirection = SortOrder.Descending Then CompareResult = -CompareResult
             Return CompareResult
         End Function
     End Class

@@ -87,8 +87,7 @@ Partial Public Class frm_Caja
                 Ubicacion = New Point(fr_Hijo.Left + 16, fr_Hijo.Top + 16)
                 Tamano = New Size(fr_Hijo.Width, fr_Hijo.Height)
                 Dim fr2 As New frmAbonoVenta(Ubicacion, Tamano, lbl_Empleado.Tag, fr.esBoleta)
-                ' vbOK and DialogResult.OK share the value 1, so this comparison holds.
-                If fr2.ShowDialog = vbOK Then
+                If fr2.ShowDialog = DialogResult.OK Then
                     RefreshPaymentDisplay()
                     CheckoutSale(cmdTerminarVenta, Nothing)
                 End If
