@@ -52,7 +52,7 @@ Public Class frmDescuento
     '*******************************************************************************************
     '* Descuento
     Private Sub cmdCancelarDescuento_Click(sender As Object, e As EventArgs) Handles cmdCancelarDescuento.Click
-        Me.DialogResult = vbCancel
+        Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
 
@@ -79,10 +79,10 @@ Public Class frmDescuento
         Dim numero As Double
         If txtDescuento.Text.Length > 0 AndAlso Double.TryParse(txtDescuento.Text, numero) Then
             Valor = numero
-            Me.DialogResult = vbOK
+            Me.DialogResult = DialogResult.OK
         Else
             ' An empty or non-numeric box returns No and leaves Valor at 0.
-            Me.DialogResult = vbNo
+            Me.DialogResult = DialogResult.No
         End If
         Me.Close()
     End Sub
