@@ -149,7 +149,7 @@ Public Class frmPedirClave
     End Sub
 
     Private Sub txtClaveEmpleado_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtClaveEmpleado.KeyPress, txtClave.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = Convert.ToChar(Keys.Enter) Then
             Button1_Click(sender, Nothing)
         End If
     End Sub
