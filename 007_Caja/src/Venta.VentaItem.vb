@@ -16,10 +16,10 @@ Partial Public Class Venta
                 conexionB = New FacturacionElectronicaPV.ConexionNet(bd._conexion)
 
                 If itemVenta.Mean = Impuesto.NONE AndAlso Not FacturacionElectronicaPV.FuncionesComunes.ComprobarLetraNifTicketBaiTPV(conexionB, AppGlobals.LicenseLimit) Then
-                    MsgBox("Se ha seleccionado un impuesto de tipo base imponible y el NIF no coincide con uno guardado: Añada la letra del NIF del TPV en los parámetros de la empresa.", 16, "Error")
+                    MsgBox("Se ha seleccionado un impuesto de tipo base imponible y el NIF no coincide con uno guardado: Añada la letra del NIF del TPV en los parámetros de la empresa.", MsgBoxStyle.Critical, "Error")
                     Return
                 ElseIf (Not FacturacionElectronicaPV.FuncionesComunes.ComprobarImpuestoTB(itemVenta.Mean)) Then
-                    MsgBox("El impuesto " & itemVenta.Mean & " no es base imponible. Debe configurar el art. y seleccionar el impuesto que se le desee asignar.", 16, "Error")
+                    MsgBox("El impuesto " & itemVenta.Mean & " no es base imponible. Debe configurar el art. y seleccionar el impuesto que se le desee asignar.", MsgBoxStyle.Critical, "Error")
                     ErrorDetectado = True
                     Return
                 End If
