@@ -1,7 +1,7 @@
 Partial Class frmAbonoVenta
     Inherits System.Windows.Forms.Form
 
-    ' El diseño que faltaba, escrito desde los controles declarados y el código que los usa: a la izquierda las
+    ' El diseño, escrito desde los controles declarados y el código que los usa: a la izquierda las
     ' líneas de la venta, a la derecha las que se devuelven, debajo los botones; el panel de unidades queda oculto.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()

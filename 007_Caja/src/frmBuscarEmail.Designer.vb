@@ -1,7 +1,7 @@
 Partial Class frmBuscarEmail
     Inherits System.Windows.Forms.Form
 
-    ' El constructor y el diseño que faltaban, escritos desde los controles declarados y el código que los usa: las cajas
+    ' El constructor y el diseño, escritos desde los controles declarados y el código que los usa: las cajas
     ' de correo, nombre y teléfono arriba, la rejilla de los clientes que encuentran, el teclado en pantalla (escribe en
     ' la última caja con el foco) y los botones abajo. La rejilla toma las columnas de su consulta por su nombre.
     ' La dirección del remitente (jefe_extras), leída al cargar.

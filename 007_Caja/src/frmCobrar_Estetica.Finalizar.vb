@@ -1,7 +1,7 @@
 Imports App
 Imports Utilidades
 
-' Lo que el cobro llama y ningún archivo tenía: el cierre de la venta (FinalizarVenta, y el de la venta de una tarjeta
+' Lo que el cobro llama: el cierre de la venta (FinalizarVenta, y el de la venta de una tarjeta
 ' regalo o de un ingreso de dinero depósito), las comprobaciones de esas ventas, el teclado en pantalla y los nombres
 ' de las columnas de vales y tarjetas que graba (nombres elegidos aquí).
 Partial Public Class frmCobrar_Estetica

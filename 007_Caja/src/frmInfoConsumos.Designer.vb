@@ -1,7 +1,7 @@
 Partial Class frmInfoConsumos
     Inherits System.Windows.Forms.Form
 
-    ' El diseño que faltaba, escrito desde los controles declarados y el código que los usa: el cliente arriba, los
+    ' El diseño, escrito desde los controles declarados y el código que los usa: el cliente arriba, los
     ' bonos (de servicios y familiares, con las sesiones del elegido) o los paquetes en el centro y los botones abajo.
     ' Las rejillas de bonos toman las columnas de su consulta; la de paquetes, las que lee el código.
     <System.Diagnostics.DebuggerStepThrough()>

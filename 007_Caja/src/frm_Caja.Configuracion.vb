@@ -3,7 +3,7 @@ Imports App
 Imports Utilidades
 Imports PanelTactil
 
-' Lo que el código de frm_Caja llama y ningún fichero tenía: el arranque del formulario (lanzarPrincipal,
+' Lo que el código de frm_Caja llama: el arranque del formulario (lanzarPrincipal,
 ' AbroConexionInformes, obtenerNombreBD, CargarDatosIniciales), el empleado y el cliente de la venta, los
 ' grupos de artículos y sus botones táctiles, la configuración de la caja y los textos de sus avisos. Las
 ' constantes que aquí valen lo que dice el código que las usa tapan las vacías de Constantes/ConstantesPantallas.

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-' Lo que la ventana de la caja (frm_Caja) y su lupa (frmLupa) leen de AppGlobals y ningún fichero tenía.
+' Lo que la ventana de la caja (frm_Caja) y su lupa (frmLupa) leen de AppGlobals.
 Namespace Global.App
     Partial Module AppGlobals
 
