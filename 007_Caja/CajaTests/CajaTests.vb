@@ -94,7 +94,7 @@ Public Class CajaTests
         Assert.Equal(1L, CLng(App.AppGlobals.LicenseLimit))
         Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumVenta'")))
 
-        Dim empleados As New List(Of Object) From {New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}
+        Dim empleados As New List(Of Object) From {New App.AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)}
         For Each item In {New App.AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), New App.AppGlobals.BoundsRecord("11", "Tinte", "", "", "", 15, 0, 21, 0, 0, 0)}
             Dim fallo = Record.Exception(Sub() venta.VentaItem(App.AppGlobals.Database, item, empleados, 1, f.grid_Detalles, f.CajaText_Pago, ""))
             Assert.Contains("ObtenerIndiceDetalleFacturaTemp", fallo.StackTrace)

@@ -23,7 +23,7 @@ Public Class OpcionesTests
 
     ' El empleado 3, Ana Gil, como lo entrega la petición de clave.
     Private Shared Function Empleado() As Object
-        Return New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)
+        Return New App.AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)
     End Function
 
     ' Lo que hace el control cuando el usuario lo usa (la ventana aún no se ha mostrado).

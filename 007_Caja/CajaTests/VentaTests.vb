@@ -102,7 +102,7 @@ Public Class VentaTests
     <Fact>
     Public Sub ElSorteoSemanalDeDadosOWebDaElOperadorDeLasLineas()
         Using f As New Caja.frm_Caja(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "")
-        Dim empleados As New List(Of Object) From {New AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}
+        Dim empleados As New List(Of Object) From {New AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)}
         For Each sorteo In {"Web", "Dados_Semana", "Rasca"}
             Ejecutar("DELETE FROM SorteoSemanal", "INSERT INTO SorteoSemanal VALUES ('" & sorteo & "', 'T7')")
             Dim conSorteo As New Caja.Venta(bd)

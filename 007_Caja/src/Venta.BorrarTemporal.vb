@@ -124,13 +124,13 @@ Partial Public Class Venta
     ''' Returns Nothing when no employee has this code. The commission comes from a separate query.
     ''' </summary>
     Public Function ObtenerEmpleadoXCodigo(bd As ConexionBD, codigo As Long) As Object
-        Dim emp As AppGlobals.MeasurementRecord = Nothing
+        Dim emp As AppGlobals.PersonRecord = Nothing
         Dim sql As String = "SELECT Orden_Id, Nombre, Apellido_Paterno, Matricula, Usuario_Despacho, Usuario_SAC," &
             " Usuario_Cajero,Run_Empleado,Comision_Porcentaje " &
             " FROM EMPLEADOS WHERE Cod_Empleado = " & codigo
         Dim dr As DataTableReader = bd.ConsultaBD_DataTableReader(sql)
         If dr.Read Then
-            emp = New AppGlobals.MeasurementRecord(dr.Item("Orden_Id").ToString,
+            emp = New AppGlobals.PersonRecord(dr.Item("Orden_Id").ToString,
                                dr.Item("Nombre").ToString,
                                dr.Item("Apellido_Paterno").ToString,
                                dr.Item("Matricula").ToString, dr.Item("Usuario_Despacho").ToString, dr.Item("Usuario_SAC").ToString, dr.Item("Usuario_cajero").ToString, obtenerComisionCompartidaXCodEmpleado(bd, codigo))

@@ -20,9 +20,9 @@ Partial Public Class Venta
             ' 3 employees gives 10.00 each. The list must hold at least one entry, because a
             ' Double division by zero gives no error, only Infinity or NaN.
             Dim precioCadaUno As Double = filaGrid.Cells("DatagridviewTxtTotal").Value / listaEmpleadosVenta.Count
-            ' The list is typed as Object, so every entry must be an AppGlobals.MeasurementRecord
+            ' The list is typed as Object, so every entry must be an AppGlobals.PersonRecord
             ' or the loop throws an InvalidCastException.
-            For Each EmpleadoVenta As AppGlobals.MeasurementRecord In listaEmpleadosVenta
+            For Each EmpleadoVenta As AppGlobals.PersonRecord In listaEmpleadosVenta
                 'Se añaden los empleados asociados
                 AñadirEmpleadoVentaCompartidaTemp(bd, numventa, EmpleadoVenta.Code, filaGrid.Cells("DatagridviewTxtNumFila").Value, AppGlobals.ReceiptFooter, precioCadaUno, EmpleadoVenta.Value)
             Next

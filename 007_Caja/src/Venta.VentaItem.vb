@@ -53,7 +53,7 @@ Partial Public Class Venta
             Dim dato_idImpuesto As Double = dato.LowerLimit
 
             'Recorremos todos los empleados de la venta
-            For Each empleado_venta As AppGlobals.MeasurementRecord In ListaEmpleadosVenta
+            For Each empleado_venta As AppGlobals.PersonRecord In ListaEmpleadosVenta
                 ' Each employee adds "Name: X) - ", where X is the fourth character of Unit, or
                 ' empty when Unit is shorter than that.
                 nombre_item &= empleado_venta.Name & ": " & Mid(empleado_venta.Unit, 4, 1) & ") - "
@@ -66,7 +66,7 @@ Partial Public Class Venta
             ' Only a single employee is stored on the line. With several, codEmpleado stays 0 and
             ' the amount is shared out below.
             If ListaEmpleadosVenta.Count = 1 Then
-                codEmpleado = CType(ListaEmpleadosVenta.Item(0), AppGlobals.MeasurementRecord).Code
+                codEmpleado = CType(ListaEmpleadosVenta.Item(0), AppGlobals.PersonRecord).Code
             End If
 
             Dim porcentajeCalcularPVP As Double = 0
@@ -192,7 +192,7 @@ Partial Public Class Venta
                 Dim cantidad_repartir As Double = ((dato_codigoItem * unidades) / ListaEmpleadosVenta.Count)
                 If tipo_itemVenta = TIPO_ITEM_ELEMENTO_TPV_PACK Or tipo_itemVenta = TIPO_ITEM_ELEMENTO_TPV_CONSUMO_PACK Then cantidad_repartir = (dato_idImpuesto * unidades) / ListaEmpleadosVenta.Count
 
-                For Each empleado_venta As AppGlobals.MeasurementRecord In ListaEmpleadosVenta
+                For Each empleado_venta As AppGlobals.PersonRecord In ListaEmpleadosVenta
                     AñadirEmpleadoVentaCompartidaTemp(bd,
                             AppGlobals.LicenseLimit,
                             empleado_venta.Code,

@@ -4,7 +4,7 @@ Partial Public Class frmAbonoVenta
     Inherits System.Windows.Forms.Form
 
     Private _colorizer As Utilidades.Colorear
-    Private _employee As Global.App.AppGlobals.MeasurementRecord
+    Private _employee As Global.App.AppGlobals.PersonRecord
     ''' <summary>
     ''' A nonzero embedded value means boleta. This is only a default: field initializers run before
     ''' the constructor body, and the constructor later overwrites it with the caller's value, after

@@ -5,7 +5,7 @@ Partial Public Class frmBuscarEmail
     Inherits System.Windows.Forms.Form
 
     Private _colorTheme As Colorear
-    Private _employee As Global.App.AppGlobals.MeasurementRecord
+    Private _employee As Global.App.AppGlobals.PersonRecord
     Private _filterBox As TextBox
     Private _isNewClientMode As Boolean
 

@@ -17,8 +17,8 @@ Public Class frmCajaInicial
         ' ConfigurarIdiomas and before lblNomEmpleado is set, or those controls are still Nothing.
         lanzarPrincipal(tamaño, posicion)
         ConfigurarIdiomas()
-        ' The cast throws if empleado is not a MeasurementRecord.
-        Dim emp As AppGlobals.MeasurementRecord = CType(empleado, AppGlobals.MeasurementRecord)
+        ' The cast throws if empleado is not a PersonRecord.
+        Dim emp As AppGlobals.PersonRecord = CType(empleado, AppGlobals.PersonRecord)
         _idEmpleado = CLng(emp.Code)
         ' Substring throws if emp.Unit is Nothing or shorter than the start plus length read here.
         lblNomEmpleado.Text = emp.Name & StringTable.GetString(5511) & emp.Unit.Substring(EmbeddedData.ReadInt32(7268), EmbeddedData.ReadInt32(7272)) & StringTable.GetString(11063)

@@ -44,7 +44,7 @@ Partial Public Class frmCobrar_Estetica
     Public Sub New(posicion As System.Drawing.Point, tamaño As System.Drawing.Size, total As Double, cliente As Object, ingresoDinDep As Boolean, fechaVentaCaja As DateTime, _empleado As Object)
         ' Must exist before lanzarPrincipal, which colours the form through it.
         _colorizer = New Colorear(App.AppGlobals.Connection, App.AppGlobals.BusinessName, App.AppGlobals.BusinessCode, [Assembly].GetExecutingAssembly().GetName().Name & App.StringTable.GetString(7617) & Me.GetType().ToString())
-        _employee = CType(_empleado, App.AppGlobals.MeasurementRecord)
+        _employee = CType(_empleado, App.AppGlobals.PersonRecord)
         ' InitializeComponent runs in here, so no control may be touched above this line, and
         ' translation follows so it sees the built controls.
         lanzarPrincipal(tamaño, posicion)

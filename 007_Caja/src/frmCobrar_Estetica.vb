@@ -19,7 +19,7 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private _saleDate As DateTime
     Private _colorizer As Utilidades.Colorear
-    Private _employee As Global.App.AppGlobals.MeasurementRecord
+    Private _employee As Global.App.AppGlobals.PersonRecord
 
     'Requerido por el Diseñador de Windows Forms
     Private _components As System.ComponentModel.IContainer

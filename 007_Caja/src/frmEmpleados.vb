@@ -131,7 +131,7 @@ Public Class frmEmpleados
 
         Dim ObjectPanel As New PanelTactil.ObjetoPanel
         ObjectPanel = objeto
-        Dim Sln As AppGlobals.MeasurementRecord = ObjectPanel.Valor
+        Dim Sln As AppGlobals.PersonRecord = ObjectPanel.Valor
         If Sln Is Nothing AndAlso Not VentasMultiempleados Then Exit Sub
         Valor.Add(Sln)
 
@@ -187,7 +187,7 @@ Public Class frmEmpleados
         If txtnomEmp.Text.Length > 2 Then
             Dim objt As New List(Of Object)
             For Each Empl As PanelTactil.ObjetoPanel In ListaObjetos
-                Dim Sln As AppGlobals.MeasurementRecord = Empl.Valor
+                Dim Sln As AppGlobals.PersonRecord = Empl.Valor
                 ' Items without a record are left out of filtered results.
                 If Sln Is Nothing Then Continue For
                 If Sln.Name.ToString.ToLower.Contains(txtnomEmp.Text.ToLower) Then

@@ -12,7 +12,7 @@ Public Class frmGastos
         Me.lanzarPrincipal(tamaño, posicion)
         ' Runs after lanzarPrincipal so the controls it is given already exist.
         configuracionRegional()
-        Dim e As AppGlobals.MeasurementRecord = empleado
+        Dim e As AppGlobals.PersonRecord = empleado
         _idEmpleado = e.Code
         ' Only the first letter of Unit is shown; an empty Unit shows none.
         lblNomEmpleado.Text = e.Name & " " & e.Unit.Substring(0, Math.Min(1, e.Unit.Length)) & ","

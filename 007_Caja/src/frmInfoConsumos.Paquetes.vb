@@ -149,7 +149,7 @@ Partial Public Class frmInfoConsumos
                 Dim arrListImagenes As List(Of Object) = SelectEmployees(True)
                 If arrListImagenes.Count > 0 Then
                     Dim nombProducto As String = ""
-                    For Each imagenProducto As AppGlobals.MeasurementRecord In arrListImagenes
+                    For Each imagenProducto As AppGlobals.PersonRecord In arrListImagenes
                         ' Each entry adds Name, a space, the first three characters of Unit and
                         ' "-". For example, "Agua" with unit "Litro" gives "Agua Lit-".
                         nombProducto = nombProducto & imagenProducto.Name & " " & Mid(imagenProducto.Unit, 1, 3) & "-"

@@ -10,8 +10,8 @@ Partial Public Class frmInfoConsumos
             Dim entero As Integer = App.EmbeddedData.ReadInt32(26172)
             If App.AppGlobals.LicenseLimit = App.EmbeddedData.ReadInt32(26176) Then
                 ' CType throws InvalidCastException if the element at this index is not a
-                ' MeasurementRecord.
-                Dim item As App.AppGlobals.MeasurementRecord = CType(itemElegido(App.EmbeddedData.ReadInt32(26180)), App.AppGlobals.MeasurementRecord)
+                ' PersonRecord.
+                Dim item As App.AppGlobals.PersonRecord = CType(itemElegido(App.EmbeddedData.ReadInt32(26180)), App.AppGlobals.PersonRecord)
                 ' The new sale must be opened before VentaItem runs, so the chosen items go into
                 ' it rather than the sale in progress.
                 App.AppGlobals.CurrentSale.AbrirNuevaVenta(App.AppGlobals.Database, _clientId, item.Name & App.StringTable.GetString(5511) & item.Unit, item.Code)

@@ -258,12 +258,12 @@ Public Class frmLupa
                 codigo = 1
                 ' Each employee adds "'unit','name'," to the text, and the trailing comma is cut
                 ' at the end. The code stays 1 unless exactly one employee was chosen.
-                For Each Item As AppGlobals.MeasurementRecord In listaOperario
+                For Each Item As AppGlobals.PersonRecord In listaOperario
                     nombre = String.Concat(nombre, "'", Item.Unit, "','", Item.Name, "',")
                 Next
                 nombre = Mid(nombre, 1, nombre.Length - 1)
                 If listaOperario.Count = 1 Then
-                    codigo = CType(listaOperario(0), AppGlobals.MeasurementRecord).Code
+                    codigo = CType(listaOperario(0), AppGlobals.PersonRecord).Code
                 End If
 
                 txtnomempleado_item.Tag = codigo

@@ -75,7 +75,7 @@ Public Class frmObservacionesCaja
     Private Sub objeto_ClickBoton(sender As Object, objetoPanel As PanelTactil.ObjetoPanel)
         Dim objeto = New PanelTactil.ObjetoPanel
         objeto = objetoPanel
-        Dim empleado As MeasurementRecord = objeto.Valor
+        Dim empleado As PersonRecord = objeto.Valor
         lblNomEmpleado.Text = empleado.Name & " " & empleado.Unit.Substring(0, Math.Min(6, empleado.Unit.Length)) & "..."
         lblNomEmpleado.Tag = empleado.Code
         txtNuevaObs.Focus()

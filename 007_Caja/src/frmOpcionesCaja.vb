@@ -2,7 +2,7 @@
 Partial Public Class frmOpcionesCaja
     Inherits System.Windows.Forms.Form
 
-    Private _currentEmployee As App.AppGlobals.MeasurementRecord
+    Private _currentEmployee As App.AppGlobals.PersonRecord
     Private _colorer As Utilidades.Colorear
     Private _components As System.ComponentModel.IContainer
 

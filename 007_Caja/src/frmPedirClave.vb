@@ -141,7 +141,7 @@ Public Class frmPedirClave
         Dim obj As New PanelTactil.ObjetoPanel
         obj = objeto
 
-        Dim Emp As AppGlobals.MeasurementRecord = obj.Valor
+        Dim Emp As AppGlobals.PersonRecord = obj.Valor
         lblEmpSeleccionado.Text = Emp.Name & " - " & Strings.Left(Emp.Unit, 5) & "..."
         lblEmpSeleccionado.Tag = Emp
         txtClaveEmpleado.Tag = Emp.Note

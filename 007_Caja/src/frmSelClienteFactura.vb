@@ -8,7 +8,7 @@ Public Class frmSelClienteFactura
     ''' class or namespace changes which colours are loaded.
     ''' </summary>
     Dim c_Colores As New Utilidades.Colorear(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType().ToString)
-    Private c_Empleado As AppGlobals.MeasurementRecord
+    Private c_Empleado As AppGlobals.PersonRecord
     Friend _selectedClient As AppGlobals.ReportData
     Public resultado As Long
     ' Separador de los campos del resultado del buscador de clientes (005).

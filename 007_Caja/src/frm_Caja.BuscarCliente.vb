@@ -59,7 +59,7 @@ Partial Public Class frm_Caja
                     ' For example, a 1000x700 panel with the separator edges at 300 and 100 gives
                     ' a 700x600 dialog.
                     Dim mSize As Size = New Size(ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width), ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height))
-                    Dim mEmpleado As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
+                    Dim mEmpleado As AppGlobals.PersonRecord = lbl_Empleado.Tag
                     Dim f As frmAvisoClienteIncompleto
                     Dim mResultado As DialogResult
                     f = New frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, mLocationForm, mSize, mCodigoSplit)
@@ -102,7 +102,7 @@ Partial Public Class frm_Caja
                     Dim w As Integer = (Me.Width - Me.ClientSize.Width) / 2
                     Dim mLocationForm As Point = New Point(w + ChildPanel.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, w + ChildPanel.Top + fr_SeparacionH1.Top + fr_SeparacionH1.Height + 30)
                     Dim mSize As Size = New Size(ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width), ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height))
-                    Dim mEmpleado As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
+                    Dim mEmpleado As AppGlobals.PersonRecord = lbl_Empleado.Tag
                     Dim f As frmAvisoClienteIncompleto
                     Dim mResultado As DialogResult
                     f = New frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, mLocationForm, mSize, mCodigoSplit)

@@ -178,7 +178,7 @@ Partial Public Class frm_Caja
                             ' the separator at Left 300, Width 10 gives width 690.
                             PosicionPantalla = New Point(ChildPanel.Left + fr_SeparacionV.Left + fr_SeparacionV.Width + gridInfoTactil.Left, ChildPanel.Top + fr_SeparacionH1.Top + fr_SeparacionH1.Height + gridInfoTactil.Top)
                             Dim tamaño As New Size(ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width), ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height))
-                            Dim emp As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
+                            Dim emp As AppGlobals.PersonRecord = lbl_Empleado.Tag
                             Dim f As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosicionPantalla, tamaño, CodigoCliente)
 
                             Dim dr As DialogResult = f.ShowDialog
@@ -226,7 +226,7 @@ Partial Public Class frm_Caja
                             Dim PosicionPantalla As Point
                             PosicionPantalla = New Point(ChildPanel.Left + fr_SeparacionV.Left + fr_SeparacionV.Width + gridInfoTactil.Left, ChildPanel.Top + fr_SeparacionH1.Top + fr_SeparacionH1.Height + gridInfoTactil.Top)
                             Dim tamaño As New Size(ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width), ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height))
-                            Dim emp As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
+                            Dim emp As AppGlobals.PersonRecord = lbl_Empleado.Tag
                             Dim f As New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosicionPantalla, tamaño, CodigoCliente)
 
                             Dim dr As DialogResult = f.ShowDialog
@@ -287,9 +287,9 @@ Partial Public Class frm_Caja
             Dim GapH As Integer = (Me.Width - Me.ClientSize.Width) / 2
             Dim PosicionPantalla As New Point(GapH + ChildPanel.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, GapH + GapH + ChildPanel.Top + fr_SeparacionH1.Top + fr_SeparacionH1.Height)
             Dim tamaño As New Size(ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width), ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height))
-            ' lbl_Empleado.Tag must hold the current employee's MeasurementRecord; its code and
+            ' lbl_Empleado.Tag must hold the current employee's PersonRecord; its code and
             ' name are passed to the new-customer form.
-            Dim emp As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
+            Dim emp As AppGlobals.PersonRecord = lbl_Empleado.Tag
             Dim f As New Clientes.frmAltaClientesCaja(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.FormResizer, tamaño, AppGlobals.DocumentPrefix, CType(emp.Code, Long), emp.Name & " " & emp.Unit, PosicionPantalla)
             Dim dr As DialogResult = f.ShowDialog
 

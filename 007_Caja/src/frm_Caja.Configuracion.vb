@@ -230,7 +230,7 @@ Partial Public Class frm_Caja
 #Region "Empleado, cliente y artículos"
 
     ''' <summary>El empleado de la caja: su nombre, su ficha en la etiqueta y sus permisos.</summary>
-    Friend Sub CambiarEmpleado(empleado As AppGlobals.MeasurementRecord)
+    Friend Sub CambiarEmpleado(empleado As AppGlobals.PersonRecord)
         If empleado Is Nothing Then Exit Sub
         lbl_Empleado.Text = empleado.Name & " " & empleado.Unit
         lbl_Empleado.Tag = empleado
@@ -241,7 +241,7 @@ Partial Public Class frm_Caja
     End Sub
 
     ''' <summary>El cliente de una venta abierta de nuevo.</summary>
-    Friend Sub RellenarInfoCliente(cliente As AppGlobals.MeasurementRecord)
+    Friend Sub RellenarInfoCliente(cliente As AppGlobals.PersonRecord)
         If cliente Is Nothing Then Exit Sub
         txtnomCliente.Text = cliente.Name & " " & cliente.Unit
         txtnomCliente.Tag = CLng(Val(cliente.Code))

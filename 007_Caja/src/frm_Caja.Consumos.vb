@@ -60,7 +60,7 @@ Partial Public Class frm_Caja
     End Sub
 
     Private Sub OpenCustomerHistory(sender As Object, e As EventArgs) Handles cmdHistXFechas.Click
-        Dim datos As App.AppGlobals.MeasurementRecord = Me.lbl_Empleado.Tag
+        Dim datos As App.AppGlobals.PersonRecord = Me.lbl_Empleado.Tag
         Dim formhist As New Clientes.frmHistorial(App.AppGlobals.Connection, App.AppGlobals.BusinessName, App.AppGlobals.BusinessCode, App.AppGlobals.FormResizer, App.AppGlobals.DocumentPrefix, App.AppGlobals.CurrentUser, App.AppGlobals.InsertFlag, datos.Code, CLng(Me.txtnomCliente.Tag))
         formhist.Show()
         ' Once the history form is open, the button goes back to cmd_Observaciones' height.
@@ -211,17 +211,17 @@ Partial Public Class frm_Caja
             Dim res As MsgBoxResult = MsgBox(Idioma.msg_NoModVtaCerrada, MsgBoxStyle.Exclamation, Idioma.msg_AttencionTitulo)
         Else
             ' Spanish or an empty language code opens the pet sheet, and any other language opens
-            ' FichaTecnica. Both branches expect lbl_Empleado.Tag to hold a MeasurementRecord and
+            ' FichaTecnica. Both branches expect lbl_Empleado.Tag to hold a PersonRecord and
             ' txtnomCliente.Tag to convert to Long.
             If App.AppGlobals.LanguageCode = Idiomas.Espaniol Or App.AppGlobals.LanguageCode = "" Or App.AppGlobals.LanguageCode = "" Then
-                Dim empl As App.AppGlobals.MeasurementRecord = Me.lbl_Empleado.Tag
+                Dim empl As App.AppGlobals.PersonRecord = Me.lbl_Empleado.Tag
                 Dim fichaCli As Mascotas.frm_Principal = Mascotas.frm_Principal.Instance(App.AppGlobals.Connection,
                                                                                      App.AppGlobals.BusinessName, App.AppGlobals.BusinessCode, App.AppGlobals.FormResizer,
                                                                                      App.AppGlobals.DocumentPrefix,
                                                                                      CLng(Me.txtnomCliente.Tag), CLng(empl.Code))
                 fichaCli.Show()
             Else
-                Dim empl As App.AppGlobals.MeasurementRecord = Me.lbl_Empleado.Tag
+                Dim empl As App.AppGlobals.PersonRecord = Me.lbl_Empleado.Tag
                 Dim fichaCli As FichaTecnica.frmPrincipal = FichaTecnica.frmPrincipal.Instance(App.AppGlobals.Connection,
                                                                                      App.AppGlobals.BusinessName, App.AppGlobals.BusinessCode, App.AppGlobals.FormResizer,
                                                                                      App.AppGlobals.DocumentPrefix,

@@ -23,8 +23,8 @@ Partial Public Class frm_Caja
                 txtObservaciones.Focus()
             Else
                 cmdNuevaObservacion.Text = _FRPrincipal.BotonNuevoInfo.txtNC & txtnomCliente.Text
-                Dim Empleado As AppGlobals.MeasurementRecord = lbl_Empleado.Tag
-                ' lbl_Empleado.Tag must hold a MeasurementRecord here. The note is stored with
+                Dim Empleado As AppGlobals.PersonRecord = lbl_Empleado.Tag
+                ' lbl_Empleado.Tag must hold a PersonRecord here. The note is stored with
                 ' that employee, the customer in txtnomCliente.Tag and the current time.
                 AppGlobals.SaveRecordsToDb(AppGlobals.Database, Empleado.Code, txtObservaciones.Text, txtnomCliente.Tag, Date.Now)
                 ' The grid is reloaded straight after saving so the new note appears.
@@ -78,7 +78,7 @@ Partial Public Class frm_Caja
             Dim R2 As DialogResult = Val2.ShowDialog
             If R2 = Windows.Forms.DialogResult.OK Then
                 If pQueEmpleadoDebeUsarse Then
-                    Dim Empleado As AppGlobals.MeasurementRecord = Val2.Valor
+                    Dim Empleado As AppGlobals.PersonRecord = Val2.Valor
                     CambiarEmpleado(Empleado)
                     ChildPanel.Visible = False
                 End If
@@ -92,7 +92,7 @@ Partial Public Class frm_Caja
             If R = Windows.Forms.DialogResult.OK Then
                 If pQueEmpleadoDebeUsarse Then
                     ' The first element of Valor is the employee record.
-                    Dim Empleado As AppGlobals.MeasurementRecord = Val.Valor(0)
+                    Dim Empleado As AppGlobals.PersonRecord = Val.Valor(0)
                     CambiarEmpleado(Empleado)
                     ChildPanel.Visible = False
                 End If
@@ -219,7 +219,7 @@ Partial Public Class frm_Caja
             ChildPanel.Visible = True
             Dim R2 As DialogResult = Val2.ShowDialog
             If R2 = Windows.Forms.DialogResult.OK Then
-                Dim Empleado As AppGlobals.MeasurementRecord = Val2.Valor
+                Dim Empleado As AppGlobals.PersonRecord = Val2.Valor
                 CambiarEmpleado(Empleado)
                 ChildPanel.Visible = False
             Else
@@ -232,7 +232,7 @@ Partial Public Class frm_Caja
             ChildPanel.Visible = True
             Dim R As DialogResult = Val.ShowDialog
             If R = Windows.Forms.DialogResult.OK Then
-                Dim Empleado As AppGlobals.MeasurementRecord = Val.Valor(0)
+                Dim Empleado As AppGlobals.PersonRecord = Val.Valor(0)
                 CambiarEmpleado(Empleado)
                 ChildPanel.Visible = False
             Else

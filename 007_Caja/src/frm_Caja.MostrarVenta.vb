@@ -147,7 +147,7 @@ Partial Public Class frm_Caja
             AppGlobals.TrialDays = EmbeddedData.ReadInt32(42516)
 
             Dim Establecimiento As String = CStr(EmbeddedData.ReadInt32(42520))
-            Dim cliente As AppGlobals.MeasurementRecord = Nothing
+            Dim cliente As AppGlobals.PersonRecord = Nothing
             Dim FormaPago As String = CStr(EmbeddedData.ReadInt32(42524))
             Dim ImportePagado As Double = EmbeddedData.ReadDouble(42528)
             Dim fechaVenta As Date = Date.Now

@@ -11,7 +11,7 @@ Partial Public Class frm_Caja
 #Region " Subs y Funciones LOCALES "
 
     Private Sub RefreshPaymentDisplay()
-        Dim cliente As AppGlobals.MeasurementRecord = Nothing
+        Dim cliente As AppGlobals.PersonRecord = Nothing
         Dim idcliente As String = 0
         Dim a_CBoxcuotas As Double = 0
         Dim fecha As Date = Date.Now

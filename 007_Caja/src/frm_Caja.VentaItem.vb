@@ -75,9 +75,9 @@ Partial Public Class frm_Caja
 
                         If AppGlobals.LicenseLimit = 1 Then
 
-                            ' lbl_Empleado.Tag must hold a MeasurementRecord, or the cast fails
+                            ' lbl_Empleado.Tag must hold a PersonRecord, or the cast fails
                             ' before the sale opens.
-                            Dim DatosClienteEmpleado As AppGlobals.MeasurementRecord = CType(lbl_Empleado.Tag, AppGlobals.MeasurementRecord)
+                            Dim DatosClienteEmpleado As AppGlobals.PersonRecord = CType(lbl_Empleado.Tag, AppGlobals.PersonRecord)
 
                             AppGlobals.CurrentSale.AbrirNuevaVenta(AppGlobals.Database, CLng(txtnomCliente.Tag), lbl_Empleado.Text, DatosClienteEmpleado.Code)
 
@@ -167,7 +167,7 @@ Partial Public Class frm_Caja
         mitamaño.Width = ChildPanel.Width - (fr_SeparacionV.Left + fr_SeparacionV.Width)
         mitamaño.Height = ChildPanel.Height - (fr_SeparacionH1.Top + fr_SeparacionH1.Height)
 
-        Dim datos As AppGlobals.MeasurementRecord = CType(lbl_Empleado.Tag, AppGlobals.MeasurementRecord)
+        Dim datos As AppGlobals.PersonRecord = CType(lbl_Empleado.Tag, AppGlobals.PersonRecord)
         Dim frmCliente As New Clientes.frmAltaClientesCaja(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.FormResizer, mitamaño, AppGlobals.DocumentPrefix, datos.Code, datos.Name & " de " & datos.Unit, mipos)
 
         Dim Resultado As DialogResult = frmCliente.ShowDialog

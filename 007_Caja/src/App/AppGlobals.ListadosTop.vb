@@ -136,7 +136,7 @@ Partial Module AppGlobals
 
             End If
 
-            Dim producto As New MeasurementRecord(dr("id").ToString, dr("producto").ToString, dr("precio").ToString, codigo, dr("stock").ToString, dr("unidad").ToString, dr("categoria").ToString, _
+            Dim producto As New PersonRecord(dr("id").ToString, dr("producto").ToString, dr("precio").ToString, codigo, dr("stock").ToString, dr("unidad").ToString, dr("categoria").ToString, _
                                                   CurrentSale.obtenerComisionCompartidaXCodEmpleado(BD, CLng(dr("id"))))
             ' The label is name, price and "c/IVA" on separate lines, with the last 8 characters
             ' of the price string dropped. A 12-character price keeps its first 4, and a price

@@ -3,11 +3,11 @@ Namespace Global.App
     Partial Module AppGlobals
 
         ''' <summary>
-        ''' MeasurementRecord has no setters, so each value is fixed once the constructor returns. A
+        ''' PersonRecord has no setters, so each value is fixed once the constructor returns. A
         ''' changed reading needs a new instance. String arguments are not checked, so any of them
         ''' may be Nothing.
         ''' </summary>
-        Public Class MeasurementRecord
+        Public Class PersonRecord
             Public Sub New(ByVal newCode As String,
                            ByVal newName As String,
                            ByVal newUnit As String,
@@ -206,7 +206,7 @@ Namespace Global.App
         End Class
 
         ''' <summary>
-        ''' FlaggedRecord is fixed after construction like MeasurementRecord. Changing the flag
+        ''' FlaggedRecord is fixed after construction like PersonRecord. Changing the flag
         ''' means building a new instance with the same descriptive fields.
         ''' </summary>
         Public Class FlaggedRecord
