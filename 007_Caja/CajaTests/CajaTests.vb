@@ -95,7 +95,7 @@ Public Class CajaTests
         Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumVenta'")))
 
         Dim empleados As New List(Of Object) From {New App.AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)}
-        For Each item In {New App.AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), New App.AppGlobals.BoundsRecord("11", "Tinte", "", "", "", 15, 0, 21, 0, 0, 0)}
+        For Each item In {New App.AppGlobals.ItemRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), New App.AppGlobals.ItemRecord("11", "Tinte", "", "", "", 15, 0, 21, 0, 0, 0)}
             Dim fallo = Record.Exception(Sub() venta.VentaItem(App.AppGlobals.Database, item, empleados, 1, f.grid_Detalles, f.CajaText_Pago, ""))
             Assert.Contains("ObtenerIndiceDetalleFacturaTemp", fallo.StackTrace)
         Next

@@ -106,7 +106,7 @@ Public Class VentaTests
         For Each sorteo In {"Web", "Dados_Semana", "Rasca"}
             Ejecutar("DELETE FROM SorteoSemanal", "INSERT INTO SorteoSemanal VALUES ('" & sorteo & "', 'T7')")
             Dim conSorteo As New Caja.Venta(bd)
-            Record.Exception(Sub() conSorteo.VentaItem(bd, New AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), empleados, 1, f.grid_Detalles, New TextBox, ""))
+            Record.Exception(Sub() conSorteo.VentaItem(bd, New AppGlobals.ItemRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), empleados, 1, f.grid_Detalles, New TextBox, ""))
         Next
         Assert.Equal({"T7", "T7", ""}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("tienda").Value)))
         End Using

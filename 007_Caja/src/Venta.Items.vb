@@ -45,8 +45,8 @@ Partial Public Class Venta
                                 ByVal cabecera As Object, ByVal articulos As List(Of Object),
                                 ByVal porcDescuento As Double, ByVal dgv_detalle_factura As DataGridView, ByVal tbItemsCount As TextBox)
         Dim iva As Double
-        ' CType throws InvalidCastException if cabecera is not an AppGlobals.BoundsRecord.
-        Dim cab As AppGlobals.BoundsRecord = CType(cabecera, AppGlobals.BoundsRecord)
+        ' CType throws InvalidCastException if cabecera is not an AppGlobals.ItemRecord.
+        Dim cab As AppGlobals.ItemRecord = CType(cabecera, AppGlobals.ItemRecord)
 
         'Insertar los ítems de la base de datos
         Dim sql = StringTable.GetString(114943) & cab.Code & StringTable.GetString(115547)
@@ -56,7 +56,7 @@ Partial Public Class Venta
             ' Only this column has a DBNull fallback; the columns passed through CDbl below must
             ' hold values, because CDbl on DBNull throws InvalidCastException.
             iva = IIf(IsDBNull(dr2(StringTable.GetString(4845))), EmbeddedData.ReadInt32(52120), dr2(StringTable.GetString(4845)))
-            Dim nuevo As New AppGlobals.BoundsRecord(dr2(StringTable.GetString(4680)).ToString(), dr2(StringTable.GetString(5498)).ToString(),
+            Dim nuevo As New AppGlobals.ItemRecord(dr2(StringTable.GetString(4680)).ToString(), dr2(StringTable.GetString(5498)).ToString(),
                                        dr2(StringTable.GetString(23121)).ToString(), dr2(StringTable.GetString(23134)).ToString(),
                                        dr2(StringTable.GetString(23145)).ToString(),
                                        CDbl(dr2(StringTable.GetString(1185))), EmbeddedData.ReadDouble(52124), CDbl(dr2(StringTable.GetString(77556))),
@@ -70,7 +70,7 @@ Partial Public Class Venta
 
     End Sub
 
-    Private Function FindGridRowIndex(ByVal cabecera As AppGlobals.BoundsRecord, ByVal coditem As Long, ByVal dgv_detalle_factura As DataGridView, ByVal p_descripcion As String) As Integer
+    Private Function FindGridRowIndex(ByVal cabecera As AppGlobals.ItemRecord, ByVal coditem As Long, ByVal dgv_detalle_factura As DataGridView, ByVal p_descripcion As String) As Integer
         ' This default is returned when no row matches, including when the grid is empty.
         Dim indice As Integer = EmbeddedData.ReadInt32(52164)
         Dim i As Integer = EmbeddedData.ReadInt32(52168)
@@ -130,7 +130,7 @@ Partial Public Class Venta
     ''' With no As clause the return type is Object; it is Nothing when no row matches.
     ''' </summary>
     Public Function ObtenerItemXCodigo(ByVal bd As Utilidades.ConexionBD, codigo As String, tipo_Item As String)
-        Dim item As AppGlobals.BoundsRecord = Nothing
+        Dim item As AppGlobals.ItemRecord = Nothing
         Dim sql As String = ""
         ' NumberStyles.Integer allows surrounding whitespace and a leading sign, so " -12 " parses
         ' to -12; non-numeric text throws FormatException, a value beyond the Long range throws
@@ -162,7 +162,7 @@ Partial Public Class Venta
                 importeIvaNOIncluido = IIf(IsDBNull(dr(StringTable.GetString(4845))), EmbeddedData.ReadInt32(52296), dr(StringTable.GetString(4845)))
             End If
             If tipo_Item = StringTable.GetString(10509) Then
-                item = New AppGlobals.BoundsRecord(dr(StringTable.GetString(4680)).ToString(),
+                item = New AppGlobals.ItemRecord(dr(StringTable.GetString(4680)).ToString(),
                         dr(StringTable.GetString(5498)).ToString(),
                         dr(StringTable.GetString(23121)).ToString(),
                         dr(StringTable.GetString(23134)).ToString(),
@@ -173,7 +173,7 @@ Partial Public Class Venta
                         CDbl(IIf(IsDBNull(dr(StringTable.GetString(2338))), EmbeddedData.ReadInt32(52308), dr(StringTable.GetString(2338)))),
                         importeIvaIncluido, importeIvaNOIncluido)
             Else
-                item = New AppGlobals.BoundsRecord(dr(StringTable.GetString(4680)).ToString(),
+                item = New AppGlobals.ItemRecord(dr(StringTable.GetString(4680)).ToString(),
                         dr(StringTable.GetString(5498)).ToString(),
                         dr(StringTable.GetString(23121)).ToString(),
                         dr(StringTable.GetString(23134)).ToString(),
@@ -195,8 +195,8 @@ Partial Public Class Venta
     ''' item is built in memory and not written here.
     ''' </summary>
     Public Function CrearItemDinDeposito(importe As Double)
-        Dim item As AppGlobals.BoundsRecord = Nothing
-        item = New AppGlobals.BoundsRecord(StringTable.GetString(10115), StringTable.GetString(23991), "", "", "", importe,
+        Dim item As AppGlobals.ItemRecord = Nothing
+        item = New AppGlobals.ItemRecord(StringTable.GetString(10115), StringTable.GetString(23991), "", "", "", importe,
                 EmbeddedData.ReadDouble(52320), EmbeddedData.ReadDouble(52328), EmbeddedData.ReadDouble(52336),
                 EmbeddedData.ReadDouble(52344), EmbeddedData.ReadDouble(52352))
         Return item
@@ -206,8 +206,8 @@ Partial Public Class Venta
     ''' Built like the deposit item, with its own fixed identifiers and values.
     ''' </summary>
     Public Function CrearItemTarjetaRegalo(importe As Double)
-        Dim item As AppGlobals.BoundsRecord = Nothing
-        item = New AppGlobals.BoundsRecord(StringTable.GetString(114146), StringTable.GetString(116721), "", "", "", importe,
+        Dim item As AppGlobals.ItemRecord = Nothing
+        item = New AppGlobals.ItemRecord(StringTable.GetString(114146), StringTable.GetString(116721), "", "", "", importe,
                 EmbeddedData.ReadDouble(52360), EmbeddedData.ReadDouble(52368), EmbeddedData.ReadDouble(52376),
                 EmbeddedData.ReadDouble(52384), EmbeddedData.ReadDouble(52392))
         Return item

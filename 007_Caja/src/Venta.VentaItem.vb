@@ -4,7 +4,7 @@ Partial Public Class Venta
 
     Sub VentaItem(bd As Utilidades.ConexionBD, item As Object, ListaEmpleadosVenta As List(Of Object), unidades As Double, grid_detalles As DataGridView, cajaTotal As TextBox, tipo_itemVenta As String, Optional codPack As Long = 0, Optional numFacturaConsumoPack As Long = 0, Optional dia As Integer = 0, Optional EsRegalo As Boolean = False)
         Dim ErrorDetectado As Boolean = False
-        Dim itemVenta As AppGlobals.BoundsRecord = item
+        Dim itemVenta As AppGlobals.ItemRecord = item
 
         ' Only items other than these two codes go through the tax checks. Any failed check
         ' returns before the grid or the database is touched.
@@ -43,7 +43,7 @@ Partial Public Class Venta
             Dim codEmpleado As Long = 0
             Dim ValorDescuentoEstadoMarcador As Double = 0
 
-            Dim dato As AppGlobals.BoundsRecord = item
+            Dim dato As AppGlobals.ItemRecord = item
 
             ' The same LowerLimit seeds both the price and dato_idImpuesto. Only dato_codigoItem
             ' is changed by the price rules below.
@@ -102,7 +102,7 @@ Partial Public Class Venta
             Dim fila_numGrid As Integer = ID_SinDescuento2
 
             If AppGlobals.AllowDiscount OrElse AppGlobals.ShowCustomerDetails Then
-                fila_numGrid = FindGridRowIndex(CType(item, AppGlobals.BoundsRecord), codEmpleado, grid_detalles, tipo_itemVenta)
+                fila_numGrid = FindGridRowIndex(CType(item, AppGlobals.ItemRecord), codEmpleado, grid_detalles, tipo_itemVenta)
             End If
 
             ' A gift always uses the fixed row index ID_DescuentoEstadoMarcador, whatever the
@@ -253,7 +253,7 @@ Partial Public Class Venta
             ' overwrites codPVPCalcularPVP with ID_TipoPrecio_Fijo_Regalo, which ends the
             ' recursion as long as that value differs from ID_TipoPrecio_Superfamilia.
             If codPVPCalcularPVP = ID_TipoPrecio_Superfamilia Then
-                Dim itemSuperFamilia As AppGlobals.BoundsRecord = ObtenerItemXCodigo(bd, CStr(codigoSupFam), AppGlobals.ReceiptFooter)
+                Dim itemSuperFamilia As AppGlobals.ItemRecord = ObtenerItemXCodigo(bd, CStr(codigoSupFam), AppGlobals.ReceiptFooter)
                 itemSuperFamilia.Name = TIPO_ITEM_OTROS_PRODUCTOS_PACK & itemSuperFamilia.Name
 
                 VentaItem(bd, itemSuperFamilia, ListaEmpleadosVenta, ID_Venta_Principal, grid_detalles, cajaTotal, tipo_itemVenta, ID_SinPack, ID_SinFacturaConsumo, ID_Sin_Dia_Pack, True)

@@ -113,7 +113,7 @@ Partial Public Class frmCobrar_Estetica
         Return VentaTieneItem(AppGlobals.CurrentSale.CrearItemDinDeposito(0))
     End Function
 
-    Private Function VentaTieneItem(item As AppGlobals.BoundsRecord) As Boolean
+    Private Function VentaTieneItem(item As AppGlobals.ItemRecord) As Boolean
         Dim tiene As Boolean = False
         If item.Code.Length = 0 Then Return tiene
         Dim dtr As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("SELECT Clave_Servicio FROM vCajaVentas WHERE Num_Venta = " & AppGlobals.LicenseLimit & " AND Estatus<>'ELIMINADO'")

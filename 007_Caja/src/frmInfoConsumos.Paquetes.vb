@@ -198,7 +198,7 @@ Partial Public Class frmInfoConsumos
             ' A row goes into the sale only when it is both a pM row and toggled to "marcado".
             If r.Cells("productos").Value = "marcado" And r.Cells("pM").Value = True Then
                 ' The idPaq cell is used as the item code for the "Paquetes" lookup.
-                Dim paquete As AppGlobals.BoundsRecord = AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, CStr(r.Cells("idPaq").Value), "Paquetes")
+                Dim paquete As AppGlobals.ItemRecord = AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, CStr(r.Cells("idPaq").Value), "Paquetes")
                 AddSaleItems(paquete, r.Cells("listaProductos").Value, r.Cells("idBono").Value, r.Cells("idPaq").Value, r.Cells("sinStock").Value)
                 cerrar = True
             End If

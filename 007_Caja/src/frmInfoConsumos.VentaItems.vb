@@ -1,7 +1,7 @@
 Partial Public Class frmInfoConsumos
     Inherits Form
 
-    Private Sub AddSaleItems(cliente As App.AppGlobals.BoundsRecord, itemElegido As List(Of Object), idvendedor As Long,
+    Private Sub AddSaleItems(cliente As App.AppGlobals.ItemRecord, itemElegido As List(Of Object), idvendedor As Long,
                              cantidadCuotas As Long, tieneplan As Integer)
 
         ' When the count does not exceed this value, no sale is opened and nothing is added.

@@ -3,7 +3,7 @@ Imports App
 Partial Public Class frm_Caja
     Inherits System.Windows.Forms.Form
 
-    Private Sub FillInfoGrid(ByVal record As AppGlobals.BoundsRecord)
+    Private Sub FillInfoGrid(ByVal record As AppGlobals.ItemRecord)
         gridInfoTactil.Rows.Clear()
         Dim indice As Integer = gridInfoTactil.Rows.Add
         gridInfoTactil.Rows(0).Cells("").Value = record.Source

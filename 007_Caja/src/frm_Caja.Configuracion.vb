@@ -275,7 +275,7 @@ Partial Public Class frm_Caja
         Dim tabla As DataTable = TryCast(_bindingSource.DataSource, DataTable)
         If tabla IsNot Nothing Then
             For Each fila As DataRow In tabla.Rows
-                Dim item As New AppGlobals.BoundsRecord(fila("Codigo").ToString, fila("Descripcion").ToString, "", "", "", 1, 0,
+                Dim item As New AppGlobals.ItemRecord(fila("Codigo").ToString, fila("Descripcion").ToString, "", "", "", 1, 0,
                                                          Val(fila("vp_precio_original").ToString), 0, 0, Val(fila("Costo").ToString))
                 objpanel_Item = AppGlobals.CreateTouchButton(item, item.Name, "", AppGlobals.BackgroundColor, AppGlobals.SuccessColor, color, AppGlobals.SuccessColor)
                 AddHandler objpanel_Item.ClickBoton, AddressOf VenderItemTactil

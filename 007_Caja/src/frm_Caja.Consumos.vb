@@ -18,7 +18,7 @@ Partial Public Class frm_Caja
         Dim compl_dinDep As DialogResult = datos.ShowDialog()
         If compl_dinDep = Windows.Forms.DialogResult.OK Then
             Dim codCliente_dinDep As Long = txtnomCliente.Tag
-            Dim item As App.AppGlobals.BoundsRecord = App.AppGlobals.DebtService.CrearItemDinDeposito(datos.Valor)
+            Dim item As App.AppGlobals.ItemRecord = App.AppGlobals.DebtService.CrearItemDinDeposito(datos.Valor)
             ' The receipt footer is switched only while the deposit line is added. Afterwards it
             ' is set to Ventas_Propias, not back to whatever it held before.
             App.AppGlobals.ReceiptFooter = Constantes.Gastos_fijos
@@ -97,7 +97,7 @@ Partial Public Class frm_Caja
             ' The current footer is saved and put back after the sale, whether or not an item was
             ' found. If TipoBono is neither Consumo nor Ingreso, no item is sold.
             Dim perdida As String = App.AppGlobals.ReceiptFooter
-            Dim item As App.AppGlobals.BoundsRecord = Nothing
+            Dim item As App.AppGlobals.ItemRecord = Nothing
             If IC.TipoBono = Consumo Then
                 App.AppGlobals.ReceiptFooter = Consumos_propios
                 item = App.AppGlobals.DebtService.ObtenerItemXCodigo(App.AppGlobals.Database, IC.Valor, Todo)

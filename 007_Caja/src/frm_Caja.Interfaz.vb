@@ -148,7 +148,7 @@ Partial Public Class frm_Caja
 
         Dim Tabla As Data.DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
         Dim colorUsar As Color
-        Dim objSecc As AppGlobals.BoundsRecord
+        Dim objSecc As AppGlobals.ItemRecord
 
         While Tabla.Read
 
@@ -165,7 +165,7 @@ Partial Public Class frm_Caja
                 colorUsar = _colorizer.ObtenercolorFondoBoton
             End If
 
-            objSecc = New AppGlobals.BoundsRecord(Tabla.Item(0).ToString, Tabla.Item(1).ToString, Tabla.Item(2).ToString,
+            objSecc = New AppGlobals.ItemRecord(Tabla.Item(0).ToString, Tabla.Item(1).ToString, Tabla.Item(2).ToString,
                 Tabla.Item(3).ToString, Tabla.Item(4).ToString, 0, 0, 0, 0, 0, 0)
 
             objpanel_Secc = AppGlobals.CreateTouchButton(objSecc, objSecc.Name, "", AppGlobals.BackgroundColor, AppGlobals.SuccessColor,
@@ -187,7 +187,7 @@ Partial Public Class frm_Caja
         ' fewer, the label and _categoryRow keep their earlier values.
         If lisObjPanel.Count > 4 Then ''PARA CARGAR LA SECCION DE LA IZQUIERDA UNA VEZ QUE SE CARGO 
             Dim Dats As ObjetoPanel = CType(lisObjPanel(2), ObjetoPanel)
-            Dim objprods_ As AppGlobals.BoundsRecord = CType(Dats.Valor, AppGlobals.BoundsRecord)
+            Dim objprods_ As AppGlobals.ItemRecord = CType(Dats.Valor, AppGlobals.ItemRecord)
             _categoryRow = objprods_
             Me.lblInfoSeccion.Text = objprods_.Name
             Me.lblInfoSeccion.Tag = objprods_.Code
@@ -207,7 +207,7 @@ Partial Public Class frm_Caja
         Else ''Desde aqui arma 
 
             Dim pbjseccion_str As String
-            Dim objprods_ As AppGlobals.BoundsRecord = CType(objBoton.Valor, AppGlobals.BoundsRecord)
+            Dim objprods_ As AppGlobals.ItemRecord = CType(objBoton.Valor, AppGlobals.ItemRecord)
             ' _categoryRow must be set before CrearHijo, which builds the child view from this
             ' section.
             _categoryRow = objprods_ ''UTILIZO ESTE OBJTEO CUANDO VA AL HIJO EN SECCIONES

@@ -34,7 +34,7 @@ Partial Public Class frm_Caja
         If AppGlobals.EnableBarcode Then
             Emp.Add(lbl_Empleado.Tag)
         Else
-            Dim registro As AppGlobals.BoundsRecord = CType(itemVenta, AppGlobals.BoundsRecord)
+            Dim registro As AppGlobals.ItemRecord = CType(itemVenta, AppGlobals.ItemRecord)
             Dim porConfirmar As Boolean = (gc_ConfirmarTodasVentas = GC_Si)
             ' A private customer under this footer inverts the global confirm setting, so
             ' confirmation is required exactly when it otherwise would not be.
@@ -109,7 +109,7 @@ Partial Public Class frm_Caja
 
     Private Sub GridItemsCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridItems.CellClick
         If e.RowIndex >= 0 Then
-            Dim Item As AppGlobals.BoundsRecord
+            Dim Item As AppGlobals.ItemRecord
             If AppGlobals.ReceiptFooter = LC_Presupuesto Then
                 With gridItems.Rows(e.RowIndex)
                     ' IIf evaluates both branches, which is harmless because reading Value does
@@ -125,7 +125,7 @@ Partial Public Class frm_Caja
                     Dim descuentoPorc As Double = IIf(IsDBNull(.Cells(clmvp_descuentoPorc.Index).Value), 0, .Cells(clmvp_descuentoPorc.Index).Value)
                     Dim aumentoFijo As Double = IIf(IsDBNull(.Cells(clmvp_aumentoFijo.Index).Value), 0, .Cells(clmvp_aumentoFijo.Index).Value)
                     Dim costo As Double = IIf(IsDBNull(.Cells(clmCosto.Index).Value), 0, .Cells(clmCosto.Index).Value)
-                    Item = New AppGlobals.BoundsRecord(codigo, descripcion, lote, loteableID, ventavp, cantidad, descuentoPorc, precioOriginal, descuentoFijo, aumentoFijo, costo)
+                    Item = New AppGlobals.ItemRecord(codigo, descripcion, lote, loteableID, ventavp, cantidad, descuentoPorc, precioOriginal, descuentoFijo, aumentoFijo, costo)
                 End With
             Else
                 With gridItems.Rows(e.RowIndex)
@@ -141,7 +141,7 @@ Partial Public Class frm_Caja
                     Dim descuentoPorc As Double = 0
                     Dim aumentoFijo As Double = IIf(IsDBNull(.Cells(clmvp_aumentoFijo.Index).Value), 0, .Cells(clmvp_aumentoFijo.Index).Value)
                     Dim costo As Double = IIf(IsDBNull(.Cells(clmCosto.Index).Value), 0, .Cells(clmCosto.Index).Value)
-                    Item = New AppGlobals.BoundsRecord(codigo, descripcion, lote, loteableID, ventavp, cantidad, descuentoPorc, precioOriginal, descuentoFijo, aumentoFijo, costo)
+                    Item = New AppGlobals.ItemRecord(codigo, descripcion, lote, loteableID, ventavp, cantidad, descuentoPorc, precioOriginal, descuentoFijo, aumentoFijo, costo)
                 End With
             End If
 

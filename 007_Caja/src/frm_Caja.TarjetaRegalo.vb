@@ -94,7 +94,7 @@ Partial Public Class frm_Caja
         LocucionVoz1.Visible = True
         Dim respDlg As DialogResult = frmImporte.ShowDialog
         If respDlg = DialogResult.OK Then
-            Dim ItemTRegalo As AppGlobals.BoundsRecord = AppGlobals.CurrentSale.CrearItemTarjetaRegalo(frmImporte.Valor)
+            Dim ItemTRegalo As AppGlobals.ItemRecord = AppGlobals.CurrentSale.CrearItemTarjetaRegalo(frmImporte.Valor)
             ' The gift-card item is sold with footer "N" and the footer goes back to "C"
             ' afterwards. The restore only happens if Venta returns normally.
             AppGlobals.ReceiptFooter = "N"

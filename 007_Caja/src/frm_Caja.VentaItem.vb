@@ -6,7 +6,7 @@ Partial Public Class frm_Caja
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Adds one unit of the item in valor (read as a BoundsRecord) to the sale, after the lot,
+    ''' Adds one unit of the item in valor (read as a ItemRecord) to the sale, after the lot,
     ''' seller, limit, voucher and customer checks. Any failed check drops the item, and focus
     ''' always returns to the customer box.
     ''' </summary>
@@ -85,10 +85,10 @@ Partial Public Class frm_Caja
                         AppGlobals.CurrentSale.VentaItem(AppGlobals.Database, valor, ListaModificadores, Cantidad, grid_Detalles, CajaText_Pago, FormaPago)
 
                         If AppGlobals.ConfirmDelete Then
-                            Dim itemVenta As AppGlobals.BoundsRecord = CType(valor, AppGlobals.BoundsRecord)
+                            Dim itemVenta As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
                             AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, itemVenta.Name, FormatNumber(itemVenta.LowerLimit, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True))
                         End If
-                        Dim lin As AppGlobals.BoundsRecord = CType(valor, AppGlobals.BoundsRecord)
+                        Dim lin As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
 
                         txtnombre_item.Text = lin.Name
                         ' Total units of this item across all grid rows, e.g. rows with cant 2 and
@@ -108,7 +108,7 @@ Partial Public Class frm_Caja
     ''' Only rows whose id cell equals the item's Code count. Every counted cant cell must convert
     ''' to Double.
     ''' </summary>
-    Private Function SumMatchingItemTotals(ByVal elitem As AppGlobals.BoundsRecord, ByVal elgrid As DataGridView) As Double
+    Private Function SumMatchingItemTotals(ByVal elitem As AppGlobals.ItemRecord, ByVal elgrid As DataGridView) As Double
 
         SumMatchingItemTotals = 0.0
         Dim Producto_Id As String = ""
@@ -239,7 +239,7 @@ Partial Public Class frm_Caja
         ' PREGUNTAR.
         If (Not (txtnomCliente.Tag = Nothing)) And ((AppGlobals.ReceiptFooter = "EFECTIVO") Or (AppGlobals.ReceiptFooter = "PREGUNTAR")) Then
 
-            Dim itemVenta As AppGlobals.BoundsRecord = CType(valor, AppGlobals.BoundsRecord)
+            Dim itemVenta As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
             Dim Idbono As Long = -1
             Dim CantidadBono As Integer = -1
             Dim CadBono As Integer = -1

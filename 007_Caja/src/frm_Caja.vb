@@ -16,7 +16,7 @@ Partial Public Class frm_Caja
     ''' The Global prefix makes the lookup start at the root namespace. A type or namespace named
     ''' App inside Caja therefore cannot hide this one.
     ''' </summary>
-    Dim _categoryRow As Global.App.AppGlobals.BoundsRecord
+    Dim _categoryRow As Global.App.AppGlobals.ItemRecord
     Dim _utilities As Utilidades1
     ''' <summary>
     ''' Because these are WithEvents, every method declared with Handles on one of them is attached

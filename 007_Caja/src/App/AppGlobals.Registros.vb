@@ -86,7 +86,7 @@ Namespace Global.App
             End Property
         End Class
 
-        Public Class BoundsRecord
+        Public Class ItemRecord
             ''' <summary>
             ''' Arguments run lower limit, upper limit, mean, minimum, maximum, spread. This differs
             ''' from the field order, where Spread comes before Maximum. All six are Double, so a
@@ -129,7 +129,7 @@ Namespace Global.App
 
             Private _name As String
             ''' <summary>
-            ''' Name is the only settable member of BoundsRecord. A rename leaves Code, the limits
+            ''' Name is the only settable member of ItemRecord. A rename leaves Code, the limits
             ''' and the statistics exactly as constructed.
             ''' </summary>
             Public Property Name As String
