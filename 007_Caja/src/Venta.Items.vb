@@ -81,7 +81,7 @@ Partial Public Class Venta
             If (dgv_detalle_factura.Rows(i).Cells(StringTable.GetString(3446)).Value = p_descripcion _
                 And dgv_detalle_factura.Rows(i).Cells(StringTable.GetString(3062)).Value = cabecera.Code _
                 And dgv_detalle_factura.Rows(i).Cells(StringTable.GetString(3413)).Value = coditem _
-                And dgv_detalle_factura.Rows(i).Cells(StringTable.GetString(3108)).Value = cabecera.LowerLimit) Then
+                And dgv_detalle_factura.Rows(i).Cells(StringTable.GetString(3108)).Value = cabecera.Price) Then
                 encontrado = EmbeddedData.ReadInt32(52192) <> 0
             Else
                 ' i advances only on a miss, so after a match it still points at the matching row.

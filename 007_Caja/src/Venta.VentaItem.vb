@@ -45,12 +45,12 @@ Partial Public Class Venta
 
             Dim dato As AppGlobals.ItemRecord = item
 
-            ' The same LowerLimit seeds both the price and dato_idImpuesto. Only dato_codigoItem
+            ' The item's Price seeds both dato_codigoItem and dato_idImpuesto. Only dato_codigoItem
             ' is changed by the price rules below.
-            Dim dato_codigoItem As Double = dato.LowerLimit
+            Dim dato_codigoItem As Double = dato.Price
             Dim precio_item As Double = dato_codigoItem
 
-            Dim dato_idImpuesto As Double = dato.LowerLimit
+            Dim dato_idImpuesto As Double = dato.Price
 
             'Recorremos todos los empleados de la venta
             For Each empleado_venta As AppGlobals.PersonRecord In ListaEmpleadosVenta
@@ -186,7 +186,7 @@ Partial Public Class Venta
             SaveSaleRow(bd, grid_detalles.Rows(fila_numGrid), esReferenciaFormato)
 
             ' A shared sale is split evenly, for example 30 × 1 among three employees gives 10
-            ' each. Pack TPV types split dato_idImpuesto, the LowerLimit read before any price
+            ' each. Pack TPV types split dato_idImpuesto, the item's Price before any price
             ' rule, because their price was replaced above.
             If codEmpleado = 0 Then
                 Dim cantidad_repartir As Double = ((dato_codigoItem * unidades) / ListaEmpleadosVenta.Count)

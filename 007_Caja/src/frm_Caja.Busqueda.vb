@@ -9,7 +9,7 @@ Partial Public Class frm_Caja
         gridInfoTactil.Rows(0).Cells("").Value = record.Source
         gridInfoTactil.Rows(0).Cells("").Value = record.Name
         gridInfoTactil.Rows(0).Cells("").Value = record.UpperLimit
-        gridInfoTactil.Rows(0).Cells("").Value = record.LowerLimit
+        gridInfoTactil.Rows(0).Cells("").Value = record.Price
         gridInfoTactil.Rows(0).Cells("").Value = record.Mean
     End Sub
 

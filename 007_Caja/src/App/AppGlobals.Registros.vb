@@ -88,7 +88,7 @@ Namespace Global.App
 
         Public Class ItemRecord
             ''' <summary>
-            ''' Arguments run lower limit, upper limit, mean, minimum, maximum, spread. This differs
+            ''' Arguments run price, upper limit, mean, minimum, maximum, spread. This differs
             ''' from the field order, where Spread comes before Maximum. All six are Double, so a
             ''' positional call that follows the field order compiles and silently swaps values.
             ''' Named arguments rule that out.
@@ -98,13 +98,13 @@ Namespace Global.App
                            ByVal newCategory As String,
                            ByVal newRegion As String,
                            ByVal newSource As String,
-                           ByVal newLowerLimit As Double,
+                           ByVal newPrice As Double,
                            ByVal newUpperLimit As Double,
                            ByVal newMean As Double,
                            ByVal newMinimum As Double,
                            ByVal newMaximum As Double,
                            ByVal newSpread As Double)
-                ' Everything is stored as given. Nothing here makes LowerLimit <= UpperLimit or
+                ' Everything is stored as given. Nothing here makes Price <= UpperLimit or
                 ' Minimum <= Mean <= Maximum hold, and NaN or infinity pass through unchanged.
                 ' Code that depends on that ordering has to check it itself.
                 Me._code = newCode
@@ -112,7 +112,7 @@ Namespace Global.App
                 Me._category = newCategory
                 Me._region = newRegion
                 Me._source = newSource
-                Me._lowerLimit = newLowerLimit
+                Me._price = newPrice
                 Me._upperLimit = newUpperLimit
                 Me._mean = newMean
                 Me._minimum = newMinimum
@@ -162,10 +162,10 @@ Namespace Global.App
                 End Get
             End Property
 
-            Private _lowerLimit As Double
-            Public ReadOnly Property LowerLimit As Double
+            Private _price As Double
+            Public ReadOnly Property Price As Double
                 Get
-                    Return Me._lowerLimit
+                    Return Me._price
                 End Get
             End Property
 
