@@ -144,7 +144,7 @@ Partial Public Class frmCobrar_Estetica
         Dim dt As System.Data.DataTableReader = Database.ConsultaBD_DataTableReader("SELECT * FROM CajClientes WHERE ID=" & _ID_Cliente)
         If dt.Read Then
             ' Null debt and accumulated amounts are read as 0.
-            Dim entidad As New ReportData(Connection, Database, dt("ID"), dt("NIF"), dt("NOMBRECOMERCIAL"), dt("RAZONSOCIAL"), dt("Esta_activo"), IIf(IsDBNull(dt("IMPTE_DEUDA")), 0, dt("IMPTE_DEUDA")), IIf(IsDBNull(dt("IMPTE_ACUMULADO")), 0, dt("IMPTE_ACUMULADO")))
+            Dim entidad As New CustomerRecord(Connection, Database, dt("ID"), dt("NIF"), dt("NOMBRECOMERCIAL"), dt("RAZONSOCIAL"), dt("Esta_activo"), IIf(IsDBNull(dt("IMPTE_DEUDA")), 0, dt("IMPTE_DEUDA")), IIf(IsDBNull(dt("IMPTE_ACUMULADO")), 0, dt("IMPTE_ACUMULADO")))
             ' The sale header is assigned to the customer only when LicenseLimit equals
             ' _sinDefinir.
             If LicenseLimit = True Then

@@ -53,7 +53,7 @@ Partial Public Class frmCobrar_Estetica
         ' no customer is loaded, so _customerId stays 0 and _clientFullName stays Nothing.
         If cliente Is App.ObjectHolder.Instance Then
         Else
-            _cachedCustomer = CType(cliente, App.AppGlobals.ReportData)
+            _cachedCustomer = CType(cliente, App.AppGlobals.CustomerRecord)
             _customerId = _cachedCustomer.Id
             _clientFullName = _cachedCustomer.Title & App.StringTable.GetString(5511) & _cachedCustomer.Description
             _directDeposit = ingresoDinDep

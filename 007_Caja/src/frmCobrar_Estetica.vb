@@ -13,7 +13,7 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private _clientFullName As String
     Private _directDeposit As Boolean
-    Private _cachedCustomer As Global.App.AppGlobals.ReportData
+    Private _cachedCustomer As Global.App.AppGlobals.CustomerRecord
     ''' <summary>
     ''' Until it is assigned, this field holds DateTime.MinValue, not the current date.
     ''' </summary>

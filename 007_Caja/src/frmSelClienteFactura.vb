@@ -9,7 +9,7 @@ Public Class frmSelClienteFactura
     ''' </summary>
     Dim c_Colores As New Utilidades.Colorear(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.GetType().ToString)
     Private c_Empleado As AppGlobals.PersonRecord
-    Friend _selectedClient As AppGlobals.ReportData
+    Friend _selectedClient As AppGlobals.CustomerRecord
     Public resultado As Long
     ' Separador de los campos del resultado del buscador de clientes (005).
     Private Const c_Separador As String = "_"
@@ -91,7 +91,7 @@ Public Class frmSelClienteFactura
         ' If no row matches, _selectedClient and resultado keep their previous values.
         If tr.Read Then
             ' A null discount or tariff becomes 0.
-            Dim Cliente_aux As New AppGlobals.ReportData(AppGlobals.Connection, AppGlobals.Database, tr("codigo"), tr("razoon_social"), tr("domicilio"), tr("deuda"), tr("fecha_alta"), IIf(IsDBNull(tr("dto")), 0, tr("dto")), IIf(IsDBNull(tr("codigo_tarifa")), 0, tr("codigo_tarifa")))
+            Dim Cliente_aux As New AppGlobals.CustomerRecord(AppGlobals.Connection, AppGlobals.Database, tr("codigo"), tr("razoon_social"), tr("domicilio"), tr("deuda"), tr("fecha_alta"), IIf(IsDBNull(tr("dto")), 0, tr("dto")), IIf(IsDBNull(tr("codigo_tarifa")), 0, tr("codigo_tarifa")))
             If AppGlobals.LicenseLimit = True Then
                 AppGlobals.CurrentSale.AsignarClienteCabeceraFactura(AppGlobals.Database, AppGlobals.LicenseLimit, Cliente_aux.Id)
             End If

@@ -17,7 +17,7 @@ Partial Public Class frm_Caja
         If drd.Read Then
             ' Null discount columns become 0, so MostrarDescuentoFichaCliente later keeps the
             ' discount panel hidden.
-            Dim infCliente As New AppGlobals.ReportData(AppGlobals.Connection, AppGlobals.Database, codCliente, CStr(drd.Item("pc_nombre")), CStr(drd.Item("pc_apellidos")), CStr(drd.Item("pc_campo_cliente")), drd.Item("pc_tienedeposito"), IIf(IsDBNull(drd.Item("pn_descuento")) = True, 0, drd.Item("pn_descuento")), IIf(IsDBNull(drd.Item("porcdescuentofichcliente")) = True, 0, drd.Item("porcdescuentofichcliente")))
+            Dim infCliente As New AppGlobals.CustomerRecord(AppGlobals.Connection, AppGlobals.Database, codCliente, CStr(drd.Item("pc_nombre")), CStr(drd.Item("pc_apellidos")), CStr(drd.Item("pc_campo_cliente")), drd.Item("pc_tienedeposito"), IIf(IsDBNull(drd.Item("pn_descuento")) = True, 0, drd.Item("pn_descuento")), IIf(IsDBNull(drd.Item("porcdescuentofichcliente")) = True, 0, drd.Item("porcdescuentofichcliente")))
 
             Me.txtnomCliente.Text = drd.Item("pc_nombre") & " " & drd.Item("pc_apellidos")
             ' The customer code kept in Tag is what SaveObservation_Click later passes when saving
@@ -211,9 +211,9 @@ Partial Public Class frm_Caja
     Public Sub DineroDeposito(ByVal cliente As Object)
         ' When UsePrinter is False, frDindep keeps whatever visibility it already had.
         If AppGlobals.UsePrinter = False Then Exit Sub
-        ' The parameter is typed Object, but anything other than a ReportData throws on this cast.
-        If (CType(cliente, AppGlobals.ReportData)).IsEnabled = True Then
-            txtValDinDep.Text = CType(cliente, AppGlobals.ReportData).Amount
+        ' The parameter is typed Object, but anything other than a CustomerRecord throws on this cast.
+        If (CType(cliente, AppGlobals.CustomerRecord)).IsEnabled = True Then
+            txtValDinDep.Text = CType(cliente, AppGlobals.CustomerRecord).Amount
             Me.frDindep.Visible = True
         Else
             Me.frDindep.Visible = False

@@ -34,7 +34,7 @@ Partial Public Class frm_Caja
             ' Columns are read by position, so the SELECT order must stay as is: 0 rec_cod, 1
             ' rec_nom, 3 rec_dig, 4 rec_opcional, 11 rec_bloqueado, 10 las_fecha, 6 rec_cel. A
             ' null las_fecha or rec_cel is passed as 0.
-            Dim cLiente As New AppGlobals.ReportData(AppGlobals.Connection, AppGlobals.Database, CLng(readerClientes(0)), CStr(readerClientes(1)), CStr(readerClientes(3)), CStr(readerClientes(4)), CBool(readerClientes(11)), CDbl(IIf(IsDBNull(readerClientes(10)), CDbl(0), readerClientes(10))), CDbl(IIf(IsDBNull(readerClientes(6)), CDbl(0), readerClientes(6))))
+            Dim cLiente As New AppGlobals.CustomerRecord(AppGlobals.Connection, AppGlobals.Database, CLng(readerClientes(0)), CStr(readerClientes(1)), CStr(readerClientes(3)), CStr(readerClientes(4)), CBool(readerClientes(11)), CDbl(IIf(IsDBNull(readerClientes(10)), CDbl(0), readerClientes(10))), CDbl(IIf(IsDBNull(readerClientes(6)), CDbl(0), readerClientes(6))))
             txtnomCliente.Text = (readerClientes(1) & vbCrLf) & readerClientes(3)
             ' Other handlers read the customer code back from this Tag with CLng; while it is
             ' Nothing, that gives 0.

@@ -182,7 +182,7 @@ Partial Friend Module AppGlobals
     ''' All values are fixed at construction. The report table is loaded once in the constructor,
     ''' through cnn.
     ''' </summary>
-    Public Class ReportData
+    Public Class CustomerRecord
         Private _recordId As Long
         Private _title As String
         Private _description As String

@@ -61,7 +61,7 @@ Namespace Global.App
 
         ''' <summary>
         ''' Los consumos del cliente de una venta abierta de nuevo: la rejilla de consumos la llena LoadCustomer
-        ''' con los del cliente (ReportData.Value), así que no queda nada que rellenar.
+        ''' con los del cliente (CustomerRecord.Value), así que no queda nada que rellenar.
         ''' </summary>
         Public Sub rellenarTConsumosCliente(numVenta As String)
         End Sub
