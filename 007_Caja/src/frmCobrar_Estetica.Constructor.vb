@@ -37,7 +37,7 @@ Partial Public Class frmCobrar_Estetica
     Private _receiptReference As String = ""
     Private _correosDisponibles As Boolean = App.EmbeddedData.ReadInt32(20880) <> 0
     Private _canDeferPayment As Boolean = App.EmbeddedData.ReadInt32(20884) <> 0
-    Private _appliedVouchers As List(Of App.AppGlobals.TimedSample) = New List(Of App.AppGlobals.TimedSample)()
+    Private _appliedVouchers As List(Of App.AppGlobals.VoucherRecord) = New List(Of App.AppGlobals.VoucherRecord)()
     Private _hasLoyaltyCard As Boolean = App.EmbeddedData.ReadInt32(20888) <> 0
     Private _isClosing As Boolean = App.EmbeddedData.ReadInt32(20892) <> 0
 

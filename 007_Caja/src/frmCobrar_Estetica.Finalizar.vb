@@ -52,7 +52,7 @@ Partial Public Class frmCobrar_Estetica
         End If
 
         Dim pagoVales As Double = 0
-        For Each vale As AppGlobals.TimedSample In _appliedVouchers
+        For Each vale As AppGlobals.VoucherRecord In _appliedVouchers
             pagoVales += vale.First
         Next
 
@@ -67,7 +67,7 @@ Partial Public Class frmCobrar_Estetica
             AppGlobals.CurrentSale.VentaConDinDeposito(bd, _invoiceId, _amountPaid)
         End If
 
-        For Each vale As AppGlobals.TimedSample In _appliedVouchers
+        For Each vale As AppGlobals.VoucherRecord In _appliedVouchers
             SavePaymentDetails(vale.Timestamp, vale.First)
             GraboFacturaConsumidaEnValesDescuento(vale.Timestamp, _invoiceId, vale.First, _isReceipt)
         Next

@@ -110,7 +110,7 @@ Partial Public Class frmCobrar_Estetica
         Dim Existe As Boolean = False
 
         ' Entries are matched by comparing Timestamp with the voucher number.
-        For Each dtVale As AppGlobals.TimedSample In _appliedVouchers
+        For Each dtVale As AppGlobals.VoucherRecord In _appliedVouchers
             If dtVale.Timestamp = numero Then
                 Existe = True
                 Exit For
@@ -183,7 +183,7 @@ Partial Public Class frmCobrar_Estetica
 
                         ' One entry is kept per applied voucher, holding the number, the amount
                         ' used, the leftover, the full value and the applied discount.
-                        _appliedVouchers.Add(New AppGlobals.TimedSample(CLng(numvale), importeVale, _cardAmount, _cardLimit, _discountRate))
+                        _appliedVouchers.Add(New AppGlobals.VoucherRecord(CLng(numvale), importeVale, _cardAmount, _cardLimit, _discountRate))
                     End If
 
                 Else

@@ -267,11 +267,11 @@ Namespace Global.App
             End Property
         End Class
 
-        Public Class TimedSample
+        Public Class VoucherRecord
             ''' <summary>
-            ''' Every member is settable, and TimedSample is a class. Any list or variable holding
+            ''' Every member is settable, and VoucherRecord is a class. Any list or variable holding
             ''' the same instance sees a change made through any other reference to it. Copy into a
-            ''' new TimedSample when independent values are needed.
+            ''' new VoucherRecord when independent values are needed.
             ''' </summary>
             Public Sub New(ByVal newTimestamp As Long,
                            ByVal newFirst As Double,
