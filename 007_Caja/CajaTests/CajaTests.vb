@@ -91,7 +91,7 @@ Public Class CajaTests
         Dim f = CajaAbierta()
         Dim venta = App.AppGlobals.CurrentSale
         venta.AbrirNuevaVenta(App.AppGlobals.Database, 5, "Ana Gil", "3")
-        Assert.Equal(1L, CLng(App.AppGlobals.LicenseLimit))
+        Assert.Equal(1L, CLng(App.AppGlobals.CurrentSaleNumber))
         Assert.Equal(2L, CLng(Leer("SELECT Valor FROM ParametrosBD WHERE ValorParBD = 'NumVenta'")))
 
         Dim empleados As New List(Of Object) From {New App.AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)}

@@ -37,7 +37,7 @@ Partial Public Class Venta
             Dim numPack As Long = row.Cells(CINDEX_CODIGO_PACK_CONSUMOBONO).Value
             If numPack = EmbeddedData.ReadInt32(52672) Then
 
-                Dim listaEmpleados As List(Of Long) = GetSharedEmployeeIds(bd, AppGlobals.LicenseLimit, CLng(row.Cells(StringTable.GetString(3062)).Value), CStr(row.Cells(StringTable.GetString(3446)).Value))
+                Dim listaEmpleados As List(Of Long) = GetSharedEmployeeIds(bd, AppGlobals.CurrentSaleNumber, CLng(row.Cells(StringTable.GetString(3062)).Value), CStr(row.Cells(StringTable.GetString(3446)).Value))
                 Dim descuentoTemp As Double = ImporteLineaNuevo / listaEmpleados.Count
 
                 bd.GrabacionBD(StringTable.GetString(117884) & row.Cells(StringTable.GetString(3062)).Value &

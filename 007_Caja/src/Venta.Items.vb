@@ -105,14 +105,14 @@ Partial Public Class Venta
             actualizoIVA = actualizoIVA & StringTable.GetString(7409) & CStr(descuentoAux) & StringTable.GetString(6702)
             actualizoIVA = actualizoIVA & StringTable.GetString(7446) & CStr(cantEquivalenciaMismoEquivCero) & StringTable.GetString(6702)
 
-            bd.Update_BD_Local(StringTable.GetString(7491), actualizoIVA, "", EmbeddedData.ReadInt32(52204) <> 0, StringTable.GetString(7534) & CStr(AppGlobals.LicenseLimit), EmbeddedData.ReadInt32(52208) <> 0, "", "", "", EmbeddedData.ReadInt32(52212))
+            bd.Update_BD_Local(StringTable.GetString(7491), actualizoIVA, "", EmbeddedData.ReadInt32(52204) <> 0, StringTable.GetString(7534) & CStr(AppGlobals.CurrentSaleNumber), EmbeddedData.ReadInt32(52208) <> 0, "", "", "", EmbeddedData.ReadInt32(52212))
         Else
             Dim actualizoIVA As String = ""
             actualizoIVA = StringTable.GetString(7384) & CStr(hayportesaut) & StringTable.GetString(6702)
             actualizoIVA = actualizoIVA & StringTable.GetString(7409) & CStr(descuentoAux) & StringTable.GetString(6702)
             actualizoIVA = actualizoIVA & StringTable.GetString(7446) & CStr(cantEquivalenciaMismoEquivCero) & StringTable.GetString(6702)
 
-            bd.Update_BD_Local(StringTable.GetString(7491), actualizoIVA, "", EmbeddedData.ReadInt32(52216) <> 0, StringTable.GetString(7534) & CStr(AppGlobals.LicenseLimit), EmbeddedData.ReadInt32(52220) <> 0, "", "", "", EmbeddedData.ReadInt32(52224))
+            bd.Update_BD_Local(StringTable.GetString(7491), actualizoIVA, "", EmbeddedData.ReadInt32(52216) <> 0, StringTable.GetString(7534) & CStr(AppGlobals.CurrentSaleNumber), EmbeddedData.ReadInt32(52220) <> 0, "", "", "", EmbeddedData.ReadInt32(52224))
         End If
     End Sub
 

@@ -6,17 +6,17 @@ Imports System.Globalization
 Partial Public Class Venta
 
     ''' <summary>
-    ''' Stores the new sale number in AppGlobals.LicenseLimit, which AplicarDescuento reads later,
+    ''' Stores the new sale number in AppGlobals.CurrentSaleNumber, which AplicarDescuento reads later,
     ''' so a sale must be opened here before a discount is applied. Both INSERT statements go to the
     ''' database in one call.
     ''' </summary>
     Public Sub AbrirNuevaVenta(bd As ConexionBD, codCliente As Long, empleado As String, codEmpleado As String)
         Dim SQL As String = ""
-        AppGlobals.LicenseLimit = ObtenerNumVenta(bd)
+        AppGlobals.CurrentSaleNumber = ObtenerNumVenta(bd)
         Dim fechaventa As Date = Date.Now.ToShortDateString
         Dim horaventa As Date = Date.Now.ToShortTimeString
 
-        SQL = SQL + "INSERT INTO tblVentas(nVenta,FechaVenta,cCliente,empleado,HoraVenta,cempleadoLogeado) VALUES (" & AppGlobals.LicenseLimit & ","
+        SQL = SQL + "INSERT INTO tblVentas(nVenta,FechaVenta,cCliente,empleado,HoraVenta,cempleadoLogeado) VALUES (" & AppGlobals.CurrentSaleNumber & ","
         SQL = SQL + "#" & Date.Now.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,"
         SQL = SQL + " " & codCliente & ","
         ' Doubling single quotes keeps a name with an apostrophe inside the SQL string literal;
@@ -141,6 +141,6 @@ Partial Public Class Venta
                 importeDescont = importe / totalBruto * 100
         End Select
         ' Any other tipo leaves the discount at 0, and the rows are still recalculated.
-        RecalculateRowCommissions(bd, AppGlobals.LicenseLimit, importeDescont, grid, cajaTotal)
+        RecalculateRowCommissions(bd, AppGlobals.CurrentSaleNumber, importeDescont, grid, cajaTotal)
     End Sub
 End Class

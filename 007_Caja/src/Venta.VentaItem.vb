@@ -15,7 +15,7 @@ Partial Public Class Venta
             If AppGlobals.RoundTotals Then
                 conexionB = New FacturacionElectronicaPV.ConexionNet(bd._conexion)
 
-                If itemVenta.Mean = Impuesto.NONE AndAlso Not FacturacionElectronicaPV.FuncionesComunes.ComprobarLetraNifTicketBaiTPV(conexionB, AppGlobals.LicenseLimit) Then
+                If itemVenta.Mean = Impuesto.NONE AndAlso Not FacturacionElectronicaPV.FuncionesComunes.ComprobarLetraNifTicketBaiTPV(conexionB, AppGlobals.CurrentSaleNumber) Then
                     MsgBox("Se ha seleccionado un impuesto de tipo base imponible y el NIF no coincide con uno guardado: Añada la letra del NIF del TPV en los parámetros de la empresa.", MsgBoxStyle.Critical, "Error")
                     Return
                 ElseIf (Not FacturacionElectronicaPV.FuncionesComunes.ComprobarImpuestoTB(itemVenta.Mean)) Then
@@ -151,7 +151,7 @@ Partial Public Class Venta
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.Empleado).Value = nombre_item
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.Cantidad).Value = unidades
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.TotalLinea).Value = dato_codigoItem * unidades
-            grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.TipoImpuesto).Value = AppGlobals.LicenseLimit
+            grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.TipoImpuesto).Value = AppGlobals.CurrentSaleNumber
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.idIVADetalleFactura).Value = 0
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.idDetalleFactura).Value = 0
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.TextoItem).Value = False
@@ -173,7 +173,7 @@ Partial Public Class Venta
             ' the index it already had.
             If IsNothing(grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.indice_Factura_Temp).Value) Then
                 grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.indice_Factura_Temp).Value = ObtenerIndiceDetalleFacturaTemp(bd,
-                            AppGlobals.LicenseLimit)
+                            AppGlobals.CurrentSaleNumber)
             End If
 
             grid_detalles.Rows(fila_numGrid).Cells(Enums_Grid_Tickets.idFacturaConsumoPack).Value = numFacturaConsumoPack
@@ -194,7 +194,7 @@ Partial Public Class Venta
 
                 For Each empleado_venta As AppGlobals.PersonRecord In ListaEmpleadosVenta
                     AñadirEmpleadoVentaCompartidaTemp(bd,
-                            AppGlobals.LicenseLimit,
+                            AppGlobals.CurrentSaleNumber,
                             empleado_venta.Code,
                             dato.Code,
                             tipo_itemVenta,

@@ -4,7 +4,7 @@ Partial Public Class Venta
 
     Private Sub SaveSaleRow(ByVal oBD As Utilidades.ConexionBD, ByVal oRowProducto As DataGridViewRow, ByVal EsNuevo As Boolean)
         Dim Sql As String = ""
-        Sql = StringTable.GetString(6677) & AppGlobals.LicenseLimit & StringTable.GetString(6702)
+        Sql = StringTable.GetString(6677) & AppGlobals.CurrentSaleNumber & StringTable.GetString(6702)
         Sql = Sql & StringTable.GetString(6705) & oRowProducto.Cells(StringTable.GetString(3062)).Value & StringTable.GetString(6702)
         If oRowProducto.Cells(StringTable.GetString(3446)).Value = StringTable.GetString(4693) Then
             Sql = Sql & StringTable.GetString(6720) & Replace(CStr(oRowProducto.Cells(StringTable.GetString(3085)).Value), StringTable.GetString(4698), "", EmbeddedData.ReadInt32(51284), EmbeddedData.ReadInt32(51288), CType(EmbeddedData.ReadInt32(51292), CompareMethod)) & StringTable.GetString(6702)
@@ -37,14 +37,14 @@ Partial Public Class Venta
         If EsNuevo Then
             oBD.Insert_BD_Local(StringTable.GetString(7343), Sql, _operatorCode, _isSynced, "")
             Dim idVentaHistorial As Long = EmbeddedData.ReadInt32(51304)
-            If Me.VentaYaCerrada(oBD, AppGlobals.LicenseLimit, idVentaHistorial, EmbeddedData.ReadInt32(51308) <> 0) Then
+            If Me.VentaYaCerrada(oBD, AppGlobals.CurrentSaleNumber, idVentaHistorial, EmbeddedData.ReadInt32(51308) <> 0) Then
                 oBD.GenerarIncidencia(StringTable.GetString(109369), StringTable.GetString(109400) & idVentaHistorial, "", "", CStr(EmbeddedData.ReadInt32(51312)), CLng(oRowProducto.Cells(StringTable.GetString(3413)).Value),
                     StringTable.GetString(109429) & idVentaHistorial & StringTable.GetString(113406) & Replace(CStr(oRowProducto.Cells(StringTable.GetString(3085)).Value), StringTable.GetString(4698), "", EmbeddedData.ReadInt32(51336), EmbeddedData.ReadInt32(51340), CType(EmbeddedData.ReadInt32(51344), CompareMethod)) & StringTable.GetString(113479) & oRowProducto.Cells(StringTable.GetString(900)).Value)
             End If
         Else
-            oBD.Update_BD_Local(StringTable.GetString(7343), Sql, _operatorCode, _isSynced, StringTable.GetString(29174) & AppGlobals.LicenseLimit & StringTable.GetString(109048) & oRowProducto.Cells(StringTable.GetString(3611)).Value, EmbeddedData.ReadInt32(51352) <> 0, "", "", "", EmbeddedData.ReadInt32(51356))
+            oBD.Update_BD_Local(StringTable.GetString(7343), Sql, _operatorCode, _isSynced, StringTable.GetString(29174) & AppGlobals.CurrentSaleNumber & StringTable.GetString(109048) & oRowProducto.Cells(StringTable.GetString(3611)).Value, EmbeddedData.ReadInt32(51352) <> 0, "", "", "", EmbeddedData.ReadInt32(51356))
             Dim idVentaHistorial As Long = EmbeddedData.ReadInt32(51360)
-            If Me.VentaYaCerrada(oBD, AppGlobals.LicenseLimit, idVentaHistorial, EmbeddedData.ReadInt32(51364) <> 0) Then
+            If Me.VentaYaCerrada(oBD, AppGlobals.CurrentSaleNumber, idVentaHistorial, EmbeddedData.ReadInt32(51364) <> 0) Then
                 oBD.GenerarIncidencia(StringTable.GetString(109369), StringTable.GetString(109400) & idVentaHistorial, "", "", CStr(EmbeddedData.ReadInt32(51368)), CLng(oRowProducto.Cells(StringTable.GetString(3413)).Value),
                     StringTable.GetString(109429) & idVentaHistorial & StringTable.GetString(113534) & Replace(CStr(oRowProducto.Cells(StringTable.GetString(3085)).Value), StringTable.GetString(4698), "", EmbeddedData.ReadInt32(51392), EmbeddedData.ReadInt32(51396), CType(EmbeddedData.ReadInt32(51400), CompareMethod)) & StringTable.GetString(113479) & oRowProducto.Cells(StringTable.GetString(900)).Value)
             End If

@@ -10,7 +10,7 @@ Partial Public Class frmAbonoVenta
     Private Sub InsertDetailRow(ByVal fila As DataGridViewRow, ByVal familia_modificador As Boolean)
 
         Dim Consulta As String = ""
-        Consulta = StringTable.Texto(6677) & AppGlobals.LicenseLimit & StringTable.Texto(6702)
+        Consulta = StringTable.Texto(6677) & AppGlobals.CurrentSaleNumber & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(6705) & fila.Cells(StringTable.Texto(752)).Value & StringTable.Texto(6702)
 
         If fila.Cells(StringTable.Texto(2134)).Value = StringTable.Texto(4693) Then
@@ -61,7 +61,7 @@ Partial Public Class frmAbonoVenta
         Consulta = Consulta & StringTable.Texto(7409) & Recargo_Coste & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(7446) & Precio_Coste & StringTable.Texto(6702)
 
-        AppGlobals.Database.Update_BD_Local(StringTable.Texto(7491), Consulta, "", EmbeddedData.ReadInt32(2344) <> 0, StringTable.Texto(7534) & AppGlobals.LicenseLimit, EmbeddedData.ReadInt32(2348) <> 0, "", "", "", CLng(EmbeddedData.ReadInt32(2352)))
+        AppGlobals.Database.Update_BD_Local(StringTable.Texto(7491), Consulta, "", EmbeddedData.ReadInt32(2344) <> 0, StringTable.Texto(7534) & AppGlobals.CurrentSaleNumber, EmbeddedData.ReadInt32(2348) <> 0, "", "", "", CLng(EmbeddedData.ReadInt32(2352)))
 
     End Sub
 

@@ -97,11 +97,11 @@ Partial Public Class frmCobrar_Estetica
         Dim i As Long = 0
         ' A sale already closed as a boleta or factura fixes the document type and disables the
         ' choice. The boleta check runs first, so it wins if both would match.
-        If AppGlobals.CurrentSale.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.LicenseLimit) Then
+        If AppGlobals.CurrentSale.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.CurrentSaleNumber) Then
             Me.optBoleta.Checked = True
             Me.frBoletaFactura.Enabled = False
             AppGlobals.DefaultPrinter = "B"
-        ElseIf AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, i, False) Then
+        ElseIf AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, i, False) Then
             Me.optFactura.Checked = True
             Me.frBoletaFactura.Enabled = False
             AppGlobals.DefaultPrinter = "F"
@@ -137,7 +137,7 @@ Partial Public Class frmCobrar_Estetica
         Dim esBoleta As Boolean = AppGlobals.DefaultPrinter = "B"
 
         If AppGlobals.TrialDays = 1 Then
-            FacturaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, i, esBoleta)
+            FacturaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, i, esBoleta)
             ' FacturaCerrada stays False unless TrialDays = 1, so the electronic-invoice block
             ' below runs only in that case. _canDeferPayment is left unchanged otherwise.
             _canDeferPayment = FacturaCerrada
@@ -152,7 +152,7 @@ Partial Public Class frmCobrar_Estetica
             lNumVentaFE = 0
             dblNumVentaFE = 0
 
-            dblFacRabas = ObtenerDatosFacturaTemp(oFacturacionElectronica, AppGlobals.LicenseLimit, lNumVentaFE, dblFacRabas, dblNumVentaFE)
+            dblFacRabas = ObtenerDatosFacturaTemp(oFacturacionElectronica, AppGlobals.CurrentSaleNumber, lNumVentaFE, dblFacRabas, dblNumVentaFE)
 
             If lFacRabas = dblFacRabas Or NumVentaPOS = lNumVentaFE Then
                 Dim ImporteDeLaFecuraRabaCoDC As Double

@@ -145,10 +145,10 @@ Partial Public Class frmCobrar_Estetica
         If dt.Read Then
             ' Null debt and accumulated amounts are read as 0.
             Dim entidad As New CustomerRecord(Connection, Database, dt("ID"), dt("NIF"), dt("NOMBRECOMERCIAL"), dt("RAZONSOCIAL"), dt("Esta_activo"), IIf(IsDBNull(dt("IMPTE_DEUDA")), 0, dt("IMPTE_DEUDA")), IIf(IsDBNull(dt("IMPTE_ACUMULADO")), 0, dt("IMPTE_ACUMULADO")))
-            ' The sale header is assigned to the customer only when LicenseLimit equals
+            ' The sale header is assigned to the customer only when CurrentSaleNumber equals
             ' _sinDefinir.
-            If LicenseLimit = True Then
-                CurrentSale.AsignarClienteCabeceraFactura(Database, LicenseLimit, entidad.Id)
+            If CurrentSaleNumber = True Then
+                CurrentSale.AsignarClienteCabeceraFactura(Database, CurrentSaleNumber, entidad.Id)
             End If
 
             ' Once cached, later calls to EnsureCustomerSelected skip the lookup. If no row

@@ -33,7 +33,7 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private Sub FinalizarVenta()
         Dim bd As ConexionBD = AppGlobals.Database
-        Dim numVenta As Long = AppGlobals.LicenseLimit
+        Dim numVenta As Long = AppGlobals.CurrentSaleNumber
         _isReceipt = AppGlobals.DefaultPrinter = "B"
 
         Dim numFacturaCerrada As Long = 0
@@ -116,7 +116,7 @@ Partial Public Class frmCobrar_Estetica
     Private Function VentaTieneItem(item As AppGlobals.ItemRecord) As Boolean
         Dim tiene As Boolean = False
         If item.Code.Length = 0 Then Return tiene
-        Dim dtr As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("SELECT Clave_Servicio FROM vCajaVentas WHERE Num_Venta = " & AppGlobals.LicenseLimit & " AND Estatus<>'ELIMINADO'")
+        Dim dtr As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("SELECT Clave_Servicio FROM vCajaVentas WHERE Num_Venta = " & AppGlobals.CurrentSaleNumber & " AND Estatus<>'ELIMINADO'")
         If dtr Is Nothing Then Return tiene
         While dtr.Read
             If dtr("Clave_Servicio").ToString = item.Code Then tiene = True

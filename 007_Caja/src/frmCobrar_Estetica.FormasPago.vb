@@ -104,7 +104,7 @@ Partial Public Class frmCobrar_Estetica
 			If AppGlobals.DefaultPrinter = "" Then reimprimir = True
 			' The closed-sale check runs only when TrialDays is 1; reimprimir is True when no
 			' default printer is set.
-			If AppGlobals.TrialDays = 1 Then ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, numFactura, reimprimir)
+			If AppGlobals.TrialDays = 1 Then ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numFactura, reimprimir)
 			' A customer is required only for an open sale with the invoice option both shown and
 			' checked.
 			If ventaCerrada = False And AppGlobals.TrialDays = 1 Then

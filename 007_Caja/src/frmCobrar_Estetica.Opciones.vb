@@ -60,15 +60,15 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub PrintPresupuesto(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked Then
-            SetRecordEnabled(LicenseLimit)
-            SetRecordDisabled(LicenseLimit)
+            SetRecordEnabled(CurrentSaleNumber)
+            SetRecordDisabled(CurrentSaleNumber)
             ' Example: a 1000 x 800 form puts the estimate popup at (280, 200).
             Dim tamFact As New Point(CInt(Me.Width / 2 - 220), CInt(Me.Height / 2 - 200))
             Dim popFicha As New Size(310, 360)
             ' The secondary connection is opened before the printer object receives it.
             SecondaryConnection.Open()
             Dim frImprimir As New Ticket.ImprimirFactura(Connection, SecondaryConnection, tamFact, popFicha, _colorizer, FormResizer, DocumentPrefix, "")
-            frImprimir.CrearPresupuesto(LicenseLimit)
+            frImprimir.CrearPresupuesto(CurrentSaleNumber)
             ' Yes tells the caller the sale ended as an estimate, not a charge.
             DialogResult = DialogResult.Yes
             Me.Close()
@@ -192,7 +192,7 @@ Partial Public Class frmCobrar_Estetica
             If DefaultPrinter = "Boleta" Then yacerrada = True
             ' The closed-sale check only runs when TrialDays is 1. Otherwise vale stays False and
             ' nothing follows.
-            If TrialDays = 1 Then vale = CurrentSale.VentaYaCerrada(Database, LicenseLimit, numvale, yacerrada)
+            If TrialDays = 1 Then vale = CurrentSale.VentaYaCerrada(Database, CurrentSaleNumber, numvale, yacerrada)
             If (vale = True) And (TrialDays = 1) Then
                 If frBoletaFactura.Visible = True Then
                     If optFactura.Checked = True Then

@@ -37,7 +37,7 @@ Partial Public Class frmCobrar_Estetica
     Private Function ActualizarEstadoDeuda() As Boolean
         ActualizarEstadoDeuda = False
         Dim TR As DataTableReader
-        TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23450) & AppGlobals.LicenseLimit)
+        TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23450) & AppGlobals.CurrentSaleNumber)
         Do While TR.Read
             ' A null status becomes a default string before the comparison, so DBNull is never
             ' compared. Any single matching row makes the result True.
@@ -52,7 +52,7 @@ Partial Public Class frmCobrar_Estetica
     Private Function verSiCobradoTodo() As Boolean
         verSiCobradoTodo = CBool(EmbeddedData.ReadInt32(14800))
         Dim TR As DataTableReader
-        TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23450) & AppGlobals.LicenseLimit)
+        TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23450) & AppGlobals.CurrentSaleNumber)
         Do While TR.Read
             ' One matching row is enough to report the debt as not fully collected.
             Dim auxEstado As String = IIf(IsDBNull(TR.Item(StringTable.GetString(2092))), StringTable.GetString(9390), TR.Item(StringTable.GetString(2092)))
@@ -83,7 +83,7 @@ Partial Public Class frmCobrar_Estetica
                 If AppGlobals.DefaultPrinter = StringTable.GetString(23183) Then pedirPropina = CBool(EmbeddedData.ReadInt32(14984))
                 If AppGlobals.TrialDays = EmbeddedData.ReadInt32(14988) Then
                     ' The stored closed state replaces the default only under this condition.
-                    ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, idEmpleado, pedirPropina)
+                    ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, idEmpleado, pedirPropina)
                 End If
                 If ventaCerrada = True And AppGlobals.TrialDays = EmbeddedData.ReadInt32(14996) Then
                     If frBoletaFactura.Visible Then

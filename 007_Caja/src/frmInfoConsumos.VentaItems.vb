@@ -8,7 +8,7 @@ Partial Public Class frmInfoConsumos
         If itemElegido.Count > App.EmbeddedData.ReadInt32(26168) Then
             Dim tipo_cliente As String = App.AppGlobals.ReceiptFooter
             Dim entero As Integer = App.EmbeddedData.ReadInt32(26172)
-            If App.AppGlobals.LicenseLimit = App.EmbeddedData.ReadInt32(26176) Then
+            If App.AppGlobals.CurrentSaleNumber = App.EmbeddedData.ReadInt32(26176) Then
                 ' CType throws InvalidCastException if the element at this index is not a
                 ' PersonRecord.
                 Dim item As App.AppGlobals.PersonRecord = CType(itemElegido(App.EmbeddedData.ReadInt32(26180)), App.AppGlobals.PersonRecord)

@@ -293,14 +293,14 @@ Public Class frmLupa
         FilaGridSelecionada.Cells("PVPConImpuestos_item_plano").Value = conImpuestos
         FilaGridSelecionada.Cells("PVPConImpuestos_item").Value = conImpuestosEquiv
 
-        AppGlobals.DebtService.ModificarFilaVenta(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, ListaMovimientoItem, AnterioresTotales)
+        AppGlobals.DebtService.ModificarFilaVenta(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, ListaMovimientoItem, AnterioresTotales)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub cmdBorrar_Click(sender As Object, e As EventArgs) Handles cmdBorrar.Click
-        AppGlobals.DebtService.EliminarFilaVenta(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AnterioresTotales)
+        AppGlobals.DebtService.EliminarFilaVenta(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AnterioresTotales)
         ' Yes tells the caller the line was deleted, as opposed to OK for a save and Cancel for
         ' leaving.
         Me.DialogResult = Windows.Forms.DialogResult.Yes
@@ -313,13 +313,13 @@ Public Class frmLupa
     ''' </summary>
     Public Sub GuardarModificacion(borrando As Boolean)
         Dim ContNumFactura As Long = 1
-        If AppGlobals.DebtService.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.LicenseLimit) Then
-            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, ContNumFactura, True) Then
+        If AppGlobals.DebtService.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.CurrentSaleNumber) Then
+            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, True) Then
                 If AppGlobals.FailedLoginCount = 0 Then
                     AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
                     AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 2, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
                 Dim sql As String = "" ' Cantidad unidades, precio, descuento.
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
@@ -329,12 +329,12 @@ Public Class frmLupa
                                          "", "", "", 0)
             End If
         Else
-            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, ContNumFactura, False) Then
+            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, False) Then
                 If AppGlobals.FailedLoginCount = 0 Then
                     AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
                     AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 3, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
                 Dim sql As String = ""
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf

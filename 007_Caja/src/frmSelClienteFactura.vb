@@ -92,8 +92,8 @@ Public Class frmSelClienteFactura
         If tr.Read Then
             ' A null discount or tariff becomes 0.
             Dim Cliente_aux As New AppGlobals.CustomerRecord(AppGlobals.Connection, AppGlobals.Database, tr("codigo"), tr("razoon_social"), tr("domicilio"), tr("deuda"), tr("fecha_alta"), IIf(IsDBNull(tr("dto")), 0, tr("dto")), IIf(IsDBNull(tr("codigo_tarifa")), 0, tr("codigo_tarifa")))
-            If AppGlobals.LicenseLimit = True Then
-                AppGlobals.CurrentSale.AsignarClienteCabeceraFactura(AppGlobals.Database, AppGlobals.LicenseLimit, Cliente_aux.Id)
+            If AppGlobals.CurrentSaleNumber = True Then
+                AppGlobals.CurrentSale.AsignarClienteCabeceraFactura(AppGlobals.Database, AppGlobals.CurrentSaleNumber, Cliente_aux.Id)
             End If
             _selectedClient = Cliente_aux
             resultado = tr("codigo")

@@ -54,8 +54,8 @@ Partial Public Class frm_Caja
                 ShowDebtPanel(deudaImporte)
             End If
 
-            If AppGlobals.LicenseLimit = 0 Then
-                AppGlobals.CurrentSale.AsignarClienteCabeceraFactura(AppGlobals.Database, AppGlobals.LicenseLimit, infCliente.Id)
+            If AppGlobals.CurrentSaleNumber = 0 Then
+                AppGlobals.CurrentSale.AsignarClienteCabeceraFactura(AppGlobals.Database, AppGlobals.CurrentSaleNumber, infCliente.Id)
             End If
 
             ' The loaded customer data is kept in frCliente.Tag for later use by the form.

@@ -118,7 +118,7 @@ Partial Public Class frm_Caja
         If res = Windows.Forms.DialogResult.OK Then
             ' The value is read before the screen is cleared, and the sale is then shown again
             ' with it.
-            Dim cod_clie As Long = App.AppGlobals.LicenseLimit
+            Dim cod_clie As Long = App.AppGlobals.CurrentSaleNumber
             Me.LimpiarPantalla()
             Me.MostrarVenta(cod_clie)
         End If
@@ -130,7 +130,7 @@ Partial Public Class frm_Caja
         Dim IC As New frmInfoConsumos(ubic, tam, MensajesVarios.Dar_Consumo_Bono, txtnomCliente.Tag, txtnomCliente.Text, ACCS.SimboloMoneda, Me.grid_Detalles, Me.CajaText_Pago)
         Dim res As DialogResult = IC.ShowDialog()
         If res = Windows.Forms.DialogResult.OK Then
-            Dim cod_clie As Long = App.AppGlobals.LicenseLimit
+            Dim cod_clie As Long = App.AppGlobals.CurrentSaleNumber
             Me.LimpiarPantalla()
             Me.MostrarVenta(cod_clie)
         End If
@@ -188,8 +188,8 @@ Partial Public Class frm_Caja
     End Sub
 
     Private Sub PrintTicketInvoice(sender As Object, e As EventArgs) Handles cmdGenPresupuesto.Click
-        App.AppGlobals.SetRecordEnabled(App.AppGlobals.LicenseLimit)
-        App.AppGlobals.SetRecordDisabled(App.AppGlobals.LicenseLimit)
+        App.AppGlobals.SetRecordEnabled(App.AppGlobals.CurrentSaleNumber)
+        App.AppGlobals.SetRecordDisabled(App.AppGlobals.CurrentSaleNumber)
         Dim ubic As Point
         ' Integer division by 3 yields a Double, which is rounded when passed to Point. With a
         ' 1920x1080 form the dialog goes to (10, -120).
@@ -200,7 +200,7 @@ Partial Public Class frm_Caja
         ' has been cleared.
         App.AppGlobals.SecondaryConnection.Open()
         Dim factura As New ImprimirFactura(App.AppGlobals.Connection, App.AppGlobals.SecondaryConnection, ubic, tam, _colorizer, App.AppGlobals.FormResizer, App.AppGlobals.DocumentPrefix, "")
-        factura.CrearPresupuesto(App.AppGlobals.LicenseLimit)
+        factura.CrearPresupuesto(App.AppGlobals.CurrentSaleNumber)
         Me.LimpiarPantalla()
 
         App.AppGlobals.SecondaryConnection.Close()

@@ -96,9 +96,9 @@ Partial Public Class frm_Caja
         frInfoConsumos.Visible = EmbeddedData.ReadInt32(42448) <> 0
         frDescuento.Visible = EmbeddedData.ReadInt32(42452) <> 0
         cmdOcultaDinDep.Visible = EmbeddedData.ReadInt32(42456) <> 0
-        ' MostrarVenta keeps the shown sale's number in LicenseLimit and queries by it, so
+        ' MostrarVenta keeps the shown sale's number in CurrentSaleNumber and queries by it, so
         ' resetting it here detaches the screen from that sale.
-        AppGlobals.LicenseLimit = EmbeddedData.ReadInt32(42460)
+        AppGlobals.CurrentSaleNumber = EmbeddedData.ReadInt32(42460)
         AppGlobals.TrialDays = EmbeddedData.ReadInt32(42464)
         ct_buscar_n.Text = ""
         ct_buscar_c.Text = ""
@@ -143,7 +143,7 @@ Partial Public Class frm_Caja
 
         If numVentaMostrar > EmbeddedData.ReadInt32(42512) Then
 
-            AppGlobals.LicenseLimit = numVentaMostrar
+            AppGlobals.CurrentSaleNumber = numVentaMostrar
             AppGlobals.TrialDays = EmbeddedData.ReadInt32(42516)
 
             Dim Establecimiento As String = CStr(EmbeddedData.ReadInt32(42520))
@@ -153,9 +153,9 @@ Partial Public Class frm_Caja
             Dim fechaVenta As Date = Date.Now
 
             '-conseguimos los datos de la cabecera de la venta numVentaMostrar
-            AppGlobals.CurrentSale.ObtenerDatosCabecera(AppGlobals.Database, AppGlobals.LicenseLimit, cliente, FormaPago, fechaVenta, ImportePagado)
+            AppGlobals.CurrentSale.ObtenerDatosCabecera(AppGlobals.Database, AppGlobals.CurrentSaleNumber, cliente, FormaPago, fechaVenta, ImportePagado)
             '-conseguimos los datos de los detalles de la cabecera numVentaMostrar
-            AppGlobals.CurrentSale.ObtenerDatosDetalle(AppGlobals.Database, AppGlobals.LicenseLimit, grid_Detalles)
+            AppGlobals.CurrentSale.ObtenerDatosDetalle(AppGlobals.Database, AppGlobals.CurrentSaleNumber, grid_Detalles)
 
             If grid_Detalles.Rows.Count > EmbeddedData.ReadInt32(42536) Then
                 grid_Detalles.Rows(grid_Detalles.Rows.Count - EmbeddedData.ReadInt32(42540)).Selected = EmbeddedData.ReadInt32(42544) <> 0
@@ -171,7 +171,7 @@ Partial Public Class frm_Caja
             ' CLng throws InvalidCastException if FormaPago is not numeric.
             LoadCustomer(CLng(FormaPago))
 
-            AppGlobals.rellenarTConsumosCliente(CStr(AppGlobals.LicenseLimit))
+            AppGlobals.rellenarTConsumosCliente(CStr(AppGlobals.CurrentSaleNumber))
 
             dtpFechaVenta.Enabled = (If(AppGlobals.EnableLogging, 1, 0) = EmbeddedData.ReadInt32(42560))
 
@@ -188,7 +188,7 @@ Partial Public Class frm_Caja
 
             ' A closed sale puts the screen in edit mode: the panel is placed below the gift-card
             ' button and the timer is started.
-            If AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, numVentaCerrada, EmbeddedData.ReadInt32(42568) <> 0) Then
+            If AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numVentaCerrada, EmbeddedData.ReadInt32(42568) <> 0) Then
                 'venta cerrada
 
                 frModificandoCerrada.Top = cmdTarjetaRegalo.Top + cmdTarjetaRegalo.Height + EmbeddedData.ReadInt32(42572)
@@ -202,7 +202,7 @@ Partial Public Class frm_Caja
                 Dim FormaPagoModificado As Long = EmbeddedData.ReadInt32(42588)
                 ' The closed sale's date replaces the header date set above; RoundTotals is
                 ' checked again afterwards so it still forces today.
-                dtpFechaVenta.Value = AppGlobals.CurrentSale.obtenerFechaVentaYaCerrada_ConFormaPago(AppGlobals.Database, AppGlobals.LicenseLimit, numVentaCerrada, FormaPagoModificado)
+                dtpFechaVenta.Value = AppGlobals.CurrentSale.obtenerFechaVentaYaCerrada_ConFormaPago(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numVentaCerrada, FormaPagoModificado)
 
                 If AppGlobals.RoundTotals Then
                     dtpFechaVenta.Value = Date.Now

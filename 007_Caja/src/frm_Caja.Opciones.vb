@@ -155,8 +155,8 @@ Partial Public Class frm_Caja
     Private Sub RefreshActiveSalesButton(sender As Object, e As EventArgs) Handles Button2.Click, cmd_Borrar.Click
         ' The temporary sale is deleted and the counter refreshed only when this value is
         ' positive.
-        If AppGlobals.LicenseLimit > 0 Then
-            AppGlobals.CurrentSale.BorrarVentaTemporal(AppGlobals.Database, AppGlobals.LicenseLimit, AppGlobals.BusinessName, ventaFiscal)
+        If AppGlobals.CurrentSaleNumber > 0 Then
+            AppGlobals.CurrentSale.BorrarVentaTemporal(AppGlobals.Database, AppGlobals.CurrentSaleNumber, AppGlobals.BusinessName, ventaFiscal)
             ' Keeps the caption up to and including the first "(" and appends the fresh count,
             ' e.g. "Activas (3)" becomes "Activas (2)". With no "(", IndexOf gives -1, so the
             ' prefix is dropped and only "2)" remains.

@@ -88,7 +88,7 @@ Partial Public Class frm_Caja
 
         If AppGlobals.AutoPrint Then txtnomCliente.Text = Diccionario.Traduccion_Literal("Introduzca Cliente o Mascota")
 
-        AppGlobals.LicenseLimit = gc_Hora_UltimaTicket_ms
+        AppGlobals.CurrentSaleNumber = gc_Hora_UltimaTicket_ms
 
         cmdTarjetaRegalo.Visible = gb_MostrarTarjetaRegalo
 

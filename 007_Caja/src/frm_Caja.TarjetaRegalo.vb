@@ -15,7 +15,7 @@ Partial Public Class frm_Caja
         Dim idcliente As String = 0
         Dim a_CBoxcuotas As Double = 0
         Dim fecha As Date = Date.Now
-        AppGlobals.CurrentSale.ObtenerDatosCabecera(AppGlobals.Database, AppGlobals.LicenseLimit, cliente, idcliente, fecha, a_CBoxcuotas)
+        AppGlobals.CurrentSale.ObtenerDatosCabecera(AppGlobals.Database, AppGlobals.CurrentSaleNumber, cliente, idcliente, fecha, a_CBoxcuotas)
         ' idcliente starts as "0" and stays there when the sale has no customer, so only a
         ' positive code loads one.
         If CDbl(idcliente) > 0 Then

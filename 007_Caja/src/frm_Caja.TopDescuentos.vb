@@ -196,7 +196,7 @@ Partial Public Class frm_Caja
                 While grid_Detalles.Rows.Count > 0
                     grid_Detalles.Rows.RemoveAt(0)
                 End While
-                AppGlobals.CurrentSale.ObtenerDatosDetalle(AppGlobals.Database, AppGlobals.LicenseLimit, grid_Detalles)
+                AppGlobals.CurrentSale.ObtenerDatosDetalle(AppGlobals.Database, AppGlobals.CurrentSaleNumber, grid_Detalles)
             End If
             txtnomCliente.Focus()
         End If

@@ -28,9 +28,9 @@ Partial Public Class frm_Caja
 
             ' An empty seller list adds nothing and shows no message.
             If ListaModificadores.Count > 0 Then
-                If AppGlobals.LicenseLimit = 1 Then
+                If AppGlobals.CurrentSaleNumber = 1 Then
                     If _utilities.ComprobarLimiteItems(MiParametro.MisClientes, dtpFechaVenta.Value) Then
-                        If (AppGlobals.LicenseLimit = 1) And ((AppGlobals.AutoPrint = True) And (txtnomCliente.Tag = 0)) Then
+                        If (AppGlobals.CurrentSaleNumber = 1) And ((AppGlobals.AutoPrint = True) And (txtnomCliente.Tag = 0)) Then
                             Continuar = SelectCustomer()
                         Else
                             Continuar = True
@@ -73,7 +73,7 @@ Partial Public Class frm_Caja
                         ' count down.
                         If AppGlobals.TrialDays > 1 Then Cantidad = -Cantidad
 
-                        If AppGlobals.LicenseLimit = 1 Then
+                        If AppGlobals.CurrentSaleNumber = 1 Then
 
                             ' lbl_Empleado.Tag must hold a PersonRecord, or the cast fails
                             ' before the sale opens.

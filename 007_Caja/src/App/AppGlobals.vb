@@ -54,7 +54,7 @@ Partial Module AppGlobals
     ''' <summary>
     ''' The 32-bit embedded value is widened to Long here, so its range stays that of Int32.
     ''' </summary>
-    Public LicenseLimit As Long = EmbeddedData.ReadInt32(50224)
+    Public CurrentSaleNumber As Long = EmbeddedData.ReadInt32(50224)
     Public TrialDays As Long = EmbeddedData.ReadInt32(50228)
     Public IsRegistered As Boolean
     Public SupportEmail As String
