@@ -13,7 +13,7 @@ Public Class CobroTests
         App.AppGlobals.BusinessCode = "P1"
         App.AppGlobals.DocumentPrefix = ""
         App.AppGlobals.CurrentSale = New Venta(App.AppGlobals.Database)
-        App.AppGlobals.TrialDays = 0
+        App.AppGlobals.CreditedSaleNumber = 0
     End Sub
 
     ' La pantalla de cobro mostrada. Su Load se para al preseleccionar el efectivo: AppGlobals.GetFieldByKey lee su

@@ -113,7 +113,7 @@ Public Class OpcionesTests
                  "INSERT INTO detalle_modificaciones_fac (NumFactura, Fecha_modificacion, Precio) VALUES (7, '2024-01-02 10:00:00', 20)",
                  "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Servicio', '', 2, 20, 'Corte', 10)",
                  "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Producto', '', 1, 15, 'Tinte', 11)")
-        App.AppGlobals.TrialDays = 7
+        App.AppGlobals.CreditedSaleNumber = 7
         Dim f As New frmAbonoVenta(Point.Empty, New Size(900, 600), Empleado(), False)
         f.Show()
         Assert.Equal({"Corte 2 20", "Tinte 1 15"}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("producto_item").Value & " " & r.Cells("cantidad_item").Value & " " & r.Cells("pvp_unidad_item").Value))

@@ -148,7 +148,7 @@ Partial Public Class Venta
                                    TextLookup.GetString(127595) & valor & TextLookup.GetString(6702), _
                                    TextLookup.GetString(2270), _
                                    _isSynced, _
-                                   TextLookup.GetString(29174) & AppGlobals.TrialDays, _
+                                   TextLookup.GetString(29174) & AppGlobals.CreditedSaleNumber, _
                                    NumberLookup.ReadInt32(55152) <> 0, _
                                    "", "", "", _
                                    NumberLookup.ReadInt32(55156))

@@ -147,7 +147,7 @@ Partial Public Class frmAbonoVenta
             Next
 
             '---> debo verificar si el articulo ya fue abonado en otra venta
-            sql = "Select SUM(Cantidad_Abonada) from Venta_Abonada where Num_Venta<>" & AppGlobals.TrialDays & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
+            sql = "Select SUM(Cantidad_Abonada) from Venta_Abonada where Num_Venta<>" & AppGlobals.CreditedSaleNumber & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
             dtr = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
             ' SUM returns NULL when no rows match, which counts as 0.
             If dtr.Read Then total_Pago_articulo += IIf(IsDBNull(dtr.Item(0)), 0, dtr.Item(0))
@@ -157,7 +157,7 @@ Partial Public Class frmAbonoVenta
             ' row's own unit count.
             If total_Pago_articulo > 0 Then
                 '--> significa que el articulo fue abonado previamente al menos una vez
-                sql = "Select  sum(Cantidad) from " & _messageTitle & " Where Num_Venta=" & AppGlobals.TrialDays & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
+                sql = "Select  sum(Cantidad) from " & _messageTitle & " Where Num_Venta=" & AppGlobals.CreditedSaleNumber & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
                 dtr = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
                 If dtr.Read Then
                     Dim credito As Double = CDbl(IIf(IsDBNull(dtr.Item(0)), 0, dtr.Item(0)))
@@ -172,7 +172,7 @@ Partial Public Class frmAbonoVenta
             bono = 0
             ' The bonus count belongs to the sale, not the item, so it is subtracted from
             ' every item's balance.
-            If esBono(AppGlobals.TrialDays, bono) Then codigo -= bono
+            If esBono(AppGlobals.CreditedSaleNumber, bono) Then codigo -= bono
         Catch ex As Exception
         End Try
         Return codigo

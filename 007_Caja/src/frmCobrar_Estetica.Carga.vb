@@ -40,7 +40,7 @@ Partial Public Class frmCobrar_Estetica
         Label9.BackColor = Me.Panel1.BackColor
 
         lblNomFPago.Text = ""
-        If AppGlobals.TrialDays > 1 Then
+        If AppGlobals.CreditedSaleNumber > 1 Then
             Me.cmdSalirCobrar.Visible = False
             Me.frAbonoInfo.Location = Me.Label2.Location
             Me.frAbonoInfo.Visible = True
@@ -106,7 +106,7 @@ Partial Public Class frmCobrar_Estetica
             Me.frBoletaFactura.Enabled = False
             AppGlobals.DefaultPrinter = "F"
         Else
-            If AppGlobals.TrialDays = 1 Then
+            If AppGlobals.CreditedSaleNumber = 1 Then
                 If AppGlobals.UseExtendedReports = True Then
                     If AppGlobals.IsNetworkMode Then
                         AppGlobals.DefaultPrinter = "B"
@@ -121,7 +121,7 @@ Partial Public Class frmCobrar_Estetica
                 End If
             End If
         End If
-        If AppGlobals.TrialDays > 1 Then
+        If AppGlobals.CreditedSaleNumber > 1 Then
             Me.frObservacionesVenta.Visible = False
         End If
         CargarDatosCorreo()
@@ -136,9 +136,9 @@ Partial Public Class frmCobrar_Estetica
         ' Read after the branches above, which may have changed DefaultPrinter.
         Dim esBoleta As Boolean = AppGlobals.DefaultPrinter = "B"
 
-        If AppGlobals.TrialDays = 1 Then
+        If AppGlobals.CreditedSaleNumber = 1 Then
             FacturaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, i, esBoleta)
-            ' FacturaCerrada stays False unless TrialDays = 1, so the electronic-invoice block
+            ' FacturaCerrada stays False unless CreditedSaleNumber = 1, so the electronic-invoice block
             ' below runs only in that case. _canDeferPayment is left unchanged otherwise.
             _canDeferPayment = FacturaCerrada
         End If

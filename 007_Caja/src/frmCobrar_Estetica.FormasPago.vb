@@ -61,8 +61,8 @@ Partial Public Class frmCobrar_Estetica
 		Dim l_SQL As String = "SELECT* from Tb_Forma_Pago order by Forma_Orden3;"
 		Dim l_ColorFondo As System.Drawing.Color
 
-		' Any positive TrialDays switches the button order to Forma_Orden4.
-		If AppGlobals.TrialDays > 0 Then l_SQL = "SELECT* from Tb_Forma_Pago order by Forma_Orden4;"
+		' Any positive CreditedSaleNumber switches the button order to Forma_Orden4.
+		If AppGlobals.CreditedSaleNumber > 0 Then l_SQL = "SELECT* from Tb_Forma_Pago order by Forma_Orden4;"
 
 		Dim l_DataTableReader As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(l_SQL)
 		Dim l_cont As Integer = 0
@@ -102,12 +102,12 @@ Partial Public Class frmCobrar_Estetica
 			Dim importe As Double = 0
 			Dim reimprimir As Boolean = False
 			If AppGlobals.DefaultPrinter = "" Then reimprimir = True
-			' The closed-sale check runs only when TrialDays is 1; reimprimir is True when no
+			' The closed-sale check runs only when CreditedSaleNumber is 1; reimprimir is True when no
 			' default printer is set.
-			If AppGlobals.TrialDays = 1 Then ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numFactura, reimprimir)
+			If AppGlobals.CreditedSaleNumber = 1 Then ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numFactura, reimprimir)
 			' A customer is required only for an open sale with the invoice option both shown and
 			' checked.
-			If ventaCerrada = False And AppGlobals.TrialDays = 1 Then
+			If ventaCerrada = False And AppGlobals.CreditedSaleNumber = 1 Then
 				If (frBoletaFactura.Visible = True) Then
 					If (optFactura.Checked = True) Then
 						EnsureCustomerSelected(sender)

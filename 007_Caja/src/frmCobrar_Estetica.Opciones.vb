@@ -190,10 +190,10 @@ Partial Public Class frmCobrar_Estetica
             Dim strPagar As Double = 0
             Dim yacerrada As Boolean = False
             If DefaultPrinter = "Boleta" Then yacerrada = True
-            ' The closed-sale check only runs when TrialDays is 1. Otherwise vale stays False and
+            ' The closed-sale check only runs when CreditedSaleNumber is 1. Otherwise vale stays False and
             ' nothing follows.
-            If TrialDays = 1 Then vale = CurrentSale.VentaYaCerrada(Database, CurrentSaleNumber, numvale, yacerrada)
-            If (vale = True) And (TrialDays = 1) Then
+            If CreditedSaleNumber = 1 Then vale = CurrentSale.VentaYaCerrada(Database, CurrentSaleNumber, numvale, yacerrada)
+            If (vale = True) And (CreditedSaleNumber = 1) Then
                 If frBoletaFactura.Visible = True Then
                     If optFactura.Checked = True Then
                         EnsureCustomerSelected(sender)

@@ -81,11 +81,11 @@ Partial Public Class frmCobrar_Estetica
                 Dim montoPropina As Double = EmbeddedData.ReadDouble(14964)
                 Dim pedirPropina As Boolean = CBool(EmbeddedData.ReadInt32(14972))
                 If AppGlobals.DefaultPrinter = StringTable.GetString(23183) Then pedirPropina = CBool(EmbeddedData.ReadInt32(14984))
-                If AppGlobals.TrialDays = EmbeddedData.ReadInt32(14988) Then
+                If AppGlobals.CreditedSaleNumber = EmbeddedData.ReadInt32(14988) Then
                     ' The stored closed state replaces the default only under this condition.
                     ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, idEmpleado, pedirPropina)
                 End If
-                If ventaCerrada = True And AppGlobals.TrialDays = EmbeddedData.ReadInt32(14996) Then
+                If ventaCerrada = True And AppGlobals.CreditedSaleNumber = EmbeddedData.ReadInt32(14996) Then
                     If frBoletaFactura.Visible Then
                         If optFactura.Checked Then
                             ' An invoice needs a selected customer before the sale is finished.
@@ -151,8 +151,8 @@ Partial Public Class frmCobrar_Estetica
 
     Private Function verSiCobradoTodoPorId() As Boolean
         Dim cobrado As Boolean = CBool(EmbeddedData.ReadInt32(15076))
-        ' Unlike the functions above, this query is keyed by AppGlobals.TrialDays.
-        Dim TR As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23894) & AppGlobals.TrialDays)
+        ' Unlike the functions above, this query is keyed by AppGlobals.CreditedSaleNumber.
+        Dim TR As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23894) & AppGlobals.CreditedSaleNumber)
         Do While TR.Read
             Dim auxEstado As String = IIf(IsDBNull(TR.Item(StringTable.GetString(2092))), StringTable.GetString(9390), TR.Item(StringTable.GetString(2092)))
             If auxEstado = StringTable.GetString(23562) Then
@@ -169,7 +169,7 @@ Partial Public Class frmCobrar_Estetica
     ''' </summary>
     Private Function obtenerMontosPago(ByRef monto As Double, ByRef saldo As Double) As Boolean
         Dim encontrado As Boolean = CBool(EmbeddedData.ReadInt32(15092))
-        Dim TR As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23894) & AppGlobals.TrialDays)
+        Dim TR As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(23894) & AppGlobals.CreditedSaleNumber)
         Do While TR.Read
             Dim auxEstado As String = IIf(IsDBNull(TR.Item(StringTable.GetString(4703))), StringTable.GetString(9390), TR.Item(StringTable.GetString(4703)))
             If auxEstado = StringTable.GetString(23991) Then
@@ -180,7 +180,7 @@ Partial Public Class frmCobrar_Estetica
         TR.Close()
         If encontrado Then
             ' The balance is queried only after a matching payment row was found.
-            TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(24030) & AppGlobals.TrialDays)
+            TR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(24030) & AppGlobals.CreditedSaleNumber)
             If TR.Read Then saldo = IIf(IsDBNull(TR.Item(StringTable.GetString(4480))), EmbeddedData.ReadInt32(15112), TR.Item(StringTable.GetString(4480)))
             TR.Close()
         End If

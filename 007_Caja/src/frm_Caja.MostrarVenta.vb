@@ -99,7 +99,7 @@ Partial Public Class frm_Caja
         ' MostrarVenta keeps the shown sale's number in CurrentSaleNumber and queries by it, so
         ' resetting it here detaches the screen from that sale.
         AppGlobals.CurrentSaleNumber = EmbeddedData.ReadInt32(42460)
-        AppGlobals.TrialDays = EmbeddedData.ReadInt32(42464)
+        AppGlobals.CreditedSaleNumber = EmbeddedData.ReadInt32(42464)
         ct_buscar_n.Text = ""
         ct_buscar_c.Text = ""
         ' The category handler is called directly so the product list goes back to the services
@@ -144,7 +144,7 @@ Partial Public Class frm_Caja
         If numVentaMostrar > EmbeddedData.ReadInt32(42512) Then
 
             AppGlobals.CurrentSaleNumber = numVentaMostrar
-            AppGlobals.TrialDays = EmbeddedData.ReadInt32(42516)
+            AppGlobals.CreditedSaleNumber = EmbeddedData.ReadInt32(42516)
 
             Dim Establecimiento As String = CStr(EmbeddedData.ReadInt32(42520))
             Dim cliente As AppGlobals.PersonRecord = Nothing

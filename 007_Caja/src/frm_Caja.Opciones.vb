@@ -82,7 +82,7 @@ Partial Public Class frm_Caja
                 ' overwrite the value.
                 NewSaleButtonClick(sender, Nothing)
 
-                AppGlobals.TrialDays = fr.VentaModificar
+                AppGlobals.CreditedSaleNumber = fr.VentaModificar
 
                 Ubicacion = New Point(fr_Hijo.Left + 16, fr_Hijo.Top + 16)
                 Tamano = New Size(fr_Hijo.Width, fr_Hijo.Height)
@@ -165,7 +165,7 @@ Partial Public Class frm_Caja
         End If
 
         ' This runs separately from the block above, so both conditions can clear the screen.
-        If AppGlobals.TrialDays > 0 Then LimpiarPantalla()
+        If AppGlobals.CreditedSaleNumber > 0 Then LimpiarPantalla()
 
     End Sub
 

@@ -15,8 +15,8 @@ Partial Public Class frm_Caja
         Dim Continuar As Boolean = True
         ' With more than one lot, an item from a lot other than the active one is refused before
         ' anything else runs.
-        If AppGlobals.TrialDays > 1 Then 'Hay varios lotes para vender
-            If AppGlobals.CurrentSale.TieneEsteItemEnVentaCerrada(AppGlobals.Database, AppGlobals.TrialDays, valor, AppGlobals.ReceiptFooter) Then
+        If AppGlobals.CreditedSaleNumber > 1 Then 'Hay varios lotes para vender
+            If AppGlobals.CurrentSale.TieneEsteItemEnVentaCerrada(AppGlobals.Database, AppGlobals.CreditedSaleNumber, valor, AppGlobals.ReceiptFooter) Then
                 Continuar = True
             Else
                 Continuar = False
@@ -71,7 +71,7 @@ Partial Public Class frm_Caja
                         Dim Cantidad As Integer = 1
                         ' In multi-lot mode the line goes in as -1 unit, so the sums shown below
                         ' count down.
-                        If AppGlobals.TrialDays > 1 Then Cantidad = -Cantidad
+                        If AppGlobals.CreditedSaleNumber > 1 Then Cantidad = -Cantidad
 
                         If AppGlobals.CurrentSaleNumber = 1 Then
 

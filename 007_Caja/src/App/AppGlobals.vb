@@ -55,7 +55,7 @@ Partial Module AppGlobals
     ''' The 32-bit embedded value is widened to Long here, so its range stays that of Int32.
     ''' </summary>
     Public CurrentSaleNumber As Long = EmbeddedData.ReadInt32(50224)
-    Public TrialDays As Long = EmbeddedData.ReadInt32(50228)
+    Public CreditedSaleNumber As Long = EmbeddedData.ReadInt32(50228)
     Public IsRegistered As Boolean
     Public SupportEmail As String
     Private IsInitialized As Boolean
