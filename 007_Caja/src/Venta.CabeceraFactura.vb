@@ -50,7 +50,7 @@ Partial Public Class Venta
 
                 insertFormaPago = "INSERT INTO t_DocumentosVentaFormasPago (Tipodocumento, Serie, Numero)"
                 insertFormaPago = insertFormaPago & " VALUES ('1','" & numFacReal & "'"
-                insertFormaPago = insertFormaPago & ",'" & FormatNumber(pagoSinPagoVale - pagaTarjeta, AppGlobals.SessionTimeout, , , False) & "')"
+                insertFormaPago = insertFormaPago & ",'" & FormatNumber(pagoSinPagoVale - pagaTarjeta, AppGlobals.DecimalPlaces, , , False) & "')"
 
                 bd.Insert_BD_Local("t_DocumentosVentaFormasPago", insertFormaPago, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
 

@@ -78,7 +78,7 @@ Partial Public Class Venta
                                EmbeddedData.ReadInt32(52720))
 
             tbImporteTotal.Tag = importe
-            tbImporteTotal.Text = FormatNumber(importe, AppGlobals.SessionTimeout, CType(EmbeddedData.ReadInt32(52724), TriState),
+            tbImporteTotal.Text = FormatNumber(importe, AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(52724), TriState),
                                                CType(EmbeddedData.ReadInt32(52728), TriState), CType(EmbeddedData.ReadInt32(52732), TriState))
         End If
         reader.Close()

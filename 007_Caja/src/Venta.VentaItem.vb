@@ -228,9 +228,9 @@ Partial Public Class Venta
                 bd.Update_BD_Local(Tabla_Ticket_Actual_Cabecera, sqlStr, "", True, sqlStrW, False, "", "", "", codProcLocal)
             End If
 
-            ' The amount is rounded to AppGlobals.SessionTimeout decimals. When IsRegistered is
+            ' The amount is rounded to AppGlobals.DecimalPlaces decimals. When IsRegistered is
             ' False, the tax for the new units is added on top without rounding.
-            Dim importeTotalItem As Double = Math.Round((dato_codigoItem * unidades_item), AppGlobals.SessionTimeout)
+            Dim importeTotalItem As Double = Math.Round((dato_codigoItem * unidades_item), AppGlobals.DecimalPlaces)
             If AppGlobals.IsRegistered = False Then
                 importeTotalItem += (dato_preciodeltipo * unidades_item)
             End If
@@ -246,7 +246,7 @@ Partial Public Class Venta
             End If
             total += importeTotalItem
             cajaTotal.Tag = total
-            cajaTotal.Text = FormatNumber(total, AppGlobals.SessionTimeout, TriState.True, TriState.UseDefault, TriState.UseDefault)
+            cajaTotal.Text = FormatNumber(total, AppGlobals.DecimalPlaces, TriState.True, TriState.UseDefault, TriState.UseDefault)
 
             ' Under the superfamily price rule, a second gift line is added for the superfamily
             ' item, with a prefixed name, ID_Venta_Principal units and no pack. The nested call

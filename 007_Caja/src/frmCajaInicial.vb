@@ -133,7 +133,7 @@ Public Class frmCajaInicial
     Private Sub txtImporte_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImporte.KeyPress
         Dim comp As New Utilidades.Comprobaciones
         ' Whatever textoNumerico returns replaces the typed key, so rejecting a key is up to it.
-        e.KeyChar = comp.textoNumerico(e.KeyChar, Me.txtImporte, AppGlobals.SessionTimeout)
+        e.KeyChar = comp.textoNumerico(e.KeyChar, Me.txtImporte, AppGlobals.DecimalPlaces)
     End Sub
 
     Private Sub cmdSiModificar_Click(sender As Object, e As EventArgs) Handles cmdSiModificar.Click

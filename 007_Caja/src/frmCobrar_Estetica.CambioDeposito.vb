@@ -21,7 +21,7 @@ Partial Public Class frmCobrar_Estetica
 
         ' An exact payment counts as fully paid, with 0 change shown.
         If ImporEntrega >= Diferencia Then
-            txtCambio.Text = FormatNumber(ImporEntrega - Diferencia, AppGlobals.SessionTimeout)
+            txtCambio.Text = FormatNumber(ImporEntrega - Diferencia, AppGlobals.DecimalPlaces)
             cmdDeuda.Visible = False
             ' A deposit payment hands off to the timer instead of showing the finish button.
             If lblNomFPago.Tag = FormasPago.DineroDeposito Then
@@ -30,7 +30,7 @@ Partial Public Class frmCobrar_Estetica
                 cmdTerminarVenta.Visible = True
             End If
         Else
-            txtCambio.Text = FormatNumber(0, AppGlobals.SessionTimeout)
+            txtCambio.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
             ' The debt button is only changed while a customer is set. When _customerId is 0, its
             ' visibility is left as it was.
             If _customerId > 0 Then
@@ -67,7 +67,7 @@ Partial Public Class frmCobrar_Estetica
             _amountPaid = _cachedCustomer.Amount
             Dim Resto As Double
             Resto = txtTotal.Text - _cachedCustomer.Amount
-            txtTotal.Text = FormatNumber(Resto, AppGlobals.SessionTimeout)
+            txtTotal.Text = FormatNumber(Resto, AppGlobals.DecimalPlaces)
             frInfoDinDep.Visible = False
             txtEntrega.ReadOnly = False
         End If

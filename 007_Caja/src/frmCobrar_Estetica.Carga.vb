@@ -64,7 +64,7 @@ Partial Public Class frmCobrar_Estetica
                     If _cachedCustomer.IsEnabled And _cachedCustomer.Amount > 0 Then
                         frInfoDinDep.Top = Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height
                         frInfoDinDep.Left = Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width
-                        txtDinDep.Text = FormatNumber(_cachedCustomer.Amount, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
+                        txtDinDep.Text = FormatNumber(_cachedCustomer.Amount, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True)
                         lblNomclienteDindep.Text = _cachedCustomer.Title & " " & _cachedCustomer.Description
                         frInfoDinDep.Visible = True
                         ' While the pending debt is shown, the amount handed over cannot be typed.
@@ -159,7 +159,7 @@ Partial Public Class frmCobrar_Estetica
                 ' Difference between the two invoice amounts, shown as the total. For example, 50
                 ' - 80 gives -30.
                 ImporteDeLaFecuraRabaCoDC = dblFacRabas - lFacRabas
-                Me.txtTotal.Text = FormatNumber(ImporteDeLaFecuraRabaCoDC, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
+                Me.txtTotal.Text = FormatNumber(ImporteDeLaFecuraRabaCoDC, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True)
                 ' With a negative total, the cash-entry and change fields are hidden and only the
                 ' finish button is left.
                 If ImporteDeLaFecuraRabaCoDC < 0 Then
@@ -227,7 +227,7 @@ Partial Public Class frmCobrar_Estetica
         If codigo = 3 Then
             Me.frPagoMixto.Top = Me.Label2.Top
             Me.frPagoMixto.Visible = True
-            Me.txtEntrega.Text = FormatNumber(0, AppGlobals.SessionTimeout, TriState.True, TriState.False, TriState.True)
+            Me.txtEntrega.Text = FormatNumber(0, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True)
 
             txtMixtoTarjeta.Focus()
 
@@ -275,7 +275,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub HandleEntregaKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEntrega.KeyPress, txtMixtoEfectivo.KeyPress, txtMixtoTarjeta.KeyPress
         ' Enter acts only when the text length equals _longitudCodigosTEXT. Any other key goes
-        ' through textoNumerico, which filters the characters allowed for AppGlobals.SessionTimeout.
+        ' through textoNumerico, which filters the characters allowed for AppGlobals.DecimalPlaces.
         If (CBool(sender.TextLength = _longitudCodigosTEXT) And (e.KeyChar = Convert.ToChar(Keys.Return))) Then
             If Me.cmdTerminarVenta.Visible Then
                 cmdTerminarVenta_Click(cmdTerminarVenta, EventArgs.Empty)
@@ -295,7 +295,7 @@ Partial Public Class frmCobrar_Estetica
         Else
             If sender.SelectionLength = Len(sender.Text) Then sender.Text = ""
             Dim comprobar As New Utilidades.Comprobaciones
-            e.KeyChar = comprobar.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
+            e.KeyChar = comprobar.textoNumerico(e.KeyChar, sender, AppGlobals.DecimalPlaces)
         End If
 
     End Sub

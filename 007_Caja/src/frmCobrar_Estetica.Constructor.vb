@@ -63,11 +63,11 @@ Partial Public Class frmCobrar_Estetica
                 cmdDeuda.Location = cmdTerminarVenta.Location
             End If
         End If
-        ' FormatNumber takes SessionTimeout as the number of decimal places; the three TriState
+        ' FormatNumber takes DecimalPlaces as the number of decimal places; the three TriState
         ' values set leading digit, parentheses for negatives and digit grouping.
-        txtTotal.Text = FormatNumber(total, App.AppGlobals.SessionTimeout, CType(App.EmbeddedData.ReadInt32(20908), TriState), CType(App.EmbeddedData.ReadInt32(20912), TriState), CType(App.EmbeddedData.ReadInt32(20916), TriState))
-        txtEntrega.Text = FormatNumber(App.EmbeddedData.ReadInt32(20920), App.AppGlobals.SessionTimeout, CType(App.EmbeddedData.ReadInt32(20924), TriState), CType(App.EmbeddedData.ReadInt32(20928), TriState), CType(App.EmbeddedData.ReadInt32(20932), TriState))
-        txtCambio.Text = FormatNumber(App.EmbeddedData.ReadInt32(20936), App.AppGlobals.SessionTimeout, CType(App.EmbeddedData.ReadInt32(20940), TriState), CType(App.EmbeddedData.ReadInt32(20944), TriState), CType(App.EmbeddedData.ReadInt32(20948), TriState))
+        txtTotal.Text = FormatNumber(total, App.AppGlobals.DecimalPlaces, CType(App.EmbeddedData.ReadInt32(20908), TriState), CType(App.EmbeddedData.ReadInt32(20912), TriState), CType(App.EmbeddedData.ReadInt32(20916), TriState))
+        txtEntrega.Text = FormatNumber(App.EmbeddedData.ReadInt32(20920), App.AppGlobals.DecimalPlaces, CType(App.EmbeddedData.ReadInt32(20924), TriState), CType(App.EmbeddedData.ReadInt32(20928), TriState), CType(App.EmbeddedData.ReadInt32(20932), TriState))
+        txtCambio.Text = FormatNumber(App.EmbeddedData.ReadInt32(20936), App.AppGlobals.DecimalPlaces, CType(App.EmbeddedData.ReadInt32(20940), TriState), CType(App.EmbeddedData.ReadInt32(20944), TriState), CType(App.EmbeddedData.ReadInt32(20948), TriState))
         _saleDate = fechaVentaCaja
         ' This repeats the move unconditionally, so the debt button always ends up over the
         ' finish-sale button.

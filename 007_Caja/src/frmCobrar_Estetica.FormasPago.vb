@@ -145,7 +145,7 @@ Partial Public Class frmCobrar_Estetica
 				frPagoMixto.Visible = True
 				' In a mixed payment the split amounts go in the mixed boxes, so Entrega starts at
 				' 0.
-				txtEntrega.Text = FormatNumber(0, AppGlobals.SessionTimeout)
+				txtEntrega.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
 				txtMixtoEfectivo.Focus()
 			' A card payment is taken as exactly the total.
 			Case BotonOpcionesVentaTipo.btnPagaraVisaVenta

@@ -232,8 +232,8 @@ Partial Public Class frmCobrar_Estetica
             ' Example: total 100 and voucher 15 give 85. A voucher accepted earlier is added back
             ' first, so only the last one, kept in _bonoDendaAmount, is subtracted.
             total += bonoAnterior - _bonoDendaAmount
-            ' The number of decimals comes from SessionTimeout.
-            txtTotal.Text = FormatNumber(total, SessionTimeout, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+            ' The number of decimals comes from DecimalPlaces.
+            txtTotal.Text = FormatNumber(total, DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         End If
     End Sub
 

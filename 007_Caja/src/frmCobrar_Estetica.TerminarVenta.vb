@@ -10,7 +10,7 @@ Partial Public Class frmCobrar_Estetica
         If txtEntrega.Text.Length > 0 And txtTotal.Text.Length > 0 Then
             UpdateChangeDisplay()
         Else
-            txtCambio.Text = FormatNumber(0, AppGlobals.SessionTimeout, TriState.True, TriState.True, TriState.True)
+            txtCambio.Text = FormatNumber(0, AppGlobals.DecimalPlaces, TriState.True, TriState.True, TriState.True)
             cmdTerminarVenta.Visible = False
         End If
     End Sub

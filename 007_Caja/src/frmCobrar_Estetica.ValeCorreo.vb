@@ -142,11 +142,11 @@ Partial Public Class frmCobrar_Estetica
                 ' cash is 30. With 60 on card, cash is 0 and 10 shows as change.
                 Efectivo = Importe - Tarjeta
                 If Efectivo < 0 Then
-                    txtMixtoEfectivo.Text = FormatNumber(0, AppGlobals.SessionTimeout)
-                    txtMixtoCambio.Text = FormatNumber(-Efectivo, AppGlobals.SessionTimeout)
+                    txtMixtoEfectivo.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
+                    txtMixtoCambio.Text = FormatNumber(-Efectivo, AppGlobals.DecimalPlaces)
                 Else
-                    txtMixtoEfectivo.Text = FormatNumber(Efectivo, AppGlobals.SessionTimeout)
-                    txtMixtoCambio.Text = FormatNumber(0, AppGlobals.SessionTimeout)
+                    txtMixtoEfectivo.Text = FormatNumber(Efectivo, AppGlobals.DecimalPlaces)
+                    txtMixtoCambio.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
                 End If
             Else
                 ' With no card amount, the whole total goes to cash.
@@ -171,11 +171,11 @@ Partial Public Class frmCobrar_Estetica
                 ' and shows the excess as change.
                 Tarjeta = Importe - Efectivo
                 If Tarjeta < 0 Then
-                    txtMixtoTarjeta.Text = FormatNumber(0, AppGlobals.SessionTimeout)
-                    txtMixtoCambio.Text = FormatNumber(-Tarjeta, AppGlobals.SessionTimeout)
+                    txtMixtoTarjeta.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
+                    txtMixtoCambio.Text = FormatNumber(-Tarjeta, AppGlobals.DecimalPlaces)
                 Else
-                    txtMixtoTarjeta.Text = FormatNumber(Tarjeta, AppGlobals.SessionTimeout)
-                    txtMixtoCambio.Text = FormatNumber(0, AppGlobals.SessionTimeout)
+                    txtMixtoTarjeta.Text = FormatNumber(Tarjeta, AppGlobals.DecimalPlaces)
+                    txtMixtoCambio.Text = FormatNumber(0, AppGlobals.DecimalPlaces)
                 End If
             Else
                 txtMixtoTarjeta.Text = txtTotal.Text

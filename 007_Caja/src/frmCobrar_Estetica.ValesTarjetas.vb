@@ -146,9 +146,9 @@ Partial Public Class frmCobrar_Estetica
             ' Each branch sets _cashLimit, so a value left from an earlier card is never reused.
             If If(Not (_appliedAmount >= CDbl(total)), 1, 0) = EmbeddedData.ReadInt32(20420) Then
                 ' The card exceeds the total, so its surplus is kept, rounded to
-                ' AppGlobals.SessionTimeout decimals, and only the total is charged. Card 50,
+                ' AppGlobals.DecimalPlaces decimals, and only the total is charged. Card 50,
                 ' total 30: _cashLimit 20, _appliedAmount 30.
-                _cashLimit = Math.Round(_appliedAmount - CDbl(total), AppGlobals.SessionTimeout)
+                _cashLimit = Math.Round(_appliedAmount - CDbl(total), AppGlobals.DecimalPlaces)
                 _appliedAmount = CDbl(total)
                 total = CStr(EmbeddedData.ReadInt32(20424))
                 SeleccionFPago(CStr(EmbeddedData.ReadInt32(20428)), StringTable.GetString(29114))
@@ -159,12 +159,12 @@ Partial Public Class frmCobrar_Estetica
                 _cashLimit = EmbeddedData.ReadDouble(20432)
                 ' The card covers only part of the bill. Total 80, card 50: 30 remains on screen.
                 total = CStr(CDbl(total) - _appliedAmount)
-                txtTotal.Text = FormatNumber(total, AppGlobals.SessionTimeout, CType(EmbeddedData.ReadInt32(20440), TriState), CType(EmbeddedData.ReadInt32(20444), TriState), CType(EmbeddedData.ReadInt32(20448), TriState))
+                txtTotal.Text = FormatNumber(total, AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(20440), TriState), CType(EmbeddedData.ReadInt32(20444), TriState), CType(EmbeddedData.ReadInt32(20448), TriState))
                 ' The gift card label takes the voucher label's place and size, so both labels
                 ' share one spot.
                 lblInfoTarjetaRegalo.Location = lblInfoVale.Location
                 lblInfoTarjetaRegalo.Size = lblInfoVale.Size
-                lblInfoTarjetaRegalo.Text = lblInfoTarjetaRegalo.Text.Replace(StringTable.GetString(27449), FormatNumber(_appliedAmount, AppGlobals.SessionTimeout, CType(EmbeddedData.ReadInt32(20452), TriState), CType(EmbeddedData.ReadInt32(20456), TriState), CType(EmbeddedData.ReadInt32(20460), TriState)))
+                lblInfoTarjetaRegalo.Text = lblInfoTarjetaRegalo.Text.Replace(StringTable.GetString(27449), FormatNumber(_appliedAmount, AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(20452), TriState), CType(EmbeddedData.ReadInt32(20456), TriState), CType(EmbeddedData.ReadInt32(20460), TriState)))
                 lblInfoTarjetaRegalo.Visible = EmbeddedData.ReadInt32(20464) <> 0
             End If
         End If

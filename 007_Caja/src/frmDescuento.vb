@@ -66,7 +66,7 @@ Public Class frmDescuento
             cmdAceptarDescuento_Click(sender, EventArgs.Empty)
         Else
             Dim c = New Comprobaciones
-            e.KeyChar = c.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
+            e.KeyChar = c.textoNumerico(e.KeyChar, sender, AppGlobals.DecimalPlaces)
         End If
 
     End Sub

@@ -62,7 +62,7 @@ Public Class frmGastos
         Else
             Dim Control As New Utilidades.Comprobaciones
             ' The character returned replaces the typed one.
-            e.KeyChar = Control.textoNumerico(e.KeyChar, txtImporte, AppGlobals.SessionTimeout)
+            e.KeyChar = Control.textoNumerico(e.KeyChar, txtImporte, AppGlobals.DecimalPlaces)
         End If
 
     End Sub

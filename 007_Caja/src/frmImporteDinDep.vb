@@ -20,7 +20,7 @@ Public Class frmImporteDinDep
         Location = posicion
         Size = tamaño
         Text = "Importe"
-        _decimales = If(conDecimales, AppGlobals.SessionTimeout, 0)
+        _decimales = If(conDecimales, AppGlobals.DecimalPlaces, 0)
         txtImporte.SetBounds(10, 10, 200, 30)
         cmdAceptar.Text = "Aceptar"
         cmdAceptar.SetBounds(10, 50, 120, 40)

@@ -18,12 +18,12 @@ Public Class frmInfoDeuda
 
         Me.codCliente = codCliente
         Me.nomCliente = nomCliente
-        Me.lblInfoDeuda.Text = "Deuda actual de " & Me.nomCliente & " :" & FormatNumber(importeDeuda, AppGlobals.SessionTimeout)
+        Me.lblInfoDeuda.Text = "Deuda actual de " & Me.nomCliente & " :" & FormatNumber(importeDeuda, AppGlobals.DecimalPlaces)
 
         Dim importeDeudaCli As Double = 0.0
         ' Panel6 starts hidden in the designer and is shown only when TieneDeuda returns True.
         If (AppGlobals.CurrentSale.TieneDeuda(AppGlobals.Database, Me.codCliente, importeDeudaCli)) Then
-            Me.lblDeudaCliente.Text = FormatNumber(importeDeudaCli, AppGlobals.SessionTimeout)
+            Me.lblDeudaCliente.Text = FormatNumber(importeDeudaCli, AppGlobals.DecimalPlaces)
             Me.Panel6.Visible = True
         End If
     End Sub

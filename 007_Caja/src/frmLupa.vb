@@ -81,9 +81,9 @@ Public Class frmLupa
             ' discount gives 10 * 100 / (90 + 10) = 10 %.
             Descuento = IntroducidoPorHost * 100 / (PVP_item + IntroducidoPorHost)
         End If
-        ' FormatNumber takes the decimal count from AppGlobals.SessionTimeout, and the same count
+        ' FormatNumber takes the decimal count from AppGlobals.DecimalPlaces, and the same count
         ' is used throughout this form.
-        txtdescuento_item.Text = FormatNumber(Descuento, AppGlobals.SessionTimeout)
+        txtdescuento_item.Text = FormatNumber(Descuento, AppGlobals.DecimalPlaces)
         ' The Tag keeps the discount amount, while the text shows the percentage.
         txtdescuento_item.Tag = IntroducidoPorHost
         FilaGridSelecionada = filaGrid
@@ -165,7 +165,7 @@ Public Class frmLupa
     End Sub
     Private Sub txtNuevoValor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNuevoValor.KeyPress
         Dim myComprobaciones As New Utilidades.Comprobaciones
-        e.KeyChar = myComprobaciones.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
+        e.KeyChar = myComprobaciones.textoNumerico(e.KeyChar, sender, AppGlobals.DecimalPlaces)
     End Sub
     ''' <summary>Una tecla del teclado en pantalla: su Tag se escribe en la caja con el foco; "←" borra el último carácter.</summary>
     Private Sub EscribirTeclado(tecla As Object)
@@ -206,7 +206,7 @@ Public Class frmLupa
             ' Texts of one or two characters are left as typed, and longer ones are reformatted to
             ' the session's decimal places.
             If Me.txtdescuento_item.Text.Length > 2 Then
-                Me.txtdescuento_item.Text = FormatNumber(CDbl(Me.txtdescuento_item.Text), AppGlobals.SessionTimeout)
+                Me.txtdescuento_item.Text = FormatNumber(CDbl(Me.txtdescuento_item.Text), AppGlobals.DecimalPlaces)
             End If
         End If
         Me.myPanelAnterior.Visible = False
@@ -231,7 +231,7 @@ Public Class frmLupa
             Me.txtdescuento_item.Tag = Descu
             importe_item = precio_unit_item * unidades_item * (1 - (Descuento / 100))
         End If
-        Me.txtPrecio.Text = FormatNumber(importe_item, AppGlobals.SessionTimeout)
+        Me.txtPrecio.Text = FormatNumber(importe_item, AppGlobals.DecimalPlaces)
     End Sub
 
     Private Sub txtnomempleado_item_Click(sender As Object, e As EventArgs) Handles txtnomempleado_item.Click

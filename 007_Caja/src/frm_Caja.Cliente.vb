@@ -106,7 +106,7 @@ Partial Public Class frm_Caja
 
         If descuento > 0 Then
             ' The second argument of FormatNumber sets how many decimal digits are shown.
-            lblDescuento.Text = FormatNumber(descuento, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.True, TriState.UseDefault) & "%"
+            lblDescuento.Text = FormatNumber(descuento, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.True, TriState.UseDefault) & "%"
             frDescuento.Visible = True
         End If
     End Sub

@@ -83,8 +83,8 @@ Partial Public Class frm_Caja
         End While
 
         ' The Tag holds the numeric amount and the Text its formatted form;
-        ' AppGlobals.SessionTimeout is passed as the number of decimal digits.
-        CajaText_Pago.Text = FormatNumber(EmbeddedData.ReadInt32(42408), AppGlobals.SessionTimeout, CType(EmbeddedData.ReadInt32(42412), TriState), CType(EmbeddedData.ReadInt32(42416), TriState), CType(EmbeddedData.ReadInt32(42420), TriState))
+        ' AppGlobals.DecimalPlaces is passed as the number of decimal digits.
+        CajaText_Pago.Text = FormatNumber(EmbeddedData.ReadInt32(42408), AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(42412), TriState), CType(EmbeddedData.ReadInt32(42416), TriState), CType(EmbeddedData.ReadInt32(42420), TriState))
         CajaText_Pago.Tag = EmbeddedData.ReadInt32(42424)
         txtnomCliente.Text = ""
         frCliente.Tag = ObjectHolder.Instance
@@ -164,7 +164,7 @@ Partial Public Class frm_Caja
             ' The Tag keeps the paid amount as a number for later use; the Text is only for
             ' display.
             CajaText_Pago.Tag = ImportePagado
-            CajaText_Pago.Text = FormatNumber(ImportePagado, AppGlobals.SessionTimeout, CType(EmbeddedData.ReadInt32(42548), TriState), CType(EmbeddedData.ReadInt32(42552), TriState), CType(EmbeddedData.ReadInt32(42556), TriState))
+            CajaText_Pago.Text = FormatNumber(ImportePagado, AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(42548), TriState), CType(EmbeddedData.ReadInt32(42552), TriState), CType(EmbeddedData.ReadInt32(42556), TriState))
 
             RellenarInfoCliente(cliente)
 

@@ -42,9 +42,9 @@ Partial Public Class frm_Caja
         CopyColorSettings()
         ' Selects the services category at start-up, the same as clicking it.
         CategoryButton_Click(cmdServicios, EventArgsHolder.Instance)
-        ' Shows zero with AppGlobals.SessionTimeout as the number of decimals and no digit
+        ' Shows zero with AppGlobals.DecimalPlaces as the number of decimals and no digit
         ' grouping.
-        CajaText_Pago.Text = FormatNumber(0, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.UseDefault, TriState.False)
+        CajaText_Pago.Text = FormatNumber(0, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.False)
         ' Only changes the text while the "CATN" placeholder is still in it.
         cmd_VentasActivas.Text = cmd_VentasActivas.Text.Replace("CATN", AppGlobals.CurrentSale.ObtenerCantidadVentasActivas(AppGlobals.Database))
 

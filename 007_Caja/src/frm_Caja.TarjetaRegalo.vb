@@ -21,9 +21,9 @@ Partial Public Class frm_Caja
         If CDbl(idcliente) > 0 Then
             CargarClienteAbono(CLng(idcliente))
         End If
-        ' The second argument of FormatNumber is the number of decimal digits, so SessionTimeout
+        ' The second argument of FormatNumber is the number of decimal digits, so DecimalPlaces
         ' sets how many decimals the payment shows.
-        CajaText_Pago.Text = FormatNumber(a_CBoxcuotas, AppGlobals.SessionTimeout)
+        CajaText_Pago.Text = FormatNumber(a_CBoxcuotas, AppGlobals.DecimalPlaces)
     End Sub
 
     Public Sub CargarClienteAbono(ByVal codigo As Long)

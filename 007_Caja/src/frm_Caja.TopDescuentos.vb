@@ -140,9 +140,9 @@ Partial Public Class frm_Caja
 
                     Dim posUltimaVenta As New Point(grid_Detalles.Left + grid_Detalles.Width - fr_UltimaVenta.Width, cmd_Salir.Top - fr_UltimaVenta.Height)
                     cmdImpTicketRegalo.Tag = f.NumFacturaReal
-                    txtTotal.Text = FormatNumber(f.Total, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.False, TriState.UseDefault)
-                    txtEntrega.Text = FormatNumber(f.Entrega, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-                    txtCambio.Text = FormatNumber(f.Devolucion, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                    txtTotal.Text = FormatNumber(f.Total, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.False, TriState.UseDefault)
+                    txtEntrega.Text = FormatNumber(f.Entrega, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                    txtCambio.Text = FormatNumber(f.Devolucion, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
                     _autoPrint = f.FueBoleta
                     If f.FormaPago Is StringHolder.Instance Then
                         lblFormaPago.Text = FORMA_PAGO_DEFECTO
@@ -163,7 +163,7 @@ Partial Public Class frm_Caja
     Private Sub ShowDebtPanel(ByVal dinero As Double)
         lblNomClienteDeuda.Text = txtnomCliente.Text
         ' Negative amounts are shown in parentheses here, unlike the totals after checkout.
-        txtImporteDeuda.Text = FormatNumber(dinero, AppGlobals.SessionTimeout, TriState.UseDefault, TriState.True, TriState.UseDefault)
+        txtImporteDeuda.Text = FormatNumber(dinero, AppGlobals.DecimalPlaces, TriState.UseDefault, TriState.True, TriState.UseDefault)
         frDeuda.Top = fr_SeparacionH1.Top + fr_SeparacionH1.Height
         frDeuda.Left = fr_SeparacionV.Left + fr_SeparacionV.Width
         ' The first tick waits 10 ms and later ticks 1 ms. Each tick moves the panel 10 px right

@@ -17,7 +17,7 @@ Namespace Global.App
                 ' IIf always evaluates both branches, so both default reads run whichever value
                 ' the column holds.
                 PrintInvoices = CBool(IIf(dq(StringTable.GetString(89731)) = EmbeddedData.ReadInt32(48152), EmbeddedData.ReadInt32(48160) <> 0, EmbeddedData.ReadInt32(48164) <> 0))
-                SessionTimeout = CInt(IIf(IsDBNull(dq(StringTable.GetString(89752))), EmbeddedData.ReadInt32(48168), dq(StringTable.GetString(89752))))
+                DecimalPlaces = CInt(IIf(IsDBNull(dq(StringTable.GetString(89752))), EmbeddedData.ReadInt32(48168), dq(StringTable.GetString(89752))))
                 RetryCount = CInt(IIf(IsDBNull(dq(StringTable.GetString(89777))), EmbeddedData.ReadInt32(48172), dq(StringTable.GetString(89777))))
                 MaxItems = CInt(IIf(IsDBNull(dq(StringTable.GetString(89810))), EmbeddedData.ReadInt32(48176), dq(StringTable.GetString(89810))))
                 UsePrinter = CBool(dq(StringTable.GetString(89823)))

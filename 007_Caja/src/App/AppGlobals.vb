@@ -60,7 +60,7 @@ Partial Module AppGlobals
     Public SupportEmail As String
     Private IsInitialized As Boolean
     Private LicenseKey As String
-    Public SessionTimeout As Integer = EmbeddedData.ReadInt32(50232)
+    Public DecimalPlaces As Integer = EmbeddedData.ReadInt32(50232)
     Public InsertFlag As Boolean = EmbeddedData.ReadInt32(50236) <> 0
     Public CurrentUser As String = ""
     Private ReceiptCounter As Long = EmbeddedData.ReadInt32(50240)
