@@ -17,7 +17,7 @@ Public Class OpcionesTests
         App.AppGlobals.DeviceId = "D1P1"
         App.AppGlobals.DocumentPrefix = ""
         App.AppGlobals.LanguageCode = ""
-        App.AppGlobals.SupportEmail = "C1"
+        App.AppGlobals.CenterCode = "C1"
         App.AppGlobals.Languages = New Utilidades.Idiomas()
     End Sub
 

@@ -44,7 +44,7 @@ Public Class VentaTests
 
     <Fact>
     Public Sub AbreElCajonConElDesgloseDeLaVentaAlReves()
-        AppGlobals.SupportEmail = "31"
+        AppGlobals.CenterCode = "31"
         Ejecutar("INSERT INTO tblVentas (nVenta, DesgloseCajetin, SaldoPrevistoEnCaja, CajetinMonedas) VALUES ('31', '10,5,2', '150', 'COM3')",
                  "INSERT INTO tblVentas (nVenta, CajetinMonedas) VALUES ('32', 'COM4')")
         Dim abiertas = Ticket.CajonMonedas.Aperturas.Count
@@ -52,7 +52,7 @@ Public Class VentaTests
         Assert.Equal({"COM3", "150", "", "", "2", "5", "10"}, Ticket.CajonMonedas.Aperturas.Last())
         Assert.Equal(1, Application.OpenForms.Count)
 
-        AppGlobals.SupportEmail = "32"
+        AppGlobals.CenterCode = "32"
         venta.AbrirCajetin(bd, cn)
         Assert.Equal(abiertas + 1, Ticket.CajonMonedas.Aperturas.Count)
     End Sub

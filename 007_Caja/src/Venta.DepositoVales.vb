@@ -179,7 +179,7 @@ Partial Public Class Venta
         Update = Update & ", Hora_Actual = '" & Date.Now.ToShortTimeString & "'"
         Update = Update & ", Cod_Empleado = '" & Replace(codEmpleado, "'", "''") & "'"
         Update = Update & ", Nombre_Empleado = '" & Replace(empleado, "'", "''") & "'"
-        Update = Update & ", Email = '" & AppGlobals.SupportEmail & "'"
+        Update = Update & ", Email = '" & AppGlobals.CenterCode & "'"
         Update = Update & ", Devuelto = 0"
         Update = Update & ", NumMaxCesta = 0"
         Update = Update & ", EntregaCesta = 0"

@@ -25,8 +25,8 @@ Partial Public Class Venta
         SQL = SQL + " #" & Date.Now.ToShortTimeString & "#,"
         SQL = SQL + " '" + Replace(codEmpleado, "'", "''") + "'"
         SQL = SQL + ")    INSERT INTO tblValorDeVenta(codFactura,KilometrajeAnterior, kmantbase, fechaProxMant, viajes,jca_mediohidratado, jca_mediocritico,jca_normal, jca_embaracada, jca_critico,jca_hidratado ,cuentaOProvOdiagnost , ventaReserva, srvpermanente,servgrupoayud, instalacionBalnearioEnHotel, cuotaSelect, tarjeBbAsoc,TarjetaTratamientos) VALUES(" & AppGlobals.IsRegistered & ","
-        SQL = SQL + "'" & AppGlobals.SupportEmail & "',"
-        SQL = SQL + " '" & AppGlobals.SupportEmail & "',"
+        SQL = SQL + "'" & AppGlobals.CenterCode & "',"
+        SQL = SQL + " '" & AppGlobals.CenterCode & "',"
         SQL = SQL + " 0,"
         SQL = SQL + " '0',"
         SQL = SQL + " '',"
@@ -88,7 +88,7 @@ Partial Public Class Venta
     ''' </summary>
     Public Sub AbrirCajetin(bd As ConexionBD, con As OleDbConnection)
         Dim hayQueMostrarFormConf As Boolean = False
-        Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT * FROM tblVentas WHERE nVenta='" & AppGlobals.SupportEmail & "'")
+        Dim dtr As DataTableReader = bd.ConsultaBD_DataTableReader("SELECT * FROM tblVentas WHERE nVenta='" & AppGlobals.CenterCode & "'")
         If dtr.Read Then
             If IsDBNull(dtr("DesgloseCajetin")) = False Then
                 Dim textoImporte0 As String = ""

@@ -58,7 +58,7 @@ Public Class frmCajaInicial
 
     Private Sub CajaInicial_Load(sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & CStr(Date.Now.Date) & StringTable.GetString(13605) & AppGlobals.SupportEmail & StringTable.GetString(5495))
+        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & CStr(Date.Now.Date) & StringTable.GetString(13605) & AppGlobals.CenterCode & StringTable.GetString(5495))
         If lector.Read Then
             ' A DBNull amount makes CStr throw.
             txtValorAnterior.Text = CStr(lector(StringTable.GetString(13642)))
@@ -92,11 +92,11 @@ Public Class frmCajaInicial
 
     ''' <summary>
     ''' One opening entry per day: an existing row is updated with a time, employee and amount note,
-    ''' otherwise a new one is inserted that also records the date and SupportEmail.
+    ''' otherwise a new one is inserted that also records the date and CenterCode.
     ''' </summary>
     Public Sub GuardarCajaInicial()
         '<Caja>        si EXISTE -> modificar caja, sino grabar columnas
-        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & Format(Date.Now, _formatoHHMM) & StringTable.GetString(13605) & AppGlobals.SupportEmail & StringTable.GetString(5495))
+        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & Format(Date.Now, _formatoHHMM) & StringTable.GetString(13605) & AppGlobals.CenterCode & StringTable.GetString(5495))
         If lector.Read Then
             '<Update>  Modificar importe y grabar modificadoUltimaVez
             Dim nota As String = StringTable.GetString(13747) & Date.Now.ToShortTimeString & StringTable.GetString(6702)
@@ -107,7 +107,7 @@ Public Class frmCajaInicial
                                  AppGlobals.CurrentUser,
                                  AppGlobals.InsertFlag,
                                  StringTable.GetString(13819) & Format(Date.Now, _formatoHHMM) &
-                                                     StringTable.GetString(13605) & AppGlobals.SupportEmail &
+                                                     StringTable.GetString(13605) & AppGlobals.CenterCode &
                                                      StringTable.GetString(5495),
                                  EmbeddedData.ReadInt32(7252) <> 0, "", "", "",
                                  EmbeddedData.ReadInt32(7256))
@@ -116,7 +116,7 @@ Public Class frmCajaInicial
             nota &= StringTable.GetString(13747) & Date.Now.ToShortTimeString & StringTable.GetString(6702)
             nota &= StringTable.GetString(13758) & CStr(_idEmpleado) & StringTable.GetString(6702)
             nota &= StringTable.GetString(13777) & txtImporte.Text & StringTable.GetString(6702)
-            nota &= StringTable.GetString(13851) & AppGlobals.SupportEmail & StringTable.GetString(6702)
+            nota &= StringTable.GetString(13851) & AppGlobals.CenterCode & StringTable.GetString(6702)
             '<Insert en una nueva columna>
             AppGlobals.Database.Insert_BD_Local(StringTable.GetString(13794), nota, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
         End If

@@ -97,7 +97,7 @@ Public Class frmGastos
         ' becomes O''Hara.
         sql += "Cantidad='" & Replace(txtImporte.Text, "'", "''") & "', "
         sql += "Concepto='" & Replace(txtNuevoConcepto.Text, "'", "''") & "', "
-        sql += "Dia='" & AppGlobals.SupportEmail & "', "
+        sql += "Dia='" & AppGlobals.CenterCode & "', "
 
         AppGlobals.Database.Insert_BD_Local("Caja_Gastos", sql, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
     End Sub

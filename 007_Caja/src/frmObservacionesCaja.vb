@@ -46,7 +46,7 @@ Public Class frmObservacionesCaja
         lbObservaciones.Rows.Clear()
         Dim sqlObs As String = "SELECT a.Automatica, a.Observacion, a.Empleado FROM ObservacionesCaja a " & _
                         "WHERE FechaHistorico = #" & Format(Date.Now.Date, formatofechaHistorico) & "# AND " & _
-                        "a.Estado = 1 AND a.CodigoCentro = '" & SupportEmail & "'"
+                        "a.Estado = 1 AND a.CodigoCentro = '" & CenterCode & "'"
         Dim dr As DataTableReader
         dr = Database.ConsultaBD_DataTableReader(sqlObs)
         While dr.Read
@@ -103,7 +103,7 @@ Public Class frmObservacionesCaja
         sql += "FechaHoraFinal = " & Date.Now.ToShortTimeString & ","
         sql += "Empleado = " & lblNomEmpleado.Tag & ","
         sql += "Observacion = " & Replace(txtNuevaObs.Text, "'", "''") & ","
-        sql += "CodigoCentro = " & SupportEmail & ","
+        sql += "CodigoCentro = " & CenterCode & ","
         Database.Insert_BD_Local("ObservacionesCaja", sql, CurrentUser, InsertFlag, "")
     End Sub
 
@@ -139,14 +139,14 @@ Public Class frmObservacionesCaja
         If txtModObservacion.Text.Length > 0 Then
             Database.Update_BD_Local("ObservacionesCaja", obsCampos, CurrentUser, InsertFlag, _
                                           "WHERE FechaHistorico = #" & Format(Date.Now.Date, formatofechaHistorico) & "# AND " & _
-                                          "CodigoCentro = '" & SupportEmail & "' AND " & _
+                                          "CodigoCentro = '" & CenterCode & "' AND " & _
                                           "Empleado = " & empleado & " AND " & _
                                           "Observacion = '" & Replace(obs, "'", "''") & "'")
         Else
             'BORRAR
             Database.Delete_BD_Local("ObservacionesCaja", CurrentUser, InsertFlag, _
                                           "WHERE FechaHistorico = #" & Format(Date.Now.Date, formatofechaHistorico) & "# AND " & _
-                                          "CodigoCentro = '" & SupportEmail & "' AND " & _
+                                          "CodigoCentro = '" & CenterCode & "' AND " & _
                                           "Empleado = " & empleado & " AND " & _
                                           "Observacion = '" & Replace(obs, "'", "''") & "'")
         End If

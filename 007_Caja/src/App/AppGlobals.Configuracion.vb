@@ -108,11 +108,11 @@ Namespace Global.App
             End If
             dq.Close()
 
-            ' The counter and email come from the row for this point of sale.
+            ' The counter and center code come from the row for this point of sale.
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(90907) & _Puntv & StringTable.GetString(5495))
             If dq.Read Then
                 ReceiptCounter = CLng(dq(StringTable.GetString(27669)))
-                SupportEmail = CStr(dq(StringTable.GetString(91053)))
+                CenterCode = CStr(dq(StringTable.GetString(91053)))
             End If
             dq.Close()
 

@@ -57,7 +57,7 @@ Partial Module AppGlobals
     Public CurrentSaleNumber As Long = EmbeddedData.ReadInt32(50224)
     Public CreditedSaleNumber As Long = EmbeddedData.ReadInt32(50228)
     Public IsRegistered As Boolean
-    Public SupportEmail As String
+    Public CenterCode As String
     Private IsInitialized As Boolean
     Private LicenseKey As String
     Public DecimalPlaces As Integer = EmbeddedData.ReadInt32(50232)
