@@ -157,7 +157,7 @@ Partial Public Class frmAbonoVenta
             ' row's own unit count.
             If total_Pago_articulo > 0 Then
                 '--> significa que el articulo fue abonado previamente al menos una vez
-                sql = "Select  sum(Cantidad) from " & _messageTitle & " Where Num_Venta=" & AppGlobals.CreditedSaleNumber & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
+                sql = "Select  sum(Cantidad) from " & _tablaAbonos & " Where Num_Venta=" & AppGlobals.CreditedSaleNumber & " AND  Codigo_Producto_abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Codigo").Value), "'", "''") & "' AND Concepto_producto_Abonado='" & Replace(Convert.ToString(row_selected.Cells("col_Concepto").Value), "'", "''") & "'"
                 dtr = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
                 If dtr.Read Then
                     Dim credito As Double = CDbl(IIf(IsDBNull(dtr.Item(0)), 0, dtr.Item(0)))

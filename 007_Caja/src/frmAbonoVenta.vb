@@ -43,8 +43,8 @@ Partial Public Class frmAbonoVenta
     ''' These four values are loaded when the form is created, before the constructor body runs, so
     ''' they are already set when lanzarPrincipal is called.
     ''' </summary>
-    Private _resourceText1 As String = Global.App.StringTable.GetString(7553)
-    Private _messageTitle As String = Global.App.StringTable.GetString(7586)
+    Private _numSerie As String = Global.App.StringTable.GetString(7553)
+    Private _tablaAbonos As String = Global.App.StringTable.GetString(7586)
     Private _configValueA As Integer = Global.App.EmbeddedData.ReadInt32(2388)
     Private _configValueB As Integer = Global.App.EmbeddedData.ReadInt32(2392)
 
