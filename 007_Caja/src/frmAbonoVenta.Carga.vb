@@ -28,7 +28,7 @@ Partial Public Class frmAbonoVenta
         Dim sql As String = "SELECT NumUltimaModificacion FROM venta where numserie = '" & _numSerie & "' and num_factura = " & AppGlobals.CreditedSaleNumber
         Dim ds_local_sql As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
         If (ds_local_sql.Read) Then
-            CustomerId = IIf(IsDBNull(ds_local_sql("NumUltimaModificacion")), 0, ds_local_sql("NumUltimaModificacion"))
+            _numUltimaModificacion = IIf(IsDBNull(ds_local_sql("NumUltimaModificacion")), 0, ds_local_sql("NumUltimaModificacion"))
         End If
 
         ds_local_sql.Close()
@@ -39,11 +39,11 @@ Partial Public Class frmAbonoVenta
         Dim sql As String = "select cod_menu,tipo_venta,IIf(tipo_venta = '" & tipo_venta_producto_empleado & "',concat(concat('Prof: ',(select nombre from empleados where codigo = Detalle_Venta.CodEmpleado)),' / Pac: ',num_paciente),num_paciente) as num_paciente,impuesto,Detalle_Venta.Coste,Detalle_Venta.MargenComercial,cantidad,pvp,cod_autoriz_tar,num_tarjeta,num_factura,no_cliente,no_empleado,no_caja,cod_fabrica,tienda,cod_producto,precio_anterior,referenciaValeRegalo,pvp_total_linea,precio_recomendado,nombre," & tabla_productos & ".impuesto as tipoImpuesto, codfamilia, presupuesto_primera_modificacion, indice, NumFacturaPack_Consumo,Detalle_Venta.TotalCosteLinea from detalle_venta inner join " & tabla_productos & " on detalle_venta.cod_producto = " & tabla_productos & ".codigo where numserie = '" & _numSerie & "' and num_factura = " & AppGlobals.CreditedSaleNumber & _
                                             " union select cod_menu,tipo_venta,IIf(tipo_venta = '" & tipo_venta_producto_empleado & "',concat(concat('Prof: ',(select nombre from empleados where codigo = Detalle_Venta.CodEmpleado)),' / Pac: ',num_paciente),num_paciente) as num_paciente,impuesto,Detalle_Venta.Coste,Detalle_Venta.MargenComercial,cantidad,pvp,cod_autoriz_tar,num_tarjeta,num_factura,no_cliente,no_empleado,no_caja,cod_fabrica,tienda,cod_producto,precio_anterior,referenciaValeRegalo,pvp_total_linea,precio_recomendado,nombre," & tabla_productos_caja & ".impuesto as tipoImpuesto, codfamilia, presupuesto_primera_modificacion, indice, NumFacturaPack_Consumo,Detalle_Venta.TotalCosteLinea from detalle_venta inner join " & tabla_productos_caja & " on detalle_venta.cod_producto = " & tabla_productos_caja & ".codigo where numserie = '" & _numSerie & "' and num_factura = " & AppGlobals.CreditedSaleNumber
 
-        Dim num_ultima_modificacion_final As Double = CustomerId
+        Dim num_ultima_modificacion_final As Double = _numUltimaModificacion
 
         Dim num_ultima_modificacion_lineas As Long = obj_Venta.ObtenerNumUltimaModificacion(AppGlobals.Database, AppGlobals.CreditedSaleNumber, num_ultima_modificacion_final)
 
-        If (num_ultima_modificacion_lineas > CustomerId) Then
+        If (num_ultima_modificacion_lineas > _numUltimaModificacion) Then
             sql = "select * from detalle_venta where numserie = '" & _numSerie & "' and num_factura = " & AppGlobals.CreditedSaleNumber & " and numultimamodificacion=" & num_ultima_modificacion_lineas
         End If
         Dim ds_local_sql_conf As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(sql)
@@ -111,7 +111,7 @@ Partial Public Class frmAbonoVenta
             If valor < EmbeddedData.ReadDouble(2028) Then
                 DistributePayment(grid_Detalles, grid_Detalles_abono, fila, EmbeddedData.ReadDouble(2036))
             Else
-                _configValueA = fila
+                _filaSeleccionada = fila
                 frUnidadesDevolucion.Visible = EmbeddedData.ReadInt32(2044) <> 0
                 txtUnidades.Focus()
             End If

@@ -220,7 +220,7 @@ Partial Public Class frmAbonoVenta
         ' With an empty grid, no sale is opened and the form stays open.
         If grid_Detalles_abono.Rows.Count > 0 Then
             ' The new sale is opened before any detail row is inserted.
-            obj_Venta.AbrirNuevaVenta(AppGlobals.Database, CustomerId, _employee.Name & "-" & _employee.Unit, _employee.Code)
+            obj_Venta.AbrirNuevaVenta(AppGlobals.Database, _numUltimaModificacion, _employee.Name & "-" & _employee.Unit, _employee.Code)
             For i As Integer = 0 To grid_Detalles_abono.Rows.Count - 1
                 InsertDetailRow(grid_Detalles_abono.Rows(i), True)
             Next

@@ -38,14 +38,14 @@ Partial Public Class frmAbonoVenta
     Private Const tabla_productos_caja As String = "Productos_Caja"
     Private Const tipo_venta_producto_empleado As String = "Empleado"
     Private Const tipo_venta_producto_servicio As String = "Servicio"
-    Private CustomerId As Long
+    Private _numUltimaModificacion As Long
     ''' <summary>
     ''' These four values are loaded when the form is created, before the constructor body runs, so
     ''' they are already set when lanzarPrincipal is called.
     ''' </summary>
     Private _numSerie As String = Global.App.StringTable.GetString(7553)
     Private _tablaAbonos As String = Global.App.StringTable.GetString(7586)
-    Private _configValueA As Integer = Global.App.EmbeddedData.ReadInt32(2388)
+    Private _filaSeleccionada As Integer = Global.App.EmbeddedData.ReadInt32(2388)
     Private _configValueB As Integer = Global.App.EmbeddedData.ReadInt32(2392)
 
     ''' <summary>
