@@ -53,7 +53,7 @@ Partial Public Class frmCobrar_Estetica
 
         Dim pagoVales As Double = 0
         For Each vale As AppGlobals.VoucherRecord In _appliedVouchers
-            pagoVales += vale.First
+            pagoVales += vale.AmountUsed
         Next
 
         AppGlobals.CurrentSale.GrabarCabecera_Factura(bd, AppGlobals.CurrentUser, _invoiceId, numVenta, CStr(lblNomFPago.Tag), pagoTarjeta, ventaYaCerrada, _isDeposit, _saleDate, txtObsVenta.Text, pagoVales, _appliedAmount, _isReceipt, 0, _bonoDendaAmount)
@@ -68,8 +68,8 @@ Partial Public Class frmCobrar_Estetica
         End If
 
         For Each vale As AppGlobals.VoucherRecord In _appliedVouchers
-            SavePaymentDetails(vale.Timestamp, vale.First)
-            GraboFacturaConsumidaEnValesDescuento(vale.Timestamp, _invoiceId, vale.First, _isReceipt)
+            SavePaymentDetails(vale.Number, vale.AmountUsed)
+            GraboFacturaConsumidaEnValesDescuento(vale.Number, _invoiceId, vale.AmountUsed, _isReceipt)
         Next
 
         If _appliedAmount > 0 Then

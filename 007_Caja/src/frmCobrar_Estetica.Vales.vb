@@ -109,9 +109,9 @@ Partial Public Class frmCobrar_Estetica
     Public Function ExisteNumValeEnLista(numero As Long) As Boolean
         Dim Existe As Boolean = False
 
-        ' Entries are matched by comparing Timestamp with the voucher number.
+        ' Entries are matched by comparing Number with the voucher number.
         For Each dtVale As AppGlobals.VoucherRecord In _appliedVouchers
-            If dtVale.Timestamp = numero Then
+            If dtVale.Number = numero Then
                 Existe = True
                 Exit For
             End If

@@ -273,67 +273,67 @@ Namespace Global.App
             ''' the same instance sees a change made through any other reference to it. Copy into a
             ''' new VoucherRecord when independent values are needed.
             ''' </summary>
-            Public Sub New(ByVal newTimestamp As Long,
-                           ByVal newFirst As Double,
-                           ByVal newSecond As Double,
-                           ByVal newThird As Double,
-                           ByVal newFourth As Double)
-                ' The timestamp is kept as a raw Long with no range check and no conversion. The
-                ' four readings map positionally: newFirst to First through newFourth to Fourth.
-                Me._timestamp = newTimestamp
-                Me._first = newFirst
-                Me._second = newSecond
-                Me._third = newThird
-                Me._fourth = newFourth
+            Public Sub New(ByVal newNumber As Long,
+                           ByVal newAmountUsed As Double,
+                           ByVal newLeftover As Double,
+                           ByVal newFullValue As Double,
+                           ByVal newDiscount As Double)
+                ' The voucher number is kept as a raw Long with no range check and no conversion. The
+                ' four amounts map positionally: newAmountUsed to AmountUsed through newDiscount to Discount.
+                Me._number = newNumber
+                Me._amountUsed = newAmountUsed
+                Me._leftover = newLeftover
+                Me._fullValue = newFullValue
+                Me._discount = newDiscount
             End Sub
 
-            Private _timestamp As Long
-            Public Property Timestamp As Long
+            Private _number As Long
+            Public Property Number As Long
                 Set(value As Long)
-                    Me._timestamp = value
+                    Me._number = value
                 End Set
                 Get
-                    Return Me._timestamp
+                    Return Me._number
                 End Get
             End Property
 
-            Private _first As Double
-            Public Property First As Double
+            Private _amountUsed As Double
+            Public Property AmountUsed As Double
                 Set(value As Double)
-                    Me._first = value
+                    Me._amountUsed = value
                 End Set
                 Get
-                    Return Me._first
+                    Return Me._amountUsed
                 End Get
             End Property
 
-            Private _second As Double
-            Public Property Second As Double
+            Private _leftover As Double
+            Public Property Leftover As Double
                 Set(value As Double)
-                    Me._second = value
+                    Me._leftover = value
                 End Set
                 Get
-                    Return Me._second
+                    Return Me._leftover
                 End Get
             End Property
 
-            Private _third As Double
-            Public Property Third As Double
+            Private _fullValue As Double
+            Public Property FullValue As Double
                 Set(value As Double)
-                    Me._third = value
+                    Me._fullValue = value
                 End Set
                 Get
-                    Return Me._third
+                    Return Me._fullValue
                 End Get
             End Property
 
-            Private _fourth As Double
-            Public Property Fourth As Double
+            Private _discount As Double
+            Public Property Discount As Double
                 Set(value As Double)
-                    Me._fourth = value
+                    Me._discount = value
                 End Set
                 Get
-                    Return Me._fourth
+                    Return Me._discount
                 End Get
             End Property
         End Class
