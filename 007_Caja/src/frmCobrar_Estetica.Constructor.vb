@@ -18,7 +18,7 @@ Partial Public Class frmCobrar_Estetica
     Private _bonoDendaAmount As Double = App.EmbeddedData.ReadDouble(20776)
     Private _lastVoucherNumber As Long = App.EmbeddedData.ReadInt32(20784)
     Private _clientId As Long = App.EmbeddedData.ReadInt32(20788)
-    Private _discountRate As Double = App.EmbeddedData.ReadDouble(20792)
+    Private _voucherDiscount As Double = App.EmbeddedData.ReadDouble(20792)
     Private _amountTendered As Double = App.EmbeddedData.ReadDouble(20800)
     Private _appliedAmount As Double = App.EmbeddedData.ReadDouble(20808)
     Private _isDeliveryRequired As Boolean = App.EmbeddedData.ReadInt32(20816) <> 0
@@ -28,9 +28,9 @@ Partial Public Class frmCobrar_Estetica
     Private _isCardAccepted As Boolean = App.EmbeddedData.ReadInt32(20832) <> 0
     Private _amountPaid As Double = App.EmbeddedData.ReadDouble(20836)
     Private _isDeposit As Boolean = App.EmbeddedData.ReadInt32(20844) <> 0
-    Private _cardAmount As Double = App.EmbeddedData.ReadDouble(20848)
+    Private _voucherLeftover As Double = App.EmbeddedData.ReadDouble(20848)
     Private _cashLimit As Double = App.EmbeddedData.ReadDouble(20856)
-    Private _cardLimit As Double = App.EmbeddedData.ReadDouble(20864)
+    Private _voucherValue As Double = App.EmbeddedData.ReadDouble(20864)
     Private _commission As Double = App.EmbeddedData.ReadDouble(20872)
     Private _employeeName As String = ""
     Private _currencySymbol As String = ""

@@ -156,18 +156,18 @@ Partial Public Class frmCobrar_Estetica
 
                         Dim importeVale As Double = 0
                         'Calculo el descuento
-                        _discountRate = dtLocal!importe
-                        _cardLimit = _discountRate
+                        _voucherDiscount = dtLocal!importe
+                        _voucherValue = _voucherDiscount
 
                         'El descuento no puede ser mayor que el pago
-                        If _discountRate >= impPagoVenta Then
-                            _cardAmount = Math.Round(_discountRate - impPagoVenta, 2)
-                            _discountRate = impPagoVenta
+                        If _voucherDiscount >= impPagoVenta Then
+                            _voucherLeftover = Math.Round(_voucherDiscount - impPagoVenta, 2)
+                            _voucherDiscount = impPagoVenta
                             impPagoVenta = 0
                             importeVale = CDbl(IIf(txtTotal.Text.Length > 0, txtTotal.Text, "0,00"))
                         Else
-                            _cardAmount = 0
-                            impPagoVenta = impPagoVenta - _discountRate
+                            _voucherLeftover = 0
+                            impPagoVenta = impPagoVenta - _voucherDiscount
                             importeVale = dtLocal!importe
                         End If
 
@@ -183,7 +183,7 @@ Partial Public Class frmCobrar_Estetica
 
                         ' One entry is kept per applied voucher, holding the number, the amount
                         ' used, the leftover, the full value and the applied discount.
-                        _appliedVouchers.Add(New AppGlobals.VoucherRecord(CLng(numvale), importeVale, _cardAmount, _cardLimit, _discountRate))
+                        _appliedVouchers.Add(New AppGlobals.VoucherRecord(CLng(numvale), importeVale, _voucherLeftover, _voucherValue, _voucherDiscount))
                     End If
 
                 Else
