@@ -29,9 +29,9 @@ Partial Public Class frmCobrar_Estetica
     Private _amountPaid As Double = App.EmbeddedData.ReadDouble(20836)
     Private _isDeposit As Boolean = App.EmbeddedData.ReadInt32(20844) <> 0
     Private _voucherLeftover As Double = App.EmbeddedData.ReadDouble(20848)
-    Private _cashLimit As Double = App.EmbeddedData.ReadDouble(20856)
+    Private _giftCardLeftover As Double = App.EmbeddedData.ReadDouble(20856)
     Private _voucherValue As Double = App.EmbeddedData.ReadDouble(20864)
-    Private _commission As Double = App.EmbeddedData.ReadDouble(20872)
+    Private _giftCardAmount As Double = App.EmbeddedData.ReadDouble(20872)
     Private _employeeName As String = ""
     Private _currencySymbol As String = ""
     Private _receiptReference As String = ""

@@ -74,7 +74,7 @@ Partial Public Class frmCobrar_Estetica
 
         If _appliedAmount > 0 Then
             GraboFacturaAplicadaEnTarjetaRegalo(_clientId, _invoiceId)
-            GraboinformacionVentaenTarjetaRegalo(_clientId, _invoiceId, _appliedAmount, _commission, _saleDate)
+            GraboinformacionVentaenTarjetaRegalo(_clientId, _invoiceId, _appliedAmount, _giftCardAmount, _saleDate)
         End If
 
         AppGlobals.CurrentSale.BorrarVentaTemporal(bd, numVenta, AppGlobals.CurrentUser, _isReceipt)

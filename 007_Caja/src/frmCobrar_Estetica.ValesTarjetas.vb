@@ -141,14 +141,14 @@ Partial Public Class frmCobrar_Estetica
             Dim total As String = CStr(CDbl(IIf(txtTotal.Text.Length > EmbeddedData.ReadInt32(20416), txtTotal.Text, StringTable.GetString(10259))))
             _appliedAmount = frmSeleccion.ImporteTarjeta
             ' Keeps the card's full amount before _appliedAmount may be capped to the total below.
-            _commission = _appliedAmount
+            _giftCardAmount = _appliedAmount
 
-            ' Each branch sets _cashLimit, so a value left from an earlier card is never reused.
+            ' Each branch sets _giftCardLeftover, so a value left from an earlier card is never reused.
             If If(Not (_appliedAmount >= CDbl(total)), 1, 0) = EmbeddedData.ReadInt32(20420) Then
                 ' The card exceeds the total, so its surplus is kept, rounded to
                 ' AppGlobals.DecimalPlaces decimals, and only the total is charged. Card 50,
-                ' total 30: _cashLimit 20, _appliedAmount 30.
-                _cashLimit = Math.Round(_appliedAmount - CDbl(total), AppGlobals.DecimalPlaces)
+                ' total 30: _giftCardLeftover 20, _appliedAmount 30.
+                _giftCardLeftover = Math.Round(_appliedAmount - CDbl(total), AppGlobals.DecimalPlaces)
                 _appliedAmount = CDbl(total)
                 total = CStr(EmbeddedData.ReadInt32(20424))
                 SeleccionFPago(CStr(EmbeddedData.ReadInt32(20428)), StringTable.GetString(29114))
@@ -156,7 +156,7 @@ Partial Public Class frmCobrar_Estetica
                 ' click.
                 cmdTerminarVenta_Click(cmdTerminarVenta, EventArgsHolder.Instance)
             Else
-                _cashLimit = EmbeddedData.ReadDouble(20432)
+                _giftCardLeftover = EmbeddedData.ReadDouble(20432)
                 ' The card covers only part of the bill. Total 80, card 50: 30 remains on screen.
                 total = CStr(CDbl(total) - _appliedAmount)
                 txtTotal.Text = FormatNumber(total, AppGlobals.DecimalPlaces, CType(EmbeddedData.ReadInt32(20440), TriState), CType(EmbeddedData.ReadInt32(20444), TriState), CType(EmbeddedData.ReadInt32(20448), TriState))
