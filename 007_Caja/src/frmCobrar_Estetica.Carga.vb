@@ -179,9 +179,9 @@ Partial Public Class frmCobrar_Estetica
             Me.Label21.Text = "Inserte Vale"
         End If
 
-        _hasLoyaltyCard = ComprobarPagoVale()
-        _isClosing = ComprobarPagoRegalo()
-        If _hasLoyaltyCard Or _isClosing Then
+        _isGiftCardSale = ComprobarPagoVale()
+        _isDepositSale = ComprobarPagoRegalo()
+        If _isGiftCardSale Or _isDepositSale Then
             Me.cmdapliVale.Visible = True
             Me.cmdPagoTarjetaRegalo.Visible = True
         End If

@@ -38,8 +38,8 @@ Partial Public Class frmCobrar_Estetica
     Private _correosDisponibles As Boolean = App.EmbeddedData.ReadInt32(20880) <> 0
     Private _canDeferPayment As Boolean = App.EmbeddedData.ReadInt32(20884) <> 0
     Private _appliedVouchers As List(Of App.AppGlobals.VoucherRecord) = New List(Of App.AppGlobals.VoucherRecord)()
-    Private _hasLoyaltyCard As Boolean = App.EmbeddedData.ReadInt32(20888) <> 0
-    Private _isClosing As Boolean = App.EmbeddedData.ReadInt32(20892) <> 0
+    Private _isGiftCardSale As Boolean = App.EmbeddedData.ReadInt32(20888) <> 0
+    Private _isDepositSale As Boolean = App.EmbeddedData.ReadInt32(20892) <> 0
 
     Public Sub New(posicion As System.Drawing.Point, tamaño As System.Drawing.Size, total As Double, cliente As Object, ingresoDinDep As Boolean, fechaVentaCaja As DateTime, _empleado As Object)
         ' Must exist before lanzarPrincipal, which colours the form through it.

@@ -66,11 +66,11 @@ Partial Public Class frmCobrar_Estetica
     Private Sub cmdTerminarVenta_Click(sender As System.Object, e As System.EventArgs) Handles cmdTerminarVenta.Click
         Dim realizarCobro As Boolean = True
         ' Gift-card and deposit sales close with OK without the invoice checks below.
-        If _hasLoyaltyCard Then
+        If _isGiftCardSale Then
             FinalizarTarjetaRegalo()
             DialogResult = Windows.Forms.DialogResult.OK
             Close()
-        ElseIf _isClosing Then
+        ElseIf _isDepositSale Then
             FinalizarDineroDeposito()
             DialogResult = Windows.Forms.DialogResult.OK
             Close()
