@@ -33,9 +33,9 @@ Partial Public Class frmCobrar_Estetica
 
 #Region "Inicialización"
     Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' _isBoletaMode is True only while Load runs; it is set back to False at the end of this
+        ' _isLoading is True only while Load runs; it is set back to False at the end of this
         ' handler.
-        _isBoletaMode = True
+        _isLoading = True
         LoadPaymentOptions()
         Label9.BackColor = Me.Panel1.BackColor
 
@@ -195,7 +195,7 @@ Partial Public Class frmCobrar_Estetica
             End If
         End If
 
-        _isBoletaMode = False
+        _isLoading = False
 
     End Sub
 

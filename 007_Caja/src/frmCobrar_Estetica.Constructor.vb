@@ -14,7 +14,7 @@ Partial Public Class frmCobrar_Estetica
     ''' Field initializers run before the constructor body, so these values are read on every new
     ''' instance.
     ''' </summary>
-    Private _isBoletaMode As Boolean = App.EmbeddedData.ReadInt32(20772) <> 0
+    Private _isLoading As Boolean = App.EmbeddedData.ReadInt32(20772) <> 0
     Private _bonoDendaAmount As Double = App.EmbeddedData.ReadDouble(20776)
     Private _lastVoucherNumber As Long = App.EmbeddedData.ReadInt32(20784)
     Private _clientId As Long = App.EmbeddedData.ReadInt32(20788)

@@ -90,9 +90,9 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     Private Sub OnTipoDocumentoChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optBoleta.CheckedChanged
-        ' Nothing happens unless the form is in boleta mode. It runs both when optBoleta is
+        ' Nothing happens unless the form's Load is running. It runs both when optBoleta is
         ' checked and when it is unchecked.
-        If _isBoletaMode = True Then
+        If _isLoading = True Then
             If optBoleta.Checked = True Then
                 DefaultPrinter = "Boleta"
                 chkImprimirTicket.Text = "Imprimir Boleta"
