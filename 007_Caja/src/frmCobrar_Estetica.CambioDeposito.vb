@@ -50,7 +50,7 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     Private Sub OnConfirmPayment(sender As Object, e As EventArgs) Handles cmdAceptarDinDep.Click
-        _isCardAccepted = True
+        _depositConfirmed = True
 
         ' If the deposit covers the total, the whole sale is paid from it and the form closes with
         ' OK. Example: deposit 50, total 30 gives 30 paid.

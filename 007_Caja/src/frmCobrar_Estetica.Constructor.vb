@@ -24,8 +24,8 @@ Partial Public Class frmCobrar_Estetica
     Private _isDeliveryRequired As Boolean = App.EmbeddedData.ReadInt32(20816) <> 0
     Private _isVoucherApplied As Boolean = App.EmbeddedData.ReadInt32(20820) <> 0
     Private _allowCredit As Boolean = App.EmbeddedData.ReadInt32(20824) <> 0
-    Private _autoClose As Boolean = App.EmbeddedData.ReadInt32(20828) <> 0
-    Private _isCardAccepted As Boolean = App.EmbeddedData.ReadInt32(20832) <> 0
+    Private _generateDebt As Boolean = App.EmbeddedData.ReadInt32(20828) <> 0
+    Private _depositConfirmed As Boolean = App.EmbeddedData.ReadInt32(20832) <> 0
     Private _amountPaid As Double = App.EmbeddedData.ReadDouble(20836)
     Private _isDeposit As Boolean = App.EmbeddedData.ReadInt32(20844) <> 0
     Private _voucherLeftover As Double = App.EmbeddedData.ReadDouble(20848)

@@ -60,7 +60,7 @@ Partial Public Class frmCobrar_Estetica
         AppGlobals.CurrentSale.GrabarDetalle_FacturaCompartida(bd, _invoiceId, numVenta, _isReceipt)
 
         ' Lo que falta por cobrar queda como deuda del cliente.
-        If _autoClose Then AppGlobals.CurrentSale.GenerarDeuda(bd, _invoiceId, obtenerValorPendiente(), _isReceipt)
+        If _generateDebt Then AppGlobals.CurrentSale.GenerarDeuda(bd, _invoiceId, obtenerValorPendiente(), _isReceipt)
 
         If _amountPaid > 0 AndAlso _cachedCustomer IsNot Nothing Then
             AppGlobals.CurrentSale.GuardarConsumoDinDep(bd, _invoiceId, _cachedCustomer.Id, _amountPaid, _isReceipt)

@@ -10,7 +10,7 @@ Partial Public Class frmCobrar_Estetica
 	End Property
 	Public ReadOnly Property FueDeuda() As Boolean
 		Get
-			Return _autoClose
+			Return _generateDebt
 		End Get
 	End Property
 	Public ReadOnly Property NroTicketCajon() As String

@@ -119,7 +119,7 @@ Partial Public Class frmCobrar_Estetica
         Dim resp = frD.ShowDialog
         If resp = Windows.Forms.DialogResult.OK Then
             ' This flag is set before FinalizarVenta runs.
-            _autoClose = CBool(EmbeddedData.ReadInt32(15016))
+            _generateDebt = CBool(EmbeddedData.ReadInt32(15016))
             FinalizarVenta()
             DialogResult = Windows.Forms.DialogResult.OK
             Close()
