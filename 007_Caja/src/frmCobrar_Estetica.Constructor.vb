@@ -22,8 +22,8 @@ Partial Public Class frmCobrar_Estetica
     Private _amountTendered As Double = App.EmbeddedData.ReadDouble(20800)
     Private _appliedAmount As Double = App.EmbeddedData.ReadDouble(20808)
     Private _isDeliveryRequired As Boolean = App.EmbeddedData.ReadInt32(20816) <> 0
-    Private _isVoucherApplied As Boolean = App.EmbeddedData.ReadInt32(20820) <> 0
-    Private _allowCredit As Boolean = App.EmbeddedData.ReadInt32(20824) <> 0
+    Private _cashAmountHandlerOn As Boolean = App.EmbeddedData.ReadInt32(20820) <> 0
+    Private _cardAmountHandlerOn As Boolean = App.EmbeddedData.ReadInt32(20824) <> 0
     Private _generateDebt As Boolean = App.EmbeddedData.ReadInt32(20828) <> 0
     Private _depositConfirmed As Boolean = App.EmbeddedData.ReadInt32(20832) <> 0
     Private _amountPaid As Double = App.EmbeddedData.ReadDouble(20836)

@@ -128,8 +128,8 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     Private Sub OnCardAmountChanged(sender As Object, e As EventArgs) Handles txtMixtoTarjeta.TextChanged
-        If _allowCredit = True Then
-            _isVoucherApplied = True
+        If _cardAmountHandlerOn = True Then
+            _cashAmountHandlerOn = True
             If txtMixtoTarjeta.Text.Length > 0 Then
                 ' Non-numeric text in these boxes raises a conversion error.
                 Dim Tarjeta As Double = txtMixtoTarjeta.Text
@@ -152,14 +152,14 @@ Partial Public Class frmCobrar_Estetica
                 ' With no card amount, the whole total goes to cash.
                 txtMixtoEfectivo.Text = txtTotal.Text
             End If
-            _isVoucherApplied = False
+            _cashAmountHandlerOn = False
         End If
         UpdateChangeDisplay()
     End Sub
 
     Private Sub OnCashAmountChanged(sender As Object, e As EventArgs) Handles txtMixtoEfectivo.TextChanged
-        If _isVoucherApplied = True Then
-            _allowCredit = True
+        If _cashAmountHandlerOn = True Then
+            _cardAmountHandlerOn = True
             If txtMixtoEfectivo.Text.Length > 0 Then
                 Dim Efectivo As Double = txtMixtoEfectivo.Text
                 Dim Tarjeta As Double = 0
@@ -180,7 +180,7 @@ Partial Public Class frmCobrar_Estetica
             Else
                 txtMixtoTarjeta.Text = txtTotal.Text
             End If
-            _allowCredit = False
+            _cardAmountHandlerOn = False
         End If
         UpdateChangeDisplay()
     End Sub
