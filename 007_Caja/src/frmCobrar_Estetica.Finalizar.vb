@@ -40,7 +40,7 @@ Partial Public Class frmCobrar_Estetica
         Dim ventaYaCerrada As Boolean = AppGlobals.CurrentSale.VentaYaCerrada(bd, numVenta, numFacturaCerrada, _isReceipt)
         _invoiceId = If(ventaYaCerrada, numFacturaCerrada, AppGlobals.CurrentSale.ObtenerNumFacReal(bd, _isReceipt))
 
-        _taxAmount = ImporteDe(txtTotal)
+        _totalAmount = ImporteDe(txtTotal)
         _changeAmount = ImporteDe(txtCambio)
         Dim pagoTarjeta As Double = 0
         If frPagoMixto.Visible Then
@@ -48,7 +48,7 @@ Partial Public Class frmCobrar_Estetica
             _cashAmount = ImporteDe(txtMixtoEfectivo) + pagoTarjeta
         Else
             _cashAmount = ImporteDe(txtEntrega)
-            If CStr(lblNomFPago.Tag) = CStr(BotonOpcionesVentaTipo.btnPagaraVisaVenta) Then pagoTarjeta = _taxAmount
+            If CStr(lblNomFPago.Tag) = CStr(BotonOpcionesVentaTipo.btnPagaraVisaVenta) Then pagoTarjeta = _totalAmount
         End If
 
         Dim pagoVales As Double = 0

@@ -36,7 +36,7 @@ Partial Public Class frmCobrar_Estetica
 	End Property
 	Public ReadOnly Property Total() As Double
 		Get
-			Return _taxAmount
+			Return _totalAmount
 		End Get
 	End Property
 	Public ReadOnly Property Devolucion() As Double

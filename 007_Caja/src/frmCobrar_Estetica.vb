@@ -52,7 +52,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private _cashAmount As Double
 
-    Private _taxAmount As Double
+    Private _totalAmount As Double
 
     Private _changeAmount As Double
 
