@@ -109,7 +109,7 @@ Partial Public Class Venta
             fechaInicio = dr.Item("Fecha_Inicio")
             Dim tcv As Double
             Dim total As Double
-            If AppGlobals.IsRegistered Then
+            If AppGlobals.PricesIncludeTax Then
                 tcv = IIf(IsDBNull(dr.Item("TCV")), 0, dr.Item("TCV"))
                 total = If(IsDBNull(dr.Item("Total_Cabecera")), 0, CDbl(dr.Item("Total_Cabecera")))
                 totalCabecera = IIf(IsDBNull(dr.Item("Total_Cabecera")), 0, total)

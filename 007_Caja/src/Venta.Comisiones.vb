@@ -22,9 +22,9 @@ Partial Public Class Venta
             Dim ImporteLineaNuevo As Double = ImporteLinea - importeDescuento
             Dim BaseImponibleNueva As Double = ImporteLinea - importeDescuento
 
-            Dim impSos As Double = ObtenerValorImpuesto(AppGlobals.IsRegistered, BaseImponibleNueva,
+            Dim impSos As Double = ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, BaseImponibleNueva,
                                                         row.Cells(CINDEX_IVA).Value)
-            Dim impSos2 As Double = ObtenerValorImpuesto(AppGlobals.IsRegistered, BaseImponibleNueva,
+            Dim impSos2 As Double = ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, BaseImponibleNueva,
                                                          row.Cells(CINDEX_IVA2).Value)
 
             row.Cells(CINDEX_IMPORTE).Value = Math.Round(ImporteLineaNuevo, 2)
@@ -65,7 +65,7 @@ Partial Public Class Venta
             Dim impuestos As Double = EmbeddedData.ReadDouble(52684)
             If Not IsDBNull(reader(StringTable.GetString(28260))) Then importe = reader(StringTable.GetString(28260))
             If Not IsDBNull(reader(StringTable.GetString(28283))) Then impuestos = reader(StringTable.GetString(28283))
-            If AppGlobals.IsRegistered = CBool(EmbeddedData.ReadInt32(52700)) Then importe += impuestos
+            If AppGlobals.PricesIncludeTax = CBool(EmbeddedData.ReadInt32(52700)) Then importe += impuestos
 
             Dim strUpdate As String = ""
             strUpdate = StringTable.GetString(28310) & importe & StringTable.GetString(6702)

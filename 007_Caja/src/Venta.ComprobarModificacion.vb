@@ -76,8 +76,8 @@ Partial Public Class Venta
                 Else
                     uni = uni2
                 End If
-                Dim valorIva As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.IsRegistered, ivaUni, dtr2.Item("IVA"))
-                Dim valorRE As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.IsRegistered, ivaUni, dtr2.Item("TipoRE"))
+                Dim valorIva As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.PricesIncludeTax, ivaUni, dtr2.Item("IVA"))
+                Dim valorRE As Double = App.AppGlobals.CurrentSale.ObtenerValorImpuesto(App.AppGlobals.PricesIncludeTax, ivaUni, dtr2.Item("TipoRE"))
 
                 sqlDetalleMod = "NumeroFactura = " & facturaReal & ", "
                 sqlDetalleMod = sqlDetalleMod & "Codigo = " & dtr2.Item("Codigo") & ", "

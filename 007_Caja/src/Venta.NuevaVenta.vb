@@ -24,7 +24,7 @@ Partial Public Class Venta
         SQL = SQL + "'" + Replace(empleado, "'", "''") + "',"
         SQL = SQL + " #" & Date.Now.ToShortTimeString & "#,"
         SQL = SQL + " '" + Replace(codEmpleado, "'", "''") + "'"
-        SQL = SQL + ")    INSERT INTO tblValorDeVenta(codFactura,KilometrajeAnterior, kmantbase, fechaProxMant, viajes,jca_mediohidratado, jca_mediocritico,jca_normal, jca_embaracada, jca_critico,jca_hidratado ,cuentaOProvOdiagnost , ventaReserva, srvpermanente,servgrupoayud, instalacionBalnearioEnHotel, cuotaSelect, tarjeBbAsoc,TarjetaTratamientos) VALUES(" & AppGlobals.IsRegistered & ","
+        SQL = SQL + ")    INSERT INTO tblValorDeVenta(codFactura,KilometrajeAnterior, kmantbase, fechaProxMant, viajes,jca_mediohidratado, jca_mediocritico,jca_normal, jca_embaracada, jca_critico,jca_hidratado ,cuentaOProvOdiagnost , ventaReserva, srvpermanente,servgrupoayud, instalacionBalnearioEnHotel, cuotaSelect, tarjeBbAsoc,TarjetaTratamientos) VALUES(" & AppGlobals.PricesIncludeTax & ","
         SQL = SQL + "'" & AppGlobals.CenterCode & "',"
         SQL = SQL + " '" & AppGlobals.CenterCode & "',"
         SQL = SQL + " 0,"

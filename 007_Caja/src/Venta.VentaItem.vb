@@ -120,8 +120,8 @@ Partial Public Class Venta
                 unidades += grid_detalles.Rows(fila_numGrid).Cells(Columna_Cantidad_Grid_Detalle_Ticket).Value
             End If
 
-            Dim dato_preciodeltipo As Double = ObtenerValorImpuesto(AppGlobals.IsRegistered, dato_codigoItem, dato.Mean)
-            Dim valorImpuesto_Otro = ObtenerValorImpuesto(AppGlobals.IsRegistered, dato_codigoItem,
+            Dim dato_preciodeltipo As Double = ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, dato_codigoItem, dato.Mean)
+            Dim valorImpuesto_Otro = ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, dato_codigoItem,
                                                           dato.Minimum)
 
             ' Tax amounts here use the cumulative row units, so the row shows totals for
@@ -228,10 +228,10 @@ Partial Public Class Venta
                 bd.Update_BD_Local(Tabla_Ticket_Actual_Cabecera, sqlStr, "", True, sqlStrW, False, "", "", "", codProcLocal)
             End If
 
-            ' The amount is rounded to AppGlobals.DecimalPlaces decimals. When IsRegistered is
+            ' The amount is rounded to AppGlobals.DecimalPlaces decimals. When PricesIncludeTax is
             ' False, the tax for the new units is added on top without rounding.
             Dim importeTotalItem As Double = Math.Round((dato_codigoItem * unidades_item), AppGlobals.DecimalPlaces)
-            If AppGlobals.IsRegistered = False Then
+            If AppGlobals.PricesIncludeTax = False Then
                 importeTotalItem += (dato_preciodeltipo * unidades_item)
             End If
 

@@ -57,7 +57,7 @@ Partial Public Class frmAbonoVenta
     Private Sub UpdateLocalRecord(ByVal Cantidad As Double, ByVal Precio_Coste As Double, ByVal Recargo_Coste As Double)
 
         Dim Consulta As String = ""
-        Consulta = StringTable.Texto(7384) & IIf(AppGlobals.IsRegistered, Cantidad, Cantidad + Recargo_Coste) & StringTable.Texto(6702)
+        Consulta = StringTable.Texto(7384) & IIf(AppGlobals.PricesIncludeTax, Cantidad, Cantidad + Recargo_Coste) & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(7409) & Recargo_Coste & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(7446) & Precio_Coste & StringTable.Texto(6702)
 

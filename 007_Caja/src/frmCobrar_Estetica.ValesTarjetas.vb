@@ -21,9 +21,9 @@ Partial Public Class frmCobrar_Estetica
             ' EmbeddedData value is kept.
             If If(IsDBNull(lector(StringTable.GetString(28260))), 1, 0) = EmbeddedData.ReadInt32(20296) Then importe = CDbl(lector(StringTable.GetString(28260)))
             If If(IsDBNull(lector(StringTable.GetString(28283))), 1, 0) = EmbeddedData.ReadInt32(20300) Then importeExtra = CDbl(lector(StringTable.GetString(28283)))
-            ' The extra amount is folded into the main amount only when AppGlobals.IsRegistered
+            ' The extra amount is folded into the main amount only when AppGlobals.PricesIncludeTax
             ' passes this check. Both values are then written back.
-            If If(AppGlobals.IsRegistered, 1, 0) = EmbeddedData.ReadInt32(20304) Then importe += importeExtra
+            If If(AppGlobals.PricesIncludeTax, 1, 0) = EmbeddedData.ReadInt32(20304) Then importe += importeExtra
 
             Dim valores As String = ""
             valores = StringTable.GetString(28310) & CStr(importe) & StringTable.GetString(6702)

@@ -288,8 +288,8 @@ Public Class frmLupa
 
         ' This reads PVP_item, so it must come after that cell is written. The plain value uses
         ' factor_iva_item and the equivalent value uses factor_recargo_item.
-        Dim conImpuestos As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.IsRegistered, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_iva_item").Value)
-        Dim conImpuestosEquiv As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.IsRegistered, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_recargo_item").Value)
+        Dim conImpuestos As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_iva_item").Value)
+        Dim conImpuestosEquiv As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_recargo_item").Value)
         FilaGridSelecionada.Cells("PVPConImpuestos_item_plano").Value = conImpuestos
         FilaGridSelecionada.Cells("PVPConImpuestos_item").Value = conImpuestosEquiv
 

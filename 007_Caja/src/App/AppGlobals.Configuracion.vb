@@ -33,7 +33,7 @@ Namespace Global.App
                 ' column's value when the column is not null.
                 EnableBarcode = CBool(IIf(IsDBNull(dq(StringTable.GetString(89879))), EmbeddedData.ReadInt32(48192) <> 0, Not dq(StringTable.GetString(89879))))
                 AutoPrint = CBool(IIf(IsDBNull(dq(StringTable.GetString(89914))), EmbeddedData.ReadInt32(48196) <> 0, dq(StringTable.GetString(89914))))
-                IsRegistered = CBool(IIf(IsDBNull(dq(StringTable.GetString(77556))), EmbeddedData.ReadInt32(48200) <> 0, dq(StringTable.GetString(77556))))
+                PricesIncludeTax = CBool(IIf(IsDBNull(dq(StringTable.GetString(77556))), EmbeddedData.ReadInt32(48200) <> 0, dq(StringTable.GetString(77556))))
                 ShowTaxes = CBool(IIf(IsDBNull(dq(StringTable.GetString(89949))), EmbeddedData.ReadInt32(48204) <> 0, dq(StringTable.GetString(89949))))
                 UseBarcodeScanner = CBool(IIf(IsDBNull(dq(StringTable.GetString(89974))), EmbeddedData.ReadInt32(48208) <> 0, dq(StringTable.GetString(89974))))
                 PrecisionDigits = CInt(IIf(IsDBNull(dq(StringTable.GetString(90023))), EmbeddedData.ReadInt32(48212), dq(StringTable.GetString(90023))))

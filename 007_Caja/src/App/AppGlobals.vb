@@ -56,7 +56,7 @@ Partial Module AppGlobals
     ''' </summary>
     Public CurrentSaleNumber As Long = EmbeddedData.ReadInt32(50224)
     Public CreditedSaleNumber As Long = EmbeddedData.ReadInt32(50228)
-    Public IsRegistered As Boolean
+    Public PricesIncludeTax As Boolean
     Public CenterCode As String
     Private IsInitialized As Boolean
     Private LicenseKey As String
