@@ -45,14 +45,14 @@ Partial Public Class frmCobrar_Estetica
             Me.frAbonoInfo.Location = Me.Label2.Location
             Me.frAbonoInfo.Visible = True
             If AppGlobals.ShowWarnings Then
-                If AppGlobals.DefaultPrinter = "B" Then
+                If AppGlobals.DocumentType = "B" Then
                     Me.optBoleta.Checked = True
                     Me.frBoletaFactura.Enabled = False
-                    AppGlobals.DefaultPrinter = "B"
+                    AppGlobals.DocumentType = "B"
                 Else
                     Me.optFactura.Checked = True
                     Me.frBoletaFactura.Enabled = False
-                    AppGlobals.DefaultPrinter = "F"
+                    AppGlobals.DocumentType = "F"
                 End If
             End If
         Else
@@ -100,16 +100,16 @@ Partial Public Class frmCobrar_Estetica
         If AppGlobals.CurrentSale.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.CurrentSaleNumber) Then
             Me.optBoleta.Checked = True
             Me.frBoletaFactura.Enabled = False
-            AppGlobals.DefaultPrinter = "B"
+            AppGlobals.DocumentType = "B"
         ElseIf AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, i, False) Then
             Me.optFactura.Checked = True
             Me.frBoletaFactura.Enabled = False
-            AppGlobals.DefaultPrinter = "F"
+            AppGlobals.DocumentType = "F"
         Else
             If AppGlobals.CreditedSaleNumber = 1 Then
                 If AppGlobals.UseExtendedReports = True Then
                     If AppGlobals.IsNetworkMode Then
-                        AppGlobals.DefaultPrinter = "B"
+                        AppGlobals.DocumentType = "B"
                         chkImprimirTicket.Text = "Ticket" 'solo es el texto del check
                         If AppGlobals.ShowWarnings = True Then
                             chkImprimirTicket.Text = "Ticket Norm."
@@ -133,8 +133,8 @@ Partial Public Class frmCobrar_Estetica
         End If
 
         Dim FacturaCerrada As Boolean
-        ' Read after the branches above, which may have changed DefaultPrinter.
-        Dim esBoleta As Boolean = AppGlobals.DefaultPrinter = "B"
+        ' Read after the branches above, which may have changed DocumentType.
+        Dim esBoleta As Boolean = AppGlobals.DocumentType = "B"
 
         If AppGlobals.CreditedSaleNumber = 1 Then
             FacturaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, i, esBoleta)

@@ -34,7 +34,7 @@ Partial Public Class frmCobrar_Estetica
     Private Sub FinalizarVenta()
         Dim bd As ConexionBD = AppGlobals.Database
         Dim numVenta As Long = AppGlobals.CurrentSaleNumber
-        _isReceipt = AppGlobals.DefaultPrinter = "B"
+        _isReceipt = AppGlobals.DocumentType = "B"
 
         Dim numFacturaCerrada As Long = 0
         Dim ventaYaCerrada As Boolean = AppGlobals.CurrentSale.VentaYaCerrada(bd, numVenta, numFacturaCerrada, _isReceipt)

@@ -101,7 +101,7 @@ Partial Public Class frmCobrar_Estetica
 			Dim numFactura As Long = 0
 			Dim importe As Double = 0
 			Dim reimprimir As Boolean = False
-			If AppGlobals.DefaultPrinter = "" Then reimprimir = True
+			If AppGlobals.DocumentType = "" Then reimprimir = True
 			' The closed-sale check runs only when CreditedSaleNumber is 1; reimprimir is True when no
 			' default printer is set.
 			If AppGlobals.CreditedSaleNumber = 1 Then ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numFactura, reimprimir)

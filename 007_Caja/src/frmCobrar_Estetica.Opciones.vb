@@ -94,12 +94,12 @@ Partial Public Class frmCobrar_Estetica
         ' checked and when it is unchecked.
         If _isLoading = True Then
             If optBoleta.Checked = True Then
-                DefaultPrinter = "Boleta"
+                DocumentType = "Boleta"
                 chkImprimirTicket.Text = "Imprimir Boleta"
                 ' With ShowWarnings on, the label reads Factura even in boleta mode.
                 If ShowWarnings Then chkImprimirTicket.Text = "Imprimir Factura"
             Else
-                DefaultPrinter = "Factura"
+                DocumentType = "Factura"
                 chkImprimirTicket.Text = "Imprimir Factura"
             End If
             ' "01" when boleta is chosen, otherwise "03".
@@ -189,7 +189,7 @@ Partial Public Class frmCobrar_Estetica
             Dim numvale As Long = 0
             Dim strPagar As Double = 0
             Dim yacerrada As Boolean = False
-            If DefaultPrinter = "Boleta" Then yacerrada = True
+            If DocumentType = "Boleta" Then yacerrada = True
             ' The closed-sale check only runs when CreditedSaleNumber is 1. Otherwise vale stays False and
             ' nothing follows.
             If CreditedSaleNumber = 1 Then vale = CurrentSale.VentaYaCerrada(Database, CurrentSaleNumber, numvale, yacerrada)

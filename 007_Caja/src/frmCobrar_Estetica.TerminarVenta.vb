@@ -80,7 +80,7 @@ Partial Public Class frmCobrar_Estetica
                 Dim idEmpleado As Long = EmbeddedData.ReadInt32(14960)
                 Dim montoPropina As Double = EmbeddedData.ReadDouble(14964)
                 Dim pedirPropina As Boolean = CBool(EmbeddedData.ReadInt32(14972))
-                If AppGlobals.DefaultPrinter = StringTable.GetString(23183) Then pedirPropina = CBool(EmbeddedData.ReadInt32(14984))
+                If AppGlobals.DocumentType = StringTable.GetString(23183) Then pedirPropina = CBool(EmbeddedData.ReadInt32(14984))
                 If AppGlobals.CreditedSaleNumber = EmbeddedData.ReadInt32(14988) Then
                     ' The stored closed state replaces the default only under this condition.
                     ventaCerrada = AppGlobals.CurrentSale.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, idEmpleado, pedirPropina)

@@ -233,9 +233,9 @@ Partial Public Class frmOpcionesCaja
                 esBoleta = frmFiltrarVentas.esBoleta
                 ' The default printer follows the type of the selected sale.
                 If esBoleta Then
-                    AppGlobals.DefaultPrinter = "Boleta"
+                    AppGlobals.DocumentType = "Boleta"
                 Else
-                    AppGlobals.DefaultPrinter = StringTable.GetString(23272)
+                    AppGlobals.DocumentType = StringTable.GetString(23272)
                 End If
                 Me.DialogResult = CType(EmbeddedData.ReadInt32(33940), DialogResult)
                 Me.Close()

@@ -35,7 +35,7 @@ Partial Module AppGlobals
     Public Const TransferDocument As String = "TR"
     Public Const DirectDebitDocument As String = "DD"
     Private Coloring As Utilidades.Colorear
-    Public DefaultPrinter As String = StringTable.GetString(23272)
+    Public DocumentType As String = StringTable.GetString(23272)
     ''' <summary>
     ''' Initialisers like this run when the module is first touched, so these settings hold their
     ''' embedded defaults until code assigns them.
