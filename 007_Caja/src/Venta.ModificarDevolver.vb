@@ -24,7 +24,7 @@ Partial Public Class Venta
             ' or the loop throws an InvalidCastException.
             For Each EmpleadoVenta As AppGlobals.PersonRecord In listaEmpleadosVenta
                 'Se añaden los empleados asociados
-                AñadirEmpleadoVentaCompartidaTemp(bd, numventa, EmpleadoVenta.Code, filaGrid.Cells("DatagridviewTxtNumFila").Value, AppGlobals.ReceiptFooter, precioCadaUno, EmpleadoVenta.Value)
+                AñadirEmpleadoVentaCompartidaTemp(bd, numventa, EmpleadoVenta.Code, filaGrid.Cells("DatagridviewTxtNumFila").Value, AppGlobals.SaleMode, precioCadaUno, EmpleadoVenta.Value)
             Next
         End If
 

@@ -74,9 +74,9 @@ Partial Public Class Venta
             Dim codPVPCalcularPVP As Integer = 0
             Dim PVPCalculado As Double
 
-            If AppGlobals.ReceiptFooter = ID_Precio_FamiliasCliente Then
+            If AppGlobals.SaleMode = ID_Precio_FamiliasCliente Then
                 codPVPCalcularPVP = LookupSaleRecord(dato.Code, porcentajeCalcularPVP, codigoSupFam, PVPCalculado)
-            ElseIf AppGlobals.ReceiptFooter = ID_Precio_SuperFamilia Then
+            ElseIf AppGlobals.SaleMode = ID_Precio_SuperFamilia Then
                 codPVPCalcularPVP = LookupSaleRecordBackup(dato.Code, porcentajeCalcularPVP, codigoSupFam, PVPCalculado)
             End If
 
@@ -253,7 +253,7 @@ Partial Public Class Venta
             ' overwrites codPVPCalcularPVP with ID_TipoPrecio_Fijo_Regalo, which ends the
             ' recursion as long as that value differs from ID_TipoPrecio_Superfamilia.
             If codPVPCalcularPVP = ID_TipoPrecio_Superfamilia Then
-                Dim itemSuperFamilia As AppGlobals.ItemRecord = ObtenerItemXCodigo(bd, CStr(codigoSupFam), AppGlobals.ReceiptFooter)
+                Dim itemSuperFamilia As AppGlobals.ItemRecord = ObtenerItemXCodigo(bd, CStr(codigoSupFam), AppGlobals.SaleMode)
                 itemSuperFamilia.Name = TIPO_ITEM_OTROS_PRODUCTOS_PACK & itemSuperFamilia.Name
 
                 VentaItem(bd, itemSuperFamilia, ListaEmpleadosVenta, ID_Venta_Principal, grid_detalles, cajaTotal, tipo_itemVenta, ID_SinPack, ID_SinFacturaConsumo, ID_Sin_Dia_Pack, True)

@@ -185,13 +185,13 @@ Partial Public Class frmInfoConsumos
         ' added.
         Dim cerrar As Boolean = True
 
-        ' The mode is placed in ReceiptFooter while AddSaleItems runs. The previous value is
+        ' The mode is placed in SaleMode while AddSaleItems runs. The previous value is
         ' restored after the loop.
-        Dim cMov As String = AppGlobals.ReceiptFooter
+        Dim cMov As String = AppGlobals.SaleMode
         If _tipoConsumo = "Desmarcado" Then
-            AppGlobals.ReceiptFooter = "Desmarcado"
+            AppGlobals.SaleMode = "Desmarcado"
         Else
-            AppGlobals.ReceiptFooter = "Marcado"
+            AppGlobals.SaleMode = "Marcado"
         End If
 
         For Each r As DataGridViewRow In gridPack.Rows
@@ -204,7 +204,7 @@ Partial Public Class frmInfoConsumos
             End If
         Next
 
-        AppGlobals.ReceiptFooter = cMov
+        AppGlobals.SaleMode = cMov
 
         If cerrar Then
             DialogResult = DialogResult.OK

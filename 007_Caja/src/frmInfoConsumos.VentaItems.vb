@@ -6,7 +6,7 @@ Partial Public Class frmInfoConsumos
 
         ' When the count does not exceed this value, no sale is opened and nothing is added.
         If itemElegido.Count > App.EmbeddedData.ReadInt32(26168) Then
-            Dim tipo_cliente As String = App.AppGlobals.ReceiptFooter
+            Dim tipo_cliente As String = App.AppGlobals.SaleMode
             Dim entero As Integer = App.EmbeddedData.ReadInt32(26172)
             If App.AppGlobals.CurrentSaleNumber = App.EmbeddedData.ReadInt32(26176) Then
                 ' CType throws InvalidCastException if the element at this index is not a

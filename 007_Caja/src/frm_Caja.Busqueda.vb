@@ -93,11 +93,11 @@ Partial Public Class frm_Caja
 
 
             If ct_buscar_c.Text.Length > 0 Then
-                Dim codigojerarquia As String = AppGlobals.CountRecords(AppGlobals.Connection, ct_buscar_c.Text, AppGlobals.ReceiptFooter)
+                Dim codigojerarquia As String = AppGlobals.CountRecords(AppGlobals.Connection, ct_buscar_c.Text, AppGlobals.SaleMode)
                 ' CountRecords returns a code for ObtenerItemXCodigo; "" means no match and
                 ' "Local" is refused, both ending in the alarm below.
                 If codigojerarquia <> "" And codigojerarquia <> "Local" Then
-                    Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.ReceiptFooter))
+                    Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.SaleMode))
                     ' Clear and refocus so the scanner's next code starts in an empty box.
                     ct_buscar_c.Text = ""
                     ct_buscar_c.Focus()
@@ -107,9 +107,9 @@ Partial Public Class frm_Caja
                     ' SkipLeadingChars and looked up again. A first result of "Local" is rejected
                     ' without a retry, and here too "Local" is refused with the alarm.
                     Dim codigobarras As String = AppGlobals.SkipLeadingChars(ct_buscar_c.Text)
-                    codigojerarquia = AppGlobals.CountRecords(AppGlobals.Connection, codigobarras, AppGlobals.ReceiptFooter)
+                    codigojerarquia = AppGlobals.CountRecords(AppGlobals.Connection, codigobarras, AppGlobals.SaleMode)
                     If codigojerarquia <> "" And codigojerarquia <> "Local" Then
-                        Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.ReceiptFooter))
+                        Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.SaleMode))
                         ct_buscar_c.Text = ""
                         ct_buscar_c.Focus()
                     Else

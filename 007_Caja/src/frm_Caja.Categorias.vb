@@ -10,19 +10,19 @@ Partial Public Class frm_Caja
 
             Case cmdFamilias.Name
 
-                App.AppGlobals.ReceiptFooter = "F"
+                App.AppGlobals.SaleMode = "F"
 
             Case cmdPack.Name
 
-                App.AppGlobals.ReceiptFooter = "PV"
+                App.AppGlobals.SaleMode = "PV"
 
             Case cmdProductos.Name
 
-                App.AppGlobals.ReceiptFooter = "PD"
+                App.AppGlobals.SaleMode = "PD"
 
             Case cmdServicios.Name
 
-                App.AppGlobals.ReceiptFooter = "S"
+                App.AppGlobals.SaleMode = "S"
 
         End Select
 

@@ -247,10 +247,10 @@ Partial Public Class frm_Caja
         txtnomCliente.Tag = CLng(Val(cliente.Code))
     End Sub
 
-    ''' <summary>Los artículos del grupo elegido (AppGlobals.ReceiptFooter) en la rejilla clásica.</summary>
+    ''' <summary>Los artículos del grupo elegido (AppGlobals.SaleMode) en la rejilla clásica.</summary>
     Public Sub MostrarGrupo()
         Dim sql As String
-        Select Case AppGlobals.ReceiptFooter
+        Select Case AppGlobals.SaleMode
             Case "PD"
                 sql = "SELECT Codigo, Descripcion, Precio AS vp_precio_original, cste AS Costo, Seccion FROM Productos"
             Case "PV"

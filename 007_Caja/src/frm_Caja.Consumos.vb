@@ -21,9 +21,9 @@ Partial Public Class frm_Caja
             Dim item As App.AppGlobals.ItemRecord = App.AppGlobals.DebtService.CrearItemDinDeposito(datos.Valor)
             ' The receipt footer is switched only while the deposit line is added. Afterwards it
             ' is set to Ventas_Propias, not back to whatever it held before.
-            App.AppGlobals.ReceiptFooter = Constantes.Gastos_fijos
+            App.AppGlobals.SaleMode = Constantes.Gastos_fijos
             Me.Venta(item)
-            App.AppGlobals.ReceiptFooter = Constantes.Ventas_Propias
+            App.AppGlobals.SaleMode = Constantes.Ventas_Propias
             lblinfoTarjetaRegalo.Visible = False
             Label22.Visible = True
             Me.CashDepositCustomerLabel.Text = txtnomCliente.Text
@@ -96,17 +96,17 @@ Partial Public Class frm_Caja
         If res = Windows.Forms.DialogResult.OK Then
             ' The current footer is saved and put back after the sale, whether or not an item was
             ' found. If TipoBono is neither Consumo nor Ingreso, no item is sold.
-            Dim perdida As String = App.AppGlobals.ReceiptFooter
+            Dim perdida As String = App.AppGlobals.SaleMode
             Dim item As App.AppGlobals.ItemRecord = Nothing
             If IC.TipoBono = Consumo Then
-                App.AppGlobals.ReceiptFooter = Consumos_propios
+                App.AppGlobals.SaleMode = Consumos_propios
                 item = App.AppGlobals.DebtService.ObtenerItemXCodigo(App.AppGlobals.Database, IC.Valor, Todo)
             ElseIf IC.TipoBono = Ingreso Then
-                App.AppGlobals.ReceiptFooter = Obsequios_recibidos
+                App.AppGlobals.SaleMode = Obsequios_recibidos
                 item = App.AppGlobals.DebtService.ObtenerItemXCodigo(App.AppGlobals.Database, IC.Valor, Bono)
             End If
             If item IsNot Nothing Then Me.Venta(item)
-            App.AppGlobals.ReceiptFooter = perdida
+            App.AppGlobals.SaleMode = perdida
         End If
     End Sub
 

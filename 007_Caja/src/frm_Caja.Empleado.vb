@@ -111,7 +111,7 @@ Partial Public Class frm_Caja
         Dim DosBotones As Boolean = AppGlobals.AllowDiscount
         ' Two buttons are always offered for "ConsumoFinal" receipts or deposit entries, whatever
         ' AllowDiscount says.
-        If AppGlobals.ReceiptFooter = "ConsumoFinal" Or IngDinDeposito Then
+        If AppGlobals.SaleMode = "ConsumoFinal" Or IngDinDeposito Then
             DosBotones = True
         End If
 

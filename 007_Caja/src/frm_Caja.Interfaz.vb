@@ -111,9 +111,9 @@ Partial Public Class frm_Caja
         Dim lisObjPanel As New List(Of Object) ''LISTA A PASARLE AL PANEL GENERAL
         Dim colorMarcoTop As String = ""
 
-        ' For any other ReceiptFooter colorMarcoTop stays empty, and the query returns '' as
+        ' For any other SaleMode colorMarcoTop stays empty, and the query returns '' as
         ' colorMarco.
-        Select Case AppGlobals.ReceiptFooter
+        Select Case AppGlobals.SaleMode
 
             Case "GALVEREX", "GALVEREX2"
 

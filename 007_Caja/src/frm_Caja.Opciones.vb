@@ -38,7 +38,7 @@ Partial Public Class frm_Caja
             Dim porConfirmar As Boolean = (gc_ConfirmarTodasVentas = GC_Si)
             ' A private customer under this footer inverts the global confirm setting, so
             ' confirmation is required exactly when it otherwise would not be.
-            If registro.Code = ClientePrivado And AppGlobals.ReceiptFooter = gEmpresaNombre Then
+            If registro.Code = ClientePrivado And AppGlobals.SaleMode = gEmpresaNombre Then
                 porConfirmar = Not porConfirmar
             End If
             ' The panel is hidden only while sellers are chosen. If ObtenerEmpleadoVenta throws,
@@ -110,7 +110,7 @@ Partial Public Class frm_Caja
     Private Sub GridItemsCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridItems.CellClick
         If e.RowIndex >= 0 Then
             Dim Item As AppGlobals.ItemRecord
-            If AppGlobals.ReceiptFooter = LC_Presupuesto Then
+            If AppGlobals.SaleMode = LC_Presupuesto Then
                 With gridItems.Rows(e.RowIndex)
                     ' IIf evaluates both branches, which is harmless because reading Value does
                     ' not throw. DBNull maps to 0 or "", except quantity, which defaults to 1.

@@ -97,9 +97,9 @@ Partial Public Class frm_Caja
             Dim ItemTRegalo As AppGlobals.ItemRecord = AppGlobals.CurrentSale.CrearItemTarjetaRegalo(frmImporte.Valor)
             ' The gift-card item is sold with footer "N" and the footer goes back to "C"
             ' afterwards. The restore only happens if Venta returns normally.
-            AppGlobals.ReceiptFooter = "N"
+            AppGlobals.SaleMode = "N"
             Me.Venta(ItemTRegalo)
-            AppGlobals.ReceiptFooter = "C"
+            AppGlobals.SaleMode = "C"
             Me.lblinfoTarjetaRegalo.Location = Me.Label22.Location
             Me.lblinfoTarjetaRegalo.Visible = True
             Me.Label22.Visible = False

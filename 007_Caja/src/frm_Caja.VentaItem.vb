@@ -16,7 +16,7 @@ Partial Public Class frm_Caja
         ' With more than one lot, an item from a lot other than the active one is refused before
         ' anything else runs.
         If AppGlobals.CreditedSaleNumber > 1 Then 'Hay varios lotes para vender
-            If AppGlobals.CurrentSale.TieneEsteItemEnVentaCerrada(AppGlobals.Database, AppGlobals.CreditedSaleNumber, valor, AppGlobals.ReceiptFooter) Then
+            If AppGlobals.CurrentSale.TieneEsteItemEnVentaCerrada(AppGlobals.Database, AppGlobals.CreditedSaleNumber, valor, AppGlobals.SaleMode) Then
                 Continuar = True
             Else
                 Continuar = False
@@ -46,13 +46,13 @@ Partial Public Class frm_Caja
 
                     ' FormaPago starts as the configured payment form and only changes when the
                     ' customer accepts a voucher.
-                    Dim FormaPago As String = AppGlobals.ReceiptFooter
+                    Dim FormaPago As String = AppGlobals.SaleMode
 
                     ' An accepted voucher turns EFECTIVO into SERVICIO and PREGUNTAR into BARRA.
                     ' After that, PREGUNTAR no longer asks for a customer below.
                     If ShowCustomerBonus(valor) Then
 
-                        Select Case AppGlobals.ReceiptFooter
+                        Select Case AppGlobals.SaleMode
                             Case "EFECTIVO"
                                 FormaPago = "SERVICIO"
                             Case "PREGUNTAR"
@@ -237,13 +237,13 @@ Partial Public Class frm_Caja
 
         ' Vouchers are only checked when a customer is set and the payment form is EFECTIVO or
         ' PREGUNTAR.
-        If (Not (txtnomCliente.Tag = Nothing)) And ((AppGlobals.ReceiptFooter = "EFECTIVO") Or (AppGlobals.ReceiptFooter = "PREGUNTAR")) Then
+        If (Not (txtnomCliente.Tag = Nothing)) And ((AppGlobals.SaleMode = "EFECTIVO") Or (AppGlobals.SaleMode = "PREGUNTAR")) Then
 
             Dim itemVenta As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
             Dim Idbono As Long = -1
             Dim CantidadBono As Integer = -1
             Dim CadBono As Integer = -1
-            Dim OkBono As Boolean = AppGlobals.CurrentSale.BonoActivo(AppGlobals.Database, CLng(itemVenta.Code), CLng(txtnomCliente.Tag), AppGlobals.ReceiptFooter, Idbono, CantidadBono, CadBono)
+            Dim OkBono As Boolean = AppGlobals.CurrentSale.BonoActivo(AppGlobals.Database, CLng(itemVenta.Code), CLng(txtnomCliente.Tag), AppGlobals.SaleMode, Idbono, CantidadBono, CadBono)
             If OkBono Then
                 ' Unlike the new-customer form, this position adds no border offset.
                 Dim Posi As New System.Drawing.Point(ChildPanel.Left + fr_SeparacionV.Left + fr_SeparacionV.Width + 77, ChildPanel.Top + fr_SeparacionH1.Top + fr_SeparacionH1.Height + 77)

@@ -110,7 +110,7 @@ Partial Module AppGlobals
     Public ReorderLevel As Integer
     Public MaxDiscountPercent As Integer
 
-    Public ReceiptFooter As String
+    Public SaleMode As String
 
     Public UseExtendedReports As Boolean = EmbeddedData.ReadInt32(50272) <> 0
     Public ShowWarnings As Boolean = EmbeddedData.ReadInt32(50276) <> 0

@@ -273,7 +273,7 @@ Public Module ConstantesCaja
     Public Const TIPO_ITEM_CITA_PEQ_NORMAL As String = "CITA_PEQ"
     Public Const TIPO_ITEM_CITA_PEQ_PACK As String = "CITA_PEQ_PACK"
 
-    ' La regla de precio de la venta (AppGlobals.ReceiptFooter) y los tipos de precio que dan sus consultas: el fijo
+    ' La regla de precio de la venta (AppGlobals.SaleMode) y los tipos de precio que dan sus consultas: el fijo
     ' por debajo de los demás, el regalo distinto del de superfamilia (que añade una línea de regalo).
     Public Const ID_Maquina_Producto_Hosteleria As String = "MAQUINA"
     Public Const ID_Precio_FamiliasCliente As String = "FAMILIAS_CLIENTE"
