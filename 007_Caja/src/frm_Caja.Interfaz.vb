@@ -180,7 +180,7 @@ Partial Public Class frm_Caja
 
         End While
         Tabla.Close()
-        Me.panelSecciones.MovimientoActivado = AppGlobals.IsDemoMode
+        Me.panelSecciones.MovimientoActivado = AppGlobals.SectionsMovementEnabled
         Me.panelSecciones.MostrarLista(lisObjPanel)
 
         ' Only with five or more sections is the third one, index 2, preselected. With four or

@@ -154,7 +154,7 @@ Namespace Global.App
 
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(91956) & BusinessName & BusinessCode & StringTable.GetString(5495))
             If dq.Read Then
-                IsDemoMode = CBool(IIf(dq(StringTable.GetString(92067)) = EmbeddedData.ReadInt32(48320), EmbeddedData.ReadInt32(48328) <> 0, EmbeddedData.ReadInt32(48332) <> 0))
+                SectionsMovementEnabled = CBool(IIf(dq(StringTable.GetString(92067)) = EmbeddedData.ReadInt32(48320), EmbeddedData.ReadInt32(48328) <> 0, EmbeddedData.ReadInt32(48332) <> 0))
             End If
             dq.Close()
 

@@ -40,7 +40,7 @@ Partial Module AppGlobals
     ''' Initialisers like this run when the module is first touched, so these settings hold their
     ''' embedded defaults until code assigns them.
     ''' </summary>
-    Public IsDemoMode As Boolean = EmbeddedData.ReadInt32(50212) <> 0
+    Public SectionsMovementEnabled As Boolean = EmbeddedData.ReadInt32(50212) <> 0
     Public RetryCount As Integer
     Public ProductName As String = StringTable.GetString(8650)
     Public MaxItems As Integer
