@@ -116,7 +116,7 @@ Partial Public Class frm_Caja
             dtpFechaVenta.Enabled = EmbeddedData.ReadInt32(42480) <> 0
         Else
             dtpFechaVenta.Value = Date.Now
-            dtpFechaVenta.Enabled = (If(AppGlobals.EnableLogging, 1, 0) = EmbeddedData.ReadInt32(42484))
+            dtpFechaVenta.Enabled = (If(AppGlobals.SaleDateEditable, 1, 0) = EmbeddedData.ReadInt32(42484))
         End If
 
         cmd_Borrar.Visible = EmbeddedData.ReadInt32(42488) <> 0
@@ -173,7 +173,7 @@ Partial Public Class frm_Caja
 
             AppGlobals.rellenarTConsumosCliente(CStr(AppGlobals.CurrentSaleNumber))
 
-            dtpFechaVenta.Enabled = (If(AppGlobals.EnableLogging, 1, 0) = EmbeddedData.ReadInt32(42560))
+            dtpFechaVenta.Enabled = (If(AppGlobals.SaleDateEditable, 1, 0) = EmbeddedData.ReadInt32(42560))
 
             ' With RoundTotals the date is always today; otherwise the sale's stored date is
             ' shown.

@@ -108,7 +108,7 @@ Partial Public Class frm_Caja
         Else
 
             ' CInt makes any nonzero value enable the picker.
-            dtpFechaVenta.Enabled = CInt(AppGlobals.EnableLogging)
+            dtpFechaVenta.Enabled = CInt(AppGlobals.SaleDateEditable)
 
         End If
 

@@ -160,17 +160,17 @@ Namespace Global.App
 
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(92104))
             If dq.Read Then
-                ' A null value leaves EnableLogging unchanged. It is only set on a matching value
+                ' A null value leaves SaleDateEditable unchanged. It is only set on a matching value
                 ' here, or when there is no row at all.
                 If If(IsDBNull(dq(StringTable.GetString(50259))), 1, 0) = EmbeddedData.ReadInt32(48336) Then
                     If dq(StringTable.GetString(50259)).ToString().Length > EmbeddedData.ReadInt32(48340) Then
                         If dq(StringTable.GetString(50259)).ToString() = StringTable.GetString(25911) Then
-                            EnableLogging = EmbeddedData.ReadInt32(48352) <> 0
+                            SaleDateEditable = EmbeddedData.ReadInt32(48352) <> 0
                         End If
                     End If
                 End If
             Else
-                EnableLogging = EmbeddedData.ReadInt32(48356) <> 0
+                SaleDateEditable = EmbeddedData.ReadInt32(48356) <> 0
             End If
             dq.Close()
 

@@ -145,7 +145,7 @@ Partial Module AppGlobals
     Public ReportHeader As String = StringTable.GetString(105949)
     Public ReportFooter As String = StringTable.GetString(105968)
     Public CustomerTaxId As String = ""
-    Public EnableLogging As Boolean = EmbeddedData.ReadInt32(50340) <> 0
+    Public SaleDateEditable As Boolean = EmbeddedData.ReadInt32(50340) <> 0
 
 
     ''' <summary>
