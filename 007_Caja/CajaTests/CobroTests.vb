@@ -81,7 +81,7 @@ Public Class CobroTests
     Public Sub EnviarElTicketPorCorreo()
         Dim f = Cobro(30)
         App.AppGlobals.SecondaryConnection = New OleDb.OleDbConnection(cn.ConnectionString)
-        App.AppGlobals.UseCompactLayout = True
+        App.AppGlobals.VeriFactuActive = True
         Dim carpeta = IO.Path.Combine(Application.StartupPath, "Tickets")
         Try
             f.EnviarEmail(7, "ana@correo.es")
@@ -90,7 +90,7 @@ Public Class CobroTests
             Assert.Equal("ana@correo.es", enviado(0))
             Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "Ticket_7.PDF")))
         Finally
-            App.AppGlobals.UseCompactLayout = False
+            App.AppGlobals.VeriFactuActive = False
             If IO.Directory.Exists(carpeta) Then IO.Directory.Delete(carpeta, True)
         End Try
     End Sub

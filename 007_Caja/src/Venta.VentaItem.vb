@@ -12,7 +12,7 @@ Partial Public Class Venta
             Dim conexionB As FacturacionElectronicaPV.ConexionNet
             Dim conexionV As FacturacionElectronicaPV.ConexionNet
 
-            If AppGlobals.RoundTotals Then
+            If AppGlobals.TicketBaiActive Then
                 conexionB = New FacturacionElectronicaPV.ConexionNet(bd._conexion)
 
                 If itemVenta.Mean = Impuesto.NONE AndAlso Not FacturacionElectronicaPV.FuncionesComunes.ComprobarLetraNifTicketBaiTPV(conexionB, AppGlobals.CurrentSaleNumber) Then
@@ -25,7 +25,7 @@ Partial Public Class Venta
                 End If
             End If
 
-            If AppGlobals.UseCompactLayout Then
+            If AppGlobals.VeriFactuActive Then
                 conexionV = New FacturacionElectronicaPV.ConexionNet(bd._conexion)
 
                 If (Not FacturacionElectronicaPV.FuncionesComunes.TieneActivadoConsentimientoVeriFactu(conexionV)) OrElse (Not FacturacionElectronicaPV.FuncionesComunes.ComprobarImpuesto(conexionV, itemVenta.Mean, imp_IGIC)) Then

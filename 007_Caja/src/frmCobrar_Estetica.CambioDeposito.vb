@@ -98,7 +98,7 @@ Partial Public Class frmCobrar_Estetica
             chkFactura10.Checked = True
             chkFacturaA5.Checked = False
 
-            If AppGlobals.RoundTotals Or AppGlobals.UseCompactLayout Then
+            If AppGlobals.TicketBaiActive Or AppGlobals.VeriFactuActive Then
                 EnsureCustomerSelected(sender)
             Else
                 SelectInvoiceClient(sender)

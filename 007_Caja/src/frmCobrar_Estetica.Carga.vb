@@ -77,7 +77,7 @@ Partial Public Class frmCobrar_Estetica
             ' Payment method 1 is preselected, with its name read from the database entry for key
             ' 1.
             SeleccionFPago(1, AppGlobals.GetFieldByKey(AppGlobals.Database, 1))
-            If AppGlobals.RoundTotals Then
+            If AppGlobals.TicketBaiActive Then
                 Me.cmdBonoDenda.Top = Me.frBoletaFactura.Top
                 Me.cmdBonoDenda.Left = Me.cmdPagoTarjetaRegalo.Left
                 Me.cmdBonoDenda.Visible = True
@@ -175,7 +175,7 @@ Partial Public Class frmCobrar_Estetica
             End If
         End If
 
-        If AppGlobals.UseCompactLayout Then
+        If AppGlobals.VeriFactuActive Then
             Me.Label21.Text = "Inserte Vale"
         End If
 
@@ -187,7 +187,7 @@ Partial Public Class frmCobrar_Estetica
         End If
 
 
-        If AppGlobals.UseCompactLayout = True Or AppGlobals.RoundTotals = True Then
+        If AppGlobals.VeriFactuActive = True Or AppGlobals.TicketBaiActive = True Then
             ' Only for these layouts: a negative total shows frAbonoInfo where Label2 sits.
             If CDbl(txtTotal.Text) < 0 Then
                 Me.frAbonoInfo.Location = Me.Label2.Location

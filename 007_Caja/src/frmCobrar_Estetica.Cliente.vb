@@ -10,7 +10,7 @@ Partial Public Class frmCobrar_Estetica
     ''' already cached, so if the first loads one, the second does nothing.
     ''' </summary>
     Private Sub EnsureCustomerSelected(ByVal sender As Object)
-        If RoundTotals Then
+        If TicketBaiActive Then
             If _cachedCustomer Is Nothing Then
                 Dim miconexion As New FacturacionElectronicaPV.ConexionNet(Database._conexion)
                 ' The dialogs open to the right of the vertical separator and below the header.
@@ -83,7 +83,7 @@ Partial Public Class frmCobrar_Estetica
         ' Same flow as above, but the data comes from ObtenerDatosVeriFactuClienteXCodigo. Only
         ' the identifier, name and address must be non-empty; postal code and city are not
         ' checked.
-        If UseCompactLayout Then
+        If VeriFactuActive Then
             If _cachedCustomer Is Nothing Then
                 Dim miconexion As New FacturacionElectronicaPV.ConexionNet(Database._conexion)
                 Dim posicion As New Point(Me.Left + fr_SeparacionV.Left + fr_SeparacionV.Width, Me.Top + fr_SeparacionH1.Height)

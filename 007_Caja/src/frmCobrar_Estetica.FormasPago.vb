@@ -96,7 +96,7 @@ Partial Public Class frmCobrar_Estetica
 	'Boton de formas de pago
 	Private Sub OnPaymentOptionClicked(sender As Object, BotonPanel As PanelTactil.ObjetoPanel)
 		'Forma de Pago seleccionada
-		If AppGlobals.RoundTotals Or AppGlobals.UseCompactLayout Then
+		If AppGlobals.TicketBaiActive Or AppGlobals.VeriFactuActive Then
 			Dim ventaCerrada As Boolean = False
 			Dim numFactura As Long = 0
 			Dim importe As Double = 0

@@ -81,7 +81,7 @@ Partial Public Class frmCobrar_Estetica
         If sender.Checked = True Then
             chkFactura10.Checked = False
             chkFactura.Checked = False
-            If RoundTotals Or UseCompactLayout Then
+            If TicketBaiActive Or VeriFactuActive Then
                 EnsureCustomerSelected(sender)
             Else
                 SelectInvoiceClient(sender)
@@ -169,7 +169,7 @@ Partial Public Class frmCobrar_Estetica
         If sender.Checked = True Then
             chkFactura.Checked = False
             chkFacturaA5.Checked = False
-            If RoundTotals Or UseCompactLayout Then
+            If TicketBaiActive Or VeriFactuActive Then
                 EnsureCustomerSelected(sender)
             Else
                 SelectInvoiceClient(sender)
@@ -184,7 +184,7 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     Private Sub RefreshFacturaState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFactura.CheckedChanged
-        If RoundTotals Or UseCompactLayout Then
+        If TicketBaiActive Or VeriFactuActive Then
             Dim vale As Boolean = False
             Dim numvale As Long = 0
             Dim strPagar As Double = 0

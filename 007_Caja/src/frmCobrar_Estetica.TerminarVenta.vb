@@ -75,7 +75,7 @@ Partial Public Class frmCobrar_Estetica
             DialogResult = Windows.Forms.DialogResult.OK
             Close()
         Else
-            If AppGlobals.RoundTotals Or AppGlobals.UseCompactLayout Then
+            If AppGlobals.TicketBaiActive Or AppGlobals.VeriFactuActive Then
                 Dim ventaCerrada As Boolean = CBool(EmbeddedData.ReadInt32(14956))
                 Dim idEmpleado As Long = EmbeddedData.ReadInt32(14960)
                 Dim montoPropina As Double = EmbeddedData.ReadDouble(14964)

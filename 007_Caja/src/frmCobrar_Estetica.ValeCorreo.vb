@@ -94,7 +94,7 @@ Partial Public Class frmCobrar_Estetica
                 Dim s As New Size(Textos.Width, Textos.Height)
                 ' The secondary connection is open only while the ticket is built.
                 AppGlobals.SecondaryConnection.Open()
-                If AppGlobals.UseCompactLayout Then
+                If AppGlobals.VeriFactuActive Then
                     Dim Colorear As New FacturacionElectronicaPV.ColorearNet(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "_" & Me.GetType().ToString())
                     Dim Redimensionar As New FacturacionElectronicaPV.RedimensionarNet(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode)
                     Dim impresionTicket As New ImprimirFacturaVF_T(AppGlobals.Connection, AppGlobals.SecondaryConnection, ubicacion, s, Colorear, Redimensionar, AppGlobals.DocumentPrefix, Ruta)

@@ -150,8 +150,8 @@ Partial Public Class frmOpcionesCaja
                 End If
                 Dim ID_NuevaVenta As Long 'registro en la nueva venta
 
-                If AppGlobals.RoundTotals = True _
-                    Or AppGlobals.UseCompactLayout = True Then
+                If AppGlobals.TicketBaiActive = True _
+                    Or AppGlobals.VeriFactuActive = True Then
                     Dim miconexionNet As New ConexionNet(AppGlobals.Database._conexion)
                     ' The credit-note number is fetched first and kept in LastSyncTicks, because
                     ' the header and the detail must be written under the same number.
@@ -194,7 +194,7 @@ Partial Public Class frmOpcionesCaja
         Dim frmFiltrarVentas As New frmSeleccionVentasCerradas(posForm, sizeForm, Boton.Text)
         Dim Rsp As DialogResult = frmFiltrarVentas.ShowDialog()
         If CInt(Rsp) = EmbeddedData.ReadInt32(33892) Then
-            If AppGlobals.UseCompactLayout = True Or AppGlobals.RoundTotals = True Then
+            If AppGlobals.VeriFactuActive = True Or AppGlobals.TicketBaiActive = True Then
 
                 ' esBoleta is only assigned on a match; with no match it keeps its earlier value.
                 If StrComp(frmFiltrarVentas.tipoVenta, "Boleta", If(EmbeddedData.ReadInt32(33896) <> 0, CompareMethod.Text, CompareMethod.Binary)) = EmbeddedData.ReadInt32(33900) Then
@@ -202,8 +202,8 @@ Partial Public Class frmOpcionesCaja
                 End If
                 Dim ID_NuevaVenta As Long 'registro en la nueva venta
 
-                If AppGlobals.RoundTotals = True _
-                    Or AppGlobals.UseCompactLayout = True Then
+                If AppGlobals.TicketBaiActive = True _
+                    Or AppGlobals.VeriFactuActive = True Then
                     Dim miconexionNet As New ConexionNet(AppGlobals.Database._conexion)
                     ' The credit-note number is fetched first and kept in LastSyncTicks, because
                     ' the header and the detail must be written under the same number.

@@ -24,7 +24,7 @@ Partial Public Class frm_Caja
         mCodigo = clientes.Buscar(AppGlobals.Connection)
 
 
-        If AppGlobals.RoundTotals Then
+        If AppGlobals.TicketBaiActive Then
             Dim mConexionTek As New ConexionNet(AppGlobals.Database._conexion)
             Dim mCodigoSplit As String
             ' The new-customer choice is handed to the cmdNuevoCliente handler, and nothing is
@@ -77,7 +77,7 @@ Partial Public Class frm_Caja
                     LoadCustomer(mCodigoSplit)
                 End If
             End If
-        ElseIf AppGlobals.UseCompactLayout Then
+        ElseIf AppGlobals.VeriFactuActive Then
             ' VeriFactu
             Dim mConexionTek As New ConexionNet(AppGlobals.Database._conexion)
             Dim mCodigoSplit As String

@@ -135,7 +135,7 @@ Partial Public Class frm_Caja
 
             If txtnomCliente.Text.Length > 0 Then
 
-                If AppGlobals.RoundTotals Then
+                If AppGlobals.TicketBaiActive Then
 
                     Dim cn As New FacturacionElectronicaPV.ConexionNet(AppGlobals.Database._conexion)
 
@@ -192,7 +192,7 @@ Partial Public Class frm_Caja
                             End If
                         End If
                     End If
-                ElseIf AppGlobals.UseCompactLayout Then
+                ElseIf AppGlobals.VeriFactuActive Then
 
                     Dim cn As New FacturacionElectronicaPV.ConexionNet(AppGlobals.Database._conexion)
 
@@ -215,7 +215,7 @@ Partial Public Class frm_Caja
                         Dim Datos_cliente_ok As Boolean = False
 
                         ' This branch only requires nature, country and region, while the
-                        ' RoundTotals branch also needs town and address. Keep each rule in step
+                        ' TicketBaiActive branch also needs town and address. Keep each rule in step
                         ' with its Obtener...ClienteXCodigo call.
                         If Naturaleza.Length > 0 And Pais.Length > 0 And Region.Length > 0 Then
                             Datos_cliente_ok = True
@@ -295,9 +295,9 @@ Partial Public Class frm_Caja
 
             If dr = Windows.Forms.DialogResult.OK Then
                 ' A newly created customer gets the same five-field check as a lookup under
-                ' RoundTotals. Otherwise, UseCompactLayout included, it is assigned without a
+                ' TicketBaiActive. Otherwise, VeriFactuActive included, it is assigned without a
                 ' check.
-                If AppGlobals.RoundTotals Then
+                If AppGlobals.TicketBaiActive Then
 
 
                     Dim cn As New FacturacionElectronicaPV.ConexionNet(AppGlobals.Database._conexion)

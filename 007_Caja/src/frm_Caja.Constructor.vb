@@ -92,9 +92,9 @@ Partial Public Class frm_Caja
 
     Private Sub ValidateSalesAndClose(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         Dim cerrar As Boolean = EmbeddedData.ReadInt32(39476) <> 0
-        ' The open-ticket check applies only when RoundTotals or UseCompactLayout is set.
+        ' The open-ticket check applies only when TicketBaiActive or VeriFactuActive is set.
         ' Otherwise cerrar keeps its initial value.
-        If AppGlobals.RoundTotals Or AppGlobals.UseCompactLayout Then
+        If AppGlobals.TicketBaiActive Or AppGlobals.VeriFactuActive Then
             If frModificandoCerrada.Visible Then
                 cerrar = EmbeddedData.ReadInt32(39480) <> 0
                 Dim valorRetorno = MsgBox("No puede salir de la aplicación hasta que no haya terminado de modificar el ticket", CType(EmbeddedData.ReadInt32(39484), MsgBoxStyle), "Caja")
@@ -145,7 +145,7 @@ Partial Public Class frm_Caja
         KeyPreview = EmbeddedData.ReadInt32(39504) <> 0
         AddHandler Me.KeyDown, AddressOf HandleKeyDown
         PantallaInicial()
-        If AppGlobals.RoundTotals Then
+        If AppGlobals.TicketBaiActive Then
             ' Or evaluates every operand, so each certificate field's Length is read even after
             ' one matches. Any single match shows the warning dialog.
             If FuncionesComunes.claveCertificadoTicketbai.Length = EmbeddedData.ReadInt32(39508) Or FuncionesComunes.NombrecertificadoTicketbai.Length = EmbeddedData.ReadInt32(39512) Or FuncionesComunes.dniTicketbai.Length = EmbeddedData.ReadInt32(39516) Or FuncionesComunes.tlfTicketbai.Length = EmbeddedData.ReadInt32(39520) Or FuncionesComunes.RazonTicketbai.Length = EmbeddedData.ReadInt32(39524) Or FuncionesComunes.CiudadTicketbai.Length = EmbeddedData.ReadInt32(39528) Or FuncionesComunes.ProvinciaTicketbai.Length = EmbeddedData.ReadInt32(39532) Then
@@ -155,7 +155,7 @@ Partial Public Class frm_Caja
                 aviso.ShowDialog()
                 ' This is reassigned only after the warning is shown. The connection check below
                 ' still runs because the enclosing If has already been entered.
-                AppGlobals.RoundTotals = EmbeddedData.ReadInt32(39552) <> 0
+                AppGlobals.TicketBaiActive = EmbeddedData.ReadInt32(39552) <> 0
             End If
             ' The connection result is turned into 1 or 0 so it can be compared with the stored
             ' integer.

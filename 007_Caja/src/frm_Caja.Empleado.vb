@@ -142,7 +142,7 @@ Partial Public Class frm_Caja
             Caducado.ShowDialog()
             Me.Close()
         Else
-            If AppGlobals.UseCompactLayout Then
+            If AppGlobals.VeriFactuActive Then
                 Dim ConsultorBD = New FacturacionElectronicaPV.ConexionNet(AppGlobals.Connection)
                 Dim FV As Date = FacturacionElectronicaPV.FuncionesComunes.ObtenerFVeriFactu(ConsultorBD, AppGlobals.BusinessName, AppGlobals.BusinessCode)
 
@@ -157,14 +157,14 @@ Partial Public Class frm_Caja
                     Dim _InfoVeriFactu As New FacturacionElectronicaPV.frmRecordatorioVF(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.DocumentPrefix, PosInfo, TamInfo)
                     Dim R3 As DialogResult = _InfoVeriFactu.ShowDialog()
                     If R3 = Windows.Forms.DialogResult.OK Then
-                        ' Clearing UseCompactLayout here also skips the second pending-sends
+                        ' Clearing VeriFactuActive here also skips the second pending-sends
                         ' block, which requires it.
-                        AppGlobals.UseCompactLayout = False
+                        AppGlobals.VeriFactuActive = False
                     End If
                 End If
             End If
 
-            If AppGlobals.RoundTotals And AppGlobals.ShowHelpHints Then
+            If AppGlobals.TicketBaiActive And AppGlobals.ShowHelpHints Then
                 If AppGlobals.VariasComandas() Then
                     ' _allowDiscounts works as a once flag. It is set before the dialog opens, so
                     ' at most one of the two pending-sends dialogs appears per load.
@@ -182,7 +182,7 @@ Partial Public Class frm_Caja
                 End If
 
             End If
-            If AppGlobals.UseCompactLayout And AppGlobals.ConfirmExit Then
+            If AppGlobals.VeriFactuActive And AppGlobals.ConfirmExit Then
                 If AppGlobals.VariasComandas() Then
                     ' Same once flag as the block above. If that block already set it, this dialog
                     ' is not shown.

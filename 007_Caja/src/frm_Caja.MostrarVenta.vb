@@ -110,7 +110,7 @@ Partial Public Class frm_Caja
         cmdDescuentoXPorcentaje.Visible = EmbeddedData.ReadInt32(42476) <> 0
 
         'fecha
-        If AppGlobals.RoundTotals Then
+        If AppGlobals.TicketBaiActive Then
             ' Both branches set the date to now; only whether it can be edited differs.
             dtpFechaVenta.Value = Date.Now
             dtpFechaVenta.Enabled = EmbeddedData.ReadInt32(42480) <> 0
@@ -175,9 +175,9 @@ Partial Public Class frm_Caja
 
             dtpFechaVenta.Enabled = (If(AppGlobals.SaleDateEditable, 1, 0) = EmbeddedData.ReadInt32(42560))
 
-            ' With RoundTotals the date is always today; otherwise the sale's stored date is
+            ' With TicketBaiActive the date is always today; otherwise the sale's stored date is
             ' shown.
-            If AppGlobals.RoundTotals Then
+            If AppGlobals.TicketBaiActive Then
                 dtpFechaVenta.Value = Date.Now
 
             Else
@@ -200,11 +200,11 @@ Partial Public Class frm_Caja
                 tmrModificarVenta.Enabled = EmbeddedData.ReadInt32(42584) <> 0
 
                 Dim FormaPagoModificado As Long = EmbeddedData.ReadInt32(42588)
-                ' The closed sale's date replaces the header date set above; RoundTotals is
+                ' The closed sale's date replaces the header date set above; TicketBaiActive is
                 ' checked again afterwards so it still forces today.
                 dtpFechaVenta.Value = AppGlobals.CurrentSale.obtenerFechaVentaYaCerrada_ConFormaPago(AppGlobals.Database, AppGlobals.CurrentSaleNumber, numVentaCerrada, FormaPagoModificado)
 
-                If AppGlobals.RoundTotals Then
+                If AppGlobals.TicketBaiActive Then
                     dtpFechaVenta.Value = Date.Now
                 End If
 

@@ -94,7 +94,7 @@ Partial Public Class frm_Caja
 
         fr_UltimaVenta.BackColor = _colorizer.ObtenerColor_Barras
 
-        If AppGlobals.RoundTotals Then
+        If AppGlobals.TicketBaiActive Then
 
             dtpFechaVenta.Value = System.DateTime.Now
             dtpFechaVenta.Enabled = True

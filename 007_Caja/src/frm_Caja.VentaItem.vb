@@ -177,7 +177,7 @@ Partial Public Class frm_Caja
                 ' Here the customer is only kept when all five invoicing fields are filled, or
                 ' when the warning is confirmed with OK. Otherwise no customer is loaded and False
                 ' is returned.
-                If AppGlobals.RoundTotals Then
+                If AppGlobals.TicketBaiActive Then
                     'Se comprueba si el cliente es correcto respecto a la base para sacarle factura electrónica 
                     Dim ConexionComun As New FacturacionElectronicaPV.ConexionNet(AppGlobals.Database._conexion)
 

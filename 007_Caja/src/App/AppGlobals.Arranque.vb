@@ -64,7 +64,7 @@ Partial Module AppGlobals
             End If
 
         Else
-            If If(RoundTotals, 1, 0) = EmbeddedData.ReadInt32(48424) Then
+            If If(TicketBaiActive, 1, 0) = EmbeddedData.ReadInt32(48424) Then
                 If FacturacionElectronicaPV.FuncionesComunes.NombrecertificadoTicketbai.Length = EmbeddedData.ReadInt32(48428) And FacturacionElectronicaPV.FuncionesComunes.claveCertificadoTicketbai.Length = EmbeddedData.ReadInt32(48432) Then
                     Dim affected = Database.GrabacionBD(StringTable.GetString(92651))
                 End If

@@ -176,16 +176,16 @@ Namespace Global.App
 
             ' This wraps the same underlying connection for the electronic invoicing helpers.
             conNet = New ConexionNet(Conexion._conexion)
-            RoundTotals = FuncionesComunes.TieneActivadoTicketbai(conNet)
+            TicketBaiActive = FuncionesComunes.TieneActivadoTicketbai(conNet)
             ' Loading data and checking pending submissions only happen when the scheme is active.
             ' When it is not, ShowHelpHints keeps its prior value, and ConfirmExit below does the
             ' same.
-            If RoundTotals Then
+            If TicketBaiActive Then
                 FuncionesComunes.CargarDatosTicketBai(conNet)
                 ShowHelpHints = FuncionesComunes.EnviosPendientesTicketBai(conNet)
             End If
-            UseCompactLayout = FuncionesComunes.TieneActivadoVeriFactu(conNet)
-            If UseCompactLayout Then
+            VeriFactuActive = FuncionesComunes.TieneActivadoVeriFactu(conNet)
+            If VeriFactuActive Then
                 FuncionesComunes.CargarDatosVeriFactu(conNet)
                 ConfirmExit = FuncionesComunes.EnviosPendientesVeriFactu(conNet)
             End If
