@@ -164,7 +164,7 @@ Partial Public Class frm_Caja
                 End If
             End If
 
-            If AppGlobals.TicketBaiActive And AppGlobals.ShowHelpHints Then
+            If AppGlobals.TicketBaiActive And AppGlobals.TicketBaiPendingSends Then
                 If AppGlobals.VariasComandas() Then
                     ' _allowDiscounts works as a once flag. It is set before the dialog opens, so
                     ' at most one of the two pending-sends dialogs appears per load.
@@ -182,7 +182,7 @@ Partial Public Class frm_Caja
                 End If
 
             End If
-            If AppGlobals.VeriFactuActive And AppGlobals.ConfirmExit Then
+            If AppGlobals.VeriFactuActive And AppGlobals.VeriFactuPendingSends Then
                 If AppGlobals.VariasComandas() Then
                     ' Same once flag as the block above. If that block already set it, this dialog
                     ' is not shown.

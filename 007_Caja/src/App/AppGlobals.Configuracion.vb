@@ -178,16 +178,16 @@ Namespace Global.App
             conNet = New ConexionNet(Conexion._conexion)
             TicketBaiActive = FuncionesComunes.TieneActivadoTicketbai(conNet)
             ' Loading data and checking pending submissions only happen when the scheme is active.
-            ' When it is not, ShowHelpHints keeps its prior value, and ConfirmExit below does the
+            ' When it is not, TicketBaiPendingSends keeps its prior value, and VeriFactuPendingSends below does the
             ' same.
             If TicketBaiActive Then
                 FuncionesComunes.CargarDatosTicketBai(conNet)
-                ShowHelpHints = FuncionesComunes.EnviosPendientesTicketBai(conNet)
+                TicketBaiPendingSends = FuncionesComunes.EnviosPendientesTicketBai(conNet)
             End If
             VeriFactuActive = FuncionesComunes.TieneActivadoVeriFactu(conNet)
             If VeriFactuActive Then
                 FuncionesComunes.CargarDatosVeriFactu(conNet)
-                ConfirmExit = FuncionesComunes.EnviosPendientesVeriFactu(conNet)
+                VeriFactuPendingSends = FuncionesComunes.EnviosPendientesVeriFactu(conNet)
             End If
             ' These run last, after every setting above has been loaded.
             LoadFirstRunFlag()

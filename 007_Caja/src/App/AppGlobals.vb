@@ -122,9 +122,9 @@ Partial Module AppGlobals
     Public ExportFolder As String
     Public ShowCustomerDetails As Boolean = EmbeddedData.ReadInt32(50284) <> 0
     Public VeriFactuActive As Boolean = EmbeddedData.ReadInt32(50288) <> 0
-    Public ConfirmExit As Boolean = EmbeddedData.ReadInt32(50292) <> 0
+    Public VeriFactuPendingSends As Boolean = EmbeddedData.ReadInt32(50292) <> 0
     Public TicketBaiActive As Boolean = EmbeddedData.ReadInt32(50296) <> 0
-    Public ShowHelpHints As Boolean = EmbeddedData.ReadInt32(50300) <> 0
+    Public TicketBaiPendingSends As Boolean = EmbeddedData.ReadInt32(50300) <> 0
     Public LastSyncTicks As Long = EmbeddedData.ReadInt32(50304)
     Public LastBackupTicks As Long = EmbeddedData.ReadInt32(50308)
     Public IsNetworkMode As Boolean
