@@ -307,7 +307,7 @@ Public Class frmLupa
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Only sales that are already closed are recorded here. A FailedLoginCount of zero means no
+    ''' Only sales that are already closed are recorded here. A CreditNoteNumber of zero means no
     ''' credit note header exists yet, so one is numbered and written once with type 2 or 3, and
     ''' later lines reuse that number.
     ''' </summary>
@@ -315,26 +315,26 @@ Public Class frmLupa
         Dim ContNumFactura As Long = 1
         If AppGlobals.DebtService.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.CurrentSaleNumber) Then
             If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, True) Then
-                If AppGlobals.FailedLoginCount = 0 Then
-                    AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
-                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 2, txtnomempleado_item.Text, txtnomempleado_item.Tag)
+                If AppGlobals.CreditNoteNumber = 0 Then
+                    AppGlobals.CreditNoteNumber = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
+                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.CreditNoteNumber, ContNumFactura, 2, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.CreditNoteNumber, ContNumFactura, borrando)
                 Dim sql As String = "" ' Cantidad unidades, precio, descuento.
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
                 sql = sql & " ,introducidoPorHost_item=" & FilaGridSelecionada.Cells("introducidoPorHost_item").Value & " " & vbCrLf
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND num_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND num_factura_ventas=" & CStr(AppGlobals.CreditNoteNumber), True,
                                          "", "", "", 0)
             End If
         Else
             If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, False) Then
-                If AppGlobals.FailedLoginCount = 0 Then
-                    AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
-                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 3, txtnomempleado_item.Text, txtnomempleado_item.Tag)
+                If AppGlobals.CreditNoteNumber = 0 Then
+                    AppGlobals.CreditNoteNumber = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
+                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.CreditNoteNumber, ContNumFactura, 3, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.CreditNoteNumber, ContNumFactura, borrando)
                 Dim sql As String = ""
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
@@ -342,7 +342,7 @@ Public Class frmLupa
                 ' Here the number is matched against serie_factura_ventas, where the other branch
                 ' uses num_factura_ventas.
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND serie_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND serie_factura_ventas=" & CStr(AppGlobals.CreditNoteNumber), True,
                                          "", "", "", 0)
             End If
         End If

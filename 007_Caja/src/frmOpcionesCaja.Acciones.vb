@@ -153,14 +153,14 @@ Partial Public Class frmOpcionesCaja
                 If AppGlobals.TicketBaiActive = True _
                     Or AppGlobals.VeriFactuActive = True Then
                     Dim miconexionNet As New ConexionNet(AppGlobals.Database._conexion)
-                    ' The credit-note number is fetched first and kept in LastSyncTicks, because
+                    ' The credit-note number is fetched first and kept in TpvCreditNoteNumber, because
                     ' the header and the detail must be written under the same number.
-                    AppGlobals.LastSyncTicks = FuncionesModificacionFacturas.ObtenerNumAbonoTpv(miconexionNet)
+                    AppGlobals.TpvCreditNoteNumber = FuncionesModificacionFacturas.ObtenerNumAbonoTpv(miconexionNet)
                     'Se genara una Rectificativa en la cabecera de facturas
-                    FuncionesModificacionFacturas.GrabarCabecera_Rectificativa_tpv(miconexionNet, "", AppGlobals.LastSyncTicks, frmFiltrarVentas.Valor, EmbeddedData.ReadInt32(33668), EmbeddedData.ReadDouble(33672), frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33680) <> 0) 'antes se manejaba registros de cabecera separados y puede que el mismo registro se sume a la cabecera existente
+                    FuncionesModificacionFacturas.GrabarCabecera_Rectificativa_tpv(miconexionNet, "", AppGlobals.TpvCreditNoteNumber, frmFiltrarVentas.Valor, EmbeddedData.ReadInt32(33668), EmbeddedData.ReadDouble(33672), frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33680) <> 0) 'antes se manejaba registros de cabecera separados y puede que el mismo registro se sume a la cabecera existente
 
                     'Haremos un abono total,solo cambiara el detalle que tiene signo negativo y en cabecera seria todo el total de la venta original a modificar y cambiaria el tipo a rectificativa
-                    FuncionesModificacionFacturas.GrabarDetalle_Rectificativa_tpv(miconexionNet, AppGlobals.LastSyncTicks, frmFiltrarVentas.Valor, frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33684), EmbeddedData.ReadInt32(33688) <> 0)
+                    FuncionesModificacionFacturas.GrabarDetalle_Rectificativa_tpv(miconexionNet, AppGlobals.TpvCreditNoteNumber, frmFiltrarVentas.Valor, frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33684), EmbeddedData.ReadInt32(33688) <> 0)
 
                 End If
 
@@ -205,14 +205,14 @@ Partial Public Class frmOpcionesCaja
                 If AppGlobals.TicketBaiActive = True _
                     Or AppGlobals.VeriFactuActive = True Then
                     Dim miconexionNet As New ConexionNet(AppGlobals.Database._conexion)
-                    ' The credit-note number is fetched first and kept in LastSyncTicks, because
+                    ' The credit-note number is fetched first and kept in TpvCreditNoteNumber, because
                     ' the header and the detail must be written under the same number.
-                    AppGlobals.LastSyncTicks = FuncionesModificacionFacturas.ObtenerNumAbonoTpv(miconexionNet)
+                    AppGlobals.TpvCreditNoteNumber = FuncionesModificacionFacturas.ObtenerNumAbonoTpv(miconexionNet)
                     'Se genara una Rectificativa en la cabecera de facturas
-                    FuncionesModificacionFacturas.GrabarCabecera_Rectificativa_tpv(miconexionNet, "", AppGlobals.LastSyncTicks, frmFiltrarVentas.Valor, EmbeddedData.ReadInt32(33908), EmbeddedData.ReadDouble(33912), frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33920) <> 0) 'antes se manejaba registros de cabecera separados y puede que el mismo registro se sume a la cabecera existente
+                    FuncionesModificacionFacturas.GrabarCabecera_Rectificativa_tpv(miconexionNet, "", AppGlobals.TpvCreditNoteNumber, frmFiltrarVentas.Valor, EmbeddedData.ReadInt32(33908), EmbeddedData.ReadDouble(33912), frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33920) <> 0) 'antes se manejaba registros de cabecera separados y puede que el mismo registro se sume a la cabecera existente
 
                     'Haremos un abono total,solo cambiara el detalle que tiene signo negativo y en cabecera seria todo el total de la venta original a modificar y cambiaria el tipo a rectificativa
-                    FuncionesModificacionFacturas.GrabarDetalle_Rectificativa_tpv(miconexionNet, AppGlobals.LastSyncTicks, frmFiltrarVentas.Valor, frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33924), EmbeddedData.ReadInt32(33928) <> 0)
+                    FuncionesModificacionFacturas.GrabarDetalle_Rectificativa_tpv(miconexionNet, AppGlobals.TpvCreditNoteNumber, frmFiltrarVentas.Valor, frmFiltrarVentas.Valor, esBoleta, EmbeddedData.ReadInt32(33924), EmbeddedData.ReadInt32(33928) <> 0)
 
                 End If
 

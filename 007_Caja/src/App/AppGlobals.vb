@@ -125,7 +125,7 @@ Partial Module AppGlobals
     Public VeriFactuPendingSends As Boolean = EmbeddedData.ReadInt32(50292) <> 0
     Public TicketBaiActive As Boolean = EmbeddedData.ReadInt32(50296) <> 0
     Public TicketBaiPendingSends As Boolean = EmbeddedData.ReadInt32(50300) <> 0
-    Public LastSyncTicks As Long = EmbeddedData.ReadInt32(50304)
+    Public TpvCreditNoteNumber As Long = EmbeddedData.ReadInt32(50304)
     Public LastBackupTicks As Long = EmbeddedData.ReadInt32(50308)
     Public IsNetworkMode As Boolean
     Public CashierName As String = ""
@@ -136,7 +136,7 @@ Partial Module AppGlobals
     Public DiscountRate As Double = EmbeddedData.ReadDouble(50312)
     Public LastLoginTicks As Long = EmbeddedData.ReadInt32(50320)
     Public LastLoginUser As String = ""
-    Public FailedLoginCount As Long = EmbeddedData.ReadInt32(50324)
+    Public CreditNoteNumber As Long = EmbeddedData.ReadInt32(50324)
     Public RememberPassword As Boolean = EmbeddedData.ReadInt32(50328) <> 0
     Public ShowMenuIcons As Boolean = EmbeddedData.ReadInt32(50332) <> 0
     Public AutoUpdate As Boolean = EmbeddedData.ReadInt32(50336) <> 0
