@@ -78,7 +78,7 @@ Partial Public Class frmCobrar_Estetica
         ' The switch is stored as the text "1" or "0" in the opciones2 column named by business
         ' name plus code.
         Dim CobrarActivoInactivo As String = IIf(chkImprimirTicket.Checked, "1", "0")
-        AppGlobals.UseCashDrawer = chkImprimirTicket.Checked
+        AppGlobals.PrintTicket = chkImprimirTicket.Checked
         AppGlobals.Database.GrabacionBD("update opciones set Cobrar_ImprimirTicket where sucursal = " & AppGlobals.BusinessName & AppGlobals.BusinessCode & " and Cajetin =")
         AppGlobals.Database.GrabacionBD("UPDATE opciones2 SET " & AppGlobals.BusinessName & AppGlobals.BusinessCode & "='" & CobrarActivoInactivo & "' where CODIGO=8011")
     End Sub
@@ -87,7 +87,7 @@ Partial Public Class frmCobrar_Estetica
     Private Sub SaveSaleWithCashbox(sender As Object, e As EventArgs) Handles chk_Cajetin.CheckedChanged
 
         Dim CobrarActivoInactivo As String = IIf(chk_Cajetin.Checked, "1", "0")
-        AppGlobals.PrintOnSave = chk_Cajetin.Checked
+        AppGlobals.OpenCashDrawer = chk_Cajetin.Checked
         AppGlobals.Database.GrabacionBD("update opciones set Cobrar_ImprimirAlCajetin where sucursal = " & AppGlobals.BusinessName & AppGlobals.BusinessCode & " and Cajetin =")
         AppGlobals.Database.GrabacionBD("UPDATE opciones2 SET " & AppGlobals.BusinessName & AppGlobals.BusinessCode & "='" & CobrarActivoInactivo & "' where CODIGO=8020")
     End Sub

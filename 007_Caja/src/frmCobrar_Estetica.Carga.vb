@@ -84,8 +84,8 @@ Partial Public Class frmCobrar_Estetica
             End If
         End If
 
-        chkImprimirTicket.Checked = AppGlobals.UseCashDrawer
-        chk_Cajetin.Checked = AppGlobals.PrintOnSave
+        chkImprimirTicket.Checked = AppGlobals.PrintTicket
+        chk_Cajetin.Checked = AppGlobals.OpenCashDrawer
         Me.tmrFormasPago.Enabled = True
 
         Me.frBoletaFactura.Visible = AppGlobals.UseExtendedReports

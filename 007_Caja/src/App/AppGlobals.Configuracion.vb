@@ -46,9 +46,9 @@ Namespace Global.App
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(90056) & BusinessName & BusinessCode & StringTable.GetString(5495))
             If dq.Read Then
                 If IsDBNull(dq(StringTable.GetString(90214))) Then
-                    UseCashDrawer = EmbeddedData.ReadInt32(48216) <> 0
+                    PrintTicket = EmbeddedData.ReadInt32(48216) <> 0
                 Else
-                    UseCashDrawer = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48224) <> 0, EmbeddedData.ReadInt32(48228) <> 0))
+                    PrintTicket = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48224) <> 0, EmbeddedData.ReadInt32(48228) <> 0))
                 End If
             End If
             dq.Close()
@@ -66,9 +66,9 @@ Namespace Global.App
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(90385) & BusinessName & BusinessCode & StringTable.GetString(5495))
             If dq.Read Then
                 If IsDBNull(dq(StringTable.GetString(90214))) Then
-                    PrintOnSave = EmbeddedData.ReadInt32(48248) <> 0
+                    OpenCashDrawer = EmbeddedData.ReadInt32(48248) <> 0
                 Else
-                    PrintOnSave = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48256) <> 0, EmbeddedData.ReadInt32(48260) <> 0))
+                    OpenCashDrawer = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48256) <> 0, EmbeddedData.ReadInt32(48260) <> 0))
                 End If
             End If
             dq.Close()

@@ -101,8 +101,8 @@ Partial Module AppGlobals
     Public DefaultCurrency As String = ""
 
     Public InvoiceSequence As Integer = EmbeddedData.ReadInt32(50260)
-    Public UseCashDrawer As Boolean = EmbeddedData.ReadInt32(50264) <> 0
-    Public PrintOnSave As Boolean = EmbeddedData.ReadInt32(50268) <> 0
+    Public PrintTicket As Boolean = EmbeddedData.ReadInt32(50264) <> 0
+    Public OpenCashDrawer As Boolean = EmbeddedData.ReadInt32(50268) <> 0
     Public TaxIdentifier As String = ""
     Public BankAccount As String = ""
     Public WarningThreshold As Integer
