@@ -127,7 +127,7 @@ Partial Public Class frm_Caja
             e.Cancel = EmbeddedData.ReadInt32(39500) <> 0
             If e.Cancel Then Return
         End If
-        If AppGlobals.ConfirmDelete Then
+        If AppGlobals.ViewerConnected Then
 
             Dim mostrado As Boolean = AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, "Formulario Caja. Cerrando..")
         End If

@@ -129,7 +129,7 @@ Partial Public Class frm_Caja
         frInfoDinDep.Visible = EmbeddedData.ReadInt32(42504) <> 0
         frTerminarIngresoDeposito.Visible = EmbeddedData.ReadInt32(42508) <> 0
 
-        If AppGlobals.ConfirmDelete Then
+        If AppGlobals.ViewerConnected Then
             AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, StringTable.GetString(73223))
         End If
 

@@ -51,7 +51,7 @@ Partial Public Class frm_Caja
         AppGlobals.PendingItems = AppGlobals.LoadPanelItems(AppGlobals.Database)
         AppGlobals.ApplyPanelVisibility(Frame4)
 
-        If AppGlobals.ConfirmDelete Then
+        If AppGlobals.ViewerConnected Then
 
             AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, "Escribe un Precio - Pulsa Enter")
 

@@ -84,7 +84,7 @@ Partial Public Class frm_Caja
                         End If
                         AppGlobals.CurrentSale.VentaItem(AppGlobals.Database, valor, ListaModificadores, Cantidad, grid_Detalles, CajaText_Pago, FormaPago)
 
-                        If AppGlobals.ConfirmDelete Then
+                        If AppGlobals.ViewerConnected Then
                             Dim itemVenta As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
                             AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, itemVenta.Name, FormatNumber(itemVenta.Price, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True))
                         End If

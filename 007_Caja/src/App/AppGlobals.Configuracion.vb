@@ -131,7 +131,7 @@ Namespace Global.App
             End If
             dq.Close()
 
-            ConfirmDelete = TryConnectVisor()
+            ViewerConnected = TryConnectVisor()
             WarningThreshold = GetDefaultCounter()
             ReorderLevel = GetSecondaryCounter()
             MaxDiscountPercent = GetTertiaryCounter()

@@ -70,7 +70,7 @@ Partial Module AppGlobals
     Public ServerAddress As String
     Public UseBarcodeScanner As Boolean = EmbeddedData.ReadInt32(50248) <> 0
     Public AllowNegativeStock As Boolean = EmbeddedData.ReadInt32(50252) <> 0
-    Public ConfirmDelete As Boolean
+    Public ViewerConnected As Boolean
     Public CompanyLogoPath As String
     Public CompanyAddress As String
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
