@@ -129,7 +129,7 @@ Partial Public Class frm_Caja
         End If
         If AppGlobals.ViewerConnected Then
 
-            Dim mostrado As Boolean = AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, "Formulario Caja. Cerrando..")
+            Dim mostrado As Boolean = AppGlobals.Viewer.MostrarTexto(AppGlobals.ViewerFirstLine, "Formulario Caja. Cerrando..")
         End If
         AppGlobals.salir()
 

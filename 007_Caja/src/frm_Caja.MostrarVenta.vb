@@ -130,7 +130,7 @@ Partial Public Class frm_Caja
         frTerminarIngresoDeposito.Visible = EmbeddedData.ReadInt32(42508) <> 0
 
         If AppGlobals.ViewerConnected Then
-            AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, StringTable.GetString(73223))
+            AppGlobals.Viewer.MostrarTexto(AppGlobals.ViewerFirstLine, StringTable.GetString(73223))
         End If
 
     End Sub

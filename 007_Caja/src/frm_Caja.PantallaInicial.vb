@@ -53,7 +53,7 @@ Partial Public Class frm_Caja
 
         If AppGlobals.ViewerConnected Then
 
-            AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, "Escribe un Precio - Pulsa Enter")
+            AppGlobals.Viewer.MostrarTexto(AppGlobals.ViewerFirstLine, "Escribe un Precio - Pulsa Enter")
 
         End If
 

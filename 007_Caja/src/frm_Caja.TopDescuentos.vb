@@ -129,7 +129,7 @@ Partial Public Class frm_Caja
                     If _isCashClosed = False Then mostrarCliente = False
                 End If
 
-                If AppGlobals.ViewerConnected Then AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, Caja_Nombre_Formulario, CajaText_Pago.Text)
+                If AppGlobals.ViewerConnected Then AppGlobals.Viewer.MostrarTexto(AppGlobals.ViewerFirstLine, Caja_Nombre_Formulario, CajaText_Pago.Text)
                 Dim f As New frmCobrar_Estetica(aloc, tamFrTerm, CajaText_Pago.Text, frCliente.Tag, mostrarCliente, dtpFechaVenta.Value, lbl_Empleado.Tag)
                 Dim res = f.ShowDialog
                 If res = DialogResult.OK Then

@@ -86,7 +86,7 @@ Partial Public Class frm_Caja
 
                         If AppGlobals.ViewerConnected Then
                             Dim itemVenta As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
-                            AppGlobals.Viewer.MostrarTexto(AppGlobals.CompanyLogoPath, itemVenta.Name, FormatNumber(itemVenta.Price, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True))
+                            AppGlobals.Viewer.MostrarTexto(AppGlobals.ViewerFirstLine, itemVenta.Name, FormatNumber(itemVenta.Price, AppGlobals.DecimalPlaces, TriState.True, TriState.False, TriState.True))
                         End If
                         Dim lin As AppGlobals.ItemRecord = CType(valor, AppGlobals.ItemRecord)
 

@@ -143,12 +143,12 @@ Partial Module AppGlobals
 
         If reader.Read() Then
             connected = EmbeddedData.ReadInt32(48480)
-            CompanyAddress = reader(StringTable.GetString(90214))
+            ViewerPort = reader(StringTable.GetString(90214))
 
-            CompanyLogoPath = IIf(IsDBNull(reader(StringTable.GetString(92854))), "", reader(StringTable.GetString(92854)))
+            ViewerFirstLine = IIf(IsDBNull(reader(StringTable.GetString(92854))), "", reader(StringTable.GetString(92854)))
 
             Try
-                Viewer = New Visor.utVisor(CompanyAddress)
+                Viewer = New Visor.utVisor(ViewerPort)
             Catch ex As Exception
                 connected = EmbeddedData.ReadInt32(48484)
             End Try

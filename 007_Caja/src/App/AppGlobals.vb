@@ -71,8 +71,8 @@ Partial Module AppGlobals
     Public UseBarcodeScanner As Boolean = EmbeddedData.ReadInt32(50248) <> 0
     Public AllowNegativeStock As Boolean = EmbeddedData.ReadInt32(50252) <> 0
     Public ViewerConnected As Boolean
-    Public CompanyLogoPath As String
-    Public CompanyAddress As String
+    Public ViewerFirstLine As String
+    Public ViewerPort As String
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
