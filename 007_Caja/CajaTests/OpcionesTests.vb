@@ -49,7 +49,7 @@ Public Class OpcionesTests
         ' Pedir la cantidad al vender el artículo de este terminal.
         Ejecutar("INSERT INTO Articulos (Codigo) VALUES ('D1P1')", "INSERT INTO Articulos (Codigo) VALUES ('OTRO')")
         Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = True
-        Assert.True(App.AppGlobals.ShowCustomerDetails)
+        Assert.True(App.AppGlobals.LinePerProduct)
         Assert.Equal("Si", Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'D1P1'"))
         Assert.Equal(DBNull.Value, Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'OTRO'"))
         Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = False

@@ -101,7 +101,7 @@ Partial Public Class Venta
 
             Dim fila_numGrid As Integer = ID_SinDescuento2
 
-            If AppGlobals.AllowDiscount OrElse AppGlobals.ShowCustomerDetails Then
+            If AppGlobals.AllowDiscount OrElse AppGlobals.LinePerProduct Then
                 fila_numGrid = FindGridRowIndex(CType(item, AppGlobals.ItemRecord), codEmpleado, grid_detalles, tipo_itemVenta)
             End If
 

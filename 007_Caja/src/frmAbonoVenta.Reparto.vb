@@ -64,9 +64,9 @@ Partial Public Class frmAbonoVenta
             Dim dis_pre As Integer = -1
             ' Rows are merged only in aggregated mode; per-unit mode always adds a separate
             ' row for each unit.
-            If AppGlobals.ShowCustomerDetails = False Then dis_pre = FindMatchingRow(fila_real, dgv_destino, codigo_selecc, concepto, precio)
+            If AppGlobals.LinePerProduct = False Then dis_pre = FindMatchingRow(fila_real, dgv_destino, codigo_selecc, concepto, precio)
 
-            If AppGlobals.ShowCustomerDetails Then
+            If AppGlobals.LinePerProduct Then
                 '--> se agrega una fila por cada unidad abonada
                 For unidad As Double = 0 To cant - 1
                     dgv_destino.Rows.Add()

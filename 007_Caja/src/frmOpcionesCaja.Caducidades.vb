@@ -114,10 +114,10 @@ Partial Public Class frmOpcionesCaja
 
 
     Private Sub OnChkLineaXProductoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLineaXProducto.CheckedChanged
-        ' ShowCustomerDetails is set before the save and label update, which both read it.
-        ShowCustomerDetails = chkLineaXProducto.Checked
-        Call ModificarProductoXLinea(ShowCustomerDetails)
-        If ShowCustomerDetails Then
+        ' LinePerProduct is set before the save and label update, which both read it.
+        LinePerProduct = chkLineaXProducto.Checked
+        Call ModificarProductoXLinea(LinePerProduct)
+        If LinePerProduct Then
             chkLineaXProducto.Text = "SI        introducción del Producto - Cantidad"
         Else
             chkLineaXProducto.Text = "NO        introducción de Productos descompuesto"
@@ -129,7 +129,7 @@ Partial Public Class frmOpcionesCaja
     ''' through ModificarProductoXLinea.
     ''' </summary>
     Private Sub RefreshLineaXProductoState()
-        If ShowCustomerDetails Then
+        If LinePerProduct Then
             chkLineaXProducto.Checked = True
             chkLineaXProducto.Text = "SI        introducción del Producto - Cantidad"
         Else

@@ -118,7 +118,7 @@ Namespace Global.App
 
             ServerAddress = EnsureRemoteValue(Conexion)
             AllowNegativeStock = IsTicketbaiActive(Conexion)
-            ShowCustomerDetails = IsDeviceEnabled(Conexion)
+            LinePerProduct = IsDeviceEnabled(Conexion)
 
             tSql = StringTable.GetString(91070) & _Puntv & StringTable.GetString(5495)
             dq = Conexion.ConsultaBD_DataTableReader(tSql)

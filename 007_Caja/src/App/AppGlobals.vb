@@ -120,7 +120,7 @@ Partial Module AppGlobals
     Public BackupIntervalDays As Long
     Public BackupPath As String
     Public ExportFolder As String
-    Public ShowCustomerDetails As Boolean = EmbeddedData.ReadInt32(50284) <> 0
+    Public LinePerProduct As Boolean = EmbeddedData.ReadInt32(50284) <> 0
     Public VeriFactuActive As Boolean = EmbeddedData.ReadInt32(50288) <> 0
     Public VeriFactuPendingSends As Boolean = EmbeddedData.ReadInt32(50292) <> 0
     Public TicketBaiActive As Boolean = EmbeddedData.ReadInt32(50296) <> 0
