@@ -95,7 +95,7 @@ Public Class frmLupa
         ' The price and discount lock applies only while the discount shows exactly "0,00", which
         ' is the line with no discount yet.
         If (CType(sender, TextBox).Name = "txtprecio_unit_item" Or CType(sender, TextBox).Name = "txtdescuento_item") And txtdescuento_item.Text = "0,00" Then
-            If AppGlobals.RememberPassword Then
+            If AppGlobals.PriceChangeRestricted Then
                 permitido = False
                 Me.lblPermiso.Visible = True
                 Me.lblPermiso.Text = AppGlobals.IdiomaSeleccionado.GetString("TicketFront.lblAuthDescripcionCambioPrecio.Text")
@@ -105,7 +105,7 @@ Public Class frmLupa
         End If
         If permitido Then
             If (CType(sender, TextBox).Name = "txtdescuento_item") Then
-                If AppGlobals.ShowMenuIcons Then
+                If AppGlobals.DiscountChangeRestricted Then
                     permitido = False
                     Me.lblPermiso.Visible = True
                     Me.lblPermiso.Text = AppGlobals.IdiomaSeleccionado.GetString("TicketFront.PermisoCambioDescuento")

@@ -248,18 +248,18 @@ Partial Public Class frm_Caja
     ''' employee without rows never keeps the previous employee's permissions.
     ''' </summary>
     Public Sub CargarPermisosAdicionales(codigo As Long)
-        AppGlobals.RememberPassword = False
+        AppGlobals.PriceChangeRestricted = False
         Dim DR As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("SELECT [Permiso] FROM [INFObjetos_Empleados_Permisos] WHERE [INFObjetos_Empleados_Permisos].[INFObjetos_Empleados_CodigoGuid]=" & codigo)
         If DR.Read Then
-            AppGlobals.RememberPassword = True
+            AppGlobals.PriceChangeRestricted = True
         End If
         DR.Close()
-        AppGlobals.ShowMenuIcons = False
+        AppGlobals.DiscountChangeRestricted = False
         ' The query text comes from the string table, with the employee code appended. The same
         ' rule applies as for the first query.
         DR = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(78343) & codigo)
         If DR.Read Then
-            AppGlobals.ShowMenuIcons = True
+            AppGlobals.DiscountChangeRestricted = True
         End If
         DR.Close()
 

@@ -137,8 +137,8 @@ Partial Module AppGlobals
     Public LastLoginTicks As Long = EmbeddedData.ReadInt32(50320)
     Public LastLoginUser As String = ""
     Public CreditNoteNumber As Long = EmbeddedData.ReadInt32(50324)
-    Public RememberPassword As Boolean = EmbeddedData.ReadInt32(50328) <> 0
-    Public ShowMenuIcons As Boolean = EmbeddedData.ReadInt32(50332) <> 0
+    Public PriceChangeRestricted As Boolean = EmbeddedData.ReadInt32(50328) <> 0
+    Public DiscountChangeRestricted As Boolean = EmbeddedData.ReadInt32(50332) <> 0
     Public AutoUpdate As Boolean = EmbeddedData.ReadInt32(50336) <> 0
     Public EnableSounds As Boolean
     Public IsBackupEnabled As Boolean
