@@ -16,11 +16,11 @@ Partial Public Class frmOpcionesCaja
             AppGlobals.Database.Update_BD_Local("Configuracion", Valor, AppGlobals.CurrentUser, EmbeddedData.ReadInt32(33500) <> 0, "", EmbeddedData.ReadInt32(33504) <> 0, "", "", "", EmbeddedData.ReadInt32(33508))
             ' The global is set right after the write so the running session matches the stored
             ' setting without a reload.
-            AppGlobals.RetryCount = EmbeddedData.ReadInt32(33512)
+            AppGlobals.TouchItemType = EmbeddedData.ReadInt32(33512)
         Else 'caja por empleado
             Valor = StringTable.GetString(56951)
             AppGlobals.Database.Update_BD_Local("Configuracion", Valor, AppGlobals.CurrentUser, EmbeddedData.ReadInt32(33516) <> 0, "", EmbeddedData.ReadInt32(33520) <> 0, "", "", "", EmbeddedData.ReadInt32(33524))
-            AppGlobals.RetryCount = EmbeddedData.ReadInt32(33528)
+            AppGlobals.TouchItemType = EmbeddedData.ReadInt32(33528)
         End If
     End Sub
     Private Sub ShowTipoCajaHelp(sender As Object, e As MouseEventArgs) Handles chkTipoCaja.MouseMove

@@ -16,7 +16,7 @@ Partial Public Class frmOpcionesCaja
         ' matching global.
         AppGlobals.LoadBillingSettings(AppGlobals.Database, AppGlobals.DeviceId)
 
-        If AppGlobals.RetryCount = EmbeddedData.ReadInt32(33124) Then
+        If AppGlobals.TouchItemType = EmbeddedData.ReadInt32(33124) Then
             chkTipoCaja.Checked = EmbeddedData.ReadInt32(33128) <> 0
         Else
             chkTipoCaja.Checked = EmbeddedData.ReadInt32(33132) <> 0

@@ -23,9 +23,9 @@ Partial Public Class frm_Caja
     End Sub
 
     Private Sub OnSearchNameTextChanged(sender As Object, e As EventArgs) Handles ct_buscar_n.TextChanged
-        ' Filtering and the panel switch run only while AppGlobals.RetryCount is 0; otherwise text
+        ' Filtering and the panel switch run only while AppGlobals.TouchItemType is 0; otherwise text
         ' changes are ignored.
-        If AppGlobals.RetryCount = 0 Then
+        If AppGlobals.TouchItemType = 0 Then
             ' Typing switches to the classic list; an empty box brings back the touch panel and
             ' info grid.
             If ct_buscar_n.Text.Length > 0 Then

@@ -88,10 +88,10 @@ Partial Public Class frm_Caja
         Me.fr_ItemsClasica.Location = Me.fr_ItemsTactil.Location
         Me.fr_ItemsClasica.Size = Me.fr_ItemsTactil.Size
 
-        ' The touch view is shown only when RetryCount equals TipoItem.SERVICIO. Any other value
+        ' The touch view is shown only when TouchItemType equals TipoItem.SERVICIO. Any other value
         ' shows the classic grid. lbl_Vista is labelled with the view it switches to, not the one
         ' on screen.
-        If AppGlobals.RetryCount = TipoItem.SERVICIO Then
+        If AppGlobals.TouchItemType = TipoItem.SERVICIO Then
 
             Me.fr_ItemsTactil.Visible = True : Me.fr_ItemsClasica.Visible = False
             Me.lbl_Vista.Text = "CLASICA"

@@ -18,7 +18,7 @@ Namespace Global.App
                 ' the column holds.
                 PrintInvoices = CBool(IIf(dq(StringTable.GetString(89731)) = EmbeddedData.ReadInt32(48152), EmbeddedData.ReadInt32(48160) <> 0, EmbeddedData.ReadInt32(48164) <> 0))
                 DecimalPlaces = CInt(IIf(IsDBNull(dq(StringTable.GetString(89752))), EmbeddedData.ReadInt32(48168), dq(StringTable.GetString(89752))))
-                RetryCount = CInt(IIf(IsDBNull(dq(StringTable.GetString(89777))), EmbeddedData.ReadInt32(48172), dq(StringTable.GetString(89777))))
+                TouchItemType = CInt(IIf(IsDBNull(dq(StringTable.GetString(89777))), EmbeddedData.ReadInt32(48172), dq(StringTable.GetString(89777))))
                 MaxItems = CInt(IIf(IsDBNull(dq(StringTable.GetString(89810))), EmbeddedData.ReadInt32(48176), dq(StringTable.GetString(89810))))
                 UsePrinter = CBool(dq(StringTable.GetString(89823)))
                 Dim lic As New Utilidades.Utilidades1(Conexion, BusinessName, BusinessCode, LanguageCode, Application.StartupPath)

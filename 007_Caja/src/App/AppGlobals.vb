@@ -41,7 +41,7 @@ Partial Module AppGlobals
     ''' embedded defaults until code assigns them.
     ''' </summary>
     Public SectionsMovementEnabled As Boolean = EmbeddedData.ReadInt32(50212) <> 0
-    Public RetryCount As Integer
+    Public TouchItemType As Integer
     Public ProductName As String = StringTable.GetString(8650)
     Public MaxItems As Integer
     Public UsePrinter As Boolean = EmbeddedData.ReadInt32(50216) <> 0

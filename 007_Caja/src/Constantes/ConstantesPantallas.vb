@@ -28,7 +28,7 @@ Public NotInheritable Class MensajesVarios
     Public Const Dar_Consumo_Bono As String = "Dar consumo de bono"
 End Class
 
-''' <summary>El tipo de artículo con el que la caja muestra la vista táctil (AppGlobals.RetryCount).</summary>
+''' <summary>El tipo de artículo con el que la caja muestra la vista táctil (AppGlobals.TouchItemType).</summary>
 Public NotInheritable Class TipoItem
     Public Const SERVICIO As Integer = 1
 End Class
