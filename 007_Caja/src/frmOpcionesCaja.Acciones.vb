@@ -98,15 +98,15 @@ Partial Public Class frmOpcionesCaja
             AppGlobals.Database.GrabacionBD(StringTable.GetString(59359) & ordenSql & "')")
         End If
         lector.Close()
-        ' The previous order still lives in ServerAddress here, so this test has to run before the
+        ' The previous order still lives in ItemSortOrder here, so this test has to run before the
         ' assignment below, or the restart notice would never show.
-        If StrComp(AppGlobals.ServerAddress, orden, If(EmbeddedData.ReadInt32(33628) <> 0, CompareMethod.Text, CompareMethod.Binary)) <> EmbeddedData.ReadInt32(33632) Then
+        If StrComp(AppGlobals.ItemSortOrder, orden, If(EmbeddedData.ReadInt32(33628) <> 0, CompareMethod.Text, CompareMethod.Binary)) <> EmbeddedData.ReadInt32(33632) Then
             'aviso de reinicio de ordenacion
             Dim rsp As MsgBoxResult = MsgBox(StringTable.GetString(59513), CType(EmbeddedData.ReadInt32(33636), MsgBoxStyle), StringTable.GetString(59628))
         End If
 
         ' This stores the unescaped value, so later comparisons are against the plain text.
-        AppGlobals.ServerAddress = orden
+        AppGlobals.ItemSortOrder = orden
     End Sub
 
     Private Sub OpenClientForm(sender As Object, e As EventArgs) Handles cmdCambioCliente.Click

@@ -61,7 +61,7 @@ Partial Public Class frmOpcionesCaja
         End If
 
         '******* Vemos si Lista Productos por posición
-        If UCase(AppGlobals.ServerAddress) = StringTable.GetString(54525) Then
+        If UCase(AppGlobals.ItemSortOrder) = StringTable.GetString(54525) Then
             ' Only one radio button is set in each branch. Checking one clears the other when both
             ' share a container.
             optNombre.Checked = EmbeddedData.ReadInt32(33200) <> 0

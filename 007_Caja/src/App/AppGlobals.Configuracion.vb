@@ -116,7 +116,7 @@ Namespace Global.App
             End If
             dq.Close()
 
-            ServerAddress = EnsureRemoteValue(Conexion)
+            ItemSortOrder = EnsureRemoteValue(Conexion)
             AllowNegativeStock = IsTicketbaiActive(Conexion)
             LinePerProduct = IsDeviceEnabled(Conexion)
 

@@ -67,7 +67,7 @@ Partial Module AppGlobals
     Private BasePrefix As String = ""
     Private PrintInvoices As Boolean = EmbeddedData.ReadInt32(50244) <> 0
     Public ShowTaxes As Boolean
-    Public ServerAddress As String
+    Public ItemSortOrder As String
     Public UseBarcodeScanner As Boolean = EmbeddedData.ReadInt32(50248) <> 0
     Public AllowNegativeStock As Boolean = EmbeddedData.ReadInt32(50252) <> 0
     Public ViewerConnected As Boolean
