@@ -108,7 +108,7 @@ Partial Public Class frmCobrar_Estetica
         Else
             If AppGlobals.CreditedSaleNumber = 1 Then
                 If AppGlobals.UseExtendedReports = True Then
-                    If AppGlobals.IsNetworkMode Then
+                    If AppGlobals.BoletaByDefault Then
                         AppGlobals.DocumentType = "B"
                         chkImprimirTicket.Text = "Ticket" 'solo es el texto del check
                         If AppGlobals.ShowWarnings = True Then

@@ -104,7 +104,7 @@ Partial Public Class frmCobrar_Estetica
             End If
             ' "01" when boleta is chosen, otherwise "03".
             Dim tipofac As String = IIf(optBoleta.Checked, "01", "03")
-            IsNetworkMode = optBoleta.Checked
+            BoletaByDefault = optBoleta.Checked
             Database.GrabacionBD("UPDATE Ventas SET ImprimTp = " & BusinessName & BusinessCode & "'")
             Dim gr As Integer = Database.GrabacionBD("INSERT Ventas (Serie,Numero,Empleado,Turno,Tipo) VALUES ('" & BusinessName & BusinessCode & ",'" & tipofac & "')")
         End If

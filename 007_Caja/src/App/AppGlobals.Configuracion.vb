@@ -56,9 +56,9 @@ Namespace Global.App
             dq = Conexion.ConsultaBD_DataTableReader(StringTable.GetString(90225) & BusinessName & BusinessCode & StringTable.GetString(5495))
             If dq.Read Then
                 If IsDBNull(dq(StringTable.GetString(90214))) Then
-                    IsNetworkMode = EmbeddedData.ReadInt32(48232) <> 0
+                    BoletaByDefault = EmbeddedData.ReadInt32(48232) <> 0
                 Else
-                    IsNetworkMode = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48240) <> 0, EmbeddedData.ReadInt32(48244) <> 0))
+                    BoletaByDefault = CBool(IIf(dq(StringTable.GetString(90214)) = StringTable.GetString(25911), EmbeddedData.ReadInt32(48240) <> 0, EmbeddedData.ReadInt32(48244) <> 0))
                 End If
             End If
             dq.Close()

@@ -127,7 +127,7 @@ Partial Module AppGlobals
     Public TicketBaiPendingSends As Boolean = EmbeddedData.ReadInt32(50300) <> 0
     Public TpvCreditNoteNumber As Long = EmbeddedData.ReadInt32(50304)
     Public LastBackupTicks As Long = EmbeddedData.ReadInt32(50308)
-    Public IsNetworkMode As Boolean
+    Public BoletaByDefault As Boolean
     Public CashierName As String = ""
     Public OwnerName As String = ""
     ''' <summary>
