@@ -179,34 +179,34 @@ Partial Public Class frm_Principal
         FormLayout.ReducirResolucion(Me)
     End Sub
 
-    Private Sub LblInfo_Zoom1_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom1.MouseMove
+    Private Sub fr_Zoom1_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom1.MouseMove
         LblInfo_Zoom1.Visible = True
     End Sub
 
-    Private Sub LblInfo_Zoom1_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom1.MouseLeave
+    Private Sub fr_Zoom1_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom1.MouseLeave
         LblInfo_Zoom1.Visible = False
     End Sub
-    Private Sub LblInfo_Zoom2_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom2.MouseMove
+    Private Sub fr_Zoom2_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom2.MouseMove
         LblInfo_Zoom2.Visible = True
     End Sub
 
-    Private Sub LblInfo_Zoom2_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom2.MouseLeave
+    Private Sub fr_Zoom2_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom2.MouseLeave
         LblInfo_Zoom2.Visible = False
     End Sub
 
-    Private Sub LblInfo_Zoom3_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom3.MouseMove
+    Private Sub fr_Zoom3_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom3.MouseMove
         LblInfo_Zoom3.Visible = True
     End Sub
 
-    Private Sub LblInfo_Zoom3_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom3.MouseLeave
+    Private Sub fr_Zoom3_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom3.MouseLeave
         LblInfo_Zoom3.Visible = False
     End Sub
 
-    Private Sub LblInfo_Zoom4_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom4.MouseMove
+    Private Sub fr_Zoom4_MouseMove(sender As Object, e As MouseEventArgs) Handles fr_Zoom4.MouseMove
         LblInfo_Zoom4.Visible = True
     End Sub
 
-    Private Sub LblInfo_Zoom4_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom4.MouseLeave
+    Private Sub fr_Zoom4_MouseLeave(sender As Object, e As EventArgs) Handles fr_Zoom4.MouseLeave
         LblInfo_Zoom4.Visible = False
     End Sub
 
@@ -228,10 +228,9 @@ Partial Public Class frm_Principal
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handler is bound to fr_Zoom2. ImagenTitulo clicks go to
-    ''' ImagenTitulo_Click_3.
+    ''' Moves the form on to the next colour scheme and repaints it.
     ''' </summary>
-    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
+    Private Sub fr_Zoom2_Click(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
         tColorear.AumentarIndicecol()
         tColorear.ColorearFormulario(Me)
     End Sub
