@@ -4,14 +4,14 @@ Imports Utilidades
 Partial Public Class frm_AltaBono
     Inherits System.Windows.Forms.Form
 
-    Private _codeText As String = LTrim(My.Settings.Bono_Serie)
+    Private _formatoFecha As String = LTrim(My.Settings.Bono_Serie)
     Private _isActive As Boolean = ResourceBlob.ReadInt32(3844) <> 0
     Private _isLoading As Boolean = ResourceBlob.ReadInt32(3848) <> 0
     Private _filterText As String = ""
     Private _currentBonoNumber As Integer = My.Settings.Bono_Ultimo
     Private _searchText As String = ""
     Private _bindingSource As BindingSource = New BindingSource
-    Private _pageSize As Integer = ResourceBlob.ReadInt32(3856)
+    Private _codigoSeleccionado As Integer = ResourceBlob.ReadInt32(3856)
 
 
     Public Shared ReadOnly Property Instance(tipo As String) As frm_AltaBono
@@ -42,7 +42,7 @@ Partial Public Class frm_AltaBono
         ' from settings is dropped and numbering follows Bono_Numero.
         If LCase(_database._conexion.ConnectionString).Contains("a0730") Or LCase(_database._conexion.ConnectionString).Contains("caja-p") Then
             _isActive = My.Settings.Bono_Numero
-            _codeText = ""
+            _formatoFecha = ""
         End If
     End Sub
 
@@ -53,10 +53,10 @@ Partial Public Class frm_AltaBono
 
         _buttonColors.ColorearFormulario(Me)
 
-        FormLayout.ObtenerDimensiones(_amountValue, _baseHeight)
-        FormLayout.CambiarTamaño(Me, Me.Width, Me.Height, _amountValue, _baseHeight, My.Settings.Tamaño)
+        FormLayout.ObtenerDimensiones(_baseWidth, _baseHeight)
+        FormLayout.CambiarTamaño(Me, Me.Width, Me.Height, _baseWidth, _baseHeight, My.Settings.Tamaño)
         ' The resized size becomes the base for later scaling.
-        _amountValue = Me.Width
+        _baseWidth = Me.Width
         _baseHeight = Me.Height
 
         AppServices.Redimensionar(Me)

@@ -48,7 +48,7 @@ Partial Public Class frm_AltaBono
 
 #Region "Click de GridBonos"
 
-    Private Sub OnGridBonosRowChanged(sender As Object, e As DataGridViewCellEventArgs) Handles gridBonos.CellClick
+    Private Sub gridBonos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridBonos.CellClick
         If e.RowIndex >= 0 Then
             If gridBonos.Rows(e.RowIndex).Cells(BON_NUMERO_BONO).Value.ToString().Length > 0 Then
 
@@ -74,7 +74,7 @@ Partial Public Class frm_AltaBono
 #End Region
 
 
-    Private Sub OnVenderBonoClick(sender As Object, e As EventArgs) Handles cmdModificarBono.Click
+    Private Sub cmdModificarBono_Click(sender As Object, e As EventArgs) Handles cmdModificarBono.Click
         Dim frmVenderBono As New frm_VenderBono(_bonoType, CLng(gridBonos.Rows(gridBonos.CurrentCell.RowIndex).Cells(BON_NUMERO_BONO).Value))
         Dim resultadoFormularioHijo As DialogResult
 
@@ -88,11 +88,11 @@ Partial Public Class frm_AltaBono
 
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles cmdHistorico.Click
+    Private Sub cmdHistorico_Click(sender As Object, e As EventArgs) Handles cmdHistorico.Click
         LoadAllBonos()
     End Sub
 
-    Private Sub OnSecondaryActionClick(sender As Object, e As EventArgs) Handles cmdCaducados.Click
+    Private Sub cmdCaducados_Click(sender As Object, e As EventArgs) Handles cmdCaducados.Click
         FilterBonosByDate()
     End Sub
 
@@ -168,7 +168,7 @@ Partial Public Class frm_AltaBono
 
 #End Region
 
-    Private Sub OnFormEmptyEvent(sender As Object, e As EventArgs) Handles panelSecciones.Load
+    Private Sub panelSecciones_Load(sender As Object, e As EventArgs) Handles panelSecciones.Load
 
     End Sub
 
@@ -231,7 +231,7 @@ Partial Public Class frm_AltaBono
 
 #End Region
 
-    Private Sub OnFormShownEmptyEvent(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
 
     End Sub
 
@@ -290,7 +290,7 @@ Partial Public Class frm_AltaBono
     End Function
 
 
-    Private Sub OnFacturaBonoClick(sender As Object, e As EventArgs) Handles cmdHojaSeguimiento.Click
+    Private Sub cmdHojaSeguimiento_Click(sender As Object, e As EventArgs) Handles cmdHojaSeguimiento.Click
         Dim NumFactBono As Long = ObtenerNumFacturaBono(CLng(gridBonos.CurrentRow().Cells(BON_NUMERO_BONO).Value))
 
         ' SaveBonus runs only when an invoice number above COUNT_DEFAULT_CERO was found, which is

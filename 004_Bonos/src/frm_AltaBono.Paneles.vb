@@ -260,11 +260,11 @@ Partial Public Class frm_AltaBono
     Private Sub RefreshBonos()
         Dim sql As String = ""
         If _bonoType = Secuencias.Alta Then
-            ' _codeText is the format for today's date, so only rows whose Fecha text uses the
+            ' _formatoFecha is the format for today's date, so only rows whose Fecha text uses the
             ' same format match. "order by 1" sorts on codigo, newest first.
-            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _codeText) & "' order by 1 desc"
+            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _formatoFecha) & "' order by 1 desc"
         Else
-            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _codeText) & "' order by 1 desc"
+            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _formatoFecha) & "' order by 1 desc"
         End If
         FillBonosGrid(sql)
 
@@ -287,9 +287,9 @@ Partial Public Class frm_AltaBono
     Private Sub FilterBonosByDate()
         Dim sql As String = ""
         If _bonoType = Secuencias.Alta Then
-            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _codeText) & "' order by 1 desc"
+            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _formatoFecha) & "' order by 1 desc"
         Else
-            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _codeText) & "' order by 1 desc"
+            sql = "select codigo, codigoBonoPI, EstadoBono, tipoPago from vis_BonoPorcentajeAnticipoActivo where Fecha='" & Format(Date.Now, _formatoFecha) & "' order by 1 desc"
         End If
         FillBonosGrid(sql)
 

@@ -58,7 +58,7 @@ Partial Public Class frm_AltaBono
         Call AppServices.FormLayout.AbrirAyuda(strArchivo, Application.StartupPath & RUTA_AYUDA & formulario & RUTA_AYUDA_WEB)
     End Sub
 
-    Private Sub OpenMainForm(sender As Object, e As EventArgs) Handles Bandera.Click
+    Private Sub Bandera_Click(sender As Object, e As EventArgs) Handles Bandera.Click
         Dim ConfReg As New ConfRegional.frm_Principal(AppServices.G_Key, AppServices.G_NombreEmpresaTpv, AppServices.user, AppServices.FormLayout, AppServices.nombreUsuario)
         ConfReg.Show()
 
@@ -154,7 +154,7 @@ Partial Public Class frm_AltaBono
                     And prov.Length > 0 Then
 
                     'El cliente que ha elegido existe ya que tiene datos fiscales en la bbdd'
-                    _pageSize = valorSplit
+                    _codigoSeleccionado = valorSplit
                     ' Tag keeps the code, while Text shows the name read back for that code rather
                     ' than the one in the search result.
                     txtnombre.Text = obtenernombreCliente(CLng(valorSplit))
@@ -165,7 +165,7 @@ Partial Public Class frm_AltaBono
                     Dim resulFIncompleta As DialogResult = frmAviso.ShowDialog
                     ' On cancel the previous customer stays selected and nothing changes.
                     If resulFIncompleta = Windows.Forms.DialogResult.OK Then
-                        _pageSize = valorSplit
+                        _codigoSeleccionado = valorSplit
                         txtnombre.Text = obtenernombreCliente(CLng(valorSplit))
                         txtnombre.Tag = valorSplit
                     End If
@@ -191,12 +191,12 @@ Partial Public Class frm_AltaBono
         valor = oBuscar.Buscar(AppServices.G_Key)
 
         ' A new customer is created here instead of a service being chosen, and the sale opens
-        ' only if NuevoCliente left a code in _pageSize.
+        ' only if NuevoCliente left a code in _codigoSeleccionado.
         If valor = COD_NUEVOCLIENTE Then
             'Se selecciono crear un nuevo cliente'
             NuevoCliente()
-            If _pageSize > 0 Then
-                Dim frmVenderBono As New Bonos.frm_VenderBono(Me._bonoType, _pageSize, txtnombre.Tag, txtnombre.Text)
+            If _codigoSeleccionado > 0 Then
+                Dim frmVenderBono As New Bonos.frm_VenderBono(Me._bonoType, _codigoSeleccionado, txtnombre.Tag, txtnombre.Text)
                 Dim result As DialogResult = frmVenderBono.ShowDialog()
                 If result = Windows.Forms.DialogResult.OK Then
                     'Refrescar el formulario'
@@ -238,7 +238,7 @@ Partial Public Class frm_AltaBono
                     And prov.Length > 0 Then
 
                     'El cliente que ha elegido existe ya que tiene datos fiscales en la bbdd'
-                    _pageSize = valorSplit
+                    _codigoSeleccionado = valorSplit
                     txtnombre.Text = obtenernombreCliente(CLng(valorSplit))
                     txtnombre.Tag = valorSplit
                     continuar = True
@@ -248,7 +248,7 @@ Partial Public Class frm_AltaBono
                     Dim resulFIncompleta As DialogResult = frmAviso.ShowDialog
                     If resulFIncompleta = Windows.Forms.DialogResult.OK Then
                         'Cargar los datos del cliente seleccionado
-                        _pageSize = valorSplit
+                        _codigoSeleccionado = valorSplit
                         txtnombre.Text = obtenernombreCliente(CLng(valorSplit))
                         txtnombre.Tag = valorSplit
                         continuar = True
@@ -277,8 +277,8 @@ Partial Public Class frm_AltaBono
 
 
     ''' <summary>
-    ''' Sets _pageSize to 0 first, so SearchService opens no sale when adding is cancelled or the
-    ''' fiscal data are left incomplete. Without invoicing, only _pageSize is set and txtnombre
+    ''' Sets _codigoSeleccionado to 0 first, so SearchService opens no sale when adding is cancelled or the
+    ''' fiscal data are left incomplete. Without invoicing, only _codigoSeleccionado is set and txtnombre
     ''' keeps its old text and Tag.
     ''' </summary>
     Sub NuevoCliente()
@@ -286,7 +286,7 @@ Partial Public Class frm_AltaBono
         'Propósito:     Procedimiento para dar de alta un nuevo cliente'.
         '__________________________________________________________________________________
 
-        _pageSize = 0
+        _codigoSeleccionado = 0
 
         'Posicionamos el frm Alta clientes
         Dim p As New Point(Me.ChildFrame.Left, Me.ChildFrame.Top + 24)
@@ -319,10 +319,10 @@ Partial Public Class frm_AltaBono
                     And prov.Length > 0 Then
 
                     'El cliente que ha elegido existe ya que tiene datos fiscales en la bbdd'
-                    _pageSize = CInt(frmAddCliente.Valor)
-                    ' _pageSize is an Integer, so frmAddCliente.Valor must convert with CInt.
-                    txtnombre.Text = obtenernombreCliente(_pageSize)
-                    txtnombre.Tag = _pageSize
+                    _codigoSeleccionado = CInt(frmAddCliente.Valor)
+                    ' _codigoSeleccionado is an Integer, so frmAddCliente.Valor must convert with CInt.
+                    txtnombre.Text = obtenernombreCliente(_codigoSeleccionado)
+                    txtnombre.Tag = _codigoSeleccionado
                 Else
                     'Si no tiene todos los datos obligatorios para facturar mostramos el formulario para completarlo'.
                     Dim frmAviso = New FacturacionElectronicaPV.frmAvisoClienteIncompleto(AppServices.G_Key, AppServices.G_NombreEmpresaTpv, AppServices.user, AppServices.nombreUsuario, p, s, frmAddCliente.Valor)
@@ -330,14 +330,14 @@ Partial Public Class frm_AltaBono
                     Dim resulFIncompleta As DialogResult = frmAviso.ShowDialog
 
                     If resulFIncompleta = Windows.Forms.DialogResult.OK Then
-                        _pageSize = CInt(frmAddCliente.Valor)
-                        txtnombre.Text = obtenernombreCliente(_pageSize)
-                        txtnombre.Tag = _pageSize
+                        _codigoSeleccionado = CInt(frmAddCliente.Valor)
+                        txtnombre.Text = obtenernombreCliente(_codigoSeleccionado)
+                        txtnombre.Tag = _codigoSeleccionado
                     End If
                 End If
             Else
                 'No hay Facturaciones electroncias, por tanto no importan los datos del cliente.
-                _pageSize = CInt(frmAddCliente.Valor)
+                _codigoSeleccionado = CInt(frmAddCliente.Valor)
             End If
 
         End If

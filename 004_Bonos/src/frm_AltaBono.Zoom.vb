@@ -8,7 +8,7 @@ Partial Public Class frm_AltaBono
     Private Sub frm_AltaBono_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
         ' Record the size at the start of a drag so ResizeEnd can pass both the old and the new
         ' size to CambiarTamaño.
-        _amountValue = Me.Width
+        _baseWidth = Me.Width
         _baseHeight = Me.Height
 
     End Sub
@@ -19,11 +19,11 @@ Partial Public Class frm_AltaBono
         vFormAlto = Me.Height
         ' Put the form back to its pre-drag size before CambiarTamaño runs, so it is called with
         ' the form at the old size and is given both old and new sizes.
-        Me.Width = _amountValue
+        Me.Width = _baseWidth
         Me.Height = _baseHeight
-        Call CambiarTamaño(Me, _amountValue, _baseHeight, vFormAncho, vFormAlto, gCambiarRes)
+        Call CambiarTamaño(Me, _baseWidth, _baseHeight, vFormAncho, vFormAlto, gCambiarRes)
         ' Whatever size CambiarTamaño leaves becomes the baseline for the next resize.
-        _amountValue = Me.Width
+        _baseWidth = Me.Width
         _baseHeight = Me.Height
 
 
@@ -37,10 +37,10 @@ Partial Public Class frm_AltaBono
         If Me.WindowState = FormWindowState.Maximized OrElse Restaurada Then
             vFormAncho = Me.Width
             vFormAlto = Me.Height
-            Me.Width = _amountValue
+            Me.Width = _baseWidth
             Me.Height = _baseHeight
-            Call CambiarTamaño(Me, _amountValue, _baseHeight, vFormAncho, vFormAlto, gCambiarRes)
-            _amountValue = Me.Width
+            Call CambiarTamaño(Me, _baseWidth, _baseHeight, vFormAncho, vFormAlto, gCambiarRes)
+            _baseWidth = Me.Width
             _baseHeight = Me.Height
 
         End If

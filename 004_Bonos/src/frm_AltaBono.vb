@@ -6,7 +6,7 @@ Partial Public Class frm_AltaBono
 
     Private _buttonColors As Utilidades.Colorear  'Para el control de los colores de los registros
     Private _bonoType As String
-    Private _amountValue As Double
+    Private _baseWidth As Double
     Private _baseHeight As Double
 
     ''' <summary>
