@@ -16,7 +16,7 @@ Partial Class frm_DevolucionBono
         AppServices.FormLayout.AbrirAyuda(cod, Application.StartupPath & gestor_Ayuda._RUTA_DEFINICION_AYUDA)
     End Sub
 
-    Private Sub OpenMainForm(sender As Object, e As EventArgs) Handles Bandera.Click
+    Private Sub Bandera_Click(sender As Object, e As EventArgs) Handles Bandera.Click
         Dim frConf As New ConfRegional.frm_Principal(AppServices.gc_usuario_login, AppServices.gc_cajon_tactil, AppServices.compruebas, AppServices.FormLayout, AppServices.gc_configuracion)
         frConf.Show()
     End Sub
@@ -71,10 +71,10 @@ Partial Class frm_DevolucionBono
             lblCliente.Tag = dtrFormaPago("IdPersona")
             lblCliente.Text = dtrFormaPago("Nombre")
             lblSesionesUtil.Text = CountUsedSessions(_numeroBono)
-            ' _bonoCount is the number of decimal places. There is no leading zero, no parentheses
+            ' _decimales is the number of decimal places. There is no leading zero, no parentheses
             ' and no grouping, so 1234.5 with 2 shows "1234.50".
-            lblPrecio.Text = FormatNumber(dtrFormaPago("PrecioBono"), _bonoCount, TriState.False, TriState.False, TriState.False)
-            txtPrecio.Text = FormatNumber(dtrFormaPago("PrecioBono"), _bonoCount, TriState.False, TriState.False, TriState.False)
+            lblPrecio.Text = FormatNumber(dtrFormaPago("PrecioBono"), _decimales, TriState.False, TriState.False, TriState.False)
+            txtPrecio.Text = FormatNumber(dtrFormaPago("PrecioBono"), _decimales, TriState.False, TriState.False, TriState.False)
             _invoiceNumber = CLng(dtrFormaPago("NumFactura"))
             ' If the voucher's invoice still has debt, the price is locked and the accept button
             ' is hidden, so no refund can be started from this screen.
@@ -125,8 +125,8 @@ Partial Class frm_DevolucionBono
     Private Sub FilterNumericKey(sender As Object, e As KeyPressEventArgs) Handles txtPrecio.KeyPress
         Dim comprobaciones As New Utilidades.Comprobaciones
         ' The typed key is replaced by whatever textoNumerico returns for it. It gets the same
-        ' _bonoCount used to format the price.
-        e.KeyChar = comprobaciones.textoNumerico(e.KeyChar, sender, _bonoCount)
+        ' _decimales used to format the price.
+        e.KeyChar = comprobaciones.textoNumerico(e.KeyChar, sender, _decimales)
     End Sub
 
     Private Sub ResetTextBoxColor(sender As Object, e As EventArgs) Handles txtPrecio.LostFocus
@@ -219,9 +219,9 @@ Partial Class frm_DevolucionBono
         objPanel = obPanel
         Dim obBono As BonoDetails
         obBono = objPanel.Valor
-        ' The selected employee's Code goes into _amount before ProcessRefund runs. The panel is
+        ' The selected employee's Code goes into _codigoEmpleado before ProcessRefund runs. The panel is
         ' hidden only afterwards.
-        _amount = CLng(obBono.Code)
+        _codigoEmpleado = CLng(obBono.Code)
         _clientName2 = obBono.DisplayName & " - " & obBono.Category
         ProcessRefund()
         frEmpleados.Visible = False

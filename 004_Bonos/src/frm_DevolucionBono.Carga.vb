@@ -97,7 +97,7 @@ Partial Public Class frm_DevolucionBono
         Dim TbReCli As DataTableReader = _database.ConsultaBD_DataTableReader("Select EnableConfBono from Empresa where nidempr = " & AppServices.Gempresa)
         If TbReCli.Read() Then
             ' A null setting counts as 0.
-            _bonoCount = IIf(IsDBNull(TbReCli("EnableConfBono")), 0, TbReCli("EnableConfBono"))
+            _decimales = IIf(IsDBNull(TbReCli("EnableConfBono")), 0, TbReCli("EnableConfBono"))
         End If
 
         TbReCli = _database.ConsultaBD_DataTableReader("Select cNumeDevo from TicketDevolucionBono where nidempr=" & AppServices.Gempresa & Funciones.TxaConfAjustes)

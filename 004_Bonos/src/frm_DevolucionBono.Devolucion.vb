@@ -38,7 +38,7 @@ Partial Public Class frm_DevolucionBono
                 ' electronic number. Otherwise nothing is sent and no pending state is set.
                 If FacturacionElectronicaPV.FuncionesComunes.ExisteNumfacturaElectronica(conn, Me._invoiceNumber, True) Then
                     Dim num As Long = FacturacionElectronicaPV.FuncionesModificacionFacturas.ObtenerNumFacConsecutivo(conn)
-                    Dim sqlCopiaTicket As String = "insert into ticketventa (NumventaAbono,TipoDocFactElectronica,SerieFacturaElectronica,NumFacturaElectronica,NumTerminal) values (" & enumTipoVenta.Rectificativa & "," & NUMRECTIFICATIVA & ",'" & Me._invoiceNumber & "'," & num & ",'" & Me._bonoCount & "')"
+                    Dim sqlCopiaTicket As String = "insert into ticketventa (NumventaAbono,TipoDocFactElectronica,SerieFacturaElectronica,NumFacturaElectronica,NumTerminal) values (" & enumTipoVenta.Rectificativa & "," & NUMRECTIFICATIVA & ",'" & Me._invoiceNumber & "'," & num & ",'" & Me._decimales & "')"
                     Dim error11 = Me._database.GrabacionBD(sqlCopiaTicket)
                     ' Sending needs the TicketBAI flag equal to 1, the permission, and a non-empty
                     ' certificate key and name. If any is missing, the document is left pending
@@ -48,7 +48,7 @@ Partial Public Class frm_DevolucionBono
                         FacturacionElectronicaPV.FuncionesComunes.NombrecertificadoTicketbai.Length > 0 Then
 
 
-                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaPV_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._bonoCount, ticketBai.activarTicketBai, Me._printEnabled)
+                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaPV_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._decimales, ticketBai.activarTicketBai, Me._printEnabled)
                         facturaElectronica.Enviar()
                     Else
                         FacturacionElectronicaPV.FuncionesComunes.PonerEstadoPendiente(conn)
@@ -58,7 +58,7 @@ Partial Public Class frm_DevolucionBono
 
                 If FacturacionElectronicaPV.FuncionesComunes.ExisteNumfacturaElectronica(conn, Me._invoiceNumber, True) Then
                     Dim num As Long = FacturacionElectronicaPV.FuncionesModificacionFacturas.ObtenerNumFacConsecutivo(conn)
-                    Dim sqlCopiaTicket As String = "insert into ticketventa (NumventaAbono,TipoDocFactElectronica,SerieFacturaElectronica,NumFacturaElectronica,NumTerminal) values (" & enumTipoVenta.Rectificativa & "," & NUMRECTIFICATIVA & ",'" & Me._invoiceNumber & "'," & num & ",'" & Me._bonoCount & "')"
+                    Dim sqlCopiaTicket As String = "insert into ticketventa (NumventaAbono,TipoDocFactElectronica,SerieFacturaElectronica,NumFacturaElectronica,NumTerminal) values (" & enumTipoVenta.Rectificativa & "," & NUMRECTIFICATIVA & ",'" & Me._invoiceNumber & "'," & num & ",'" & Me._decimales & "')"
                     Dim error11 = Me._database.GrabacionBD(sqlCopiaTicket)
 
                     ' Sending needs the VeriFactu permission and a non-empty certificate key and
@@ -67,7 +67,7 @@ Partial Public Class frm_DevolucionBono
                         FacturacionElectronicaPV.FuncionesComunes.claveCertificadoVeriFactu.Length > 0 And
                         FacturacionElectronicaPV.FuncionesComunes.NombrecertificadoVeriFactu.Length > 0 Then
 
-                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaVF_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._bonoCount, FacturacionElectronicaPV.FuncionesComunes.verifactu_activo, Me._printEnabled)
+                        Dim facturaElectronica = New FacturacionElectronicaPV.AbonoFacturaVF_T(conn, NUMRECTIFICATIVA, "", enumTipoVenta.Rectificativa, Me._invoiceNumber, "0", "0", Me._customerTaxId, Me._customerName, Me._decimales, FacturacionElectronicaPV.FuncionesComunes.verifactu_activo, Me._printEnabled)
                         facturaElectronica.Enviar()
                     Else
                         FacturacionElectronicaPV.FuncionesComunes.PonerEstadoPendiente(conn)
@@ -78,7 +78,7 @@ Partial Public Class frm_DevolucionBono
 
         Else
             If _printEnabled Then
-                Dim imp As New Ticket.Imprimir(_database, NUMRECTIFICATIVA, _bonoCount)
+                Dim imp As New Ticket.Imprimir(_database, NUMRECTIFICATIVA, _decimales)
                 ' Subtracting the two texts relies on implicit numeric conversion, for example
                 ' "50" - "20" gives 30. Non-numeric text throws before printing.
                 imp.ImprimirTicket(_ticketHeader, _pageIndex, numAbono, txtPrecio.Text, lblPrecio.Text - txtPrecio.Text, _customerTaxId, _customerName, idioma, ticketBai.activarTicketBai, visualizarLogoEmpresa)

@@ -87,7 +87,7 @@ Partial Public Class frm_DevolucionBono
     ''' These defaults are read from the resource blob when the form is constructed, before
     ''' InitializeComponent runs.
     ''' </summary>
-    Dim _bonoCount As Integer = App.ResourceBlob.ReadInt32(5760)
+    Dim _decimales As Integer = App.ResourceBlob.ReadInt32(5760)
 
     Dim _database As Utilidades.ConexionBD
 
@@ -100,7 +100,7 @@ Partial Public Class frm_DevolucionBono
     Friend WithEvents objPanel_Empleado As PanelTactil.ObjetoPanel
 
     'Articulo
-    Dim _amount As Long = App.ResourceBlob.ReadInt32(5772)
+    Dim _codigoEmpleado As Long = App.ResourceBlob.ReadInt32(5772)
     Dim _clientName2 As String = ""
     'Cliente
     Dim _invoiceNumber As Long = App.ResourceBlob.ReadInt32(5776)

@@ -24,7 +24,7 @@ Partial Public Class frm_DevolucionBono
             strGrabacion = strGrabacion & lblNomFPago.Tag & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sEmpresa) & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sCauta) & "','"
-            strGrabacion = strGrabacion & _amount & "','"
+            strGrabacion = strGrabacion & _codigoEmpleado & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sCodCakey) & "','"
             strGrabacion = strGrabacion & IIf(DrFactura(gc_sCaja) = True, 1, 0) & "','"
             strGrabacion = strGrabacion & DrFactura(gc_seBSerie) & "','"
@@ -47,7 +47,7 @@ Partial Public Class frm_DevolucionBono
     Public Sub EliminarBono(numBono As String)
         _database.Update_BD_Local(gc_sTabla_BONOS,
                                       gc_sCodCaja_Abono, _localReference, _isActive,
-                                      gc_sNumBono & numBono, dbnc_si, gc_seNumBonoDevuelto, "", "", _amount)
+                                      gc_sNumBono & numBono, dbnc_si, gc_seNumBonoDevuelto, "", "", _codigoEmpleado)
         _database.Delete_BD_Local(gc_sTabla_BONOS, _localReference, _isActive, gc_sNumBono & numBono)
     End Sub
 
@@ -55,7 +55,7 @@ Partial Public Class frm_DevolucionBono
 
 #Region "Apartado Bono carga Dinamico (TAG)"
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles txtPrecio.TextChanged
+    Private Sub txtPrecio_TextChanged(sender As Object, e As EventArgs) Handles txtPrecio.TextChanged
     End Sub
 
 
@@ -238,7 +238,7 @@ Partial Public Class frm_DevolucionBono
 
 #End Region
 
-    Private Sub HandleSaveClick(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
+    Private Sub chkImprimir_CheckedChanged(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
         Dim stringImpr As String
         stringImpr = IIf(chkImprimir.Checked, gc_sMomentoCampoTicket, gc_sVacio)
 
