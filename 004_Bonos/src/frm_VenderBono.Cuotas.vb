@@ -5,7 +5,7 @@ Imports App
 Partial Public Class frm_VenderBono
     Inherits System.Windows.Forms.Form
 
-    Private Sub SavePrintOrder(sender As System.Object, e As System.EventArgs) Handles chkImprimir.CheckedChanged
+    Private Sub chkImprimir_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkImprimir.CheckedChanged
         Dim pagoCajetin As String = IIf(chkImprimir.Checked, "1", "0")
         ' Deleting before inserting keeps one row per key. The key joins prefix, user and
         ' workstation with no separator. The two statements use separate connections and no
@@ -13,7 +13,7 @@ Partial Public Class frm_VenderBono
         Dim nr As Integer = GrabarConfiguracion("DELETE FROM Configuracion WHERE Clave=?", "Imprimir" & AppServices.usuarioActual & AppServices.nombrePuesto)
         GrabarConfiguracion("INSERT INTO Configuracion (Clave, Valor) VALUES (?, ?)", "Imprimir" & AppServices.usuarioActual & AppServices.nombrePuesto, pagoCajetin)
     End Sub
-    Private Sub SaveCajetinOrder(sender As System.Object, e As System.EventArgs) Handles chkCajetin.CheckedChanged
+    Private Sub chkCajetin_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkCajetin.CheckedChanged
         Dim pagoCajetin As String = IIf(chkCajetin.Checked, "1", "0")
         GrabarConfiguracion("DELETE FROM Configuracion WHERE Clave=?", "PagoCajetin" & AppServices.usuarioActual & AppServices.nombrePuesto)
         Dim nr As Integer = GrabarConfiguracion("INSERT INTO Configuracion (Clave, Valor) VALUES (?, ?)", "PagoCajetin" & AppServices.usuarioActual & AppServices.nombrePuesto, pagoCajetin)

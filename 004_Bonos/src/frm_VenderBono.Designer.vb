@@ -13,8 +13,8 @@ Partial Class frm_VenderBono
     Private _bonoCanjeado As Boolean
     Private _indiceZoom As Integer
     Private _billingMode As String
-    Private _importeDescuento As Double
-    Private _importeMixto As Double
+    Private _anchoFormulario As Double
+    Private _altoFormulario As Double
     Private _components As System.ComponentModel.IContainer
     Friend WithEvents tmrResalto As System.Windows.Forms.Timer
     Friend WithEvents LblInfo_Zoom3 As System.Windows.Forms.Label

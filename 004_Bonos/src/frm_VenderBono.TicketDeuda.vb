@@ -199,7 +199,7 @@ Partial Public Class frm_VenderBono
     End Function
 
 
-    Private Sub HandlePaymentChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarDeuda.Click
+    Private Sub cmdAceptarDeuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptarDeuda.Click
 
         fr_botones.Enabled = True
         Panel1.Enabled = True

@@ -232,12 +232,12 @@ Partial Public Class frm_VenderBono
         _colorScheme.ColorearFormulario(Me)
         '***************************************************************************************
         'REdimensionar
-        AppServices.FormLayout.ObtenerDimensiones(_importeDescuento, _importeMixto)
+        AppServices.FormLayout.ObtenerDimensiones(_anchoFormulario, _altoFormulario)
         ' Resizes from the form's current size using the dimensions read above.
-        AppServices.FormLayout.CambiarTamaño(Me, Me.Width, Me.Height, _importeDescuento, _importeMixto)
+        AppServices.FormLayout.CambiarTamaño(Me, Me.Width, Me.Height, _anchoFormulario, _altoFormulario)
         ' From here on these fields hold the form's new width and height.
-        _importeDescuento = Me.Width
-        _importeMixto = Me.Height
+        _anchoFormulario = Me.Width
+        _altoFormulario = Me.Height
         AppServices.Auto_Ajustable(Me)
     End Sub
 

@@ -6,8 +6,8 @@ Partial Class frm_VenderBono
     ''' find these values set.
     ''' </summary>
     Private Sub RememberFormSize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeBegin
-        _importeDescuento = Me.Width
-        _importeMixto = Me.Height
+        _anchoFormulario = Me.Width
+        _altoFormulario = Me.Height
     End Sub
 
     ''' <summary>
@@ -19,13 +19,13 @@ Partial Class frm_VenderBono
         ' The form is set back to the size stored at ResizeBegin, so CambiarTamaño gets the old
         ' size in the fields and the target size in a and b. CInt rounds halves to even, e.g.
         ' 640.5 becomes 640 and 641.5 becomes 642.
-        Me.Width = CInt(_importeDescuento)
-        Me.Height = CInt(_importeMixto)
-        App.AppServices.FormLayout.CambiarTamaño(Me, _importeDescuento, _importeMixto, a, b, App.ResourceBlob.ReadInt32(11140) <> 0)
+        Me.Width = CInt(_anchoFormulario)
+        Me.Height = CInt(_altoFormulario)
+        App.AppServices.FormLayout.CambiarTamaño(Me, _anchoFormulario, _altoFormulario, a, b, App.ResourceBlob.ReadInt32(11140) <> 0)
         ' Records the size CambiarTamaño left, so the next resize scales from the result rather
         ' than from the dragged size.
-        _importeDescuento = Me.Width
-        _importeMixto = Me.Height
+        _anchoFormulario = Me.Width
+        _altoFormulario = Me.Height
     End Sub
 
     Private Sub HandleWindowStateChange(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
@@ -34,11 +34,11 @@ Partial Class frm_VenderBono
         If CInt(WindowState) = App.ResourceBlob.ReadInt32(11144) Then
             Dim b As Double = Me.Width
             Dim c As Double = Me.Height
-            Me.Width = CInt(_importeDescuento)
-            Me.Height = CInt(_importeMixto)
-            App.AppServices.FormLayout.CambiarTamaño(Me, _importeDescuento, _importeMixto, b, c, App.ResourceBlob.ReadInt32(11148) <> 0)
-            _importeDescuento = Me.Width
-            _importeMixto = Me.Height
+            Me.Width = CInt(_anchoFormulario)
+            Me.Height = CInt(_altoFormulario)
+            App.AppServices.FormLayout.CambiarTamaño(Me, _anchoFormulario, _altoFormulario, b, c, App.ResourceBlob.ReadInt32(11148) <> 0)
+            _anchoFormulario = Me.Width
+            _altoFormulario = Me.Height
         End If
     End Sub
 
