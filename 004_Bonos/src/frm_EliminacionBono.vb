@@ -204,7 +204,7 @@ Public Class frm_EliminacionBono
         Me.Close()
     End Sub
 
-    Private Sub frm_Facturacion_BonosTrabajadores_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_EliminacionBono_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         _conn = New Utilidades.ConexionBD(AppServices.gc)
         Dim FacturacionElectronicaConexion = New ConexionNet(_conn._conexion)
