@@ -198,7 +198,7 @@ Partial Public Class frmStockBase
         Me.txtnombre.Text = ""
     End Sub
 
-    Private Sub OnFormKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtnombre.KeyPress
+    Private Sub txtnombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtnombre.KeyPress
         Select Case e.KeyChar
             ' One key runs the name search and another clears the box. Other keys pass through
             ' untouched.

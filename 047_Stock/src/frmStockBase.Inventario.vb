@@ -170,7 +170,7 @@ Partial Public Class frmStockBase
         End If
     End Sub
 
-    Private Sub OnPlaceholderClick(sender As Object, e As EventArgs) Handles LocucionVoz1.Load
+    Private Sub LocucionVoz1_Load(sender As Object, e As EventArgs) Handles LocucionVoz1.Load
     End Sub
 
     ''' <summary>

@@ -53,7 +53,7 @@ Partial Public Class frmStockBase
     End Sub
 
 
-    Private Sub OnIdleEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom4.Click
+    Private Sub fr_Zoom4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom4.Click
     End Sub
 
 #End Region
@@ -76,7 +76,7 @@ Partial Public Class frmStockBase
 
     End Sub
 
-    Private Sub OnNoOpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom3.Click
+    Private Sub fr_Zoom3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fr_Zoom3.Click
 
     End Sub
 #End Region

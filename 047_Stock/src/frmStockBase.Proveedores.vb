@@ -167,13 +167,13 @@ Partial Public Class frmStockBase
         LoadStockGrid(StringPool.GetString(5261), txtCodigo.Text)
     End Sub
 
-    Private Sub ShowProviderView(sender As Object, e As EventArgs) Handles cmdSecciones.Click
+    Private Sub cmdSecciones_Click(sender As Object, e As EventArgs) Handles cmdSecciones.Click
         ' Exactly one of the two panels is visible after each switch.
         panelSeccion.Visible = True
         panelProveedor.Visible = False
     End Sub
 
-    Private Sub ShowSectionView(sender As Object, e As EventArgs) Handles cmdProveedor.Click
+    Private Sub cmdProveedor_Click(sender As Object, e As EventArgs) Handles cmdProveedor.Click
         panelSeccion.Visible = False
         panelProveedor.Visible = True
     End Sub
