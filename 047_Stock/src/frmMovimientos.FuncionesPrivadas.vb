@@ -191,7 +191,7 @@ Partial Public Class frmMovimientos
         cmdBuscar.Visible = False
     End Sub
 
-    Private Sub ShowSearchControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBuscar.MouseLeave
+    Private Sub cmdBuscar_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBuscar.MouseLeave
         ' Both controls are hidden only once a product has been chosen.
         If lblNomProducto.Tag <> -1 Then
             cmdBuscar.Visible = False

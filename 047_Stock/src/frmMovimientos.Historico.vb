@@ -127,7 +127,7 @@ Partial Public Class frmMovimientos
 
     End Sub
 
-    Private Sub ValidateAndSearch(sender As Object, e As EventArgs) Handles cmdImprimirValStock.Click
+    Private Sub cmdImprimirValStock_Click(sender As Object, e As EventArgs) Handles cmdImprimirValStock.Click
         ' ControlInventarios is rewritten before either report is shown.
         SaveInventoryRows()
 

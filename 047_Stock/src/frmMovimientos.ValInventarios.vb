@@ -108,7 +108,7 @@ Partial Public Class frmMovimientos
     ''' <summary>
     ''' Every row gets the same visibility, whatever filter was applied.
     ''' </summary>
-    Private Sub HideAllStockRows(sender As Object, e As EventArgs) Handles cmdDeshacerFiltro.Click
+    Private Sub cmdDeshacerFiltro_Click(sender As Object, e As EventArgs) Handles cmdDeshacerFiltro.Click
         For Each Row As DataGridViewRow In gridStock.Rows
             Row.Visible = EmbeddedResourceReader.ReadInt32(5944) <> 0
         Next
