@@ -39,7 +39,7 @@ Partial Public Class frmStockBase
                 _pendingName = txtnombre.Text
             End If
             ' The code is kept for the same reason and needs more than 4 characters.
-            If txtCodigo.Text.Length > 4 Then _descriptionText = txtCodigo.Text
+            If txtCodigo.Text.Length > 4 Then _pendingCode = txtCodigo.Text
 
 
             ' The quantity checked against stock is read from txt_udCI in these modes and from
@@ -97,9 +97,9 @@ Partial Public Class frmStockBase
                     txtnombre.SelectAll()
                     LoadStockGrid(Core.StringPool.GetString(4399), txtnombre.Text)
                 End If
-                If _descriptionText.Length > 4 Then
-                    txtCodigo.Text = _descriptionText
-                    _descriptionText = ""
+                If _pendingCode.Length > 4 Then
+                    txtCodigo.Text = _pendingCode
+                    _pendingCode = ""
                     txtCodigo.Focus()
                     txtCodigo.SelectAll()
                     LoadStockGrid(Core.StringPool.GetString(5261), txtCodigo.Text)

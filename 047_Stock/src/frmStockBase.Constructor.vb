@@ -17,7 +17,7 @@ Partial Public Class frmStockBase
         _migrationText = ""
         _decimalPlaces = EmbeddedResourceReader.ReadInt32(14244)
         _pendingName = ""
-        _descriptionText = ""
+        _pendingCode = ""
 
         _database = New ConexionBD(AppState.MainConnection)
         AppState.ConnectionString = AppState.LookupTable & AppState.LookupKey

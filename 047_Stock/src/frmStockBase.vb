@@ -93,7 +93,7 @@ Partial Public Class frmStockBase
     ''' </summary>
     Private _buttonBorderColor As System.Drawing.Color
     Private _pendingName As String
-    Private _descriptionText As String
+    Private _pendingCode As String
     ''' <summary>
     ''' The numeric and String fields above start at 0 or Nothing until they are set, so code that
     ''' reads them before assignment has to cope with those values.
