@@ -193,7 +193,7 @@ Partial Public Class frm_Principal
 
 #Region "Caja"
 
-    Private Sub HandleChangeModeLoad(sender As Object, e As EventArgs) Handles chkCaja.CheckedChanged
+    Private Sub chkCaja_CheckedChanged(sender As Object, e As EventArgs) Handles chkCaja.CheckedChanged
 
         If _canEdit Then
             If _inEditMode Then
@@ -232,7 +232,7 @@ Partial Public Class frm_Principal
 
 #Region "NIVELES DE ACCESO"
 
-    Private Sub HandleTextChanged(sender As Object, e As EventArgs) Handles chkNivelAcceso.CheckedChanged
+    Private Sub chkNivelAcceso_CheckedChanged(sender As Object, e As EventArgs) Handles chkNivelAcceso.CheckedChanged
 
         If _canEdit Then
             If _inEditMode Then
