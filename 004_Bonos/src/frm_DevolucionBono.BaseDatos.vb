@@ -78,7 +78,7 @@ Partial Public Class frm_DevolucionBono
             SQL &= ", '" & Replace(TBventas("NombreCatel") & "", "'", "''") & "', " & TBventas("NumCatel")
             SQL &= ")"
 
-            _database.Insert_BD_Local("bonos", SQL, _localReference, _isActive, "")
+            _database.Insert_BD_Local("bonos", SQL, _tienda, _migracion, "")
 
         End If
         TBventas.Close()

@@ -8,28 +8,28 @@ Partial Public Class frm_DevolucionBono
 
         ' Start from the inactive defaults so that a missing company row or an unmatched name
         ' leaves migration off with no reference.
-        _localReference = ""
-        _isActive = False
+        _tienda = ""
+        _migracion = False
 
         Dim TbReCli As DataTableReader = _database.ConsultaBD_DataTableReader("Select nLiquiBO,NomberFa,cNomberLi,cNomFisi from Empresa_Facturar where nidempr = " & AppServices.Gempresa)
         If TbReCli.Read() Then
             If IsDBNull(TbReCli("NomberFa")) Then
-                _isActive = False
-                _localReference = ""
+                _migracion = False
+                _tienda = ""
             Else
                 If TbReCli("NomberFa") = "" Then
-                    _isActive = False
-                    _localReference = ""
+                    _migracion = False
+                    _tienda = ""
                 End If
                 ' These checks are not exclusive: a value matching both names is handled by the
                 ' last check that matches, and one matching neither keeps the defaults.
                 If TbReCli("NomberFa") = Configuration.Empresa Then
-                    _isActive = True
-                    _localReference = TbReCli("cNomberLi") & ""
+                    _migracion = True
+                    _tienda = TbReCli("cNomberLi") & ""
                 End If
                 If TbReCli("NomberFa") = Funciones.TxaEmpresa Then
-                    _isActive = True
-                    _localReference = TbReCli("cNomberLi") & ""
+                    _migracion = True
+                    _tienda = TbReCli("cNomberLi") & ""
                 End If
             End If
         End If

@@ -91,8 +91,8 @@ Partial Public Class frm_DevolucionBono
 
     Dim _database As Utilidades.ConexionBD
 
-    Dim _isActive As Boolean = App.ResourceBlob.ReadInt32(5764) <> 0
-    Private _localReference As String = ""
+    Dim _migracion As Boolean = App.ResourceBlob.ReadInt32(5764) <> 0
+    Private _tienda As String = ""
     Dim _cantidad As Long = App.ResourceBlob.ReadInt32(5768)
     Dim _clientName As String = ""
     Dim _serviceName As String = ""

@@ -39,16 +39,16 @@ Partial Public Class frm_DevolucionBono
 
             strGrabacion = strGrabacion & DrFactura(gc_sHoraVenta) & "','"
 
-            _database.Insert_BD_Local(gc_sTabla_CAJA_FORMAPAGO, strGrabacion, _localReference, _isActive, "")
+            _database.Insert_BD_Local(gc_sTabla_CAJA_FORMAPAGO, strGrabacion, _tienda, _migracion, "")
 
         End If
     End Sub
 
     Public Sub EliminarBono(numBono As String)
         _database.Update_BD_Local(gc_sTabla_BONOS,
-                                      gc_sCodCaja_Abono, _localReference, _isActive,
+                                      gc_sCodCaja_Abono, _tienda, _migracion,
                                       gc_sNumBono & numBono, dbnc_si, gc_seNumBonoDevuelto, "", "", _codigoEmpleado)
-        _database.Delete_BD_Local(gc_sTabla_BONOS, _localReference, _isActive, gc_sNumBono & numBono)
+        _database.Delete_BD_Local(gc_sTabla_BONOS, _tienda, _migracion, gc_sNumBono & numBono)
     End Sub
 
 #End Region
