@@ -90,14 +90,14 @@ Partial Public Class frm_VenderBono
 
     Public Sub GraboFacturaAplicadaEnTarjetaRegalo(ByVal numTarjeta As Long, ByVal NumeroFacturaReal As Long)
         Dim sql As String = "NumeroFactura='" & NumeroFacturaReal & "'"
-        _database.Update_BD_Local(_ACTUALIZAR_REGISTRO, sql, _currentUser, _localMode, _BONOS & " where ID=" & numTarjeta, , , , , )
+        _database.Update_BD_Local(_ACTUALIZAR_REGISTRO, sql, _tienda, _migracion, _BONOS & " where ID=" & numTarjeta, , , , , )
     End Sub
 
     Private Sub UpdateGiftCardAmount(ByVal importe As Double, ByVal nuevoImporte As Double, ByVal idTarjeta As Long)
         Dim condicion As String = "" & idTarjeta & "" & Replace(CStr(nuevoImporte), "", "")
         Dim valores As String = "" & importe & "'"
         If importe = 0 Then valores += ""
-        _database.Update_BD_Local(_ACTUALIZAR_REGISTRO, valores, _currentUser, _localMode, condicion, , , , , )
+        _database.Update_BD_Local(_ACTUALIZAR_REGISTRO, valores, _tienda, _migracion, condicion, , , , , )
     End Sub
 
     Public Sub GraboinformacionVentaenTarjetaRegalo(ByVal numTarjeta As Long, ByVal NumeroFacturaReal As Long, ByVal NuevoImporte As Double, ByVal AnteriorImporte As Double, ByVal fechacaja As Date)
@@ -119,7 +119,7 @@ Partial Public Class frm_VenderBono
         Sql2 += _INICIALHORA & DateTime.Now.ToShortTimeString & _FINSQL_C
         Sql2 += _NUMFACTURADEVUELTA & NumeroFacturaReal & _FINSQL_C
         Sql2 += _OPERACION & NombreTipo & _FINSQL_C
-        _database.Insert_BD_Local(_INSERTAR_REGISTRO, Sql2, _currentUser, _localMode, )
+        _database.Insert_BD_Local(_INSERTAR_REGISTRO, Sql2, _tienda, _migracion, )
 
     End Sub
 
@@ -154,7 +154,7 @@ Partial Public Class frm_VenderBono
             servicio += "1, 'Producto'" & _finparambd_c
         End If
         'GRABAR LOS VALORES EN LA BASE DE DATOS
-        _database.Insert_BD_Local(_INSERTAR_REGISTRO, servicio, _currentUser, _localMode)
+        _database.Insert_BD_Local(_INSERTAR_REGISTRO, servicio, _tienda, _migracion)
     End Sub
 
 #End Region

@@ -140,7 +140,7 @@ Partial Public Class frm_VenderBono
 
         ' The update is keyed on the invoice number. CLng throws if the field is empty or not
         ' numeric.
-        _database.Update_BD_Local("Sesiones", txt, _currentUser, _localMode, "NumFactura=" & CLng(NumFactura))
+        _database.Update_BD_Local("Sesiones", txt, _tienda, _migracion, "NumFactura=" & CLng(NumFactura))
 
     End Sub
 
@@ -153,7 +153,7 @@ Partial Public Class frm_VenderBono
         txt = txt & "Descuento aplicado: " & txtDesc.Tag & vbCrLf
         txt = txt & "idFactura: " & _giftCardNumber & vbCrLf
 
-        _database.Update_BD_Local("Facturas", txt, _currentUser, _localMode, "NumFactura=" & CLng(NumFactura))
+        _database.Update_BD_Local("Facturas", txt, _tienda, _migracion, "NumFactura=" & CLng(NumFactura))
 
     End Sub
 
@@ -174,7 +174,7 @@ Partial Public Class frm_VenderBono
         txt = txt & "Sesiones antes de la modificación: " & txtNumSesiones.Text & vbCrLf
         txt = txt & "Borrado: " & 0 & vbCrLf
 
-        _database.Update_BD_Local("Facturas", txt, _currentUser, _localMode, "NumFactura=" & CLng(NumFactura))
+        _database.Update_BD_Local("Facturas", txt, _tienda, _migracion, "NumFactura=" & CLng(NumFactura))
 
         ApplyPaymentToBono(lblTitulo2.Tag, txtNumSesiones.Text)
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class frm_VenderBono
                 ' value never goes below zero. For example, 10 remaining and 4 sessions store 6. A
                 ' null or smaller count writes nothing.
                 If Tabla("Sesiones_Fin") >= Sesiones Then
-                    _database.Update_BD_Local("Sesiones", "Sesiones_Fin=" & Tabla("Sesiones_Fin") - Sesiones, _currentUser, _localMode, "idSesion=" & idSesion)
+                    _database.Update_BD_Local("Sesiones", "Sesiones_Fin=" & Tabla("Sesiones_Fin") - Sesiones, _tienda, _migracion, "idSesion=" & idSesion)
                 End If
             End If
         End If

@@ -62,7 +62,7 @@ Partial Public Class frm_VenderBono
                       "SET @Importe=" & If(txtMixtoEfectivo.Text.Length > 0, CDbl(txtMixtoEfectivo.Text), 0.0).ToString(CultureInfo.InvariantCulture) & vbCrLf
 
             _database.Insert_BD_Local("Insert_BD_Local",
-                            strConcepto, _currentUser, _localMode, "")
+                            strConcepto, _tienda, _migracion, "")
 
             strConcepto = C00_TSQL_VAR_INI_DOC &
                       "DECLARE @Concepto VARCHAR(250) " & vbCrLf &
@@ -73,7 +73,7 @@ Partial Public Class frm_VenderBono
                       "SET @Importe=" & If(txtMixtoTarjeta.Text.Length > 0, CDbl(txtMixtoTarjeta.Text), 0.0).ToString(CultureInfo.InvariantCulture) & vbCrLf
 
             _database.Insert_BD_Local("Insert_BD_Local",
-                  strConcepto, _currentUser, _localMode, "")
+                  strConcepto, _tienda, _migracion, "")
 
         End If
 
@@ -100,7 +100,7 @@ Partial Public Class frm_VenderBono
         End If
 
         _database.Insert_BD_Local("Insert_BD_Local",
-                        vStrSql, _currentUser, _localMode, "")
+                        vStrSql, _tienda, _migracion, "")
 
     End Sub
 
@@ -143,7 +143,7 @@ Partial Public Class frm_VenderBono
             "SET @IdCuota=" & CStr(idCuota) & vbCrLf
 
         _database.Insert_BD_Local("Insert_BD_Local",
-                        vStrSql, _currentUser, _localMode, "")
+                        vStrSql, _tienda, _migracion, "")
     End Sub
 
     Private Sub RefreshDebtInfo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeuda.Click

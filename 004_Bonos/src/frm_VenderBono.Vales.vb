@@ -131,7 +131,7 @@ Partial Public Class frm_VenderBono
         If esBoleta Then observ = "BOL" & NumeroFacturaReal & "."
         ' The voucher's modified date is left unchanged, unlike the product return record.
         _database.Update_BD_Local(CadenasBD.c_Tabla_Vales_Desc_Entrada,
-                             observ, _currentUser, _localMode,
+                             observ, _tienda, _migracion,
                              "CODIGO=" & valeAplicado, CadenasBD.c_NoActualizarFechaModificada)
     End Sub
 
@@ -148,7 +148,7 @@ Partial Public Class frm_VenderBono
         observ = observ & ".Fecha=" & Date.Now.ToShortDateString & "."
         observ = observ & ".Hora=" & Date.Now.ToShortTimeString & "."
 
-        _database.Insert_BD_Local(CadenasBD.c_Tabla_Vales_Desc_Salida, observ, _currentUser, _localMode, "")
+        _database.Insert_BD_Local(CadenasBD.c_Tabla_Vales_Desc_Salida, observ, _tienda, _migracion, "")
     End Sub
 
 
@@ -161,7 +161,7 @@ Partial Public Class frm_VenderBono
             observ = observ & CadenasBD.c_valeDescuento
         End If
 
-        _database.Update_BD_Local(CadenasBD.c_Tabla_devolucion_Prod, observ, _currentUser, _localMode,
+        _database.Update_BD_Local(CadenasBD.c_Tabla_devolucion_Prod, observ, _tienda, _migracion,
                              condicion, CadenasBD.c_ActualizarFechaModificada)
     End Sub
     Private Function GetVoucherExpiryDate(ByVal IdBono As Long) As Object

@@ -14,8 +14,8 @@ Partial Public Class frm_VenderBono
     Dim _cargandoDatos As Boolean = ResourceBlob.ReadInt32(11192) <> 0
     Dim _modoEdicion As Boolean = ResourceBlob.ReadInt32(11196) <> 0
     Dim _decimalDigits As Integer = ResourceBlob.ReadInt32(11200)
-    Dim _localMode As Boolean = ResourceBlob.ReadInt32(11204) <> 0
-    Dim _currentUser As String = ""
+    Dim _migracion As Boolean = ResourceBlob.ReadInt32(11204) <> 0
+    Dim _tienda As String = ""
     Dim _idCliente As Integer = ResourceBlob.ReadInt32(11208)
     Dim _textoFormaPago As String = ""
     Dim _baseAmount As Double = ResourceBlob.ReadDouble(11212)
@@ -97,31 +97,31 @@ Partial Public Class frm_VenderBono
 
     ''' <summary>
     ''' The defaults are reset first, so a missing row keeps them. A null or empty value and each of
-    ''' the two matched values set their own mode. Only the two matched values load a user, and any
+    ''' the two matched values set their own mode. Only the two matched values load a shop, and any
     ''' other value keeps the reset defaults.
     ''' </summary>
     Public Sub CargarDatosMigracion()
         Dim Miregistro As DataTableReader
 
-        _currentUser = ""
-        _localMode = ResourceBlob.ReadInt32(7004) <> 0
+        _tienda = ""
+        _migracion = ResourceBlob.ReadInt32(7004) <> 0
         Miregistro = _database.ConsultaBD_DataTableReader(StringTable.GetString(5614))
         If Miregistro.Read Then
             If IsDBNull(Miregistro.Item(StringTable.GetString(5707))) Then
-                _localMode = ResourceBlob.ReadInt32(7008) <> 0
-                _currentUser = ""
+                _migracion = ResourceBlob.ReadInt32(7008) <> 0
+                _tienda = ""
             Else
                 If Miregistro.Item(StringTable.GetString(5707)) = "" Then
-                    _localMode = ResourceBlob.ReadInt32(7016) <> 0
-                    _currentUser = ""
+                    _migracion = ResourceBlob.ReadInt32(7016) <> 0
+                    _tienda = ""
                 End If
                 If Miregistro.Item(StringTable.GetString(5707)) = StringTable.GetString(5730) Then
-                    _localMode = ResourceBlob.ReadInt32(7024) <> 0
-                    _currentUser = Miregistro.Item(StringTable.GetString(5733)) & ""
+                    _migracion = ResourceBlob.ReadInt32(7024) <> 0
+                    _tienda = Miregistro.Item(StringTable.GetString(5733)) & ""
                 End If
                 If Miregistro.Item(StringTable.GetString(5707)) = StringTable.GetString(5758) Then
-                    _localMode = ResourceBlob.ReadInt32(7032) <> 0
-                    _currentUser = Miregistro.Item(StringTable.GetString(5733)) & ""
+                    _migracion = ResourceBlob.ReadInt32(7032) <> 0
+                    _tienda = Miregistro.Item(StringTable.GetString(5733)) & ""
                 End If
             End If
         End If
