@@ -93,9 +93,9 @@ Partial Public Class Listados_Caja
         reg_ga = BaseDatos.GrabacionBD(StringPool.DecodeString(21795) & Replace(tot_eltevel, StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
         BaseDatos.GrabacionBD(StringPool.DecodeString(63755) & Replace(suma_t, StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
         reg_ga = BaseDatos.GrabacionBD(StringPool.DecodeString(22053) & Replace(cont, StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
-        ' Single quotes in HeaderText are doubled so the SQL string literal stays intact.
-        BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & Replace(HeaderText, "'", "''") & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(22248) & FromDate.ToShortDateString & StringPool.DecodeString(22313) & ToDate.ToShortDateString & StringPool.DecodeString(7637))
-        If IsMigration Then reg_ga = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) & Replace(CodigoCaja, "'", "''") & StringPool.DecodeString(1098))
+        ' Single quotes in Emp_Nombre are doubled so the SQL string literal stays intact.
+        BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & Replace(Emp_Nombre, "'", "''") & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(22248) & FromDate.ToShortDateString & StringPool.DecodeString(22313) & ToDate.ToShortDateString & StringPool.DecodeString(7637))
+        If IsMigration Then reg_ga = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) & Replace(tiendaSel, "'", "''") & StringPool.DecodeString(1098))
 
         'ahora las tb
         reg_ga = BaseDatos.GrabacionBD(StringPool.DecodeString(22378))
@@ -110,8 +110,8 @@ Partial Public Class Listados_Caja
         da1.Fill(t1)
 
         sql = StringPool.DecodeString(22480) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637)
-        ' An empty CodigoCaja leaves out the till filter, so totals for all tills are loaded.
-        If CodigoCaja <> "" Then sql = sql & StringPool.DecodeString(22991) & Replace(CodigoCaja, "'", "''") & StringPool.DecodeString(1098)
+        ' An empty tiendaSel leaves out the shop filter, so totals for all shops are loaded.
+        If tiendaSel <> "" Then sql = sql & StringPool.DecodeString(22991) & Replace(tiendaSel, "'", "''") & StringPool.DecodeString(1098)
         tpv = Connection.ConsultaBD_DataTableReader(sql)
         While tpv.Read
             f1 = t1.NewRow

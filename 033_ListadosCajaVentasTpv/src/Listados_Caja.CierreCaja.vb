@@ -12,14 +12,14 @@ Partial Public Class Listados_Caja
         Dim cantidadCobro As Double = 0
 
         sqlConsulta = StringPool.DecodeString(76788) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(1036) +
-            IIf(IdSerie > -1, StringPool.DecodeString(18193) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(18193) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
         If CashClosureId > -1 Then
-            sqlConsulta &= StringPool.DecodeString(67602) & CStr(CashClosureId) & StringPool.DecodeString(67667) & CStr(IdSerie) & StringPool.DecodeString(1098)
+            sqlConsulta &= StringPool.DecodeString(67602) & CStr(CashClosureId) & StringPool.DecodeString(67667) & CStr(TerminalListado) & StringPool.DecodeString(1098)
         End If
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(67732) & CodigoCaja & StringPool.DecodeString(67801) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(67732) & tiendaSel & StringPool.DecodeString(67801) & tiendaSel & StringPool.DecodeString(1098)
         End If
 
         sqlConsulta &= StringPool.DecodeString(77352)
@@ -29,12 +29,12 @@ Partial Public Class Listados_Caja
         Do While tr.Read()
 
             If impuestoincluido Then
-                textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), -tr.Item(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), -tr.Item(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
                 Balance += tr.Item(StringPool.DecodeString(37752))
             Else
                 cantidadCobro = tr.Item(StringPool.DecodeString(37752))
                 totalDevolucion = -cantidadCobro + tr.Item(StringPool.DecodeString(77594))
-                textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), totalDevolucion, DecimalPlaces, False) & StringPool.DecodeString(73421)
+                textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), totalDevolucion, numCaracteresImp, False) & StringPool.DecodeString(73421)
                 Balance += totalDevolucion
             End If
 
@@ -64,14 +64,14 @@ Partial Public Class Listados_Caja
         Dim totalCobroVales As Double = 0
 
         sqlConsulta = StringPool.DecodeString(77621) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(74445) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(78091) +
-            IIf(IdSerie > -1, StringPool.DecodeString(78154) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(78154) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
         If CashClosureId > -1 Then
-            sqlConsulta &= StringPool.DecodeString(67602) & CStr(CashClosureId) & StringPool.DecodeString(67667) & CStr(IdSerie) & StringPool.DecodeString(1098)
+            sqlConsulta &= StringPool.DecodeString(67602) & CStr(CashClosureId) & StringPool.DecodeString(67667) & CStr(TerminalListado) & StringPool.DecodeString(1098)
         End If
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(67732) & CodigoCaja & StringPool.DecodeString(67801) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(67732) & tiendaSel & StringPool.DecodeString(67801) & tiendaSel & StringPool.DecodeString(1098)
         End If
 
         sqlConsulta &= StringPool.DecodeString(67870)
@@ -94,20 +94,20 @@ Partial Public Class Listados_Caja
         Dim textoFinal As String = ""
 
         sqlConsulta = StringPool.DecodeString(68922) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) +
-            IIf(IdSerie > -1, StringPool.DecodeString(7713) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(7713) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
         End If
         tr = Connection.ConsultaBD_DataTableReader(sqlConsulta)
 
         If tr.Read Then
             If Not IsDBNull(tr.Item(StringPool.DecodeString(37752))) Then
-                textoFinal &= TextoDetalle(0, StringPool.DecodeString(69172), IIf(IsDBNull(tr.Item(StringPool.DecodeString(37752))), 0, tr.Item(StringPool.DecodeString(37752))), DecimalPlaces, True) & StringPool.DecodeString(73421)
+                textoFinal &= TextoDetalle(0, StringPool.DecodeString(69172), IIf(IsDBNull(tr.Item(StringPool.DecodeString(37752))), 0, tr.Item(StringPool.DecodeString(37752))), numCaracteresImp, True) & StringPool.DecodeString(73421)
                 ExtraIncome += IIf(IsDBNull(tr.Item(StringPool.DecodeString(37752))), 0, tr.Item(StringPool.DecodeString(37752)))
             End If
         Else
-            textoFinal &= TextoDetalle(0, StringPool.DecodeString(69172), 0, DecimalPlaces, True) & StringPool.DecodeString(73421)
+            textoFinal &= TextoDetalle(0, StringPool.DecodeString(69172), 0, numCaracteresImp, True) & StringPool.DecodeString(73421)
         End If
 
         tr.Close()
@@ -136,10 +136,10 @@ Partial Public Class Listados_Caja
         Dim cobrosenalbaran As Double = 0
 
         sqlConsulta = StringPool.DecodeString(69205) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) +
-            IIf(IdSerie > -1, StringPool.DecodeString(7713) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(7713) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
         End If
         tr = Connection.ConsultaBD_DataTableReader(sqlConsulta)
 
@@ -158,14 +158,14 @@ Partial Public Class Listados_Caja
         Dim textoFinal As String = ""
 
         sqlConsulta = StringPool.DecodeString(68090) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) +
-            IIf(IdSerie > -1, StringPool.DecodeString(16798) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(16798) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
         If CashClosureId > -1 Then
-            sqlConsulta &= StringPool.DecodeString(68564) & CStr(CashClosureId) & StringPool.DecodeString(68625) & CStr(IdSerie) & StringPool.DecodeString(1098)
+            sqlConsulta &= StringPool.DecodeString(68564) & CStr(CashClosureId) & StringPool.DecodeString(68625) & CStr(TerminalListado) & StringPool.DecodeString(1098)
         End If
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(68686) & CodigoCaja & StringPool.DecodeString(68753) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(68686) & tiendaSel & StringPool.DecodeString(68753) & tiendaSel & StringPool.DecodeString(1098)
         End If
 
         sqlConsulta &= StringPool.DecodeString(68820)
@@ -174,7 +174,7 @@ Partial Public Class Listados_Caja
 
         Do While tr.Read()
 
-            textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68899), tr.Item(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+            textoFinal &= TextoDetalle(tr.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(68899), tr.Item(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
             ExtraIncome += tr.Item(StringPool.DecodeString(37752))
 
             If tr.Item(StringPool.DecodeString(8083)) = 3 Then
@@ -209,10 +209,10 @@ Partial Public Class Listados_Caja
         Dim textoFinal As String = StringPool.DecodeString(78415)
 
         sqlConsulta = StringPool.DecodeString(70165) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) +
-            IIf(IdSerie > -1, StringPool.DecodeString(70268) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
+            IIf(TerminalListado > -1, StringPool.DecodeString(70268) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then
-            sqlConsulta &= StringPool.DecodeString(22991) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then
+            sqlConsulta &= StringPool.DecodeString(22991) & tiendaSel & StringPool.DecodeString(40483)
         End If
         tr = Connection.ConsultaBD_DataTableReader(sqlConsulta)
 

@@ -27,18 +27,18 @@ Partial Public Class Listados_Caja
         Dim CuantosRegistros = da.Fill(Tabla)
 
         Cad = StringPool.DecodeString(38619) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(39365) &
-              IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(39517) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(39365) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(40488)
         Dim TPV As System.Data.DataTableReader = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
             Registro = Tabla.NewRow
-            Registro(StringPool.DecodeString(40640)) = HeaderText
+            Registro(StringPool.DecodeString(40640)) = Emp_Nombre
             Registro(StringPool.DecodeString(40655)) = espacio
             Registro(StringPool.DecodeString(1944)) = FromDate
             Registro(StringPool.DecodeString(1957)) = ToDate
@@ -53,18 +53,18 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(40763) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(41541) &
-              IIf(IdSerie > -1, StringPool.DecodeString(11703) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(11703) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(41701) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(41541) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(11703) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(11703) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(42711)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
             Registro = Tabla.NewRow
-            Registro(StringPool.DecodeString(40640)) = HeaderText
+            Registro(StringPool.DecodeString(40640)) = Emp_Nombre
             Registro(StringPool.DecodeString(40655)) = espacio
             Registro(StringPool.DecodeString(1944)) = FromDate
             Registro(StringPool.DecodeString(1957)) = ToDate
@@ -79,9 +79,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(42973) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(43657) &
-              IIf(IdSerie > -1, StringPool.DecodeString(18193) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(18193) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(18254) & CodigoCaja & StringPool.DecodeString(43867) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(18254) & tiendaSel & StringPool.DecodeString(43867) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(43942)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -91,7 +91,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5894)) = Registro(StringPool.DecodeString(5894)) - TPV(StringPool.DecodeString(37752))
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -109,9 +109,9 @@ Partial Public Class Listados_Caja
         If FullListing = True Then
 
             Cad = StringPool.DecodeString(44156) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(45254) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(14755) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(14755) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
             Cad = Cad & StringPool.DecodeString(45563)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             Do While TPV.Read
@@ -121,7 +121,7 @@ Partial Public Class Listados_Caja
                     Registro(StringPool.DecodeString(5894)) = Registro(StringPool.DecodeString(5894)) + TPV(StringPool.DecodeString(37752))
                 Else
                     Registro = Tabla.NewRow
-                    Registro(StringPool.DecodeString(40640)) = HeaderText
+                    Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                     Registro(StringPool.DecodeString(40655)) = espacio
                     Registro(StringPool.DecodeString(1944)) = FromDate
                     Registro(StringPool.DecodeString(1957)) = ToDate
@@ -139,13 +139,13 @@ Partial Public Class Listados_Caja
         End If
 
         Cad = StringPool.DecodeString(45739) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(46453) &
-              IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(46962) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(46453) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(40488)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -156,7 +156,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -173,13 +173,13 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(47759) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(48327) &
-              IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(48701) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(48327) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(40483)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
             Dim Cd As String = ""
@@ -193,7 +193,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -206,13 +206,13 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(49343) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(50089) &
-              IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(50626) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(50089) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(42711)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -223,7 +223,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -240,13 +240,13 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(51440) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(52044) &
-              IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(52438) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(52044) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(40483)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
             Dim Cd As String = ""
@@ -260,7 +260,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -273,9 +273,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(53120) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(53800) &
-              IIf(IdSerie > -1, StringPool.DecodeString(18193) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(18193) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(18254) & CodigoCaja & StringPool.DecodeString(43867) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(18254) & tiendaSel & StringPool.DecodeString(43867) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(43942)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -286,7 +286,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -305,9 +305,9 @@ Partial Public Class Listados_Caja
         If FullListing = True Then
 
             Cad = StringPool.DecodeString(44156) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(54142) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(14755) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(14755) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
             Cad = Cad & StringPool.DecodeString(45563)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             Do While TPV.Read
@@ -318,7 +318,7 @@ Partial Public Class Listados_Caja
                     Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
                 Else
                     Registro = Tabla.NewRow
-                    Registro(StringPool.DecodeString(40640)) = HeaderText
+                    Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                     Registro(StringPool.DecodeString(40655)) = espacio
                     Registro(StringPool.DecodeString(1944)) = FromDate
                     Registro(StringPool.DecodeString(1957)) = ToDate
@@ -335,9 +335,9 @@ Partial Public Class Listados_Caja
             Loop
 
             Cad = StringPool.DecodeString(54634) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(55418) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(55912) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(55912) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(40483)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(40483)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             Do While TPV.Read
                 Dim Cd As String = ""
@@ -349,7 +349,7 @@ Partial Public Class Listados_Caja
                     Registro(StringPool.DecodeString(1754)) = StringPool.DecodeString(47740)
                 Else
                     Registro = Tabla.NewRow
-                    Registro(StringPool.DecodeString(40640)) = HeaderText
+                    Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                     Registro(StringPool.DecodeString(40655)) = espacio
                     Registro(StringPool.DecodeString(1944)) = FromDate
                     Registro(StringPool.DecodeString(1957)) = ToDate
@@ -364,35 +364,35 @@ Partial Public Class Listados_Caja
         End If
 
         Cad = StringPool.DecodeString(56001) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(56393) &
-              IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(56535) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(56393) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+                  IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Incremento = Incremento + IIf(IsDBNull(TPV(StringPool.DecodeString(37752))), 0, TPV(StringPool.DecodeString(37752)))
         End If
 
         Cad = StringPool.DecodeString(56991) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(57407) &
-              IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(57557) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(57407) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+                  IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Incremento = Incremento + IIf(IsDBNull(TPV(StringPool.DecodeString(37752))), 0, TPV(StringPool.DecodeString(37752)))
         End If
 
         Cad = StringPool.DecodeString(58041) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(58405) &
-              IIf(IdSerie > -1, StringPool.DecodeString(18193) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(18193) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(18254) & CodigoCaja & StringPool.DecodeString(43867) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(18254) & tiendaSel & StringPool.DecodeString(43867) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Incremento = Incremento - IIf(IsDBNull(TPV(StringPool.DecodeString(37752))), 0, TPV(StringPool.DecodeString(37752)))
@@ -400,26 +400,26 @@ Partial Public Class Listados_Caja
 
         If FullListing = True Then
             Cad = StringPool.DecodeString(58539) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(59075) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(55912) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+                  IIf(TerminalListado > -1, StringPool.DecodeString(55912) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(1098)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(1098)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             If TPV.Read Then
                 Incremento = Incremento + IIf(IsDBNull(TPV(StringPool.DecodeString(37752))), 0, TPV(StringPool.DecodeString(37752)))
             End If
         End If
 
-        Total1 = DbQueries.GetSumByDateRange(Connection, FromDate, ToDate, CStr(IdSerie), CodigoCaja)
-        Total2 = DbQueries.GetTotalByDateRange(Connection, FromDate, ToDate, CStr(IdSerie), CodigoCaja)
+        Total1 = DbQueries.GetSumByDateRange(Connection, FromDate, ToDate, CStr(TerminalListado), tiendaSel)
+        Total2 = DbQueries.GetTotalByDateRange(Connection, FromDate, ToDate, CStr(TerminalListado), tiendaSel)
 
         Cad = StringPool.DecodeString(45739) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(59265) &
-              IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         If impuestoincluido = False Then
             Cad = StringPool.DecodeString(46962) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(59265) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
         End If
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(40488)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -430,7 +430,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5802)) = StringPool.DecodeString(59571)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -447,9 +447,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(53120) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(59600) &
-              IIf(IdSerie > -1, StringPool.DecodeString(18193) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(18193) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(18254) & CodigoCaja & StringPool.DecodeString(43867) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(18254) & tiendaSel & StringPool.DecodeString(43867) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(43942)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -460,7 +460,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5802)) = StringPool.DecodeString(59571)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -477,9 +477,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(49343) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(59874) &
-              IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(42711)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -490,7 +490,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5802)) = StringPool.DecodeString(59571)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -508,9 +508,9 @@ Partial Public Class Listados_Caja
 
         If FullListing = True Then
             Cad = StringPool.DecodeString(44156) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(60196) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(14755) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(14755) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
             Cad = Cad & StringPool.DecodeString(45563)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             Do While TPV.Read
@@ -521,7 +521,7 @@ Partial Public Class Listados_Caja
                     Registro(StringPool.DecodeString(5802)) = StringPool.DecodeString(59571)
                 Else
                     Registro = Tabla.NewRow
-                    Registro(StringPool.DecodeString(40640)) = HeaderText
+                    Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                     Registro(StringPool.DecodeString(40655)) = espacio
                     Registro(StringPool.DecodeString(1944)) = FromDate
                     Registro(StringPool.DecodeString(1957)) = ToDate
@@ -539,9 +539,9 @@ Partial Public Class Listados_Caja
         End If
 
         Cad = StringPool.DecodeString(45739) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(60592) &
-              IIf(IdSerie > -1, StringPool.DecodeString(46897) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(46897) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40404) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40404) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(40488)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -552,7 +552,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5881)) = StringPool.DecodeString(60762)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -569,9 +569,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(53120) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(60779) &
-              IIf(IdSerie > -1, StringPool.DecodeString(18193) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(60862)
+              IIf(TerminalListado > -1, StringPool.DecodeString(18193) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(60862)
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(18254) & CodigoCaja & StringPool.DecodeString(43867) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(18254) & tiendaSel & StringPool.DecodeString(43867) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(43942)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -582,7 +582,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5881)) = StringPool.DecodeString(60762)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -599,9 +599,9 @@ Partial Public Class Listados_Caja
         Loop
 
         Cad = StringPool.DecodeString(49343) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(60925) &
-              IIf(IdSerie > -1, StringPool.DecodeString(50557) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+              IIf(TerminalListado > -1, StringPool.DecodeString(50557) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(42628) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(42628) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
         Cad = Cad & StringPool.DecodeString(42711)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         Do While TPV.Read
@@ -612,7 +612,7 @@ Partial Public Class Listados_Caja
                 Registro(StringPool.DecodeString(5881)) = StringPool.DecodeString(60762)
             Else
                 Registro = Tabla.NewRow
-                Registro(StringPool.DecodeString(40640)) = HeaderText
+                Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                 Registro(StringPool.DecodeString(40655)) = espacio
                 Registro(StringPool.DecodeString(1944)) = FromDate
                 Registro(StringPool.DecodeString(1957)) = ToDate
@@ -630,9 +630,9 @@ Partial Public Class Listados_Caja
 
         If FullListing = True Then
             Cad = StringPool.DecodeString(44156) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(61103) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(14755) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & ""
+                  IIf(TerminalListado > -1, StringPool.DecodeString(14755) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & ""
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(45359) & CodigoCaja & StringPool.DecodeString(45460) & CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(40483)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(45359) & tiendaSel & StringPool.DecodeString(45460) & tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(40483)
             Cad = Cad & StringPool.DecodeString(45563)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             Do While TPV.Read
@@ -643,7 +643,7 @@ Partial Public Class Listados_Caja
                     Registro(StringPool.DecodeString(5881)) = StringPool.DecodeString(59571)
                 Else
                     Registro = Tabla.NewRow
-                    Registro(StringPool.DecodeString(40640)) = HeaderText
+                    Registro(StringPool.DecodeString(40640)) = Emp_Nombre
                     Registro(StringPool.DecodeString(40655)) = espacio
                     Registro(StringPool.DecodeString(1944)) = FromDate
                     Registro(StringPool.DecodeString(1957)) = ToDate
@@ -661,36 +661,36 @@ Partial Public Class Listados_Caja
         End If
 
         Cad = StringPool.DecodeString(61315) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(61709) &
-              IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(16924) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(16924) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Salidas = IIf(IsDBNull(TPV(StringPool.DecodeString(61776))), 0, TPV(StringPool.DecodeString(61776)))
         End If
 
         Cad = StringPool.DecodeString(61797) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(62203) &
-              IIf(IdSerie > -1, StringPool.DecodeString(11703) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(11703) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(42547) & CodigoCaja & StringPool.DecodeString(16924) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(42547) & tiendaSel & StringPool.DecodeString(16924) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Salidas = Salidas + IIf(IsDBNull(TPV(StringPool.DecodeString(61776))), 0, TPV(StringPool.DecodeString(61776)))
         End If
 
         Cad = StringPool.DecodeString(62355) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) &
-              IIf(IdSerie > -1, StringPool.DecodeString(16798) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(16798) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(16855) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(16855) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             Entradas = IIf(IsDBNull(TPV(StringPool.DecodeString(62499))), 0, TPV(StringPool.DecodeString(62499)))
         End If
 
         Cad = StringPool.DecodeString(62510) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) &
-              IIf(IdSerie > -1, StringPool.DecodeString(19468) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+              IIf(TerminalListado > -1, StringPool.DecodeString(19468) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-        If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(62642) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(62642) & tiendaSel & StringPool.DecodeString(1098)
         TPV = Connection.ConsultaBD_DataTableReader(Cad)
         If TPV.Read Then
             SalSalidas = IIf(IsDBNull(TPV(StringPool.DecodeString(62499))), 0, TPV(StringPool.DecodeString(62499)))
@@ -698,18 +698,18 @@ Partial Public Class Listados_Caja
 
         If FromDate = ToDate Then
             Cad = StringPool.DecodeString(62699) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(7637) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(19928) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+                  IIf(TerminalListado > -1, StringPool.DecodeString(19928) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(62826) & CodigoCaja & StringPool.DecodeString(1098)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(62826) & tiendaSel & StringPool.DecodeString(1098)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             If TPV.Read Then
                 SalEntradas = IIf(IsDBNull(TPV(StringPool.DecodeString(62499))), 0, TPV(StringPool.DecodeString(62499)))
             End If
 
             Cad = StringPool.DecodeString(62889) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(7637) &
-                  IIf(IdSerie > -1, StringPool.DecodeString(63023) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
+                  IIf(TerminalListado > -1, StringPool.DecodeString(63023) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
 
-            If CodigoCaja <> "" Then Cad = Cad & StringPool.DecodeString(63080) & CodigoCaja & StringPool.DecodeString(1098)
+            If tiendaSel <> "" Then Cad = Cad & StringPool.DecodeString(63080) & tiendaSel & StringPool.DecodeString(1098)
             TPV = Connection.ConsultaBD_DataTableReader(Cad)
             If TPV.Read Then
                 Decremento = IIf(IsDBNull(TPV(StringPool.DecodeString(62499))), 0, TPV(StringPool.DecodeString(62499)))
@@ -755,7 +755,7 @@ Partial Public Class Listados_Caja
             BaseDatos.GrabacionBD(StringPool.DecodeString(63944))
         End If
         If ProgramType = StringPool.DecodeString(63858) Then BaseDatos.GrabacionBD(StringPool.DecodeString(64033))
-        If CodigoCaja.Length > 0 Then BaseDatos.GrabacionBD(StringPool.DecodeString(64110) & CodigoCaja & StringPool.DecodeString(1098))
+        If tiendaSel.Length > 0 Then BaseDatos.GrabacionBD(StringPool.DecodeString(64110) & tiendaSel & StringPool.DecodeString(1098))
         BaseDatos.GrabacionBD(StringPool.DecodeString(64191))
         BaseDatos.GrabacionBD(StringPool.DecodeString(64302))
         BaseDatos.GrabacionBD(StringPool.DecodeString(64413))

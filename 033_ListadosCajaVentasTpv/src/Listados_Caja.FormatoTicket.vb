@@ -34,9 +34,9 @@ Partial Public Class Listados_Caja
         daAdaptadorAlbaranes.InsertCommand = cmAlbaranes.GetInsertCommand(True)
         daAdaptadorAlbaranes.Fill(dtCaja)
 
-        sSql = StringPool.DecodeString(65147) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
+        sSql = StringPool.DecodeString(65147) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then sSql = sSql & StringPool.DecodeString(65885) & CashClosureId & StringPool.DecodeString(65954) & Terminal & StringPool.DecodeString(1098)
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(7640) & CodigoCaja & StringPool.DecodeString(66023) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(7640) & tiendaSel & StringPool.DecodeString(66023) & tiendaSel & StringPool.DecodeString(1098)
         sSql &= StringPool.DecodeString(66096)
 
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
@@ -96,9 +96,9 @@ Partial Public Class Listados_Caja
         End While
 
         '-------------------------------------------------------------------------
-        sSql = StringPool.DecodeString(67003) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(67535) & IIf(IdSerie > -1, StringPool.DecodeString(18193) & IdSerie & StringPool.DecodeString(1098), "")
+        sSql = StringPool.DecodeString(67003) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(67535) & IIf(TerminalListado > -1, StringPool.DecodeString(18193) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then sSql = sSql & StringPool.DecodeString(67602) & CashClosureId & StringPool.DecodeString(67667) & Terminal & StringPool.DecodeString(1098)
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(67732) & CodigoCaja & StringPool.DecodeString(67801) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(67732) & tiendaSel & StringPool.DecodeString(67801) & tiendaSel & StringPool.DecodeString(1098)
         sSql &= StringPool.DecodeString(67870)
 
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
@@ -123,9 +123,9 @@ Partial Public Class Listados_Caja
         End While
 
         '-------------------------------------------------------------------------
-        sSql = StringPool.DecodeString(68090) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(16798) & IdSerie & StringPool.DecodeString(1098), "")
+        sSql = StringPool.DecodeString(68090) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(16798) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then sSql = sSql & StringPool.DecodeString(68564) & CashClosureId & StringPool.DecodeString(68625) & Terminal & StringPool.DecodeString(1098)
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(68686) & CodigoCaja & StringPool.DecodeString(68753) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(68686) & tiendaSel & StringPool.DecodeString(68753) & tiendaSel & StringPool.DecodeString(1098)
         sSql &= StringPool.DecodeString(68820)
 
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
@@ -152,8 +152,8 @@ Partial Public Class Listados_Caja
         End While
 
         '-------------------------------------------------------------------------
-        sSql = StringPool.DecodeString(68922) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        sSql = StringPool.DecodeString(68922) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
 
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
         If READ_Facturas.Read Then
@@ -169,8 +169,8 @@ Partial Public Class Listados_Caja
         End If
 
         '-------------------------------------------------------------------------
-        sSql = StringPool.DecodeString(69205) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        sSql = StringPool.DecodeString(69205) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
 
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
         If READ_Facturas.Read Then
@@ -189,8 +189,8 @@ Partial Public Class Listados_Caja
 
         '--------------------------------------------------------------------------------
         If FromDate = ToDate Then
-            sSql = StringPool.DecodeString(69486) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & IdSerie & StringPool.DecodeString(1098) & IIf(IdSerie > -1, StringPool.DecodeString(63023) & IdSerie & StringPool.DecodeString(1098), "")
-            If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(5648) & CodigoCaja & StringPool.DecodeString(1098)
+            sSql = StringPool.DecodeString(69486) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & TerminalListado & StringPool.DecodeString(1098) & IIf(TerminalListado > -1, StringPool.DecodeString(63023) & TerminalListado & StringPool.DecodeString(1098), "")
+            If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(5648) & tiendaSel & StringPool.DecodeString(1098)
             READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
             If READ_Facturas.Read Then
                 If Not IsDBNull(READ_Facturas.Item(StringPool.DecodeString(5958))) Then
@@ -198,8 +198,8 @@ Partial Public Class Listados_Caja
                 End If
             End If
 
-            sSql = StringPool.DecodeString(69620) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & IdSerie & StringPool.DecodeString(1098) & IIf(IdSerie > -1, StringPool.DecodeString(19928) & IdSerie & StringPool.DecodeString(1098), "")
-            If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(69762) & CodigoCaja & StringPool.DecodeString(1098)
+            sSql = StringPool.DecodeString(69620) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & TerminalListado & StringPool.DecodeString(1098) & IIf(TerminalListado > -1, StringPool.DecodeString(19928) & TerminalListado & StringPool.DecodeString(1098), "")
+            If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(69762) & tiendaSel & StringPool.DecodeString(1098)
             READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
             If READ_Facturas.Read Then
                 If Not IsDBNull(READ_Facturas.Item(StringPool.DecodeString(69821))) Then
@@ -207,8 +207,8 @@ Partial Public Class Listados_Caja
                 End If
             End If
 
-            sSql = StringPool.DecodeString(69854) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & IdSerie & StringPool.DecodeString(1098) & IIf(IdSerie > -1, StringPool.DecodeString(19468) & IdSerie & StringPool.DecodeString(1098), "")
-            If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(69967) & CodigoCaja & StringPool.DecodeString(1098)
+            sSql = StringPool.DecodeString(69854) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(69583) & TerminalListado & StringPool.DecodeString(1098) & IIf(TerminalListado > -1, StringPool.DecodeString(19468) & TerminalListado & StringPool.DecodeString(1098), "")
+            If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(69967) & tiendaSel & StringPool.DecodeString(1098)
             If CashClosureId > -1 Then sSql = sSql & StringPool.DecodeString(70020) & CashClosureId & StringPool.DecodeString(70069) & Terminal & StringPool.DecodeString(1098)
             READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
             If READ_Facturas.Read Then
@@ -218,17 +218,17 @@ Partial Public Class Listados_Caja
 
         '--------------------------------------------------------------------------------
         Resumen = StringPool.DecodeString(70118)
-        sSql = StringPool.DecodeString(70165) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(70268) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then sSql = sSql & StringPool.DecodeString(22991) & CodigoCaja & StringPool.DecodeString(40483)
+        sSql = StringPool.DecodeString(70165) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(70268) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then sSql = sSql & StringPool.DecodeString(22991) & tiendaSel & StringPool.DecodeString(40483)
         READ_Facturas = Connection.ConsultaBD_DataTableReader(sSql)
         While READ_Facturas.Read
             Resumen = Resumen & READ_Facturas.Item(StringPool.DecodeString(31867)) & StringPool.DecodeString(70331) & READ_Facturas.Item(StringPool.DecodeString(70338)) & ControlChars.Cr
         End While
 
-        Dim Resultado_Cabecera As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(37763) & HeaderText & StringPool.DecodeString(70361) & espacio & StringPool.DecodeString(70426) & FromDate.ToShortDateString() & StringPool.DecodeString(70489) & ToDate.ToShortDateString() & StringPool.DecodeString(70552) & Replace(Vales, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(70619) & Replace(Tarjeta, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(70684) & Replace(Importe_Facturas_Con_IVA, StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
+        Dim Resultado_Cabecera As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(37763) & Emp_Nombre & StringPool.DecodeString(70361) & espacio & StringPool.DecodeString(70426) & FromDate.ToShortDateString() & StringPool.DecodeString(70489) & ToDate.ToShortDateString() & StringPool.DecodeString(70552) & Replace(Vales, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(70619) & Replace(Tarjeta, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(70684) & Replace(Importe_Facturas_Con_IVA, StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
 
         If IsMigration Then
-            Dim Resultado_Caja As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(70749) & CodigoCaja & StringPool.DecodeString(1098))
+            Dim Resultado_Caja As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(70749) & tiendaSel & StringPool.DecodeString(1098))
         End If
 
         Dim Resultado_Resumen As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(70826) & Mid(Resumen, 1, 254) & StringPool.DecodeString(1098))
@@ -240,7 +240,7 @@ Partial Public Class Listados_Caja
                 Dim Descripcion_Cierre As String = CStr(READ_Facturas.Item(StringPool.DecodeString(1899)))
                 Dim Importe_Cierre As Double = CDbl(IIf(IsDBNull(READ_Facturas.Item(StringPool.DecodeString(71363))), 0, READ_Facturas.Item(StringPool.DecodeString(71363))))
                 Dim Observaciones_Cierre As String = CStr(IIf(IsDBNull(READ_Facturas.Item(StringPool.DecodeString(23030))), "", READ_Facturas.Item(StringPool.DecodeString(23030))))
-                Dim Resultado_Cierre As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(71394) & Replace(Importe_Cierre, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(71455) & Descripcion_Cierre & StringPool.DecodeString(71516) & IdSerie & StringPool.DecodeString(71589) & Observaciones_Cierre & StringPool.DecodeString(1098))
+                Dim Resultado_Cierre As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(71394) & Replace(Importe_Cierre, StringPool.DecodeString(21792), StringPool.DecodeString(4528)) & StringPool.DecodeString(71455) & Descripcion_Cierre & StringPool.DecodeString(71516) & TerminalListado & StringPool.DecodeString(71589) & Observaciones_Cierre & StringPool.DecodeString(1098))
             End If
         End If
 

@@ -8,7 +8,7 @@ Partial Public Class Listados_Caja
         Dim cajainicial As Double = 0
         Dim consulta As String = ""
         If FromDate = ToDate Then
-            consulta = My.Resources.Listado_Caja_Inicial.ToString + Format(FromDate, FormatoFecha) + My.Resources.CJcaja.ToString & IIf(CodigoCaja.Length > 0, My.Resources.Listado_Caja_Selecciontienda.ToString + CodigoCaja + My.Resources.Formatos_media_Sql.ToString, "")
+            consulta = My.Resources.Listado_Caja_Inicial.ToString + Format(FromDate, FormatoFecha) + My.Resources.CJcaja.ToString & IIf(tiendaSel.Length > 0, My.Resources.Listado_Caja_Selecciontienda.ToString + tiendaSel + My.Resources.Formatos_media_Sql.ToString, "")
             Dim lector = Connection.ConsultaBD_DataTableReader(consulta)
             If lector.Read = True Then
                 cajainicial = lector("Cantidad")
@@ -23,8 +23,8 @@ Partial Public Class Listados_Caja
         Dim consulta As String = ""
         If FromDate = ToDate Then
             consulta = My.Resources.Listado_Caja_Retiradas.ToString + Format(FromDate, FormatoFecha) + My.Resources.Formatos_comillast_Sql.ToString
-            If CodigoCaja <> "" Then
-                consulta += StringPool.DecodeString(69762) + CodigoCaja + My.Resources.Formatos_media_Sql.ToString
+            If tiendaSel <> "" Then
+                consulta += StringPool.DecodeString(69762) + tiendaSel + My.Resources.Formatos_media_Sql.ToString
             End If
             Dim lector = Connection.ConsultaBD_DataTableReader(consulta)
             If lector.Read = True Then
@@ -42,8 +42,8 @@ Partial Public Class Listados_Caja
         Dim lector As DataTableReader
         Dim consulta As String = ""
         consulta = My.Resources.Listado_Caja_Gastos.ToString + Format(FromDate, FormatoFecha) + My.Resources.Listado_Caja_gastos_And.ToString + Format(ToDate, FormatoFecha) + My.Resources.Formatos_comillast_Sql.ToString
-        If CodigoCaja <> "" Then
-            consulta += StringPool.DecodeString(72229) + CodigoCaja + My.Resources.Formatos_media_Sql.ToString
+        If tiendaSel <> "" Then
+            consulta += StringPool.DecodeString(72229) + tiendaSel + My.Resources.Formatos_media_Sql.ToString
         End If
         lector = Connection.ConsultaBD_DataTableReader(consulta)
         If lector.Read = True Then
@@ -63,26 +63,26 @@ Partial Public Class Listados_Caja
         Dim encontrado As Boolean = False
         Dim Pagado As Double = 0
 
-        listadoVentas = My.Resources.Listado_Caja_Ventas_Totales.ToString + Format(FromDate, FormatoFecha) + My.Resources.Listado_Caja_ventas_totales_And.ToString + Format(ToDate, FormatoFecha) + My.Resources.Formatos_comillast_Sql.ToString & IIf(IdSerie > -1, My.Resources.Listado_Caja_ventas_terminal.ToString + CStr(IdSerie) + My.Resources.Formatos_media_Sql.ToString, "")
+        listadoVentas = My.Resources.Listado_Caja_Ventas_Totales.ToString + Format(FromDate, FormatoFecha) + My.Resources.Listado_Caja_ventas_totales_And.ToString + Format(ToDate, FormatoFecha) + My.Resources.Formatos_comillast_Sql.ToString & IIf(TerminalListado > -1, My.Resources.Listado_Caja_ventas_terminal.ToString + CStr(TerminalListado) + My.Resources.Formatos_media_Sql.ToString, "")
         If CashClosureId > -1 Then
             listadoVentas = listadoVentas + My.Resources.Listado_Caja_ventas_dependienta.ToString + CStr(CashClosureId)
         End If
-        If CodigoCaja <> "" Then
-            listadoVentas = listadoVentas + My.Resources.Listado_Caja_Selecciontienda.ToString + CodigoCaja + My.Resources.Listado_Caja_ventas_dependienta_interior.ToString + CodigoCaja + My.Resources.Formatos_media_Sql.ToString
+        If tiendaSel <> "" Then
+            listadoVentas = listadoVentas + My.Resources.Listado_Caja_Selecciontienda.ToString + tiendaSel + My.Resources.Listado_Caja_ventas_dependienta_interior.ToString + tiendaSel + My.Resources.Formatos_media_Sql.ToString
         End If
         listadoVentas += My.Resources.Ventas_Listadovalores.ToString
         lector = Connection.ConsultaBD_DataTableReader(listadoVentas)
         While lector.Read
             If impuestoincluido Then
-                listado = listado + TextoDetalle(lector("codmoneda"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Ventas__Agrupar_Facturas__Num_ToString.ToString, My.Resources.Ventas__Agrupar_Facturas__ToString.ToString), lector("importepagado"), DecimalPlaces, False) + My.Resources.Formatos_barra.ToString
+                listado = listado + TextoDetalle(lector("codmoneda"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Ventas__Agrupar_Facturas__Num_ToString.ToString, My.Resources.Ventas__Agrupar_Facturas__ToString.ToString), lector("importepagado"), numCaracteresImp, False) + My.Resources.Formatos_barra.ToString
                 ExtraIncome = ExtraIncome + lector("importepagado")
             Else
-                listado = listado + TextoDetalle(lector("codmoneda"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Ventas__Agrupar_Facturas__Num_ToString.ToString, My.Resources.Ventas__Agrupar_Facturas__ToString.ToString), lector("SUMA IMPORTE"), DecimalPlaces, False) + My.Resources.Formatos_barra.ToString
+                listado = listado + TextoDetalle(lector("codmoneda"), IIf(FacturasPeruChile Or Doblenumeracion, My.Resources.Ventas__Agrupar_Facturas__Num_ToString.ToString, My.Resources.Ventas__Agrupar_Facturas__ToString.ToString), lector("SUMA IMPORTE"), numCaracteresImp, False) + My.Resources.Formatos_barra.ToString
                 ExtraIncome = ExtraIncome + lector("SUMA IMPORTE")
             End If
             Dim DevTarjetario As Double = 0
             If (DbQueries.TryGetAmount(Connection, CLng(lector(StringPool.DecodeString(7899))), DevTarjetario, False)) Then
-                listado = listado + TextoDetalle(lector("codmoneda"), My.Resources.Ventas__Devuelto_Listado.ToString, -DevTarjetario, DecimalPlaces, False) + My.Resources.Formatos_barra.ToString
+                listado = listado + TextoDetalle(lector("codmoneda"), My.Resources.Ventas__Devuelto_Listado.ToString, -DevTarjetario, numCaracteresImp, False) + My.Resources.Formatos_barra.ToString
                 ExtraIncome = ExtraIncome - DevTarjetario
             End If
 

@@ -9,13 +9,13 @@ Partial Public Class Listados_Caja
         Dim totalEfectivo As Double = 0
 
 
-        cadena = HeaderText & StringPool.DecodeString(73421) & espacio & StringPool.DecodeString(73421) & StringPool.DecodeString(73421)
-        cadena = cadena & TextoCentro(StringPool.DecodeString(71818), DecimalPlaces) & StringPool.DecodeString(73421)
-        cadena = cadena & TextoCentro(StringPool.DecodeString(78466) & FromDate.ToShortDateString & StringPool.DecodeString(78479) & ToDate.ToShortDateString, DecimalPlaces) & StringPool.DecodeString(73421)
+        cadena = Emp_Nombre & StringPool.DecodeString(73421) & espacio & StringPool.DecodeString(73421) & StringPool.DecodeString(73421)
+        cadena = cadena & TextoCentro(StringPool.DecodeString(71818), numCaracteresImp) & StringPool.DecodeString(73421)
+        cadena = cadena & TextoCentro(StringPool.DecodeString(78466) & FromDate.ToShortDateString & StringPool.DecodeString(78479) & ToDate.ToShortDateString, numCaracteresImp) & StringPool.DecodeString(73421)
         cadena = cadena & StringPool.DecodeString(73421)
 
         Dim cabecera As String = StringPool.DecodeString(78957)
-        While cabecera.Length < DecimalPlaces - StringPool.DecodeString(79000).Length
+        While cabecera.Length < numCaracteresImp - StringPool.DecodeString(79000).Length
             cabecera = cabecera & StringPool.DecodeString(4295)
         End While
         cabecera = cabecera & StringPool.DecodeString(79000)
@@ -34,26 +34,26 @@ Partial Public Class Listados_Caja
         Dim strSQL As String = ""
 
         'Recuperamos los Cobros de las Facturas Emitidas (Todo lo que entro en Caja mediante el proceso de pago de una FACTURA)
-        strSQL = StringPool.DecodeString(79021) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
+        strSQL = StringPool.DecodeString(79021) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then
-            strSQL = strSQL & StringPool.DecodeString(65885) & CashClosureId & StringPool.DecodeString(65954) & IdSerie & StringPool.DecodeString(1098)
+            strSQL = strSQL & StringPool.DecodeString(65885) & CashClosureId & StringPool.DecodeString(65954) & TerminalListado & StringPool.DecodeString(1098)
         End If
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(7640) & CodigoCaja & StringPool.DecodeString(66023) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(7640) & tiendaSel & StringPool.DecodeString(66023) & tiendaSel & StringPool.DecodeString(1098)
         End If
         strSQL = strSQL & StringPool.DecodeString(66096)
 
         Dim dt As DataTableReader = Connection.ConsultaBD_DataTableReader(strSQL)
 
         While dt.Read
-            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(66438), dt(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(66438), dt(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
 
             sumaContado += dt(StringPool.DecodeString(37752))
 
             '  ------- Dependiendo del modelo de pago ------- Para todas las facturas empezamos sumando el total de las facturas y luego vamos restando los gastos 
             Dim cantidadOperacion As Double = 0
             If DbQueries.TryGetAmount(Connection, dt(StringPool.DecodeString(7899)), cantidadOperacion, False) = True Then
-                cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -cantidadOperacion, DecimalPlaces, False) & StringPool.DecodeString(73421)
+                cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -cantidadOperacion, numCaracteresImp, False) & StringPool.DecodeString(73421)
                 sumaContado -= cantidadOperacion
             End If
 
@@ -95,18 +95,18 @@ Partial Public Class Listados_Caja
         End While
 
 
-        strSQL = StringPool.DecodeString(79786) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(67535) & IIf(IdSerie > -1, StringPool.DecodeString(18193) & IdSerie & StringPool.DecodeString(1098), "")
+        strSQL = StringPool.DecodeString(79786) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(67535) & IIf(TerminalListado > -1, StringPool.DecodeString(18193) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then
-            strSQL = strSQL & StringPool.DecodeString(67602) & CashClosureId & StringPool.DecodeString(67667) & IdSerie & StringPool.DecodeString(1098)
+            strSQL = strSQL & StringPool.DecodeString(67602) & CashClosureId & StringPool.DecodeString(67667) & TerminalListado & StringPool.DecodeString(1098)
         End If
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(67732) & CodigoCaja & StringPool.DecodeString(67801) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(67732) & tiendaSel & StringPool.DecodeString(67801) & tiendaSel & StringPool.DecodeString(1098)
         End If
         strSQL = strSQL & StringPool.DecodeString(67870)
 
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
         While dt.Read
-            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), -dt(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(68062), -dt(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
             sumaContado -= dt(StringPool.DecodeString(37752))
             If dt(StringPool.DecodeString(66959)) > 0 Then
                 Dim formaPago As String = DbQueries.GetStringValueOrEmpty(Connection, dt(StringPool.DecodeString(8083)))
@@ -127,18 +127,18 @@ Partial Public Class Listados_Caja
             End If
         End While
 
-        strSQL = StringPool.DecodeString(68090) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(16798) & IdSerie & StringPool.DecodeString(1098), "")
+        strSQL = StringPool.DecodeString(68090) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(16798) & TerminalListado & StringPool.DecodeString(1098), "")
         If CashClosureId > -1 Then
-            strSQL = strSQL & StringPool.DecodeString(68564) & CashClosureId & StringPool.DecodeString(68625) & IdSerie & StringPool.DecodeString(1098)
+            strSQL = strSQL & StringPool.DecodeString(68564) & CashClosureId & StringPool.DecodeString(68625) & TerminalListado & StringPool.DecodeString(1098)
         End If
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(68686) & CodigoCaja & StringPool.DecodeString(68753) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(68686) & tiendaSel & StringPool.DecodeString(68753) & tiendaSel & StringPool.DecodeString(1098)
         End If
         strSQL = strSQL & StringPool.DecodeString(68820)
 
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
         While dt.Read
-            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(68899), dt(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+            cadena = cadena & TextoDetalle(dt(StringPool.DecodeString(8320)), StringPool.DecodeString(68899), dt(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
             sumaContado += dt(StringPool.DecodeString(37752))
 
             If dt(StringPool.DecodeString(8083)) = 3 Then
@@ -165,34 +165,34 @@ Partial Public Class Listados_Caja
 
         Dim textospace As String = ""
 
-        strSQL = StringPool.DecodeString(68922) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        strSQL = StringPool.DecodeString(68922) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
         End If
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
         If dt.Read Then
             If Not IsDBNull(dt(StringPool.DecodeString(37752))) Then
-                cadena = cadena & TextoDetalle(0, StringPool.DecodeString(80344), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), DecimalPlaces, False) & StringPool.DecodeString(73421)
-                textospace = TextoDetalle(0, StringPool.DecodeString(80344), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                cadena = cadena & TextoDetalle(0, StringPool.DecodeString(80344), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), numCaracteresImp, False) & StringPool.DecodeString(73421)
+                textospace = TextoDetalle(0, StringPool.DecodeString(80344), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), numCaracteresImp, False) & StringPool.DecodeString(73421)
                 sumaContado += IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752)))
             End If
         End If
 
-        strSQL = StringPool.DecodeString(69205) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(7713) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(40327) & CodigoCaja & StringPool.DecodeString(40483)
+        strSQL = StringPool.DecodeString(69205) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(40327) & tiendaSel & StringPool.DecodeString(40483)
         End If
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
         If dt.Read Then
             If Not IsDBNull(dt(StringPool.DecodeString(37752))) Then
-                cadena = cadena & TextoDetalle(0, StringPool.DecodeString(78717), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                cadena = cadena & TextoDetalle(0, StringPool.DecodeString(78717), IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752))), numCaracteresImp, False) & StringPool.DecodeString(73421)
                 sumaContado += IIf(IsDBNull(dt(StringPool.DecodeString(37752))), 0, dt(StringPool.DecodeString(37752)))
             End If
         End If
 
         If FromDate = ToDate Then
             'tiene que ser el mismo dia las fechas tanto de inicio como de fin
-            strSQL = StringPool.DecodeString(5224) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(80365) & CodigoCaja & StringPool.DecodeString(1098)
+            strSQL = StringPool.DecodeString(5224) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(80365) & tiendaSel & StringPool.DecodeString(1098)
             dt = Connection.ConsultaBD_DataTableReader(strSQL)
             If dt.Read Then
                 sumaCancelados = dt(StringPool.DecodeString(5958))
@@ -202,8 +202,8 @@ Partial Public Class Listados_Caja
         If FromDate = ToDate Then
             'tiene que ser el mismo dia las fechas tanto de inicio como de fin
             strSQL = StringPool.DecodeString(71985) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(7637)
-            If CodigoCaja <> "" Then
-                strSQL = strSQL & StringPool.DecodeString(69762) & CodigoCaja & StringPool.DecodeString(1098)
+            If tiendaSel <> "" Then
+                strSQL = strSQL & StringPool.DecodeString(69762) & tiendaSel & StringPool.DecodeString(1098)
             End If
             dt = Connection.ConsultaBD_DataTableReader(strSQL)
             If dt.Read Then
@@ -213,8 +213,8 @@ Partial Public Class Listados_Caja
         '=============================================================================================================================================
 
         strSQL = StringPool.DecodeString(72104) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637)
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(72229) & CodigoCaja & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(72229) & tiendaSel & StringPool.DecodeString(1098)
         End If
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
         If dt.Read Then
@@ -222,9 +222,9 @@ Partial Public Class Listados_Caja
         End If
 
         Dim auxClientes As String = StringPool.DecodeString(78415)
-        strSQL = StringPool.DecodeString(70165) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(70268) & IdSerie & StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then
-            strSQL = strSQL & StringPool.DecodeString(22991) & CodigoCaja & StringPool.DecodeString(40483)
+        strSQL = StringPool.DecodeString(70165) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(70268) & TerminalListado & StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then
+            strSQL = strSQL & StringPool.DecodeString(22991) & tiendaSel & StringPool.DecodeString(40483)
         End If
         dt = Connection.ConsultaBD_DataTableReader(strSQL)
 
@@ -253,28 +253,28 @@ Partial Public Class Listados_Caja
         If Language <> StringPool.DecodeString(31787) Then
         End If
 
-        cadena = cadena & textoDerecha(StringPool.DecodeString(80459), DecimalPlaces) & StringPool.DecodeString(73421)
-        cadena = cadena & TextoDetalle(0, StringPool.DecodeString(80480), sumaContado, DecimalPlaces, False) & StringPool.DecodeString(73421)
+        cadena = cadena & textoDerecha(StringPool.DecodeString(80459), numCaracteresImp) & StringPool.DecodeString(73421)
+        cadena = cadena & TextoDetalle(0, StringPool.DecodeString(80480), sumaContado, numCaracteresImp, False) & StringPool.DecodeString(73421)
 
         Dim separador As String = ""
-        For i As Integer = 0 To DecimalPlaces
+        For i As Integer = 0 To numCaracteresImp
             separador = separador & StringPool.DecodeString(80499)
         Next
 
         cadena = cadena & separador & StringPool.DecodeString(73421)
         cadena = cadena & textospace
         For Each entrada As KeyValuePair(Of String, Double) In listaEfectivo
-            cadena = cadena & TextoDetalle(0, entrada.Key, entrada.Value, DecimalPlaces, False) & StringPool.DecodeString(73421)
+            cadena = cadena & TextoDetalle(0, entrada.Key, entrada.Value, numCaracteresImp, False) & StringPool.DecodeString(73421)
         Next
         'TOTAL A PAGAR
         total = sumaContado + sumaCancelados - sumaPagare - sumaDevuelto
-        cadena = cadena & textoDerecha(StringPool.DecodeString(80459), DecimalPlaces) & StringPool.DecodeString(73421)
-        cadena = cadena & TextoDetalle(0, StringPool.DecodeString(32499), total, DecimalPlaces, False) & StringPool.DecodeString(73421)
+        cadena = cadena & textoDerecha(StringPool.DecodeString(80459), numCaracteresImp) & StringPool.DecodeString(73421)
+        cadena = cadena & TextoDetalle(0, StringPool.DecodeString(32499), total, numCaracteresImp, False) & StringPool.DecodeString(73421)
 
 
 
         cadena = cadena & StringPool.DecodeString(73421)
-        cadena = cadena & CortarTextoLargo(DecimalPlaces, auxClientes) & StringPool.DecodeString(73421)
+        cadena = cadena & CortarTextoLargo(numCaracteresImp, auxClientes) & StringPool.DecodeString(73421)
 
         ReportOutput = cadena
 

@@ -28,20 +28,20 @@ Partial Public Class Listados_Caja
 
         '//////////////////////////////////////////CABECERA//////////////////////////////////////////////
 
-        ticket = HeaderText & StringPool.DecodeString(73421)
+        ticket = Emp_Nombre & StringPool.DecodeString(73421)
         ticket = ticket & espacio & StringPool.DecodeString(73421)
         ticket = ticket & StringPool.DecodeString(73421)
 
-        ticket = ticket & TextoCentro(StringPool.DecodeString(71818), DecimalPlaces) & StringPool.DecodeString(73421)
-        ticket = ticket & TextoCentro(StringPool.DecodeString(78466) & FromDate.ToShortDateString & StringPool.DecodeString(78479) & ToDate.ToShortDateString, DecimalPlaces) & StringPool.DecodeString(73421)
+        ticket = ticket & TextoCentro(StringPool.DecodeString(71818), numCaracteresImp) & StringPool.DecodeString(73421)
+        ticket = ticket & TextoCentro(StringPool.DecodeString(78466) & FromDate.ToShortDateString & StringPool.DecodeString(78479) & ToDate.ToShortDateString, numCaracteresImp) & StringPool.DecodeString(73421)
         ticket = ticket & StringPool.DecodeString(73421)
 
         ticket = ticket & StringPool.DecodeString(78496)
 
-        ' The bound is inclusive, so the separator gets DecimalPlaces + 1 pieces; with
-        ' DecimalPlaces 32 it has 33 pieces. The same separator is reused for every section
+        ' The bound is inclusive, so the separator gets numCaracteresImp + 1 pieces; with
+        ' numCaracteresImp 32 it has 33 pieces. The same separator is reused for every section
         ' break below.
-        For a As Integer = 0 To DecimalPlaces
+        For a As Integer = 0 To numCaracteresImp
             espacioseparador = espacioseparador & StringPool.DecodeString(78531)
         Next
 
@@ -55,7 +55,7 @@ Partial Public Class Listados_Caja
         End If
 
         ' Despite its name, this variable holds the opening cash line.
-        detalleventasboletas = TextoDetalle(0, StringPool.DecodeString(5843), impcajainicial, DecimalPlaces, True)
+        detalleventasboletas = TextoDetalle(0, StringPool.DecodeString(5843), impcajainicial, numCaracteresImp, True)
 
         ' The boleta detail is fetched and printed only when one of these two flags is set.
         ' Otherwise the opening cash line is followed directly by the sales detail.
@@ -71,22 +71,22 @@ Partial Public Class Listados_Caja
         ' Opening cash plus ExtraIncome. ExtraIncome is a field that this method never sets,
         ' so it holds whatever value it had when the sales and collection sections finished.
         totalcaja = (impcajainicial + ExtraIncome)
-        ticket = ticket & textoDerecha(StringPool.DecodeString(78534), DecimalPlaces) & StringPool.DecodeString(73421)
+        ticket = ticket & textoDerecha(StringPool.DecodeString(78534), numCaracteresImp) & StringPool.DecodeString(73421)
         '_____________________________________________________________________________________________________
-        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78555), CDbl(totalcaja), DecimalPlaces, False) & StringPool.DecodeString(73421)
+        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78555), CDbl(totalcaja), numCaracteresImp, False) & StringPool.DecodeString(73421)
         ticket = ticket & StringPool.DecodeString(78574)
         ticket = ticket & espacioseparador & StringPool.DecodeString(73421)
         '_____________________________________________________________________________________________________
-        tdeudas = TextoDetalle(0, StringPool.DecodeString(71710), -(imp), DecimalPlaces, False) ' Textos de las columnas
-        tcliente = TextoDetalle(0, StringPool.DecodeString(71723), -(impr), DecimalPlaces, False)
+        tdeudas = TextoDetalle(0, StringPool.DecodeString(71710), -(imp), numCaracteresImp, False) ' Textos de las columnas
+        tcliente = TextoDetalle(0, StringPool.DecodeString(71723), -(impr), numCaracteresImp, False)
         ticket = ticket & tdeudas & StringPool.DecodeString(73421) & tcliente
 
         devoluciones = ObtenerDevoluciones()
         ticket = ticket & StringPool.DecodeString(73421) & devoluciones
         '_____________________________________________________________________________________________________
         realcaja = imp + impr + Balance
-        ticket = ticket & textoDerecha(StringPool.DecodeString(78534), DecimalPlaces) & StringPool.DecodeString(73421)
-        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78609), realcaja, DecimalPlaces, False) & StringPool.DecodeString(73421)
+        ticket = ticket & textoDerecha(StringPool.DecodeString(78534), numCaracteresImp) & StringPool.DecodeString(73421)
+        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78609), realcaja, numCaracteresImp, False) & StringPool.DecodeString(73421)
         ticket = ticket & espacioseparador & StringPool.DecodeString(73421)
         '_____________________________________________________________________________________________________
         Dim total As Double = totalcaja - realcaja
@@ -94,7 +94,7 @@ Partial Public Class Listados_Caja
         '---------------------------------------------------------------------
         ' group by de cobrostarjeta 
 
-        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78626), total, DecimalPlaces, False)
+        ticket = ticket & TextoDetalle(0, StringPool.DecodeString(78626), total, numCaracteresImp, False)
         ticket = ticket & espacioseparador & StringPool.DecodeString(73421)
         '_____________________________________________________________________________________________________
         ticket = ticket & StringPool.DecodeString(78637)
@@ -102,18 +102,18 @@ Partial Public Class Listados_Caja
         ' PaymentTotals must be filled before this runs. Lines come out in the dictionary's
         ' enumeration order.
         For Each pair As KeyValuePair(Of String, Double) In PaymentTotals
-            ticket = ticket & TextoDetalle(0, pair.Key, pair.Value, DecimalPlaces, True) & StringPool.DecodeString(73421)
+            ticket = ticket & TextoDetalle(0, pair.Key, pair.Value, numCaracteresImp, True) & StringPool.DecodeString(73421)
         Next
         'itotales y subtotales
         importedeudas = Obtenerdeudaspendientes()
-        tcaja = TextoDetalle(0, StringPool.DecodeString(78682), CDbl(importedeudas), DecimalPlaces, True)
+        tcaja = TextoDetalle(0, StringPool.DecodeString(78682), CDbl(importedeudas), numCaracteresImp, True)
         ticket = ticket & tcaja & StringPool.DecodeString(73421)
         '----------------------------------------------------------------------------------------------------
         Dim dvaleDescuentos As String = ObtenerCobrosValesDescuento()
-        Dim dmonederoRegalos As String = TextoDetalle(0, StringPool.DecodeString(78717), ObtenerCobrosTRegalo(), DecimalPlaces, True)
+        Dim dmonederoRegalos As String = TextoDetalle(0, StringPool.DecodeString(78717), ObtenerCobrosTRegalo(), numCaracteresImp, True)
         ticket = ticket & dvaleDescuentos & dmonederoRegalos & StringPool.DecodeString(73421)
 
-        dvales = TextoDetalle(0, StringPool.DecodeString(78736), imppagovale, DecimalPlaces, True)
+        dvales = TextoDetalle(0, StringPool.DecodeString(78736), imppagovale, numCaracteresImp, True)
         ticket = ticket & dvales & StringPool.DecodeString(73421)
 
         '_____________________________________________________________________________________________________
@@ -127,7 +127,7 @@ Partial Public Class Listados_Caja
             ' implicitly to Double here.
             Dim importeconteoefectivo As Double = ObtenerConteoCierreCaja()
             ' dvales can be reused because its earlier value was already appended above.
-            dvales = TextoDetalle(0, StringPool.DecodeString(78810), importeconteoefectivo, DecimalPlaces, True)
+            dvales = TextoDetalle(0, StringPool.DecodeString(78810), importeconteoefectivo, numCaracteresImp, True)
             ticket = ticket & dvales & StringPool.DecodeString(73421)
         End If
         '_____________________________________________________________________________________________________

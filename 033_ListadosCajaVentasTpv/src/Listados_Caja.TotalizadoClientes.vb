@@ -34,8 +34,8 @@ Partial Public Class Listados_Caja
 
         If FromDate = ToDate Then
 
-            SQL = StringPool.DecodeString(5224) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1036) & IIf(CodigoCaja <> "", StringPool.DecodeString(5648) + CodigoCaja + StringPool.DecodeString(1098), "")
-            If IdSerie > -1 Then SQL = SQL + StringPool.DecodeString(5713) + CStr(IdSerie) + StringPool.DecodeString(1098)
+            SQL = StringPool.DecodeString(5224) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1036) & IIf(tiendaSel <> "", StringPool.DecodeString(5648) + tiendaSel + StringPool.DecodeString(1098), "")
+            If TerminalListado > -1 Then SQL = SQL + StringPool.DecodeString(5713) + CStr(TerminalListado) + StringPool.DecodeString(1098)
 
             DR = Connection.ConsultaBD_DataTableReader(SQL)
 
@@ -67,8 +67,8 @@ Partial Public Class Listados_Caja
         End If
 
         SQL = StringPool.DecodeString(5973) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(CodigoCaja <> "", StringPool.DecodeString(7640) + CodigoCaja + StringPool.DecodeString(1098), "") &
-            IIf(IdSerie > -1, StringPool.DecodeString(7713) + CStr(IdSerie) + StringPool.DecodeString(1098), "") &
+            IIf(tiendaSel <> "", StringPool.DecodeString(7640) + tiendaSel + StringPool.DecodeString(1098), "") &
+            IIf(TerminalListado > -1, StringPool.DecodeString(7713) + CStr(TerminalListado) + StringPool.DecodeString(1098), "") &
             StringPool.DecodeString(7778)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -138,8 +138,8 @@ Partial Public Class Listados_Caja
         DR.Close()
 
         SQL = StringPool.DecodeString(8405) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(CodigoCaja <> "", StringPool.DecodeString(7640) + CodigoCaja + StringPool.DecodeString(1098), "") &
-            IIf(IdSerie > -1, StringPool.DecodeString(7713) + CStr(IdSerie) + StringPool.DecodeString(1098), "") &
+            IIf(tiendaSel <> "", StringPool.DecodeString(7640) + tiendaSel + StringPool.DecodeString(1098), "") &
+            IIf(TerminalListado > -1, StringPool.DecodeString(7713) + CStr(TerminalListado) + StringPool.DecodeString(1098), "") &
             StringPool.DecodeString(7778)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -194,8 +194,8 @@ Partial Public Class Listados_Caja
         DR.Close()
 
         SQL = StringPool.DecodeString(9902) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(CodigoCaja <> "", StringPool.DecodeString(11626) + CodigoCaja + StringPool.DecodeString(1098), "") &
-            IIf(IdSerie > -1, StringPool.DecodeString(11703) + CStr(IdSerie) + StringPool.DecodeString(1098), "") &
+            IIf(tiendaSel <> "", StringPool.DecodeString(11626) + tiendaSel + StringPool.DecodeString(1098), "") &
+            IIf(TerminalListado > -1, StringPool.DecodeString(11703) + CStr(TerminalListado) + StringPool.DecodeString(1098), "") &
             StringPool.DecodeString(11772)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -269,8 +269,8 @@ Partial Public Class Listados_Caja
         DR.Close()
 
         SQL = StringPool.DecodeString(12001) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(CodigoCaja <> "", StringPool.DecodeString(11626) + CodigoCaja + StringPool.DecodeString(1098), "") &
-            IIf(IdSerie > -1, StringPool.DecodeString(11703) + CStr(IdSerie) + StringPool.DecodeString(1098), "") &
+            IIf(tiendaSel <> "", StringPool.DecodeString(11626) + tiendaSel + StringPool.DecodeString(1098), "") &
+            IIf(TerminalListado > -1, StringPool.DecodeString(11703) + CStr(TerminalListado) + StringPool.DecodeString(1098), "") &
             StringPool.DecodeString(11772)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -327,8 +327,8 @@ Partial Public Class Listados_Caja
         If FullListing Then
 
             SQL = StringPool.DecodeString(13347) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(14625) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(14746) &
-                IIf(IdSerie > -1, StringPool.DecodeString(14755) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-            If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(14844) + CodigoCaja + StringPool.DecodeString(14941) + CodigoCaja + StringPool.DecodeString(1098)
+                IIf(TerminalListado > -1, StringPool.DecodeString(14755) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+            If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(14844) + tiendaSel + StringPool.DecodeString(14941) + tiendaSel + StringPool.DecodeString(1098)
             SQL += StringPool.DecodeString(15000)
 
             DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -432,8 +432,8 @@ Partial Public Class Listados_Caja
         End If
 
         SQL = StringPool.DecodeString(15428) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(IdSerie > -1, StringPool.DecodeString(16798) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(16855) + CodigoCaja + StringPool.DecodeString(16924) + CodigoCaja + StringPool.DecodeString(16999) + CodigoCaja + StringPool.DecodeString(17066) + CodigoCaja + StringPool.DecodeString(17133) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(16798) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(16855) + tiendaSel + StringPool.DecodeString(16924) + tiendaSel + StringPool.DecodeString(16999) + tiendaSel + StringPool.DecodeString(17066) + tiendaSel + StringPool.DecodeString(17133) + tiendaSel + StringPool.DecodeString(1098)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
 
@@ -460,8 +460,8 @@ Partial Public Class Listados_Caja
         Loop
 
         SQL = StringPool.DecodeString(17410) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(18124) &
-            IIf(IdSerie > -1, StringPool.DecodeString(18193) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18254) + CodigoCaja + StringPool.DecodeString(18327) + CodigoCaja + StringPool.DecodeString(18390) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(18193) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18254) + tiendaSel + StringPool.DecodeString(18327) + tiendaSel + StringPool.DecodeString(18390) + tiendaSel + StringPool.DecodeString(1098)
         SQL += StringPool.DecodeString(15000)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -474,7 +474,7 @@ Partial Public Class Listados_Caja
         Do While DR.Read
 
             SQL = StringPool.DecodeString(18455) & DR.Item(StringPool.DecodeString(7899))
-            If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+            If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
             DR2 = Connection.ConsultaBD_DataTableReader(SQL)
 
             Do While DR2.Read
@@ -579,8 +579,8 @@ Partial Public Class Listados_Caja
         Loop
 
         SQL = StringPool.DecodeString(19112) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(IdSerie > -1, StringPool.DecodeString(19468) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(19468) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
 
@@ -609,8 +609,8 @@ Partial Public Class Listados_Caja
         If FromDate = ToDate Then
 
             SQL = StringPool.DecodeString(19545) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(19921) &
-                IIf(IdSerie > -1, StringPool.DecodeString(19928) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-            If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+                IIf(TerminalListado > -1, StringPool.DecodeString(19928) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+            If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
 
             DR = Connection.ConsultaBD_DataTableReader(SQL)
 
@@ -639,8 +639,8 @@ Partial Public Class Listados_Caja
         End If
 
         SQL = StringPool.DecodeString(20034) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(20520) &
-            IIf(IdSerie > -1, StringPool.DecodeString(20579) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(20579) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
         SQL += StringPool.DecodeString(15000)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -667,8 +667,8 @@ Partial Public Class Listados_Caja
         Loop
 
         SQL = StringPool.DecodeString(20835) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(20520) &
-            IIf(IdSerie > -1, StringPool.DecodeString(21333) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(21333) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
         SQL += StringPool.DecodeString(15000)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -695,8 +695,8 @@ Partial Public Class Listados_Caja
         Loop
 
         SQL = StringPool.DecodeString(20034) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(21475) &
-            IIf(IdSerie > -1, StringPool.DecodeString(20579) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If IsMigration And CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(18554) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(20579) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If IsMigration And tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(18554) + tiendaSel + StringPool.DecodeString(1098)
         SQL += StringPool.DecodeString(15000)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
@@ -735,10 +735,10 @@ Partial Public Class Listados_Caja
         registros = BaseDatos.GrabacionBD(StringPool.DecodeString(22118) + Replace(CStr(TotalImportePagare), StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
         registros = BaseDatos.GrabacionBD(StringPool.DecodeString(22183) + Replace(CStr(TotalImporteCheque), StringPool.DecodeString(21792), StringPool.DecodeString(4528)))
 
-        registros = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) + HeaderText + StringPool.DecodeString(2031) + espacio + StringPool.DecodeString(22248) + FromDate.ToShortDateString + StringPool.DecodeString(22313) + ToDate.ToShortDateString + StringPool.DecodeString(7637))
+        registros = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) + Emp_Nombre + StringPool.DecodeString(2031) + espacio + StringPool.DecodeString(22248) + FromDate.ToShortDateString + StringPool.DecodeString(22313) + ToDate.ToShortDateString + StringPool.DecodeString(7637))
 
         If IsMigration Then
-            registros = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) + CodigoCaja + StringPool.DecodeString(1098))
+            registros = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) + tiendaSel + StringPool.DecodeString(1098))
         End If
 
         BaseDatos.GrabacionBD(StringPool.DecodeString(22378))
@@ -750,8 +750,8 @@ Partial Public Class Listados_Caja
         registros_fill = Dap.Fill(TablaTemp)
 
         SQL = StringPool.DecodeString(22480) + Format(FromDate, FormatoFecha) + StringPool.DecodeString(1021) + Format(ToDate, FormatoFecha) + StringPool.DecodeString(7637) &
-            IIf(IdSerie > -1, StringPool.DecodeString(22928) + CStr(IdSerie) + StringPool.DecodeString(1098), "")
-        If CodigoCaja <> "" Then SQL = SQL + StringPool.DecodeString(22991) + CodigoCaja + StringPool.DecodeString(1098)
+            IIf(TerminalListado > -1, StringPool.DecodeString(22928) + CStr(TerminalListado) + StringPool.DecodeString(1098), "")
+        If tiendaSel <> "" Then SQL = SQL + StringPool.DecodeString(22991) + tiendaSel + StringPool.DecodeString(1098)
 
         DR = Connection.ConsultaBD_DataTableReader(SQL)
 

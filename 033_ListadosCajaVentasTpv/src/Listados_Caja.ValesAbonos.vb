@@ -45,7 +45,7 @@ Partial Public Class Listados_Caja
         End While
 
         Dim cGrabado_2 = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & _
-                        Me.HeaderText.Replace(StringPool.DecodeString(1098), StringPool.DecodeString(4295)) & _
+                        Me.Emp_Nombre.Replace(StringPool.DecodeString(1098), StringPool.DecodeString(4295)) & _
                         StringPool.DecodeString(2031) & Me.espacio & StringPool.DecodeString(33853) & _
                         Me.FromDate.ToShortDateString & StringPool.DecodeString(33918) & Me.ToDate.ToShortDateString & _
                         StringPool.DecodeString(1098))
@@ -119,7 +119,7 @@ Partial Public Class Listados_Caja
         End While
 
         Dim cGrabado_3 = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & _
-                                  Me.HeaderText.Replace(StringPool.DecodeString(1098), StringPool.DecodeString(4295)) & _
+                                  Me.Emp_Nombre.Replace(StringPool.DecodeString(1098), StringPool.DecodeString(4295)) & _
                                   StringPool.DecodeString(2031) & Me.espacio & StringPool.DecodeString(33853) & _
                                   Me.FromDate.ToShortDateString & StringPool.DecodeString(33918) & Me.ToDate.ToShortDateString & _
                                   StringPool.DecodeString(1098))
@@ -222,7 +222,7 @@ Partial Public Class Listados_Caja
             totalAbono = CType(IIf(IsDBNull(oleDbDataReader.Item(StringPool.DecodeString(37752))), 0, oleDbDataReader.Item(StringPool.DecodeString(37752))), Long)
         End If
 
-        Query = StringPool.DecodeString(37763) & Me.HeaderText & StringPool.DecodeString(37822) & Me.espacio & _
+        Query = StringPool.DecodeString(37763) & Me.Emp_Nombre & StringPool.DecodeString(37822) & Me.espacio & _
                 StringPool.DecodeString(37861) & Me.FromDate.ToShortDateString & StringPool.DecodeString(37900) & _
                 Me.ToDate.ToShortDateString & StringPool.DecodeString(37939) & totalEfectivo & _
                 StringPool.DecodeString(37984) & totalTarjeta & StringPool.DecodeString(38029) & totalTRegalo & _

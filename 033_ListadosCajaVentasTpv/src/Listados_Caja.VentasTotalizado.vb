@@ -21,11 +21,11 @@ Partial Public Class Listados_Caja
     Dim Descuentos = 0.0
 
     query = StringPool.DecodeString(72280) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) &
-      IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-    ' -1 disables the closure filter, as it does the series filter above.
+      IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+    ' -1 disables the closure filter, as it does the terminal filter above.
     If CashClosureId > -1 Then query = query & StringPool.DecodeString(65885) & CStr(CashClosureId)
-    ' Single quotes are doubled so the till code stays inside its SQL string literal.
-    If CodigoCaja <> "" Then query = query & StringPool.DecodeString(7640) & CodigoCaja.Replace("'", "''") & StringPool.DecodeString(66023) & CodigoCaja.Replace("'", "''") & StringPool.DecodeString(1098)
+    ' Single quotes are doubled so the shop code stays inside its SQL string literal.
+    If tiendaSel <> "" Then query = query & StringPool.DecodeString(7640) & tiendaSel.Replace("'", "''") & StringPool.DecodeString(66023) & tiendaSel.Replace("'", "''") & StringPool.DecodeString(1098)
     query &= StringPool.DecodeString(73014)
 
     lintemrecord = Connection.ConsultaBD_DataTableReader(query)
@@ -36,14 +36,14 @@ Partial Public Class Listados_Caja
                                      IIf(FacturasPeruChile Or Doblenumeracion,
                                        StringPool.DecodeString(73406),
                                        StringPool.DecodeString(66438)),
-                                     lintemrecord.Item(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                                     lintemrecord.Item(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome += lintemrecord.Item(StringPool.DecodeString(37752))
       Else
         Texto = Texto & TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)),
                                      IIf(FacturasPeruChile Or Doblenumeracion,
                                        StringPool.DecodeString(73406),
                                        StringPool.DecodeString(66438)),
-                                     lintemrecord.Item(StringPool.DecodeString(73426)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                                     lintemrecord.Item(StringPool.DecodeString(73426)), numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome += lintemrecord.Item(StringPool.DecodeString(73426))
       End If
 
@@ -51,7 +51,7 @@ Partial Public Class Listados_Caja
       ' The discount is printed as a negative line and taken off the running total. For example,
       ' 50 with a 5 discount leaves 45.
       If DbQueries.TryGetAmount(Connection, lintemrecord.Item(StringPool.DecodeString(7899)), DescuentoCobro, False) Then
-        Texto &= TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -DescuentoCobro, DecimalPlaces, False) & StringPool.DecodeString(73421)
+        Texto &= TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -DescuentoCobro, numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome -= DescuentoCobro
       End If
 
@@ -122,7 +122,7 @@ Partial Public Class Listados_Caja
     End While     'fin de facturas
 
     lintemrecord.Close()
-    Texto = TextoDetalle("", StringPool.DecodeString(74483), ExtraIncome, DecimalPlaces, False)
+    Texto = TextoDetalle("", StringPool.DecodeString(74483), ExtraIncome, numCaracteresImp, False)
 
 
     Return Texto
@@ -153,7 +153,7 @@ Partial Public Class Listados_Caja
         total1 += base
       End If
       ' The base column value is passed as the middle text argument.
-      cadena2 &= TextoDetalle(Cantidad, dtr(StringPool.DecodeString(75214)), total1, DecimalPlaces, False) & StringPool.DecodeString(73421)
+      cadena2 &= TextoDetalle(Cantidad, dtr(StringPool.DecodeString(75214)), total1, numCaracteresImp, False) & StringPool.DecodeString(73421)
     End While
     dtr.Close()
     Return cadena2
@@ -173,9 +173,9 @@ Partial Public Class Listados_Caja
     Dim Texto As String = ""
 
     Cadena = StringPool.DecodeString(75268) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(74445) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) &
-      IIf(IdSerie > -1, StringPool.DecodeString(76052) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-    If CashClosureId > -1 Then Cadena = Cadena & StringPool.DecodeString(76121) & CStr(CashClosureId) & StringPool.DecodeString(76194) & CStr(IdSerie) & StringPool.DecodeString(1098)
-    If CodigoCaja <> "" Then Cadena = Cadena & StringPool.DecodeString(11626) & CodigoCaja.Replace("'", "''") & StringPool.DecodeString(76267) & CodigoCaja.Replace("'", "''") & StringPool.DecodeString(1098)
+      IIf(TerminalListado > -1, StringPool.DecodeString(76052) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+    If CashClosureId > -1 Then Cadena = Cadena & StringPool.DecodeString(76121) & CStr(CashClosureId) & StringPool.DecodeString(76194) & CStr(TerminalListado) & StringPool.DecodeString(1098)
+    If tiendaSel <> "" Then Cadena = Cadena & StringPool.DecodeString(11626) & tiendaSel.Replace("'", "''") & StringPool.DecodeString(76267) & tiendaSel.Replace("'", "''") & StringPool.DecodeString(1098)
     Cadena &= StringPool.DecodeString(76344)
     lintemrecord = Connection.ConsultaBD_DataTableReader(Cadena)
 
@@ -185,20 +185,20 @@ Partial Public Class Listados_Caja
                                      IIf(FacturasPeruChile,
                                        StringPool.DecodeString(76758),
                                        StringPool.DecodeString(76773)),
-                                     lintemrecord.Item(StringPool.DecodeString(37752)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                                     lintemrecord.Item(StringPool.DecodeString(37752)), numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome += lintemrecord.Item(StringPool.DecodeString(37752))
       Else
         Texto = Texto & TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)),
                                      IIf(FacturasPeruChile,
                                        StringPool.DecodeString(76758),
                                        StringPool.DecodeString(76773)),
-                                     lintemrecord.Item(StringPool.DecodeString(73426)), DecimalPlaces, False) & StringPool.DecodeString(73421)
+                                     lintemrecord.Item(StringPool.DecodeString(73426)), numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome += lintemrecord.Item(StringPool.DecodeString(73426))
       End If
 
       Dim DescuentoCobro As Double = 0
       If DbQueries.TryGetAmount(Connection, lintemrecord.Item(StringPool.DecodeString(7899)), DescuentoCobro, False) Then
-        Texto &= TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -DescuentoCobro, DecimalPlaces, False) & StringPool.DecodeString(73421)
+        Texto &= TextoDetalle(lintemrecord.Item(StringPool.DecodeString(8320)), StringPool.DecodeString(66468), -DescuentoCobro, numCaracteresImp, False) & StringPool.DecodeString(73421)
         ExtraIncome -= DescuentoCobro
       End If
 

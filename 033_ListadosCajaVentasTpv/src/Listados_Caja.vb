@@ -3,9 +3,9 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports Resources
 Partial Public Class Listados_Caja
-    Dim HeaderText As String = ""
-    Dim City As String = ""
-    Dim StreetAddress As String = ""
+    Dim Emp_Nombre As String = ""
+    Dim Emp_Dir As String = ""
+    Dim Emp_Cif As String = ""
     Dim ConexionOleDb As OleDb.OleDbConnection
     Dim DbConnection As ConexionBD
     Private BaseDatos As ConexionBD
@@ -20,17 +20,17 @@ Partial Public Class Listados_Caja
     Private FromDate As DateTime
     Private ToDate As DateTime
     Private FullListing As Boolean
-    Private CodigoCaja As String
+    Private tiendaSel As String
     Private Summary As Boolean
     Private FormatType As String
     Dim Terminal As String
     Private CashClosureId As Long = -1
-    Private IdSerie As Integer = -1
-    Dim TaxName As String = ""
-    Dim TaxDescription As String = ""
-    Dim DecimalPlaces As Integer = 38
-    Dim TaxId As String = ""
-    Dim InvoicePrefix As String = ""
+    Private TerminalListado As Integer = -1
+    Dim impTicket As String = ""
+    Dim impListados As String = ""
+    Dim numCaracteresImp As Integer = 38
+    Dim secuenciacorte As String = ""
+    Dim puerto As String = ""
     Dim Precision As Integer = 2
     Dim ReportOutput As String = ""
     Dim ParentListing As Listados_Caja
@@ -53,7 +53,7 @@ Partial Public Class Listados_Caja
     Private Balance As Double = 0
 
     ''' <summary>
-    ''' Optional arguments default to -1 or empty, which leave the closure and series unset. Values
+    ''' Optional arguments default to -1 or empty, which leave the closure and terminal unset. Values
     ''' passed here can be overwritten by the configuration read below.
     ''' </summary>
     Public Sub New(_conexion As OleDb.OleDbConnection, _conexionInformes As System.Data.OleDb.OleDbConnection, _idiomaTrad As String, _tipo_programa As String, _migracion As Boolean, _desde As DateTime, _hasta As DateTime, Optional _List_Completo As Boolean = False, Optional _tiendaSel As String = "", Optional _Resumido As Boolean = False, Optional _formato_tipo As String = "", Optional _Terminal As String = "", Optional _numCierre As Long = -1, Optional _TerminalListado As Integer = -1)
@@ -68,26 +68,26 @@ Partial Public Class Listados_Caja
         FromDate = _desde
         ToDate = _hasta
         FullListing = _List_Completo
-        CodigoCaja = _tiendaSel
+        tiendaSel = _tiendaSel
         Summary = _Resumido
         FormatType = _formato_tipo
         Terminal = _Terminal
         CashClosureId = _numCierre
-        IdSerie = _TerminalListado
+        TerminalListado = _TerminalListado
         Language = _idiomaTrad
 
         Dim dtr As DataTableReader
         dtr = DbConnection.ConsultaBD_DataTableReader(StringPool.DecodeString(82227))
         If dtr.Read Then
-            HeaderText = IIf(IsDBNull(dtr(StringPool.DecodeString(4282))), "", dtr(StringPool.DecodeString(4282)))
-            City = IIf(IsDBNull(dtr(StringPool.DecodeString(4671))), "", dtr(StringPool.DecodeString(4671)))
-            StreetAddress = IIf(IsDBNull(dtr(StringPool.DecodeString(82354))), "", dtr(StringPool.DecodeString(82354)))
+            Emp_Nombre = IIf(IsDBNull(dtr(StringPool.DecodeString(4282))), "", dtr(StringPool.DecodeString(4282)))
+            Emp_Dir = IIf(IsDBNull(dtr(StringPool.DecodeString(4671))), "", dtr(StringPool.DecodeString(4671)))
+            Emp_Cif = IIf(IsDBNull(dtr(StringPool.DecodeString(82354))), "", dtr(StringPool.DecodeString(82354)))
             ' The Boolean is converted from the column value or, when that is null, from a fixed
             ' fallback string.
             impuestoincluido = IIf(IsDBNull(dtr(StringPool.DecodeString(82361))), StringPool.DecodeString(82368), dtr(StringPool.DecodeString(82361)))
         End If
         ' This is built even when no company row was found, and then holds only the separator.
-        espacio = StreetAddress & StringPool.DecodeString(4697) & City
+        espacio = Emp_Cif & StringPool.DecodeString(4697) & Emp_Dir
         Dim disco As String = ""
         Dim procesador As String = ""
 
@@ -105,19 +105,19 @@ Partial Public Class Listados_Caja
         Dim consulta As String = StringPool.DecodeString(82519) & disco & procesador & StringPool.DecodeString(1098)
         dtr = DbConnection.ConsultaBD_DataTableReader(consulta)
         If dtr.Read Then
-            TaxName = IIf(IsDBNull(dtr(StringPool.DecodeString(82993))), "", dtr(StringPool.DecodeString(82993))) '<administrativo>
-            ' If no row matches, DecimalPlaces keeps its initial 38.
-            DecimalPlaces = IIf(IsDBNull(dtr(StringPool.DecodeString(83012))), StringPool.DecodeString(83039), dtr(StringPool.DecodeString(83012))) '<administrativo>
-            TaxId = IIf(IsDBNull(dtr(StringPool.DecodeString(83044))), "", dtr(StringPool.DecodeString(83044))) '<administrativo>
-            InvoicePrefix = IIf(IsDBNull(dtr(StringPool.DecodeString(83075))), "", dtr(StringPool.DecodeString(83075))) '<administrativo>
+            impTicket = IIf(IsDBNull(dtr(StringPool.DecodeString(82993))), "", dtr(StringPool.DecodeString(82993))) '<administrativo>
+            ' If no row matches, numCaracteresImp keeps its initial 38.
+            numCaracteresImp = IIf(IsDBNull(dtr(StringPool.DecodeString(83012))), StringPool.DecodeString(83039), dtr(StringPool.DecodeString(83012))) '<administrativo>
+            secuenciacorte = IIf(IsDBNull(dtr(StringPool.DecodeString(83044))), "", dtr(StringPool.DecodeString(83044))) '<administrativo>
+            puerto = IIf(IsDBNull(dtr(StringPool.DecodeString(83075))), "", dtr(StringPool.DecodeString(83075))) '<administrativo>
         End If
 
         ' This reuses the machine-filtered query with one fragment swapped, so the same machine
-        ' filter applies. It reads the same column into TaxDescription.
+        ' filter applies. It reads the same column into impListados.
         consulta = consulta.Replace(StringPool.DecodeString(83088), StringPool.DecodeString(83109))
         dtr = DbConnection.ConsultaBD_DataTableReader(consulta)
         If dtr.Read Then
-            TaxDescription = dtr(StringPool.DecodeString(82993))
+            impListados = dtr(StringPool.DecodeString(82993))
         End If
         dtr.Close()
 

@@ -40,8 +40,8 @@ Partial Public Class Listados_Caja
 
 		If DateTime.Compare(FromDate, ToDate) = 0 Then
 			'Para el primer dia de trabajo,  comprobaremos si tiene operaciones con tarjeta de credito efectuados en ese mismo dia en empresas tpv, en cuyo caso tenemos que sumarlos
-			consulta = StringPool.DecodeString(5224) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1036) & IIf(CodigoCaja <> "", StringPool.DecodeString(5648) & CodigoCaja & StringPool.DecodeString(1098), "")
-			If IdSerie > -1 Then consulta = consulta & StringPool.DecodeString(5713) & CStr(IdSerie) & StringPool.DecodeString(1098)
+			consulta = StringPool.DecodeString(5224) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1036) & IIf(tiendaSel <> "", StringPool.DecodeString(5648) & tiendaSel & StringPool.DecodeString(1098), "")
+			If TerminalListado > -1 Then consulta = consulta & StringPool.DecodeString(5713) & CStr(TerminalListado) & StringPool.DecodeString(1098)
 
 			RDT = Connection.ConsultaBD_DataTableReader(consulta)
 
@@ -72,7 +72,7 @@ Partial Public Class Listados_Caja
 		End If
 
 		consulta = StringPool.DecodeString(27440) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & _
-		IIf(CodigoCaja <> "", StringPool.DecodeString(7640) & CodigoCaja & StringPool.DecodeString(1098), "") & IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(7778)
+		IIf(tiendaSel <> "", StringPool.DecodeString(7640) & tiendaSel & StringPool.DecodeString(1098), "") & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(7778)
 
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
 
@@ -173,7 +173,7 @@ Partial Public Class Listados_Caja
 		RDT.Close()
 
 
-		consulta = StringPool.DecodeString(8405) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(CodigoCaja <> "", StringPool.DecodeString(7640) & CodigoCaja & StringPool.DecodeString(1098), "") & IIf(IdSerie > -1, StringPool.DecodeString(7713) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(7778)
+		consulta = StringPool.DecodeString(8405) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(tiendaSel <> "", StringPool.DecodeString(7640) & tiendaSel & StringPool.DecodeString(1098), "") & IIf(TerminalListado > -1, StringPool.DecodeString(7713) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(7778)
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
 		Dim ImporterRectificativaBaseImpo As Double
 		Do While RDT.Read
@@ -227,7 +227,7 @@ Partial Public Class Listados_Caja
 		RDT.Close()
 
 		consulta = StringPool.DecodeString(29205) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & _
-		IIf(CodigoCaja <> "", StringPool.DecodeString(11626) & CodigoCaja & StringPool.DecodeString(1098), "") & IIf(IdSerie > -1, StringPool.DecodeString(11703) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(11772)
+		IIf(tiendaSel <> "", StringPool.DecodeString(11626) & tiendaSel & StringPool.DecodeString(1098), "") & IIf(TerminalListado > -1, StringPool.DecodeString(11703) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(11772)
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
 
 		Do While RDT.Read
@@ -327,7 +327,7 @@ Partial Public Class Listados_Caja
 
 
 		consulta = StringPool.DecodeString(12001) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & _
-		IIf(CodigoCaja <> "", StringPool.DecodeString(11626) & CodigoCaja & StringPool.DecodeString(1098), "") & IIf(IdSerie > -1, StringPool.DecodeString(11703) & CStr(IdSerie) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(11772)
+		IIf(tiendaSel <> "", StringPool.DecodeString(11626) & tiendaSel & StringPool.DecodeString(1098), "") & IIf(TerminalListado > -1, StringPool.DecodeString(11703) & CStr(TerminalListado) & StringPool.DecodeString(1098), "") & StringPool.DecodeString(11772)
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
 		Dim ImporterRectificativaIvaIncluido As Double
 		Do While RDT.Read
@@ -378,9 +378,9 @@ Partial Public Class Listados_Caja
 		If FullListing Then
 			consulta = StringPool.DecodeString(13347) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & _
 			StringPool.DecodeString(14625) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(14746) & _
-			IIf(IdSerie > -1, StringPool.DecodeString(14755) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-			If IsMigration And CodigoCaja <> "" Then
-				consulta = consulta & StringPool.DecodeString(14844) & CodigoCaja & StringPool.DecodeString(14941) & CodigoCaja & StringPool.DecodeString(1098)
+			IIf(TerminalListado > -1, StringPool.DecodeString(14755) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+			If IsMigration And tiendaSel <> "" Then
+				consulta = consulta & StringPool.DecodeString(14844) & tiendaSel & StringPool.DecodeString(14941) & tiendaSel & StringPool.DecodeString(1098)
 			End If
 			consulta = consulta & StringPool.DecodeString(15000)
 			RDT = Connection.ConsultaBD_DataTableReader(consulta)
@@ -482,10 +482,10 @@ Partial Public Class Listados_Caja
 		End If
 
 		consulta = StringPool.DecodeString(15428) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & _
-		IIf(IdSerie > -1, StringPool.DecodeString(16798) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-		If IsMigration And CodigoCaja <> "" Then
-			consulta = consulta & StringPool.DecodeString(16855) & CodigoCaja & StringPool.DecodeString(16924) & CodigoCaja & StringPool.DecodeString(16999) & _
-			CodigoCaja & StringPool.DecodeString(17066) & CodigoCaja & StringPool.DecodeString(17133) & CodigoCaja & _
+		IIf(TerminalListado > -1, StringPool.DecodeString(16798) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+		If IsMigration And tiendaSel <> "" Then
+			consulta = consulta & StringPool.DecodeString(16855) & tiendaSel & StringPool.DecodeString(16924) & tiendaSel & StringPool.DecodeString(16999) & _
+			tiendaSel & StringPool.DecodeString(17066) & tiendaSel & StringPool.DecodeString(17133) & tiendaSel & _
 			StringPool.DecodeString(1098)
 		End If
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
@@ -516,8 +516,8 @@ Partial Public Class Listados_Caja
 		End While
 
 		If DateTime.Compare(FromDate, ToDate) = 0 Then
-			consulta = StringPool.DecodeString(19545) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(19921) & IIf(IdSerie > -1, StringPool.DecodeString(19928) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-			If IsMigration And CodigoCaja <> "" Then consulta = consulta & StringPool.DecodeString(18554) & CodigoCaja & StringPool.DecodeString(1098)
+			consulta = StringPool.DecodeString(19545) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(19921) & IIf(TerminalListado > -1, StringPool.DecodeString(19928) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+			If IsMigration And tiendaSel <> "" Then consulta = consulta & StringPool.DecodeString(18554) & tiendaSel & StringPool.DecodeString(1098)
 			RDT = Connection.ConsultaBD_DataTableReader(consulta)
 			While RDT.Read
 				filaTabla = TablaResultados.NewRow
@@ -540,8 +540,8 @@ Partial Public Class Listados_Caja
 			End While
 		End If
 
-		consulta = StringPool.DecodeString(20034) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(20520) & IIf(IdSerie > -1, StringPool.DecodeString(20579) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-		If IsMigration And CodigoCaja <> "" Then consulta = consulta & StringPool.DecodeString(18554) & CodigoCaja & StringPool.DecodeString(1098)
+		consulta = StringPool.DecodeString(20034) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(20520) & IIf(TerminalListado > -1, StringPool.DecodeString(20579) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+		If IsMigration And tiendaSel <> "" Then consulta = consulta & StringPool.DecodeString(18554) & tiendaSel & StringPool.DecodeString(1098)
 		consulta = consulta & StringPool.DecodeString(15000)
 
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
@@ -570,8 +570,8 @@ Partial Public Class Listados_Caja
 		End While
 
 
-		consulta = StringPool.DecodeString(20034) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(21475) & IIf(IdSerie > -1, StringPool.DecodeString(20579) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-		If IsMigration And CodigoCaja <> "" Then consulta = consulta & StringPool.DecodeString(18554) & CodigoCaja & StringPool.DecodeString(1098)
+		consulta = StringPool.DecodeString(20034) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(21475) & IIf(TerminalListado > -1, StringPool.DecodeString(20579) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+		If IsMigration And tiendaSel <> "" Then consulta = consulta & StringPool.DecodeString(18554) & tiendaSel & StringPool.DecodeString(1098)
 		consulta = consulta & StringPool.DecodeString(15000)
 
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
@@ -613,10 +613,10 @@ Partial Public Class Listados_Caja
 		Dim result5 As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(22118) & Replace(ventas_serv, StringPool.DecodeString(21792), StringPool.DecodeString(4528), 1, -1, CompareMethod.Binary))
 		BaseDatos.GrabacionBD(StringPool.DecodeString(22183) & Replace(Total_Tarjetas_mos_serv_env, StringPool.DecodeString(21792), StringPool.DecodeString(4528), 1, -1, CompareMethod.Binary))
 
-		Dim resultCabecera As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & HeaderText & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(22248) & FromDate.ToShortDateString & StringPool.DecodeString(22313) & ToDate.ToShortDateString & StringPool.DecodeString(7637))
+		Dim resultCabecera As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(1970) & Emp_Nombre & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(22248) & FromDate.ToShortDateString & StringPool.DecodeString(22313) & ToDate.ToShortDateString & StringPool.DecodeString(7637))
 
 		If IsMigration = True Then
-			Dim resultado As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) & CodigoCaja & StringPool.DecodeString(1098))
+			Dim resultado As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(2282) & tiendaSel & StringPool.DecodeString(1098))
 		End If
 
 		Dim Coincidencia As Integer = BaseDatos.GrabacionBD(StringPool.DecodeString(22378))
@@ -628,8 +628,8 @@ Partial Public Class Listados_Caja
 		dataDiarioComp.InsertCommand = objComp1.GetInsertCommand(True)
 		dataDiarioComp.Fill(TablaResultados)
 
-		consulta = StringPool.DecodeString(22480) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(IdSerie > -1, StringPool.DecodeString(22928) & CStr(IdSerie) & StringPool.DecodeString(1098), "")
-		If CodigoCaja <> "" Then consulta = consulta & StringPool.DecodeString(22991) & CodigoCaja & StringPool.DecodeString(1098)
+		consulta = StringPool.DecodeString(22480) & Format(FromDate, FormatoFecha) & StringPool.DecodeString(1021) & Format(ToDate, FormatoFecha) & StringPool.DecodeString(7637) & IIf(TerminalListado > -1, StringPool.DecodeString(22928) & CStr(TerminalListado) & StringPool.DecodeString(1098), "")
+		If tiendaSel <> "" Then consulta = consulta & StringPool.DecodeString(22991) & tiendaSel & StringPool.DecodeString(1098)
 		RDT = Connection.ConsultaBD_DataTableReader(consulta)
 		While RDT.Read
 			filaTabla = TablaResultados.NewRow
