@@ -4,15 +4,15 @@ Imports System.Data.SqlClient
 Imports System.Drawing.Drawing2D
 Imports Resources
 Public Class Listados_Agenda_Bonos
-    Dim reportName As String = ""
-    Private dtCamposFijos As String = ""
-    Private dtTitularesRGPD As String = ""
+    Dim Emp_Nombre As String = ""
+    Private Emp_Dir As String = ""
+    Private Emp_Cif As String = ""
     Public espacio As String = ""
     Dim connection As OleDbConnection
     Dim obj As ConexionBD
     Dim DatabaseWriter As ConexionBD
     Dim tipo_programa As String
-    Dim printDetail As Boolean
+    Dim migracion As Boolean
     Dim cn As OleDbConnection
     Dim ubicacion As Point
     Dim tamano As Size
@@ -21,7 +21,7 @@ Public Class Listados_Agenda_Bonos
     Private idiomaTrad As String
     Dim instancia As Listados_Agenda_Bonos
     Private thx As System.Threading.Thread
-    Dim filter As String
+    Dim tiendaSel As String
     Private fechaDesde As Date
     Private fechaHasta As Date
     Private modo As String
@@ -39,11 +39,11 @@ Public Class Listados_Agenda_Bonos
         DatabaseWriter = New ConexionBD(_conexionInformes)
         connection = _conexionInformes
         tipo_programa = _tipo_programa
-        printDetail = _migracion
+        migracion = _migracion
         cn = _conexion
         fechaDesde = _desde
         fechaHasta = _hasta
-        filter = _tiendaSel
+        tiendaSel = _tiendaSel
         modo = _modo
         activos = _Activos
         idiomaTrad = _idiomaTrad
@@ -51,12 +51,12 @@ Public Class Listados_Agenda_Bonos
 
         Dim dtrDatos As DataTableReader = obj.ConsultaBD_DataTableReader(StringPool.DecodeString(4552))
         If dtrDatos.Read Then
-            reportName = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4282))), "", dtrDatos(StringPool.DecodeString(4282)))
-            dtCamposFijos = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4671))), "", dtrDatos(StringPool.DecodeString(4671)))
-            dtTitularesRGPD = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4690))), "", dtrDatos(StringPool.DecodeString(4690)))
+            Emp_Nombre = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4282))), "", dtrDatos(StringPool.DecodeString(4282)))
+            Emp_Dir = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4671))), "", dtrDatos(StringPool.DecodeString(4671)))
+            Emp_Cif = IIf(IsDBNull(dtrDatos(StringPool.DecodeString(4690))), "", dtrDatos(StringPool.DecodeString(4690)))
 
         End If
-        espacio = dtTitularesRGPD & StringPool.DecodeString(4697) & dtCamposFijos
+        espacio = Emp_Cif & StringPool.DecodeString(4697) & Emp_Dir
 
         If LCase(obj._conexion.ConnectionString).Contains(StringPool.DecodeString(4706)) Or LCase(obj._conexion.ConnectionString).Contains(StringPool.DecodeString(4715)) Then
             'LISTADO PARA CLIENTE !!!!!!!!!!!!!
@@ -85,8 +85,8 @@ Public Class Listados_Agenda_Bonos
         da.InsertCommand = CMB.GetInsertCommand(True)
         Dim max As Integer = da.Fill(dt)
         Dim cad As String = StringPool.DecodeString(211) & Format(fechaDesde, dateFormat) & StringPool.DecodeString(1021) & Format(fechaHasta, dateFormat) & StringPool.DecodeString(1036)
-        If filter.Length > 0 Then
-            cad = cad + StringPool.DecodeString(1041) & filter & StringPool.DecodeString(1098)
+        If tiendaSel.Length > 0 Then
+            cad = cad + StringPool.DecodeString(1041) & tiendaSel & StringPool.DecodeString(1098)
         End If
         If modo = 1 Then
             tabla = StringPool.DecodeString(1101)
@@ -98,8 +98,8 @@ Public Class Listados_Agenda_Bonos
             tabla = StringPool.DecodeString(1275)
             cad = StringPool.DecodeString(211) & Format(fechaDesde, dateFormat) & StringPool.DecodeString(1021) & Format(fechaHasta, dateFormat) &
                 StringPool.DecodeString(1326) & Format(fechaDesde, dateFormat) & StringPool.DecodeString(1021) & Format(fechaHasta, dateFormat) & StringPool.DecodeString(1516)
-            If filter.Length > 0 Then
-                cad = cad + StringPool.DecodeString(1041) & filter & StringPool.DecodeString(1098)
+            If tiendaSel.Length > 0 Then
+                cad = cad + StringPool.DecodeString(1041) & tiendaSel & StringPool.DecodeString(1098)
             End If
             cad += StringPool.DecodeString(1573)
         End If
@@ -133,9 +133,9 @@ Public Class Listados_Agenda_Bonos
         End While
 
         Dim filasInsertadas As Integer = da.Update(dt)
-        DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & reportName & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(fechaDesde, StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(fechaHasta, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
-        If printDetail Then
-            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
+        DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & Emp_Nombre & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(fechaDesde, StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(fechaHasta, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
+        If migracion Then
+            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & tiendaSel & StringPool.DecodeString(1098))
         End If
     End Sub
 
@@ -149,8 +149,8 @@ Public Class Listados_Agenda_Bonos
         da.Fill(dt)
 
         Dim cad As String = StringPool.DecodeString(2361) & Format(Date.Now.AddDays(-365), dateFormat) & StringPool.DecodeString(3169) & Format(Date.Now, dateFormat) & StringPool.DecodeString(3212)
-        If filter <> "" Then
-            cad = cad + StringPool.DecodeString(3217) & filter & StringPool.DecodeString(1098)
+        If tiendaSel <> "" Then
+            cad = cad + StringPool.DecodeString(3217) & tiendaSel & StringPool.DecodeString(1098)
         End If
         If activos Then
             tabla = StringPool.DecodeString(3290)
@@ -164,7 +164,7 @@ Public Class Listados_Agenda_Bonos
         While dr_Cli.Read
             Dim encontrado As Boolean = False
             Dim contador As Integer = 1
-            cad = StringPool.DecodeString(3516) & dr_Cli(StringPool.DecodeString(4010)) & StringPool.DecodeString(4025) & filter & StringPool.DecodeString(1098) & StringPool.DecodeString(4094) & StringPool.DecodeString(4145) & StringPool.DecodeString(4202)
+            cad = StringPool.DecodeString(3516) & dr_Cli(StringPool.DecodeString(4010)) & StringPool.DecodeString(4025) & tiendaSel & StringPool.DecodeString(1098) & StringPool.DecodeString(4094) & StringPool.DecodeString(4145) & StringPool.DecodeString(4202)
             Dim dr_Lin As DataTableReader = Database.ConsultaBD_DataTableReader(cad)
             While dr_Lin.Read
                 encontrado = True
@@ -205,9 +205,9 @@ Public Class Listados_Agenda_Bonos
             End If
         End While
         Dim filasInsertadas As Integer = da.Update(dt)
-        Dim filasRango As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & reportName & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(Date.Now.AddDays(-365), StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(Date.Now, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
-        If printDetail Then
-            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & filter & StringPool.DecodeString(1098))
+        Dim filasRango As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(1970) & Emp_Nombre & StringPool.DecodeString(2031) & espacio & StringPool.DecodeString(2098) & tabla & StringPool.DecodeString(2165) & Format(Date.Now.AddDays(-365), StringPool.DecodeString(2244)) & StringPool.DecodeString(2265) & Format(Date.Now, StringPool.DecodeString(2244)) & StringPool.DecodeString(1098))
+        If migracion Then
+            Dim filasFiltro As Integer = DatabaseWriter.GrabacionBD(StringPool.DecodeString(2282) & tiendaSel & StringPool.DecodeString(1098))
         End If
     End Sub
 End Class
