@@ -9,7 +9,7 @@ Imports Utilidades
 ''' range into the report table, then writes a header row.
 ''' </summary>
 Public Class Listados_Stock
-    Dim reportName As String = ""
+    Dim Emp_Nombre As String = ""
     Dim razon As String = ""
     Dim nombreFiscal As String = ""
     Public espacio As String = ""
@@ -17,7 +17,7 @@ Public Class Listados_Stock
     Dim DatabaseWriter As ConexionBD
     Dim connection As OleDbConnection
     Dim tipo_programa As String
-    Dim printDetail As Boolean
+    Dim migracion As Boolean
     Dim conexion As OleDbConnection
 
     Dim punto As Point
@@ -42,18 +42,18 @@ Public Class Listados_Stock
         DatabaseWriter = New ConexionBD(_conexionInformes)
         connection = _conexionInformes
         tipo_programa = _tipo_programa
-        printDetail = _migracion
+        migracion = _migracion
         conexion = _conexion
         idiomaTrad = _idiomaTrad
         fDesde = _Desde
         fHasta = _Hasta
         tipoMov = _tipoMov
 
-        ' If this query returns no row, reportName, razon and nombreFiscal stay empty, and espacio
+        ' If this query returns no row, Emp_Nombre, razon and nombreFiscal stay empty, and espacio
         ' still gets the separator.
         Dim reader As System.Data.DataTableReader = bd.ConsultaBD_DataTableReader(Resources.StringPool.DecodeString(116835))
         If reader.Read Then
-            reportName = IIf(IsDBNull(reader.Item(Resources.StringPool.DecodeString(4282))), "", reader.Item(Resources.StringPool.DecodeString(4282)))
+            Emp_Nombre = IIf(IsDBNull(reader.Item(Resources.StringPool.DecodeString(4282))), "", reader.Item(Resources.StringPool.DecodeString(4282)))
             razon = IIf(IsDBNull(reader.Item(Resources.StringPool.DecodeString(4671))), "", reader.Item(Resources.StringPool.DecodeString(4671)))
             nombreFiscal = IIf(IsDBNull(reader.Item(Resources.StringPool.DecodeString(116954))), "", reader.Item(Resources.StringPool.DecodeString(116954)))
         End If
@@ -193,9 +193,8 @@ Public Class Listados_Stock
         Dim numUpdates = a2.Update(dt)
         ' The header uses its own date format, independent of dateFormat, so the displayed range
         ' does not change with the connection.
-        Dim intInsertado = DatabaseWriter.GrabacionBD(Resources.StringPool.DecodeString(1970) & reportName & Resources.StringPool.DecodeString(2031) & espacio & Resources.StringPool.DecodeString(2165) & Format(fDesde, Resources.StringPool.DecodeString(2244)) & Resources.StringPool.DecodeString(2265) & Format(fHasta, Resources.StringPool.DecodeString(2244)) & Resources.StringPool.DecodeString(1098))
-        ' printDetail holds the constructor's _migracion argument.
-        If printDetail Then
+        Dim intInsertado = DatabaseWriter.GrabacionBD(Resources.StringPool.DecodeString(1970) & Emp_Nombre & Resources.StringPool.DecodeString(2031) & espacio & Resources.StringPool.DecodeString(2165) & Format(fDesde, Resources.StringPool.DecodeString(2244)) & Resources.StringPool.DecodeString(2265) & Format(fHasta, Resources.StringPool.DecodeString(2244)) & Resources.StringPool.DecodeString(1098))
+        If migracion Then
             Dim intI = DatabaseWriter.GrabacionBD(Resources.StringPool.DecodeString(2282) & filter & Resources.StringPool.DecodeString(1098))
         End If
 
