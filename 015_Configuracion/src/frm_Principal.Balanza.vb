@@ -64,7 +64,7 @@ Partial Public Class frm_Principal
     ''' With the scale on, the panel cannot be closed until a label format is chosen. The dialog
     ''' result is not read, so both OK and Cancel leave the panel open.
     ''' </summary>
-    Private Sub ToggleScaleButtons(sender As Object, e As EventArgs) Handles bt_salir_balanza.Click
+    Private Sub bt_salir_balanza_Click(sender As Object, e As EventArgs) Handles bt_salir_balanza.Click
         If chkBalanza.Checked = True Then
             If check_code128.Checked = False And check_ean13.Checked = False And chk_ean13_nuevo.Checked = False Then
                 Dim msgresult1 As MsgBoxResult
@@ -135,7 +135,7 @@ Partial Public Class frm_Principal
     ''' <summary>
     ''' This hides the same two controls as the bt_cerrar handler.
     ''' </summary>
-    Private Sub ShowCloseControls(sender As Object, e As EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         Label27.Visible = False
         bt_cerrar.Visible = False
     End Sub
@@ -177,7 +177,7 @@ Partial Public Class frm_Principal
     ''' This runs on every check change, including changes made in code. Both statements run each
     ''' time. The checkbox state is stored as the text 'true' or 'false' in primera_vez.
     ''' </summary>
-    Private Sub SaveRecordingSettings(sender As Object, e As EventArgs) Handles ChkPedirEmpleado.CheckedChanged
+    Private Sub ChkPedirEmpleado_CheckedChanged(sender As Object, e As EventArgs) Handles ChkPedirEmpleado.CheckedChanged
         Dim result As Integer
         Dim result1 As Integer
         result = _database.GrabacionBD("permitir_facturar_perfil=1 where nombre_establecimiento=''")

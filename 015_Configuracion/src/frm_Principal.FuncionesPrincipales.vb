@@ -135,12 +135,12 @@ Partial Public Class frm_Principal
 #Region "Botones menu de pantalla"
 
 
-    Private Sub ShowGeneralPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Otros.Click
+    Private Sub cmd_Otros_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Otros.Click
         fr_Otros.Visible = True
         fr_Generales.Visible = False
     End Sub
 
-    Private Sub ShowOtherPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Generales.Click
+    Private Sub cmd_Generales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Generales.Click
         fr_Otros.Visible = False
         fr_Generales.Visible = True
     End Sub
@@ -148,39 +148,39 @@ Partial Public Class frm_Principal
 
 #Region "Textos de ayudas pequeñas"
 
-    Private Sub ShowHelpForLogo(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdImpresoras.MouseMove
+    Private Sub cmdImpresoras_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdImpresoras.MouseMove
         txtHelp.Text = "Añadir impresora"
     End Sub
 
-    Private Sub ShowHelpForBackup(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdIncidencias.MouseMove
+    Private Sub cmdIncidencias_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdIncidencias.MouseMove
         txtHelp.Text = "Asignar incidencias"
     End Sub
 
-    Private Sub ShowHelpForGeneral(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdPermisos.MouseMove
+    Private Sub cmdPermisos_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdPermisos.MouseMove
         txtHelp.Text = "Asignar niveles de usuario"
     End Sub
 
-    Private Sub ShowHelpForOthers(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdPWDireccion.MouseMove
+    Private Sub cmdPWDireccion_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdPWDireccion.MouseMove
         txtHelp.Text = "Configurar base de datos"
     End Sub
 
-    Private Sub ShowHelpForSettings(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdTicket.MouseMove
+    Private Sub cmdTicket_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdTicket.MouseMove
         txtHelp.Text = "Administrar impresión de tickets"
     End Sub
 
-    Private Sub ShowHelpForColors(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdConfCajetin.MouseMove
+    Private Sub cmdConfCajetin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdConfCajetin.MouseMove
         txtHelp.Text = "Configurar permisos de acceso"
     End Sub
 
-    Private Sub ShowHelpForPanels(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdIdiomas.MouseMove
+    Private Sub cmdIdiomas_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdIdiomas.MouseMove
         txtHelp.Text = "A-adir un nuevo idioma"
     End Sub
 
-    Private Sub ShowHelpForExit(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdContratro.MouseMove
+    Private Sub cmdContratro_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdContratro.MouseMove
         txtHelp.Text = "Ver contrato de servicio"
     End Sub
 
-    Private Sub ShowHelpForHelp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdConfigVisor.MouseMove
+    Private Sub cmdConfigVisor_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdConfigVisor.MouseMove
         txtHelp.Text = "Configuar visor"
     End Sub
 #End Region
@@ -237,43 +237,43 @@ Partial Public Class frm_Principal
 
 #Region "Check box seleccionado"
 
-    Private Sub OnNameChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAnimaciones.CheckedChanged
+    Private Sub chkAnimaciones_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAnimaciones.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnCurrencyChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkVariosPrecios.CheckedChanged, chkPrivacidad.CheckedChanged, DynamicDepositCheckBox.CheckedChanged, chkContraseñas.CheckedChanged, chkBloqueoSinStock.CheckedChanged
+    Private Sub OnOptionCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkVariosPrecios.CheckedChanged, chkPrivacidad.CheckedChanged, DynamicDepositCheckBox.CheckedChanged, chkContraseñas.CheckedChanged, chkBloqueoSinStock.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnLogoChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optAlbaran.CheckedChanged
+    Private Sub optAlbaran_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optAlbaran.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnEmailChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFacturas.CheckedChanged
+    Private Sub optFacturas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFacturas.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnPhoneChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optTickets.CheckedChanged
+    Private Sub optTickets_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optTickets.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnTaxIdChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optNoIncluido.CheckedChanged
+    Private Sub optNoIncluido_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optNoIncluido.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If
     End Sub
 
-    Private Sub OnAddressChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optIncluido.CheckedChanged
+    Private Sub optIncluido_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optIncluido.CheckedChanged
         If _isEditMode = True Then
             If _canEdit = True Then ModoCambios()
         End If

@@ -61,10 +61,10 @@ Partial Public Class frm_Principal
                 optIncluido.Checked = True
                 ' Setting Checked does not raise Click, so its CheckedChanged handler is called directly to run the
                 ' same handling a user click would.
-                OnAddressChanged(optIncluido, New System.EventArgs)
+                optIncluido_CheckedChanged(optIncluido, New System.EventArgs)
             Else
                 optNoIncluido.Checked = True
-                OnTaxIdChanged(optNoIncluido, New System.EventArgs)
+                optNoIncluido_CheckedChanged(optNoIncluido, New System.EventArgs)
             End If
             chkContraseñas.Checked = rsConfiguracion("bContraseña")
             DynamicDepositCheckBox.Checked = rsConfiguracion("EspDinDep")
@@ -236,11 +236,11 @@ Partial Public Class frm_Principal
 
         'La condición para poder cambiar el IVA incluido/No IVA incluido 
         'es que esté inactiva la facturación, los arqueos y sin stock
-        _useTicketPrinter = chkFacturasRect.Checked
-        _useCashDrawer = chkTicketBai.Checked
-        _sessionTimeout = txtNumFacInicial.Text
-        _showTaxes = optIncluido.Checked
-        _allowDiscounts = chkVeriFactu.Checked
+        _correctiveInvoices = chkFacturasRect.Checked
+        _ticketBai = chkTicketBai.Checked
+        _firstInvoiceNumber = txtNumFacInicial.Text
+        _vatIncluded = optIncluido.Checked
+        _veriFactu = chkVeriFactu.Checked
 
 
         ' Final del proceso

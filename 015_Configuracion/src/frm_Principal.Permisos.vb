@@ -132,38 +132,38 @@ Partial Public Class frm_Principal
     ''' The help text is replaced on every mouse move over the control. It is not cleared here when
     ''' the pointer leaves.
     ''' </summary>
-    Private Sub ShowHoverHelpFirst(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkConteoCierre.MouseMove
+    Private Sub chkConteoCierre_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkConteoCierre.MouseMove
 
         Me.txtHelp.Text = "De esta manera el Cajero podrá hacer el recuento del total de dinero en efectivo y porcentajes de tarjeta con un margen de error."
 
     End Sub
 
-    Private Sub ShowHoverHelpSecond(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkContraseñas.MouseMove
+    Private Sub chkContraseñas_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkContraseñas.MouseMove
 
         Me.txtHelp.Text = "Se trata de las contraseñas registradas en la Base de Datos."
 
     End Sub
 
 
-    Private Sub ShowHoverHelpThird(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles DynamicDepositCheckBox.MouseMove
+    Private Sub DynamicDepositCheckBox_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles DynamicDepositCheckBox.MouseMove
 
         Me.txtHelp.Text = "Si el comercio no cuenta con el suficiente espacio, ampliamos la capacidad del PC que se le suministre, añadiendo más capacidad en el disco duro, impresora de mayor capacidad de gestión conectada a la red ethernet. Por ejemplo: Recibo de porte."
 
     End Sub
 
-    Private Sub ShowHoverHelpFourth(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkPrivacidad.MouseMove
+    Private Sub chkPrivacidad_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkPrivacidad.MouseMove
 
         Me.txtHelp.Text = "Información acerca del PC En que BBDD nos conectamos, que versión usamos, sistema operativo del PC. Datos del comercio, teléfono, domicilio. Datos acerca del Técnico de Selralin."
 
     End Sub
 
-    Private Sub ShowHoverHelpFifth(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkCajaDiaria.MouseMove
+    Private Sub chkCajaDiaria_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkCajaDiaria.MouseMove
 
         Me.txtHelp.Text = "Si la caja diaria está activa, al volver, arrancar la aplicación, los datos se seguirán conservando. Si no está activa, los datos se pierden. "
 
     End Sub
 
-    Private Sub ShowHoverHelpSixth(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkActivarFiltroTerminal.MouseMove
+    Private Sub chkActivarFiltroTerminal_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles chkActivarFiltroTerminal.MouseMove
 
         Me.txtHelp.Text = "Cuando desde el Panel de Control del programa sea necesario cierre de Caja, el  botón de Cerrar Caja, solo le aparecerá al Usuario " & _
                           """Terminal"" que se ha dado de alta en la Base de Datos."

@@ -11,7 +11,7 @@ Partial Public Class frm_Principal
     ''' either stores the same option. All sixteen handlers repeat the same steps, so any change to
     ''' the statement, the field text or the arguments must be made in every one of them.
     ''' </summary>
-    Private Sub ApplyOptionOne(sender As Object, e As EventArgs) Handles txt_color1.Click, Lb_color1.Click
+    Private Sub SelectColor1(sender As Object, e As EventArgs) Handles txt_color1.Click, Lb_color1.Click
         ' The number stays in the field after the click, so it holds the last option chosen on
         ' this form.
         _selectedOption = NumberTable.GetNumber(14864)
@@ -30,11 +30,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    ''' <summary>
-    ''' This handler is wired to the colour 3 controls, and ApplyOptionThree to the colour 2
-    ''' controls, so the method names do not match the control numbers.
-    ''' </summary>
-    Private Sub ApplyOptionTwo(sender As Object, e As EventArgs) Handles txt_color3.Click, Lb_color3.Click
+    Private Sub SelectColor3(sender As Object, e As EventArgs) Handles txt_color3.Click, Lb_color3.Click
         _selectedOption = NumberTable.GetNumber(14880)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -44,7 +40,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionThree(sender As Object, e As EventArgs) Handles txt_color2.Click, Lb_color2.Click
+    Private Sub SelectColor2(sender As Object, e As EventArgs) Handles txt_color2.Click, Lb_color2.Click
         _selectedOption = NumberTable.GetNumber(14896)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -54,7 +50,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionFour(sender As Object, e As EventArgs) Handles txt_color4.Click, Lb_color4.Click
+    Private Sub SelectColor4(sender As Object, e As EventArgs) Handles txt_color4.Click, Lb_color4.Click
         _selectedOption = NumberTable.GetNumber(14912)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -64,7 +60,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionFive(sender As Object, e As EventArgs) Handles txt_color5.Click, Lb_color5.Click
+    Private Sub SelectColor5(sender As Object, e As EventArgs) Handles txt_color5.Click, Lb_color5.Click
         _selectedOption = NumberTable.GetNumber(14928)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -74,7 +70,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionSix(sender As Object, e As EventArgs) Handles txt_color6.Click, Lb_color6.Click
+    Private Sub SelectColor6(sender As Object, e As EventArgs) Handles txt_color6.Click, Lb_color6.Click
         _selectedOption = NumberTable.GetNumber(14944)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -84,7 +80,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionSeven(sender As Object, e As EventArgs) Handles txt_color7.Click, Lb_color7.Click
+    Private Sub SelectColor7(sender As Object, e As EventArgs) Handles txt_color7.Click, Lb_color7.Click
         _selectedOption = NumberTable.GetNumber(14960)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -94,7 +90,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionEight(sender As Object, e As EventArgs) Handles txt_color8.Click, Lb_color8.Click
+    Private Sub SelectColor8(sender As Object, e As EventArgs) Handles txt_color8.Click, Lb_color8.Click
         _selectedOption = NumberTable.GetNumber(14976)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -125,7 +121,7 @@ Partial Public Class frm_Principal
         f.Show()
     End Sub
 
-    Private Sub ApplyOptionNine(sender As Object, e As EventArgs) Handles Lb_color9.Click, txt_color9.Click
+    Private Sub SelectColor9(sender As Object, e As EventArgs) Handles Lb_color9.Click, txt_color9.Click
         _selectedOption = NumberTable.GetNumber(14992)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -135,7 +131,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionTen(sender As Object, e As EventArgs) Handles Lb_color10.Click, txt_color10.Click
+    Private Sub SelectColor10(sender As Object, e As EventArgs) Handles Lb_color10.Click, txt_color10.Click
         _selectedOption = NumberTable.GetNumber(15008)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -145,7 +141,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionEleven(sender As Object, e As EventArgs) Handles txt_color11.Click, Lb_color11.Click
+    Private Sub SelectColor11(sender As Object, e As EventArgs) Handles txt_color11.Click, Lb_color11.Click
         _selectedOption = NumberTable.GetNumber(15024)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -155,7 +151,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionTwelve(sender As Object, e As EventArgs) Handles Lb_color12.Click, txt_color12.Click
+    Private Sub SelectColor12(sender As Object, e As EventArgs) Handles Lb_color12.Click, txt_color12.Click
         _selectedOption = NumberTable.GetNumber(15040)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -165,7 +161,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionThirteen(sender As Object, e As EventArgs) Handles Lb_color13.Click, txt_color13.Click
+    Private Sub SelectColor13(sender As Object, e As EventArgs) Handles Lb_color13.Click, txt_color13.Click
         _selectedOption = NumberTable.GetNumber(15056)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -175,7 +171,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionFourteen(sender As Object, e As EventArgs) Handles Lb_color14.Click, txt_color14.Click
+    Private Sub SelectColor14(sender As Object, e As EventArgs) Handles Lb_color14.Click, txt_color14.Click
         _selectedOption = NumberTable.GetNumber(15072)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -185,7 +181,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionFifteen(sender As Object, e As EventArgs) Handles Lb_color15.Click, txt_color15.Click
+    Private Sub SelectColor15(sender As Object, e As EventArgs) Handles Lb_color15.Click, txt_color15.Click
         _selectedOption = NumberTable.GetNumber(15088)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)
@@ -195,7 +191,7 @@ Partial Public Class frm_Principal
         Me.coloresfondo()
     End Sub
 
-    Private Sub ApplyOptionSixteen(sender As Object, e As EventArgs) Handles Lb_color16.Click, txt_color16.Click
+    Private Sub SelectColor16(sender As Object, e As EventArgs) Handles Lb_color16.Click, txt_color16.Click
         _selectedOption = NumberTable.GetNumber(15104)
         Dim strUpdate As String = StringTable.GetString(50495) & _selectedOption & StringTable.GetString(8740)
         Dim campos As String = StringTable.GetString(26964) & _diskPath & _companyCode & StringTable.GetString(8737)

@@ -124,7 +124,7 @@ Partial Public Class frm_Principal
         frmObservacionesFactura.Show()
     End Sub
 
-    Private Sub OnPlaceholderLoad(sender As Object, e As EventArgs) Handles LblInfo_Zoom2.Click
+    Private Sub LblInfo_Zoom2_Click(sender As Object, e As EventArgs) Handles LblInfo_Zoom2.Click
 
     End Sub
 

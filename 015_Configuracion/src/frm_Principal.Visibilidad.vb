@@ -21,7 +21,7 @@ Partial Public Class frm_Principal
     ''' The main buttons and the voice control are hidden so that only the schedule panel can be
     ''' used. The panel takes the position of fr_Otros.
     ''' </summary>
-    Private Sub ApplyPermissionsVisibility(sender As System.Object, e As System.EventArgs) Handles cmdHorario.Click
+    Private Sub cmdHorario_Click(sender As System.Object, e As System.EventArgs) Handles cmdHorario.Click
         cmd_Generales.Visible = False
         cmd_Otros.Visible = False
 
@@ -35,7 +35,7 @@ Partial Public Class frm_Principal
         Me.LocucionVoz1.Visible = False
 
     End Sub
-    Private Sub ApplyAlternateVisibility(sender As System.Object, e As System.EventArgs) Handles cmdCancelarHorario.Click
+    Private Sub cmdCancelarHorario_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancelarHorario.Click
         Me.frHorario.Visible = False
         Me.fr_botones.Visible = True
         cmd_Generales.Visible = True
@@ -93,7 +93,7 @@ Partial Public Class frm_Principal
 
         Call _database.Update_BD_Local(TablaConfiguracion, actualizacionBD, "", True, condicion, True, "", "", "", RegistroConfiguracionNumerico)
 
-        ' These are the same controls that ApplyAlternateVisibility restores. Keep the two lists
+        ' These are the same controls that cmdCancelarHorario_Click restores. Keep the two lists
         ' in step or a button stays hidden after saving.
         Me.frHorario.Visible = False
         Me.fr_botones.Visible = True
@@ -184,7 +184,7 @@ Partial Public Class frm_Principal
         Me.txtnombre.Focus()
     End Sub
 #End Region
-    Private Sub LoadLogoAndMode(sender As Object, e As EventArgs) Handles cmdNoImagen.Click
+    Private Sub cmdNoImagen_Click(sender As Object, e As EventArgs) Handles cmdNoImagen.Click
         Me.piclogo.Image = My.Resources.NO_imagen
         Me.piclogo.Tag = ""
         ' A change is marked only when the form is in edit mode and editing is allowed. The same
@@ -277,7 +277,7 @@ Partial Public Class frm_Principal
         Dim Rtdo As DialogResult = fAviso.ShowDialog()
     End Sub
 
-    Private Sub ShowHelpText2(sender As Object, e As MouseEventArgs) Handles chkSqlServer.MouseMove
+    Private Sub chkSqlServer_MouseMove(sender As Object, e As MouseEventArgs) Handles chkSqlServer.MouseMove
         Me.txtHelp.Text = "A partir de la version 1.0.0.0 en la configuracion general se activa si queremos utilizar MDF Server (SqlServer )"
     End Sub
 

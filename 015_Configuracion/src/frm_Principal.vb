@@ -36,11 +36,11 @@ Partial Public Class frm_Principal
     Dim _fiscalId As String = StringTable.GetString(63681)
     Dim _fiscalName As String = ""
 
-    Dim _useTicketPrinter As Boolean = NumberTable.GetNumber(17264) <> 0
-    Dim _useCashDrawer As Boolean = NumberTable.GetNumber(17268) <> 0
-    Dim _sessionTimeout As Long = NumberTable.GetNumber(17272)
-    Dim _showTaxes As Boolean = NumberTable.GetNumber(17276) <> 0
-    Dim _allowDiscounts As Boolean = NumberTable.GetNumber(17280) <> 0
+    Dim _correctiveInvoices As Boolean = NumberTable.GetNumber(17264) <> 0
+    Dim _ticketBai As Boolean = NumberTable.GetNumber(17268) <> 0
+    Dim _firstInvoiceNumber As Long = NumberTable.GetNumber(17272)
+    Dim _vatIncluded As Boolean = NumberTable.GetNumber(17276) <> 0
+    Dim _veriFactu As Boolean = NumberTable.GetNumber(17280) <> 0
 
 #Region "Parametros Pantalla"
     ''Conexion Bases de Datos
