@@ -6,7 +6,7 @@ Public Class frmProteccionDatos
     Dim conexInfo As OleDb.OleDbConnection
     Dim conexInformes As OleDb.OleDbConnection 'CONEXION PARA INFORMES
 
-    Private ModuloDeElaboracionInformes As Utilidades.Redimensionar
+    Private objRedimensionar As Utilidades.Redimensionar
 
     Private ColorTheme As Utilidades.Colorear     'Utilidades
     Dim VariablesIniciales As New Utilidades.VariablesIniciales
@@ -14,8 +14,8 @@ Public Class frmProteccionDatos
 
     Dim _disco As String
     Dim _procedimiento As String
-    Dim _alto As Double
     Dim _ancho As Double
+    Dim _alto As Double
     Dim idiomaTraducir As String
     Dim rutappal As String
 
@@ -60,7 +60,7 @@ Public Class frmProteccionDatos
         rutappal = _disco & _procedimiento
 
 
-        ModuloDeElaboracionInformes = tamaño
+        objRedimensionar = tamaño
         conexInfo = conexion
 
         AbroConexionInformes()
@@ -128,13 +128,12 @@ Public Class frmProteccionDatos
                                                     & "." & Me.GetType.ToString)
         ColorTheme.ColorearFormulario(Me)
 
-        ' This fills _alto and _ancho before CambiarTamaño uses them.
-        ModuloDeElaboracionInformes.ObtenerDimensiones(_alto, _ancho)
-        ModuloDeElaboracionInformes.CambiarTamaño(Me, Me.Width, Me.Height, _alto, _ancho, False)
+        ' This fills _ancho and _alto before CambiarTamaño uses them.
+        objRedimensionar.ObtenerDimensiones(_ancho, _alto)
+        objRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, _ancho, _alto, False)
 
-        ' After resizing, _alto holds the form width and _ancho its height.
-        _alto = Me.Width
-        _ancho = Me.Height
+        _ancho = Me.Width
+        _alto = Me.Height
 
     End Sub
 
@@ -263,12 +262,12 @@ Public Class frmProteccionDatos
 
         ' The help file is named after the title, lowercased, with & removed. For example,
         ' "&Datos" opens "Ayuda\datos.html".
-        ModuloDeElaboracionInformes.AbrirAyuda(_nombreBd, String.Concat(Application.StartupPath, "\Ayuda\", LCase(Replace(lblTitulo.Text, "&", "")), ".html"))
+        objRedimensionar.AbrirAyuda(_nombreBd, String.Concat(Application.StartupPath, "\Ayuda\", LCase(Replace(lblTitulo.Text, "&", "")), ".html"))
 
     End Sub
 
     Private Sub Bandera_Click(sender As Object, e As EventArgs) Handles Bandera.Click
-        ConfRegional.frm_Principal.Instance(conexInfo, _disco, _procedimiento, ModuloDeElaboracionInformes, idiomaTraducir).Show()
+        ConfRegional.frm_Principal.Instance(conexInfo, _disco, _procedimiento, objRedimensionar, idiomaTraducir).Show()
     End Sub
     Private Sub txtContrato_GotFocus(sender As Object, e As EventArgs) Handles txtContrato.GotFocus
         sender.BackColor = ColorTheme.ObtenerColor_Foco
