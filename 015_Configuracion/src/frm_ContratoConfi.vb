@@ -30,9 +30,9 @@ Partial Public Class frm_ContratoConfi
     Dim VariablesIniciales As Utilidades.VariablesIniciales
     Dim DiscoPrincipal As String
     Dim Directorio As String
-    Dim left_boton As Double
-    Dim top_boton As Double
-    Dim Frase3 As String
+    Dim anchoForm As Double
+    Dim altoForm As Double
+    Dim rutappal As String
     Dim Frase5 As String
     Dim idiomas As Utilidades.Idiomas
 
@@ -114,12 +114,12 @@ Partial Public Class frm_ContratoConfi
         ColorTheme.ColorearFormulario(Me)
 
         'llamada para centrar cualquier formulario
-        Redimensionar.ObtenerDimensiones(left_boton, top_boton)
-        ' After the first resize, left_boton and top_boton hold the form's current size. The
+        Redimensionar.ObtenerDimensiones(anchoForm, altoForm)
+        ' After the first resize, anchoForm and altoForm hold the form's current size. The
         ' resize handlers treat them as the size last applied.
-        Redimensionar.CambiarTamaño(Me, Me.Width, Me.Height, left_boton, top_boton, True)
-        left_boton = Me.Width
-        top_boton = Me.Height
+        Redimensionar.CambiarTamaño(Me, Me.Width, Me.Height, anchoForm, altoForm, True)
+        anchoForm = Me.Width
+        altoForm = Me.Height
 
     End Sub
     Dim NombreBD As String
@@ -150,7 +150,7 @@ Partial Public Class frm_ContratoConfi
 
         Me.DiscoPrincipal = disco
         Me.Directorio = proc
-        Me.Frase3 = Me.DiscoPrincipal & Me.Directorio
+        Me.rutappal = Me.DiscoPrincipal & Me.Directorio
         Me.Redimensionar = tamaño
         ConexionBD = conexion
         AbroConexionInformes()
@@ -171,8 +171,8 @@ Partial Public Class frm_ContratoConfi
     Private Sub frm_ContratoConfi_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
 
         redimensionando = True
-        Me.left_boton = Me.Width
-        Me.top_boton = Me.Height
+        Me.anchoForm = Me.Width
+        Me.altoForm = Me.Height
 
     End Sub
 
@@ -185,13 +185,13 @@ Partial Public Class frm_ContratoConfi
         Dim TamaxAnterior As Double = Me.Width
         Dim TamaYAnterior As Double = Me.Height
 
-        Me.Width = left_boton
-        Me.Height = top_boton
+        Me.Width = anchoForm
+        Me.Height = altoForm
 
-        Redimensionar.CambiarTamaño(Me, left_boton, top_boton, TamaxAnterior, TamaYAnterior, True)
+        Redimensionar.CambiarTamaño(Me, anchoForm, altoForm, TamaxAnterior, TamaYAnterior, True)
 
-        Me.left_boton = Me.Width
-        Me.top_boton = Me.Height
+        Me.anchoForm = Me.Width
+        Me.altoForm = Me.Height
         redimensionando = False
 
     End Sub
@@ -206,19 +206,19 @@ Partial Public Class frm_ContratoConfi
             Dim TamaxAnterior As Double = Me.Width
             Dim TamaYAnterior As Double = Me.Height
 
-            Me.Width = left_boton
-            Me.Height = top_boton
+            Me.Width = anchoForm
+            Me.Height = altoForm
 
-            Redimensionar.CambiarTamaño(Me, left_boton, top_boton, TamaxAnterior, TamaYAnterior, True)
+            Redimensionar.CambiarTamaño(Me, anchoForm, altoForm, TamaxAnterior, TamaYAnterior, True)
 
-            Me.left_boton = Me.Width
-            Me.top_boton = Me.Height
+            Me.anchoForm = Me.Width
+            Me.altoForm = Me.Height
             redimensionando = False
         End If
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+    Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         Redimensionar.ReducirResolucion(Me)
     End Sub
 #Region "ZOOM PANTALLA"
