@@ -205,10 +205,10 @@ Public Class frmObservacionesFactura
         frm_Principal.Show()
     End Sub
 
-    Private Sub conexion_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtContrato.GotFocus
+    Private Sub txtContrato_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtContrato.GotFocus
         sender.BackColor = Me.ColorTheme.ObtenerColor_Foco
     End Sub
-    Private Sub conexion_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtContrato.LostFocus
+    Private Sub txtContrato_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtContrato.LostFocus
         sender.BackColor = Me.ColorTheme.ObtenercolorTextBox
     End Sub
 #End Region
