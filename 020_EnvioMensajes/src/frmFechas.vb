@@ -10,8 +10,8 @@ Public Class frmFechas
     Dim idioma As String
     Dim ml As Idiomas
     Dim nombreform As String
-    Dim ratio As Double
-    Dim ratio2 As Double
+    Dim ancho As Double
+    Dim alto As Double
     Dim cn As ConexionBD
     Friend fecha1 As Date = Date.Now
     Friend fecha2 As Date = Date.Now
@@ -52,8 +52,8 @@ Public Class frmFechas
         col = New Colorear(conn, disco, proc, Reflection.Assembly.GetExecutingAssembly.GetName().Name + vg.nombreFormularioFechas + Me.GetType().ToString)
         col.ColorearFormulario(Me)
         'Puse el "TamaÃ±o"
-        tam.ObtenerDimensiones(ratio, ratio2)
-        tam.CambiarTamaño(Me, Me.Width, Me.Height, ratio, ratio2, False)
+        tam.ObtenerDimensiones(ancho, alto)
+        tam.CambiarTamaño(Me, Me.Width, Me.Height, ancho, alto, False)
         traducirInterface(_idioma)
         nombreform = obtenerNombreBD()
 
