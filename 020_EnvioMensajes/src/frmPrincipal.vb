@@ -10,7 +10,7 @@ Public Class frmPrincipal
     Dim IdiomaActual As String
     Dim TI As Utilidades.Idiomas
     Dim NombreBaseDatosActiva As String
-    Dim Alto As Double, Ancho As Double
+    Dim Ancho As Double, Alto As Double
     Dim DiscoRemoto, ProcRemota As String
 
     Shared instancia_frmPrincipal As frmPrincipal
@@ -74,9 +74,9 @@ Public Class frmPrincipal
         'Colorear el formulario
         varColores.ColorearFormulario(Me)
 
-        RE.ObtenerDimensiones(Alto, Ancho)
+        RE.ObtenerDimensiones(Ancho, Alto)
         ' Scales the form from its designer size using the dimensions RE reports.
-        RE.CambiarTamaño(Me, Me.Width, Me.Height, Alto, Ancho, False)
+        RE.CambiarTamaño(Me, Me.Width, Me.Height, Ancho, Alto, False)
         TraducirFormulario(_idioma)
         NombreBaseDatosActiva = obtenerNombreBD()
     End Sub
