@@ -87,7 +87,7 @@ Partial Public Class frmEmpleados
         Me.Close()
     End Sub
 
-    Private Sub frmBusProv_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmEmpleados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ConeBD = New Utilidades.ConexionBD(conexionBD)
 
         Dim tabla1 As DataTableReader = ConeBD.ConsultaBD_DataTableReader("Select ColorBotonActivado From Parámetros")
