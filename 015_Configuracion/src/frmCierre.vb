@@ -52,7 +52,7 @@ Public Class frmCierre
 
     Dim Database As ConexionBD
 
-    Private Sub CierreCorrecto_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmCierre_Load(sender As Object, e As EventArgs) Handles Me.Load
         Database = New ConexionBD(miConexion)
         lblNomEmpleado.Text = "{NOMBRE USUARIO}"
         lblNomEmpleado.Tag = 0
