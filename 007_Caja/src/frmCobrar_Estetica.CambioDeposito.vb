@@ -43,7 +43,7 @@ Partial Public Class frmCobrar_Estetica
         End If
     End Sub
 
-    Private Sub OnCashDeliveryChanged(sender As Object, e As EventArgs) Handles cmdCancelarDinDep.Click
+    Private Sub cmdCancelarDinDep_Click(sender As Object, e As EventArgs) Handles cmdCancelarDinDep.Click
         ' Cancelling the deposit hides its panel and lets cash be typed again.
         frInfoDinDep.Visible = False
         txtEntrega.ReadOnly = False
@@ -74,7 +74,7 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     'del desplegable
-    Private Sub SaveSaleWithTicket(sender As Object, e As EventArgs) Handles chkImprimirTicket.CheckedChanged
+    Private Sub chkImprimirTicket_CheckedChanged(sender As Object, e As EventArgs) Handles chkImprimirTicket.CheckedChanged
         ' The switch is stored as the text "1" or "0" in the opciones2 column named by business
         ' name plus code.
         Dim CobrarActivoInactivo As String = IIf(chkImprimirTicket.Checked, "1", "0")
@@ -84,7 +84,7 @@ Partial Public Class frmCobrar_Estetica
     End Sub
 
     'del desplegable
-    Private Sub SaveSaleWithCashbox(sender As Object, e As EventArgs) Handles chk_Cajetin.CheckedChanged
+    Private Sub chk_Cajetin_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Cajetin.CheckedChanged
 
         Dim CobrarActivoInactivo As String = IIf(chk_Cajetin.Checked, "1", "0")
         AppGlobals.OpenCashDrawer = chk_Cajetin.Checked
@@ -92,7 +92,7 @@ Partial Public Class frmCobrar_Estetica
         AppGlobals.Database.GrabacionBD("UPDATE opciones2 SET " & AppGlobals.BusinessName & AppGlobals.BusinessCode & "='" & CobrarActivoInactivo & "' where CODIGO=8020")
     End Sub
 
-    Private Sub LoadInvoiceOptions(sender As Object, e As EventArgs) Handles chkFactura.CheckedChanged
+    Private Sub chkFactura_CheckedChanged(sender As Object, e As EventArgs) Handles chkFactura.CheckedChanged
         If sender.Checked = True Then 'Capturar los datos del cliente, sólo cuando esté marcado y desmarcado, que se hace la petición.
             ' Ticking invoice always starts with the Factura10 format.
             chkFactura10.Checked = True

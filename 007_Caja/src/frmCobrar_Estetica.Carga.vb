@@ -203,7 +203,7 @@ Partial Public Class frmCobrar_Estetica
     ''' Focus is moved on Shown, not on Load, because a control cannot take focus before the form is
     ''' visible.
     ''' </summary>
-    Private Sub HandleDinDepEnter(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub HandleFormShown(sender As Object, e As EventArgs) Handles Me.Shown
         If frInfoDinDep.Visible Then
             txtEntrega.Focus()
         End If

@@ -196,7 +196,7 @@ Partial Public Class frmCobrar_Estetica
     ''' Runs when cmdEntregarVale is clicked. The flag and the label tag are set before
     ''' LanzarEfectivoVale is called with the finish button as sender.
     ''' </summary>
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEntregarVale.Click
+    Private Sub cmdEntregarVale_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEntregarVale.Click
         _isDeposit = True
 
         lblNomFPago.Tag = 0

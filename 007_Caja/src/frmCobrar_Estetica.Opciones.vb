@@ -54,7 +54,7 @@ Partial Public Class frmCobrar_Estetica
         Dim resp As DialogResult = frObsVales.ShowDialog()
     End Sub
 
-    Private Sub OnUnusedClick(ByVal sender As Object, ByVal e As EventArgs) Handles txtnumVale.TextChanged
+    Private Sub txtnumVale_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtnumVale.TextChanged
 
     End Sub
 
@@ -165,7 +165,7 @@ Partial Public Class frmCobrar_Estetica
         End If
     End Sub
 
-    Private Sub OnFacturaA5Changed(ByVal sender As Object, ByVal e As EventArgs) Handles chkFactura10.CheckedChanged
+    Private Sub chkFactura10_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkFactura10.CheckedChanged
         If sender.Checked = True Then
             chkFactura.Checked = False
             chkFacturaA5.Checked = False

@@ -17,7 +17,7 @@ Partial Public Class frmCobrar_Estetica
     'Datos para cuando paga con vale el cliente
 
 #Region "Vales. Gestion de los vales aplicados a la venta"
-    Private Sub OnVoucherNumberValidated(sender As Object, e As EventArgs) Handles cmdAplicaVale.Click
+    Private Sub cmdAplicaVale_Click(sender As Object, e As EventArgs) Handles cmdAplicaVale.Click
         If txtnumVale.Text.Length > 0 Then
             Dim numFactura As Long = 0
             Dim fechaFactura As String = ""
