@@ -3,7 +3,7 @@ Imports App
 Partial Public Class frm_Caja
     Inherits Form
 
-    Private Sub HandleCloseRequest(sender As Object, e As EventArgs) Handles cmd_Agenda.Click
+    Private Sub cmd_Agenda_Click(sender As Object, e As EventArgs) Handles cmd_Agenda.Click
         If frModificandoCerrada.Visible Then
             MsgBox(ModificandoVentaRealizada, MsgBoxStyle.Exclamation, IngresoDatos)
             Exit Sub

@@ -110,7 +110,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub ShowConsumosForSale(sender As Object, e As EventArgs) Handles cmdConsumoPackSpa.Click
+    Private Sub cmdConsumoPackSpa_Click(sender As Object, e As EventArgs) Handles cmdConsumoPackSpa.Click
         Dim ubic As New Point(Me.ChildPanel.Left + Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width + 10, Me.ChildPanel.Top + Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height + 10)
         Dim tam As New Size(Me.ChildPanel.Width - (Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width), Me.ChildPanel.Height - (Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height))
         Dim IC As New frmInfoConsumos(ubic, tam, MensajesVarios.Dar_Consumo_PackSpa, txtnomCliente.Tag, txtnomCliente.Text, ACCS.SimboloMoneda, Me.grid_Detalles, Me.CajaText_Pago)
@@ -124,7 +124,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub ShowConsumosForOrder(sender As Object, e As EventArgs) Handles cmdConsumoPackServ.Click
+    Private Sub cmdConsumoPackServ_Click(sender As Object, e As EventArgs) Handles cmdConsumoPackServ.Click
         Dim ubic As New Point(Me.ChildPanel.Left + Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width + 10, Me.ChildPanel.Top + Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height + 10)
         Dim tam As New Size(Me.ChildPanel.Width - (Me.fr_SeparacionV.Left + Me.fr_SeparacionV.Width), Me.ChildPanel.Height - (Me.fr_SeparacionH1.Top + Me.fr_SeparacionH1.Height))
         Dim IC As New frmInfoConsumos(ubic, tam, MensajesVarios.Dar_Consumo_Bono, txtnomCliente.Tag, txtnomCliente.Text, ACCS.SimboloMoneda, Me.grid_Detalles, Me.CajaText_Pago)
@@ -187,7 +187,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub PrintTicketInvoice(sender As Object, e As EventArgs) Handles cmdGenPresupuesto.Click
+    Private Sub cmdGenPresupuesto_Click(sender As Object, e As EventArgs) Handles cmdGenPresupuesto.Click
         App.AppGlobals.SetRecordEnabled(App.AppGlobals.CurrentSaleNumber)
         App.AppGlobals.SetRecordDisabled(App.AppGlobals.CurrentSaleNumber)
         Dim ubic As Point

@@ -152,7 +152,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub RefreshActiveSalesButton(sender As Object, e As EventArgs) Handles Button2.Click, cmd_Borrar.Click
+    Private Sub DeleteCurrentSale(sender As Object, e As EventArgs) Handles Button2.Click, cmd_Borrar.Click
         ' The temporary sale is deleted and the counter refreshed only when this value is
         ' positive.
         If AppGlobals.CurrentSaleNumber > 0 Then

@@ -167,7 +167,7 @@ Partial Public Class frm_Caja
 
     End Sub
 
-    Private Sub OpenMainForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bandera.Click
+    Private Sub Bandera_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bandera.Click
 
 
         Dim frmIdioma = ConfRegional.frm_Principal.Instance(AppGlobals.Connection, AppGlobals.BusinessName, AppGlobals.BusinessCode, AppGlobals.FormResizer, AppGlobals.DocumentPrefix)

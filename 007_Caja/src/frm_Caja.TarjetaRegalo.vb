@@ -45,7 +45,7 @@ Partial Public Class frm_Caja
         readerClientes.Close()
     End Sub
 
-    Private Sub ShowLastSale(sender As Object, e As EventArgs) Handles txtnomCliente.TextChanged
+    Private Sub txtnomCliente_TextChanged(sender As Object, e As EventArgs) Handles txtnomCliente.TextChanged
         ' This also fires when CargarClienteAbono fills the name, so loading a customer hides the
         ' last-sale panel.
         fr_UltimaVenta.Visible = False
@@ -164,7 +164,7 @@ Partial Public Class frm_Caja
         frm.Dispose()
     End Sub
 
-    Private Sub OnCustomerNameChanged(sender As Object, e As EventArgs) Handles cmdOcultaDinDep.Click
+    Private Sub cmdOcultaDinDep_Click(sender As Object, e As EventArgs) Handles cmdOcultaDinDep.Click
         If IsNothing(txtnomCliente) = False Then
             LoadCustomer(CLng(txtnomCliente.Tag))
         End If
@@ -213,7 +213,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub UpdateClock(sender As Object, e As EventArgs) Handles tmr_Promo_1.Tick
+    Private Sub tmr_Promo_1_Tick(sender As Object, e As EventArgs) Handles tmr_Promo_1.Tick
         UpdateElapsedTime(_clockStart, _clockOffset, lblHoras)
     End Sub
 

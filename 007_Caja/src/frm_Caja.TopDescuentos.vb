@@ -57,7 +57,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub StopTopHideTimer(sender As Object, e As EventArgs) Handles cmdSalirTop.Click
+    Private Sub cmdSalirTop_Click(sender As Object, e As EventArgs) Handles cmdSalirTop.Click
         tmrTopBaja.Enabled = True : cmd_Salir.Visible = True
     End Sub
 
@@ -202,7 +202,7 @@ Partial Public Class frm_Caja
         End If
     End Sub
 
-    Private Sub OnCustomerNameEnter(sender As Object, e As EventArgs) Handles txtnomCliente.Click
+    Private Sub txtnomCliente_Click(sender As Object, e As EventArgs) Handles txtnomCliente.Click
         txtnomCliente.SelectAll()
     End Sub
 

@@ -70,7 +70,7 @@ Partial Class frm_Caja
         End If
     End Sub
 
-    Private Sub UpdateClock2(sender As Object, e As EventArgs) Handles tmrHora.Tick
+    Private Sub tmrHora_Tick(sender As Object, e As EventArgs) Handles tmrHora.Tick
         ' The short time format follows the current culture.
         lblHora.Text = DateTime.Now.ToShortTimeString()
     End Sub
