@@ -39,14 +39,14 @@ Partial Public Class frmOpcionesCaja
         Dim LidId As Integer = Database.GrabacionBD("UPDATE Configuracion_BD SET DiasValidez_TarjetaRegalo=" & CaducidadDias & "")
     End Sub
 
-    Private Sub OpenMainForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConteo.Click
+    Private Sub cmdConteo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConteo.Click
         Dim ConteoCierre As ConteoCierreCaja.frmPrincipal
         ConteoCierre = ConteoCierreCaja.frmPrincipal.Instance(Connection, BusinessName, BusinessCode, FormResizer, DocumentPrefix)
         ' Show is modeless, so this options form stays usable while the till count is open.
         ConteoCierre.Show()
     End Sub
 
-    Private Sub OnChkPwdCambioEmpleadoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPwdCambioEmpleado.CheckedChanged
+    Private Sub chkPwdCambioEmpleado_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPwdCambioEmpleado.CheckedChanged
         If chkPwdCambioEmpleado.Checked Then
             guardarPwdCambioEmpleado("1")
         Else
@@ -113,7 +113,7 @@ Partial Public Class frmOpcionesCaja
     End Sub
 
 
-    Private Sub OnChkLineaXProductoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLineaXProducto.CheckedChanged
+    Private Sub chkLineaXProducto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLineaXProducto.CheckedChanged
         ' LinePerProduct is set before the save and label update, which both read it.
         LinePerProduct = chkLineaXProducto.Checked
         Call ModificarProductoXLinea(LinePerProduct)

@@ -53,7 +53,7 @@ Partial Public Class frmOpcionesCaja
     ''' Closing does one of two things. If the settings panel is open, only panel visibility changes
     ''' and the form stays open. Otherwise up to three incidents are logged, then the form closes.
     ''' </summary>
-    Private Sub ConfirmButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd_Salir.Click
+    Private Sub cmd_Salir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd_Salir.Click
         If frConfigCaja.Visible Then
             frConfigCaja.Visible = EmbeddedData.ReadInt32(33048) <> 0
             Panel2.Visible = EmbeddedData.ReadInt32(33052) <> 0
