@@ -87,7 +87,7 @@ Partial Public Class frmBuscarEmail
         txtCorreo.BackColor = _colorTheme.ObtenercolorTextBox
     End Sub
 
-    Private Sub ValidateEmail(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCorreo.Click
+    Private Sub picCorreo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCorreo.Click
         If txtCorreo.Text.Length > 0 Then
             If LoadCustomerByEmail(txtCorreo.Text) Then
                 If txtCorreo.Focus() Then
@@ -111,7 +111,7 @@ Partial Public Class frmBuscarEmail
 
     End Sub
 
-    Private Sub ValidatePhone(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicTel.Click
+    Private Sub PicTel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicTel.Click
         If txtTelefono.Text.Length > 0 Then
             If FindClientByPhoneNumber(txtTelefono.Text) Then
 
@@ -225,7 +225,7 @@ Partial Public Class frmBuscarEmail
         End If
     End Sub
 
-    Private Sub ResetSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevo.Click
+    Private Sub btn_nuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nuevo.Click
         Label5.Visible = True
         lb_nuevo.Visible = True
         lb_nuevo.Top = Label5.Top
