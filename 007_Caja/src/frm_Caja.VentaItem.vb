@@ -93,8 +93,8 @@ Partial Public Class frm_Caja
                         txtnombre_item.Text = lin.Name
                         ' Total units of this item across all grid rows, e.g. rows with cant 2 and
                         ' 1 for the same id show 3.
-                        txtCantidad_item.Text = CStr(SumMatchingItemTotals(lin, grid_Detalles))
-                        txtTotalArticulos.Text = CStr(SumAllItemTotals())
+                        txtCantidad_item.Text = CStr(SumItemQuantity(lin, grid_Detalles))
+                        txtTotalArticulos.Text = CStr(SumAllQuantities())
 
                     End If
 
@@ -108,22 +108,22 @@ Partial Public Class frm_Caja
     ''' Only rows whose id cell equals the item's Code count. Every counted cant cell must convert
     ''' to Double.
     ''' </summary>
-    Private Function SumMatchingItemTotals(ByVal elitem As AppGlobals.ItemRecord, ByVal elgrid As DataGridView) As Double
+    Private Function SumItemQuantity(ByVal elitem As AppGlobals.ItemRecord, ByVal elgrid As DataGridView) As Double
 
-        SumMatchingItemTotals = 0.0
+        SumItemQuantity = 0.0
         Dim Producto_Id As String = ""
         Producto_Id = elitem.Code
         For Each fila As DataGridViewRow In elgrid.Rows
             If fila.Cells("id").Value = Producto_Id Then
-                SumMatchingItemTotals += CDbl(fila.Cells("cant").Value)
+                SumItemQuantity += CDbl(fila.Cells("cant").Value)
             End If
         Next
     End Function
 
-    Private Function SumAllItemTotals() As Double
-        SumAllItemTotals = 0.0
+    Private Function SumAllQuantities() As Double
+        SumAllQuantities = 0.0
         For Each fila As DataGridViewRow In grid_Detalles.Rows
-            SumAllItemTotals += CDbl(fila.Cells("cant").Value)
+            SumAllQuantities += CDbl(fila.Cells("cant").Value)
         Next
     End Function
 
