@@ -93,8 +93,8 @@ Partial Public Class frm_Caja
 
 
             If ct_buscar_c.Text.Length > 0 Then
-                Dim codigojerarquia As String = AppGlobals.CountRecords(AppGlobals.Connection, ct_buscar_c.Text, AppGlobals.SaleMode)
-                ' CountRecords returns a code for ObtenerItemXCodigo; "" means no match and
+                Dim codigojerarquia As String = AppGlobals.GetNumeroCaja(AppGlobals.Connection, ct_buscar_c.Text, AppGlobals.SaleMode)
+                ' GetNumeroCaja returns a code for ObtenerItemXCodigo; "" means no match and
                 ' "Local" is refused, both ending in the alarm below.
                 If codigojerarquia <> "" And codigojerarquia <> "Local" Then
                     Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.SaleMode))
@@ -107,7 +107,7 @@ Partial Public Class frm_Caja
                     ' SkipLeadingChars and looked up again. A first result of "Local" is rejected
                     ' without a retry, and here too "Local" is refused with the alarm.
                     Dim codigobarras As String = AppGlobals.SkipLeadingChars(ct_buscar_c.Text)
-                    codigojerarquia = AppGlobals.CountRecords(AppGlobals.Connection, codigobarras, AppGlobals.SaleMode)
+                    codigojerarquia = AppGlobals.GetNumeroCaja(AppGlobals.Connection, codigobarras, AppGlobals.SaleMode)
                     If codigojerarquia <> "" And codigojerarquia <> "Local" Then
                         Venta(AppGlobals.CurrentSale.ObtenerItemXCodigo(AppGlobals.Database, codigojerarquia, AppGlobals.SaleMode))
                         ct_buscar_c.Text = ""

@@ -10,7 +10,7 @@ Partial Module AppGlobals
     ''' Returns N from the single NumeroCaja row for Parametro and the document type. With no row it
     ''' returns 48600. With more than one row it lists them and returns 48604, except for tickets.
     ''' </summary>
-    Function CountRecords(ByVal _conn As OleDbConnection,
+    Function GetNumeroCaja(ByVal _conn As OleDbConnection,
                           ByVal Parametro As String,
                           ByVal TipoNumeroCaja As String) As Long
 
