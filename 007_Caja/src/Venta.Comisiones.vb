@@ -10,7 +10,7 @@ Imports App
 
 Partial Public Class Venta
 
-    Private Sub RecalculateRowCommissions(bd As ConexionBD, NumVenta As Long, Descuento As Double, dgv As DataGridView,
+    Private Sub AplicarDescuentoLineas(bd As ConexionBD, NumVenta As Long, Descuento As Double, dgv As DataGridView,
                                          tbImporteTotal As TextBox)
 
         For Each row As DataGridViewRow In dgv.Rows

@@ -141,6 +141,6 @@ Partial Public Class Venta
                 importeDescont = importe / totalBruto * 100
         End Select
         ' Any other tipo leaves the discount at 0, and the rows are still recalculated.
-        RecalculateRowCommissions(bd, AppGlobals.CurrentSaleNumber, importeDescont, grid, cajaTotal)
+        AplicarDescuentoLineas(bd, AppGlobals.CurrentSaleNumber, importeDescont, grid, cajaTotal)
     End Sub
 End Class
