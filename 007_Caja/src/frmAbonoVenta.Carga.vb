@@ -109,7 +109,7 @@ Partial Public Class frmAbonoVenta
             Dim columna As Integer = grid_Detalles.Columns(StringTable.GetString(3203)).Index
             Dim valor As Double = CDbl(grid_Detalles.Rows(fila).Cells(columna).Value)
             If valor < EmbeddedData.ReadDouble(2028) Then
-                DistributePayment(grid_Detalles, grid_Detalles_abono, fila, EmbeddedData.ReadDouble(2036))
+                MoveUnits(grid_Detalles, grid_Detalles_abono, fila, EmbeddedData.ReadDouble(2036))
             Else
                 _filaSeleccionada = fila
                 frUnidadesDevolucion.Visible = EmbeddedData.ReadInt32(2044) <> 0

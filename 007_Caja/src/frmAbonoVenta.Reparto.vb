@@ -33,7 +33,7 @@ Partial Public Class frmAbonoVenta
         Next
     End Function
 
-    Private Sub DistributePayment(ByVal dgv_origen As DataGridView,
+    Private Sub MoveUnits(ByVal dgv_origen As DataGridView,
                                   ByVal dgv_destino As DataGridView,
                                   ByVal fila_real As Integer,
                                   Optional ByVal cant As Double = 1)
@@ -212,7 +212,7 @@ Partial Public Class frmAbonoVenta
         ' Clicks on the header row (RowIndex -1) are ignored. Each click moves one unit.
         If e.RowIndex > -1 Then
             Dim fila As Integer = e.RowIndex
-            DistributePayment(grid_Detalles_abono, grid_Detalles, fila, 1)
+            MoveUnits(grid_Detalles_abono, grid_Detalles, fila, 1)
         End If
     End Sub
 

@@ -68,7 +68,7 @@ Partial Public Class frmAbonoVenta
     Private Sub AcceptUnitsClick(sender As Object, e As EventArgs) Handles cmdAceptarUds.Click
         If txtUnidades.Text.Length = EmbeddedData.ReadInt32(2356) Then txtUnidades.Text = StringTable.Texto(604)
         If _filaSeleccionada > EmbeddedData.ReadInt32(2360) Then
-            DistributePayment(grid_Detalles, grid_Detalles_abono, _filaSeleccionada, txtUnidades.Text)
+            MoveUnits(grid_Detalles, grid_Detalles_abono, _filaSeleccionada, txtUnidades.Text)
         End If
         txtUnidades.Text = StringTable.Texto(604)
         _filaSeleccionada = EmbeddedData.ReadInt32(2364)
