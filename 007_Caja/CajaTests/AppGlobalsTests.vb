@@ -18,7 +18,7 @@ Public Class AppGlobalsTests
     Public Sub LasOpcionesLeenElUsuarioDelMaestro()
         Ejecutar("INSERT INTO maestro (numaso, codvar, valortexto, texto2) VALUES (0, 10, 'T', 'Ana')")
         Try
-            AppGlobals.LoadCustomerCredit(New Utilidades.ConexionBD(cn))
+            AppGlobals.LoadMigrationSettings(New Utilidades.ConexionBD(cn))
             Assert.Equal("Ana", AppGlobals.CurrentUser)
             Assert.True(AppGlobals.InsertFlag)
         Finally

@@ -9,7 +9,7 @@ Partial Public Class frmOpcionesCaja
     '------------------------------------------------------------------
     Sub PantallaInicial()
         '********** Cargamos las opciones en la tabla de usuarios
-        AppGlobals.LoadCustomerCredit(AppGlobals.Database)
+        AppGlobals.LoadMigrationSettings(AppGlobals.Database)
         ' The checks below read AppGlobals, so these loads must run first. Assigning Checked
         ' raises CheckedChanged only when the value changes. So loading this screen can run the
         ' handlers below, which write the setting back to the local database and reset the

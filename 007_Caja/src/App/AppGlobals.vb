@@ -220,7 +220,7 @@ Partial Module AppGlobals
     ''' The Database parameter hides the module-level Database, so this query runs on whichever
     ''' connection the caller passes.
     ''' </summary>
-    Public Sub LoadCustomerCredit(ByVal Database As Utilidades.ConexionBD)
+    Public Sub LoadMigrationSettings(ByVal Database As Utilidades.ConexionBD)
         Dim dataReader As Data.DataTableReader
         Dim consulta As String
 
