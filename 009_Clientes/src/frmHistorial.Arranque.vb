@@ -12,10 +12,10 @@ Partial Public Class frmHistorial
         InitializeComponent()
         _colorizer = New Colorear(_connection, _diskPath, _procedureName, Assembly.GetExecutingAssembly().GetName.Name & "." & Me.GetType.ToString)
         _colorizer.ColorearFormulario(Me)
-        _resizer.ObtenerDimensiones(_primaryAmount, _secondaryAmount)
-        _resizer.CambiarTamaño(Me, Me.Width, Me.Height, _primaryAmount, _secondaryAmount, False)
-        _primaryAmount = Me.Width
-        _secondaryAmount = Me.Height
+        _resizer.ObtenerDimensiones(_anchoFormulario, _altoFormulario)
+        _resizer.CambiarTamaño(Me, Me.Width, Me.Height, _anchoFormulario, _altoFormulario, False)
+        _anchoFormulario = Me.Width
+        _altoFormulario = Me.Height
         TranslateFormIfNeeded()
     End Sub
 

@@ -57,7 +57,7 @@ Partial Public Class frmHistorial
         End If
     End Sub
 
-    Private Sub OnObservacionSelected(sender As Object, e As EventArgs) Handles cmdModificarObservacion.Click
+    Private Sub ShowSelectedObservation(sender As Object, e As EventArgs) Handles cmdModificarObservacion.Click
 
         If lb_Observaciones.CurrentRow Is Nothing Then
             Exit Sub

@@ -16,8 +16,8 @@ Partial Public Class frmHistorial
     ''' Size before the drag; ApplyRememberedSize treats it as the starting size for scaling.
     ''' </summary>
     Private Sub RememberFormSize(sender As Object, e As EventArgs) Handles Me.ResizeBegin
-        _primaryAmount = MyBase.Width
-        _secondaryAmount = MyBase.Height
+        _anchoFormulario = MyBase.Width
+        _altoFormulario = MyBase.Height
     End Sub
     Private Sub ApplyRememberedSize(sender As Object, e As EventArgs) Handles Me.ResizeEnd
 
@@ -27,17 +27,17 @@ Partial Public Class frmHistorial
 
         ' The form is put back to the size it had when the drag began, so CambiarTamaño gets both
         ' the old and the new dimensions and scales the controls from one to the other.
-        Me.Width = CInt(_primaryAmount)
-        Me.Height = CInt(_secondaryAmount)
+        Me.Width = CInt(_anchoFormulario)
+        Me.Height = CInt(_altoFormulario)
 
         'cambio el tamaño de todos los controles del formulario
-        _resizer.CambiarTamaño(Me, _primaryAmount, _secondaryAmount, anchoActual, altoActual, IntConstants.GetValue(5068) <> 0)
+        _resizer.CambiarTamaño(Me, _anchoFormulario, _altoFormulario, anchoActual, altoActual, IntConstants.GetValue(5068) <> 0)
 
 
         ' Record the size the form ends up with, so the next drag or maximize scales from it and
         ' not from the size before this drag.
-        _primaryAmount = MyBase.Width
-        _secondaryAmount = MyBase.Height
+        _anchoFormulario = MyBase.Width
+        _altoFormulario = MyBase.Height
     End Sub
     ''' <summary>
     ''' Resize fires for every size change, but controls are rescaled here only on maximize;
@@ -53,14 +53,14 @@ Partial Public Class frmHistorial
 
         ' Same order as ApplyRememberedSize: keep the maximized size, go back to the stored size,
         ' then scale the controls from the stored size to the maximized one.
-        Me.Width = CInt(_primaryAmount)
-        Me.Height = CInt(_secondaryAmount)
+        Me.Width = CInt(_anchoFormulario)
+        Me.Height = CInt(_altoFormulario)
 
         'cambio el tamaño de todos los controles del formulario
-        _resizer.CambiarTamaño(Me, _primaryAmount, _secondaryAmount, anchoActual, altoActual, IntConstants.GetValue(5076) <> 0)
+        _resizer.CambiarTamaño(Me, _anchoFormulario, _altoFormulario, anchoActual, altoActual, IntConstants.GetValue(5076) <> 0)
 
-        Me._primaryAmount = MyBase.Width
-        Me._secondaryAmount = MyBase.Height
+        Me._anchoFormulario = MyBase.Width
+        Me._altoFormulario = MyBase.Height
     End Sub
 
 #Region "Botones de zoom"

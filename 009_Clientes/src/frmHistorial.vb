@@ -18,8 +18,8 @@ Partial Public Class frmHistorial
     Private _initialVariables As VariablesIniciales = New VariablesIniciales
     Private _diskPath As String
     Private _procedureName As String
-    Private _primaryAmount As Double
-    Private _secondaryAmount As Double
+    Private _anchoFormulario As Double
+    Private _altoFormulario As Double
     Private _cadenaSistema As String
     Private _connectionKey As String
     Private _databaseName As String
