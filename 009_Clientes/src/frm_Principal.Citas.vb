@@ -167,10 +167,10 @@ Partial Public Class frm_Principal
     ''' <summary>
     ''' Only hides the panel. The grid keeps its last contents until the dates change again.
     ''' </summary>
-    Private Sub ToggleAppointmentsPanel(sender As Object, e As EventArgs) Handles cmdCerrarCitas.Click
+    Private Sub HideAppointmentsPanel(sender As Object, e As EventArgs) Handles cmdCerrarCitas.Click
         PanelCitas.Visible = False
     End Sub
-    Private Sub ResetAppointmentsPanel(sender As Object, e As EventArgs) Handles cmdCitasPendientes.Click
+    Private Sub ShowAppointmentsPanel(sender As Object, e As EventArgs) Handles cmdCitasPendientes.Click
 
         ' Setting each picker raises its ValueChanged, so opening the panel reloads the grid for
         ' today, and can do so once per picker.

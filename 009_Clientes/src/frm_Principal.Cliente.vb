@@ -42,9 +42,9 @@ Partial Public Class frm_Principal
             datos &= "" & Replace(caja.Text, "'", "''") & "_"
         Next
         If _filterText = "Nuevo" Then
-            _database.Insert_BD_Local("Clientes", datos, _bonosLocation, _bonosEnabled, "")
+            _database.Insert_BD_Local("Clientes", datos, _nomTiendaCliente, _migracionCliente, "")
         Else
-            _database.Update_BD_Local("Clientes", datos, _bonosLocation, _bonosEnabled, " codcli = " & _clientId, True, "", "", "", _currentClientCode)
+            _database.Update_BD_Local("Clientes", datos, _nomTiendaCliente, _migracionCliente, " codcli = " & _clientId, True, "", "", "", _currentClientCode)
         End If
         Dim codigo As String = txtcodigo.Text
         cargarGridClientes()
@@ -55,9 +55,9 @@ Partial Public Class frm_Principal
     ''' <summary>Graba el texto corregido de la observación elegida (su número va el primero en txtobs.Tag) y recarga la lista.</summary>
     Private Sub ModificarObservacion()
         Dim numero As String = Split(txtobs.Tag, "_")(0)
-        _database.Update_BD_Local("Observaciones", "" & Replace(txtobs.Text, "'", "''") & "_", _bonosLocation, _bonosEnabled, " numero = " & numero, True, "", "", "", _currentClientCode)
+        _database.Update_BD_Local("Observaciones", "" & Replace(txtobs.Text, "'", "''") & "_", _nomTiendaCliente, _migracionCliente, " numero = " & numero, True, "", "", "", _currentClientCode)
         frModObsCaja.Visible = False
-        DataHelpers.LoadReportIntoGrid(_accessConnection, _clientId, lb_Observaciones, _currentRecordKey, _bonosEnabled)
+        DataHelpers.LoadReportIntoGrid(_accessConnection, _clientId, lb_Observaciones, _currentRecordKey, _migracionCliente)
     End Sub
 
 End Class

@@ -142,7 +142,7 @@ Partial Public Class frm_Principal
 
         ' Only DepositoActivado is written here. The DinDepActual balance is left as it is. The
         ' row is matched by _clientId and _currentRecordKey.
-        _database.Update_BD_Local("Clientes", Dep, _bonosLocation, _bonosEnabled,
+        _database.Update_BD_Local("Clientes", Dep, _nomTiendaCliente, _migracionCliente,
                                 "CodCliente={}" & _clientId _
                                 & ";CodClinica={}" & _currentRecordKey & ";CodEmpresa={}" _
                                 , False, "Clientes", ";Funcion={}", "", _currentClientCode)
@@ -212,7 +212,7 @@ Partial Public Class frm_Principal
         ' The history form is opened modeless, unlike the SMS and technical sheet modules, which
         ' are modal.
 #If Historial Then
-        Dim fHistorial As New frmHistorial(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _bonosLocation, _bonosEnabled, _currentClientCode, _clientId)
+        Dim fHistorial As New frmHistorial(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _nomTiendaCliente, _migracionCliente, _currentClientCode, _clientId)
 
         fHistorial.Show()
 #End If
@@ -282,7 +282,7 @@ Partial Public Class frm_Principal
 #End If
     End Sub
 
-    Private Sub LaunchFromArguments(sender As System.Object, e As System.EventArgs) Handles cmdHistorialClinico.Click
+    Private Sub ShowClinicalHistory(sender As System.Object, e As System.EventArgs) Handles cmdHistorialClinico.Click
         ' OPCION_2 and OPCION_3 are only considered when OPCION_1 is present. Without OPCION_1 the
         ' standard clinical history opens. _launchArgs must not be Nothing here.
 #If Navigation Then

@@ -56,7 +56,7 @@ Partial Public Class frm_Principal
         SQLAct = "" & 0 & "_"
         ' The update is filtered on codcli = _clientId. The grid and the client view are reloaded
         ' afterwards, so they show the stored row.
-        _database.Update_BD_Local("Clientes", SQLAct, _bonosLocation, _bonosEnabled, " codcli = " & _clientId, True, "", "", "", _currentClientCode)
+        _database.Update_BD_Local("Clientes", SQLAct, _nomTiendaCliente, _migracionCliente, " codcli = " & _clientId, True, "", "", "", _currentClientCode)
         cargarGridClientes()
         MostrarCliente()
     End Sub
@@ -155,7 +155,7 @@ Partial Public Class frm_Principal
                 textFich = textFich & "" & Replace(Trim(Mid(textInsert, LongMaxfich * pos + 1, LongMaxfich)), "'", "''") & "_"
                 textFich = textFich & "" & (pos + 1) & "_"
                 textFich = textFich & "" & nOrden & "_"
-                _database.Insert_BD_Local("Observaciones", textFich, _bonosLocation, _bonosEnabled, "")
+                _database.Insert_BD_Local("Observaciones", textFich, _nomTiendaCliente, _migracionCliente, "")
             Next
         End If
     End Sub
@@ -215,7 +215,7 @@ Partial Public Class frm_Principal
                 cmdNuevaObservacion.Text = "Nueva observación de: " & txtnombre.Text
                 GuardarObservacion(_currentClientCode, txtObservaciones.Text, _clientId, Date.Now)
 
-                DataHelpers.LoadReportIntoGrid(_accessConnection, _clientId, lb_Observaciones, _currentRecordKey, _bonosEnabled, #01/01/1900#, #01/01/2001#)
+                DataHelpers.LoadReportIntoGrid(_accessConnection, _clientId, lb_Observaciones, _currentRecordKey, _migracionCliente, #01/01/1900#, #01/01/2001#)
                 cmdModificarObservacion.Visible = True
                 lb_Observaciones.Visible = True
                 txtObservaciones.Visible = False

@@ -13,14 +13,14 @@ Partial Public Class frm_Principal
     Private _isDirty As Boolean = IntConstants.Lookup(10588) <> 0
     Private _allowDeposit As Boolean = IntConstants.Lookup(10592) <> 0
     Private _clientesData As New DataSet
-    Private _bonosEnabled As Boolean = IntConstants.Lookup(10596) <> 0
-    Private _bonosLocation As String = ""
+    Private _migracionCliente As Boolean = IntConstants.Lookup(10596) <> 0
+    Private _nomTiendaCliente As String = ""
     Private _currentClientCode As Long = IntConstants.Lookup(10600)
     Private _lastSearchText As String = ""
     Private _canModify As Boolean = IntConstants.Lookup(10604) <> 0
     Private _hasPendingChanges As Boolean = IntConstants.Lookup(10608) <> 0
     Private _currentRecordKey As String = ""
-    Private _pendingMessage As String = StringTable.Lookup(1331)
+    Private _identificacionRegional As String = StringTable.Lookup(1331)
     Private _initialVariables As New VariablesIniciales
     Private _dateFormat As String = StringTable.Lookup(20932)
     Private _isLanguageLoaded As Boolean = IntConstants.Lookup(10612) <> 0
@@ -76,7 +76,7 @@ Partial Public Class frm_Principal
         ApplyTranslation()
         ' OnFormLoad tests this value, and when it is greater than zero it searches the grid for a
         ' client on load.
-        _languageId = IntConstants.Lookup(10616)
+        _codigoClienteMostrar = IntConstants.Lookup(10616)
 
         If LCase(_database._conexion.ConnectionString).Contains("facelec") Or LCase(_database._conexion.ConnectionString).Contains("premium") Then
             _isLanguageLoaded = IntConstants.Lookup(10620) <> 0
@@ -106,7 +106,7 @@ Partial Public Class frm_Principal
         ApplyTranslation()
         ' This value is the client code to open. OnFormLoad searches the grid for it only when it
         ' is greater than zero.
-        _languageId = _codigocliente_mostrar
+        _codigoClienteMostrar = _codigocliente_mostrar
 
         If LCase(_database._conexion.ConnectionString).Contains("facelec") Or LCase(_database._conexion.ConnectionString).Contains("premium") Then
             _isLanguageLoaded = IntConstants.Lookup(10656) <> 0
@@ -132,7 +132,7 @@ Partial Public Class frm_Principal
         _license = New Utilidades1(_database, _discoName, _licenseOwner, _launchArgs, Application.StartupPath)
 
         ' Migration data must load before the client search below, because that search reads
-        ' _bonosLocation.
+        ' _nomTiendaCliente.
         CargarDatosMigracion()
         CargarDatosIniciales()
 
@@ -144,14 +144,14 @@ Partial Public Class frm_Principal
         MostrarCliente()
 
         'linea para permitir abrir la ficha de cliente desde mesa
-        If _languageId > 0 Then
+        If _codigoClienteMostrar > 0 Then
 
-            Dim columnas = _languageId
+            Dim columnas = _codigoClienteMostrar
 
             ' The search runs only after the grid is bound, and MostrarCliente runs again so the
             ' matched row is shown instead of the first one.
             BuscarEnGrid(columnas, _
-                        _bonosLocation, _
+                        _nomTiendaCliente, _
                          "ClienteFull", _
                          StringTable.Lookup(36293), _
                          Me.grid_Clientes)
@@ -167,28 +167,28 @@ Partial Public Class frm_Principal
     Sub CargarDatosMigracion()
 
         '''aqui lo modificamos por si nos trae datos de Facelec'''
-        _bonosLocation = ""
-        _bonosEnabled = IntConstants.Lookup(6740) <> 0
+        _nomTiendaCliente = ""
+        _migracionCliente = IntConstants.Lookup(6740) <> 0
 
         ' Only the first row of Configuracion is read. With no row, or a Data value other than
         ' null, empty, "S" or "N", the defaults set above stay in place.
         Dim dataread As DataTableReader = _database.ConsultaBD_DataTableReader("select data, Premium from Configuracion")
         If dataread.Read Then
             If IsDBNull(dataread!Data) Then
-                _bonosEnabled = IntConstants.Lookup(6744) <> 0
-                _bonosLocation = ""
+                _migracionCliente = IntConstants.Lookup(6744) <> 0
+                _nomTiendaCliente = ""
             Else
                 If dataread!Data = "" Then
-                    _bonosEnabled = IntConstants.Lookup(6752) <> 0
-                    _bonosLocation = ""
+                    _migracionCliente = IntConstants.Lookup(6752) <> 0
+                    _nomTiendaCliente = ""
                 End If
                 If dataread!Data = "S" Then
-                    _bonosEnabled = IntConstants.Lookup(6760) <> 0
-                    _bonosLocation = CStr(dataread(StringTable.Lookup(3048)))
+                    _migracionCliente = IntConstants.Lookup(6760) <> 0
+                    _nomTiendaCliente = CStr(dataread(StringTable.Lookup(3048)))
                 End If
                 If dataread!Data = "N" Then
-                    _bonosEnabled = IntConstants.Lookup(6768) <> 0
-                    _bonosLocation = CStr(dataread(StringTable.Lookup(3048)))
+                    _migracionCliente = IntConstants.Lookup(6768) <> 0
+                    _nomTiendaCliente = CStr(dataread(StringTable.Lookup(3048)))
                 End If
             End If
         End If
@@ -224,15 +224,15 @@ Partial Public Class frm_Principal
         If dataread.Read Then
             ' A null value falls back to the default text, and so does a value whose length equals
             ' the lookup constant below.
-            _pendingMessage = IIf(IsDBNull(dataread!identificacionregional), StringTable.Lookup(1331), dataread!identificacionregional)
+            _identificacionRegional = IIf(IsDBNull(dataread!identificacionregional), StringTable.Lookup(1331), dataread!identificacionregional)
         Else
-            _pendingMessage = StringTable.Lookup(1331)
+            _identificacionRegional = StringTable.Lookup(1331)
         End If
         dataread.Close()
-        If _pendingMessage.Length = IntConstants.Lookup(6808) Then
-            _pendingMessage = StringTable.Lookup(1331)
+        If _identificacionRegional.Length = IntConstants.Lookup(6808) Then
+            _identificacionRegional = StringTable.Lookup(1331)
         End If
-        Label22.Text = _pendingMessage
+        Label22.Text = _identificacionRegional
     End Sub
 
 

@@ -38,7 +38,7 @@ Partial Public Class frm_Principal
 
    Private Sub OpenBonosClick(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBonos.Click
 #If Bonos Then
-      Dim bonos As New frmBonos(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _bonosLocation, _bonosEnabled, _currentClientCode, _clientId, App.Reports.StringTable.GetString(6616))
+      Dim bonos As New frmBonos(_accessConnection, _discoName, _licenseOwner, _resizer, _alertText, _nomTiendaCliente, _migracionCliente, _currentClientCode, _clientId, App.Reports.StringTable.GetString(6616))
       bonos.ShowDialog()
 #End If
    End Sub

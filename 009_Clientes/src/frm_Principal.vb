@@ -37,7 +37,7 @@ Partial Public Class frm_Principal
     Dim _originalText As String
     Dim _launchArgs As String
     Dim _languages As Utilidades.Idiomas
-    Dim _languageId As Long
+    Dim _codigoClienteMostrar As Long
     ''' <summary>
     ''' Shared fields are one slot for the whole type, not one per form. Every frm_Principal object
     ''' reads and writes this same reference, and opening a second form does not give it a separate
