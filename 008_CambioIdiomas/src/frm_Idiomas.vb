@@ -166,7 +166,7 @@ Public Class frm_Idiomas
         Return UCase(cBD)
     End Function
 
-    Private Sub Form_idioma_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeBegin
+    Private Sub Form_idioma_ResizeBegin(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeBegin
         anchoVentana = Me.Width
         altoVentana = Me.Height
     End Sub
@@ -190,7 +190,7 @@ Public Class frm_Idiomas
     ''' handled here. The form goes back to the last stored size, and that size and the new size are
     ''' passed to CambiarTamaño.
     ''' </summary>
-    Private Sub Form_idioma_Resizeo(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
+    Private Sub Form_idioma_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         Dim estadoPrevio As FormWindowState = estadoVentanaPrevio
         estadoVentanaPrevio = Me.WindowState
         If Me.WindowState = FormWindowState.Maximized OrElse (Me.WindowState = FormWindowState.Normal AndAlso estadoPrevio = FormWindowState.Maximized) Then
@@ -204,7 +204,7 @@ Public Class frm_Idiomas
         End If
     End Sub
     Private Sub Form_idioma_Reducir(ByVal sender As Object, ByVal e As EventArgs) Handles fr_Zoom1.Click
-        ' From maximized, Form_idioma_Resizeo scales the contents back on the restore; ReducirResolucion would scale them twice.
+        ' From maximized, Form_idioma_Resize scales the contents back on the restore; ReducirResolucion would scale them twice.
         If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else clase_Redimensionar.ReducirResolucion(Me)
     End Sub
 
@@ -420,7 +420,7 @@ Public Class frm_Idiomas
         panelIdiomas.MostrarLista(listaIdiomas)
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click, cmdAyudaHtml.Click
+    Private Sub MostrarAyuda(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click, cmdAyudaHtml.Click
         Dim archivohtml As String = ""
         If nombreBD = "INSTALACION" Then
             archivohtml = "AyudaWeb.chm"
@@ -469,7 +469,7 @@ Public Class frm_Idiomas
     ''' set lblIdioma.Text, so any text change asks for confirmation unless ValidaModificar is
     ''' False, as the reset after No and the delete path set it.
     ''' </summary>
-    Private Sub lblIdioma_MouseClick(sender As Object, e As EventArgs) Handles lblIdioma.TextChanged
+    Private Sub lblIdioma_TextChanged(sender As Object, e As EventArgs) Handles lblIdioma.TextChanged
         If ValidaModificar Then
             Dim sql_valor As String = ""
             Dim sql_condic As String = ""
@@ -532,7 +532,7 @@ Public Class frm_Idiomas
     ''' Spanish again. ValidaModificar is turned off around the label change so no confirmation is
     ''' asked.
     ''' </summary>
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim msg As String
         msg = "¿Desea borrar el idioma?"
 
@@ -598,7 +598,7 @@ Public Class frm_Idiomas
         frNuevaTraduccion.Visible = False
     End Sub
 
-    Private Sub lblTitulo_Click_1(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         lblDll.Text = Assembly.GetExecutingAssembly.GetName.Name
         lblDll.Visible = True
     End Sub
