@@ -99,11 +99,11 @@ Public Class frmModificarDetallePago
         frFPago.Visible = False
     End Sub
 
-    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         frImporte.Visible = False
     End Sub
 
-    Private Sub cmdAceptarFecha_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         frFecha.Visible = False
     End Sub
@@ -230,7 +230,7 @@ Public Class frmModificarDetallePago
         End If
     End Sub
 
-    Private Sub cmdModImporte_Click_1(sender As Object, e As EventArgs) Handles cmdAceptarImporte.Click
+    Private Sub cmdAceptarImporte_Click(sender As Object, e As EventArgs) Handles cmdAceptarImporte.Click
         Dim codempleados As AppState.Employee
         Dim importeNuevo As Decimal
 
@@ -255,7 +255,7 @@ Public Class frmModificarDetallePago
         End If
     End Sub
 
-    Private Sub cmdModFecha_Click_1(sender As Object, e As EventArgs) Handles cmdAceptarFecha.Click
+    Private Sub cmdAceptarFecha_Click(sender As Object, e As EventArgs) Handles cmdAceptarFecha.Click
         Dim codempleados As AppState.Employee
 
         codempleados = CodEmpleado()
