@@ -127,7 +127,7 @@ Public Class frmEmpleados
     End Sub
 
 
-    Private Sub FlechaChangedEventHandler(sender As Object, e As EventArgs) Handles panelEmpleados.ColorActivadoChanged
+    Private Sub panelEmpleados_ColorActivadoChanged(sender As Object, e As EventArgs) Handles panelEmpleados.ColorActivadoChanged
         ' Single quotes in the panel text are doubled so they stay inside the SQL string literal.
         Dim orden As String = "UPDATE Botones_Panel SET ColorActivadoBotonPanel=" + CStr(panelEmpleados.ColorActivado) + " WHERE TextoPanel='" + Replace(CStr(panelEmpleados.Text), "'", "''") + "' And Codigo ='frmEmpleados'"
         Database2.Update_BD_Local("Botones_Panel", orden, PSoporte, Query, "", False, "", "", "", -1)
