@@ -10,15 +10,15 @@ Partial Public Class frmCobro
     Private _amountPaid As Double
     Private _components As System.ComponentModel.IContainer
     Private _blinkCount As Integer = 0
-    Private _allowPartialPayment As Boolean = False
+    Private _updatingMixedAmounts As Boolean = False
     Private _mixedPaymentActive As Boolean = False
-    Private _decimalPlaces As Integer = 0
+    Private _defaultPaymentMethodId As Integer = 0
     Private _validator As New Utilidades.Comprobaciones
-    Private _creditLimit As Long = 0
+    Private _voucherNumber As Long = 0
     Private _taxRate As Double = 0
-    Private _discountRate As Double = 0
+    Private _voucherAmount As Double = 0
     Private _change As Double = 0
-    Private _minimumCharge As Double = 0
+    Private _voucherFullAmount As Double = 0
     Private _depositBalance As Double = 0
     Private _depositUsed As Boolean
 

@@ -10,24 +10,24 @@ Partial Public Class frmCobro
         Dim frmSelTarjeta As frmSelTarjetaRegalo = New frmSelTarjetaRegalo(elLocation, elSize)
         If frmSelTarjeta.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            ' _creditLimit holds the chosen voucher number, which becomes the payment label's Tag
+            ' _voucherNumber holds the chosen voucher number, which becomes the payment label's Tag
             ' when the voucher covers the total.
-            _creditLimit = frmSelTarjeta._selectedVoucherNumber
+            _voucherNumber = frmSelTarjeta._selectedVoucherNumber
             ' An empty total box counts as 0.
             Dim total As String = CDbl(IIf(txtTotal.Text.Length > 0, txtTotal.Text, "0"))
 
-            _discountRate = frmSelTarjeta._selectedVoucherAmount
-            ' This keeps the voucher's full amount before _discountRate is capped at the total.
-            _minimumCharge = _discountRate
+            _voucherAmount = frmSelTarjeta._selectedVoucherAmount
+            ' This keeps the voucher's full amount before _voucherAmount is capped at the total.
+            _voucherFullAmount = _voucherAmount
             ' A voucher worth at least the total settles the sale. The excess is kept in _change
             ' and rounded to CantidadDecimalesTotales; for example, a voucher of 50 against a
             ' total of 35.5 gives a change of 14.5 and an applied amount of 35.5.
-            If _discountRate >= total Then
-                _change = Math.Round(_discountRate - total, CantidadDecimalesTotales)
-                _discountRate = total
+            If _voucherAmount >= total Then
+                _change = Math.Round(_voucherAmount - total, CantidadDecimalesTotales)
+                _voucherAmount = total
                 total = 0
                 lblNomFPago.Text = lblInfoTarjetaRegalo.Text
-                lblNomFPago.Tag = _creditLimit
+                lblNomFPago.Tag = _voucherNumber
                 ' In this branch txtTotal still shows the original total, so the amount handed
                 ' over equals the full bill.
                 txtEntrega.Text = txtTotal.Text
@@ -35,13 +35,13 @@ Partial Public Class frmCobro
                 cmdTerminarVenta.Visible = PuedeUtilizar(Accion.AccionEnum.TERMINAR_VENTA)
             Else
                 _change = 0
-                total = total - _discountRate
+                total = total - _voucherAmount
                 txtTotal.Text = FormatNumber(total, CantidadDecimalesTotales, TriState.False, TriState.False, TriState.False)
                 txtEntrega.Text = txtTotal.Text
 
                 ' This replaces the "0,00€" placeholder in the label with the amount taken from
                 ' the voucher.
-                lblInfoTarjetaRegalo.Text = lblInfoTarjetaRegalo.Text.Replace("0,00€", FormatNumber(_discountRate, CantidadDecimalesTotales, TriState.False, TriState.False, TriState.False))
+                lblInfoTarjetaRegalo.Text = lblInfoTarjetaRegalo.Text.Replace("0,00€", FormatNumber(_voucherAmount, CantidadDecimalesTotales, TriState.False, TriState.False, TriState.False))
                 lblInfoTarjetaRegalo.Visible = True
 
             End If

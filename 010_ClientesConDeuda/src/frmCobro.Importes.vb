@@ -50,7 +50,7 @@ Partial Public Class frmCobro
         If _mixedPaymentActive = True Then
             ' Raised while the cash and change boxes are rewritten below, and cleared again
             ' afterwards.
-            _allowPartialPayment = 1
+            _updatingMixedAmounts = 1
             If txtMixtoTarjeta.Text.Length > 0 Then
                 Dim ImporteTarjeta As Double = txtMixtoTarjeta.Text
                 Dim ImporteEfectivo As Double = 0
@@ -70,7 +70,7 @@ Partial Public Class frmCobro
                 ' An empty card amount means the whole total is paid in cash.
                 txtMixtoEfectivo.Text = txtTotal.Text
             End If
-            _allowPartialPayment = 0
+            _updatingMixedAmounts = 0
         End If
         ' Refreshed even when mixed payment is inactive, so the change box and the employee panel
         ' always follow the latest amounts.

@@ -69,7 +69,7 @@ Partial Public Class frmCobro
         If reader.Read Then
 
             dh_decimales_articulo = IIf(IsDBNull(reader("DEC_IMP_ART")), hbtDecImpArt, reader("DEC_IMP_ART"))
-            _decimalPlaces = IIf(IsDBNull(reader("id_fpago_defecto")), hbtFormaPagoDefecto, reader("id_fpago_defecto"))
+            _defaultPaymentMethodId = IIf(IsDBNull(reader("id_fpago_defecto")), hbtFormaPagoDefecto, reader("id_fpago_defecto"))
         End If
         'Si se activa el prompt es CCAJETIN, se imprime el ticket con el cajetín:
         reader = Database2.ConsultaBD_DataTableReader("SELECT 1 FROM pp_comercio.ccajetin WHERE ACTIVAR_PROMPT='S'" & " AND IMPRESORA='" & Impresora & "' AND PUERTO='" & Puerto & "'")
