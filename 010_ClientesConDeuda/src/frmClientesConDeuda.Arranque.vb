@@ -7,7 +7,7 @@ Partial Public Class frmClientesConDeuda
     Inherits System.Windows.Forms.Form
 
     Dim _dateFormat As String = My.Settings.Autorizacion_Cobro
-    Dim _isLoaded As Boolean = My.Settings.MostrarBotonTecladoTactil
+    Dim _showTouchKeyboardButton As Boolean = My.Settings.MostrarBotonTecladoTactil
     Private _selectedDebtId As Long = 0
     Private _selectedClientCode As Long = 0
     Private _bindingSource As New System.Windows.Forms.BindingSource
@@ -53,7 +53,7 @@ Partial Public Class frmClientesConDeuda
         ' The match is a case-insensitive substring of the connection string, so any connection
         ' string containing "servidorpos" or "localdatabase" takes the local settings.
         If LCase(AppState.Database2._conexion.ConnectionString).Contains("servidorpos") Or LCase(AppState.Database2._conexion.ConnectionString).Contains("localdatabase") Then
-            _isLoaded = My.Settings.MostrarBotonTecladoTacti_Local
+            _showTouchKeyboardButton = My.Settings.MostrarBotonTecladoTacti_Local
             _dateFormat = My.Settings.Autorizacion_Cobro_Local
         End If
     End Sub
@@ -82,7 +82,7 @@ Partial Public Class frmClientesConDeuda
         ' CargarDatosIniciales has already run inside lanzarPrincipal, so it sees this code as 0.
         _selectedClientCode = clienteCaja
         If LCase(AppState.Database2._conexion.ConnectionString).Contains("servidorpos") Or LCase(AppState.Database2._conexion.ConnectionString).Contains("localdatabase") Then
-            _isLoaded = My.Settings.MostrarBotonTecladoTacti_Local
+            _showTouchKeyboardButton = My.Settings.MostrarBotonTecladoTacti_Local
             _dateFormat = My.Settings.Autorizacion_Cobro_Local
         End If
 
