@@ -28,7 +28,7 @@ Partial Public Class frm_Principal
         fm_boton.Left = Me.cmd_Ayuda.Left + Me.cmd_Ayuda.Width + 10
         fm_boton.Visible = True
     End Sub
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         HideButtonAndShowRegional()
     End Sub
     Private Sub HideButtonAndShowRegional()

@@ -60,7 +60,7 @@ Partial Public Class frm_Principal
     '--------------------------------------------------------------------------------------------------
     'Propósito: Comprobaciones Combos y Options
     '--------------------------------------------------------------------------------------------------
-    Private Sub OnMainFormResize(ByVal sender As Object, ByVal e As EventArgs) _
+    Private Sub OnTrackedTextChanged(ByVal sender As Object, ByVal e As EventArgs) _
     Handles txtSimboloOtro.TextChanged, txtNomMoneda.TextChanged, txtCotOtro.TextChanged, txtCotDolar.TextChanged,
     txtCotEuro.TextChanged, txtAlbInicial.TextChanged, txtFactInicial.TextChanged, txtidFiscal.TextChanged,
     txtNomImpuesto.TextChanged, txtNumDecimales.TextChanged, txtSimbolo.TextChanged, txtFormatoNumFactura.TextChanged,
@@ -73,7 +73,7 @@ Partial Public Class frm_Principal
             End If
         End If
     End Sub
-    Private Sub OnMainFormActivate(ByVal sender As Object, ByVal e As EventArgs) Handles divisa.SelectedIndexChanged
+    Private Sub divisa_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles divisa.SelectedIndexChanged
         If Me._isChangeModeEnabled = True Then
             If Me._isReady = True Then
                 ModoCambios()
@@ -81,7 +81,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnMainFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles optSi_SegundoImp.CheckedChanged
+    Private Sub optSi_SegundoImp_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles optSi_SegundoImp.CheckedChanged
         If Me._isChangeModeEnabled = True Then
             If Me._isReady = True Then
                 ModoCambios()
@@ -89,7 +89,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnMainFormLoaded(ByVal sender As Object, ByVal e As EventArgs) Handles optQuitar_Punit.CheckedChanged
+    Private Sub optQuitar_Punit_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles optQuitar_Punit.CheckedChanged
         If Me._isChangeModeEnabled = True Then
             If Me._isReady = True Then
                 ModoCambios()
@@ -97,7 +97,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub OnMainFormPaint(ByVal sender As Object, ByVal e As EventArgs) Handles opt12h.CheckedChanged
+    Private Sub opt12h_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles opt12h.CheckedChanged
         If Me._isChangeModeEnabled = True Then
             If Me._isReady = True Then
                 ModoCambios()
@@ -152,7 +152,7 @@ Partial Public Class frm_Principal
         e.KeyChar = comprobaciones.textoSoloNumeros(e.KeyChar)
     End Sub
 
-    Private Sub OnDllLabelLoad(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         _dllNameLabel.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name
         _dllNameLabel.Visible = True
 

@@ -122,7 +122,7 @@ Partial Public Class frm_Principal
         lblInfo_bandera.Visible = False
     End Sub
 
-    Private Sub IncrementColumnAndColorForm(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
+    Private Sub ApplyNextColorTheme(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
         ' Advance the colour index before painting, so the form takes the next theme rather than
         ' repainting the current one.
         _colorizer.AumentarIndicecol()
