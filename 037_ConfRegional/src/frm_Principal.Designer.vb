@@ -7,7 +7,7 @@ Partial Class frm_Principal
     Private _database As Utilidades.ConexionBD
     Private _lastRecordId As Long
     Private _currentPagePath As String
-    Private _formState As FlagItem
+    Private _selectedFlag As FlagItem
     Friend WithEvents objpanel_Bandera As PanelTactil.ObjetoPanel
     Private _mainConnection As OleDb.OleDbConnection
     Private _reportConnection As OleDb.OleDbConnection
@@ -17,9 +17,9 @@ Partial Class frm_Principal
     Private _pendingStatus As String
     Private _originalWidth As Double
     Private _originalHeight As Double
-    Private _helpText As String
+    Private _languageCode As String
     Private _helpUrl As String
-    Private _helpTopicKey As String
+    Private _dbName As String
     Private _languageSettings As Utilidades.Idiomas
     Private Shared _instance As frm_Principal
 

@@ -10,9 +10,9 @@ Partial Public Class frm_Principal
         ''' Both arguments are stored as passed, with no check. Nothing or empty strings come back
         ''' unchanged.
         ''' </summary>
-        Public Sub New(msq As String, importe As String)
-            _pairKey = msq
-            _pairValue = importe
+        Public Sub New(clave As String, valor As String)
+            _pairKey = clave
+            _pairValue = valor
         End Sub
         Private _pairKey As String
         Public ReadOnly Property Key() As String

@@ -10,10 +10,10 @@ Partial Public Class frm_Principal
     Private Sub OnHelpClick(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click
         Dim cNom As String
         cNom = ""
-        If _helpTopicKey = EmbeddedResources.EncodedStringTable.DecodeString(4528) Then cNom = "_CS"
+        If _dbName = EmbeddedResources.EncodedStringTable.DecodeString(4528) Then cNom = "_CS"
         ' The help file name is the title lower-cased with spaces removed. "Conf Regional" opens
         ' "\Ayudaconfregional.html" in the startup folder. The "_CS" suffix is passed only for one
-        ' help topic key.
+        ' database name.
         _resizer.AbrirAyuda(cNom, Application.StartupPath & "\Ayuda" & LCase(Replace(lblTitulo.Text, " ", "")) & ".html")
     End Sub
     Private Sub ApplyFocusColor(sender As Object, e As EventArgs) Handles txtFormatoNumFactura.GotFocus
@@ -49,9 +49,9 @@ Partial Public Class frm_Principal
         'comprobamos si se actualizan los números de factura
         Dim formato As String
         formato = ""
-        If _formState Is Nothing Then
+        If _selectedFlag Is Nothing Then
         Else
-            formato = _formState.Key
+            formato = _selectedFlag.Key
         End If
 
         ' The numbering change is only blocked when the stored value is "predeterminado" (any
@@ -129,10 +129,10 @@ Partial Public Class frm_Principal
         valor_colTabla = ""
         ' Without a selected numbering item, the rebuilt PARAMETROSTIENDA row has no
         ' FORMATONUMFACTURA or NUMFACTURA values.
-        If _formState Is Nothing Then
+        If _selectedFlag Is Nothing Then
         Else
-            valor_colTabla = "FORMATONUMFACTURA='" & _formState.Key & "',"
-            valor_colTabla = valor_colTabla & "NUMFACTURA=" & _formState.Value & ","
+            valor_colTabla = "FORMATONUMFACTURA='" & _selectedFlag.Key & "',"
+            valor_colTabla = valor_colTabla & "NUMFACTURA=" & _selectedFlag.Value & ","
         End If
 
         valor_colTabla = valor_colTabla & "DIVISA=" & "'" & Replace(CStr(divisa.SelectedItem), "'", "''") & "',"

@@ -16,31 +16,31 @@ Partial Public Class frm_Principal
         Objeto = e
         If Objeto.Valor Is Nothing Then Exit Sub
 
-        _formState = Objeto.Valor
+        _selectedFlag = Objeto.Valor
 
         ' A missing or unreadable flag image must not stop the visibility and decimal updates
         ' below; this setting stays in effect for the rest of the procedure.
         On Error Resume Next
         picBanderaSel.Load(Application.StartupPath &
-                          "\Imagenes\Banderas\" & _formState.Value)
+                          "\Imagenes\Banderas\" & _selectedFlag.Value)
         On Error Resume Next
         ' The receipt panel appears only when the key contains "boleta" or "ticket", in any letter
         ' case.
-        If LCase(_formState.Key).Contains("boleta") = True Or
-            LCase(_formState.Key).Contains("ticket") = True Then
+        If LCase(_selectedFlag.Key).Contains("boleta") = True Or
+            LCase(_selectedFlag.Key).Contains("ticket") = True Then
             frBoleta.Visible = True
         Else
             frBoleta.Visible = False
         End If
 
-        If LCase(_formState.Key).Contains(EmbeddedResources.EncodedStringTable.DecodeString(7862)) = True Then
+        If LCase(_selectedFlag.Key).Contains(EmbeddedResources.EncodedStringTable.DecodeString(7862)) = True Then
             cmdParametrosRepDom.Visible = True
         Else
             cmdParametrosRepDom.Visible = False
         End If
         ' For this one country key, decimals are forced to 3 and locked. Other keys re-enable the
         ' box but keep whatever text it holds, including a 3 left by that country.
-        If _formState.Key.ToLower = EmbeddedResources.EncodedStringTable.DecodeString(4471) Then
+        If _selectedFlag.Key.ToLower = EmbeddedResources.EncodedStringTable.DecodeString(4471) Then
             txtNumDecimales.Text = "3"
             txtNumDecimales.Enabled = False
         Else

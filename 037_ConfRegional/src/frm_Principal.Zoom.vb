@@ -141,20 +141,20 @@ Partial Public Class frm_Principal
         Dim cBDD As ConexionBD = New ConexionBD(_mainConnection)
 
         'Establecer el valor por defecto
-        _helpText = "About"
+        _languageCode = "About"
 
         Dim dr As OleDbDataReader = cBDD.ConsultaBD("Select * From Datos_General")
 
         If (dr.Read = True) Then
             ' Only the first row of Datos_General is read. A null language keeps the "About"
             ' default.
-            _helpText = IIf(IsDBNull(dr("Idioma_Act")), "About", dr("Idioma_Act"))
+            _languageCode = IIf(IsDBNull(dr("Idioma_Act")), "About", dr("Idioma_Act"))
         End If
         dr.Close()
 
         ' "About" means no language is set, so the form keeps its built-in texts and no
         ' translation is attempted.
-        If Not (_helpText = "About") Then
+        If Not (_languageCode = "About") Then
             'Establecer el Idioma
             _languageSettings = New Idiomas()
             _languageSettings.TraducirFormulario(_mainConnection, Me)

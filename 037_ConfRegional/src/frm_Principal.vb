@@ -11,7 +11,7 @@ Partial Public Class frm_Principal
     Private _isUpdating As Boolean = False
     Private _maxDecimals As Integer = 2
     Private _dataSet As New DataSet
-    Private _isRegionalChanged As Boolean = False
+    Private _isMigrationEnabled As Boolean = False
     Private _companyId As String = ""
     Private _currencyCode As String = ""
     Private _isChangeModeEnabled As Boolean = True
@@ -32,14 +32,14 @@ Partial Public Class frm_Principal
         _pendingStatus = proc
         _colorizer = New Utilidades.Colorear(_mainConnection, disco, proc, Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & Me.Name)
         _resizer = tamaño
-        _helpText = idiomaTrad
+        _languageCode = idiomaTrad
         _helpUrl = disco & proc
         AbroConexionInformes()
-        _helpTopicKey = obtenerNombreBD()
+        _dbName = obtenerNombreBD()
         lanzarPrincipal()
 
         ' Form texts are translated only when the language is not es.
-        If _helpText <> "es" Then
+        If _languageCode <> "es" Then
             _languageSettings = New Utilidades.Idiomas
             _languageSettings.TraducirFormulario(_mainConnection, Me)
 
@@ -56,7 +56,7 @@ Partial Public Class frm_Principal
         _helpUrl = _databaseName & _pendingStatus
         AbroConexionInformes()
         OpenDatabaseConnection()
-        _helpTopicKey = obtenerNombreBD()
+        _dbName = obtenerNombreBD()
         lanzarPrincipal()
         LoadLanguageFromDatabase()
     End Sub
@@ -69,22 +69,22 @@ Partial Public Class frm_Principal
 
         ' Reset first so that a missing MINI row, a null value or an empty value all leave
         ' migration off with no company id.
-        _companyId = "" : _isRegionalChanged = False
+        _companyId = "" : _isMigrationEnabled = False
         rs = _database.ConsultaBD_DataTableReader("select valor, valor1 FROM MINI WHERE tabla= 'Parametros Usuario' AND campo = 'Migrar Datos a Informes'")
         If rs.Read Then
             If IsDBNull(rs.Item("valor")) Then
-                _isRegionalChanged = False : _companyId = ""
+                _isMigrationEnabled = False : _companyId = ""
             Else
                 If rs.Item("valor") = "" Then
-                    _isRegionalChanged = False : _companyId = ""
+                    _isMigrationEnabled = False : _companyId = ""
                 End If
                 ' Both Migrar and Actualizar turn migration on and take the company id from
                 ' valor1. Any other value leaves the reset state.
                 If rs.Item("valor") = "Migrar" Then 'Marcará en Factura los campos checkeados
-                    _isRegionalChanged = True : _companyId = rs.Item("valor1")
+                    _isMigrationEnabled = True : _companyId = rs.Item("valor1")
                 End If
                 If rs.Item("valor") = "Actualizar" Then 'Marcará en Factura los campos cuyo Id no exista y añadirá los que no esten checkeados
-                    _isRegionalChanged = True : _companyId = rs.Item("valor1")
+                    _isMigrationEnabled = True : _companyId = rs.Item("valor1")
                 End If
             End If
         End If
@@ -102,7 +102,7 @@ Partial Public Class frm_Principal
     End Sub
     Public Sub PantallaInicial()
         'No hacemos visible el frame de Busqueda de Facturas
-        If _helpTopicKey = "Cliente Norte" Or _helpTopicKey = "Cliente Sur" Or _helpTopicKey = "Cliente Este" Then
+        If _dbName = "Cliente Norte" Or _dbName = "Cliente Sur" Or _dbName = "Cliente Este" Then
             Panel20.Visible = False
         Else
             Panel20.Visible = True
@@ -115,7 +115,7 @@ Partial Public Class frm_Principal
         'Mostramos los datos de Configuración Regional
         MostrarConfRegional()
 
-        If _helpTopicKey.Contains("Cliente Isla") Then 'Se especifica para este cliente porque así lo ha decidido
+        If _dbName.Contains("Cliente Isla") Then 'Se especifica para este cliente porque así lo ha decidido
             Frame4.Visible = False 'Ocultamos el frame del comprobante comprado
         End If
         panelBanderas.BackColor = Panel5.BackColor
@@ -173,7 +173,7 @@ Partial Public Class frm_Principal
         sql = "SELECT * FROM Identificador_Fiscal"
         rs = _database.ConsultaBD_DataTableReader(sql)
         If rs.Read Then
-            _formState = New FlagItem(IIf(IsDBNull(rs.Item("Codigo")), "", rs.Item("Codigo")), IIf(IsDBNull(rs.Item("nombre")), "", rs.Item("nombre")))
+            _selectedFlag = New FlagItem(IIf(IsDBNull(rs.Item("Codigo")), "", rs.Item("Codigo")), IIf(IsDBNull(rs.Item("nombre")), "", rs.Item("nombre")))
             If rs.Item("impuesto_fijo") = True Then optSi_SegundoImp.Checked = True Else optNo_SegundoImp.Checked = True
 
             txtNomImpuesto.Text = IIf(IsDBNull(rs.Item("Impuesto")), "I.V.A", rs.Item("Impuesto"))
