@@ -3,9 +3,9 @@ Partial Public Class GraficosCaja
 
 
     Public Sub MostrarVentasXAnyos(_titulo As String, ByVal tiendasel As String)
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         'Estas ordenes se ejecutan sobre cada uno de los objetos de la clase que contiene las funciones y subrutinas
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
 
 
         ' The worker runs on ReporteActual, not Me, so the report fields must be set on that
@@ -14,7 +14,7 @@ Partial Public Class GraficosCaja
 
         HiloReporte.Start()
 
-        Dim FrmEspera As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, _
+        Dim FrmEspera As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, _
                                              Reporting.ReportQueries.SettingText3, Reporting.NumberTable.GetValue(14620) <> 0)
         FrmEspera.Show()
 
@@ -31,7 +31,7 @@ Partial Public Class GraficosCaja
 
         Loop
 
-        Dim Espera = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion, Reporting.NumberTable.GetValue(14632) <> 0)
+        Dim Espera = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion, Reporting.NumberTable.GetValue(14632) <> 0)
 
         ' Modal, so the chart below opens only once this window is closed.
         Dim resultgraf As DialogResult = Espera.ShowDialog
@@ -44,13 +44,13 @@ Partial Public Class GraficosCaja
 
     Public Sub MostrarReportClientesMasVentas(_titulo As String, _desde As Date, _hasta As Date, List_Completo As Boolean, ByVal tiendaSel As String)
 
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         'Estas ordenes se ejecutan sobre cada uno de los objetos de la clase que contiene las funciones y subrutinas
         ReporteActual.StartDate = _desde
         ' These values are read by the worker, so they are assigned before the thread starts.
         ReporteActual.EndDate = _hasta
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
 
 
         HiloReporte = New Threading.Thread(New Threading.ThreadStart(AddressOf ReporteActual.FillTopCustomersData))
@@ -66,7 +66,7 @@ Partial Public Class GraficosCaja
 
         Loop
 
-        Dim FrmEspera As New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, _
+        Dim FrmEspera As New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, _
                                              IdiomaTraduccion)
 
         FrmEspera.ShowDialog()

@@ -89,20 +89,20 @@ Partial Public Class GraficosCaja
 
         Dim dAct As Integer = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_13 & NombreTienda.Replace("'", "''") & ", " & StartDate.ToShortDateString & ", " & EndDate.ToShortDateString & _
                                            ", " & StartDate.ToShortDateString & "," & EndDate.ToShortDateString & ")")
-        dAct = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_14 & RecordCode & Traduccion(Of GraficosR).BD_15)
+        dAct = WriteConnection.GrabacionBD(Traduccion(Of GraficosR).BD_14 & Titulo & Traduccion(Of GraficosR).BD_15)
     End Sub
 
     Public Sub CrearListadoTicketMedioXMeses(ByVal _titulo As String, ByVal _desde As Date, ByVal _hasta As Date, ByVal List_Completo As Boolean, ByVal tiendaSel As String, ByVal formato As String, ByVal bComparado As Boolean)
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         ReporteActual.StartDate = _desde
         ReporteActual.EndDate = _hasta
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
         ReporteActual.Comparado = bComparado
         HiloReporte = New System.Threading.Thread(AddressOf ReporteActual.FillAverageTicketData)
         HiloReporte.Start()
 
-        Dim frmEsp As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, False)
+        Dim frmEsp As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, False)
         frmEsp.Show()
         Dim bVivo As Boolean = True
         Do
@@ -111,7 +111,7 @@ Partial Public Class GraficosCaja
             If bVivo = False Then frmEsp.salir()
         Loop While bVivo
 
-        frmEsp = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
+        frmEsp = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
         frmEsp.ShowDialog()
 
         Dim frmGraf As New frmGrafico

@@ -331,7 +331,7 @@ Partial Public Class GraficosCaja
         Dim ResultInforme As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6165) & Replace(NombreTienda, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString() & StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(53734) & StartDate.ToShortDateString() & StringTable.GetString(53801) & EndDate.ToShortDateString() & StringTable.GetString(39354))
 
         ' The record code is escaped the same way before it goes into the SQL text.
-        WriteConnection.GrabacionBD(StringTable.GetString(6359) & Replace(RecordCode, "'", "''") & StringTable.GetString(58232))
+        WriteConnection.GrabacionBD(StringTable.GetString(6359) & Replace(Titulo, "'", "''") & StringTable.GetString(58232))
 
     End Sub
 #End Region

@@ -11,7 +11,7 @@ Partial Public Class GraficosCaja
     ''' statements through WriteConnection. Each row's "datos" label tells which month it belongs
     ''' to.
     ''' </summary>
-    Private Sub BuildMonthlyReport()
+    Private Sub BuildMonthComparisonReport()
         Dim cadena As String = ""
         Dim cod_entidad As Integer
         cod_entidad = WriteConnection.GrabacionBD(StringTable.GetString(487))
@@ -257,7 +257,7 @@ Partial Public Class GraficosCaja
         WriteConnection.GrabacionBD(StringTable.GetString(6165) & Replace(NombreTienda, "'", "''") & StringTable.GetString(6226) & StartDate.ToShortDateString() &
                         StringTable.GetString(6291) & EndDate.ToShortDateString() & StringTable.GetString(53734) & StartDate.ToShortDateString() &
                         StringTable.GetString(53801) & EndDate.ToShortDateString() & StringTable.GetString(39354))
-        WriteConnection.GrabacionBD(StringTable.GetString(6359) & RecordCode & StringTable.GetString(58232))
+        WriteConnection.GrabacionBD(StringTable.GetString(6359) & Titulo & StringTable.GetString(58232))
     End Sub
 
 

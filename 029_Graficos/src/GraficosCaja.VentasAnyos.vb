@@ -153,7 +153,7 @@ Partial Public Class GraficosCaja
 
 
         Dim res As Integer = Me.WriteConnection.GrabacionBD(StringTable.SeleccionaTextoCarpeta(6165) & Replace(Me.NombreTienda, "'", "''") & StringTable.SeleccionaTextoCarpeta(6226) & Me.StartDate.ToShortDateString() & StringTable.SeleccionaTextoCarpeta(6291) & Me.EndDate.ToShortDateString() & StringTable.SeleccionaTextoCarpeta(53734) & Me.StartDate.ToShortDateString() & StringTable.SeleccionaTextoCarpeta(53801) & Me.EndDate.ToShortDateString() & StringTable.SeleccionaTextoCarpeta(39354))
-        Dim res_actualiza_cabecera As Integer = Me.WriteConnection.GrabacionBD(StringTable.SeleccionaTextoCarpeta(6359) & Me.RecordCode & StringTable.SeleccionaTextoCarpeta(58232))
+        Dim res_actualiza_cabecera As Integer = Me.WriteConnection.GrabacionBD(StringTable.SeleccionaTextoCarpeta(6359) & Me.Titulo & StringTable.SeleccionaTextoCarpeta(58232))
 
 
     End Sub

@@ -403,7 +403,7 @@ Partial Public Class GraficosCaja
 
         ' This runs after the update, so an exception from the inserts skips both records written
         ' here.
-        Dim resultadoRegistro As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6359) & RecordCode & StringTable.GetString(53868))
+        Dim resultadoRegistro As Integer = WriteConnection.GrabacionBD(StringTable.GetString(6359) & Titulo & StringTable.GetString(53868))
 
     End Sub
 

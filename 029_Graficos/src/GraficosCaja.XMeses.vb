@@ -381,8 +381,8 @@ Partial Public Class GraficosCaja
                                     StringTable.Get(6291) & EndDate.ToShortDateString & StringTable.Get(53734) & StartDate.ToShortDateString &
                                     StringTable.Get(53801) & EndDate.ToShortDateString & StringTable.Get(39354))
 
-        ' This final entry includes RecordCode and is written last, after the summary entry.
-        WriteConnection.GrabacionBD(StringTable.Get(6359) & RecordCode & StringTable.Get(58232))
+        ' This final entry includes Titulo and is written last, after the summary entry.
+        WriteConnection.GrabacionBD(StringTable.Get(6359) & Titulo & StringTable.Get(58232))
 
     End Sub
 End Class

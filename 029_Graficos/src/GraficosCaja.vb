@@ -9,10 +9,10 @@ Partial Public Class GraficosCaja
     Private QueryConnection As Utilidades.ConexionBD
     Private WriteConnection As Utilidades.ConexionBD
 
-    Private IncludeTotals As Boolean
+    Private EsMigracion As Boolean
     Private Conexion As OleDb.OleDbConnection
 
-    Private Location As Drawing.Point
+    Private PosicionEspera As Drawing.Point
     Private TamanoEspera As Drawing.Size
     Private ColorSettings As Utilidades.Colorear
     Private RedimensionadorEspera As Utilidades.Redimensionar
@@ -26,7 +26,7 @@ Partial Public Class GraficosCaja
     Private Mes1 As Integer
     Private Mes2 As Integer
     Private FullList As Boolean
-    Private RecordCode As String
+    Private Titulo As String
     ''' <summary>
     ''' These initial values are only defaults; the constructor may override UsaOleDb, DateFormat
     ''' and IncludeImportedRows after reading the database.
@@ -49,9 +49,9 @@ Partial Public Class GraficosCaja
         QueryConnection = New Utilidades.ConexionBD(Reporting.ReportQueries.PrimaryConnection)
         WriteConnection = New Utilidades.ConexionBD(Reporting.ReportQueries.SecondaryConnection)
 
-        IncludeTotals = _migracion
+        EsMigracion = _migracion
         Conexion = Reporting.ReportQueries.PrimaryConnection
-        Location = _posicionEspera
+        PosicionEspera = _posicionEspera
         TamanoEspera = _tamañoEspera
         ColorSettings = Reporting.ReportQueries.Coloring
         RedimensionadorEspera = Reporting.ReportQueries.Resizer
@@ -97,13 +97,13 @@ Partial Public Class GraficosCaja
         ' The worker runs on a fresh instance rather than on this one. Its fields come from its
         ' own constructor plus the assignments below, so the worker thread and the UI instance
         ' share no fields.
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         ' Every field the worker reads must be assigned before HiloReporte.Start. Values set after
         ' Start could be missed by the thread.
         ReporteActual.StartDate = _desde
         ReporteActual.EndDate = _hasta
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
         ReporteActual.Comparado = comparado
 
         HiloReporte = New Threading.Thread(AddressOf ReporteActual.GenerateChartData)
@@ -111,7 +111,7 @@ Partial Public Class GraficosCaja
         HiloReporte.Start()
 
         ' This wait form is shown modeless, because this method keeps running to poll the thread.
-        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14504)))
+        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14504)))
         frm.Show()
         Dim vivo As Boolean = CBool(Reporting.NumberTable.Value(14508))
         ' This loop blocks the UI thread until the worker finishes. DoEvents pumps messages so the
@@ -126,7 +126,7 @@ Partial Public Class GraficosCaja
         Loop While vivo
 
         ' This second wait form is modal. The report viewer is created only after it is closed.
-        frm = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
+        frm = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
         Dim result As DialogResult = frm.ShowDialog()
 
 
@@ -158,11 +158,11 @@ Partial Public Class GraficosCaja
     ''' </summary>
     Public Sub MostrarReportXMeses(_titulo As String, _desde As Date, _hasta As Date, List_Completo As Boolean, tiendaSel As String, formato As String, comparado As Boolean)
 
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         ReporteActual.StartDate = _desde
         ReporteActual.EndDate = _hasta
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
         ReporteActual.Comparado = comparado
 
         ' Same flow as the daily report, but a different worker method builds the data.
@@ -170,7 +170,7 @@ Partial Public Class GraficosCaja
 
         HiloReporte.Start()
 
-        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14536)))
+        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14536)))
         frm.Show()
         Dim vivo As Boolean = CBool(Reporting.NumberTable.Value(14540))
         Do
@@ -183,7 +183,7 @@ Partial Public Class GraficosCaja
 
         Loop While vivo
 
-        frm = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
+        frm = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
         frm.ShowDialog()
 
 
@@ -208,11 +208,11 @@ Partial Public Class GraficosCaja
     End Sub
     Public Sub MostrarComparacionAnyos(_titulo As String, _anyo1 As Integer, _anyo2 As Integer, List_Completo As Boolean, tiendaSel As String, formato As String)
 
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         ReporteActual.Anyo1 = _anyo1
         ReporteActual.Anyo2 = _anyo2
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
         ' Year comparison ignores any caller choice and always takes the comparison flag from the
         ' configuration table.
         ReporteActual.Comparado = CBool(Reporting.NumberTable.Value(14568))
@@ -222,7 +222,7 @@ Partial Public Class GraficosCaja
 
         HiloReporte.Start()
 
-        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14572)))
+        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14572)))
 
         frm.Show()
         Dim vivo As Boolean = CBool(Reporting.NumberTable.Value(14576))
@@ -234,7 +234,7 @@ Partial Public Class GraficosCaja
             End If
         Loop While vivo
 
-        frm = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
+        frm = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion)
         Dim result As DialogResult = frm.ShowDialog()
 
 
@@ -252,21 +252,21 @@ Partial Public Class GraficosCaja
     End Sub
     Public Sub MostrarComparacionMeses(_titulo As String, _anyo1 As Integer, _anyo2 As Integer, _mes1 As Integer, _mes2 As Integer, List_Completo As Boolean, tiendaSel As String, formato As String)
 
-        ReporteActual = New GraficosCaja(Location, TamanoEspera, IdiomaTraduccion, IncludeTotals)
+        ReporteActual = New GraficosCaja(PosicionEspera, TamanoEspera, IdiomaTraduccion, EsMigracion)
         ReporteActual.Anyo1 = _anyo1
         ReporteActual.Mes1 = _mes1
         ReporteActual.Anyo2 = _anyo2
         ReporteActual.Mes2 = _mes2
         ReporteActual.FullList = List_Completo
-        ReporteActual.RecordCode = _titulo
+        ReporteActual.Titulo = _titulo
         ' As with years, the comparison flag here comes from the configuration table, not from a
         ' parameter.
         ReporteActual.Comparado = CBool(Reporting.NumberTable.Value(14592))
 
-        HiloReporte = New Threading.Thread(AddressOf ReporteActual.BuildMonthlyReport)
+        HiloReporte = New Threading.Thread(AddressOf ReporteActual.BuildMonthComparisonReport)
         HiloReporte.Start()
 
-        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, Location, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14596)))
+        Dim frm As New frmEspera(Reporting.ReportQueries.PrimaryConnection, PosicionEspera, TamanoEspera, Reporting.ReportQueries.Coloring, Reporting.ReportQueries.Resizer, Reporting.ReportQueries.SettingText3, CBool(Reporting.NumberTable.Value(14596)))
         frm.Show()
         Dim vivo As Boolean = CBool(Reporting.NumberTable.Value(14600))
         Do
@@ -278,7 +278,7 @@ Partial Public Class GraficosCaja
         Loop While vivo
 
         ' Unlike the other reports, this wait form is built with the extra Boolean argument.
-        frm = New frmEspera(Conexion, Location, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion, CBool(Reporting.NumberTable.Value(14608)))
+        frm = New frmEspera(Conexion, PosicionEspera, TamanoEspera, ColorSettings, RedimensionadorEspera, IdiomaTraduccion, CBool(Reporting.NumberTable.Value(14608)))
         Dim result As DialogResult = frm.ShowDialog()
 
 

@@ -133,9 +133,9 @@ Partial Public Class GraficosCaja
                                 & RecursosTexto.comillasimple & StartDate.ToShortDateString & RecursosTexto.comillasimple & RecursosTexto.coma _
                                 & RecursosTexto.comillasimple & EndDate.ToShortDateString & RecursosTexto.comillasimple & RecursosTexto.cierraparentesis)
 
-        ' Quotes in RecordCode are doubled for the same reason before earlier status rows are
+        ' Quotes in Titulo are doubled for the same reason before earlier status rows are
         ' deleted.
-        nReg = WriteConnection.GrabacionBD(RecursosCaja.sqlEstadoClidni_DelTodo & RecursosTexto.comillasimple & RecursosTexto.tantoporciento & Replace(RecordCode, "'", "''") & RecursosTexto.tantoporciento & RecursosTexto.comillasimple)
+        nReg = WriteConnection.GrabacionBD(RecursosCaja.sqlEstadoClidni_DelTodo & RecursosTexto.comillasimple & RecursosTexto.tantoporciento & Replace(Titulo, "'", "''") & RecursosTexto.tantoporciento & RecursosTexto.comillasimple)
     End Sub
 #End Region
 
