@@ -62,7 +62,7 @@ Public Class GraficosTests
         t.GetField("AnioComparado", campos).SetValue(g, 2022)
         t.GetField("Titulo", campos).SetValue(g, "Ventas")
         t.GetField("EmpleadoSeleccionado", campos).SetValue(g, New Graficos.Empleado("5", "Ana", "Gil", "", "", "", ""))
-        t.GetMethod("RefreshSalesData", campos).Invoke(g, Nothing)
+        t.GetMethod("LoadSingleEmployeeSalesData", campos).Invoke(g, Nothing)
         Dim importes As New List(Of Double)
         Using cmd As New OleDb.OleDbCommand("SELECT Importe FROM TablaGraficoEmpleado WHERE Fecha = '2022'", inf), dr = cmd.ExecuteReader()
             While dr.Read()

@@ -4,7 +4,7 @@ Imports Utilidades
 Imports Reporting
 
 Partial Public Class GraficosVentasEmpleados
-    Private Sub RefreshSalesData()
+    Private Sub LoadSingleEmployeeSalesData()
         Dim sql As String = ""
         'Construcción del dataTable
         Dim infoTabla As Integer = ConexionSecundaria.GrabacionBD(My.Resources.Recursos.sqlTablaAsTemporal_Vol)

@@ -86,11 +86,11 @@ Partial Public Class GraficosVentasEmpleados
         InstanciaVentas.EmpleadoSeleccionado = _empleado
 
         ' This is a reference comparison, so only the exact shared holder instance takes the
-        ' full-load path. Any other employee object refreshes instead.
+        ' full-load path. Any other employee object loads only that employee's sales.
         If (_empleado Is EmpleadoHolder.Instance) Then
             HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.LoadEmployeeSalesData)
         Else
-            HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.RefreshSalesData)
+            HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.LoadSingleEmployeeSalesData)
         End If
 
 
@@ -142,7 +142,7 @@ Partial Public Class GraficosVentasEmpleados
         If (_emp Is EmpleadoHolder.Instance) Then
             HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.FillSalesByEmployee)
         Else
-            HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.RefreshSalesData)
+            HiloCarga = New Threading.Thread(AddressOf InstanciaVentas.LoadSingleEmployeeSalesData)
         End If
 
 

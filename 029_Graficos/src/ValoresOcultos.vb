@@ -51,7 +51,7 @@ Friend Module ValoresOcultos
     Friend ReadOnly tipoBDD As AccesoBD.tipoAccesoBDD = AccesoBD.tipoAccesoBDD.Windows
 End Module
 
-' El gráfico de ventas de un empleado (GraficosVentasEmpleados.RefreshSalesData): las filas de TablaGraficoEmpleado.
+' El gráfico de ventas de un empleado (GraficosVentasEmpleados.LoadSingleEmployeeSalesData): las filas de TablaGraficoEmpleado.
 Friend NotInheritable Class DatosIniciales
     Friend Shared ReadOnly campoFecha As String = "Fecha"
     Friend Shared ReadOnly campoLeyenda As String = "Leyenda"
