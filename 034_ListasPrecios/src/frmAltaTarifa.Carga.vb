@@ -5,7 +5,7 @@ Imports Utilidades.General
 Partial Public Class frmAltaTarifa
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtCodigoProducto_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub frmAltaTarifa_KeyDown(sender As Object, e As KeyEventArgs)
         ' Up and Down exit before the second assignment, so they keep this suppression value;
         ' every other key gets the one set further down.
         e.SuppressKeyPress = (VK_TAB <> 0)
@@ -26,7 +26,7 @@ Partial Public Class frmAltaTarifa
         ' With KeyPreview on, the form's KeyDown handler sees keys before the focused control
         ' does, so the arrow navigation works from any field.
         Me.KeyPreview = (VK_INICIO <> 0)
-        AddHandler Me.KeyDown, AddressOf txtCodigoProducto_KeyDown
+        AddHandler Me.KeyDown, AddressOf frmAltaTarifa_KeyDown
 
         CargaElementos()
 
