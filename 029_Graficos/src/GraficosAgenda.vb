@@ -159,7 +159,7 @@ Public Class GraficosAgenda
             _titulo = _titulo & CONSULTA_SeleccionFechaAgenda4 & _dia
         Else
             If _mes > 0 Then
-                _titulo = _titulo & CONSULTA_SeleccionFechaAgenda4 & ReportQueries.FormatMonthYear(_mes) & CAD_CONSULTA_OpciCOn_Agenda
+                _titulo = _titulo & CONSULTA_SeleccionFechaAgenda4 & ReportQueries.FormatMonthName(_mes) & CAD_CONSULTA_OpciCOn_Agenda
             End If
         End If
 

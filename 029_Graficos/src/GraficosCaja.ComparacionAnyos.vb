@@ -44,14 +44,14 @@ Partial Public Class GraficosCaja
             nd = tab.NewRow()
 
             nd(StringTable.GetString(1760)) = NumberTable.GetNumber(16488)
-            nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(mes)
+            nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(mes)
             nd(StringTable.GetString(1844)) = Anyo1
             tab.Rows.Add(nd)
 
             nd = tab.NewRow()
 
             nd(StringTable.GetString(1760)) = NumberTable.GetNumber(16492)
-            nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(mes)
+            nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(mes)
             nd(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nd)
 
@@ -93,7 +93,7 @@ Partial Public Class GraficosCaja
                     nd(StringTable.GetString(1760)) = FormatNumber(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16532), NumberTable.GetNumber(16536), NumberTable.GetNumber(16540)), ReportQueries.StoredNumber, NumberTable.GetNumber(16544), NumberTable.GetNumber(16548), NumberTable.GetNumber(16552))
                     ' CInt throws if the month column is null or not numeric, which ends the
                     ' method before any row of tab is saved.
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo1
                     tab.Rows.Add(nd)
                 Loop
@@ -106,7 +106,7 @@ Partial Public Class GraficosCaja
                     nd = tab.NewRow()
 
                     nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16556), NumberTable.GetNumber(16560), NumberTable.GetNumber(16564))
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo2
                     tab.Rows.Add(nd)
                 Loop
@@ -121,7 +121,7 @@ Partial Public Class GraficosCaja
                         nd = tab.NewRow()
 
                         nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16568), NumberTable.GetNumber(16572), NumberTable.GetNumber(16576))
-                        nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                        nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                         nd(StringTable.GetString(1844)) = Anyo1
                         tab.Rows.Add(nd)
                     Loop
@@ -133,7 +133,7 @@ Partial Public Class GraficosCaja
                         nd = tab.NewRow()
 
                         nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16580), NumberTable.GetNumber(16584), NumberTable.GetNumber(16588))
-                        nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                        nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                         nd(StringTable.GetString(1844)) = Anyo2
                         tab.Rows.Add(nd)
                     Loop
@@ -148,7 +148,7 @@ Partial Public Class GraficosCaja
                     ' The formatted text is turned back into a Double and negated, so these
                     ' amounts count against the other figures of the same month.
                     nd(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16592), NumberTable.GetNumber(16596), NumberTable.GetNumber(16600)))
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo1
                     tab.Rows.Add(nd)
                 Loop
@@ -160,7 +160,7 @@ Partial Public Class GraficosCaja
                     nd = tab.NewRow()
 
                     nd(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16604), NumberTable.GetNumber(16608), NumberTable.GetNumber(16612)))
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo2
                     tab.Rows.Add(nd)
                 Loop
@@ -172,7 +172,7 @@ Partial Public Class GraficosCaja
                     nd = tab.NewRow()
 
                     nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16616), NumberTable.GetNumber(16620), NumberTable.GetNumber(16624))
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo1
                     tab.Rows.Add(nd)
                 Loop
@@ -184,7 +184,7 @@ Partial Public Class GraficosCaja
                     nd = tab.NewRow()
 
                     nd(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16628), NumberTable.GetNumber(16632), NumberTable.GetNumber(16636))
-                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                    nd(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                     nd(StringTable.GetString(1844)) = Anyo2
                     tab.Rows.Add(nd)
                 Loop
@@ -205,7 +205,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = FormatNumber(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16640), NumberTable.GetNumber(16644), NumberTable.GetNumber(16648)), ReportQueries.StoredNumber, NumberTable.GetNumber(16652), NumberTable.GetNumber(16656), NumberTable.GetNumber(16660))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo1
             tab.Rows.Add(nfila)
         Loop
@@ -216,7 +216,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16664), NumberTable.GetNumber(16668), NumberTable.GetNumber(16672))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nfila)
         Loop
@@ -230,7 +230,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = FormatNumber(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16676), NumberTable.GetNumber(16680), NumberTable.GetNumber(16684)), ReportQueries.StoredNumber, NumberTable.GetNumber(16688), NumberTable.GetNumber(16692), NumberTable.GetNumber(16696))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo1
             tab.Rows.Add(nfila)
         Loop
@@ -244,7 +244,7 @@ Partial Public Class GraficosCaja
 
             nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16700), NumberTable.GetNumber(16704), NumberTable.GetNumber(16708))
 
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nfila)
         Loop
@@ -257,7 +257,7 @@ Partial Public Class GraficosCaja
             Do While dr.Read
                 nfila = tab.NewRow()
                 nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16712), NumberTable.GetNumber(16716), NumberTable.GetNumber(16720))
-                nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                 nfila(StringTable.GetString(1844)) = Anyo1
                 tab.Rows.Add(nfila)
             Loop
@@ -268,7 +268,7 @@ Partial Public Class GraficosCaja
             Do While dr.Read
                 nfila = tab.NewRow()
                 nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16724), NumberTable.GetNumber(16728), NumberTable.GetNumber(16732))
-                nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+                nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
                 nfila(StringTable.GetString(1844)) = Anyo2
                 tab.Rows.Add(nfila)
             Loop
@@ -281,7 +281,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16736), NumberTable.GetNumber(16740), NumberTable.GetNumber(16744)))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo1
             tab.Rows.Add(nfila)
         Loop
@@ -292,7 +292,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = -CDbl(FormatNumber(dr(StringTable.GetString(1779)), ReportQueries.StoredNumber, NumberTable.GetNumber(16748), NumberTable.GetNumber(16752), NumberTable.GetNumber(16756)))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nfila)
         Loop
@@ -304,7 +304,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16760), NumberTable.GetNumber(16764), NumberTable.GetNumber(16768))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo1
             tab.Rows.Add(nfila)
         Loop
@@ -315,7 +315,7 @@ Partial Public Class GraficosCaja
         Do While dr.Read
             nfila = tab.NewRow()
             nfila(StringTable.GetString(1760)) = FormatNumber(dr(StringTable.GetString(31949)), ReportQueries.StoredNumber, NumberTable.GetNumber(16772), NumberTable.GetNumber(16776), NumberTable.GetNumber(16780))
-            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthYear(CInt(dr(StringTable.GetString(54474))))
+            nfila(StringTable.GetString(1802)) = ReportQueries.FormatMonthName(CInt(dr(StringTable.GetString(54474))))
             nfila(StringTable.GetString(1844)) = Anyo2
             tab.Rows.Add(nfila)
         Loop

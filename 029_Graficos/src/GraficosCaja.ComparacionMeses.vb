@@ -36,7 +36,7 @@ Partial Public Class GraficosCaja
             ' everywhere.
             dr("fecha") = Format(fechaInicio, StringTable.GetString(6521))
             ' The two months get different labels here, which keeps their rows apart in the chart.
-            dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+            dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
             dt.Rows.Add(dr)
             fechaInicio = fechaInicio.AddDays(1)
         Loop
@@ -47,7 +47,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = 0
             dr("fecha") = Format(fechaInicio, StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+            dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr)
             fechaInicio = fechaInicio.AddDays(1)
         Loop
@@ -75,7 +75,7 @@ Partial Public Class GraficosCaja
                     dr("entidad") = FormatNumber(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber), ReportQueries.StoredNumber)
                     ' The date column is rewritten in the same text format as the day rows.
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                    dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+                    dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
                     dt.Rows.Add(dr)
                 Loop
                 cadena = StringTable.GetString(62568) & CStr(Anyo2) & StringTable.GetString(11717) & CStr(Mes2) & StringTable.GetString(63000)
@@ -84,7 +84,7 @@ Partial Public Class GraficosCaja
                     Dim dr1 As DataRow = dt.NewRow()
                     dr1("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
                     dr1("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                    dr1("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+                    dr1("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
                     dt.Rows.Add(dr1)
                 Loop
                 ' FullList adds one more pair of queries, one for each month.
@@ -95,7 +95,7 @@ Partial Public Class GraficosCaja
                         Dim dr As DataRow = dt.NewRow()
                         dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
                         dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                        dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+                        dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
                         dt.Rows.Add(dr)
                     Loop
                     cadena = StringTable.GetString(63041) & CStr(Anyo2) & StringTable.GetString(2994) & CStr(Mes2) & StringTable.GetString(63000)
@@ -104,7 +104,7 @@ Partial Public Class GraficosCaja
                         Dim dr As DataRow = dt.NewRow()
                         dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
                         dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                        dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+                        dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
                         dt.Rows.Add(dr)
                     Loop
                 End If
@@ -117,7 +117,7 @@ Partial Public Class GraficosCaja
                     ' regional settings.
                     dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber))
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                    dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+                    dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
                     dt.Rows.Add(dr)
                 Loop
                 cadena = StringTable.GetString(63803) & CStr(Anyo2) & StringTable.GetString(3981) & CStr(Mes2) & StringTable.GetString(63000)
@@ -126,7 +126,7 @@ Partial Public Class GraficosCaja
                     Dim dr As DataRow = dt.NewRow()
                     dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber))
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                    dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+                    dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
                     dt.Rows.Add(dr)
                 Loop
                 ' This query reads amount and date from other columns than the queries above.
@@ -136,7 +136,7 @@ Partial Public Class GraficosCaja
                     Dim dr As DataRow = dt.NewRow()
                     dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
-                    dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+                    dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
                     dt.Rows.Add(dr)
                 Loop
                 cadena = StringTable.GetString(64207) & CStr(Anyo2) & StringTable.GetString(31732) & CStr(Mes2) & StringTable.GetString(64359)
@@ -145,7 +145,7 @@ Partial Public Class GraficosCaja
                     Dim dr As DataRow = dt.NewRow()
                     dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
                     dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
-                    dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+                    dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
                     dt.Rows.Add(dr)
                 Loop
                 End Using
@@ -160,7 +160,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = FormatNumber(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+            dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
             dt.Rows.Add(dr)
         Loop
         cadena = StringTable.GetString(62568) & CStr(Anyo2) & StringTable.GetString(11717) & CStr(Mes2) & StringTable.GetString(63000)
@@ -169,7 +169,7 @@ Partial Public Class GraficosCaja
             Dim dr1 As DataRow = dt.NewRow()
             dr1("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
             dr1("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr1("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+            dr1("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr1)
         Loop
         ' This pair has no counterpart in the local-database section.
@@ -179,7 +179,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = FormatNumber(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+            dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
             dt.Rows.Add(dr)
         Loop
         cadena = StringTable.GetString(64390) & CStr(Anyo2) & StringTable.GetString(5920) & CStr(Mes2) & StringTable.GetString(63000)
@@ -188,7 +188,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+            dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr)
         Loop
         If FullList Then
@@ -198,7 +198,7 @@ Partial Public Class GraficosCaja
                 Dim dr As DataRow = dt.NewRow()
                 dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
                 dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+                dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
                 dt.Rows.Add(dr)
             Loop
             cadena = StringTable.GetString(63041) & CStr(Anyo2) & StringTable.GetString(2994) & CStr(Mes2) & StringTable.GetString(63000)
@@ -207,7 +207,7 @@ Partial Public Class GraficosCaja
                 Dim dr As DataRow = dt.NewRow()
                 dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber)
                 dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-                dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+                dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
                 dt.Rows.Add(dr)
             Loop
         End If
@@ -218,7 +218,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber))
             dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+            dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
             dt.Rows.Add(dr)
         Loop
         cadena = StringTable.GetString(63803) & CStr(Anyo2) & StringTable.GetString(3981) & CStr(Mes2) & StringTable.GetString(63000)
@@ -227,7 +227,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = -CDbl(FormatNumber(drLote.Item(StringTable.GetString(1779)), ReportQueries.StoredNumber))
             dr("fecha") = Format(drLote.Item(StringTable.GetString(7488)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+            dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr)
         Loop
         cadena = StringTable.GetString(64207) & CStr(Anyo1) & StringTable.GetString(31732) & CStr(Mes1) & StringTable.GetString(64359)
@@ -236,7 +236,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes1) & ": " & CStr(Anyo1)
+            dr("datos") = ReportQueries.FormatMonthName(Mes1) & ": " & CStr(Anyo1)
             dt.Rows.Add(dr)
         Loop
         cadena = StringTable.GetString(64207) & CStr(Anyo2) & StringTable.GetString(31732) & CStr(Mes2) & StringTable.GetString(64359)
@@ -245,7 +245,7 @@ Partial Public Class GraficosCaja
             Dim dr As DataRow = dt.NewRow()
             dr("entidad") = FormatNumber(drLote.Item(StringTable.GetString(31949)), ReportQueries.StoredNumber)
             dr("fecha") = Format(drLote.Item(StringTable.GetString(53723)), StringTable.GetString(6521))
-            dr("datos") = ReportQueries.FormatMonthYear(Mes2) & ": " & CStr(Anyo2)
+            dr("datos") = ReportQueries.FormatMonthName(Mes2) & ": " & CStr(Anyo2)
             dt.Rows.Add(dr)
         Loop
         ' Every row is in the Added state, so Update sends one INSERT per row through the

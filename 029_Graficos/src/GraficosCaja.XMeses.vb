@@ -96,7 +96,7 @@ Partial Public Class GraficosCaja
                             ReportQueries.StoredNumber, CType(NumberTable.Get(15588), TriState), CType(NumberTable.Get(15592), TriState), CType(NumberTable.Get(15596), TriState))
                     ' CInt of a null month value throws InvalidCastException. That aborts the
                     ' run before Update, so no rows are saved.
-                    Dr2(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                    Dr2(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                     ' The label always comes from EndDate's year, not from the row's own date.
                     ' For a range from November 2023 to February 2024, every current-period
                     ' row is labelled "2024".
@@ -116,7 +116,7 @@ Partial Public Class GraficosCaja
                         Dr3(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                                 CType(NumberTable.Get(15632), TriState), CType(NumberTable.Get(15636), TriState), CType(NumberTable.Get(15640), TriState)),
                                 ReportQueries.StoredNumber, CType(NumberTable.Get(15644), TriState), CType(NumberTable.Get(15648), TriState), CType(NumberTable.Get(15652), TriState))
-                        Dr3(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                        Dr3(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                         ' Comparison rows get EndDate's year shifted by its own offset, read
                         ' independently of the offsets used to build the query range.
                         Dr3(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15656)).Year.ToString
@@ -134,7 +134,7 @@ Partial Public Class GraficosCaja
                         Dr4(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                                 CType(NumberTable.Get(15684), TriState), CType(NumberTable.Get(15688), TriState), CType(NumberTable.Get(15692), TriState)),
                                 ReportQueries.StoredNumber, CType(NumberTable.Get(15696), TriState), CType(NumberTable.Get(15700), TriState), CType(NumberTable.Get(15704), TriState))
-                        Dr4(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                        Dr4(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                         Dr4(StringTable.Get(1844)) = EndDate.Year.ToString
                         Dt.Rows.Add(Dr4)
                     End While
@@ -149,7 +149,7 @@ Partial Public Class GraficosCaja
                             Dr5(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                                     CType(NumberTable.Get(15740), TriState), CType(NumberTable.Get(15744), TriState), CType(NumberTable.Get(15748), TriState)),
                                     ReportQueries.StoredNumber, CType(NumberTable.Get(15752), TriState), CType(NumberTable.Get(15756), TriState), CType(NumberTable.Get(15760), TriState))
-                            Dr5(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                            Dr5(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                             Dr5(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15764)).Year.ToString
                             Dt.Rows.Add(Dr5)
                         End While
@@ -166,7 +166,7 @@ Partial Public Class GraficosCaja
                     ' rows in the same month.
                     Dr6(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                             CType(NumberTable.Get(15792), TriState), CType(NumberTable.Get(15796), TriState), CType(NumberTable.Get(15800), TriState)))
-                    Dr6(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                    Dr6(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                     Dr6(StringTable.Get(1844)) = EndDate.Year.ToString
                     Dt.Rows.Add(Dr6)
                 End While
@@ -180,7 +180,7 @@ Partial Public Class GraficosCaja
                         Dim Dr7 As DataRow = Dt.NewRow
                         Dr7(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                                 CType(NumberTable.Get(15836), TriState), CType(NumberTable.Get(15840), TriState), CType(NumberTable.Get(15844), TriState)))
-                        Dr7(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                        Dr7(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                         Dr7(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15848)).Year.ToString
                         Dt.Rows.Add(Dr7)
                     End While
@@ -193,7 +193,7 @@ Partial Public Class GraficosCaja
                     Dim Dr8 As DataRow = Dt.NewRow
                     Dr8(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
                             CType(NumberTable.Get(15876), TriState), CType(NumberTable.Get(15880), TriState), CType(NumberTable.Get(15884), TriState))
-                    Dr8(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                    Dr8(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                     Dr8(StringTable.Get(1844)) = EndDate.Year.ToString
                     Dt.Rows.Add(Dr8)
                 End While
@@ -207,7 +207,7 @@ Partial Public Class GraficosCaja
                         Dim Dr9 As DataRow = Dt.NewRow
                         Dr9(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
                                 CType(NumberTable.Get(15920), TriState), CType(NumberTable.Get(15924), TriState), CType(NumberTable.Get(15928), TriState))
-                        Dr9(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                        Dr9(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                         Dr9(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(15932)).Year.ToString
                         Dt.Rows.Add(Dr9)
                     End While
@@ -231,7 +231,7 @@ Partial Public Class GraficosCaja
             Dr10(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                     CType(NumberTable.Get(15960), TriState), CType(NumberTable.Get(15964), TriState), CType(NumberTable.Get(15968), TriState)),
                     ReportQueries.StoredNumber, CType(NumberTable.Get(15972), TriState), CType(NumberTable.Get(15976), TriState), CType(NumberTable.Get(15980), TriState))
-            Dr10(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+            Dr10(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
             Dr10(StringTable.Get(1844)) = EndDate.Year.ToString
             Dt.Rows.Add(Dr10)
         End While
@@ -248,7 +248,7 @@ Partial Public Class GraficosCaja
                 Dr11(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                         CType(NumberTable.Get(16016), TriState), CType(NumberTable.Get(16020), TriState), CType(NumberTable.Get(16024), TriState)),
                         ReportQueries.StoredNumber, CType(NumberTable.Get(16028), TriState), CType(NumberTable.Get(16032), TriState), CType(NumberTable.Get(16036), TriState))
-                Dr11(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                Dr11(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                 Dr11(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16040)).Year.ToString
                 Dt.Rows.Add(Dr11)
             End While
@@ -262,7 +262,7 @@ Partial Public Class GraficosCaja
             Dr12(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                     CType(NumberTable.Get(16068), TriState), CType(NumberTable.Get(16072), TriState), CType(NumberTable.Get(16076), TriState)),
                     ReportQueries.StoredNumber, CType(NumberTable.Get(16080), TriState), CType(NumberTable.Get(16084), TriState), CType(NumberTable.Get(16088), TriState))
-            Dr12(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+            Dr12(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
             Dr12(StringTable.Get(1844)) = EndDate.Year.ToString
             Dt.Rows.Add(Dr12)
         End While
@@ -277,7 +277,7 @@ Partial Public Class GraficosCaja
                 Dr13(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                         CType(NumberTable.Get(16124), TriState), CType(NumberTable.Get(16128), TriState), CType(NumberTable.Get(16132), TriState)),
                         ReportQueries.StoredNumber, CType(NumberTable.Get(16136), TriState), CType(NumberTable.Get(16140), TriState), CType(NumberTable.Get(16144), TriState))
-                Dr13(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                Dr13(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                 Dr13(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16148)).Year.ToString
                 Dt.Rows.Add(Dr13)
             End While
@@ -293,7 +293,7 @@ Partial Public Class GraficosCaja
                 Dr14(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                         CType(NumberTable.Get(16176), TriState), CType(NumberTable.Get(16180), TriState), CType(NumberTable.Get(16184), TriState)),
                         ReportQueries.StoredNumber, CType(NumberTable.Get(16188), TriState), CType(NumberTable.Get(16192), TriState), CType(NumberTable.Get(16196), TriState))
-                Dr14(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                Dr14(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                 Dr14(StringTable.Get(1844)) = EndDate.Year.ToString
                 Dt.Rows.Add(Dr14)
             End While
@@ -308,7 +308,7 @@ Partial Public Class GraficosCaja
                     Dr15(StringTable.Get(1760)) = FormatNumber(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                             CType(NumberTable.Get(16232), TriState), CType(NumberTable.Get(16236), TriState), CType(NumberTable.Get(16240), TriState)),
                             ReportQueries.StoredNumber, CType(NumberTable.Get(16244), TriState), CType(NumberTable.Get(16248), TriState), CType(NumberTable.Get(16252), TriState))
-                    Dr15(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                    Dr15(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                     Dr15(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16256)).Year.ToString
                     Dt.Rows.Add(Dr15)
                 End While
@@ -323,7 +323,7 @@ Partial Public Class GraficosCaja
             Dim Dr16 As DataRow = Dt.NewRow
             Dr16(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                     CType(NumberTable.Get(16284), TriState), CType(NumberTable.Get(16288), TriState), CType(NumberTable.Get(16292), TriState)))
-            Dr16(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+            Dr16(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
             Dr16(StringTable.Get(1844)) = EndDate.Year.ToString
             Dt.Rows.Add(Dr16)
         End While
@@ -337,7 +337,7 @@ Partial Public Class GraficosCaja
                 Dim Dr17 As DataRow = Dt.NewRow
                 Dr17(StringTable.Get(1760)) = -CDbl(FormatNumber(Drd(StringTable.Get(1779)), ReportQueries.StoredNumber,
                         CType(NumberTable.Get(16328), TriState), CType(NumberTable.Get(16332), TriState), CType(NumberTable.Get(16336), TriState)))
-                Dr17(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                Dr17(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                 Dr17(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16340)).Year.ToString
                 Dt.Rows.Add(Dr17)
             End While
@@ -350,7 +350,7 @@ Partial Public Class GraficosCaja
             Dim Dr18 As DataRow = Dt.NewRow
             Dr18(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
                     CType(NumberTable.Get(16368), TriState), CType(NumberTable.Get(16372), TriState), CType(NumberTable.Get(16376), TriState))
-            Dr18(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+            Dr18(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
             Dr18(StringTable.Get(1844)) = EndDate.Year.ToString
             Dt.Rows.Add(Dr18)
         End While
@@ -364,7 +364,7 @@ Partial Public Class GraficosCaja
                 Dim Dr19 As DataRow = Dt.NewRow
                 Dr19(StringTable.Get(1760)) = FormatNumber(Drd(StringTable.Get(31949)), ReportQueries.StoredNumber,
                         CType(NumberTable.Get(16412), TriState), CType(NumberTable.Get(16416), TriState), CType(NumberTable.Get(16420), TriState))
-                Dr19(StringTable.Get(1802)) = ReportQueries.FormatMonthYear(CInt(Drd(StringTable.Get(54474))))
+                Dr19(StringTable.Get(1802)) = ReportQueries.FormatMonthName(CInt(Drd(StringTable.Get(54474))))
                 Dr19(StringTable.Get(1844)) = EndDate.AddYears(NumberTable.Get(16424)).Year.ToString
                 Dt.Rows.Add(Dr19)
             End While

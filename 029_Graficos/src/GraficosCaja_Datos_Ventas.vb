@@ -62,7 +62,7 @@ Partial Public Class GraficosCaja
                     Else
                         drIns(RecursosCaja.ImporteCaja) = 0
                     End If
-                    drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+                    drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
                     ' Every row is grouped under the end year, so a range spanning two years files
                     ' all rows under the later one.
                     drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
@@ -92,7 +92,7 @@ Partial Public Class GraficosCaja
             Else
                 drIns(RecursosCaja.ImporteCaja) = 0
             End If
-            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
             drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
 
             dtCaja.Rows.Add(drIns)
@@ -114,7 +114,7 @@ Partial Public Class GraficosCaja
             Else
                 drIns(RecursosCaja.ImporteCaja) = 0
             End If
-            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
             drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
 
             dtCaja.Rows.Add(drIns)

@@ -192,7 +192,7 @@ Partial Public Class GraficosVentasEmpleados
             stmes(NumberTable.GetNumber(264)) = StringTable.GetString(6359)
             stmes(NumberTable.GetNumber(268)) = Titulo
             stmes(NumberTable.GetNumber(272)) = StringTable.GetString(6420)
-            stmes(NumberTable.GetNumber(276)) = ReportQueries.FormatMonthYear(Mes)
+            stmes(NumberTable.GetNumber(276)) = ReportQueries.FormatMonthName(Mes)
             stmes(NumberTable.GetNumber(280)) = StringTable.GetString(6425)
             stmes(NumberTable.GetNumber(284)) = CStr(Anio)
             stmes(NumberTable.GetNumber(288)) = StringTable.GetString(6432)

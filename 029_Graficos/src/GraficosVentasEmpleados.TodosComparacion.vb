@@ -44,7 +44,7 @@ Partial Public Class GraficosVentasEmpleados
                 consulta = "Select fecha, sum(precio) as importe From VentasConsumicionEmpleados WHERE (fecha BETWEEN " & Anio
                 ' When Mes is zero or less, no month condition is added and Referencia2 holds the
                 ' year alone. When Mes is above zero, Referencia2 becomes "month,year" from
-                ' FormatMonthYear.
+                ' FormatMonthName.
                 If Mes > 0 Then
                     consulta = consulta & " and f_entre_primera <=" & Mes
                 End If
@@ -60,7 +60,7 @@ Partial Public Class GraficosVentasEmpleados
                     ' Referencia2 tells the two periods apart: Anio marks the current period and
                     ' AnioComparado marks the comparison period.
                     fila("Referencia2") = Anio
-                    If Mes > 0 Then fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                    If Mes > 0 Then fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
                     tabla.Rows.Add(fila)
                 End While
                 ' Each source is queried twice, current period first and comparison period second.
@@ -78,7 +78,7 @@ Partial Public Class GraficosVentasEmpleados
                     fila("Referencia1") = lector("fecha")
                     fila("Referencia2") = AnioComparado
                     If Mes > 0 Then
-                        fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                        fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
                     End If
                     tabla.Rows.Add(fila)
                 End While
@@ -98,7 +98,7 @@ Partial Public Class GraficosVentasEmpleados
                         fila("Referencia1") = lector("fecha")
                         fila("Referencia2") = Anio
                         If Mes > 0 Then
-                            fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                            fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
                         End If
                         tabla.Rows.Add(fila)
                     End While
@@ -115,7 +115,7 @@ Partial Public Class GraficosVentasEmpleados
                         fila("Referencia1") = lector("fecha")
                         fila("Referencia2") = AnioComparado
                         If Mes > 0 Then
-                            fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                            fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
                         End If
                         tabla.Rows.Add(fila)
                     End While
@@ -138,7 +138,7 @@ Partial Public Class GraficosVentasEmpleados
                     fila("Referencia1") = lector("fecha")
                     fila("Referencia2") = Anio
                     If Mes > 0 Then
-                        fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                        fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
                     End If
                     tabla.Rows.Add(fila)
                 End While
@@ -155,7 +155,7 @@ Partial Public Class GraficosVentasEmpleados
                     fila("Referencia1") = lector("fecha")
                     fila("Referencia2") = AnioComparado
                     If Mes > 0 Then
-                        fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                        fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
                     End If
                     tabla.Rows.Add(fila)
                 End While
@@ -173,7 +173,7 @@ Partial Public Class GraficosVentasEmpleados
                     fila("Referencia1") = lector("fecha")
                     fila("Referencia2") = Anio
                     If Mes > 0 Then
-                        fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                        fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
                     End If
                     tabla.Rows.Add(fila)
                 End While
@@ -190,7 +190,7 @@ Partial Public Class GraficosVentasEmpleados
                     fila("Referencia1") = lector("fecha")
                     fila("Referencia2") = AnioComparado
                     If Mes > 0 Then
-                        fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                        fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
                     End If
                     tabla.Rows.Add(fila)
                 End While
@@ -213,7 +213,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = Anio
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
             End If
             tabla.Rows.Add(fila)
         End While
@@ -230,7 +230,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = AnioComparado
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
             End If
             tabla.Rows.Add(fila)
         End While
@@ -249,7 +249,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = Anio
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
             End If
             tabla.Rows.Add(fila)
         End While
@@ -266,7 +266,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = AnioComparado
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
             End If
             tabla.Rows.Add(fila)
         End While
@@ -284,7 +284,7 @@ Partial Public Class GraficosVentasEmpleados
                 fila("Referencia1") = lector("fecha")
                 fila("Referencia2") = Anio
                 If Mes > 0 Then
-                    fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                    fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
                 End If
                 tabla.Rows.Add(fila)
             End While
@@ -301,7 +301,7 @@ Partial Public Class GraficosVentasEmpleados
                 fila("Referencia1") = lector("fecha")
                 fila("Referencia2") = AnioComparado
                 If Mes > 0 Then
-                    fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                    fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
                 End If
                 tabla.Rows.Add(fila)
             End While
@@ -321,7 +321,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = Anio
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
             End If
             tabla.Rows.Add(fila)
         End While
@@ -338,7 +338,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = AnioComparado
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
             End If
             tabla.Rows.Add(fila)
         End While
@@ -355,7 +355,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = Anio
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & Anio
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & Anio
             End If
             tabla.Rows.Add(fila)
         End While
@@ -372,7 +372,7 @@ Partial Public Class GraficosVentasEmpleados
             fila("Referencia1") = lector("fecha")
             fila("Referencia2") = AnioComparado
             If Mes > 0 Then
-                fila("Referencia2") = ReportQueries.FormatMonthYear(Mes) & "," & AnioComparado
+                fila("Referencia2") = ReportQueries.FormatMonthName(Mes) & "," & AnioComparado
             End If
             tabla.Rows.Add(fila)
         End While

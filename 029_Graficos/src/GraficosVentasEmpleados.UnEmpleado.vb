@@ -23,7 +23,7 @@ Partial Public Class GraficosVentasEmpleados
                 dr = df_Dias.NewRow()
                 dr(DatosIniciales.campoNumerico) = DatosIniciales.sinValor
                 dr(DatosIniciales.campoLeyenda) = Format(dt, LenguajeVentas.FormatoSimpleNumericoDía)
-                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                 df_Dias.Rows.Add(dr)
                 dt = dt.AddDays(DatosIniciales.santa)
             End While
@@ -70,9 +70,9 @@ Partial Public Class GraficosVentasEmpleados
                     If Mes > DatosIniciales.sinMes Then
                         Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                         dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                     Else
-                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                         dr(DatosIniciales.campoFecha) = Anio
                     End If
                     df_Dias.Rows.Add(dr)
@@ -90,9 +90,9 @@ Partial Public Class GraficosVentasEmpleados
                         If Mes > DatosIniciales.sinMes Then
                             Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                             dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                         Else
-                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                             dr(DatosIniciales.campoFecha) = AnioComparado
                         End If
                         df_Dias.Rows.Add(dr)
@@ -123,9 +123,9 @@ Partial Public Class GraficosVentasEmpleados
                         If Mes > DatosIniciales.sinMes Then
                             Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                             dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                         Else
-                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                             dr(DatosIniciales.campoFecha) = Anio
                         End If
                         df_Dias.Rows.Add(dr)
@@ -143,9 +143,9 @@ Partial Public Class GraficosVentasEmpleados
                             If Mes > DatosIniciales.sinMes Then
                                 Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                                 dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                             Else
-                                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                                 dr(DatosIniciales.campoFecha) = AnioComparado
                             End If
                             df_Dias.Rows.Add(dr)
@@ -177,9 +177,9 @@ Partial Public Class GraficosVentasEmpleados
                     If Mes > DatosIniciales.sinMes Then
                         Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                         dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                     Else
-                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                         dr(DatosIniciales.campoFecha) = Anio
                     End If
                     df_Dias.Rows.Add(dr)
@@ -197,9 +197,9 @@ Partial Public Class GraficosVentasEmpleados
                         If Mes > DatosIniciales.sinMes Then
                             Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                             dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                         Else
-                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                             dr(DatosIniciales.campoFecha) = AnioComparado
                         End If
                         df_Dias.Rows.Add(dr)
@@ -231,9 +231,9 @@ Partial Public Class GraficosVentasEmpleados
                     If Mes > DatosIniciales.sinMes Then
                         Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                         dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                     Else
-                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                         dr(DatosIniciales.campoFecha) = Anio
                     End If
                     df_Dias.Rows.Add(dr)
@@ -251,9 +251,9 @@ Partial Public Class GraficosVentasEmpleados
                         If Mes > DatosIniciales.sinMes Then
                             Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                             dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                            dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                         Else
-                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                            dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                             dr(DatosIniciales.campoFecha) = AnioComparado
                         End If
                         df_Dias.Rows.Add(dr)
@@ -287,9 +287,9 @@ Partial Public Class GraficosVentasEmpleados
             If Mes > DatosIniciales.sinMes Then
                 Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                 dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
             Else
-                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                 dr(DatosIniciales.campoFecha) = Anio
             End If
             df_Dias.Rows.Add(dr)
@@ -307,9 +307,9 @@ Partial Public Class GraficosVentasEmpleados
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                 Else
-                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                     dr(DatosIniciales.campoFecha) = AnioComparado
                 End If
                 df_Dias.Rows.Add(dr)
@@ -340,9 +340,9 @@ Partial Public Class GraficosVentasEmpleados
             If Mes > DatosIniciales.sinMes Then
                 Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                 dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
             Else
-                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                 dr(DatosIniciales.campoFecha) = Anio
             End If
             df_Dias.Rows.Add(dr)
@@ -360,9 +360,9 @@ Partial Public Class GraficosVentasEmpleados
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                 Else
-                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                     dr(DatosIniciales.campoFecha) = AnioComparado
                 End If
                 df_Dias.Rows.Add(dr)
@@ -393,9 +393,9 @@ Partial Public Class GraficosVentasEmpleados
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
                 Else
-                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                     dr(DatosIniciales.campoFecha) = Anio
                 End If
                 df_Dias.Rows.Add(dr)
@@ -413,9 +413,9 @@ Partial Public Class GraficosVentasEmpleados
                     If Mes > DatosIniciales.sinMes Then
                         Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                         dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                        dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                     Else
-                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                        dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                         dr(DatosIniciales.campoFecha) = AnioComparado
                     End If
                     df_Dias.Rows.Add(dr)
@@ -447,9 +447,9 @@ Partial Public Class GraficosVentasEmpleados
             If Mes > DatosIniciales.sinMes Then
                 Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                 dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
             Else
-                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                 dr(DatosIniciales.campoFecha) = Anio
             End If
             df_Dias.Rows.Add(dr)
@@ -467,9 +467,9 @@ Partial Public Class GraficosVentasEmpleados
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                 Else
-                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                     dr(DatosIniciales.campoFecha) = AnioComparado
                 End If
                 df_Dias.Rows.Add(dr)
@@ -501,9 +501,9 @@ Partial Public Class GraficosVentasEmpleados
             If Mes > DatosIniciales.sinMes Then
                 Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                 dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
+                dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(Anio))
             Else
-                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                 dr(DatosIniciales.campoFecha) = Anio
             End If
             df_Dias.Rows.Add(dr)
@@ -521,9 +521,9 @@ Partial Public Class GraficosVentasEmpleados
                 If Mes > DatosIniciales.sinMes Then
                     Dim cFecha As Date = CDate(dReaderBBDD(My.Resources.Recursos.cTfdocumentos))
                     dr(DatosIniciales.campoLeyenda) = Format(cFecha, LenguajeVentas.FormatoSimpleNumericoDía)
-                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthYear(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
+                    dr(DatosIniciales.campoFecha) = String.Concat(ReportQueries.FormatMonthName(Mes), DatosIniciales.formatoSeparadorDParaFechas, CStr(AnioComparado))
                 Else
-                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthYear(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
+                    dr(DatosIniciales.campoLeyenda) = ReportQueries.FormatMonthName(CInt(dReaderBBDD(My.Resources.Recursos.cTfdocumentos)))
                     dr(DatosIniciales.campoFecha) = AnioComparado
                 End If
                 df_Dias.Rows.Add(dr)
@@ -551,7 +551,7 @@ Partial Public Class GraficosVentasEmpleados
                       DatosIniciales.espacio &
                       Mid(EmpleadoSeleccionado.apellidos, DatosIniciales.inicioCaracter, DatosIniciales.sinFiltro) &
                       DatosIniciales.separadorTitulo &
-                      ReportQueries.FormatMonthYear(Mes) &
+                      ReportQueries.FormatMonthName(Mes) &
                       DatosIniciales.formatoSeparadorDParaFechas &
                       CStr(Anio) &
                       DatosIniciales.cierreTitulo

@@ -1100,7 +1100,7 @@ Public Class GraficosVentasSecciones
 
         ' The title gets month and year when a month was chosen, otherwise only the year.
         If _ultimo_mes > 0 Then
-            _titulo &= StringTable.GetString(11624) & ReportQueries.FormatMonthYear(_ultimo_mes) & StringTable.GetString(6425) & _ultimoAño
+            _titulo &= StringTable.GetString(11624) & ReportQueries.FormatMonthName(_ultimo_mes) & StringTable.GetString(6425) & _ultimoAño
         Else
             _titulo &= StringTable.GetString(11624) & _ultimoAño
         End If

@@ -222,18 +222,18 @@ Public Class GraficosVentasXFormaPago
                         row("DOS_VALORES") = FormatNumber(dr("sumaTEORICO"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                         row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                         ' The series label is the bare year. When a month is chosen,
-                        ' FormatMonthYear(month) followed by a space and the year replaces it, so
+                        ' FormatMonthName(month) followed by a space and the year replaces it, so
                         ' with _MES_SEL = 5 the label is that month's text plus the year.
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     Else
                         row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                         row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     End If
                     cc.Rows.Add(row)
@@ -257,14 +257,14 @@ Public Class GraficosVentasXFormaPago
                             row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         Else
                             row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                             row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         End If
                         cc.Rows.Add(row)
@@ -296,14 +296,14 @@ Public Class GraficosVentasXFormaPago
                             row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                             row("GRUPO_EMPLEADOS") = Me._ANYO1
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                             End If
                         Else
                             row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                             row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                             row("GRUPO_EMPLEADOS") = Me._ANYO1
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                             End If
                         End If
                         cc.Rows.Add(row)
@@ -323,14 +323,14 @@ Public Class GraficosVentasXFormaPago
                                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                                 row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                                 If Me._MES_SEL > 0 Then
-                                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                                 End If
                             Else
                                 row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                                 row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                                 If Me._MES_SEL > 0 Then
-                                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                                 End If
                             End If
                             cc.Rows.Add(row)
@@ -361,14 +361,14 @@ Public Class GraficosVentasXFormaPago
                         row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     Else
                         row("DOS_VALORES") = -FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                         row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     End If
                     cc.Rows.Add(row)
@@ -390,14 +390,14 @@ Public Class GraficosVentasXFormaPago
                             row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         Else
                             row("DOS_VALORES") = -FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                             row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         End If
                         cc.Rows.Add(row)
@@ -423,14 +423,14 @@ Public Class GraficosVentasXFormaPago
                         row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     Else
                         row("DOS_VALORES") = FormatNumber(dr("IMPORTE_DEVOL"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                         row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                         row("GRUPO_EMPLEADOS") = Me._ANYO1
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                         End If
                     End If
                     cc.Rows.Add(row)
@@ -452,14 +452,14 @@ Public Class GraficosVentasXFormaPago
                             row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         Else
                             row("DOS_VALORES") = FormatNumber(dr("IMPORTE_DEVOL"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                             row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                             row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                             If Me._MES_SEL > 0 Then
-                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                                row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                             End If
                         End If
                         cc.Rows.Add(row)
@@ -500,14 +500,14 @@ Public Class GraficosVentasXFormaPago
                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
                 row("DOS_VALORES") = FormatNumber(dr("sumaIHTE"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             End If
             cc.Rows.Add(row)
@@ -533,14 +533,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
                     row("DOS_VALORES") = FormatNumber(dr("sumaIHTE"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 End If
                 cc.Rows.Add(row)
@@ -569,14 +569,14 @@ Public Class GraficosVentasXFormaPago
                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
                 row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             End If
             cc.Rows.Add(row)
@@ -598,14 +598,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
                     row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 End If
                 cc.Rows.Add(row)
@@ -637,14 +637,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO1
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                     End If
                 Else
                     row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO1
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                     End If
                 End If
                 cc.Rows.Add(row)
@@ -664,14 +664,14 @@ Public Class GraficosVentasXFormaPago
                         row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                         row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                         End If
                     Else
                         row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                         row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                         row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                         If Me._MES_SEL > 0 Then
-                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                            row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                         End If
                     End If
                     cc.Rows.Add(row)
@@ -703,14 +703,14 @@ Public Class GraficosVentasXFormaPago
                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
                 row("DOS_VALORES") = -FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             End If
             cc.Rows.Add(row)
@@ -730,14 +730,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
                     row("DOS_VALORES") = -FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 End If
                 cc.Rows.Add(row)
@@ -766,14 +766,14 @@ Public Class GraficosVentasXFormaPago
                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
                 row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             End If
             cc.Rows.Add(row)
@@ -793,14 +793,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
                     row("DOS_VALORES") = FormatNumber(dr("IMPORTE_TEORICO_MON_SIST"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 End If
                 cc.Rows.Add(row)
@@ -828,14 +828,14 @@ Public Class GraficosVentasXFormaPago
                 row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             Else
                 row("DOS_VALORES") = FormatNumber(dr("IMPORTE_DEVOL"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                 row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                 row("GRUPO_EMPLEADOS") = Me._ANYO1
                 If Me._MES_SEL > 0 Then
-                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO1
+                    row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO1
                 End If
             End If
             cc.Rows.Add(row)
@@ -855,14 +855,14 @@ Public Class GraficosVentasXFormaPago
                     row("DESCRIPCION") = ReportQueries.GetRecordText(_conexionGrafico, 2)
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 Else
                     row("DOS_VALORES") = FormatNumber(dr("IMPORTE_DEVOL"), ReportQueries.StoredNumber, , TriState.UseDefault, TriState.UseDefault)
                     row("DESCRIPCION") = dr("DESCRIP_GRUPO_EMPLEADOS")
                     row("GRUPO_EMPLEADOS") = Me._ANYO_COMP
                     If Me._MES_SEL > 0 Then
-                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthYear(Me._MES_SEL) & " " & Me._ANYO_COMP
+                        row("GRUPO_EMPLEADOS") = ReportQueries.FormatMonthName(Me._MES_SEL) & " " & Me._ANYO_COMP
                     End If
                 End If
                 cc.Rows.Add(row)

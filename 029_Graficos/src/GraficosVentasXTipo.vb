@@ -111,10 +111,10 @@ Public Class GraficosVentasXTipo
         _row.Item(TiposDiferentes) = Tipos.Senal
         _row.Item(EtiquetaSerie) = Report.AcumuladoVentas
         _row.Item(Año) = AñoInicio
-        ' The label is the year alone, or with a month it is the FormatMonthYear text, a hyphen
+        ' The label is the year alone, or with a month it is the FormatMonthName text, a hyphen
         ' and the year.
         If MesDesde > 0 Then
-            _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+            _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
         End If
         _table.Rows.Add(_row)
         _row = _table.NewRow
@@ -122,7 +122,7 @@ Public Class GraficosVentasXTipo
         _row.Item(EtiquetaSerie) = Tienda.MobiliarioOficina
         _row.Item(Año) = AñoInicio
         If MesDesde > 0 Then
-            _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+            _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
         End If
         _table.Rows.Add(_row)
         ' Only the listed settings add fixed rows: none or all adds Confeccion, and Confeccion
@@ -134,7 +134,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(EtiquetaSerie) = Tienda.Confeccion
                 _row.Item(Año) = AñoInicio
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
                 End If
                 _table.Rows.Add(_row)
             Case TipoTienda.Confeccion
@@ -143,7 +143,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(EtiquetaSerie) = Tienda.Confeccion
                 _row.Item(Año) = AñoInicio
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
                 End If
                 _table.Rows.Add(_row)
                 _row = _table.NewRow
@@ -151,7 +151,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(EtiquetaSerie) = Tienda.Complementos
                 _row.Item(Año) = AñoInicio
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
                 End If
                 _table.Rows.Add(_row)
         End Select
@@ -169,7 +169,7 @@ Public Class GraficosVentasXTipo
             _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
             _row.Item(Año) = AñoInicio
             If MesDesde > 0 Then
-                _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
             End If
             _table.Rows.Add(_row)
         End While
@@ -185,7 +185,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
                 _row.Item(Año) = AñoInicio2
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio2
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio2
                 End If
                 _table.Rows.Add(_row)
             End While
@@ -206,7 +206,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
                 _row.Item(Año) = AñoInicio
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
                 End If
                 _table.Rows.Add(_row)
             End While
@@ -220,7 +220,7 @@ Public Class GraficosVentasXTipo
                     _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
                     _row.Item(Año) = AñoInicio2
                     If MesDesde > 0 Then
-                        _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio2
+                        _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio2
                     End If
                     _table.Rows.Add(_row)
                 End While
@@ -240,7 +240,7 @@ Public Class GraficosVentasXTipo
             _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
             _row.Item(Año) = AñoInicio
             If MesDesde > 0 Then
-                _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio
+                _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio
             End If
             _table.Rows.Add(_row)
         End While
@@ -254,7 +254,7 @@ Public Class GraficosVentasXTipo
                 _row.Item(Etiqueta) = ReportQueries.TranslateCode(RDesc.Item(DescripcionTipo))
                 _row.Item(Año) = AñoInicio2
                 If MesDesde > 0 Then
-                    _row.Item(Año) = ReportQueries.FormatMonthYear(MesDesde) & "-" & AñoInicio2
+                    _row.Item(Año) = ReportQueries.FormatMonthName(MesDesde) & "-" & AñoInicio2
                 End If
                 _table.Rows.Add(_row)
             End While

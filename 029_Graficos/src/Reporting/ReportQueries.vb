@@ -149,7 +149,7 @@ Module ReportQueries
     Return total
   End Function
 
-  Friend Function GetCountById(ByVal DataAccess As Utilidades.ConexionBD, ByVal companyId As Long) As Integer
+  Friend Function GetLanguageId(ByVal DataAccess As Utilidades.ConexionBD, ByVal companyId As Long) As Integer
     ' Returns 0 when the company row is missing.
     Dim languageId As Integer = 0
 
@@ -162,7 +162,7 @@ Module ReportQueries
     Return languageId
   End Function
 
-  Friend Function HasRecord(ByVal DataAccess As Utilidades.ConexionBD, ByVal companyId As Long) As Boolean
+  Friend Function ShowsImageRights(ByVal DataAccess As Utilidades.ConexionBD, ByVal companyId As Long) As Boolean
     ' Returns False when the company row is missing.
     Dim showRights As Boolean = False
 
@@ -354,7 +354,7 @@ Module ReportQueries
   ''' never shown. The name follows the current culture, so 3 gives "March" under English and
   ''' "marzo" under Spanish.
   ''' </summary>
-  Friend Function FormatMonthYear(ByVal month As Integer) As String
+  Friend Function FormatMonthName(ByVal month As Integer) As String
 
     Dim monthDate As New Date(2000, month, 1)
     Return Format(monthDate, "MMMM")
