@@ -149,15 +149,15 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
 #Region "Cargar Productos nuevamente"
 
-    Private Sub HandleIdleEvent(sender As Object, e As EventArgs) Handles txt_codigoproducto.TextChanged
+    Private Sub txt_codigoproducto_TextChanged(sender As Object, e As EventArgs) Handles txt_codigoproducto.TextChanged
 
     End Sub
 
-    Private Sub HandleIdleEventTwo(sender As Object, e As EventArgs) Handles txt_nombreproducto.TextChanged
+    Private Sub txt_nombreproducto_TextChanged(sender As Object, e As EventArgs) Handles txt_nombreproducto.TextChanged
 
     End Sub
 
-    Private Sub OnProductCodeEnter(sender As Object, e As EventArgs) Handles txt_nombreproducto.Click, txt_nombreproducto.Enter
+    Private Sub txt_nombreproducto_Enter(sender As Object, e As EventArgs) Handles txt_nombreproducto.Click, txt_nombreproducto.Enter
         ' Entering the name box highlights it and clears the code box, so only one search
         ' criterion is filled at a time.
         txt_codigoproducto.BackColor = _colorizer.ObtenercolorTextBox
@@ -165,7 +165,7 @@ Partial Public Class frm_imprimiretiquetas
         txt_codigoproducto.Text = ""
     End Sub
 
-    Private Sub OnProductNameEnter(sender As Object, e As EventArgs) Handles txt_codigoproducto.Click, txt_codigoproducto.Enter
+    Private Sub txt_codigoproducto_Enter(sender As Object, e As EventArgs) Handles txt_codigoproducto.Click, txt_codigoproducto.Enter
         ' Entering the code box clears the name box, which keeps the two searches exclusive.
         txt_codigoproducto.BackColor = _colorizer.ObtenerColor_Foco
         txt_nombreproducto.BackColor = _colorizer.ObtenercolorTextBox
@@ -243,18 +243,18 @@ Partial Public Class frm_imprimiretiquetas
     ''' </summary>
     Private Sub OnProductsGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_productos.CellContentClick, grid_productos.CellClick
         If e.RowIndex > -1 Then
-            ' Despite its name, this holds the selected row index. cargaretiquetasseleccionada
+            ' cargaretiquetasseleccionada
             ' copies from this row later, so it must be set before a quantity is confirmed.
-            _columnIndex = grid_productos.CurrentRow.Index
+            _filaSeleccionada = grid_productos.CurrentRow.Index
 
             ' Cells 0 to 3 are always filled by the search code, with empty strings when there is
             ' no data, so these ToString calls find a value.
-            _printText = grid_productos.Rows(_columnIndex).Cells(0).Value.ToString()
-            _labelModel = grid_productos.Rows(_columnIndex).Cells(2).Value.ToString()
-            _secondaryText = grid_productos.Rows(_columnIndex).Cells(3).Value.ToString()
+            _printText = grid_productos.Rows(_filaSeleccionada).Cells(0).Value.ToString()
+            _stockSeleccionado = grid_productos.Rows(_filaSeleccionada).Cells(2).Value.ToString()
+            _precioSeleccionado = grid_productos.Rows(_filaSeleccionada).Cells(3).Value.ToString()
 
-            _columnIndex = grid_productos.CurrentRow.Index
-            lb_nombreproducto.Text = grid_productos.Rows(_columnIndex).Cells(1).Value.ToString()
+            _filaSeleccionada = grid_productos.CurrentRow.Index
+            lb_nombreproducto.Text = grid_productos.Rows(_filaSeleccionada).Cells(1).Value.ToString()
 
 
             Dim focus As Boolean = txt_cantidadetiquetas.Focus()
@@ -278,10 +278,10 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
 
 
-    Private Sub OnQuantityLeave(sender As Object, e As EventArgs) Handles bt_confirmarcantidad.Click
+    Private Sub bt_confirmarcantidad_Click(sender As Object, e As EventArgs) Handles bt_confirmarcantidad.Click
         ' An empty quantity adds nothing, but the results grid is still hidden below.
         If txt_cantidadetiquetas.Text.Length > 0 Then
-            _description = txt_cantidadetiquetas.Text
+            _cantidadEtiquetas = txt_cantidadetiquetas.Text
             cargaretiquetasseleccionada()
             txt_cantidadetiquetas.Text = ""
             Dim focus As Boolean = txt_codigoproducto.Focus()
@@ -307,19 +307,19 @@ Partial Public Class frm_imprimiretiquetas
         ' placeholder row.
         cantidadcodigos = grid_seleccion.RowCount
         grid_seleccion.Rows.Add()
-        grid_seleccion.Rows(cantidadcodigos).Cells(0).Value = grid_productos.Rows(_columnIndex).Cells(0).Value
-        grid_seleccion.Rows(cantidadcodigos).Cells(1).Value = grid_productos.Rows(_columnIndex).Cells(1).Value
-        grid_seleccion.Rows(cantidadcodigos).Cells(2).Value = grid_productos.Rows(_columnIndex).Cells(2).Value
-        grid_seleccion.Rows(cantidadcodigos).Cells(3).Value = grid_productos.Rows(_columnIndex).Cells(3).Value
-        grid_seleccion.Rows(cantidadcodigos).Cells(4).Value = grid_productos.Rows(_columnIndex).Cells(4).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(0).Value = grid_productos.Rows(_filaSeleccionada).Cells(0).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(1).Value = grid_productos.Rows(_filaSeleccionada).Cells(1).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(2).Value = grid_productos.Rows(_filaSeleccionada).Cells(2).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(3).Value = grid_productos.Rows(_filaSeleccionada).Cells(3).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(4).Value = grid_productos.Rows(_filaSeleccionada).Cells(4).Value
         ' The quantity is stored here exactly as typed.
-        grid_seleccion.Rows(cantidadcodigos).Cells(5).Value = _description
-        grid_seleccion.Rows(cantidadcodigos).Cells(6).Value = grid_productos.Rows(_columnIndex).Cells(5).Value
+        grid_seleccion.Rows(cantidadcodigos).Cells(5).Value = _cantidadEtiquetas
+        grid_seleccion.Rows(cantidadcodigos).Cells(6).Value = grid_productos.Rows(_filaSeleccionada).Cells(5).Value
 
         ' Val reads the leading numeric part of the text, and empty or non-numeric text gives 0,
         ' so the loop runs zero times. For example, "3" queues three rows, and "2.5" runs the
         ' counter 1 and 2, giving two rows.
-        cantprecio = Val(_description)
+        cantprecio = Val(_cantidadEtiquetas)
         For contprecio = 1 To cantprecio
             ' The print rows are appended after any rows queued earlier, so repeated selections
             ' accumulate in grid_seleccion_2.
@@ -342,7 +342,7 @@ Partial Public Class frm_imprimiretiquetas
         If e.KeyCode = Keys.Enter Then
             ' Unlike the button path, Enter does not check for empty text. A selection row is
             ' still added, and Val gives 0, so no print rows are queued.
-            _description = txt_cantidadetiquetas.Text
+            _cantidadEtiquetas = txt_cantidadetiquetas.Text
             cargaretiquetasseleccionada()
             txt_cantidadetiquetas.Text = ""
             txt_nombreproducto.Text = ""

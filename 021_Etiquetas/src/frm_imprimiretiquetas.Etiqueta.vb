@@ -42,7 +42,7 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellContentClick
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Label3.Click
+    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
     End Sub
 
     ''' <summary>

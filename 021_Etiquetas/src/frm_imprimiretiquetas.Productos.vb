@@ -183,7 +183,7 @@ Partial Public Class frm_imprimiretiquetas
     Private Sub ShowAllProducts(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_ver_todos.Click
         ' Stored in screen terms by adding the form's own position to the grid's position.
         _gridLocation = New Point(Me.Left + grid_productos.Left + 3, Me.Top + grid_productos.Top + 23)
-        _formSize = txt_cantidadetiquetas.Size
+        _tamañoCajaCantidad = txt_cantidadetiquetas.Size
         grid_productos.Visible = True
         lb_titulogrid.Visible = True
         ' Rows are removed one by one until the grid is empty, so the reload does not append to

@@ -123,11 +123,11 @@ Partial Public Class frm_imprimiretiquetas
     Private _filterText As String
     Private _currentProductId As Long = 0
     Private _productNameSearch As String
-    Private _columnIndex As Integer
+    Private _filaSeleccionada As Integer
     Private _printText As String
-    Private _labelModel As String
-    Private _secondaryText As String
-    Private _description As String
+    Private _stockSeleccionado As String
+    Private _precioSeleccionado As String
+    Private _cantidadEtiquetas As String
     Private _currentLabel As Etiqueta
     Private _copies2 As Integer = 1
     Private _totalLabels As Integer = 0
@@ -139,7 +139,7 @@ Partial Public Class frm_imprimiretiquetas
     Private _printMode As String
     Private _copies As String
     Friend _gridLocation As System.Drawing.Point
-    Friend _formSize As System.Drawing.Size
+    Friend _tamañoCajaCantidad As System.Drawing.Size
     Private _cutOption As String = ""
     Private _tradLanguage As String
     Public secuenciaCorte As String = ""
