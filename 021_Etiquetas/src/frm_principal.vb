@@ -305,7 +305,7 @@ Public Class frm_principal
     ''' button also grows the previous one back. A repeat click on the same button is ignored until
     ''' MovBoton is cleared.
     ''' </summary>
-    Private Sub cmdVer_Click(sender As System.Object, e_aux As System.EventArgs) Handles bt_diseno.Click
+    Private Sub bt_diseno_Click(sender As System.Object, e_aux As System.EventArgs) Handles bt_diseno.Click
         MostarDiseño = False
         If (MovBoton Is Nothing) Then
             frOpcion.Visible = False
@@ -366,7 +366,7 @@ Public Class frm_principal
         MovBoton = Nothing
     End Sub
 
-    Private Sub cmdVer_Click_1(ByVal sender As System.Object, ByVal e_aux As System.EventArgs) Handles cmdVer.Click
+    Private Sub cmdVer_Click(ByVal sender As System.Object, ByVal e_aux As System.EventArgs) Handles cmdVer.Click
         ' Opens the ticket editor with codigolista1, and both codes are cleared afterwards.
         Dim miform As frm_diseno_etiquetas_ticket = frm_diseno_etiquetas_ticket.Instance(_Conexion, carpeta_Disco, carpeta_Procesador, cambiaTamaño, idiomaTraduccion, codigolista1)
         If miform.ShowDialog() = Windows.Forms.DialogResult.OK Then
