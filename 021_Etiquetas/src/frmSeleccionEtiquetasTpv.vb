@@ -293,7 +293,7 @@ Public Class frmSeleccionEtiquetasTpv
     ''' This handles CellClick, so a single click on any data row opens the quantity panel; the
     ''' header row, index -1, is ignored. fila_seleccionada keeps the row for PasarProducto.
     ''' </summary>
-    Private Sub grid_productos_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid_productos.CellClick
+    Private Sub grid_productos_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid_productos.CellClick
         If e.RowIndex > -1 Then
             'abro la cantidad
             fr_Cantidad.Visible = True
@@ -358,7 +358,7 @@ Public Class frmSeleccionEtiquetasTpv
 
     End Sub
 
-    Private Sub grid_seleccion_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellClick
+    Private Sub grid_seleccion_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_seleccion.CellClick
         If (e.RowIndex > -1) Then
 
             ' A single click on a selected row removes it at once, with no confirmation.
