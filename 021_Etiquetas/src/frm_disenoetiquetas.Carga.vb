@@ -16,9 +16,9 @@ Partial Public Class frm_disenoetiquetas
     Dim _isPvpVisible As Boolean = True
     Dim _initializing As Boolean = True
     Dim _lastName As String = ""
-    Dim _rowIndex As Integer = 0
+    Dim _lineasActivadas As Integer = 0
     Dim _labelsPerRow As Integer = 78
-    Dim _labelsPerColumn As Integer = 78
+    Dim _altoLineas As Integer = 78
     Dim _selectedPrinter As String = ""
     Dim _designName As String = ""
     Dim _fontSize As Integer = 38
@@ -35,7 +35,7 @@ Partial Public Class frm_disenoetiquetas
         _paperSize = proc
         _resizer = tamaño
         _language = idiomaTrad
-        _copies = codigolista
+        _codigoEtiqueta = codigolista
 
         ' The code is disk name followed by processor value. CargarDatosIniciales appends it to
         ' the Etiquetas table name, so it must be set before that query runs.
@@ -156,10 +156,10 @@ Partial Public Class frm_disenoetiquetas
         End If
         dr.Close()
         'cargar los datos de etiqueta
-        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta & _copies)
+        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta & _codigoEtiqueta)
         If dr.Read Then
             _labelId = dr.Item(Stringsbd.CodigoEtiquetas)
-            _barcodeText = dr.Item(Stringsbd.Nombreetiqueta)
+            _nombreEtiqueta = dr.Item(Stringsbd.Nombreetiqueta)
         End If
         dr.Close()
 
@@ -167,14 +167,14 @@ Partial Public Class frm_disenoetiquetas
         ' A code of 0 is a new label. Defaults are paper 297 by 210, label 40 by 80, one label per
         ' row and column, and every margin 0. Design, size and printer groups stay hidden and only
         ' the name box gets focus, so a name is entered first.
-        If _copies = 0 Then
+        If _codigoEtiqueta = 0 Then
             'no hay ninguna etiqueta...
             bt_on_codigobarras.Valor = False
             bt_on_color.Valor = False
             bt_on_nombre.Valor = False
             bt_on_pvp.Valor = False
             bt_on_talla.Valor = False
-            _rowIndex = 0
+            _lineasActivadas = 0
 
             txt_a.Text = 0
             txt_b.Text = 0
@@ -278,7 +278,7 @@ Partial Public Class frm_disenoetiquetas
     End Sub
 
     ''' <summary>
-    ''' _copies is used as the label code in the query. Each row read overwrites the same controls,
+    ''' _codigoEtiqueta is used as the label code in the query. Each row read overwrites the same controls,
     ''' so with several rows the last one wins. A field is on only when its stored value equals 1.
     ''' </summary>
     Private Sub LoadLabelData()
@@ -290,11 +290,11 @@ Partial Public Class frm_disenoetiquetas
         Group_tamano.Visible = True
 
 
-        Dim strsql As String = StringsBD.SelectTodoFrom + TablasBD.Etiquetas + StringsBD.WhereCodigoEtiqueta & _copies
+        Dim strsql As String = StringsBD.SelectTodoFrom + TablasBD.Etiquetas + StringsBD.WhereCodigoEtiqueta & _codigoEtiqueta
         Dim dr As OleDb.OleDbDataReader = _database.ConsultaBD(strsql)
         Dim activo As String
         Dim valor As String
-        lb_codigoetiqueta.Text = CStr(_copies)
+        lb_codigoetiqueta.Text = CStr(_codigoEtiqueta)
         Do While dr.Read
 
             txt_nombreetiqueta.Text = dr.Item(StringsbD.Nombreetiqueta)
@@ -422,7 +422,7 @@ Partial Public Class frm_disenoetiquetas
 
             ' Every button shares ShowPrinterSelection and carries its own PrinterOption, which is
             ' how the handler tells the printers apart.
-            Dim _obj As PrinterOption = New PrinterOption(_barcodeText, IndiceImpresora.ToString)
+            Dim _obj As PrinterOption = New PrinterOption(_nombreEtiqueta, IndiceImpresora.ToString)
             objpanel_Imp.Valor = _obj
             AddHandler objpanel_Imp.ClickBoton, AddressOf ShowPrinterSelection
 
@@ -435,7 +435,7 @@ Partial Public Class frm_disenoetiquetas
     End Sub
 
     ''' <summary>
-    ''' Pairs a value with a printer name. LoadPrinters passes _barcodeText as the first argument,
+    ''' Pairs a value with a printer name. LoadPrinters passes _nombreEtiqueta as the first argument,
     ''' stored in objImagen, and the printer name as the second.
     ''' </summary>
     Public Class PrinterOption

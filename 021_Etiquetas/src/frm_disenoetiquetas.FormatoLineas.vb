@@ -192,8 +192,8 @@ Partial Public Class frm_disenoetiquetas
             txtLinea_nombre.Visible = True
             ' Each call with the line switched on adds one row and the line's height; nothing in
             ' this method lowers the counts when it is switched off.
-            _rowIndex = _rowIndex + 1
-            _labelsPerColumn = _labelsPerColumn + txtLinea_nombre.Height
+            _lineasActivadas = _lineasActivadas + 1
+            _altoLineas = _altoLineas + txtLinea_nombre.Height
 
 
             ' Switching on any line reveals the printer chooser.
@@ -214,13 +214,13 @@ Partial Public Class frm_disenoetiquetas
     Private Sub UpdateSizeLineVisibility() Handles bt_on_talla.CambiaValor
         If bt_on_talla.Valor = True Then
             txtLinea_talla.Visible = True
-            _rowIndex = _rowIndex + 1
+            _lineasActivadas = _lineasActivadas + 1
             ' Size and colour share one line height: it is added only when the other of the pair
             ' is not already visible.
             If txtLinea_color.Visible = True Then
 
             Else
-                _labelsPerColumn = _labelsPerColumn + txtLinea_talla.Height
+                _altoLineas = _altoLineas + txtLinea_talla.Height
             End If
 
             Group_impresora.Visible = True
@@ -240,13 +240,13 @@ Partial Public Class frm_disenoetiquetas
 
         If bt_on_color.Valor = True Then
             txtLinea_color.Visible = True
-            _rowIndex = _rowIndex + 1
+            _lineasActivadas = _lineasActivadas + 1
             ' Same pairing as the size line, so showing both size and colour adds one line height,
             ' not two.
             If txtLinea_talla.Visible = True Then
 
             Else
-                _labelsPerColumn = _labelsPerColumn + txtLinea_talla.Height
+                _altoLineas = _altoLineas + txtLinea_talla.Height
             End If
 
             Group_impresora.Visible = True
@@ -264,7 +264,7 @@ Partial Public Class frm_disenoetiquetas
         If bt_on_codigobarras.Valor = True Then
             txtCodBarras.Visible = True
             ' The barcode line adds a row but no height to the running total.
-            _rowIndex = _rowIndex + 1
+            _lineasActivadas = _lineasActivadas + 1
 
 
             Group_impresora.Visible = True
@@ -283,7 +283,7 @@ Partial Public Class frm_disenoetiquetas
         If bt_on_pvp.Valor = True Then
             txtLinea_pvp.Visible = True
             ' The price line adds a row but no height to the running total.
-            _rowIndex = _rowIndex + 1
+            _lineasActivadas = _lineasActivadas + 1
 
 
             Group_impresora.Visible = True

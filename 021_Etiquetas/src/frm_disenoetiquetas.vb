@@ -22,7 +22,7 @@ Partial Public Class frm_disenoetiquetas
     Friend WithEvents objPanel_Empleado As PanelTactil.ObjetoPanel
     Dim _selectedRecordId As Long
     Friend WithEvents objpanel_Imp As PanelTactil.ObjetoPanel
-    Dim _barcodeText As String
+    Dim _nombreEtiqueta As String
     Dim _printerName As String
     Dim _connection As OleDbConnection
     Dim _reportConnection As OleDbConnection
@@ -37,7 +37,7 @@ Partial Public Class frm_disenoetiquetas
     Dim _articleType As String
     Dim _languages As Idiomas
     Dim _labelCount As Long
-    Dim _copies As Integer
+    Dim _codigoEtiqueta As Integer
     ''' <summary>
     ''' Shared gives one value for the whole type, not one per form. Every open instance of this
     ''' form reads and writes the same reference.
