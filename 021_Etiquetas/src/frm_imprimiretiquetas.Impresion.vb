@@ -154,7 +154,7 @@ Partial Public Class frm_imprimiretiquetas
         If Not IsNothing(_currentLabel) Then
             ' Val returns 0 for an empty or non-numeric string, so either one blocks printing
             ' here.
-            If Val(_copies) = 0 Then
+            If Val(_modeloEtiqueta) = 0 Then
                 Dim result As MsgBoxResult = MsgBox("No ha seleccionado ningún nivel de etiquetas a imprimir", MsgBoxStyle.OkOnly)
             Else
                 If _printMode = "DYMO" Then

@@ -581,10 +581,10 @@ Partial Public Class frm_imprimiretiquetas
     End Sub
     Private Sub OnModelSelectionChanged(sender As Object, e As EventArgs) Handles cb_modeloetiquetas.SelectedIndexChanged
         If _comboLoaded = True Then
-            _copies = cb_modeloetiquetas.SelectedValue.ToString
+            _modeloEtiqueta = cb_modeloetiquetas.SelectedValue.ToString
             ' Only a positive selected value loads a model. Zero, empty or non-numeric values are
             ' ignored.
-            If Val(_copies) > 0 Then
+            If Val(_modeloEtiqueta) > 0 Then
                 LoadLabel(CInt(cb_modeloetiquetas.SelectedValue))
             End If
 

@@ -137,7 +137,7 @@ Partial Public Class frm_imprimiretiquetas
     Private _pageIndex As Integer = 0
 
     Private _printMode As String
-    Private _copies As String
+    Private _modeloEtiqueta As String
     Friend _gridLocation As System.Drawing.Point
     Friend _tamañoCajaCantidad As System.Drawing.Size
     Private _cutOption As String = ""
