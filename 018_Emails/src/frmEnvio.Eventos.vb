@@ -94,10 +94,10 @@ Partial Public Class frmEnvio
         frPedirUsuario.Location = Panel1.Location
     End Sub
 
-    Private Sub txtRemitente_GotFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.GotFocus, txtAsunto.GotFocus, txtDirecciones.GotFocus, txtContraseña.GotFocus, txtUsuario.GotFocus
+    Private Sub txt_GotFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.GotFocus, txtAsunto.GotFocus, txtDirecciones.GotFocus, txtContraseña.GotFocus, txtUsuario.GotFocus
         sender.BackColor = objColorear.ObtenerColor_Foco
     End Sub
-    Private Sub txtRemitente_LostFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.LostFocus, txtAsunto.LostFocus, txtDirecciones.LostFocus, txtContraseña.LostFocus, txtUsuario.LostFocus
+    Private Sub txt_LostFocus(sender As Object, e As EventArgs) Handles txtNomRemitente.LostFocus, txtAsunto.LostFocus, txtDirecciones.LostFocus, txtContraseña.LostFocus, txtUsuario.LostFocus
         sender.BackColor = objColorear.ObtenercolorTextBox
     End Sub
     Private Sub cmdConfigEmail_Click(sender As Object, e As EventArgs)
