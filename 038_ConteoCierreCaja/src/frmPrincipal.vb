@@ -25,7 +25,7 @@ Public Class frmPrincipal
     Dim EstadoAnterior As FormWindowState = FormWindowState.Normal
     Dim idiomaGlobal As String
     Dim Apli_Bdatos As String
-    Dim BDDivisa As String 'Base de datos de divisas
+    Dim NombreBaseDatos As String
     Private TraduccionIdioma As Utilidades.Idiomas
     Dim ColorFormularios As Color
     Dim ColorLetraFormularios As Color
@@ -70,7 +70,7 @@ Public Class frmPrincipal
 
         'Abrimos la conexión con la base de datos de informes
         AbroConexionInformes()
-        BDDivisa = obtenerNombreBD()
+        NombreBaseDatos = obtenerNombreBD()
 
         'MODIFICADO PARA AÑADIR LA TRADUCCION DE LOS IDIOMAS
         lanzarPrincipal()
@@ -104,7 +104,7 @@ Public Class frmPrincipal
         Apli_Bdatos = DiscoGlobal + ProcGlobal
         'Abrimos la conexión con la base de datos de informes
         AbroConexionInformes()
-        BDDivisa = obtenerNombreBD()
+        NombreBaseDatos = obtenerNombreBD()
 
         idiomaGlobal = "ES"
         Dim DrIdioma As OleDbDataReader = _ConexionBD.ConsultaBD("SELECT * FROM INFORMACIONEMPRESA")
@@ -697,7 +697,7 @@ Public Class frmPrincipal
                             ' The summary event is sent only after the closing has been recorded
                             ' and printed, and it carries numcaja and the name from
                             ' obtenerNombreBD.
-                            Dim servEvento As ServicioEventosVF = New FacturacionElectronicaPV.ServicioEventosVF(bdConn, BDDivisa, numcaja)
+                            Dim servEvento As ServicioEventosVF = New FacturacionElectronicaPV.ServicioEventosVF(bdConn, NombreBaseDatos, numcaja)
                             Dim resultadoGen = servEvento.Evento_Resumen("Inicio Jornada" + Now.ToString("dd/MM/yyyy"), Now, 1, 0, 0D, 0D, 0)
 
                         End If
@@ -712,7 +712,7 @@ Public Class frmPrincipal
         'sacamos el listado del cierre de caja
         Dim posicion As New Point(Me.Left + fr_botones.Left + 3, Me.Top + fr_cabecera.Top + fr_botones.Top + 23)
         Dim tamaño As Size = fr_botones.Size
-        Dim listado As New Listados_Caja_Ventas.Listados_Caja(conn, connInformes, posicion, tamaño, cl, _redimensionar, idiomaGlobal, BDDivisa, DeclararTotal)
+        Dim listado As New Listados_Caja_Ventas.Listados_Caja(conn, connInformes, posicion, tamaño, cl, _redimensionar, idiomaGlobal, NombreBaseDatos, DeclararTotal)
         Dim fechaInicio As DateTime = DateTime.Now
         If EsHorarioCierreDiaSiguiente(_ConexionBD, DiscoGlobal & ProcGlobal) Then
             fechaInicio = DateTime.Now.AddDays(-1)
@@ -886,7 +886,7 @@ Public Class frmPrincipal
         e.KeyChar = cm.textoSoloNumeros(e.KeyChar)
     End Sub
 
-    Private Sub lblTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
 
         lblDll.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
         lblDll.Visible = True
