@@ -116,7 +116,7 @@ Public Class frmCajaInicial
     End Sub
 
 
-    Private Sub PresentarDatos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCajaInicial_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.BackColor = formatear.ObtenerColor_Barras
     End Sub
 End Class
