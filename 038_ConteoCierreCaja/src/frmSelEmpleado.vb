@@ -10,8 +10,8 @@ Public Class frmSelEmpleado
     Dim disco As String
     Dim proc_Datos As String
 
-    Dim X_InicialFORM As Double
-    Dim Y_InicialFORM As Double
+    Dim AnchoFormulario As Double
+    Dim AltoFormulario As Double
 
     Dim idiomaTrad As String
     Dim cadena_Conex_Eje As String
@@ -47,10 +47,10 @@ Public Class frmSelEmpleado
     Public Sub lanzarPrincipal()
         Me.InitializeComponent()
         Me.miNuevoColor.ColorearFormulario(Me)
-        Me.miRedimensionar.ObtenerDimensiones(Me.X_InicialFORM, Me.Y_InicialFORM)
-        Me.miRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, Me.X_InicialFORM, Me.Y_InicialFORM, True)
-        Me.X_InicialFORM = Me.Width
-        Me.Y_InicialFORM = Me.Height
+        Me.miRedimensionar.ObtenerDimensiones(Me.AnchoFormulario, Me.AltoFormulario)
+        Me.miRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, Me.AnchoFormulario, Me.AltoFormulario, True)
+        Me.AnchoFormulario = Me.Width
+        Me.AltoFormulario = Me.Height
         Me.TraducirFormulario()
 
         colorLetraBoton = Me.miNuevoColor.Obtenercolorletra
