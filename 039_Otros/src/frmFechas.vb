@@ -13,12 +13,12 @@ Public Class frmFechas
         lblHasta.Text = dHasta.ToShortDateString
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles cmdAceptar.Click
+    Private Sub cmdAceptar_Click(sender As Object, e As EventArgs) Handles cmdAceptar.Click
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
+    Private Sub cmdSalir_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
