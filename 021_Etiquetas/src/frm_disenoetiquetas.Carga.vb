@@ -6,14 +6,14 @@ Partial Public Class frm_disenoetiquetas
     Inherits System.Windows.Forms.Form
 
     Dim _isFormReady As Boolean = False
-    Dim _isPreviewShown As Boolean = False
-    Dim _isDirty As Boolean = False
+    Dim _letrasFP As Boolean = False
+    Dim _mostrarFormasPago As Boolean = False
     Dim _dataSet As DataSet = New DataSet
-    Dim _isSaving As Boolean = False
-    Dim _currentLabelCode As String = ""
+    Dim _hayMigracion As Boolean = False
+    Dim _tablaMigracion As String = ""
     Dim _labelId As Long = -1
     Dim _labelName As String = ""
-    Dim _isPvpVisible As Boolean = True
+    Dim _restriccionModificar As Boolean = True
     Dim _initializing As Boolean = True
     Dim _lastName As String = ""
     Dim _lineasActivadas As Integer = 0
@@ -24,8 +24,8 @@ Partial Public Class frm_disenoetiquetas
     Dim _fontSize As Integer = 38
     Dim _currentMode As String = StringPool.EncodedStrings.ReadEncodedString(12578)
     Dim _initialVariables As New Utilidades.VariablesIniciales
-    Dim _printerDriver As String = StringPool.EncodedStrings.ReadEncodedString(1306)
-    Dim _isBarcodeEnabled As Boolean = False
+    Dim _carpetaImagenesLogo As String = StringPool.EncodedStrings.ReadEncodedString(1306)
+    Dim _esEnvasado As Boolean = False
 
     'CONSTRUCTOR CON PARAMETROS----------------------------------
     Public Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal tamaño As Utilidades.Redimensionar, ByVal idiomaTrad As String, ByVal codigolista As Integer)
@@ -39,7 +39,7 @@ Partial Public Class frm_disenoetiquetas
 
         ' The code is disk name followed by processor value. CargarDatosIniciales appends it to
         ' the Etiquetas table name, so it must be set before that query runs.
-        _languageCode = _diskName + _paperSize
+        _discoProcesador = _diskName + _paperSize
         AbroConexionInformes()
         _articleType = obtenerNombreBD()
         lanzarPrincipal()
@@ -50,15 +50,15 @@ Partial Public Class frm_disenoetiquetas
         If LCase(_database._conexion.ConnectionString).Contains(StringsBD.Catalog) Or LCase(_database._conexion.ConnectionString).Contains(StringsBD.InitialCatalog) Then
             'obtener la BD que tiene en el catálogo de la conexión
             'solo las versiones envasado
-            _isBarcodeEnabled = True
-            _printerDriver = StringsBD.CarpetaImagenesLogoEnv
+            _esEnvasado = True
+            _carpetaImagenesLogo = StringsBD.CarpetaImagenesLogoEnv
         End If
     End Sub
 
     Public Sub New()
 
         FrmMenu.ObtenerDisco_Procesador(_diskName, _paperSize)
-        _languageCode = _diskName + _paperSize
+        _discoProcesador = _diskName + _paperSize
 
         AbroConexionInformes()
 
@@ -75,38 +75,38 @@ Partial Public Class frm_disenoetiquetas
         If LCase(_database._conexion.ConnectionString).Contains(StringsBD.Catalog) Or LCase(_database._conexion.ConnectionString).Contains(StringsBD.InitialCatalog) Then
             'obtener la BD que tiene en el catálogo de la conexión
             'solo las versiones envasado
-            _isBarcodeEnabled = True
-            _printerDriver = StringsBD.CarpetaImagenesLogoEnv
+            _esEnvasado = True
+            _carpetaImagenesLogo = StringsBD.CarpetaImagenesLogoEnv
         End If
     End Sub
 
     ''' <summary>
-    ''' Reads only the first row. _isSaving becomes True, and _currentLabelCode takes the table
+    ''' Reads only the first row. _hayMigracion becomes True, and _tablaMigracion takes the table
     ''' name, only when DatosMigracion equals one of the two encoded values. Null, empty or any
     ''' other value leaves False and "". With no row, the values set at the top stand.
     ''' </summary>
     Public Sub CargarDatosMigracion()
-        _currentLabelCode = ""
-        _isSaving = False
+        _tablaMigracion = ""
+        _hayMigracion = False
         Dim dr As OleDb.OleDbDataReader = _database.ConsultaBD(Stringsbd.LeerDatosMigracion)
         If dr.Read Then
             If IsDBNull(dr.Item(Stringsbd.DatosMigracion)) Then
-                _isSaving = False
-                _currentLabelCode = ""
+                _hayMigracion = False
+                _tablaMigracion = ""
             Else
                 If dr.Item(Stringsbd.DatosMigracion) = "" Then
-                    _isSaving = False
-                    _currentLabelCode = ""
+                    _hayMigracion = False
+                    _tablaMigracion = ""
                 End If
 
                 If dr.Item(Stringsbd.DatosMigracion) = StringPool.EncodedStrings.ReadEncodedString(11936) Then
-                    _isSaving = True
-                    _currentLabelCode = dr.Item(Stringsbd.NombreTabla)
+                    _hayMigracion = True
+                    _tablaMigracion = dr.Item(Stringsbd.NombreTabla)
                 End If
 
                 If dr.Item(Stringsbd.DatosMigracion) = StringPool.EncodedStrings.ReadEncodedString(11964) Then
-                    _isSaving = True
-                    _currentLabelCode = dr.Item(Stringsbd.NombreTabla)
+                    _hayMigracion = True
+                    _tablaMigracion = dr.Item(Stringsbd.NombreTabla)
                 End If
 
             End If
@@ -150,13 +150,13 @@ Partial Public Class frm_disenoetiquetas
         Dim dr As OleDb.OleDbDataReader = _database.ConsultaBD(Stringsbd.Param_Etq)
         If dr.Read Then
             ' Any non-zero value counts as True and only 0 as False.
-            _isDirty = IIf(dr.Item(Stringsbd.MostrarFormasPago) = 0, False, True)
-            _isPreviewShown = IIf(dr.Item(Stringsbd.LetrasFP) = 0, False, True)
+            _mostrarFormasPago = IIf(dr.Item(Stringsbd.MostrarFormasPago) = 0, False, True)
+            _letrasFP = IIf(dr.Item(Stringsbd.LetrasFP) = 0, False, True)
 
         End If
         dr.Close()
         'cargar los datos de etiqueta
-        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _languageCode + StringsBD.WhereCodigoEtiqueta & _codigoEtiqueta)
+        dr = _database.ConsultaBD(StringsBD.SelectTodoFrom + TablasBD.Etiquetas + _discoProcesador + StringsBD.WhereCodigoEtiqueta & _codigoEtiqueta)
         If dr.Read Then
             _labelId = dr.Item(Stringsbd.CodigoEtiquetas)
             _nombreEtiqueta = dr.Item(Stringsbd.Nombreetiqueta)

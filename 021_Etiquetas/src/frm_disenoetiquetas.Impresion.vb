@@ -328,7 +328,7 @@ Partial Public Class frm_disenoetiquetas
         _originalWidth = Me.Width
         _originalHeight = Me.Height
         ' Read after colouring, using the form name set by InitializeComponent.
-        _isPvpVisible = _colorizer.ObtenerRestriccionModificar(Me.Name)
+        _restriccionModificar = _colorizer.ObtenerRestriccionModificar(Me.Name)
     End Sub
 
     Private Sub ApplyTranslation()

@@ -33,7 +33,7 @@ Partial Public Class frm_disenoetiquetas
     Dim _originalWidth As Double
     Dim _originalHeight As Double
     Dim _language As String
-    Dim _languageCode As String
+    Dim _discoProcesador As String
     Dim _articleType As String
     Dim _languages As Idiomas
     Dim _labelCount As Long
