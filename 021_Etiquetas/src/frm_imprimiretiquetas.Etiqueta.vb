@@ -10,12 +10,12 @@ Partial Public Class frm_imprimiretiquetas
             ' cannot read or on DBNull. Fractions round to the nearest even number, so 2.5 becomes
             ' 2 and 3.5 becomes 4.
             Dim quantity As Integer = CInt(row.Cells("").Value)
-            ' _offset is added to, not assigned, and this method never zeroes it first, so its
+            ' _sumaCantidades is added to, not assigned, and this method never zeroes it first, so its
             ' value before the click counts toward the total.
-            _offset += quantity
+            _sumaCantidades += quantity
         Next
         ' The total is the sum of the grid quantities. For example, rows of 3 and 2 give 5 labels.
-        _totalLabels = _offset
+        _totalLabels = _sumaCantidades
         ' One pass per label while _pageIndex is below the total. A total of zero or less prints
         ' nothing. _pageIndex is not reset here, so its starting value decides how many passes
         ' run.

@@ -173,15 +173,15 @@ Partial Public Class frm_imprimiretiquetas
                     End If
                 Else
                     Dim objPrintDoc As New System.Drawing.Printing.PrintDocument
-                    ' A new form starts with _offset at 0, so rows of 2 and 3 give _totalLabels =
+                    ' A new form starts with _sumaCantidades at 0, so rows of 2 and 3 give _totalLabels =
                     ' 5 and five single-label jobs.
                     For Each fila As DataGridViewRow In grid_seleccion.Rows
                         ' An empty cell converts to 0. Non-numeric text throws an
                         ' InvalidCastException.
                         Dim cantidad As Integer = (fila.Cells("CANTIDAD_ETIQUETAS").Value)
-                        _offset += cantidad
+                        _sumaCantidades += cantidad
                     Next
-                    _totalLabels = _offset
+                    _totalLabels = _sumaCantidades
                     If _cutOption.Length > 0 Then
                         If _cutOption = "990" Then
                             ' For cut option "990", this replaces any sequence loaded by

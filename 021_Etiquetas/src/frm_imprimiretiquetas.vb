@@ -133,7 +133,7 @@ Partial Public Class frm_imprimiretiquetas
     Private _totalLabels As Integer = 0
     Private _pageNumber As Integer = 1
     Private _cellIndex As Integer = 0
-    Private _offset As Integer = 0
+    Private _sumaCantidades As Integer = 0
     Private _pageIndex As Integer = 0
 
     Private _printMode As String
