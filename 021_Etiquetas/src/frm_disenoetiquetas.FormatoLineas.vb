@@ -169,7 +169,7 @@ Partial Public Class frm_disenoetiquetas
         End Select
     End Sub
 
-    Private Function LoadLabelName(ncuenta As Long) As String
+    Private Function LoadAccountDescription(ncuenta As Long) As String
         Dim m_ret_val As String = ""
 
         ' The id is a Long, so only digits reach the query text.
