@@ -70,7 +70,7 @@ Partial Public Class frm_Precios
         _resizer.AbrirAyuda(cadena, Application.StartupPath & "\Ayuda\" & LCase(Replace(lblTitulo.Text, "MODIFICACIÓN DE ", "")) & ".doc")
     End Sub
 
-    Private Sub OpenMainWindow(sender As Object, e As EventArgs) Handles Bandera.Click
+    Private Sub OpenRegionalConfig(sender As Object, e As EventArgs) Handles Bandera.Click
         Dim frmActualizacion As New ConfRegional.frm_Principal(_dbConnection, _licenseKey, _defaultLanguage, _resizer, _expirationInfo)
         frmActualizacion.Show()
     End Sub

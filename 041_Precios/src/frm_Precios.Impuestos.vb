@@ -119,13 +119,13 @@ Partial Public Class frm_Precios
     ''' <summary>
     ''' txtNuevo filters keys with mode 1. The three boxes below use mode 2.
     ''' </summary>
-    Private Sub FilterOriginalValueKeys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNuevo.KeyPress
+    Private Sub txtNuevo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNuevo.KeyPress
         Dim Comprobacion As New Comprobaciones
 
         e.KeyChar = Comprobacion.textoNumerico(e.KeyChar, sender, 1)
     End Sub
 
-    Private Sub FilterNewValueKeys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCoste.KeyPress, txtMargen.KeyPress, txtPrecio.KeyPress
+    Private Sub FilterCostMarginPriceKeys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCoste.KeyPress, txtMargen.KeyPress, txtPrecio.KeyPress
         Dim Comprobacion As New Comprobaciones
 
         e.KeyChar = Comprobacion.textoNumerico(e.KeyChar, sender, 2)
