@@ -164,7 +164,7 @@ Partial Public Class frm_Principal
     ''' Cancel drops unsaved edits by redisplaying the current product. It also restores _canModify,
     ''' which OnAddProduct overrode.
     ''' </summary>
-    Private Sub OnFormLoad3(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         txtStock.ReadOnly = IntConstants.c436e23e632df4be7bb944aba621bcdbb(1568) <> 0
         ApplyViewMode()
         _canModify = _colorPalette.ObtenerRestriccionModificar(Me.Name)

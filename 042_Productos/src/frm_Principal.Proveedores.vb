@@ -100,7 +100,7 @@ Partial Public Class frm_Principal
         objpanel_Prov.TextoBoton = StringTable.GetString(4187)
         CType(objpanel_Prov, Control).Anchor = CType(IntConstants.GetInt32(2356), AnchorStyles)
         objpanel_Prov.Valor = ObjectHolder.Object
-        AddHandler objpanel_Prov.ClickBoton, AddressOf OnSectionFilterClick
+        AddHandler objpanel_Prov.ClickBoton, AddressOf FilterBySupplier
         lista_proveedores.Add(objpanel_Prov)
         posicion += IntConstants.GetInt32(2360)
         While dtr_prov.Read
@@ -122,7 +122,7 @@ Partial Public Class frm_Principal
 
             Dim datos_prov As New FilterItem(dtr_prov(StringTable.GetString(1128)).ToString, dtr_prov(StringTable.GetString(931)).ToString, dtr_prov(StringTable.GetString(1446)).ToString, dtr_prov(StringTable.GetString(1510)).ToString, dtr_prov(StringTable.GetString(1141)).ToString)
             objpanel_Prov.Valor = datos_prov
-            AddHandler objpanel_Prov.ClickBoton, AddressOf OnSectionFilterClick
+            AddHandler objpanel_Prov.ClickBoton, AddressOf FilterBySupplier
             lista_proveedores.Add(objpanel_Prov)
             posicion += IntConstants.GetInt32(2400)
         End While

@@ -41,7 +41,7 @@ Partial Public Class frm_Principal
         ' must keep this same obj_Todos instance.
         objpanel_Secc.Valor = obj_Todos
 
-        AddHandler objpanel_Secc.ClickBoton, AddressOf OnProductFilterClick
+        AddHandler objpanel_Secc.ClickBoton, AddressOf FilterBySection
         listaPTouch.Add(objpanel_Secc)
 
         contMarcas += gCodMarcaPanelTactil
@@ -72,7 +72,7 @@ Partial Public Class frm_Principal
             objpanel_Secc.Anchor = Anchor
             Dim filtro As New ProductItem(dtrMarcas(condicionColumnasPanelTouch.Codigo).ToString, dtrMarcas(condicionColumnasPanelTouch.Denominacion).ToString, dtrMarcas(condicionColumnasPanelTouch.ColorFondo).ToString, dtrMarcas(condicionColumnasPanelTouch.ImagenFondo).ToString, dtrMarcas(condicionColumnasPanelTouch.ImagenBoton).ToString)
             objpanel_Secc.Valor = filtro
-            AddHandler objpanel_Secc.ClickBoton, AddressOf OnProductFilterClick
+            AddHandler objpanel_Secc.ClickBoton, AddressOf FilterBySection
 
             listaPTouch.Add(objpanel_Secc)
             ' The counter advances for every row, even when the colour came from the row, so the
@@ -104,7 +104,7 @@ Partial Public Class frm_Principal
         Return colorBoton
     End Function
 
-    Private Sub OnSectionFilterClick(ByVal sender As Object, ByVal e As Object)
+    Private Sub FilterBySupplier(ByVal sender As Object, ByVal e As Object)
         Dim objp As New ObjetoPanel
         objp = e
         Dim codigo_marca As String
@@ -123,7 +123,7 @@ Partial Public Class frm_Principal
         Dim filtro_Enc = _mainForm.Filtrar_DataGridView(Todos, codigo_marca, _bindingSource, grid_Productos)
     End Sub
 
-    Private Sub OnProductFilterClick(ByVal sender As Object, ByVal e As Object)
+    Private Sub FilterBySection(ByVal sender As Object, ByVal e As Object)
         Dim objp As New ObjetoPanel
         objp = e
         Dim codigo_marca As String
