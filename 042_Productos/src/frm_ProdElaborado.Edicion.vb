@@ -125,7 +125,7 @@ Partial Public Class frm_ProdElaborado
         If _filterText = "" Then _filterText = ""
     End Sub
 
-    Private Sub LoadForm(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ApplyVisibility()
         ' AddNewProduct forces _canEdit on, so cancelling re-reads the real modify restriction for
         ' this form.

@@ -149,7 +149,7 @@ Partial Public Class frm_ProdElaborado
     End Function
 
 
-    Private Sub OnPicImagenClick(sender As Object, e As EventArgs) Handles lblEjemploColor.Click
+    Private Sub lblEjemploColor_Click(sender As Object, e As EventArgs) Handles lblEjemploColor.Click
         ChooseColor(picImagen, e)
     End Sub
 

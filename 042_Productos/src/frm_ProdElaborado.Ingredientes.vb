@@ -62,7 +62,7 @@ Partial Public Class frm_ProdElaborado
 #End Region
 
 #Region "Eventos gridIngDisponibles"
-    Private Sub CodeGridRowChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridIngDisponibles.CellClick
+    Private Sub gridIngDisponibles_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridIngDisponibles.CellClick
         ' Clicks on the column header give a row index of -1 and are ignored.
         If e.RowIndex > -1 Then
             Dim NuevoRegistro As Boolean = False
@@ -124,10 +124,10 @@ Partial Public Class frm_ProdElaborado
         End If
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As System.EventArgs) Handles txtCantidad.TextChanged
+    Private Sub txtCantidad_TextChanged(sender As Object, e As System.EventArgs) Handles txtCantidad.TextChanged
     End Sub
 
-    Private Sub HandleFormShown(sender As Object, e As System.EventArgs) Handles txtNuevoCodigo.TextChanged
+    Private Sub txtNuevoCodigo_TextChanged(sender As Object, e As System.EventArgs) Handles txtNuevoCodigo.TextChanged
     End Sub
 #End Region
 
@@ -212,14 +212,14 @@ Partial Public Class frm_ProdElaborado
     ''' Any change to the position label, including one from the navigation buttons, marks the form
     ''' as changed while editing.
     ''' </summary>
-    Private Sub RequestChangeModeOnClick(sender As System.Object, e As System.EventArgs) Handles lblPos.TextChanged
+    Private Sub lblPos_TextChanged(sender As System.Object, e As System.EventArgs) Handles lblPos.TextChanged
         If _canEdit Then
             If _isEditing Then
                 ModoCambios()
             End If
         End If
     End Sub
-    Private Sub DeleteBarcode(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid_Codigos.CellClick
+    Private Sub grid_Codigos_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid_Codigos.CellClick
         If grid_Codigos.RowCount > 0 Then
             Dim pos As New Point
             pos.Y = fr_NuevoCodigo_2.Top
