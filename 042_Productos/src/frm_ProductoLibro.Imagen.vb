@@ -114,7 +114,7 @@ Partial Public Class frm_ProductoLibro
         util = New Comprobaciones
         e.KeyChar = util.textoSoloNumeros(e.KeyChar)
     End Sub
-    Private Sub OnPriceOrCostChanged(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
+    Private Sub txtCoste_TextChanged(sender As Object, e As EventArgs) Handles txtCoste.TextChanged
         If IsNumeric(txtCoste.Text) And IsNumeric(txtPrecio.Text) Then
             ' Only cost edits recalculate the margin. Margin is price minus cost, shown with
             ' SelectedIndex decimals, e.g. 12.50 - 8.00 with 2 decimals gives 4.50.
@@ -157,7 +157,7 @@ Partial Public Class frm_ProductoLibro
         End While
     End Sub
 
-    Private Sub OnControlAdded(sender As Object, e As ControlEventArgs) Handles cmdBuscar.ControlRemoved
+    Private Sub cmdBuscar_ControlRemoved(sender As Object, e As ControlEventArgs) Handles cmdBuscar.ControlRemoved
 
     End Sub
 

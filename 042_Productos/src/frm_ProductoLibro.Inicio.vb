@@ -39,7 +39,7 @@ Partial Public Class frm_ProductoLibro
     ''' Points DefaultInstance at the form held by BookProductFormHolder before closing, so later
     ''' uses of DefaultInstance do not refer to this closing form.
     ''' </summary>
-    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles cmd_Salir.Click
+    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         DefaultInstance = TypeAccess.BookProductFormHolder.BookProductForm
         Me.Close()
     End Sub

@@ -298,7 +298,7 @@ Partial Public Class frm_ProductoLibro
     End Sub
 
 
-    Private Sub AlCargarFormulario(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         Me.OcultarControlesSecundarios()
         ' This re-reads the modify restriction for this form's name each time Cancel is pressed.
         FlagTwo = ColorHelper.ObtenerRestriccionModificar(Me.Name)
