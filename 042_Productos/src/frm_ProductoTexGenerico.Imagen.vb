@@ -170,7 +170,7 @@ Partial Public Class frm_ProductoTexGenerico
         End If
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles lblMargen.Click
+    Private Sub lblMargen_Click(sender As Object, e As EventArgs) Handles lblMargen.Click
 
     End Sub
 
