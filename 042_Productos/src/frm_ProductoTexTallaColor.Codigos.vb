@@ -316,7 +316,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub HandleReservedEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ResetDialogResultOnClose(sender As Object, e As FormClosingEventArgs)
+    Private Sub ClearInstanceOnClose(sender As Object, e As FormClosingEventArgs)
         _instance = Nothing
     End Sub
 

@@ -49,7 +49,7 @@ Partial Public Class frm_ProductoTexTallaColor
         ' Ningún método de la ficha declara a qué evento responde: se unen aquí por su nombre.
         AddHandler Load, AddressOf frm_ProductoTexTallaColor_Load
         AddHandler Load, AddressOf CheckLicenseOnLoad
-        AddHandler FormClosing, AddressOf ResetDialogResultOnClose
+        AddHandler FormClosing, AddressOf ClearInstanceOnClose
         AddHandler cmd_Salir.Click, AddressOf cmdSalir_Click
         AddHandler cmd_Ayuda.Click, AddressOf OpenTitleExecutable
         AddHandler Bandera.Click, AddressOf OpenRegionalConfig
@@ -61,11 +61,11 @@ Partial Public Class frm_ProductoTexTallaColor
         AddHandler cmdNuevo.Click, AddressOf HandleAddItemClick
         AddHandler cmdEliminar.Click, AddressOf CheckLicense
         AddHandler cmdAceptar.Click, AddressOf OnSaveClick
-        AddHandler cmdCancelar.Click, AddressOf HandleFormLoad
+        AddHandler cmdCancelar.Click, AddressOf cmdCancelar_Click
         AddHandler cmdBuscar.Click, AddressOf HandleSearchClick
         AddHandler cmdRecuperar.Click, AddressOf HandleRecoverClick
         AddHandler cmdNuevoCodigo.Click, AddressOf HandleNewCodeClick
-        AddHandler txtCodigoBarras.Click, AddressOf HandleNewCodeCancel
+        AddHandler txtCodigoBarras.Click, AddressOf txtCodigoBarras_Click
         AddHandler cmdCancelarCod.Click, AddressOf ResetLayout
         AddHandler txtNuevoCodigo.KeyPress, AddressOf HandleBarcodeKeyPress
         AddHandler grid_Codigos.CellClick, AddressOf DeleteSelectedBarcode
@@ -83,8 +83,8 @@ Partial Public Class frm_ProductoTexTallaColor
         AddHandler btTallas.Click, AddressOf ShowSizePanel
         AddHandler btPrecios.Click, AddressOf ShowPricePanel
         AddHandler btCerrarPrecios.Click, AddressOf MostrarPanelesPrecios
-        AddHandler btCerrarTallas.Click, AddressOf MostrarPanelTallas
-        AddHandler btCerrarColor.Click, AddressOf MostrarPanelColores
+        AddHandler btCerrarTallas.Click, AddressOf btCerrarTallas_Click
+        AddHandler btCerrarColor.Click, AddressOf btCerrarColor_Click
         AddHandler btMuestraStock.Click, AddressOf OnShowStockClick
         AddHandler btMuestraPrecios.Click, AddressOf OnShowPricesClick
         AddHandler gridPrecios.CellClick, AddressOf OnPriceGridCellClick

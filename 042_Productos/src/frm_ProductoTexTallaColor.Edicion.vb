@@ -33,7 +33,7 @@ Partial Public Class frm_ProductoTexTallaColor
         End If
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs)
         ApplyPermissionVisibility()
         _isEditing = _colorHelper.ObtenerRestriccionModificar(Me.Name)
     End Sub
@@ -110,7 +110,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub ApplyTextBoxColorOnLeave(sender As Object, e As EventArgs)
         CallByName(sender, StringTable.GetString(2243), CallType.Let, _colorHelper.ObtenercolorTextBox)
     End Sub
-    Private Sub HandleNewCodeCancel(sender As Object, e As EventArgs)
+    Private Sub txtCodigoBarras_Click(sender As Object, e As EventArgs)
         ShowNewCodeFrame()
     End Sub
     'FIN ANHADIR CODIGOS DE BARRAS

@@ -224,12 +224,12 @@ Partial Public Class frm_ProductoTexTallaColor
         End If
     End Sub
 
-    Private Sub MostrarPanelTallas(sender As Object, e As System.EventArgs)
+    Private Sub btCerrarTallas_Click(sender As Object, e As System.EventArgs)
         frTallas.Visible = False
         Panel1.Visible = False
     End Sub
 
-    Private Sub MostrarPanelColores(sender As Object, e As System.EventArgs)
+    Private Sub btCerrarColor_Click(sender As Object, e As System.EventArgs)
         frColores.Visible = False
         Panel1.Visible = False
     End Sub
