@@ -185,7 +185,7 @@ Partial Public Class frm_Principal
 
 	End Sub
 
-	Private Sub Formulario_Load(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+	Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
 		_dllLabel2.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name
 		_dllLabel2.Visible = False
 	End Sub

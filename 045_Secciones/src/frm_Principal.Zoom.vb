@@ -55,7 +55,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+    Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         Call _resizer.ReducirResolucion(Me)
     End Sub
 
@@ -94,7 +94,7 @@ Partial Public Class frm_Principal
         LblInfo_Zoom4.Visible = False
     End Sub
 
-    Private Sub HandleFormLoadNoOp(sender As Object, e As EventArgs) Handles fr_Zoom4.Click
+    Private Sub fr_Zoom4_Click(sender As Object, e As EventArgs) Handles fr_Zoom4.Click
 
     End Sub
 
