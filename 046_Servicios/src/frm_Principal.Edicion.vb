@@ -28,7 +28,7 @@ Partial Public Class frm_Principal
 
     End Sub
 
-    Private Sub FormLoad(sender As Object, e As EventArgs) Handles cmdNuevo.Click
+    Private Sub cmdNuevo_Click(sender As Object, e As EventArgs) Handles cmdNuevo.Click
         ' Cleared first so that the TextChanged events raised by ClearFields and LoadNextCode do
         ' not switch to edit mode.
         _canModify = False
@@ -146,7 +146,7 @@ Partial Public Class frm_Principal
     End Sub
 
 
-    Private Sub InitializeAccess(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         ApplyAccessVisibility()
         ' Cancelling re-reads the modify permission for this form.
         _canModify = _colorizer.ObtenerRestriccionModificar(Me.Name)
@@ -204,7 +204,7 @@ Partial Public Class frm_Principal
 
     End Sub
 
-    Private Sub PrepareNewService(sender As Object, e As EventArgs) Handles cmdEliminar.Click
+    Private Sub cmdEliminar_Click(sender As Object, e As EventArgs) Handles cmdEliminar.Click
         ' ModoCambios hides the delete message, so it runs before the message is shown and before
         ' the action is set to "del".
         ModoCambios()

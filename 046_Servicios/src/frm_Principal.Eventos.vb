@@ -52,10 +52,7 @@ Resultado:
     End Sub
 
 
-    ''' <summary>
-    ''' This is wired to the chMostrarEnCaja checkbox, not to the name box.
-    ''' </summary>
-    Private Sub HandleNameChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chMostrarEnCaja.CheckedChanged
+    Private Sub chMostrarEnCaja_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chMostrarEnCaja.CheckedChanged
         If _canModify Then
             If _isEditing2 Then
                 ModoCambios()
@@ -119,7 +116,7 @@ Resultado:
     ''' This is wired to lblPos.TextChanged, so stepping with Next or Previous also calls
     ''' ModoCambios when the flags allow it.
     ''' </summary>
-    Private Sub HandleTaxChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblPos.TextChanged
+    Private Sub lblPos_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblPos.TextChanged
         If _canModify Then
             If _isEditing2 Then
                 ModoCambios()

@@ -64,7 +64,7 @@ Partial Public Class frm_Principal
         End If
     End Sub
 
-    Private Sub ReduceResolutionOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
+    Private Sub fr_Zoom1_Click(sender As Object, e As EventArgs) Handles fr_Zoom1.Click
         ' From maximized, ResizeWhenWindowStateMatches scales the contents back on the restore; ReducirResolucion would scale them twice.
         If Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal Else _formResizer.ReducirResolucion(Me)
     End Sub
@@ -105,7 +105,7 @@ Partial Public Class frm_Principal
         LblInfo_Zoom4.Visible = False
     End Sub
 
-    Private Sub NoOpLoadHandler(sender As Object, e As EventArgs) Handles fr_Zoom4.Click
+    Private Sub fr_Zoom4_Click(sender As Object, e As EventArgs) Handles fr_Zoom4.Click
     End Sub
 
 
@@ -117,7 +117,7 @@ Partial Public Class frm_Principal
         lblInfo_bandera.Visible = False
     End Sub
 
-    Private Sub ApplyColorSchemeOnLoad(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
+    Private Sub fr_Zoom2_Click(sender As Object, e As EventArgs) Handles fr_Zoom2.Click
 
         ' The index is advanced before colouring, so each click shows the next scheme instead of
         ' repainting the current one.
