@@ -31,7 +31,7 @@ Public Class frmPrincipal
     Dim colorOscuro As Color
 
 
-    Private Sub SalirToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles cmd_Salir.Click
+    Private Sub cmd_Salir_Click(sender As Object, e As EventArgs) Handles cmd_Salir.Click
         Me.Close()
     End Sub
 
@@ -170,7 +170,7 @@ Public Class frmPrincipal
     ''' This handler also runs for the option being unchecked. It reads every option, so
     ''' puerto_serie always follows the one left checked.
     ''' </summary>
-    Private Sub grabarConfiguracion(sender As Object, e As EventArgs) Handles opt_USB.CheckedChanged, opt_Com4.CheckedChanged, opt_Com3.CheckedChanged, opt_Com2.CheckedChanged, opt_Com1.CheckedChanged
+    Private Sub elegirPuertoSerie(sender As Object, e As EventArgs) Handles opt_USB.CheckedChanged, opt_Com4.CheckedChanged, opt_Com3.CheckedChanged, opt_Com2.CheckedChanged, opt_Com1.CheckedChanged
         If opt_Com1.Checked = True Then
             puerto_serie = "COM1"
         End If
@@ -205,7 +205,7 @@ Public Class frmPrincipal
 
 #End Region
 
-    Private Sub Frame3_Paint(sender As Object, e As PaintEventArgs) Handles frHijo.Paint
+    Private Sub frHijo_Paint(sender As Object, e As PaintEventArgs) Handles frHijo.Paint
     End Sub
 
     Private Sub frmPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
@@ -217,7 +217,7 @@ Public Class frmPrincipal
     End Sub
 
 #Region "Logo en la idiomas"
-    Private Sub Logo1_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
+    Private Sub ImagenTitulo_Click(sender As Object, e As EventArgs) Handles ImagenTitulo.Click
         lblDll.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
         lblDll.Visible = True
     End Sub
