@@ -241,7 +241,7 @@ Partial Public Class frm_ProductoTexTallaColor
         fr_botones.Visible = False
     End Sub
 
-    Private Sub OnVariantLeave(sender As Object, e As EventArgs)
+    Private Sub AcceptVariant(sender As Object, e As EventArgs)
         ' An empty cost is stored as "0" before the check and the save.
         If txtCosteTC.Text.Length = 0 Then
             txtCosteTC.Text = "0"

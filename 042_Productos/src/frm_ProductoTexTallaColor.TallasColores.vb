@@ -297,7 +297,7 @@ Partial Public Class frm_ProductoTexTallaColor
     ''' <summary>
     ''' Shared handler: any control change enters change mode under the same two-flag rule.
     ''' </summary>
-    Private Sub SaveIfPending(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyChangeModeIfEditing(ByVal sender As Object, ByVal e As EventArgs)
         If _isEditing Then
             If _autoSaveEnabled Then ModoCambios()
         End If

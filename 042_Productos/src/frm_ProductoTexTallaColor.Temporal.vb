@@ -163,7 +163,7 @@ Partial Public Class frm_ProductoTexTallaColor
         If sender.Equals(txtPrecioTC) Then
             ' Enter (13) accepts the variant instead of being filtered as a digit.
             If Asc(e.KeyChar) = Keys.Enter Then
-                OnVariantLeave(cmdAceptarPrecio, e)
+                AcceptVariant(cmdAceptarPrecio, e)
             Else
                 e.KeyChar = t.textoNumerico(e.KeyChar, sender, _numericDigits)
             End If
@@ -175,7 +175,7 @@ Partial Public Class frm_ProductoTexTallaColor
     Private Sub FiltrarTeclaCodBarras(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         If sender.Equals(txtCodBarrasTC) Then
             If Asc(e.KeyChar) = Keys.Enter Then
-                OnVariantLeave(cmdAceptarPrecio, e)
+                AcceptVariant(cmdAceptarPrecio, e)
             End If
         End If
     End Sub
