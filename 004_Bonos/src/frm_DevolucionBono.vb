@@ -87,12 +87,12 @@ Partial Public Class frm_DevolucionBono
     ''' These defaults are read from the resource blob when the form is constructed, before
     ''' InitializeComponent runs.
     ''' </summary>
-    Dim _bonoCount As Integer = App.ResourceBlob.ReadInt32(5760)
+    Dim _decimales As Integer = App.ResourceBlob.ReadInt32(5760)
 
     Dim _database As Utilidades.ConexionBD
 
-    Dim _isActive As Boolean = App.ResourceBlob.ReadInt32(5764) <> 0
-    Private _localReference As String = ""
+    Dim _migracion As Boolean = App.ResourceBlob.ReadInt32(5764) <> 0
+    Private _tienda As String = ""
     Dim _cantidad As Long = App.ResourceBlob.ReadInt32(5768)
     Dim _clientName As String = ""
     Dim _serviceName As String = ""
@@ -100,7 +100,7 @@ Partial Public Class frm_DevolucionBono
     Friend WithEvents objPanel_Empleado As PanelTactil.ObjetoPanel
 
     'Articulo
-    Dim _amount As Long = App.ResourceBlob.ReadInt32(5772)
+    Dim _codigoEmpleado As Long = App.ResourceBlob.ReadInt32(5772)
     Dim _clientName2 As String = ""
     'Cliente
     Dim _invoiceNumber As Long = App.ResourceBlob.ReadInt32(5776)

@@ -24,7 +24,7 @@ Partial Public Class frm_DevolucionBono
             strGrabacion = strGrabacion & lblNomFPago.Tag & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sEmpresa) & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sCauta) & "','"
-            strGrabacion = strGrabacion & _amount & "','"
+            strGrabacion = strGrabacion & _codigoEmpleado & "','"
             strGrabacion = strGrabacion & DrFactura(gc_sCodCakey) & "','"
             strGrabacion = strGrabacion & IIf(DrFactura(gc_sCaja) = True, 1, 0) & "','"
             strGrabacion = strGrabacion & DrFactura(gc_seBSerie) & "','"
@@ -39,23 +39,23 @@ Partial Public Class frm_DevolucionBono
 
             strGrabacion = strGrabacion & DrFactura(gc_sHoraVenta) & "','"
 
-            _database.Insert_BD_Local(gc_sTabla_CAJA_FORMAPAGO, strGrabacion, _localReference, _isActive, "")
+            _database.Insert_BD_Local(gc_sTabla_CAJA_FORMAPAGO, strGrabacion, _tienda, _migracion, "")
 
         End If
     End Sub
 
     Public Sub EliminarBono(numBono As String)
         _database.Update_BD_Local(gc_sTabla_BONOS,
-                                      gc_sCodCaja_Abono, _localReference, _isActive,
-                                      gc_sNumBono & numBono, dbnc_si, gc_seNumBonoDevuelto, "", "", _amount)
-        _database.Delete_BD_Local(gc_sTabla_BONOS, _localReference, _isActive, gc_sNumBono & numBono)
+                                      gc_sCodCaja_Abono, _tienda, _migracion,
+                                      gc_sNumBono & numBono, dbnc_si, gc_seNumBonoDevuelto, "", "", _codigoEmpleado)
+        _database.Delete_BD_Local(gc_sTabla_BONOS, _tienda, _migracion, gc_sNumBono & numBono)
     End Sub
 
 #End Region
 
 #Region "Apartado Bono carga Dinamico (TAG)"
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles txtPrecio.TextChanged
+    Private Sub txtPrecio_TextChanged(sender As Object, e As EventArgs) Handles txtPrecio.TextChanged
     End Sub
 
 
@@ -238,7 +238,7 @@ Partial Public Class frm_DevolucionBono
 
 #End Region
 
-    Private Sub HandleSaveClick(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
+    Private Sub chkImprimir_CheckedChanged(sender As Object, e As EventArgs) Handles chkImprimir.CheckedChanged
         Dim stringImpr As String
         stringImpr = IIf(chkImprimir.Checked, gc_sMomentoCampoTicket, gc_sVacio)
 

@@ -17,13 +17,13 @@ Public Class OpcionesTests
         App.AppGlobals.DeviceId = "D1P1"
         App.AppGlobals.DocumentPrefix = ""
         App.AppGlobals.LanguageCode = ""
-        App.AppGlobals.SupportEmail = "C1"
+        App.AppGlobals.CenterCode = "C1"
         App.AppGlobals.Languages = New Utilidades.Idiomas()
     End Sub
 
     ' El empleado 3, Ana Gil, como lo entrega la petición de clave.
     Private Shared Function Empleado() As Object
-        Return New App.AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)
+        Return New App.AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)
     End Function
 
     ' Lo que hace el control cuando el usuario lo usa (la ventana aún no se ha mostrado).
@@ -49,7 +49,7 @@ Public Class OpcionesTests
         ' Pedir la cantidad al vender el artículo de este terminal.
         Ejecutar("INSERT INTO Articulos (Codigo) VALUES ('D1P1')", "INSERT INTO Articulos (Codigo) VALUES ('OTRO')")
         Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = True
-        Assert.True(App.AppGlobals.ShowCustomerDetails)
+        Assert.True(App.AppGlobals.LinePerProduct)
         Assert.Equal("Si", Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'D1P1'"))
         Assert.Equal(DBNull.Value, Leer("SELECT Pedir_Cant_SN FROM Articulos WHERE Codigo = 'OTRO'"))
         Ctl(Of CheckBox)(f, "chkLineaXProducto").Checked = False
@@ -113,7 +113,7 @@ Public Class OpcionesTests
                  "INSERT INTO detalle_modificaciones_fac (NumFactura, Fecha_modificacion, Precio) VALUES (7, '2024-01-02 10:00:00', 20)",
                  "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Servicio', '', 2, 20, 'Corte', 10)",
                  "INSERT INTO detalle_venta (numserie, num_factura, numultimamodificacion, tipo_venta, num_paciente, cantidad, pvp, nombre, cod_producto) VALUES ('', 7, 7, 'Producto', '', 1, 15, 'Tinte', 11)")
-        App.AppGlobals.TrialDays = 7
+        App.AppGlobals.CreditedSaleNumber = 7
         Dim f As New frmAbonoVenta(Point.Empty, New Size(900, 600), Empleado(), False)
         f.Show()
         Assert.Equal({"Corte 2 20", "Tinte 1 15"}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("producto_item").Value & " " & r.Cells("cantidad_item").Value & " " & r.Cells("pvp_unidad_item").Value))

@@ -44,7 +44,7 @@ Public Class VentaTests
 
     <Fact>
     Public Sub AbreElCajonConElDesgloseDeLaVentaAlReves()
-        AppGlobals.SupportEmail = "31"
+        AppGlobals.CenterCode = "31"
         Ejecutar("INSERT INTO tblVentas (nVenta, DesgloseCajetin, SaldoPrevistoEnCaja, CajetinMonedas) VALUES ('31', '10,5,2', '150', 'COM3')",
                  "INSERT INTO tblVentas (nVenta, CajetinMonedas) VALUES ('32', 'COM4')")
         Dim abiertas = Ticket.CajonMonedas.Aperturas.Count
@@ -52,7 +52,7 @@ Public Class VentaTests
         Assert.Equal({"COM3", "150", "", "", "2", "5", "10"}, Ticket.CajonMonedas.Aperturas.Last())
         Assert.Equal(1, Application.OpenForms.Count)
 
-        AppGlobals.SupportEmail = "32"
+        AppGlobals.CenterCode = "32"
         venta.AbrirCajetin(bd, cn)
         Assert.Equal(abiertas + 1, Ticket.CajonMonedas.Aperturas.Count)
     End Sub
@@ -102,11 +102,11 @@ Public Class VentaTests
     <Fact>
     Public Sub ElSorteoSemanalDeDadosOWebDaElOperadorDeLasLineas()
         Using f As New Caja.frm_Caja(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "")
-        Dim empleados As New List(Of Object) From {New AppGlobals.MeasurementRecord("3", "Ana", "Gil", "", "", "", "", 0)}
+        Dim empleados As New List(Of Object) From {New AppGlobals.PersonRecord("3", "Ana", "Gil", "", "", "", "", 0)}
         For Each sorteo In {"Web", "Dados_Semana", "Rasca"}
             Ejecutar("DELETE FROM SorteoSemanal", "INSERT INTO SorteoSemanal VALUES ('" & sorteo & "', 'T7')")
             Dim conSorteo As New Caja.Venta(bd)
-            Record.Exception(Sub() conSorteo.VentaItem(bd, New AppGlobals.BoundsRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), empleados, 1, f.grid_Detalles, New TextBox, ""))
+            Record.Exception(Sub() conSorteo.VentaItem(bd, New AppGlobals.ItemRecord("10", "Corte", "", "", "", 20, 0, 21, 0, 0, 0), empleados, 1, f.grid_Detalles, New TextBox, ""))
         Next
         Assert.Equal({"T7", "T7", ""}, f.grid_Detalles.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("tienda").Value)))
         End Using

@@ -4,7 +4,7 @@ Partial Public Class frmAbonoVenta
     Inherits System.Windows.Forms.Form
 
     Private _colorizer As Utilidades.Colorear
-    Private _employee As Global.App.AppGlobals.MeasurementRecord
+    Private _employee As Global.App.AppGlobals.PersonRecord
     ''' <summary>
     ''' A nonzero embedded value means boleta. This is only a default: field initializers run before
     ''' the constructor body, and the constructor later overwrites it with the caller's value, after
@@ -38,14 +38,14 @@ Partial Public Class frmAbonoVenta
     Private Const tabla_productos_caja As String = "Productos_Caja"
     Private Const tipo_venta_producto_empleado As String = "Empleado"
     Private Const tipo_venta_producto_servicio As String = "Servicio"
-    Private CustomerId As Long
+    Private _numUltimaModificacion As Long
     ''' <summary>
     ''' These four values are loaded when the form is created, before the constructor body runs, so
     ''' they are already set when lanzarPrincipal is called.
     ''' </summary>
-    Private _resourceText1 As String = Global.App.StringTable.GetString(7553)
-    Private _messageTitle As String = Global.App.StringTable.GetString(7586)
-    Private _configValueA As Integer = Global.App.EmbeddedData.ReadInt32(2388)
+    Private _numSerie As String = Global.App.StringTable.GetString(7553)
+    Private _tablaAbonos As String = Global.App.StringTable.GetString(7586)
+    Private _filaSeleccionada As Integer = Global.App.EmbeddedData.ReadInt32(2388)
     Private _configValueB As Integer = Global.App.EmbeddedData.ReadInt32(2392)
 
     ''' <summary>

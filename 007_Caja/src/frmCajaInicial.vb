@@ -17,8 +17,8 @@ Public Class frmCajaInicial
         ' ConfigurarIdiomas and before lblNomEmpleado is set, or those controls are still Nothing.
         lanzarPrincipal(tamaño, posicion)
         ConfigurarIdiomas()
-        ' The cast throws if empleado is not a MeasurementRecord.
-        Dim emp As AppGlobals.MeasurementRecord = CType(empleado, AppGlobals.MeasurementRecord)
+        ' The cast throws if empleado is not a PersonRecord.
+        Dim emp As AppGlobals.PersonRecord = CType(empleado, AppGlobals.PersonRecord)
         _idEmpleado = CLng(emp.Code)
         ' Substring throws if emp.Unit is Nothing or shorter than the start plus length read here.
         lblNomEmpleado.Text = emp.Name & StringTable.GetString(5511) & emp.Unit.Substring(EmbeddedData.ReadInt32(7268), EmbeddedData.ReadInt32(7272)) & StringTable.GetString(11063)
@@ -58,7 +58,7 @@ Public Class frmCajaInicial
 
     Private Sub CajaInicial_Load(sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & CStr(Date.Now.Date) & StringTable.GetString(13605) & AppGlobals.SupportEmail & StringTable.GetString(5495))
+        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & CStr(Date.Now.Date) & StringTable.GetString(13605) & AppGlobals.CenterCode & StringTable.GetString(5495))
         If lector.Read Then
             ' A DBNull amount makes CStr throw.
             txtValorAnterior.Text = CStr(lector(StringTable.GetString(13642)))
@@ -92,11 +92,11 @@ Public Class frmCajaInicial
 
     ''' <summary>
     ''' One opening entry per day: an existing row is updated with a time, employee and amount note,
-    ''' otherwise a new one is inserted that also records the date and SupportEmail.
+    ''' otherwise a new one is inserted that also records the date and CenterCode.
     ''' </summary>
     Public Sub GuardarCajaInicial()
         '<Caja>        si EXISTE -> modificar caja, sino grabar columnas
-        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & Format(Date.Now, _formatoHHMM) & StringTable.GetString(13605) & AppGlobals.SupportEmail & StringTable.GetString(5495))
+        Dim lector As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader(StringTable.GetString(13520) & Format(Date.Now, _formatoHHMM) & StringTable.GetString(13605) & AppGlobals.CenterCode & StringTable.GetString(5495))
         If lector.Read Then
             '<Update>  Modificar importe y grabar modificadoUltimaVez
             Dim nota As String = StringTable.GetString(13747) & Date.Now.ToShortTimeString & StringTable.GetString(6702)
@@ -107,7 +107,7 @@ Public Class frmCajaInicial
                                  AppGlobals.CurrentUser,
                                  AppGlobals.InsertFlag,
                                  StringTable.GetString(13819) & Format(Date.Now, _formatoHHMM) &
-                                                     StringTable.GetString(13605) & AppGlobals.SupportEmail &
+                                                     StringTable.GetString(13605) & AppGlobals.CenterCode &
                                                      StringTable.GetString(5495),
                                  EmbeddedData.ReadInt32(7252) <> 0, "", "", "",
                                  EmbeddedData.ReadInt32(7256))
@@ -116,7 +116,7 @@ Public Class frmCajaInicial
             nota &= StringTable.GetString(13747) & Date.Now.ToShortTimeString & StringTable.GetString(6702)
             nota &= StringTable.GetString(13758) & CStr(_idEmpleado) & StringTable.GetString(6702)
             nota &= StringTable.GetString(13777) & txtImporte.Text & StringTable.GetString(6702)
-            nota &= StringTable.GetString(13851) & AppGlobals.SupportEmail & StringTable.GetString(6702)
+            nota &= StringTable.GetString(13851) & AppGlobals.CenterCode & StringTable.GetString(6702)
             '<Insert en una nueva columna>
             AppGlobals.Database.Insert_BD_Local(StringTable.GetString(13794), nota, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
         End If
@@ -133,7 +133,7 @@ Public Class frmCajaInicial
     Private Sub txtImporte_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImporte.KeyPress
         Dim comp As New Utilidades.Comprobaciones
         ' Whatever textoNumerico returns replaces the typed key, so rejecting a key is up to it.
-        e.KeyChar = comp.textoNumerico(e.KeyChar, Me.txtImporte, AppGlobals.SessionTimeout)
+        e.KeyChar = comp.textoNumerico(e.KeyChar, Me.txtImporte, AppGlobals.DecimalPlaces)
     End Sub
 
     Private Sub cmdSiModificar_Click(sender As Object, e As EventArgs) Handles cmdSiModificar.Click

@@ -6,20 +6,20 @@ Partial Public Class frmCobrar_Estetica
     ''' Converting a Double result back into this Long field with CLng rounds halves to even, so 2.5
     ''' becomes 2 and 3.5 becomes 4.
     ''' </summary>
-    Private _amountDue As Long
+    Private _customerId As Long
     ''' <summary>
     ''' This string starts as Nothing rather than an empty string. In Visual Basic, comparing it
     ''' with "" using = is still True, but calling a method on it throws.
     ''' </summary>
     Private _clientFullName As String
     Private _directDeposit As Boolean
-    Private _cachedCustomer As Global.App.AppGlobals.ReportData
+    Private _cachedCustomer As Global.App.AppGlobals.CustomerRecord
     ''' <summary>
     ''' Until it is assigned, this field holds DateTime.MinValue, not the current date.
     ''' </summary>
     Private _saleDate As DateTime
     Private _colorizer As Utilidades.Colorear
-    Private _employee As Global.App.AppGlobals.MeasurementRecord
+    Private _employee As Global.App.AppGlobals.PersonRecord
 
     'Requerido por el Diseñador de Windows Forms
     Private _components As System.ComponentModel.IContainer
@@ -52,7 +52,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private _cashAmount As Double
 
-    Private _taxAmount As Double
+    Private _totalAmount As Double
 
     Private _changeAmount As Double
 

@@ -12,7 +12,7 @@ Public Class frmGastos
         Me.lanzarPrincipal(tamaño, posicion)
         ' Runs after lanzarPrincipal so the controls it is given already exist.
         configuracionRegional()
-        Dim e As AppGlobals.MeasurementRecord = empleado
+        Dim e As AppGlobals.PersonRecord = empleado
         _idEmpleado = e.Code
         ' Only the first letter of Unit is shown; an empty Unit shows none.
         lblNomEmpleado.Text = e.Name & " " & e.Unit.Substring(0, Math.Min(1, e.Unit.Length)) & ","
@@ -62,7 +62,7 @@ Public Class frmGastos
         Else
             Dim Control As New Utilidades.Comprobaciones
             ' The character returned replaces the typed one.
-            e.KeyChar = Control.textoNumerico(e.KeyChar, txtImporte, AppGlobals.SessionTimeout)
+            e.KeyChar = Control.textoNumerico(e.KeyChar, txtImporte, AppGlobals.DecimalPlaces)
         End If
 
     End Sub
@@ -97,7 +97,7 @@ Public Class frmGastos
         ' becomes O''Hara.
         sql += "Cantidad='" & Replace(txtImporte.Text, "'", "''") & "', "
         sql += "Concepto='" & Replace(txtNuevoConcepto.Text, "'", "''") & "', "
-        sql += "Dia='" & AppGlobals.SupportEmail & "', "
+        sql += "Dia='" & AppGlobals.CenterCode & "', "
 
         AppGlobals.Database.Insert_BD_Local("Caja_Gastos", sql, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
     End Sub

@@ -81,9 +81,9 @@ Public Class frmLupa
             ' discount gives 10 * 100 / (90 + 10) = 10 %.
             Descuento = IntroducidoPorHost * 100 / (PVP_item + IntroducidoPorHost)
         End If
-        ' FormatNumber takes the decimal count from AppGlobals.SessionTimeout, and the same count
+        ' FormatNumber takes the decimal count from AppGlobals.DecimalPlaces, and the same count
         ' is used throughout this form.
-        txtdescuento_item.Text = FormatNumber(Descuento, AppGlobals.SessionTimeout)
+        txtdescuento_item.Text = FormatNumber(Descuento, AppGlobals.DecimalPlaces)
         ' The Tag keeps the discount amount, while the text shows the percentage.
         txtdescuento_item.Tag = IntroducidoPorHost
         FilaGridSelecionada = filaGrid
@@ -95,7 +95,7 @@ Public Class frmLupa
         ' The price and discount lock applies only while the discount shows exactly "0,00", which
         ' is the line with no discount yet.
         If (CType(sender, TextBox).Name = "txtprecio_unit_item" Or CType(sender, TextBox).Name = "txtdescuento_item") And txtdescuento_item.Text = "0,00" Then
-            If AppGlobals.RememberPassword Then
+            If AppGlobals.PriceChangeRestricted Then
                 permitido = False
                 Me.lblPermiso.Visible = True
                 Me.lblPermiso.Text = AppGlobals.IdiomaSeleccionado.GetString("TicketFront.lblAuthDescripcionCambioPrecio.Text")
@@ -105,7 +105,7 @@ Public Class frmLupa
         End If
         If permitido Then
             If (CType(sender, TextBox).Name = "txtdescuento_item") Then
-                If AppGlobals.ShowMenuIcons Then
+                If AppGlobals.DiscountChangeRestricted Then
                     permitido = False
                     Me.lblPermiso.Visible = True
                     Me.lblPermiso.Text = AppGlobals.IdiomaSeleccionado.GetString("TicketFront.PermisoCambioDescuento")
@@ -165,7 +165,7 @@ Public Class frmLupa
     End Sub
     Private Sub txtNuevoValor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNuevoValor.KeyPress
         Dim myComprobaciones As New Utilidades.Comprobaciones
-        e.KeyChar = myComprobaciones.textoNumerico(e.KeyChar, sender, AppGlobals.SessionTimeout)
+        e.KeyChar = myComprobaciones.textoNumerico(e.KeyChar, sender, AppGlobals.DecimalPlaces)
     End Sub
     ''' <summary>Una tecla del teclado en pantalla: su Tag se escribe en la caja con el foco; "←" borra el último carácter.</summary>
     Private Sub EscribirTeclado(tecla As Object)
@@ -206,7 +206,7 @@ Public Class frmLupa
             ' Texts of one or two characters are left as typed, and longer ones are reformatted to
             ' the session's decimal places.
             If Me.txtdescuento_item.Text.Length > 2 Then
-                Me.txtdescuento_item.Text = FormatNumber(CDbl(Me.txtdescuento_item.Text), AppGlobals.SessionTimeout)
+                Me.txtdescuento_item.Text = FormatNumber(CDbl(Me.txtdescuento_item.Text), AppGlobals.DecimalPlaces)
             End If
         End If
         Me.myPanelAnterior.Visible = False
@@ -231,7 +231,7 @@ Public Class frmLupa
             Me.txtdescuento_item.Tag = Descu
             importe_item = precio_unit_item * unidades_item * (1 - (Descuento / 100))
         End If
-        Me.txtPrecio.Text = FormatNumber(importe_item, AppGlobals.SessionTimeout)
+        Me.txtPrecio.Text = FormatNumber(importe_item, AppGlobals.DecimalPlaces)
     End Sub
 
     Private Sub txtnomempleado_item_Click(sender As Object, e As EventArgs) Handles txtnomempleado_item.Click
@@ -258,12 +258,12 @@ Public Class frmLupa
                 codigo = 1
                 ' Each employee adds "'unit','name'," to the text, and the trailing comma is cut
                 ' at the end. The code stays 1 unless exactly one employee was chosen.
-                For Each Item As AppGlobals.MeasurementRecord In listaOperario
+                For Each Item As AppGlobals.PersonRecord In listaOperario
                     nombre = String.Concat(nombre, "'", Item.Unit, "','", Item.Name, "',")
                 Next
                 nombre = Mid(nombre, 1, nombre.Length - 1)
                 If listaOperario.Count = 1 Then
-                    codigo = CType(listaOperario(0), AppGlobals.MeasurementRecord).Code
+                    codigo = CType(listaOperario(0), AppGlobals.PersonRecord).Code
                 End If
 
                 txtnomempleado_item.Tag = codigo
@@ -288,53 +288,53 @@ Public Class frmLupa
 
         ' This reads PVP_item, so it must come after that cell is written. The plain value uses
         ' factor_iva_item and the equivalent value uses factor_recargo_item.
-        Dim conImpuestos As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.IsRegistered, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_iva_item").Value)
-        Dim conImpuestosEquiv As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.IsRegistered, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_recargo_item").Value)
+        Dim conImpuestos As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_iva_item").Value)
+        Dim conImpuestosEquiv As Double = AppGlobals.DebtService.ObtenerValorImpuesto(AppGlobals.PricesIncludeTax, FilaGridSelecionada.Cells("PVP_item").Value, FilaGridSelecionada.Cells("factor_recargo_item").Value)
         FilaGridSelecionada.Cells("PVPConImpuestos_item_plano").Value = conImpuestos
         FilaGridSelecionada.Cells("PVPConImpuestos_item").Value = conImpuestosEquiv
 
-        AppGlobals.DebtService.ModificarFilaVenta(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, ListaMovimientoItem, AnterioresTotales)
+        AppGlobals.DebtService.ModificarFilaVenta(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, ListaMovimientoItem, AnterioresTotales)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub cmdBorrar_Click(sender As Object, e As EventArgs) Handles cmdBorrar.Click
-        AppGlobals.DebtService.EliminarFilaVenta(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AnterioresTotales)
+        AppGlobals.DebtService.EliminarFilaVenta(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AnterioresTotales)
         ' Yes tells the caller the line was deleted, as opposed to OK for a save and Cancel for
         ' leaving.
         Me.DialogResult = Windows.Forms.DialogResult.Yes
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Only sales that are already closed are recorded here. A FailedLoginCount of zero means no
+    ''' Only sales that are already closed are recorded here. A CreditNoteNumber of zero means no
     ''' credit note header exists yet, so one is numbered and written once with type 2 or 3, and
     ''' later lines reuse that number.
     ''' </summary>
     Public Sub GuardarModificacion(borrando As Boolean)
         Dim ContNumFactura As Long = 1
-        If AppGlobals.DebtService.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.LicenseLimit) Then
-            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, ContNumFactura, True) Then
-                If AppGlobals.FailedLoginCount = 0 Then
-                    AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
-                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 2, txtnomempleado_item.Text, txtnomempleado_item.Tag)
+        If AppGlobals.DebtService.VentaYaCerradaEsBoleta(AppGlobals.Database, AppGlobals.CurrentSaleNumber) Then
+            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, True) Then
+                If AppGlobals.CreditNoteNumber = 0 Then
+                    AppGlobals.CreditNoteNumber = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
+                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.CreditNoteNumber, ContNumFactura, 2, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.CreditNoteNumber, ContNumFactura, borrando)
                 Dim sql As String = "" ' Cantidad unidades, precio, descuento.
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
                 sql = sql & " ,introducidoPorHost_item=" & FilaGridSelecionada.Cells("introducidoPorHost_item").Value & " " & vbCrLf
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND num_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND num_factura_ventas=" & CStr(AppGlobals.CreditNoteNumber), True,
                                          "", "", "", 0)
             End If
         Else
-            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.LicenseLimit, ContNumFactura, False) Then
-                If AppGlobals.FailedLoginCount = 0 Then
-                    AppGlobals.FailedLoginCount = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
-                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.FailedLoginCount, ContNumFactura, 3, txtnomempleado_item.Text, txtnomempleado_item.Tag)
+            If AppGlobals.DebtService.VentaYaCerrada(AppGlobals.Database, AppGlobals.CurrentSaleNumber, ContNumFactura, False) Then
+                If AppGlobals.CreditNoteNumber = 0 Then
+                    AppGlobals.CreditNoteNumber = AppGlobals.DebtService.ObtenerNumAbono(AppGlobals.Database)
+                    AppGlobals.DebtService.Guardar_modificacion_cabecera_abono(AppGlobals.Database, AppGlobals.CreditNoteNumber, ContNumFactura, 3, txtnomempleado_item.Text, txtnomempleado_item.Tag)
                 End If
-                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.LicenseLimit, FilaGridSelecionada, AppGlobals.FailedLoginCount, ContNumFactura, borrando)
+                AppGlobals.DebtService.Guardar_Detalle_Modificacion(AppGlobals.Database, AppGlobals.CurrentSaleNumber, FilaGridSelecionada, AppGlobals.CreditNoteNumber, ContNumFactura, borrando)
                 Dim sql As String = ""
                 sql = sql & " PVP_item=" & FilaGridSelecionada.Cells("PVP_item").Value & " " & vbCrLf
                 sql = sql & " ,unidades_item=" & FilaGridSelecionada.Cells("unidades_item").Value & " " & vbCrLf
@@ -342,7 +342,7 @@ Public Class frmLupa
                 ' Here the number is matched against serie_factura_ventas, where the other branch
                 ' uses num_factura_ventas.
                 AppGlobals.DatabaseAccess.Update_BD_Local("tbventas", sql, "", False,
-                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND serie_factura_ventas=" & CStr(AppGlobals.FailedLoginCount), True,
+                                         "id_TASacceso='" & AppGlobals.DeviceId & "' AND serie_factura_ventas=" & CStr(AppGlobals.CreditNoteNumber), True,
                                          "", "", "", 0)
             End If
         End If

@@ -141,7 +141,7 @@ Public Class frmPedirClave
         Dim obj As New PanelTactil.ObjetoPanel
         obj = objeto
 
-        Dim Emp As AppGlobals.MeasurementRecord = obj.Valor
+        Dim Emp As AppGlobals.PersonRecord = obj.Valor
         lblEmpSeleccionado.Text = Emp.Name & " - " & Strings.Left(Emp.Unit, 5) & "..."
         lblEmpSeleccionado.Tag = Emp
         txtClaveEmpleado.Tag = Emp.Note
@@ -149,7 +149,7 @@ Public Class frmPedirClave
     End Sub
 
     Private Sub txtClaveEmpleado_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtClaveEmpleado.KeyPress, txtClave.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = Convert.ToChar(Keys.Enter) Then
             Button1_Click(sender, Nothing)
         End If
     End Sub

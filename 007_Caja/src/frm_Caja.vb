@@ -16,7 +16,7 @@ Partial Public Class frm_Caja
     ''' The Global prefix makes the lookup start at the root namespace. A type or namespace named
     ''' App inside Caja therefore cannot hide this one.
     ''' </summary>
-    Dim _categoryRow As Global.App.AppGlobals.BoundsRecord
+    Dim _categoryRow As Global.App.AppGlobals.ItemRecord
     Dim _utilities As Utilidades1
     ''' <summary>
     ''' Because these are WithEvents, every method declared with Handles on one of them is attached
@@ -33,10 +33,10 @@ Partial Public Class frm_Caja
     ''' </summary>
     Dim _clockStart As DateTime
     ''' <summary>
-    ''' Both amounts are Double and start at 0 for every new form instance.
+    ''' Both sizes are Double and start at 0 for every new form instance.
     ''' </summary>
-    Dim _totalAmount As Double
-    Dim _changeAmount As Double
+    Dim _formWidth As Double
+    Dim _formHeight As Double
     Dim _colorizer As Colorear
 
     ''' <summary>

@@ -69,7 +69,7 @@ Partial Public Class frmCobro
         If reader.Read Then
 
             dh_decimales_articulo = IIf(IsDBNull(reader("DEC_IMP_ART")), hbtDecImpArt, reader("DEC_IMP_ART"))
-            _decimalPlaces = IIf(IsDBNull(reader("id_fpago_defecto")), hbtFormaPagoDefecto, reader("id_fpago_defecto"))
+            _defaultPaymentMethodId = IIf(IsDBNull(reader("id_fpago_defecto")), hbtFormaPagoDefecto, reader("id_fpago_defecto"))
         End If
         'Si se activa el prompt es CCAJETIN, se imprime el ticket con el cajetín:
         reader = Database2.ConsultaBD_DataTableReader("SELECT 1 FROM pp_comercio.ccajetin WHERE ACTIVAR_PROMPT='S'" & " AND IMPRESORA='" & Impresora & "' AND PUERTO='" & Puerto & "'")
@@ -249,7 +249,7 @@ Partial Public Class frmCobro
         _focusedTextBox.BackColor = _colorizer.ObtenerColor_Foco
         _focusedTextBox.SelectAll()
     End Sub
-    Private Sub InvokeSenderMember(sender As Object, e As EventArgs) Handles _
+    Private Sub SelectOnClick(sender As Object, e As EventArgs) Handles _
           txtEntrega.Click,
          txtMixtoTarjeta.Click,
          txtMixtoEfectivo.Click

@@ -12,7 +12,7 @@ Partial Public Class GraficosCaja
     ''' Rebuilds the sales table for StartDate to EndDate, then records the period and clears the
     ''' old status rows.
     ''' </summary>
-    Private Sub ExportRecords()
+    Private Sub FillAverageTicketData()
         Dim sqlCaja As String = ""
         Dim nReg As Integer
 
@@ -62,7 +62,7 @@ Partial Public Class GraficosCaja
                     Else
                         drIns(RecursosCaja.ImporteCaja) = 0
                     End If
-                    drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+                    drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
                     ' Every row is grouped under the end year, so a range spanning two years files
                     ' all rows under the later one.
                     drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
@@ -92,7 +92,7 @@ Partial Public Class GraficosCaja
             Else
                 drIns(RecursosCaja.ImporteCaja) = 0
             End If
-            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
             drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
 
             dtCaja.Rows.Add(drIns)
@@ -114,7 +114,7 @@ Partial Public Class GraficosCaja
             Else
                 drIns(RecursosCaja.ImporteCaja) = 0
             End If
-            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthYear(CInt(dr(RecursosTexto.CampoNombreCaja)))
+            drIns(RecursosCaja.CajaNombres) = ReportQueries.FormatMonthName(CInt(dr(RecursosTexto.CampoNombreCaja)))
             drIns(RecursosTexto.campoagrupador) = EndDate.Year.ToString
 
             dtCaja.Rows.Add(drIns)
@@ -133,9 +133,9 @@ Partial Public Class GraficosCaja
                                 & RecursosTexto.comillasimple & StartDate.ToShortDateString & RecursosTexto.comillasimple & RecursosTexto.coma _
                                 & RecursosTexto.comillasimple & EndDate.ToShortDateString & RecursosTexto.comillasimple & RecursosTexto.cierraparentesis)
 
-        ' Quotes in RecordCode are doubled for the same reason before earlier status rows are
+        ' Quotes in Titulo are doubled for the same reason before earlier status rows are
         ' deleted.
-        nReg = WriteConnection.GrabacionBD(RecursosCaja.sqlEstadoClidni_DelTodo & RecursosTexto.comillasimple & RecursosTexto.tantoporciento & Replace(RecordCode, "'", "''") & RecursosTexto.tantoporciento & RecursosTexto.comillasimple)
+        nReg = WriteConnection.GrabacionBD(RecursosCaja.sqlEstadoClidni_DelTodo & RecursosTexto.comillasimple & RecursosTexto.tantoporciento & Replace(Titulo, "'", "''") & RecursosTexto.tantoporciento & RecursosTexto.comillasimple)
     End Sub
 #End Region
 

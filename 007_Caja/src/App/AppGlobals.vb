@@ -35,13 +35,13 @@ Partial Module AppGlobals
     Public Const TransferDocument As String = "TR"
     Public Const DirectDebitDocument As String = "DD"
     Private Coloring As Utilidades.Colorear
-    Public DefaultPrinter As String = StringTable.GetString(23272)
+    Public DocumentType As String = StringTable.GetString(23272)
     ''' <summary>
     ''' Initialisers like this run when the module is first touched, so these settings hold their
     ''' embedded defaults until code assigns them.
     ''' </summary>
-    Public IsDemoMode As Boolean = EmbeddedData.ReadInt32(50212) <> 0
-    Public RetryCount As Integer
+    Public SectionsMovementEnabled As Boolean = EmbeddedData.ReadInt32(50212) <> 0
+    Public TouchItemType As Integer
     Public ProductName As String = StringTable.GetString(8650)
     Public MaxItems As Integer
     Public UsePrinter As Boolean = EmbeddedData.ReadInt32(50216) <> 0
@@ -54,25 +54,25 @@ Partial Module AppGlobals
     ''' <summary>
     ''' The 32-bit embedded value is widened to Long here, so its range stays that of Int32.
     ''' </summary>
-    Public LicenseLimit As Long = EmbeddedData.ReadInt32(50224)
-    Public TrialDays As Long = EmbeddedData.ReadInt32(50228)
-    Public IsRegistered As Boolean
-    Public SupportEmail As String
+    Public CurrentSaleNumber As Long = EmbeddedData.ReadInt32(50224)
+    Public CreditedSaleNumber As Long = EmbeddedData.ReadInt32(50228)
+    Public PricesIncludeTax As Boolean
+    Public CenterCode As String
     Private IsInitialized As Boolean
     Private LicenseKey As String
-    Public SessionTimeout As Integer = EmbeddedData.ReadInt32(50232)
+    Public DecimalPlaces As Integer = EmbeddedData.ReadInt32(50232)
     Public InsertFlag As Boolean = EmbeddedData.ReadInt32(50236) <> 0
     Public CurrentUser As String = ""
     Private ReceiptCounter As Long = EmbeddedData.ReadInt32(50240)
     Private BasePrefix As String = ""
     Private PrintInvoices As Boolean = EmbeddedData.ReadInt32(50244) <> 0
     Public ShowTaxes As Boolean
-    Public ServerAddress As String
+    Public ItemSortOrder As String
     Public UseBarcodeScanner As Boolean = EmbeddedData.ReadInt32(50248) <> 0
     Public AllowNegativeStock As Boolean = EmbeddedData.ReadInt32(50252) <> 0
-    Public ConfirmDelete As Boolean
-    Public CompanyLogoPath As String
-    Public CompanyAddress As String
+    Public ViewerConnected As Boolean
+    Public ViewerFirstLine As String
+    Public ViewerPort As String
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -101,8 +101,8 @@ Partial Module AppGlobals
     Public DefaultCurrency As String = ""
 
     Public InvoiceSequence As Integer = EmbeddedData.ReadInt32(50260)
-    Public UseCashDrawer As Boolean = EmbeddedData.ReadInt32(50264) <> 0
-    Public PrintOnSave As Boolean = EmbeddedData.ReadInt32(50268) <> 0
+    Public PrintTicket As Boolean = EmbeddedData.ReadInt32(50264) <> 0
+    Public OpenCashDrawer As Boolean = EmbeddedData.ReadInt32(50268) <> 0
     Public TaxIdentifier As String = ""
     Public BankAccount As String = ""
     Public WarningThreshold As Integer
@@ -110,7 +110,7 @@ Partial Module AppGlobals
     Public ReorderLevel As Integer
     Public MaxDiscountPercent As Integer
 
-    Public ReceiptFooter As String
+    Public SaleMode As String
 
     Public UseExtendedReports As Boolean = EmbeddedData.ReadInt32(50272) <> 0
     Public ShowWarnings As Boolean = EmbeddedData.ReadInt32(50276) <> 0
@@ -120,14 +120,14 @@ Partial Module AppGlobals
     Public BackupIntervalDays As Long
     Public BackupPath As String
     Public ExportFolder As String
-    Public ShowCustomerDetails As Boolean = EmbeddedData.ReadInt32(50284) <> 0
-    Public UseCompactLayout As Boolean = EmbeddedData.ReadInt32(50288) <> 0
-    Public ConfirmExit As Boolean = EmbeddedData.ReadInt32(50292) <> 0
-    Public RoundTotals As Boolean = EmbeddedData.ReadInt32(50296) <> 0
-    Public ShowHelpHints As Boolean = EmbeddedData.ReadInt32(50300) <> 0
-    Public LastSyncTicks As Long = EmbeddedData.ReadInt32(50304)
+    Public LinePerProduct As Boolean = EmbeddedData.ReadInt32(50284) <> 0
+    Public VeriFactuActive As Boolean = EmbeddedData.ReadInt32(50288) <> 0
+    Public VeriFactuPendingSends As Boolean = EmbeddedData.ReadInt32(50292) <> 0
+    Public TicketBaiActive As Boolean = EmbeddedData.ReadInt32(50296) <> 0
+    Public TicketBaiPendingSends As Boolean = EmbeddedData.ReadInt32(50300) <> 0
+    Public TpvCreditNoteNumber As Long = EmbeddedData.ReadInt32(50304)
     Public LastBackupTicks As Long = EmbeddedData.ReadInt32(50308)
-    Public IsNetworkMode As Boolean
+    Public BoletaByDefault As Boolean
     Public CashierName As String = ""
     Public OwnerName As String = ""
     ''' <summary>
@@ -136,16 +136,16 @@ Partial Module AppGlobals
     Public DiscountRate As Double = EmbeddedData.ReadDouble(50312)
     Public LastLoginTicks As Long = EmbeddedData.ReadInt32(50320)
     Public LastLoginUser As String = ""
-    Public FailedLoginCount As Long = EmbeddedData.ReadInt32(50324)
-    Public RememberPassword As Boolean = EmbeddedData.ReadInt32(50328) <> 0
-    Public ShowMenuIcons As Boolean = EmbeddedData.ReadInt32(50332) <> 0
+    Public CreditNoteNumber As Long = EmbeddedData.ReadInt32(50324)
+    Public PriceChangeRestricted As Boolean = EmbeddedData.ReadInt32(50328) <> 0
+    Public DiscountChangeRestricted As Boolean = EmbeddedData.ReadInt32(50332) <> 0
     Public AutoUpdate As Boolean = EmbeddedData.ReadInt32(50336) <> 0
     Public EnableSounds As Boolean
     Public IsBackupEnabled As Boolean
     Public ReportHeader As String = StringTable.GetString(105949)
     Public ReportFooter As String = StringTable.GetString(105968)
     Public CustomerTaxId As String = ""
-    Public EnableLogging As Boolean = EmbeddedData.ReadInt32(50340) <> 0
+    Public SaleDateEditable As Boolean = EmbeddedData.ReadInt32(50340) <> 0
 
 
     ''' <summary>
@@ -220,7 +220,7 @@ Partial Module AppGlobals
     ''' The Database parameter hides the module-level Database, so this query runs on whichever
     ''' connection the caller passes.
     ''' </summary>
-    Public Sub LoadCustomerCredit(ByVal Database As Utilidades.ConexionBD)
+    Public Sub LoadMigrationSettings(ByVal Database As Utilidades.ConexionBD)
         Dim dataReader As Data.DataTableReader
         Dim consulta As String
 
