@@ -48,7 +48,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             'Ventas Anteriores
             If Not (Date.Compare(desde, fechaMigracion.AddMonths(-3)) > 0) Then
-                Dim objAnt As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, codEmpleado, nombreEmpleado)
+                Dim objAnt As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, codEmpleado, nombreEmpleado)
                 If objAnt.continuar Then
                     objAnt.crearInformeCierreDeCaja()
                 End If

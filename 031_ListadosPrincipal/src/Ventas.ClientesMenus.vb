@@ -30,7 +30,7 @@ Partial Public Class Ventas
             ' the migration date. That call ends at that cutoff, or at hasta when hasta is earlier. A
             ' migration on the 15th gives a cutoff on the 15th three months earlier.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", codCliente, nombreCliente, False, False, False, False, -1, -1)
+                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", codCliente, nombreCliente, False, False, False, False, -1, -1)
                 If mVentasHasta.continuar Then
                     mVentasHasta.crearInformeVentasXCliente()
                 End If
@@ -254,7 +254,7 @@ Partial Public Class Ventas
 
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim mVentasHasta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If mVentasHasta.continuar Then
                     mVentasHasta.crearInformeVentasMenus()
                 End If

@@ -38,7 +38,7 @@ Partial Public Class Ventas
             ' the migration date, and only up to that cutoff. The nested report runs only when its
             ' constructor leaves continuar set.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim w_ventas_migradas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim w_ventas_migradas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If w_ventas_migradas.continuar Then w_ventas_migradas.CrearInformeResumenContableTotalizado()
             End If
         End If

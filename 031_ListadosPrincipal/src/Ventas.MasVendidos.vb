@@ -44,7 +44,7 @@ Partial Public Class Ventas
             ' Listados_Caja_Ventas.Ventas, ending at that point. The queries below still start at
             ' desde, not at that point.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim conta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim conta As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 ' The delegated report is built only when conta.continuar is True; otherwise this
                 ' method goes on with the queries below.
                 If conta.continuar Then

@@ -21,7 +21,7 @@ Partial Public Class Ventas
             ' desde up to that cut-off (or hasta, when it is earlier) is handed to
             ' Listados_Caja_Ventas.Ventas first. It runs only if that object reports continuar as true.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim iniHasta As Date = If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3))
+                Dim iniHasta As Date = FinTramoMigrado()
 
                 Dim c As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, iniHasta, Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If c.continuar = True Then

@@ -44,7 +44,7 @@ Partial Public Class Ventas
             ' qualifies, because the test is Not >.
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtasMigradas As Listados_Caja_Ventas.Ventas
-                vtasMigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtasMigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtasMigradas.continuar Then
                     vtasMigradas.CrearInformePedidosAProveedor()
                 End If
@@ -185,7 +185,7 @@ Partial Public Class Ventas
         If HaMigrado Then
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtamigradas As Listados_Caja_Ventas.Ventas
-                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtamigradas.continuar Then
                     vtamigradas.CrearInformeEmpleadodelMes()
                 End If
@@ -352,7 +352,7 @@ Partial Public Class Ventas
         If HaMigrado Then
             If Not desde > fechaMigracion.AddMonths(-3) Then
                 Dim vtamigradas As Listados_Caja_Ventas.Ventas
-                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                vtamigradas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If vtamigradas.continuar Then
                     vtamigradas.CrearInformeGastosPorEmpleados()
                 End If

@@ -53,7 +53,7 @@ Partial Public Class Ventas
             ' fechaMigracion, is handed to Listados_Caja_Ventas.Ventas. The queries below still
             ' use the full desde to hasta range.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim M As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim M As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If M.continuar Then M.crearInformeVentasPorHoras()
             End If
         End If

@@ -36,7 +36,7 @@ Partial Public Class Ventas
             ' the full desde..hasta range.
             If desde <= fechaMigracion.AddMonths(-3) Then
                 Dim v As Listados_Caja_Ventas.Ventas
-                v = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, Me.idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                v = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, Me.idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If v.continuar = True Then v.crearInformeVentasPorZonas()
             End If
         End If

@@ -18,7 +18,7 @@ Partial Public Class Ventas
             ' desde to 15/03. This block runs before the adapter fills, so its rows land in
             ' informes first.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If infVentas.continuar Then
                     infVentas.crearInformeVentasConPromociones()
                 End If
@@ -159,7 +159,7 @@ Partial Public Class Ventas
         Me.bdInformes.GrabacionBD("Delete from informes")
         If HaMigrado Then
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, Me.desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, Me.desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If infVentas.continuar Then
                     infVentas.CrearInformePropinas()
                 End If
@@ -282,7 +282,7 @@ Partial Public Class Ventas
 
         If HaMigrado Then
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim infVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If infVentas.continuar Then
                     infVentas.CrearInformePedidosCocinaBarra()
                 End If

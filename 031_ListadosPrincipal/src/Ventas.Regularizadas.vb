@@ -234,7 +234,7 @@ Partial Public Class Ventas
         ' inserts only added rows, so they are not written twice.
         If HaMigrado Then
             If desde <= DateAdd(DateInterval.Month, -3, fechaMigracion) Then
-                Dim _Ventas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < DateAdd(DateInterval.Month, -3, fechaMigracion), hasta, DateAdd(DateInterval.Month, -3, fechaMigracion)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim _Ventas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 ' Archived closings are loaded only when the archived module reports continuar.
                 If _Ventas.continuar Then
                     _Ventas.CierresCajaFormatoTicket()

@@ -36,7 +36,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeResumenVentasTotalesTelefonicas()
                 End If
@@ -295,7 +295,7 @@ Partial Public Class Ventas
         If HaMigrado = True Then
             If desde <= fechaMigracion.AddMonths(-3) Then
                 'nuevas ventas.
-                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim objVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If objVentas.continuar Then
                     objVentas.crearInformeRepartosPorEmpleado()
                 End If

@@ -25,7 +25,7 @@ Partial Public Class Ventas
             ' below, so anything it writes to informes is loaded with the table.
             If desde <= fechaMigracion.AddMonths(-3) Then
                 Dim c_ventas As Listados_Caja_Ventas.Ventas
-                c_ventas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                c_ventas = New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 If c_ventas.continuar Then
                     c_ventas.CrearInformeResumenContable()
                 End If

@@ -35,7 +35,7 @@ Partial Public Class Ventas
             ' range ends at fechaMigracion minus three months, or at hasta when hasta is earlier.
             ' The queries below still use the full desde to hasta range.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim v As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
+                Dim v As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
                 If v.continuar = True Then
                     v.CrearListadoVentasXDia()
                 End If

@@ -34,7 +34,7 @@ Partial Public Class Ventas
             ' triggers it. Example: a migration in month 6 gives a cutoff in month 3, so a range
             ' starting in month 1 passes months 1 to 3 to that call.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim nuevoVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
+                Dim nuevoVentas As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Emp_Nombre, Emp_Dir, idiomaTrad, tipo_programa, -1L, "", -1L, "", False, False, False, False, -1L, -1L)
                 ' The call is skipped when the constructor leaves continuar False.
                 If nuevoVentas.continuar Then
                     nuevoVentas.crearInformeVentasPorZonasTotalizadoXProducto()

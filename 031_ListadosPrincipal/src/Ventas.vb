@@ -101,6 +101,12 @@ Partial Public Class Ventas
         End If
         dt.Close()
     End Sub
+    ''' <summary>The end of the period that the sales of before the migration cover: the period's end, but no later
+    ''' than three months before the migration.</summary>
+    Private Function FinTramoMigrado() As Date
+        Dim corte As Date = fechaMigracion.AddMonths(-3)
+        Return If(hasta < corte, hasta, corte)
+    End Function
     Private Function EsChilePeru() As Boolean
         ' Any failure here, such as a missing ConfiguracionRegional table, skips the remaining
         ' steps and returns False.

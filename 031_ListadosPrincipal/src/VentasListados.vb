@@ -37,7 +37,7 @@ Partial Public Class Ventas
             ' The cutoff is the migration date minus three months; a desde on or before the cutoff
             ' runs the earlier period from desde up to the cutoff.
             If desde <= fechaMigracion.AddMonths(-3) Then
-                Dim g As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, If(hasta < fechaMigracion.AddMonths(-3), hasta, fechaMigracion.AddMonths(-3)), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
+                Dim g As New Listados_Caja_Ventas.Ventas(bd, bdInformes, desde, FinTramoMigrado(), Principal.Emp_Nombre, Principal.Emp_Dir, idiomaTrad, Principal.tipo_programa, -1, "", -1, "", False, False, False, False, -1, -1)
                 ' When continuar is False the earlier period is left out and only the queries
                 ' below run.
                 If g.continuar Then
