@@ -41,8 +41,6 @@ Partial Public Class Ventas
         Dim nCont As Integer
         ' "-1" means no customer was found for the table label.
         Dim mesa As String = "-1"
-        ' Cash/card flag for mixed-payment receipts; each mixed receipt sets it and clears it again.
-        Dim tmpFP As Integer = 0
 
         ' Every run starts from an empty informes table. This must stay before the migrated-period
         ' call below, or that call's rows would be deleted too.
@@ -274,25 +272,19 @@ Partial Public Class Ventas
                     drDatos("Texto4") = strFP
                 End If
             Else
-                If tmpFP = 0 Then
-                    Dim drEfectivo As DataRow = dataTable.NewRow
-                    drEfectivo.ItemArray = drDatos.ItemArray
-                    drEfectivo("Texto4") = "Efectivo"
-                    drEfectivo("Numerico2") = dtrConsulta.Item("efectivo")
-                    dataTable.Rows.Add(drEfectivo)
-                    tmpFP = 1
+                Dim drEfectivo As DataRow = dataTable.NewRow
+                drEfectivo.ItemArray = drDatos.ItemArray
+                drEfectivo("Texto4") = "Efectivo"
+                drEfectivo("Numerico2") = dtrConsulta.Item("efectivo")
+                dataTable.Rows.Add(drEfectivo)
+                If dtrConsulta.Item("Pago") = 1 Then
+                    drDatos("Texto4") = "Tarjeta/Mixto"
+                Else
+                    Dim strFP As String
+                    strFP = obtenerNomFormaPagoXCodigo(bd, dtrConsulta.Item("pago"))
+                    drDatos("Texto4") = strFP
                 End If
-                If tmpFP = 1 Then
-                    If dtrConsulta.Item("Pago") = 1 Then
-                        drDatos("Texto4") = "Tarjeta/Mixto"
-                    Else
-                        Dim strFP As String
-                        strFP = obtenerNomFormaPagoXCodigo(bd, dtrConsulta.Item("pago"))
-                        drDatos("Texto4") = strFP
-                    End If
-                    drDatos("Numerico2") = dtrConsulta.Item("tarjeta")
-                    tmpFP = 0
-                End If
+                drDatos("Numerico2") = dtrConsulta.Item("tarjeta")
             End If
 
             dataTable.Rows.Add(drDatos)

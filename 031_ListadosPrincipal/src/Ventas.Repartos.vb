@@ -17,7 +17,6 @@ Partial Public Class Ventas
         Dim sql As String
         Dim i As Integer
         Dim clienteAnt As String = "-1"
-        Dim pago As Integer = 0
         Dim nomEmpleado As String
 
         ' An employee code of -1 means all employees.
@@ -162,25 +161,19 @@ Partial Public Class Ventas
                 End If
             Else
                 'Forma de pago efectivo mixto
-                If pago = 0 Then
-                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
-                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
-                    lineaEfectivo("Texto4") = "Efectivo"
-                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
-                    TablaInformes.Rows.Add(lineaEfectivo)
-                    pago = 1
+                Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                lineaEfectivo("Texto4") = "Efectivo"
+                lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                TablaInformes.Rows.Add(lineaEfectivo)
+                If TablaDatos("Pago") = 1 Then
+                    nuevaLinea("Texto4") = "Tarjeta/Mixto"
+                Else
+                    Dim formapago As String = obtenerNomFormaPagoXCodigo(bd, TablaDatos("Pago"))
+                    nuevaLinea("Texto4") = formapago
                 End If
-                If pago = 1 Then
-                    If TablaDatos("Pago") = 1 Then
-                        nuevaLinea("Texto4") = "Tarjeta/Mixto"
-                    Else
-                        Dim formapago As String = obtenerNomFormaPagoXCodigo(bd, TablaDatos("Pago"))
-                        nuevaLinea("Texto4") = formapago
-                    End If
 
-                    nuevaLinea("Numerico2") = TablaDatos("tarjeta")
-                    pago = 0
-                End If
+                nuevaLinea("Numerico2") = TablaDatos("tarjeta")
             End If
 
 
@@ -285,7 +278,6 @@ Partial Public Class Ventas
         Dim sql As String
         Dim i As Integer
         Dim clienteAnt As String = "-1"
-        Dim pago As Integer = 0
 
         'elimino los datos de la tabla de informes sobre los que voy a trabajar
         bdInformes.GrabacionBD("Delete from informes")
@@ -381,25 +373,19 @@ Partial Public Class Ventas
                 End If
             Else
                 'Forma de pago efectivo mixto
-                If pago = 0 Then
-                    Dim lineaEfectivo As DataRow = TablaInformes.NewRow
-                    lineaEfectivo.ItemArray = nuevaLinea.ItemArray
-                    lineaEfectivo("Texto4") = "Efectivo"
-                    lineaEfectivo("Numerico2") = TablaDatos("efectivo")
-                    TablaInformes.Rows.Add(lineaEfectivo)
-                    pago = 1
+                Dim lineaEfectivo As DataRow = TablaInformes.NewRow
+                lineaEfectivo.ItemArray = nuevaLinea.ItemArray
+                lineaEfectivo("Texto4") = "Efectivo"
+                lineaEfectivo("Numerico2") = TablaDatos("efectivo")
+                TablaInformes.Rows.Add(lineaEfectivo)
+                If TablaDatos("Pago") = 1 Then
+                    nuevaLinea("Texto4") = "Tarjeta/Mixto"
+                Else
+                    Dim formapago As String = obtenerNomFormaPagoXCodigo(bd, TablaDatos("Pago"))
+                    nuevaLinea("Texto4") = formapago
                 End If
-                If pago = 1 Then
-                    If TablaDatos("Pago") = 1 Then
-                        nuevaLinea("Texto4") = "Tarjeta/Mixto"
-                    Else
-                        Dim formapago As String = obtenerNomFormaPagoXCodigo(bd, TablaDatos("Pago"))
-                        nuevaLinea("Texto4") = formapago
-                    End If
 
-                    nuevaLinea("Numerico2") = TablaDatos("tarjeta")
-                    pago = 0
-                End If
+                nuevaLinea("Numerico2") = TablaDatos("tarjeta")
             End If
 
             TablaInformes.Rows.Add(nuevaLinea)
