@@ -394,11 +394,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico14") = 0
                     drInf.Item("numerico11") = 0
 
-                    If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
-                    Else
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
-                    End If
+                    drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
 
                     dtInf.Rows.Add(drInf)
 
@@ -621,11 +617,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico14") = dtrVentas.Item("pcoste")
                     drInf.Item("numerico11") = dtrVentas.Item("pPrecio")
 
-                    If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
-                    Else
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
-                    End If
+                    drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
 
                     dtInf.Rows.Add(drInf)
 
@@ -752,11 +744,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico14") = dtrVentas.Item("pcoste")
                     drInf.Item("numerico11") = dtrVentas.Item("pPrecio")
 
-                    If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
-                    Else
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
-                    End If
+                    drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (dtrVentas.Item("pcoste") * dtrVentas.Item("unidades"))
                     dtInf.Rows.Add(drInf)
 
                 End If
@@ -849,11 +837,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico11") = 0
 
 
-                    If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (0 * dtrVentas.Item("unidades"))
-                    Else
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (0 * dtrVentas.Item("unidades"))
-                    End If
+                    drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo")) - (0 * dtrVentas.Item("unidades"))
 
                     dtInf.Rows.Add(drInf)
 
@@ -980,11 +964,7 @@ Partial Public Class Ventas
                     drInf.Item("numerico14") = 0
                     drInf.Item("numerico11") = 0
 
-                    If dtrVentas.Item("impuestoincluido") = False Then
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
-                    Else
-                        drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
-                    End If
+                    drInf.Item("numerico15") = (dtrVentas.Item("precio") - dtrVentas.Item("detDescuento") + dtrVentas.Item("detRecargo"))
 
 
                     dtInf.Rows.Add(drInf)
