@@ -761,8 +761,6 @@ Public Class Form1
             End If
             conexion.Close()
             conexion.Dispose()
-        Catch ex As Exception
-            Throw
         Finally
             If conexion IsNot Nothing Then conexion.Close()
         End Try

@@ -212,11 +212,7 @@ Partial Public Class frm_Principal
 		Dim Resourselink As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=Ventas.mdb"
 
         _connection = New OleDbConnection(Resourselink)
-        Try
-            _connection.Open()
-        Catch ex As Exception
-            Throw
-        End Try
+        _connection.Open()
 
     End Sub
 

@@ -351,12 +351,7 @@ Public Class frmPrincipal
         ConexionBD_Principal = New OleDbConnection(stConexion)
         conexionPropia = True
 
-        Try
-            ConexionBD_Principal.Open()
-
-        Catch err As Exception
-            Throw
-        End Try
+        ConexionBD_Principal.Open()
 
     End Sub
 
