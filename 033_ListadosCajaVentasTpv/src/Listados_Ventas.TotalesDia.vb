@@ -71,9 +71,7 @@ Partial Public Class Listados_Ventas
             sSQL = "SELECT Movimientos.Descripcion, Movimientos.Total, Movimientos.Tienda, Movimientos.Forma_Pago AS Tipo "
             sSQL = sSQL & "FROM Movimientos "
             sSQL = sSQL & "WHERE (Movimientos.Fecha >= '" & Format(Desde, _dateFormat) & "') AND (Movimientos.Fecha <= '" & Format(Hasta, _dateFormat) & "') "
-            If tiendaSel <> "" Then
-                sSQL = sSQL & "AND (Movimientos.Tienda <> " & TiendaSQL() & ") "
-            End If
+            sSQL = sSQL & "AND (Movimientos.Tienda <> " & TiendaSQL() & ") "
 
             dr = SalesDatabase.ConsultaBD_DataTableReader(sSQL)
             While dr.Read()

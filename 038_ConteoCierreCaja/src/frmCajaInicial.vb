@@ -97,7 +97,7 @@ Public Class frmCajaInicial
     Private Sub cmd_Aceptar_Click(sender As Object, e As EventArgs) Handles cmd_Aceptar.Click
         'si hay datos cargados que los guarde
         Dim valor As Double
-        If txtCajaInicial.Text.Length > 0 AndAlso Double.TryParse(txtCajaInicial.Text, valor) Then
+        If Double.TryParse(txtCajaInicial.Text, valor) Then
             ' The conversion uses the current culture's decimal separator.
             cajaInicial = valor
             Me.DialogResult = Windows.Forms.DialogResult.OK
