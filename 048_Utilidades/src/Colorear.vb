@@ -348,7 +348,9 @@ Public Class Colorear
         Get
             Try
                 Dim split_datos As String() = Split(Me.cad_campo3, ";")
-                Return Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
+                Dim c As Color
+                c = Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
+                Return c
 
             Catch ex As Exception
                 Return Color.White
@@ -359,7 +361,9 @@ Public Class Colorear
         Get
             Try
                 Dim split_datos As String() = Split(Me.cad_campo4, ";")
-                Return Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
+                Dim c As Color
+                c = Color.FromArgb(CInt(split_datos(0)), CInt(split_datos(1)), CInt(split_datos(2)))
+                Return c
 
             Catch ex As Exception
                 Return Color.White
