@@ -3,7 +3,7 @@ Imports Utilidades
 
 ' Partes del ticket de cierre (Listados_Caja.TicketDirectoNuevo.vb) que 030 no trae.
 ' ObtenerDevoluciones y ConsultaConFiltro: de la copia de esta clase en 031 (Listados_Caja.vb:468 y :1041).
-' ObtenerVentasBoletas y Obtenertotalesimpuestos: la única copia (033 Listados_Caja.7.vb:135/169) arma su consulta con
+' ObtenerVentasBoletas y Obtenertotalesimpuestos: la única copia (033 Listados_Caja.VentasTotalizado.vb:135/169) arma su consulta con
 ' textos ocultos que no están en este repositorio, así que aquí no hay consulta y no añaden líneas.
 Partial Public Class Listados_Caja
 
