@@ -81,9 +81,6 @@ Partial Public Class frmDiseñoFolio
         conexion_BD = ConexionBD.AbrirConexion()
 
         conex = conexion_BD._conexion
-        conex = conexion_BD._conexion
-        conex = conexion_BD._conexion
-        conex = conexion_BD._conexion
         varNombreBD = obtenerNombreBD()
         ' No size object is passed to this constructor, so one is built here. It has to exist
         ' before lanzarPrincipal resizes the form.
