@@ -1,6 +1,6 @@
 ' Los miembros de Constantes que lee la caja (007): los que dicen su valor en el nombre (Cero, Uno, CeroMenosUno,
 ' True, False, Null), los tipos de artículo de una línea, el modo de ventas básicas, si al redimensionar cambian
-' también las fuentes, y los modos de venta (AppGlobals.ReceiptFooter) que pone un ingreso de dinero depósito.
+' también las fuentes, y los modos de venta (AppGlobals.SaleMode) que pone un ingreso de dinero depósito.
 Partial Public NotInheritable Class Constantes
     Public Const Cero As Integer = 0
     Public Const Uno As Integer = 1
