@@ -28,6 +28,35 @@ Public Class InicioTests
         End Using
     End Sub
 
+    ' Sin argumentos, la pantalla lee el equipo de BDCondicionesUso.mdb (en la carpeta de trabajo) y pide la base
+    ' de datos: si el usuario cancela, no hay pantalla que abrir.
+    <Fact>
+    Public Sub Principal_SinArgumentos_CancelarLaBaseDeDatosNoLaCrea()
+        Dim inicial = Environment.CurrentDirectory
+        Dim carpeta = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllBytes(Path.Combine(carpeta, "BDCondicionesUso.mdb"), {})
+        Environment.CurrentDirectory = carpeta
+        Try
+            Using equipo As New OleDbConnection("Data Source=BDCondicionesUso.mdb")
+                equipo.Open()
+                Call New OleDbCommand("CREATE TABLE Variables_Colores (Disco TEXT, CodProc TEXT, LIngresar BIT, LFormulario BIT)", equipo).ExecuteNonQuery()
+            End Using
+            Dim cancelar As EventHandler = Sub()
+                                               Dim dialogo = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                               If dialogo IsNot Nothing Then dialogo.Close()
+                                           End Sub
+            AddHandler Application.Idle, cancelar
+            Try
+                Assert.Throws(Of OperationCanceledException)(Function() New CondicionesUso.frmPrincipal())
+            Finally
+                RemoveHandler Application.Idle, cancelar
+            End Try
+        Finally
+            Environment.CurrentDirectory = inicial
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Main_ConUnNombreDesconocido_ListaLasPartesYFalla()
         Dim salida As New StringWriter()

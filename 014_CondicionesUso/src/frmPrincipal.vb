@@ -67,6 +67,7 @@ Public Class frmPrincipal
 
         ' cmsi_con is only assigned when the user confirms a non-empty file.
         AbroConexion()
+        If cmsi_con Is Nothing Then Throw New OperationCanceledException()
 
 
         _conexion = New Utilidades.ConexionBD(cmsi_con)
