@@ -69,6 +69,7 @@ Partial Public Class frmTestimonio
         varIniciales = New VariablesIniciales
         ObtenerDisco_Procesador(disco, procesador)
         AbrirConexion()
+        If conexion Is Nothing Then Throw New OperationCanceledException()
         ' bd must exist before obtenerNombreBD, which reads bd._conexion.
         Me.bd = New ConexionBD(Me.conexion)
         Me.dimensionador = New Redimensionar(Me.conexion, Me.disco, Me.procesador)
