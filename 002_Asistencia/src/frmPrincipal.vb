@@ -108,6 +108,7 @@ Partial Class frmPrincipal
         ObtenerDisco_Procesador(strDisco, strProc)
         ' The connection must be opened before ConexionBD, Redimensionar and Colorear receive cnn.
         AbroConexion()
+        If cnn Is Nothing Then Throw New OperationCanceledException()
         conBD = New Utilidades.ConexionBD(cnn)
         objRedimensionar = New Utilidades.Redimensionar(cnn, strDisco, strProc)
         objColorear = New Utilidades.Colorear(cnn, strDisco, strProc, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.GetType().ToString())
