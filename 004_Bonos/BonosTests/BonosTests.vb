@@ -206,6 +206,15 @@ Public Class BonosTests
         Assert.Equal({9, 8}, rejilla.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("codigo").Value)))
     End Sub
 
+    ' El espacio abre en la vista que guarda la configuración (TBEnviar 1: la táctil).
+    <Fact>
+    Public Sub ConTBEnviarGuardado_ElEspacioAbreEnLaVistaTactil()
+        Ejecutar("INSERT INTO Configuracion (Clave, Valor) VALUES ('TBEnviar', '1')")
+        Dim f = Espacio()
+        Assert.True(Ctl(Of Panel)(f, "frTactil").Visible)
+        Assert.False(Ctl(Of Panel)(f, "frLista").Visible)
+    End Sub
+
     ' Las demás pantallas: la venta abre la tarjeta regalo (la de 010) y el vale descuento, y su informe el visor
     ' tras el aviso de espera; el menú del TPV se para en el tamaño de letra oculto de su diseñador.
     <Fact>

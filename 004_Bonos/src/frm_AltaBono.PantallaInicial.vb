@@ -11,14 +11,14 @@ Partial Public Class frm_AltaBono
 
         Me._buttonBorderColor = _buttonColors.ObtenerColor_MarcoBoton
 
+        'Cargar datos iniciales
+        Call CargarDatosIniciales()
+
         'Situar los paneles
         Call LayoutPanels()
 
         'Cargar datos de migración
         Call CargarDatosMigracion()
-
-        'Cargar datos iniciales
-        Call CargarDatosIniciales()
 
         'Cargar los paneles de secciones
         Call LoadSectionPanels()
