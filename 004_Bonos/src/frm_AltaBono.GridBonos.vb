@@ -146,8 +146,8 @@ Partial Public Class frm_AltaBono
         dtr = _database.ConsultaBD_DataTableReader(SELECT_COUNT_CITAS_PROGRAMADAS_BONO_DISPONIBLES & numBono)
 
         If dtr.Read Then
-            If IsDBNull(dtr(COUNT_CITAS_PROGRAMADAS)) = True _
-            And dtr(COUNT_CITAS_PROGRAMADAS) > COUNT_DEFAULT_UNO Then
+            If IsDBNull(dtr(COUNT_CITAS_PROGRAMADAS)) = False _
+            AndAlso dtr(COUNT_CITAS_PROGRAMADAS) > COUNT_DEFAULT_UNO Then
 
                 listaCitasPorProgramar.Add(CLng(dtr(COUNT_CITAS_PROGRAMADAS)))
 
