@@ -468,11 +468,9 @@ Public Class frm_EliminacionBono
             End If
 
         End If
-        ' The voucher rows to deactivate are matched on iNumeroSesionesUtilizadas, the
-        ' serviciosUtilizados value that PonemeVariosClientes read, not on numBono; if that query
-        ' found no row, the value is still 0.
-        Dim irdobono As Integer = _conn.GrabacionBD("UPDATE bonosClientes Set activado=0,time_stamp=getdate() WHERE idFactura=" & CStr(iNumeroSesionesUtilizadas))
-        _conn.GrabacionBD("UPDATE hFacturacion_lineas Set activado=0,time_stamp=getdate() WHERE idFactura=" & CStr(iNumeroSesionesUtilizadas))
+        ' The voucher rows to deactivate are matched on numBono, as the local copy below.
+        Dim irdobono As Integer = _conn.GrabacionBD("UPDATE bonosClientes Set activado=0,time_stamp=getdate() WHERE idFactura=" & numBono)
+        _conn.GrabacionBD("UPDATE hFacturacion_lineas Set activado=0,time_stamp=getdate() WHERE idFactura=" & numBono)
         ' The local copy is matched on numBono. It depends on cFacturaConsecutiva and
         ' MirarModificacionesIdioma from CargarDatosMigracion, and it records
         ' lblUsuarioCliente_ID, so ObtenerBono must set the employee first.
