@@ -41,6 +41,21 @@ Public Class CobroTests
         Assert.Equal(5.0, CDbl(Ctl(Of TextBox)(f, "txtCambio").Text))
     End Sub
 
+    ' Pago mixto con el reparto encendido (los dos avisos de cambio activos): cada importe que se cambia reparte el
+    ' resto en el otro, también después del primero.
+    <Fact>
+    Public Sub PagoMixtoRepartePorSegundaVez()
+        Dim f = Cobro(30)
+        f.SeleccionFPago(3, "Mixto")
+        For Each campo In {"_cardAmountHandlerOn", "_cashAmountHandlerOn"}
+            GetType(frmCobrar_Estetica).GetField(campo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, True)
+        Next
+        Ctl(Of TextBox)(f, "txtMixtoTarjeta").Text = "20"
+        Assert.Equal(10.0, CDbl(Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text))
+        Ctl(Of TextBox)(f, "txtMixtoEfectivo").Text = "15"
+        Assert.Equal(15.0, CDbl(Ctl(Of TextBox)(f, "txtMixtoTarjeta").Text))
+    End Sub
+
     ' J10 Pagar con un vale descuento: un vale vigente sin usar rebaja el total en su importe.
     <Fact>
     Public Sub UnValeVigenteRebajaElTotal()

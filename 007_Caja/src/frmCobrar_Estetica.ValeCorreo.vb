@@ -129,7 +129,7 @@ Partial Public Class frmCobrar_Estetica
 
     Private Sub OnCardAmountChanged(sender As Object, e As EventArgs) Handles txtMixtoTarjeta.TextChanged
         If _cardAmountHandlerOn = True Then
-            _cashAmountHandlerOn = True
+            _cashAmountHandlerOn = False
             If txtMixtoTarjeta.Text.Length > 0 Then
                 ' Non-numeric text in these boxes raises a conversion error.
                 Dim Tarjeta As Double = txtMixtoTarjeta.Text
@@ -152,14 +152,14 @@ Partial Public Class frmCobrar_Estetica
                 ' With no card amount, the whole total goes to cash.
                 txtMixtoEfectivo.Text = txtTotal.Text
             End If
-            _cashAmountHandlerOn = False
+            _cashAmountHandlerOn = True
         End If
         UpdateChangeDisplay()
     End Sub
 
     Private Sub OnCashAmountChanged(sender As Object, e As EventArgs) Handles txtMixtoEfectivo.TextChanged
         If _cashAmountHandlerOn = True Then
-            _cardAmountHandlerOn = True
+            _cardAmountHandlerOn = False
             If txtMixtoEfectivo.Text.Length > 0 Then
                 Dim Efectivo As Double = txtMixtoEfectivo.Text
                 Dim Tarjeta As Double = 0
@@ -180,7 +180,7 @@ Partial Public Class frmCobrar_Estetica
             Else
                 txtMixtoTarjeta.Text = txtTotal.Text
             End If
-            _cardAmountHandlerOn = False
+            _cardAmountHandlerOn = True
         End If
         UpdateChangeDisplay()
     End Sub
