@@ -11,40 +11,40 @@ Partial Public Class frmAbonoVenta
 
         Dim Consulta As String = ""
         Consulta = StringTable.Texto(6677) & AppGlobals.CurrentSaleNumber & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6705) & fila.Cells(StringTable.Texto(752)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6705) & Replace(fila.Cells(StringTable.Texto(752)).Value & "", "'", "''") & StringTable.Texto(6702)
 
         If fila.Cells(StringTable.Texto(2134)).Value = StringTable.Texto(4693) Then
-            Consulta = Consulta & StringTable.Texto(6720) & Replace(fila.Cells(StringTable.Texto(837)).Value, StringTable.Texto(4698), "", EmbeddedData.ReadInt32(2324), EmbeddedData.ReadInt32(2328), EmbeddedData.ReadInt32(2332)) & StringTable.Texto(6702)
+            Consulta = Consulta & StringTable.Texto(6720) & Replace(Replace(fila.Cells(StringTable.Texto(837)).Value, StringTable.Texto(4698), "", EmbeddedData.ReadInt32(2324), EmbeddedData.ReadInt32(2328), EmbeddedData.ReadInt32(2332)) & "", "'", "''") & StringTable.Texto(6702)
         Else
-            Consulta = Consulta & StringTable.Texto(6720) & fila.Cells(StringTable.Texto(837)).Value & StringTable.Texto(6702)
+            Consulta = Consulta & StringTable.Texto(6720) & Replace(fila.Cells(StringTable.Texto(837)).Value & "", "'", "''") & StringTable.Texto(6702)
         End If
 
-        Consulta = Consulta & StringTable.Texto(6739) & fila.Cells(StringTable.Texto(1146)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6760) & fila.Cells(StringTable.Texto(1345)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6739) & Replace(fila.Cells(StringTable.Texto(1146)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6760) & Replace(fila.Cells(StringTable.Texto(1345)).Value & "", "'", "''") & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(6777) & fila.Cells(StringTable.Texto(6794)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6819) & fila.Cells(StringTable.Texto(986)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6840) & fila.Cells(StringTable.Texto(913)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6819) & Replace(fila.Cells(StringTable.Texto(986)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6840) & Replace(fila.Cells(StringTable.Texto(913)).Value & "", "'", "''") & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(6865) & fila.Cells(StringTable.Texto(1788)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6884) & fila.Cells(StringTable.Texto(1952)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(6911) & fila.Cells(StringTable.Texto(1857)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6884) & Replace(fila.Cells(StringTable.Texto(1952)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6911) & Replace(fila.Cells(StringTable.Texto(1857)).Value & "", "'", "''") & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(6928) & fila.Cells(StringTable.Texto(2047)).Value & StringTable.Texto(6702)
 
-        Consulta = Consulta & StringTable.Texto(6953) & IIf(fila.Cells(StringTable.Texto(2047)).Value = EmbeddedData.ReadInt32(2336), "", fila.Cells(StringTable.Texto(1073)).Value) & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6953) & IIf(fila.Cells(StringTable.Texto(2047)).Value = EmbeddedData.ReadInt32(2336), "", Replace(fila.Cells(StringTable.Texto(1073)).Value & "", "'", "''")) & StringTable.Texto(6702)
 
-        Consulta = Consulta & StringTable.Texto(6984) & fila.Cells(StringTable.Texto(2134)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(6984) & Replace(fila.Cells(StringTable.Texto(2134)).Value & "", "'", "''") & StringTable.Texto(6702)
         Consulta = Consulta & StringTable.Texto(7007) & fila.Cells(StringTable.Texto(2380)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(7032) & fila.Cells(StringTable.Texto(2483)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(7063) & fila.Cells(StringTable.Texto(2227)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(7086) & fila.Cells(StringTable.Texto(2661)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(7032) & Replace(fila.Cells(StringTable.Texto(2483)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(7063) & Replace(fila.Cells(StringTable.Texto(2227)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(7086) & Replace(fila.Cells(StringTable.Texto(2661)).Value & "", "'", "''") & StringTable.Texto(6702)
 
         If CBool(fila.Cells(StringTable.Texto(4675)).Value) Then
-            Consulta = Consulta & StringTable.Texto(7101) & fila.Cells(StringTable.Texto(7103)).Value & StringTable.Texto(7128) & fila.Cells(StringTable.Texto(6794)).Value
-            Consulta = Consulta & StringTable.Texto(7171) & fila.Cells(StringTable.Texto(4603)).Value & StringTable.Texto(7194)
+            Consulta = Consulta & StringTable.Texto(7101) & Replace(fila.Cells(StringTable.Texto(7103)).Value & "", "'", "''") & StringTable.Texto(7128) & fila.Cells(StringTable.Texto(6794)).Value
+            Consulta = Consulta & StringTable.Texto(7171) & Replace(fila.Cells(StringTable.Texto(4603)).Value & "", "'", "''") & StringTable.Texto(7194)
         End If
 
 
-        Consulta = Consulta & StringTable.Texto(7231) & fila.Cells(StringTable.Texto(7244)).Value & StringTable.Texto(6702)
-        Consulta = Consulta & StringTable.Texto(7267) & fila.Cells(StringTable.Texto(7300)).Value & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(7231) & Replace(fila.Cells(StringTable.Texto(7244)).Value & "", "'", "''") & StringTable.Texto(6702)
+        Consulta = Consulta & StringTable.Texto(7267) & Replace(fila.Cells(StringTable.Texto(7300)).Value & "", "'", "''") & StringTable.Texto(6702)
 
         AppGlobals.Database.Insert_BD_Local(StringTable.Texto(7343), Consulta, AppGlobals.CurrentUser, AppGlobals.InsertFlag, "")
 
