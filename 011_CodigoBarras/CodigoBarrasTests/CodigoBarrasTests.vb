@@ -105,6 +105,21 @@ Public Class CodigoBarrasTests
         Assert.Equal("Tuerca fina", fila.Cells(1).Value)
     End Sub
 
+    ' Trabajo 3: un código del maestro cuyo id es numérico añade el artículo del catálogo con ese id.
+    <Fact>
+    Public Sub LaImpresionBuscaPorCodigoUnArticuloDelCatalogo()
+        Ejecutar("INSERT INTO tbmaestrasI (cm_nom, cm_obs1, cm_desc) VALUES ('PRODUCTO', '15', 'Tornillo')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, CODARTICULO, DESCRIP, NOMBRE_, PRECVENTA) VALUES (15, 'T15', 'Tornillo largo', 'Caja', 2)")
+        Dim f As New frm_imprimiretiquetas(cn, "1", "1", Tamaño(), "es")
+        Ctl(Of TextBox)(f, "txt_codigoproducto").Text = "15"
+        Clic(f, "bt_buscarcodigo")
+
+        Dim fila = Ctl(Of DataGridView)(f, "grid_productos").Rows(0)
+        Assert.Equal("T15", fila.Cells(0).Value)
+        Assert.Equal("Tornillo largo", fila.Cells(1).Value)
+        Assert.Equal("15", fila.Cells(5).Value)
+    End Sub
+
     ' Trabajo 4 (nada del programa abre el menú de ayuda, ni por él el árbol, ni el asistente): el asistente manda
     ' la pregunta al servicio de la dirección de los ajustes y muestra la respuesta.
     <Fact>

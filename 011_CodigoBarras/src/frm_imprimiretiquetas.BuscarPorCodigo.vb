@@ -54,13 +54,13 @@ Partial Public Class frm_imprimiretiquetas
                             ' An article matches on either IDARTICULO or CODARTICULO, and each
                             ' matching article adds its own row. For example, id 15 adds two rows
                             ' when one article has IDARTICULO 15 and another has CODARTICULO '15'.
-                            consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA FROM ARTICULOS WHERE (IDARTICULO=" & idproducto & ") OR (CODARTICULO='" & idproducto & "')"
+                            consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA,CODBARRAS_PRESEN,CODBARRAS FROM ARTICULOS WHERE (IDARTICULO=" & idproducto & ") OR (CODARTICULO='" & idproducto & "')"
                             dr3 = cn.ConsultaBD_DataTableReader(consulta)
                             While dr3.Read = True
                                 Descrip_ = dr3(1)
                                 Presen_ = dr3(2)
                                 Precio_ = dr3(3)
-                                Presen_codb = dr3(4)
+                                Presen_codb = (IIf(IsDBNull(dr3(4)), "0", dr3(4)))
 
                                 ' A non-empty value from the master row takes priority over
                                 ' CODARTICULO as the printed name.
@@ -162,13 +162,13 @@ Partial Public Class frm_imprimiretiquetas
                     '#buscar el producto en prductos del FG para particulares
                     If dgv_buscar.Contains(Idioma.frmimprimotrodocumento(7)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(8)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(13)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(9)) Then
                         If EsNumero(idproducto) Then
-                            consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA FROM ARTICULOS WHERE (IDARTICULO=" & idproducto & ") OR (CODARTICULO='" & idproducto & "')"
+                            consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA,CODBARRAS_PRESEN,CODBARRAS FROM ARTICULOS WHERE (IDARTICULO=" & idproducto & ") OR (CODARTICULO='" & idproducto & "')"
                             dr3 = cn.ConsultaBD_DataTableReader(consulta)
                             While dr3.Read = True
                                 Descrip_ = dr3(1)
                                 Presen_ = dr3(2)
                                 Precio_ = dr3(3)
-                                Presen_codb = dr3(4)
+                                Presen_codb = (IIf(IsDBNull(dr3(4)), "0", dr3(4)))
 
                                 ' Same precedence as in the first lookup: a non-empty master value
                                 ' wins over CODARTICULO.
@@ -267,13 +267,13 @@ Partial Public Class frm_imprimiretiquetas
                 If dgv_buscar.Contains(Idioma.frmimprimotrodocumento(7)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(8)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(13)) Or dgv_buscar.Contains(Idioma.frmimprimotrodocumento(9)) Then
                     ' As above, only a numeric id is looked up in ARTICULOS.
                     If EsNumero(idproducto) Then
-                        consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA FROM ARTICULOS WHERE IDARTICULO=" & idproducto & " OR CODARTICULO='" & idproducto & "'"
+                        consulta = "SELECT CODARTICULO,DESCRIP,NOMBRE_ COM,PRECVENTA,CODBARRAS_PRESEN,CODBARRAS FROM ARTICULOS WHERE IDARTICULO=" & idproducto & " OR CODARTICULO='" & idproducto & "'"
                         dr3 = cn.ConsultaBD_DataTableReader(consulta)
                         While dr3.Read = True
                             Descrip_ = dr3(1)
                             Presen_ = dr3(2)
                             Precio_ = dr3(3)
-                            Presen_codb = dr3(4)
+                            Presen_codb = (IIf(IsDBNull(dr3(4)), "0", dr3(4)))
                             ' Here the catalogue code always becomes Nom_, with no master value
                             ' taking priority.
                             Nom_ = dr3(0)

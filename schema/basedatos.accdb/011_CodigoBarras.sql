@@ -6,3 +6,5 @@ CREATE TABLE IF NOT EXISTS producto (pr_codigo_producto INTEGER, pr_codigo_barra
 CREATE TABLE IF NOT EXISTS listadoempresas (cj_codigo_producto INTEGER, pr_id_empresa INTEGER, pr_codigo_producto TEXT, pr_nombre_corto TEXT, cj_nom_cas TEXT, cj_mar_nombre TEXT, pr_marca TEXT, pr_descrip_grande TEXT);
 CREATE TABLE IF NOT EXISTS tbmaestrasI (cm_idmaestra INTEGER, cm_nom TEXT, cm_codigo TEXT, cm_desc TEXT, cm_obs1 TEXT, cm_obs8 TEXT, cm_extra3 TEXT, cm_insert TEXT);
 CREATE TABLE IF NOT EXISTS ARTICULOS (IDARTICULO INTEGER, CODARTICULO TEXT, DESCRIP TEXT, NOMBRE_ TEXT, PRECVENTA REAL);
+ALTER TABLE ARTICULOS ADD COLUMN CODBARRAS_PRESEN TEXT;
+ALTER TABLE ARTICULOS ADD COLUMN CODBARRAS TEXT;
