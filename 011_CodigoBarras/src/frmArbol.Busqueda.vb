@@ -35,7 +35,7 @@ Partial Public Class frmArbol
             Dim cSql$ = MSG3280 + cNombreTabla + MSG4270 + idBaseDatos.ToString + MSG4229 + idTabla.ToString + MSG3374
 
             Dim aTexto() As String = (texto).Split(" ")
-            Dim cTextoIn$ = String.Join(MSG2484, aTexto.Select(Function(p) (MSG4216 + p + MSG2490)))
+            Dim cTextoIn$ = String.Join(MSG2484, aTexto.Select(Function(p) (MSG4216 + p.Replace("'", "''") + MSG2490)))
             cSql += cTextoIn
 
 
