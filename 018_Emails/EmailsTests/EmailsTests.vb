@@ -152,6 +152,15 @@ Public Class EmailsTests
     End Sub
 
     <Fact>
+    Public Sub Filtrar_PorCumpleañosDeDosMeses_SoloLosDiasDelPeriodo()
+        Dim filas = Filtrar("optCumple", Sub(f)
+                                             Ctl(Of DateTimePicker)(f, "dtpDesde").Value = #3/20/2024#
+                                             Ctl(Of DateTimePicker)(f, "dtpHasta").Value = #4/16/2024#
+                                         End Sub)
+        Assert.Equal("2|0|0", filas.Single(Function(x) Not x.StartsWith("Cumpleaños")))
+    End Sub
+
+    <Fact>
     Public Sub Consumo_AdmiteLasCifrasDecimalesDeLaConfiguracionRegional()
         Ejecutar("INSERT INTO CONFREGIONAL (Decimales) VALUES (2)")
         Dim f = Principal()

@@ -37,7 +37,7 @@ Friend Module Constantes
     Friend Const STR_LISTADO_CLIENTES_VISITAS As String = COLUMNAS_CLIENTE & "0 AS Importe, VISITAS.VISITAS AS Visitas FROM PROPIETARIOS INNER JOIN " &
         "(SELECT cliente, Count(*) AS VISITAS FROM cabecera_factura GROUP BY cliente) AS VISITAS ON PROPIETARIOS.codigocliente = VISITAS.cliente WHERE PROPIETARIOS.F_BAJA IS NULL AND VISITAS.VISITAS"
     Friend Const STR_LISTADO_CUMPLE As String = " AND Month(PROPIETARIOS.FechaNacimiento) IN ("
-    Friend Const STR_LISTADO_CUMPLE_DIAS As String = ") AND Day(PROPIETARIOS.FechaNacimiento) IN ("
+    Friend Const STR_LISTADO_CUMPLE_DIAS As String = ") AND Month(PROPIETARIOS.FechaNacimiento) * 100 + Day(PROPIETARIOS.FechaNacimiento) IN ("
     Friend Const STR_LISTADO_VISITAS_MAYOR As String = " >= "
     Friend Const STR_LISTADO_VISITAS_MENOR As String = " <= "
     Friend Const STR_LISTADO_VISITAS_MESES As String = " ORDER BY VISITAS.VISITAS DESC"

@@ -180,9 +180,10 @@ Public Class frmPrincipal
             Dim dia As Integer
             Dim listadias As String = ""
             For d = 0 To dias
-                ' The day number follows the calendar, so each month's length is respected. Starting
-                ' on 30 April with d = 3 gives 3.
-                dia = desde.AddDays(d).Day
+                ' Month and day go together as month * 100 + day, so each month's length is respected
+                ' and a range over a month's end takes only its own days. Starting on 30 April with
+                ' d = 3 gives 503.
+                dia = desde.AddDays(d).Month * 100 + desde.AddDays(d).Day
 
                 listadias = listadias & ", " & dia
             Next
