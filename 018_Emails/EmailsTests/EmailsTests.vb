@@ -184,6 +184,17 @@ Public Class EmailsTests
     End Sub
 
     <Fact>
+    Public Sub Listado_SoloValidos_QuitaLosCorreosNoValidosYLasMarcas()
+        Dim f = Listado()
+        Ejecutar("UPDATE ListaPrueba SET Email = 'ana@correo.es' WHERE codigocliente = 1", "UPDATE ListaPrueba SET Email = 'luis en correo.es' WHERE codigocliente = 2")
+        Marcar(f, 1)
+        Ctl(Of Button)(f, "cmdSoloValidos").PerformClick()
+        Assert.Equal("1", Ctl(Of TextBox)(f, "txtCantidad").Text)
+        Assert.Equal("ana@correo.es", Ctl(Of DataGridView)(f, "grid_Clientes").Rows(0).Cells("Email").Value)
+        Assert.Equal("0", Ctl(Of TextBox)(f, "txtEmailsSeleccionados").Text)
+    End Sub
+
+    <Fact>
     Public Sub Enviar_SinCuentaLaPideYEnviaElCorreoAlServidorDado()
         Dim puerto As Integer
         Dim recibido = ServidorSmtp(puerto)

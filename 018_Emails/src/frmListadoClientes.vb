@@ -87,6 +87,11 @@ Partial Public Class frmListadoClientes
         Dim da As New OleDbDataAdapter(Me.strsql, cnn)
         ds.Reset()
         da.Fill(ds, "Listado")
+        ' No query names a ValidEmail column, so the replace above leaves the SQL as it is: the rows
+        ' whose address IsValidEmail refuses are taken out here.
+        For Each fila As DataRow In ds.Tables("Listado").Select()
+            If Not IsValidEmail(fila("Email").ToString) Then ds.Tables("Listado").Rows.Remove(fila)
+        Next
         Me.grid_Clientes.DataSource = ds.Tables("Listado")
         Me.txtCantidad.Text = ds.Tables("Listado").Rows.Count
 
@@ -95,12 +100,13 @@ Partial Public Class frmListadoClientes
         For Each fila As DataGridViewRow In grid_Clientes.Rows
             fila.Cells("Enviar").Value = "NO"
         Next
+        Me.txtEmailsSeleccionados.Text = "0"
 
     End Sub
 
     Public Function IsValidEmail(email As String) As Boolean
         If email <> String.Empty Then
-            Dim expression As New System.Text.RegularExpressions.Regex("^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]{2,4}$")
+            Dim expression As New System.Text.RegularExpressions.Regex("^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$")
             Dim match As System.Text.RegularExpressions.Match = expression.Match(email)
             Return match.Captures.Count > 0
         Else
