@@ -139,6 +139,29 @@ Public Class ConfiguracionTests
         contrato.Close()
     End Sub
 
+    ' Protección de datos: sin cláusula guardada, la pantalla arma la de por defecto con la razón social.
+    <Fact>
+    Public Sub ProteccionDatos_SinClausulaArmaLaDeLaEmpresa()
+        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
+                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('', 'Ferretería Sol')")
+        Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Show()
+        Assert.Contains("empresa Ferretería Sol emisora", Ctl(Of TextBox)(f, "txtContrato").Text)
+    End Sub
+
+    ' Marcar imprimir y aceptar graba la marca (COD_VAR 26), y la pantalla la vuelve a leer marcada.
+    <Fact>
+    Public Sub ProteccionDatos_AceptarGrabaLaMarcaDeImprimir()
+        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
+                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('Texto propio', 'Ferretería Sol')")
+        Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Show()
+        Ctl(Of CheckBox)(f, "chImprimir").Checked = True
+        Clic(f, "cmdAceptar")
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM VARIOS WHERE COD_VAR = 26 AND imprimir = -1")))
+        Assert.True(Ctl(Of CheckBox)(f, "chImprimir").Checked)
+    End Sub
+
     ' La rectificativa inicial que se muestra es la siguiente a la última emitida, no la primera factura de Otros.
     <Fact>
     Public Sub MostrarConfiguracion_LaRectificativaInicialSigueALaUltima()

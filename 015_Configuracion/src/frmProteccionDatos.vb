@@ -198,7 +198,7 @@ Public Class frmProteccionDatos
 
         txtContrato.Text = ""
         Dim rs As DataTableReader
-        rs = Database.ConsultaBD_DataTableReader("Select txtContrato from T_ProteccionDatosRGPD")
+        rs = Database.ConsultaBD_DataTableReader("Select txtContrato, razon_social from T_ProteccionDatosRGPD")
 
         ' Only the first row is read. With no row, the box stays empty.
         If rs.Read Then
@@ -241,7 +241,7 @@ Public Class frmProteccionDatos
         rs.Close()
 
         Dim Sql1 As String
-        Sql1 = "Select imprimir from Cfgvarios where cod_var=26"
+        Sql1 = "Select imprimir from VARIOS where cod_var=26"
         rs = Database.ConsultaBD_DataTableReader(Sql1)
         ' The box is ticked whenever a row with cod_var 26 exists, whatever its imprimir value.
         If (rs.Read) Then
@@ -317,7 +317,7 @@ Public Class frmProteccionDatos
             ' code 26.
             Database.Delete_BD_Local("VARIOS", "", False, "COD_VAR=26")
 
-            Database.Insert_BD_Local("Varios", "(COD_VAR,imprimir)", "", True, "")
+            Database.Insert_BD_Local("Varios", "COD_VAR=26, imprimir=True", "", True, "")
         Else
             Database.Delete_BD_Local("VARIOS", "", False, "COD_VAR=26")
 
