@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Loads one colour scheme from the color table and paints every control of a form with it. The
 ''' first time a caller name is seen, it also gathers the visible texts of the controls and stores
-''' the new ones in the export table. Each colour field holds a string that is split on Chr(48) into
-''' red, green and blue parts.
+''' the new ones in the export table. Each colour field holds a string such as "255,128,0" that is
+''' split on Chr(44), the comma, into red, green and blue parts.
 ''' </summary>
 Public Class Colorear
 
@@ -84,7 +84,7 @@ Public Class Colorear
             ' rule.
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBPadre, Chr(48))
+                CadenaAux = Split(FormColors_RGBPadre, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.WhiteSmoke
@@ -102,7 +102,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBHijo, Chr(48))
+                CadenaAux = Split(FormColors_RGBHijo, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -120,7 +120,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBNieto, Chr(48))
+                CadenaAux = Split(FormColors_RGBNieto, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.DarkGray
@@ -138,7 +138,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBBisNieto, Chr(48))
+                CadenaAux = Split(FormColors_RGBBisNieto, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.WhiteSmoke
@@ -156,7 +156,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBTextBoxReadOnly, Chr(48))
+                CadenaAux = Split(FormColors_RGBTextBoxReadOnly, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -174,7 +174,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBFondoBoton, Chr(48))
+                CadenaAux = Split(FormColors_RGBFondoBoton, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -192,7 +192,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBLabels, Chr(48))
+                CadenaAux = Split(FormColors_RGBLabels, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Black
@@ -211,7 +211,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBZoom1, Chr(48))
+                CadenaAux = Split(FormColors_RGBZoom1, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -229,7 +229,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBZoom2, Chr(48))
+                CadenaAux = Split(FormColors_RGBZoom2, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -248,7 +248,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBZoom3, Chr(48))
+                CadenaAux = Split(FormColors_RGBZoom3, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -267,7 +267,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBZoom4, Chr(48))
+                CadenaAux = Split(FormColors_RGBZoom4, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -285,7 +285,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBBarras, Chr(48))
+                CadenaAux = Split(FormColors_RGBBarras, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Gray
@@ -303,7 +303,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBFoco, Chr(48))
+                CadenaAux = Split(FormColors_RGBFoco, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Yellow
@@ -321,7 +321,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBResalto, Chr(48))
+                CadenaAux = Split(FormColors_RGBResalto, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Yellow
@@ -339,7 +339,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBMarcoBoton, Chr(48))
+                CadenaAux = Split(FormColors_RGBMarcoBoton, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Silver
@@ -357,7 +357,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBLetraBoton, Chr(48))
+                CadenaAux = Split(FormColors_RGBLetraBoton, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Black
@@ -376,7 +376,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBCabeceraGrid, Chr(48))
+                CadenaAux = Split(FormColors_RGBCabeceraGrid, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Black
@@ -394,7 +394,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBFondoGrid, Chr(48))
+                CadenaAux = Split(FormColors_RGBFondoGrid, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Black
@@ -412,7 +412,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBFondoLista, Chr(48))
+                CadenaAux = Split(FormColors_RGBFondoLista, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -430,7 +430,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBBotonPanel, Chr(48))
+                CadenaAux = Split(FormColors_RGBBotonPanel, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.Black
@@ -448,7 +448,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_RGBFocoGrid, Chr(48))
+                CadenaAux = Split(FormColors_RGBFocoGrid, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -466,7 +466,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_Campo3, Chr(48))
+                CadenaAux = Split(FormColors_Campo3, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -484,7 +484,7 @@ Public Class Colorear
         Get
             Try
                 Dim CadenaAux(3) As String
-                CadenaAux = Split(FormColors_Campo4, Chr(48))
+                CadenaAux = Split(FormColors_Campo4, Chr(44))
                 Return Color.FromArgb(CadenaAux(0), CadenaAux(1), CadenaAux(2))
             Catch ex As Exception
                 Return Color.White
@@ -678,7 +678,7 @@ Public Class Colorear
         Dim Matrizcolores(3) As String
         Dim MatrizBordes(3) As String
         ' The border colour is parsed once here and reused for every button.
-        MatrizBordes = Split(FormColors_RGBMarcoBoton, Chr(48))
+        MatrizBordes = Split(FormColors_RGBMarcoBoton, Chr(44))
 
         For Each ctrl In form.Controls
             '  ***Cuando llamamos a una forma (Form) lo hacemos de forma recursiva
@@ -707,29 +707,29 @@ Public Class Colorear
                     ' Panels and GroupBoxes whose name contains "grub", in any case, take the bar
                     ' colour instead of the level colour.
                     If InStr(LCase(ctrl.Name), "grub") > 0 Then
-                        Matrizcolores = Split(FormColors_RGBBarras, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBBarras, Chr(44))
                     Else
-                        Matrizcolores = Split(FormColors_RGBPadre, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBPadre, Chr(44))
                     End If
 
                 ElseIf TypeOf ctrl Is TextBox Or TypeOf ctrl Is ComboBox Or TypeOf ctrl Is ProgressBar Or TypeOf ctrl Is MaskedTextBox Or TypeOf ctrl Is NumericUpDown Then
-                    Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(44))
                 ElseIf TypeOf ctrl Is ListBox Then
-                    Matrizcolores = Split(FormColors_RGBFondoLista, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBFondoLista, Chr(44))
                 ElseIf TypeOf ctrl Is Label Or TypeOf ctrl Is CheckBox Or TypeOf ctrl Is RadioButton Or TypeOf ctrl Is TrackBar Then
-                    Matrizcolores = Split(FormColors_RGBLabels, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBLabels, Chr(44))
 
                 ElseIf TypeOf ctrl Is Button Then
                     If ctrl.Name = "BotonZoom1" Then
-                        Matrizcolores = Split(FormColors_RGBZoom1, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom1, Chr(44))
                     ElseIf ctrl.Name = "BotonZoom2" Then
-                        Matrizcolores = Split(FormColors_RGBZoom2, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom2, Chr(44))
                     ElseIf ctrl.Name = "BotonZoom3" Then
-                        Matrizcolores = Split(FormColors_RGBZoom3, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom3, Chr(44))
                     ElseIf ctrl.Name = "BotonZoom4" Then
-                        Matrizcolores = Split(FormColors_RGBZoom4, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom4, Chr(44))
                     Else
-                        Matrizcolores = Split(FormColors_RGBFondoBoton, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFondoBoton, Chr(44))
                     End If
                     ' Every button is re-enabled first, so the database list alone decides its
                     ' state and the designer's Enabled value is overridden.
@@ -762,11 +762,11 @@ Public Class Colorear
                         ' Grids ignore the colour picked above and use the three grid colours.
                         ' Selected text is always black.
                         Dim CAMBIAGRID As DataGridView = ctrl
-                        Matrizcolores = Split(FormColors_RGBFondoGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFondoGrid, Chr(44))
                         CAMBIAGRID.BackgroundColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                        Matrizcolores = Split(FormColors_RGBCabeceraGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBCabeceraGrid, Chr(44))
                         CAMBIAGRID.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                        Matrizcolores = Split(FormColors_RGBFocoGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFocoGrid, Chr(44))
                         CAMBIAGRID.DefaultCellStyle.SelectionBackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                         CAMBIAGRID.DefaultCellStyle.SelectionForeColor = Color.Black
                     Else
@@ -774,9 +774,9 @@ Public Class Colorear
                         ' for its title.
                         If TypeOf ctrl Is MonthCalendar Then
                             Dim CambiaMonth As MonthCalendar = ctrl
-                            Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(48))
+                            Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(44))
                             CambiaMonth.BackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                            Matrizcolores = Split(FormColors_RGBBarras, Chr(48))
+                            Matrizcolores = Split(FormColors_RGBBarras, Chr(44))
                             CambiaMonth.TitleBackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                             'Y poco mas. por lo que he visto en el control solo le tengo que setear estas cabeceras 
                         ElseIf TypeOf ctrl Is PictureBox Then
@@ -789,7 +789,7 @@ Public Class Colorear
                                 ' The border colour shows only when the button's FlatStyle is
                                 ' Flat.
                                 CambiaBoton.FlatAppearance.BorderColor = Color.FromArgb(MatrizBordes(0), MatrizBordes(1), MatrizBordes(2))
-                                Matrizcolores = Split(FormColors_RGBLetraBoton, Chr(48))
+                                Matrizcolores = Split(FormColors_RGBLetraBoton, Chr(44))
                                 CambiaBoton.ForeColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                             ElseIf TypeOf ctrl Is PictureBox Then
                                 ctrl.BackColor = Color.Transparent
@@ -851,7 +851,7 @@ Public Class Colorear
         Dim MatrizBordes(3) As String
         Dim FormColorsPadre As String
 
-        MatrizBordes = Split(FormColors_RGBMarcoBoton, Chr(48))
+        MatrizBordes = Split(FormColors_RGBMarcoBoton, Chr(44))
         ' Level 2 is Hijo, 3 is Nieto, and 4 or deeper is BisNieto.
         Select Case nivel ' Optimizar el proceso encuanto a tiempo y recursos
             Case 1  'family 1
@@ -879,29 +879,29 @@ Public Class Colorear
                 'PARA PONER EN ALGUN PANEL QUE NO QUEREMOS QUE PONGA COLOR, EN EL TAG METERLE "SinColor"
                 If TypeOf childControl Is Panel Or TypeOf childControl Is GroupBox Then
                     If InStr(LCase(childControl.Name), "grub") > 0 Then
-                        Matrizcolores = Split(FormColors_RGBBarras, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBBarras, Chr(44))
                     Else
-                        Matrizcolores = Split(FormColorsPadre, Chr(48))
+                        Matrizcolores = Split(FormColorsPadre, Chr(44))
                     End If
 
                 ElseIf TypeOf childControl Is TextBox Or TypeOf childControl Is ComboBox Or TypeOf childControl Is ProgressBar Or TypeOf childControl Is MaskedTextBox Or TypeOf childControl Is NumericUpDown Then
-                    Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(44))
                 ElseIf TypeOf childControl Is ListBox Then
-                    Matrizcolores = Split(FormColors_RGBFondoLista, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBFondoLista, Chr(44))
                 ElseIf TypeOf childControl Is Label Or TypeOf childControl Is CheckBox Or TypeOf childControl Is RadioButton Or TypeOf childControl Is TrackBar Then
-                    Matrizcolores = Split(FormColors_RGBLabels, Chr(48))
+                    Matrizcolores = Split(FormColors_RGBLabels, Chr(44))
 
                 ElseIf TypeOf childControl Is Button Then
                     If childControl.Name = "BotonZoom1" Then
-                        Matrizcolores = Split(FormColors_RGBZoom1, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom1, Chr(44))
                     ElseIf childControl.Name = "BotonZoom2" Then
-                        Matrizcolores = Split(FormColors_RGBZoom2, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom2, Chr(44))
                     ElseIf childControl.Name = "BotonZoom3" Then
-                        Matrizcolores = Split(FormColors_RGBZoom3, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom3, Chr(44))
                     ElseIf childControl.Name = "BotonZoom4" Then
-                        Matrizcolores = Split(FormColors_RGBZoom4, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBZoom4, Chr(44))
                     Else
-                        Matrizcolores = Split(FormColors_RGBFondoBoton, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFondoBoton, Chr(44))
                     End If
 
 
@@ -928,19 +928,19 @@ Public Class Colorear
                     'Cuando estamos con el dataGridView no pongo colores label parametrizado es porque no le pongo color
                     If TypeOf childControl Is DataGridView Then
                         Dim CAMBIAGRID As DataGridView = childControl
-                        Matrizcolores = Split(FormColors_RGBFondoGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFondoGrid, Chr(44))
                         CAMBIAGRID.BackgroundColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                        Matrizcolores = Split(FormColors_RGBCabeceraGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBCabeceraGrid, Chr(44))
                         CAMBIAGRID.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                        Matrizcolores = Split(FormColors_RGBFocoGrid, Chr(48))
+                        Matrizcolores = Split(FormColors_RGBFocoGrid, Chr(44))
                         CAMBIAGRID.DefaultCellStyle.SelectionBackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                         CAMBIAGRID.DefaultCellStyle.SelectionForeColor = Color.Black
                     Else
                         If TypeOf childControl Is MonthCalendar Then
                             Dim CambiaMonth As MonthCalendar = childControl
-                            Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(48))
+                            Matrizcolores = Split(FormColors_RGBTextBoxReadOnly, Chr(44))
                             CambiaMonth.BackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
-                            Matrizcolores = Split(FormColors_RGBBarras, Chr(48))
+                            Matrizcolores = Split(FormColors_RGBBarras, Chr(44))
                             CambiaMonth.TitleBackColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                             'Y poco mas. por lo que he visto en el control solo le tengo que setear estas cabeceras 
                         ElseIf TypeOf childControl Is PictureBox Then
@@ -951,7 +951,7 @@ Public Class Colorear
                             If TypeOf childControl Is Button Then
                                 Dim CambiaBoton As Button = childControl
                                 CambiaBoton.FlatAppearance.BorderColor = Color.FromArgb(MatrizBordes(0), MatrizBordes(1), MatrizBordes(2))
-                                Matrizcolores = Split(FormColors_RGBLetraBoton, Chr(48))
+                                Matrizcolores = Split(FormColors_RGBLetraBoton, Chr(44))
                                 CambiaBoton.ForeColor = Color.FromArgb(Matrizcolores(0), Matrizcolores(1), Matrizcolores(2))
                             End If
                         End If
