@@ -108,6 +108,27 @@ Public Class ConfiguracionTests
         Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND TerminalActivo = -1")))
     End Sub
 
+    ' La balanza se graba en su propia clave, la que lee su panel, y deja como estaba la elección de EAN-13.
+    <Fact>
+    Public Sub Balanza_SeGrabaEnSuClaveSinTocarLaDeEan13()
+        Ejecutar("INSERT INTO ConfiguracionBBDD (ByteBalanza) VALUES ('N')", "INSERT INTO variablesBota_visual (variable, valor) VALUES ('EAN13', 'S')")
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "chkBalanza").Checked = True
+        Assert.Equal("S", Leer("SELECT ByteBalanza FROM ConfiguracionBBDD"))
+        Assert.Equal("S", Leer("SELECT valor FROM variablesBota_visual WHERE variable = 'EAN13'"))
+    End Sub
+
+    ' El formato de la balanza se graba al marcarlo en la clave que lee su panel: elegir EAN-13 después de
+    ' Code 128 deja una sola fila, la de EAN-13.
+    <Fact>
+    Public Sub Balanza_ElFormatoSeGrabaEnLaClaveQueSeLee()
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "check_code128").Checked = True
+        Ctl(Of CheckBox)(f, "check_ean13").Checked = True
+        Assert.Equal("S", Leer("SELECT valor FROM variablesBota_visual WHERE variable = 'EAN13'"))
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM variablesBota_visual")))
+    End Sub
+
     ' Contrato de confidencialidad: el botón abre su pantalla, que muestra el texto guardado; sin texto, arma uno
     ' con el nombre de la empresa.
     <Fact>

@@ -8,13 +8,12 @@ Partial Public Class frm_Principal
 
 
     ''' <summary>
-    ''' Every toggle rewrites the stored setting at once, with no Save button. The old entry under
-    ''' the key is deleted, then a new one is inserted.
+    ''' Every toggle rewrites the stored setting at once, with no Save button. The scale is kept as
+    ''' S or N in ByteBalanza of ConfiguracionBBDD, where CargardatosBalanza reads it.
     ''' </summary>
     Private Sub SaveScaleSettings(sender As Object, e As EventArgs) Handles chkBalanza.CheckedChanged
         venderConBalanza = chkBalanza.Checked
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_ean13")
-        _database.Insert_BD_Local(frmAreaDatos.psAplicationName, "codigo_ean13" & IIf(venderConBalanza, "true", "false") & ")", _configKey, _localMode, "")
+        _database.Update_BD_Local("ConfiguracionBBDD", "ByteBalanza='" & IIf(venderConBalanza, "S", "N") & "'", _configKey, _localMode, "")
         ' Setting Checked to a new value raises that control's CheckedChanged. Unchecking
         ' check_code128 here runs SaveCode128Setting, which writes its own entries before this
         ' method goes on.
@@ -106,9 +105,9 @@ Partial Public Class frm_Principal
             codigoean13 = False
             check_ean13.Checked = False
         End If
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_code128")
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_ean13")
-        _database.Insert_BD_Local(frmAreaDatos.psAplicationName, "codigo_code128" & IIf(codigocode128 = True, "true", "false") & ")", _configKey, _localMode, "")
+        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "variable='codigo128'")
+        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "variable='EAN13'")
+        _database.Insert_BD_Local(frmAreaDatos.psAplicationName, "variable='codigo128', valor='" & IIf(codigocode128 = True, "S", "N") & "'", _configKey, _localMode, "")
     End Sub
     ''' <summary>
     ''' Choosing EAN-13 clears both other formats, so at most one of the three stays checked from
@@ -122,10 +121,10 @@ Partial Public Class frm_Principal
             chk_ean13_nuevo.Checked = False
         End If
         ' All three format keys are cleared, even though only the EAN-13 entry is written back.
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_code128")
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_ean13")
-        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "codigo_ean13_nuevo")
-        _database.Insert_BD_Local(frmAreaDatos.psAplicationName, "codigo_ean13" & IIf(codigoean13 = True, "true", "false") & ")", _configKey, _localMode, "")
+        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "variable='codigo128'")
+        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "variable='EAN13'")
+        _database.Delete_BD_Local(frmAreaDatos.psAplicationName, _configKey, _localMode, "variable='Codigonuevo'")
+        _database.Insert_BD_Local(frmAreaDatos.psAplicationName, "variable='EAN13', valor='" & IIf(codigoean13 = True, "S", "N") & "'", _configKey, _localMode, "")
     End Sub
 
     Private Sub NoOpHandler(sender As Object, e As EventArgs) Handles Label27.Click
