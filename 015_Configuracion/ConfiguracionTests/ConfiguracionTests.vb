@@ -108,6 +108,27 @@ Public Class ConfiguracionTests
         Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND TerminalActivo = -1")))
     End Sub
 
+    ' La balanza se graba en su propia clave, la que lee su panel, y deja como estaba la elección de EAN-13.
+    <Fact>
+    Public Sub Balanza_SeGrabaEnSuClaveSinTocarLaDeEan13()
+        Ejecutar("INSERT INTO ConfiguracionBBDD (ByteBalanza) VALUES ('N')", "INSERT INTO variablesBota_visual (variable, valor) VALUES ('EAN13', 'S')")
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "chkBalanza").Checked = True
+        Assert.Equal("S", Leer("SELECT ByteBalanza FROM ConfiguracionBBDD"))
+        Assert.Equal("S", Leer("SELECT valor FROM variablesBota_visual WHERE variable = 'EAN13'"))
+    End Sub
+
+    ' El formato de la balanza se graba al marcarlo en la clave que lee su panel: elegir EAN-13 después de
+    ' Code 128 deja una sola fila, la de EAN-13.
+    <Fact>
+    Public Sub Balanza_ElFormatoSeGrabaEnLaClaveQueSeLee()
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "check_code128").Checked = True
+        Ctl(Of CheckBox)(f, "check_ean13").Checked = True
+        Assert.Equal("S", Leer("SELECT valor FROM variablesBota_visual WHERE variable = 'EAN13'"))
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM variablesBota_visual")))
+    End Sub
+
     ' Contrato de confidencialidad: el botón abre su pantalla, que muestra el texto guardado; sin texto, arma uno
     ' con el nombre de la empresa.
     <Fact>
@@ -137,6 +158,29 @@ Public Class ConfiguracionTests
         Clic(contrato, "cmdCancelar")
         Assert.Equal(2, Split(Ctl(Of TextBox)(contrato, "lblPiecontrato").Text, "Firma").Length)
         contrato.Close()
+    End Sub
+
+    ' Protección de datos: sin cláusula guardada, la pantalla arma la de por defecto con la razón social.
+    <Fact>
+    Public Sub ProteccionDatos_SinClausulaArmaLaDeLaEmpresa()
+        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
+                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('', 'Ferretería Sol')")
+        Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Show()
+        Assert.Contains("empresa Ferretería Sol emisora", Ctl(Of TextBox)(f, "txtContrato").Text)
+    End Sub
+
+    ' Marcar imprimir y aceptar graba la marca (COD_VAR 26), y la pantalla la vuelve a leer marcada.
+    <Fact>
+    Public Sub ProteccionDatos_AceptarGrabaLaMarcaDeImprimir()
+        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
+                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('Texto propio', 'Ferretería Sol')")
+        Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
+        f.Show()
+        Ctl(Of CheckBox)(f, "chImprimir").Checked = True
+        Clic(f, "cmdAceptar")
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM VARIOS WHERE COD_VAR = 26 AND imprimir = -1")))
+        Assert.True(Ctl(Of CheckBox)(f, "chImprimir").Checked)
     End Sub
 
     ' La rectificativa inicial que se muestra es la siguiente a la última emitida, no la primera factura de Otros.

@@ -152,6 +152,15 @@ Public Class EmailsTests
     End Sub
 
     <Fact>
+    Public Sub Filtrar_PorCumpleañosDeDosMeses_SoloLosDiasDelPeriodo()
+        Dim filas = Filtrar("optCumple", Sub(f)
+                                             Ctl(Of DateTimePicker)(f, "dtpDesde").Value = #3/20/2024#
+                                             Ctl(Of DateTimePicker)(f, "dtpHasta").Value = #4/16/2024#
+                                         End Sub)
+        Assert.Equal("2|0|0", filas.Single(Function(x) Not x.StartsWith("Cumpleaños")))
+    End Sub
+
+    <Fact>
     Public Sub Consumo_AdmiteLasCifrasDecimalesDeLaConfiguracionRegional()
         Ejecutar("INSERT INTO CONFREGIONAL (Decimales) VALUES (2)")
         Dim f = Principal()
@@ -172,6 +181,17 @@ Public Class EmailsTests
         Assert.Equal("1", Ctl(Of TextBox)(f, "txtEmailsSeleccionados").Text)
         Ctl(Of Button)(f, "cmdCopiarEmails").PerformClick()
         Assert.Equal("luis@x.es", Ctl(Of TextBox)(f, "txtSeleccionados").Text)
+    End Sub
+
+    <Fact>
+    Public Sub Listado_SoloValidos_QuitaLosCorreosNoValidosYLasMarcas()
+        Dim f = Listado()
+        Ejecutar("UPDATE ListaPrueba SET Email = 'ana@correo.es' WHERE codigocliente = 1", "UPDATE ListaPrueba SET Email = 'luis en correo.es' WHERE codigocliente = 2")
+        Marcar(f, 1)
+        Ctl(Of Button)(f, "cmdSoloValidos").PerformClick()
+        Assert.Equal("1", Ctl(Of TextBox)(f, "txtCantidad").Text)
+        Assert.Equal("ana@correo.es", Ctl(Of DataGridView)(f, "grid_Clientes").Rows(0).Cells("Email").Value)
+        Assert.Equal("0", Ctl(Of TextBox)(f, "txtEmailsSeleccionados").Text)
     End Sub
 
     <Fact>
