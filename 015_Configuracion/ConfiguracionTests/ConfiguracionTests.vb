@@ -163,8 +163,7 @@ Public Class ConfiguracionTests
     ' Protección de datos: sin cláusula guardada, la pantalla arma la de por defecto con la razón social.
     <Fact>
     Public Sub ProteccionDatos_SinClausulaArmaLaDeLaEmpresa()
-        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
-                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('', 'Ferretería Sol')")
+        Ejecutar("INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('', 'Ferretería Sol')")
         Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
         f.Show()
         Assert.Contains("empresa Ferretería Sol emisora", Ctl(Of TextBox)(f, "txtContrato").Text)
@@ -173,8 +172,7 @@ Public Class ConfiguracionTests
     ' Marcar imprimir y aceptar graba la marca (COD_VAR 26), y la pantalla la vuelve a leer marcada.
     <Fact>
     Public Sub ProteccionDatos_AceptarGrabaLaMarcaDeImprimir()
-        Ejecutar("CREATE TABLE T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT)", "CREATE TABLE VARIOS (COD_VAR INTEGER, imprimir BOOLEAN)",
-                 "INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('Texto propio', 'Ferretería Sol')")
+        Ejecutar("INSERT INTO T_ProteccionDatosRGPD (txtContrato, razon_social) VALUES ('Texto propio', 'Ferretería Sol')")
         Dim f As New frmProteccionDatos(cn, "D1", "P1", New Utilidades.Redimensionar(cn, "D1", "P1"), "es")
         f.Show()
         Ctl(Of CheckBox)(f, "chImprimir").Checked = True

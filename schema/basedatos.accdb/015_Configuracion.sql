@@ -11,3 +11,6 @@ CREATE TABLE IF NOT EXISTS tbEmpresas (Password_Cierre TEXT);
 CREATE TABLE IF NOT EXISTS ConfiguracionRegistro (ContratoConfidencial TEXT, ContratoImprimir BOOLEAN, ContratoEmpresa TEXT, ContratoDirNombre TEXT);
 CREATE TABLE IF NOT EXISTS AT_OBSERVACIONES (AT_OBSERVACIONES TEXT);
 CREATE TABLE IF NOT EXISTS ATICKETS (IdTickets INTEGER, AT_IMPRIMIR_FACTURA BOOLEAN);
+-- The data-protection clause with the company name of its default text, and its print flag (a row with COD_VAR = 26).
+CREATE TABLE IF NOT EXISTS T_ProteccionDatosRGPD (txtContrato TEXT, razon_social TEXT);
+CREATE TABLE IF NOT EXISTS VARIOS (COD_VAR INTEGER, imprimir BOOLEAN);
