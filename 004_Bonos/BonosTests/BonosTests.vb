@@ -124,6 +124,31 @@ Public Class BonosTests
         Assert.Contains("obtenerCodEmpleado", quitar.InnerException.StackTrace)
     End Sub
 
+    ' Con un cliente elegido, pulsar el recuadro de un servicio (el último cargado) abre su venta una sola vez.
+    <Fact>
+    Public Sub PulsarUnServicio_AbreSuVentaUnaVez()
+        Ejecutar("INSERT INTO vis_Servicios VALUES (5, 'Masaje', 1, 1, '')",
+                 "INSERT INTO tbListaServiciosBono VALUES (5, 'ALTA BONOS')")
+        Dim f = Espacio()
+        Ctl(Of Control)(f, "txtnombre").Tag = 7
+        Ctl(Of Control)(f, "frServicios").Tag = "todos"
+        Invocar(f, "LoadServicePanels", Drawing.Color.White)
+        Dim ventas As New HashSet(Of Form)
+        Dim reloj As New Timer() With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each v In Application.OpenForms.OfType(Of Bonos.frm_VenderBono)().Where(Function(m) m.Modal AndAlso m.Visible).ToList()
+                                       ventas.Add(v) : v.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+        reloj.Start()
+        Try
+            Mostrar(Sub() Pulsar(f, "panelServicios", "Masaje"))
+        Finally
+            reloj.Stop()
+        End Try
+        Assert.Equal(1, ventas.Count)
+    End Sub
+
     ' Hace la acción respondiendo Aceptar a cada aviso (MsgBox) que abra; devuelve sus títulos.
     Private Shared Function Aceptando(accion As Action) As List(Of String)
         Dim titulos As New List(Of String)

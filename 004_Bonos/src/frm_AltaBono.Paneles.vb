@@ -168,7 +168,7 @@ Partial Public Class frm_AltaBono
 
 #Region "OnSectionPanelClick"
 
-    Private Sub OnSectionPanelClick(ByVal sender As Object, ByVal e As ObjetoPanel) Handles objpanel_Secc.ClickBoton
+    Private Sub OnSectionPanelClick(ByVal sender As Object, ByVal e As ObjetoPanel)
         ''Aqui se debe mostrar Los servicios, que tenga asocidado la seccion
         ''Se debe pasar el color de los botones
 
@@ -200,7 +200,7 @@ Partial Public Class frm_AltaBono
 #End Region
 
 #Region "OnServicePanelClick"
-    Private Sub OnServicePanelClick(ByVal sender As Object, ByVal e As ObjetoPanel) Handles objpanel_Serv.ClickBoton
+    Private Sub OnServicePanelClick(ByVal sender As Object, ByVal e As ObjetoPanel)
         Dim miObjeto As New ObjetoPanel
         miObjeto = e
         Dim valor As String
