@@ -197,6 +197,24 @@ Public Class BonosTests
         Assert.Equal(1L, CLng(Leer("SELECT activado FROM hfacturacion_lineas WHERE Id_bono = 9")))
     End Sub
 
+    ' Con la factura electrónica activa (TicketBai), la anulación del bono se guarda con el número de factura que calcula,
+    ' no con las sesiones usadas (3).
+    <Fact>
+    Public Sub AnularUnBonoConFacturaElectronica_GuardaLaAnulacionConElNumeroDeFactura()
+        BonoDeAna(9)
+        Ejecutar("INSERT INTO Configuracion (TicketBai) VALUES (1)")
+        FacturacionElectronicaPV.FuncionesComunes.Anulaciones.Clear()
+        FacturacionElectronicaPV.FuncionesModificacionFacturas.Rectificativas.Clear()
+        Dim f = Espacio()
+        ElegirBono(f, 9)
+        Mostrar(Sub() Usar(Sub() Ctl(Of Button)(f, "cmdEliminar").PerformClick(),
+             Sub(d)
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+                 Pulsar(d, "panelEmpleados", "Luis-21")
+             End Sub))
+        Assert.Equal({1L}, FacturacionElectronicaPV.FuncionesComunes.Anulaciones)
+    End Sub
+
     ' Un bono cuya factura tiene deuda no se anula: la anulación muestra el aviso de deuda y esconde Aceptar.
     <Fact>
     Public Sub AnularUnBonoConDeuda_EscondeAceptar()

@@ -457,11 +457,11 @@ Public Class frm_EliminacionBono
         If AppServices.TieneTicketbai = True Then
             Dim FacturacionElectronicaConexion = New ConexionNet(_conn._conexion)
             Dim NumFacturaConsecutivoAnulada As Long = FuncionesModificacionFacturas.ObtenerNumFacConsecutivo(FacturacionElectronicaConexion)
-            FuncionesComunes.GuardarAnulacionFacturaElectronica(FacturacionElectronicaConexion, iNumeroSesionesUtilizadas)
+            FuncionesComunes.GuardarAnulacionFacturaElectronica(FacturacionElectronicaConexion, NumFacturaConsecutivoAnulada)
             If AppServices.ModoAsincrono() And FuncionesComunes.claveCertificadoTicketbai.Length > 0 And
                         FuncionesComunes.NombrecertificadoTicketbai.Length > 0 Then
 
-                Dim envTicketBai = New FacturacionElectronicaPV.AnulacionFacturaPV_T(FacturacionElectronicaConexion, CStr(iNumeroSesionesUtilizadas), True)
+                Dim envTicketBai = New FacturacionElectronicaPV.AnulacionFacturaPV_T(FacturacionElectronicaConexion, CStr(NumFacturaConsecutivoAnulada), True)
                 envTicketBai.Enviar()
             Else
                 FuncionesComunes.PonerEstadoPendiente(FacturacionElectronicaConexion)
