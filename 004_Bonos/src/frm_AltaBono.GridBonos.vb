@@ -260,7 +260,7 @@ Partial Public Class frm_AltaBono
         ' The incident is logged and the grid refreshed only when the delete removed at least one
         ' row.
         If _database.GrabacionBD(strSql1) > 0 Then
-            _database.GenerarIncidencia("BONO", "Elimino del consumo " & numBono, "", "", 1, obtenerCodEmpleado(), "select nombre from bonos where numbono =" & gridBonos.Rows(gridBonos.CurrentCell.RowIndex).Cells(BON_NIF_CLIENTE).Value)
+            _database.GenerarIncidencia("BONO", "Elimino del consumo " & numBono, "", "", 1, obtenerCodEmpleado(), "select nombre from bonos where numbono =" & numBono)
             RefreshBonos()
         End If
 
