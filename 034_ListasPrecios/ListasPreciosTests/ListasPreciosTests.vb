@@ -78,6 +78,26 @@ Public Class ListasPreciosTests
         Assert.Equal(1.0, CDbl(Leer("SELECT Precio FROM Condiciones")))
     End Sub
 
+    ' Con un módulo de venta online, la búsqueda añade tras los artículos hallados los que tienen referencia web,
+    ' con su código web.
+    <Fact>
+    Public Sub NuevaTarifa_ConVentaOnlineLaBusquedaAñadeLosArticulosWeb()
+        Ejecutar("INSERT INTO Articulos (cd_pro, de_pro, pv_pro, co_tip, CODARTICULO) VALUES ('10', 'Agua', 1.5, 1, 'W10')",
+                 "INSERT INTO Articulos (cd_pro, de_pro, pv_pro, co_tip) VALUES ('11', 'Aguacate', 2, 1)")
+        Dim f = Abrir()
+        Usar(Sub() Ctl(Of Button)(f, "cmdNueva").PerformClick(),
+             Sub(d)
+                 CType(GetType(frmAltaTarifa).GetField("modulos_activos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), List(Of String)).Add("VentaOn1")
+                 Dim buscar = Ctl(Of TextBox)(d, "ct_buscar_c")
+                 buscar.Text = "Agu"
+                 Pulsar(buscar, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+                 Dim productos = Ctl(Of DataGridView)(d, "gridProductos").Rows.Cast(Of DataGridViewRow)()
+                 Assert.Equal({"Agua", "Aguacate", "10"}, productos.Select(Function(r) r.Cells("de_pro").Value))
+                 Assert.Equal("W10", productos.Last().Cells("cd_pro").Value)
+                 d.Close()
+             End Sub)
+    End Sub
+
     ' La ventana ve las teclas antes que sus campos: una letra llega al campo, las flechas no.
     <Fact>
     Public Sub NuevaTarifa_SeEscribeEnSusCampos()

@@ -85,9 +85,11 @@ Partial Public Class frmAltaTarifa
                     " ,0 as " & Constantes.Campos.Articulos.N_PRECIO &
                     " ,0 as " & Constantes.Campos.Varios.IMPORTE &
                     " ,0 as " & Constantes.Campos.Articulos.N_TIPO_IVA &
-                    " ,'" & Constantes.Campos.Articulos.C_ARTICULO & "_' AS " & Constantes.Campos.Varios.TABLA & " FROM " & Constantes.Tablas.Articulos & " WHERE " & Constantes.Campos.Articulos.D_ARTICULO & " like '*" & texto_buscar & "*'" &
+                    " ,'" & Constantes.Campos.Articulos.C_ARTICULO & "_' AS " & Constantes.Campos.Varios.TABLA &
+                    ", CODARTICULO AS " & Constantes.Campos.VentaOn.referencia & ", DESCRIP AS " & Constantes.Campos.VentaOn.nombre & ", CODARTICULO AS " & Constantes.Campos.VentaOn.codigo_web &
+                    " FROM " & Constantes.Tablas.Articulos & " WHERE CODARTICULO Is Not Null AND (" & Constantes.Campos.Articulos.D_ARTICULO & " like '*" & texto_buscar & "*'" &
                     " OR " & Constantes.Campos.Articulos.N_PRECIO & " like '*" & texto_buscar & "*'" &
-                  " OR " & Constantes.Campos.Articulos.C_ARTICULO & " like '*" & texto_buscar & "*' ORDER BY " & Constantes.Campos.Varios.TABLA
+                  " OR " & Constantes.Campos.Articulos.C_ARTICULO & " like '*" & texto_buscar & "*') ORDER BY " & Constantes.Campos.Varios.TABLA
 
             adapter = New OleDb.OleDbDataAdapter(sQuery, bd_empresa)
             num = adapter.Fill(dSet, Constantes.Tablas.Articulos)
