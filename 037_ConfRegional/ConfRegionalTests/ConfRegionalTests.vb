@@ -81,6 +81,25 @@ Public Class ConfRegionalTests
         Assert.Equal(0L, Leer("SELECT COUNT(*) FROM PARAMETROSTIENDA"))
     End Sub
 
+    ' En una configuración con coma decimal (la española), las cotizaciones se graban con su valor.
+    <Fact>
+    Public Sub GuardarConComaDecimal_GrabaLasCotizaciones()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtNumDecimales").Text = "2"
+        Ctl(Of TextBox)(f, "txtCotEuro").Text = "1,5"
+        Ctl(Of TextBox)(f, "txtCotDolar").Text = "0,8"
+        Ctl(Of TextBox)(f, "txtCotOtro").Text = "2,25"
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            f.guardar_datos()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+
+        Assert.Equal({1.5, 0.8, 2.25}, {1, 2, 3}.Select(Function(id) CDbl(Leer("SELECT Cotizacion FROM Divisas WHERE id = " & id))))
+    End Sub
+
     <Fact>
     Public Sub LosRangosDeNumeracionSeCarganYSeGuardan()
         Ejecutar("INSERT INTO rep_dom (DESDE, NROFAC, PRIMERFAC, CANTIDADFAC, COD_FAC) VALUES ('B01', 42, 42, 100, 1)")

@@ -213,15 +213,15 @@ Partial Public Class frm_Principal
         End If
         ' An empty rate field is saved as 1. Rows 1 and 2 get only the rate, and row 3 also gets a
         ' name and symbol, as "name/symbol" in Moneda. They go to the Divisas rows MostrarConfRegional reads.
-        Valor = "Cotizacion=" & CDbl(IIf(txtCotEuro.Text = "", 1, txtCotEuro.Text)) & ","
+        Valor = "Cotizacion=" & CDbl(IIf(txtCotEuro.Text = "", 1, txtCotEuro.Text)).ToString(CultureInfo.InvariantCulture) & ","
         Dim entrada_join_m1 As String = "id=1"
         _database.Update_BD_Local("Divisas", Valor, "", False, entrada_join_m1, False, "", "", "", -1L)
 
-        Valor = "Cotizacion=" & CDbl(IIf(txtCotDolar.Text = "", 1, txtCotDolar.Text)) & ","
+        Valor = "Cotizacion=" & CDbl(IIf(txtCotDolar.Text = "", 1, txtCotDolar.Text)).ToString(CultureInfo.InvariantCulture) & ","
         Dim entrada_join_m2 As String = "id=2"
         _database.Update_BD_Local("Divisas", Valor, "", False, entrada_join_m2, False, "", "", "", -1L)
 
-        _database.GrabacionBD("UPDATE Divisas SET Cotizacion=" & CDbl(IIf(txtCotOtro.Text = "", 1, txtCotOtro.Text)) & ",Moneda='" & Replace(txtNomMoneda.Text, "'", "''") & "/" & Replace(txtSimboloOtro.Text, "'", "''") & "' WHERE id=3")
+        _database.GrabacionBD("UPDATE Divisas SET Cotizacion=" & CDbl(IIf(txtCotOtro.Text = "", 1, txtCotOtro.Text)).ToString(CultureInfo.InvariantCulture) & ",Moneda='" & Replace(txtNomMoneda.Text, "'", "''") & "/" & Replace(txtSimboloOtro.Text, "'", "''") & "' WHERE id=3")
 
         Return True
     End Function
