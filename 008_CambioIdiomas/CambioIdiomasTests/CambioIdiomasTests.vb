@@ -121,4 +121,19 @@ Public Class CambioIdiomasTests
         Assert.Equal({"Aleman", "Trad_Español"}, Recuadros(abrir()).Select(Function(o) o.TextoLabel).OrderBy(Function(t) t))
     End Sub
 
+    ' Al abrir, el fichero de la traducción guardada que aún no existe se crea vacío y queda libre para escribirlo.
+    <Fact>
+    Public Sub Abrir_CreaElFicheroDeLaTraduccionGuardadaYLoDejaLibre()
+        Ejecutar("INSERT INTO Parametros (Codigo, Valor) VALUES ('IDIOMA_TRADUCCION', 'Aleman')")
+        Dim idiomas As String = IO.Path.Combine(Application.StartupPath, "bin", "Idiomas")
+        Dim habia As Boolean = IO.Directory.Exists(idiomas)
+        IO.Directory.CreateDirectory(idiomas)
+        Try
+            Abrir("Ingles")
+            IO.File.WriteAllText(IO.Path.Combine(idiomas, "Aleman.xml"), "<Idioma/>")
+        Finally
+            IO.File.Delete(IO.Path.Combine(idiomas, "Aleman.xml"))
+            If Not habia Then IO.Directory.Delete(IO.Path.Combine(Application.StartupPath, "bin"), True)
+        End Try
+    End Sub
 End Class

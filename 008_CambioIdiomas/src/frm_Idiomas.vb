@@ -329,6 +329,7 @@ Public Class frm_Idiomas
         If nombreTrad.Length > 0 Then
             If File.Exists(Application.StartupPath & "\bin\Idiomas\" & nombreTrad & ".xml") = False Then
                 Dim Fich As FileStream = File.Create(Application.StartupPath & "\bin\Idiomas\" & nombreTrad & ".xml")
+                Fich.Close()
             End If
 
 
@@ -586,6 +587,7 @@ Public Class frm_Idiomas
             conexion_BD.Insert_BD_Local("Traducciones", sql, "", True, "")
             If File.Exists(Application.StartupPath & "\bin\Idiomas\" & txtNuevoIdioma.Text & ".xml") = False Then
                 Dim Fich As FileStream = File.Create(Application.StartupPath & "\bin\Idiomas\" & txtNuevoIdioma.Text & ".xml")
+                Fich.Close()
             End If
             frNuevaTraduccion.Visible = False
             Dim resultado As MsgBoxResult = MsgBox("El idioma se guardó correctamente, ahora se cerrara la ventana y podrá abrirla de nuevo.", MsgBoxStyle.OkOnly, "Nuevo idioma")
