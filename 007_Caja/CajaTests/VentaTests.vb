@@ -112,6 +112,20 @@ Public Class VentaTests
         End Using
     End Sub
 
+    ' Modificar una línea de una venta cerrada copia al abono solo esa línea: la de su código, tipo, empleado y número.
+    <Fact>
+    Public Sub ModificarUnaLineaCopiaAlAbonoSoloEsaLinea()
+        For Each linea In {1, 2}
+            Ejecutar("INSERT INTO detalle_modificaciones_fac (GUID, NumFactura, Codigo, Tipo_item, Cantidad, Importe, Precio, Devuelto, Recibido, CodEmp, Linea) VALUES ('g" & linea & "', 7, 10, 'Servicio', 1, 20, 20, 0, 0, 3, " & linea & ")")
+        Next
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False}
+        For Each columna In {"id", "CodArticulo", "Nombre", "Cantidad", "Tipo", "cod_empleado", "linea"} : grid.Columns.Add(columna, columna) : Next
+        grid.Rows.Add(10, Nothing, "Corte", 1, "Servicio", 3, 2)
+        venta.Guardar_Detalle_Modificacion(bd, 7, grid.Rows(0), 20, 9, False)
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM detalle_modificaciones_fac WHERE NumFactura = 9")))
+        Assert.Equal(2L, CLng(Leer("SELECT Linea FROM detalle_modificaciones_fac WHERE NumFactura = 9")))
+    End Sub
+
     ' Los números de bono, de abono y de pago a cuenta (los que pide 004) son cada uno su columna de Contadores.
     <Fact>
     Public Sub BonosAbonosYPagosACuentaTomanCadaUnoSuContador()

@@ -202,9 +202,9 @@ Partial Public Class Venta
     End Sub
 
     Sub Guardar_Detalle_Modificacion(ByVal bd As ConexionBD, ByVal numFactura As Long, ByVal fila As DataGridViewRow, numAbono As Long, facturaReal As Long, borrando As Boolean)
-        ' CLng and CInt throw if a cell is empty or not numeric, so every row passed here needs
-        ' CodArticulo, Cantidad and Tipo filled in.
-        Guardar_Detalle_Modificacion(bd, numFactura, CLng(fila.Cells("CodArticulo").Value), CStr(fila.Cells("Nombre").Value), CLng(fila.Cells("Cantidad").Value), CInt(fila.Cells("Tipo").Value), numAbono, facturaReal, borrando)
+        ' The line is picked by its code, type, employee and line number, as AnularDetalle_Factura_Temp
+        ' does. CLng and CInt throw if a cell is not numeric.
+        Guardar_Detalle_Modificacion(bd, numFactura, CLng(fila.Cells(ConstSQL.Cids).Value), CStr(fila.Cells(ConstSQL.CTipoItem).Value), CLng(fila.Cells(ConstSQL.CColCodEmp).Value), CInt(fila.Cells(ConstSQL.CColLinea).Value), numAbono, facturaReal, borrando)
     End Sub
 
 End Class
