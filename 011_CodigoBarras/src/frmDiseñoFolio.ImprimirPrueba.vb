@@ -130,9 +130,9 @@ Partial Public Class frmDiseñoFolio
             tamFuenteCodigo = CSng("")
         End If
         ' Runs after the two branches above, so labels wider than 300 override the sizes set for
-        ' widths of 150 and over.
+        ' widths of 150 and over; the top margin is set again, not added a second time.
         If anchoEtiqueta > 300 Then
-            posY += margenC
+            posY = margenC
             tamFuente = CSng("")
             tamFuenteCodigo = CSng("")
         End If
@@ -142,8 +142,8 @@ Partial Public Class frmDiseñoFolio
         Dim fuenteCodigo As New Font("", tamFuenteCodigo, FontStyle.Regular)
         Dim fuenteCodigoNegrita As New Font("", tamFuenteCodigo, FontStyle.Bold)
 
-        ' Rows start one regular-font line height below the top of the page.
-        posY = fuente.GetHeight(e.Graphics)
+        ' Rows start one regular-font line height below the top margin.
+        posY += fuente.GetHeight(e.Graphics)
 
         ' The loop ends on contPrecio because the price line is drawn unconditionally, or at once
         ' with no columns. Name and barcode counters advance only when those fields are shown.
