@@ -64,4 +64,17 @@ Public Class Listados_Estadisticas_Stock_Agenda_BonosTests
         Assert.Equal(-20.0, CDbl(t.Rows(0)("Numerico4")))
     End Sub
 
+    ' Ventas de dos días, una devolución el primero y un vale de descuento el segundo: cada uno se resta sólo del total
+    ' de su día.
+    <Fact>
+    Public Sub OcupacionXHoras_RestaLasDevolucionesYLosValesSoloDeSuDia()
+        Ejecutar("insert into cabecera_factura (numero, fechaventa, hora, total) values (1, #03/05/2024#, #03/05/2024 10:00:00#, 50)",
+                 "insert into cabecera_factura (numero, fechaventa, hora, total, pagoValeDescuento) values (2, #03/06/2024#, #03/06/2024 11:00:00#, 30, 5)",
+                 "insert into cabecera_abono (numero, fechaventa, hora, total, pago, caracteristicaventa, FacturaPeruChile) values (1, #03/05/2024#, #03/05/2024 12:00:00#, 20, 0, 'DV', false)")
+
+        Estadisticas().CrearListadoOcupacionXHoras(#3/1/2024#, #3/31/2024#, False, "")
+
+        Assert.Equal({"05/03 30", "06/03 25"}, Informe().Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Fecha3")).ToString("dd/MM") & " " & CDbl(r("Numerico1"))).OrderBy(Function(s) s))
+    End Sub
+
 End Class

@@ -14,12 +14,9 @@ Partial Public Class Listados_Estadisticas
         Dim Encontrado As Boolean = False
         Dim Encontrado1 As Boolean = False
 
-        Dim TotalImporteAbonos, TotalImporteAbonosAlb As Double
-        Dim TotalImporteMAbonos, TotalImporteMAbonosAlb As Double
-        TotalImporteAbonos = 0
-        TotalImporteAbonosAlb = 0
-        TotalImporteMAbonos = 0
-        TotalImporteMAbonosAlb = 0
+        ' The returns are totalled per day, so each day's row gets only its own.
+        Dim TotalImporteAbonos, TotalImporteAbonosAlb As New Dictionary(Of Date, Double)
+        Dim TotalImporteMAbonos, TotalImporteMAbonosAlb As New Dictionary(Of Date, Double)
 
         ' The table is emptied before anything else, including the pre-migration call. Every later
         ' step only adds to it.
@@ -208,10 +205,10 @@ Partial Public Class Listados_Estadisticas
         If DrLeer.Read Then
             Encontrado = True
             If DrLeer("FacturaPeruChile") = False Then
-                TotalImporteAbonos = TotalImporteAbonos + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteAbonos, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             Else
-                TotalImporteAbonosAlb = TotalImporteAbonosAlb + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteAbonosAlb, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             End If
 
@@ -219,10 +216,10 @@ Partial Public Class Listados_Estadisticas
 
         Do While DrLeer.Read
             If DrLeer("FacturaPeruChile") = False Then
-                TotalImporteAbonos = TotalImporteAbonos + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteAbonos, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             Else
-                TotalImporteAbonosAlb = TotalImporteAbonosAlb + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteAbonosAlb, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             End If
         Loop
@@ -250,10 +247,10 @@ Partial Public Class Listados_Estadisticas
         If DrLeer.Read Then
             Encontrado = True
             If DrLeer("FacturaPeruChile") = False Then
-                TotalImporteMAbonos = TotalImporteMAbonos + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteMAbonos, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             Else
-                TotalImporteMAbonosAlb = TotalImporteMAbonosAlb + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteMAbonosAlb, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             End If
 
@@ -261,10 +258,10 @@ Partial Public Class Listados_Estadisticas
 
         Do While DrLeer.Read
             If DrLeer("FacturaPeruChile") = False Then
-                TotalImporteMAbonos = TotalImporteMAbonos + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteMAbonos, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             Else
-                TotalImporteMAbonosAlb = TotalImporteMAbonosAlb + DrLeer("totalimporte")
+                SumarAlDia(TotalImporteMAbonosAlb, DrLeer("fechaventa"), DrLeer("totalimporte"))
 
             End If
         Loop
@@ -396,40 +393,41 @@ Partial Public Class Listados_Estadisticas
         ' work on the stored table, so they must run after it.
         mAdaptadorInformes.Update(DtInformes)
 
-        Dim TotalValesDescuento As Double = Principal.ObtenerTotalCobrosValesDescuento(DataConnection, desde, hasta, -1, tiendaSel)
+        ' The vouchers are read per day and taken off that day's rows only.
+        For Each dia As DataRow In DtInformes.DefaultView.ToTable(True, "fecha3", "numerico2").Select("numerico2=1")
+            Dim TotalValesDescuento As Double = Principal.ObtenerTotalCobrosValesDescuento(DataConnection, dia("fecha3"), dia("fecha3"), -1, tiendaSel)
 
-        If TotalValesDescuento <> 0 Then
+            If TotalValesDescuento <> 0 Then
 
-            'Vales descuento servicios
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1-" & TotalValesDescuento & "|", "", False, "numerico2=1", False, "", "", "", -1L)
-        End If
+                'Vales descuento servicios
+                AjustarDia(-TotalValesDescuento, 1, dia("fecha3"))
+            End If
+        Next
 
-        Dim TotalValesDescuentoTickets As Double = Principal.ObtenerTotalCobrosValesDescuentoTickets(DataConnection, desde, hasta, -1, tiendaSel)
+        For Each dia As DataRow In DtInformes.DefaultView.ToTable(True, "fecha3", "numerico2").Select("numerico2=2")
+            Dim TotalValesDescuentoTickets As Double = Principal.ObtenerTotalCobrosValesDescuentoTickets(DataConnection, dia("fecha3"), dia("fecha3"), -1, tiendaSel)
 
-        If TotalValesDescuentoTickets <> 0 Then
+            If TotalValesDescuentoTickets <> 0 Then
 
-            'Vales descuento Tickets
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1-" & TotalValesDescuentoTickets & "|", "", False, "numerico2=2", False, "", "", "", -1L)
+                'Vales descuento Tickets
+                AjustarDia(-TotalValesDescuentoTickets, 2, dia("fecha3"))
 
-        End If
-        ' Only positive totals are applied. A zero or negative sum leaves the rows as they are.
-        If TotalImporteAbonos > 0 Then
+            End If
+        Next
+        ' Only positive day totals are applied. A zero or negative sum leaves that day's rows as they are.
+        For Each dia In TotalImporteAbonos
+            If dia.Value > 0 Then AjustarDia(-dia.Value, 1, dia.Key)
+        Next
+        For Each dia In TotalImporteAbonosAlb
+            If dia.Value > 0 Then AjustarDia(-dia.Value, 2, dia.Key)
+        Next
 
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1-" & TotalImporteAbonos & "|", "", False, "numerico2=1", False, "", "", "", -1L)
-        End If
-        If TotalImporteAbonosAlb > 0 Then
-
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1-" & TotalImporteAbonosAlb & "|", "", False, "numerico2=2", False, "", "", "", -1L)
-        End If
-
-        If TotalImporteMAbonos > 0 Then
-
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1+" & TotalImporteMAbonos & "|", "", False, "numerico2=1", False, "", "", "", -1L)
-        End If
-        If TotalImporteMAbonosAlb > 0 Then
-
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1+" & TotalImporteMAbonosAlb & "|", "", False, "numerico2=2", False, "", "", "", -1L)
-        End If
+        For Each dia In TotalImporteMAbonos
+            If dia.Value > 0 Then AjustarDia(dia.Value, 1, dia.Key)
+        Next
+        For Each dia In TotalImporteMAbonosAlb
+            If dia.Value > 0 Then AjustarDia(dia.Value, 2, dia.Key)
+        Next
 
         nomlistado = "Ocupacion Por Horas"
         If nomEmpleado.Length > 0 Then
@@ -451,6 +449,25 @@ Partial Public Class Listados_Estadisticas
 
         End If
 
+    End Sub
+
+    ''' <summary>Adds importe to the day's total.</summary>
+    Private Shared Sub SumarAlDia(ByVal totales As Dictionary(Of Date, Double), ByVal dia As Date, ByVal importe As Double)
+        If totales.ContainsKey(dia) Then
+            totales(dia) += importe
+        Else
+            totales(dia) = importe
+        End If
+    End Sub
+
+    ''' <summary>Adds importe to numerico1 of the stored informes rows of that day with that numerico2 flag.</summary>
+    Private Sub AjustarDia(ByVal importe As Double, ByVal marca As Integer, ByVal dia As Date)
+        Using cmd As New OleDbCommand("update informes set numerico1=numerico1+? where numerico2=? and fecha3=?", conexionInformes)
+            cmd.Parameters.AddWithValue("?", importe)
+            cmd.Parameters.AddWithValue("?", marca)
+            cmd.Parameters.AddWithValue("?", dia)
+            cmd.ExecuteNonQuery()
+        End Using
     End Sub
 #End Region
 
