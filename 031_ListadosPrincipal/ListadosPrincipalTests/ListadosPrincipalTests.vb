@@ -460,4 +460,20 @@ Public Class ListadosPrincipalTests
         Dim t = Informe(antes)
         Assert.Equal({"09:00 0", "09:00 8"}, t.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("Texto4")).TrimStart("0"c) = "9:00").Select(Function(r) r("Texto4") & " " & CDbl(r("Numerico2"))))
     End Sub
+
+    ' Ocupación por horas de 031 (la de su menú de estadísticas): facturas de dos días y un abono el primero; el abono se
+    ' resta sólo del total de su día.
+    <Fact>
+    Public Sub OcupacionXHoras_RestaCadaAbonoSoloDeSuDia()
+        Ejecutar("INSERT INTO cabecera_factura (numero, fechaventa, hora, total) VALUES (1, #03/05/2024#, #03/05/2024 10:00:00#, 50)",
+                 "INSERT INTO cabecera_factura (numero, fechaventa, hora, total) VALUES (2, #03/06/2024#, #03/06/2024 11:00:00#, 30)",
+                 "INSERT INTO cabecera_abono (numero, fechaventa, hora, total, pago, caracteristicaventa, FacturaPeruChile) VALUES (1, #03/05/2024#, #03/05/2024 12:00:00#, 20, 0, 'DV', false)")
+        Dim bd As New UtilidadesNet.ConexionNet(cn)
+
+        Call New Ventas(bd, bd, New UtilidadesNet.ColorearNet(cn, "D1", "P1", "Listados"), New UtilidadesNet.RedimensionarNet(cn, "D1", "P1"), "ESPAÑOL", "", False).CrearListadoOcupacionXHoras(#3/1/2024#, #3/31/2024#, False, "")
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT fecha3, numerico1 FROM informes", cn).Fill(t)
+        Assert.Equal({"05/03 30", "06/03 30"}, t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("fecha3")).ToString("dd/MM") & " " & CDbl(r("numerico1"))).OrderBy(Function(x) x))
+    End Sub
 End Class

@@ -263,8 +263,9 @@ Partial Public Class Ventas
         Dim dr As DataTableReader
         Dim hayDatos As Boolean = False
         Dim hayDatosBoleta As Boolean = False
-        Dim totalAbono As Double = 0
-        Dim totalAbonoPERU As Double = 0
+        ' The refunds are totalled per day, so each day's row gets only its own.
+        Dim totalAbono As New Dictionary(Of Date, Double)
+        Dim totalAbonoPERU As New Dictionary(Of Date, Double)
 
         bdInformes.GrabacionBD("Delete * from informes")
         Dim dt As New DataTable
@@ -462,17 +463,17 @@ Partial Public Class Ventas
             ' The flag decides which side a refund counts against. False is summed for rows with
             ' numerico2=1, true for rows with numerico2=2.
             If dr("FacturaPeruChile") = False Then
-                totalAbono += dr("totalimporte")
+                SumarAlDia(totalAbono, dr("fechaventa"), dr("totalimporte"))
             Else
-                totalAbonoPERU += dr("totalimporte")
+                SumarAlDia(totalAbonoPERU, dr("fechaventa"), dr("totalimporte"))
             End If
 
         End If
         Do While dr.Read
             If dr("FacturaPeruChile") = False Then
-                totalAbono += dr("totalimporte")
+                SumarAlDia(totalAbono, dr("fechaventa"), dr("totalimporte"))
             Else
-                totalAbonoPERU += dr("totalimporte")
+                SumarAlDia(totalAbonoPERU, dr("fechaventa"), dr("totalimporte"))
             End If
 
         Loop
@@ -499,22 +500,22 @@ Partial Public Class Ventas
 
         dr = bd.ConsultaBD_DataTableReader(ConsultaFactura)
         hayDatosBoleta = False
-        Dim totalMObra As Double = 0
-        Dim totalMObraPERU As Double = 0
+        Dim totalMObra As New Dictionary(Of Date, Double)
+        Dim totalMObraPERU As New Dictionary(Of Date, Double)
         If dr.Read Then
             hayDatosBoleta = True
             If dr("FacturaPeruChile") = False Then
-                totalMObra += dr("totalimporte")
+                SumarAlDia(totalMObra, dr("fechaventa"), dr("totalimporte"))
             Else
-                totalMObraPERU += dr("totalimporte")
+                SumarAlDia(totalMObraPERU, dr("fechaventa"), dr("totalimporte"))
             End If
         End If
 
         Do While dr.Read
             If dr("FacturaPeruChile") = False Then
-                totalMObra += dr("totalimporte")
+                SumarAlDia(totalMObra, dr("fechaventa"), dr("totalimporte"))
             Else
-                totalMObraPERU += dr("totalimporte")
+                SumarAlDia(totalMObraPERU, dr("fechaventa"), dr("totalimporte"))
             End If
 
         Loop
@@ -522,23 +523,22 @@ Partial Public Class Ventas
         ' informes table and not on dt.
         da.Update(dt)
 
-        ' Each refund total covers the whole period and is passed as one amount, not split by
-        ' date. The condition text numerico2=1 targets invoice rows. Zero or negative totals are
-        ' skipped.
-        If totalAbono > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbono.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=1", False, "", "", "", -1)
-        End If
-        If totalAbonoPERU > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "-" & totalAbonoPERU.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=2", False, "", "", "", -1)
-        End If
+        ' Each refund total covers one day and goes only to that day's row. Flag 1 targets
+        ' invoice rows. Zero or negative day totals are skipped.
+        For Each dia In totalAbono
+            If dia.Value > 0 Then AjustarDia(-dia.Value, 1, dia.Key)
+        Next
+        For Each dia In totalAbonoPERU
+            If dia.Value > 0 Then AjustarDia(-dia.Value, 2, dia.Key)
+        Next
         ' Totals from the MV query are added to the rows, while the DV totals above are
         ' subtracted.
-        If totalMObra > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObra.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=1", False, "", "", "", -1)
-        End If
-        If totalMObraPERU > 0 Then
-            bdInformes.Update_BD_Local("informes", "numerico1=numerico1" & "+" & totalMObraPERU.ToString(System.Globalization.CultureInfo.InvariantCulture) & "|", "", False, "numerico2=2", False, "", "", "", -1)
-        End If
+        For Each dia In totalMObra
+            If dia.Value > 0 Then AjustarDia(dia.Value, 1, dia.Key)
+        Next
+        For Each dia In totalMObraPERU
+            If dia.Value > 0 Then AjustarDia(dia.Value, 2, dia.Key)
+        Next
 
 
         Dim nombreListado As String
@@ -555,6 +555,25 @@ Partial Public Class Ventas
         If migracion Then bdInformes.GrabacionBD("update informes set texto33= '" & "Tienda = " & TextoSQL(tiendaSel) & "'")
 
 
+    End Sub
+
+    ''' <summary>Adds importe to the day's total.</summary>
+    Private Shared Sub SumarAlDia(ByVal totales As Dictionary(Of Date, Double), ByVal dia As Date, ByVal importe As Double)
+        If totales.ContainsKey(dia) Then
+            totales(dia) += importe
+        Else
+            totales(dia) = importe
+        End If
+    End Sub
+
+    ''' <summary>Adds importe to numerico1 of the stored informes rows of that day with that numerico2 flag.</summary>
+    Private Sub AjustarDia(ByVal importe As Double, ByVal marca As Integer, ByVal dia As Date)
+        Using cmd As New OleDbCommand("update informes set numerico1=numerico1+? where numerico2=? and fecha3=?", conexionInformes)
+            cmd.Parameters.AddWithValue("?", importe)
+            cmd.Parameters.AddWithValue("?", marca)
+            cmd.Parameters.AddWithValue("?", dia)
+            cmd.ExecuteNonQuery()
+        End Using
     End Sub
 
     ''' <summary>
