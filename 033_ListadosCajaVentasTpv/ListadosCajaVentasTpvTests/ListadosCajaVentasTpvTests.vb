@@ -114,8 +114,8 @@ Public Class ListadosCajaVentasTpvTests
         Assert.True(listado.FacturasPeruChile)
     End Sub
 
-    ''' <summary>Pone junto al programa la base de antes de la migración (PREDMT, con su marca en RESTAURA), con las
-    ''' sentencias dadas, llama a la prueba y la quita.</summary>
+    ''' <summary>Pone junto al programa la base de antes de la migración (PREDMT, y un archivo del mismo nombre en
+    ''' RESTAURA, que el listado no mira), con las sentencias dadas, llama a la prueba y la quita.</summary>
     Private Shared Sub ConBaseAnterior(sentencias As String(), prueba As Action)
         Dim restaura = Path.Combine(Application.StartupPath, "RESTAURA"), predmt = Path.Combine(Application.StartupPath, "PREDMT")
         Directory.CreateDirectory(restaura)
@@ -132,6 +132,19 @@ Public Class ListadosCajaVentasTpvTests
             prueba()
         Finally
             Directory.Delete(restaura, True)
+            Directory.Delete(predmt, True)
+        End Try
+    End Sub
+
+    ' La base de antes de la migración en PREDMT y nada en RESTAURA: el listado abre la que comprueba y sigue.
+    <Fact>
+    Public Sub ListadoDeAntes_ConLaBaseSoloEnPREDMT_LaAbreYSigue()
+        Dim predmt = Path.Combine(Application.StartupPath, "PREDMT")
+        Directory.CreateDirectory(predmt)
+        File.WriteAllBytes(Path.Combine(predmt, "PREDETERMINADO.MDT"), {})
+        Try
+            Assert.True(New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, cn, "Español", "TPV", False, #3/1/2024#, #3/31/2024#).continuar)
+        Finally
             Directory.Delete(predmt, True)
         End Try
     End Sub

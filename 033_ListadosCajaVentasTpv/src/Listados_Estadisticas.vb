@@ -68,7 +68,7 @@ Partial Public Class Listados_Estadisticas
 
         ' bd_anterior is only set when this file exists. Both listing methods query through it, so
         ' they need this branch to have run.
-        If File.Exists(Application.StartupPath + "\RESTAURA\PREDETERMINADO.MDT") Then
+        If File.Exists(Application.StartupPath + "\PREDMT\PREDETERMINADO.MDT") Then
 
             Dim predmtAnterior As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\PREDMT\PREDETERMINADO.MDT"
             _previousConnection = New OleDbConnection(predmtAnterior)
