@@ -41,7 +41,7 @@ Partial Public Class Listados_Caja
         Dim strSQL As String = ""
 
         'Ventas
-        strSQL = "SELECT login,numventa,sum(totalimporte) as total FROM ventas AS ventas LEFT  JOIN formaspago AS formaspago ON " &
+        strSQL = "SELECT login,numventa,sum(totalimporte) as total,ventas.formapago AS forma_pago,ventas.cambio,ventas.total_pagado,ventas.suplido FROM ventas AS ventas LEFT  JOIN formaspago AS formaspago ON " &
             "ventas.formapago=formaspago.codigo LEFT JOIN clientes AS clientes ON ventas.codigocliente=clientes.codigo " &
             "where ventas.fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "'" & IIf(TerminalListado > -1, " AND ventas.terminal=" & CStr(TerminalListado) & "", "")
         ' With a closing number, rows must also match that closing and the terminal's till.
@@ -51,8 +51,9 @@ Partial Public Class Listados_Caja
         If tiendaSel <> "" Then
             strSQL = strSQL & " AND ventas.tienda=" & tiendaSel & " AND ventas.tienda=" & tiendaSel & ""
         End If
-        ' Grouping by login and numventa gives one printed line per sale and user.
-        strSQL = strSQL & " GROUP BY login,numventa order by numventa"
+        ' Grouping by login and numventa gives one printed line per sale and user; the sale's
+        ' payment method, change, amount paid and suplido are grouped with it to be read below.
+        strSQL = strSQL & " GROUP BY login,numventa,ventas.formapago,ventas.cambio,ventas.total_pagado,ventas.suplido order by numventa"
 
         Dim dT1 As dataTableReader = bd.ConsultaBD_DataTableReader(strSQL)
         While dT1.read
@@ -159,7 +160,7 @@ Partial Public Class Listados_Caja
         End While
 
         'Ventas Cobros
-        strSQL = "SELECT anotacion,login,numventa,sum(totalimporte) as total FROM ventascobros INNER JOIN formaspago AS formaspago ON " &
+        strSQL = "SELECT anotacion,login,numventa,sum(totalimporte) as total,ventascobros.formapago AS forma_pago,ventascobros.cambio FROM ventascobros INNER JOIN formaspago AS formaspago ON " &
             "ventascobros.formapago=formaspago.codigo LEFT JOIN clientes AS clientes ON ventascobros.codigocliente=clientes.codigo " &
             "WHERE ventascobros.fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "'" & IIf(TerminalListado > -1, " AND ventascobros.terminal=" & CStr(TerminalListado) & "", "")
         If numCierre > -1 Then
@@ -169,7 +170,7 @@ Partial Public Class Listados_Caja
             strSQL = strSQL & " AND ventascobros.tienda=" & tiendaSel & " AND ventascobros.tienda=" & tiendaSel & ""
         End If
         ' anotacion is in the GROUP BY, so one sale with different notes prints one line per note.
-        strSQL = strSQL & " GROUP BY anotacion,login,numventa ORDER BY numventa"
+        strSQL = strSQL & " GROUP BY anotacion,login,numventa,ventascobros.formapago,ventascobros.cambio ORDER BY numventa"
 
         dT1 = bd.ConsultaBD_DataTableReader(strSQL)
         While dT1.Read
