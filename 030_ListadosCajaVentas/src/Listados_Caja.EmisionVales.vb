@@ -77,12 +77,12 @@ Partial Public Class Listados_Caja
             If NumLineasVale = 1 Then
                 ' Values map to the column list by position, so reordering either list moves data
                 ' into other columns.
-                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
+                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
                                                                    "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "1" & "')")
             Else
-                bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
+                bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
                                        "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                        importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                        TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "1" & "')")
@@ -133,12 +133,12 @@ Partial Public Class Listados_Caja
 
             If NumLineasVale = 1 Then
                 ' color_fondo "2" marks this second group.
-                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
+                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (cliente, tipo_cliente,importe ,  telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
                                                                    "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "2" & "')")
             Else
-                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (Numero_Vale, cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
+                Dim res_update As Integer = bdInformes.GrabacionBD("insert into DDM_EMISION_VALES_DESCUENTO (cliente, tipo_cliente, importe , telefonos , cod_Tienda, cod_caja, numero_vale, color_letra," & _
                                                                    "color_fondo) values (#" & Format(registros.Item("fecha"), formatoFecha) & "#, '" & TextoSQL(registros.Item("codtienda")) & " / " & TextoSQL(registros.Item("codcaja")) & "', " & _
                                                                    importe & ", '" & TextoSQL(Titulo_Cliente) & "', '" & TextoSQL(registros.Item("numerovale")) & "', '" & TextoSQL(Desc_Telefonos) & "', '" & _
                                                                    TextoSQL(registros.Item("codtienda")) & "', '" & TextoSQL(Desc_Cliente) & "', '" & "2" & "')")

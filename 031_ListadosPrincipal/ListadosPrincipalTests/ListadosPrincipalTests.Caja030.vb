@@ -47,4 +47,16 @@ Partial Public Class ListadosPrincipalTests
                                                                   r("Serie") & "/" & r("Numero") & " " & r("ImporteGeneraAbono") & " " & r("NumAbono") & " " & r("NomAsociado") & " " & r("Apellido1Asociado") & " " & r("Apellido2Asociado"))))
         Assert.Equal(#3/13/2024#, CDate(TablaDelInforme(antes, "Lis_Caja_Usuarios").Rows(0)("Desde")))
     End Sub
+
+    ' Vales descuento (030): cada vale emitido del periodo llega a las líneas del informe en las dos pasadas, con su importe.
+    <Fact>
+    Public Sub Menu_ValesDescuentoEscribeLasLineasDeLosValesEmitidos()
+        Ejecutar("INSERT INTO RESUMEN_EMISION_VALES_DESCUENTO (fecha, codtienda, codcaja, numerovale, cliente, descrip_cliente, esvale) VALUES (#03/13/2024#, 'T1', 'C1', 'V001', 5, 'Ana Ruiz', 1)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdValesDescuento").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Assert.Equal({"5 1", "5 2"}, TablaDelInforme(antes, "DDM_EMISION_VALES_DESCUENTO").Rows.Cast(Of DataRow).Select(Function(r) r("importe") & " " & r("color_fondo")))
+    End Sub
 End Class
