@@ -18,7 +18,7 @@ Partial Public Class Listados_Caja
         Dim sql As String = ""
 
         'Grabamos las tablas
-        bdInformes.GrabacionBD("create table T_InfAlbaran ( nombre char (250), ticket int, ventas double, fecha DateTime, tienda char (70), Costes Double, CosteBase char (70))")
+        bdInformes.GrabacionBD("create table T_InfAlbaran ( nombre char (250), ticket int, ventas double, fecha DateTime, tienda char (70), Costes Double, CosteBase char (70), Albaran int, Hora DateTime, Cliente char (250), Articulo char (250), Empleado char (250), TotalTicket double, Neto double, Descuento double, Tipo char (70), Concepto char (70))")
         Dim RegistroDT As DataTableReader
 
         Dim RegistroInfAlbaran As DataTable, Cs_UpInfAlbaran As OleDbDataAdapter, CbInfAlbaran As OleDbCommandBuilder
@@ -47,10 +47,10 @@ Partial Public Class Listados_Caja
         ' added in the loop below.
         Dim n_tpv As Integer = Cs_UpInfAlbaran.Fill(RegistroInfAlbaran)
 
-        ' One row per series, ticket, date and store. Coste is Sum(Can*PCos), so 2 units at 3.5
-        ' give 7. Between includes both Desde and Hasta.
-        sql = "SELECT HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA, Sum(TotalSiva) AS Importe, Sum(Can*PCos) AS Coste, First(CosteBase) " & _
-                "FROM HISTORICO GROUP BY HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA " & _
+        ' One row per series, ticket, date and store, with the ticket's client and number. Coste is
+        ' Sum(Can*PCos), so 2 units at 3.5 give 7. Between includes both Desde and Hasta.
+        sql = "SELECT HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA, Sum(TotalSiva) AS Importe, Sum(Can*PCos) AS Coste, First(CosteBase), HISTORICO.CLIENTE, HISTORICO.NUMTICKET " & _
+                "FROM HISTORICO GROUP BY HISTORICO.NUMSER, HISTORICO.TICKET, HISTORICO.FECHA, HISTORICO.TIENDA, HISTORICO.CLIENTE, HISTORICO.NUMTICKET " & _
                 "HAVING (((HISTORICO.FECHA) Between #" & Format(Desde, formatoFecha) & "# And #" & Format(Hasta, formatoFecha) & "#)) "
 
         RegistroDT = bd.ConsultaBD_DataTableReader(sql)

@@ -59,4 +59,17 @@ Partial Public Class ListadosPrincipalTests
 
         Assert.Equal({"5 1", "5 2"}, TablaDelInforme(antes, "DDM_EMISION_VALES_DESCUENTO").Rows.Cast(Of DataRow).Select(Function(r) r("importe") & " " & r("color_fondo")))
     End Sub
+
+    ' Albaranes (030): por línea de un ticket del periodo, el ticket, su cliente, el artículo con su cantidad, el empleado y el neto.
+    <Fact>
+    Public Sub Menu_AlbaranesListaLasLineasDeLosTicketsDelPeriodo()
+        Ejecutar("INSERT INTO HISTORICO (NUMSER, TICKET, FECHA, TIENDA, TotalSiva, Can, PCos, nombre, ventas, CLIENTE, NUMTICKET, MovtoCantidad, MovtoDescripcion, MovtoEmpleado, MovtoVentaCompartida, MovtoVtaArticCodigo, MovtoTipo, MovtoImporte, MovtoDescuento, MovtoDescuento2) " &
+                 "VALUES (1, 1, #03/13/2024#, 'T1', 20, 2, 3, 'Champu', 20, 'Ana Ruiz', 1, 2, 'Champu', 'Luis', 0, 10, 'VEN', 20, 1, 0)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdAlbaranes").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Assert.Equal({"1 Ana Ruiz 2 x Champu Luis 19"}, TablaDelInforme(antes, "T_InfAlbaran").Rows.Cast(Of DataRow).Select(Function(r) r("Albaran") & " " & r("Cliente") & " " & r("Articulo") & " " & r("Empleado") & " " & r("Neto")))
+    End Sub
 End Class

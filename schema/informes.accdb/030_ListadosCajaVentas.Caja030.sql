@@ -1,7 +1,6 @@
--- 030_ListadosCajaVentas: the report tables of the delivery notes listing (its lines, which it also tries to create
--- with a shorter set of columns, their sale lines, the summary, the captions for other languages) and of the
+-- 030_ListadosCajaVentas: the report tables of the delivery notes listing (its lines' table it creates itself; their
+-- sale lines, the summary, the captions for other languages) and of the
 -- discount vouchers listing (its lines, the one row of its title and count, the vouchers' product counts).
-CREATE TABLE IF NOT EXISTS T_InfAlbaran (nombre TEXT, ticket INTEGER, ventas REAL, fecha DATETIME, tienda TEXT, Costes REAL, CosteBase TEXT, Albaran INTEGER, Hora DATETIME, Cliente TEXT, Articulo TEXT, Empleado TEXT, TotalTicket REAL, Neto REAL, Descuento REAL, Tipo TEXT, Concepto TEXT);
 CREATE TABLE IF NOT EXISTS T_InfAlbaran_Linea (Ticket INTEGER, Descripcion TEXT, CodTienda TEXT, Cliente TEXT);
 CREATE TABLE IF NOT EXISTS RESUMEN (Concepto TEXT, Valor TEXT, Texto TEXT);
 CREATE TABLE IF NOT EXISTS t_migracion (tienda TEXT);
