@@ -67,15 +67,15 @@ Partial Public Class Listados_Ventas
         TblRes = bd.ConsultaBD_DataTableReader(consulta)
         While TblRes.Read
             contador = contador + 1
-            ' The sales rows are matched only by a concept equal to the movement's tipo and, when
-            ' a store is selected, by store.
-            consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas,articulos WHERE id_concepto = " & TblRes.Item("Tipo")
+            ' The movement's sale lines: those of its item on its date with a concept equal to its
+            ' tipo and, when a store is selected, of that store; each with its own article.
+            consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas LEFT JOIN articulos ON Ventas.item = articulos.IdArticulo WHERE Ventas.item = ? AND Ventas.fecha = ? AND id_concepto = " & TblRes.Item("Tipo")
 
 
             If tiendaSel <> "" Then
                 consulta += " AND tienda = '" & tiendaSql & "'"
             End If
-            TblRes2 = bd.ConsultaBD_DataTableReader(consulta)
+            TblRes2 = bd.ConsultaBD_DataTableReader(consulta, {New Utilidades.ClaveValor With {.clave = "item", .valor = TblRes.Item("item")}, New Utilidades.ClaveValor With {.clave = "fecha", .valor = TblRes.Item("fecha")}})
 
             While TblRes2.Read
                 ' Concept 6 with item 2 adds no report row. Its price only feeds
@@ -195,13 +195,13 @@ Partial Public Class Listados_Ventas
 
         While TblRes.Read
             contador = contador + 1
-            consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas,articulos WHERE ventas.id_concepto = " & TblRes.Item("Tipo")
+            consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas LEFT JOIN articulos ON Ventas.item = articulos.IdArticulo WHERE Ventas.item = ? AND Ventas.fecha = ? AND ventas.id_concepto = " & TblRes.Item("Tipo")
 
             If tiendaSel <> "" Then
                 consulta += " AND ventas.tienda='" & tiendaSql & "'"
             End If
 
-            TblRes2 = bd.ConsultaBD_DataTableReader(consulta)
+            TblRes2 = bd.ConsultaBD_DataTableReader(consulta, {New Utilidades.ClaveValor With {.clave = "item", .valor = TblRes.Item("item")}, New Utilidades.ClaveValor With {.clave = "fecha", .valor = TblRes.Item("fecha")}})
 
             While TblRes2.Read
                 If TblRes2.Item("item") = 2 And TblRes2.Item("id_concepto") = "6" Then
@@ -301,13 +301,13 @@ Partial Public Class Listados_Ventas
 
             While TblRes.Read
                 contador = contador + 1
-                consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion FROM Ventas,articulos WHERE id_concepto = " & TblRes.Item("Tipo")
+                consulta = "SELECT Ventas.item,Ventas.precio,Ventas.Kilos,Ventas.cantidad,Ventas.iva,Ventas.recargo,Ventas.descripcion,Ventas.fecha_hora_Ent,ventas.fecha,ventas.id_concepto,articulos.Cod_Temporada,articulos.Cod_Coleccion FROM Ventas LEFT JOIN articulos ON Ventas.item = articulos.IdArticulo WHERE Ventas.item = ? AND Ventas.fecha = ? AND id_concepto = " & TblRes.Item("Tipo")
 
                 If tiendaSel <> "" Then
                     consulta += " AND Ventas.tienda='" & tiendaSql & "'"
                 End If
 
-                TblRes2 = bd.ConsultaBD_DataTableReader(consulta)
+                TblRes2 = bd.ConsultaBD_DataTableReader(consulta, {New Utilidades.ClaveValor With {.clave = "item", .valor = TblRes.Item("item")}, New Utilidades.ClaveValor With {.clave = "fecha", .valor = TblRes.Item("fecha")}})
 
                 While TblRes2.Read
                     ' The summary totals were summed by the passes above: this pass only adds the rows.
@@ -404,9 +404,9 @@ Partial Public Class Listados_Ventas
         TblRes = bd.ConsultaBD_DataTableReader(consulta)
 
         While TblRes.Read
-            consulta = "SELECT  ventas.item, ventas.fecha,ventas.id_concepto,ventas.importe,ventas.precio,ventas.iva,ventas.recargo,ventas.cantidad,ventas.descripcion,ventas.fecha_hora_Ent,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas,articulos WHERE id_concepto = " & TblRes.Item("Tipo")
+            consulta = "SELECT  ventas.item, ventas.fecha,ventas.id_concepto,ventas.importe,ventas.precio,ventas.iva,ventas.recargo,ventas.cantidad,ventas.descripcion,ventas.fecha_hora_Ent,articulos.Cod_Temporada,articulos.Cod_Coleccion  FROM Ventas LEFT JOIN articulos ON Ventas.item = articulos.IdArticulo WHERE Ventas.item = ? AND Ventas.fecha = ? AND id_concepto = " & TblRes.Item("Tipo")
             If tiendaSel <> "" Then consulta += " AND ventas.tienda = '" & tiendaSql & "'"
-            TblRes2 = bd.ConsultaBD_DataTableReader(consulta)
+            TblRes2 = bd.ConsultaBD_DataTableReader(consulta, {New Utilidades.ClaveValor With {.clave = "item", .valor = TblRes.Item("item")}, New Utilidades.ClaveValor With {.clave = "fecha", .valor = TblRes.Item("fecha")}})
             While TblRes2.Read
                 Dim row1 As DataRow = TablaVentasTemporada.NewRow
                 ' A null sentido counts as SalidaSenya, so only a movement explicitly marked

@@ -1,0 +1,23 @@
+Imports System.Windows.Forms
+Imports Microsoft.Reporting.WinForms
+
+Partial Public Class ListadosPrincipalTests
+
+    ' Ventas por temporadas (030): cada movimiento del periodo con su propia venta y su artículo, una vez por pasada (proceso, día, completo).
+    <Fact>
+    Public Sub Menu_VentasPorTemporadasUneCadaMovimientoConSuVentaYSuArticulo()
+        Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",
+                 "INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/06/2024#, 13, 2, 'A2', 'P1', 0)",
+                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (1, 50, 0, 1, 0, 0, 'Camisa', #03/05/2024#, '13')",
+                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (2, 30, 0, 1, 0, 0, 'Falda', #03/06/2024#, '13')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (1, 2, 'C1')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (2, 2, 'C2')")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
+
+        Assert.Equal({"VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "COMPLETO DEV. Camisa C1", "COMPLETO DEV. Falda C2"},
+                     TablaDelInforme(antes, "listadosVentas").Rows.Cast(Of DataRow).Select(Function(r) r("grupo") & " " & r("descripcion") & " " & r("coleccion")))
+    End Sub
+End Class
