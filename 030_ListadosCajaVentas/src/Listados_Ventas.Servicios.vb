@@ -344,7 +344,7 @@ Partial Public Class Listados_Ventas
             a = bdInformes.GrabacionBD("DELETE FROM FAMILIAS_TICKET where tienda ='" & tiendaSel & "'")
         End If
 
-        a = bdInformes.GrabacionBD("DELETE FROM INFORMES")
+        a = bdInformes.GrabacionBD("delete from borrar")
 
         dt_informes.Reset()
 

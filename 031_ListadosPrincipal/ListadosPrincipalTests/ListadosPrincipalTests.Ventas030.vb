@@ -20,4 +20,19 @@ Partial Public Class ListadosPrincipalTests
         Assert.Equal({"VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "COMPLETO DEV. Camisa C1", "COMPLETO DEV. Falda C2"},
                      TablaDelInforme(antes, "listadosVentas").Rows.Cast(Of DataRow).Select(Function(r) r("grupo") & " " & r("descripcion") & " " & r("coleccion")))
     End Sub
+
+    ' Ventas por servicios (030): las ventas del periodo quedan en el informe junto a las de tarifa.
+    <Fact>
+    Public Sub Menu_VentasPorServiciosDejaLasVentasYLasTarifas()
+        Ejecutar("INSERT INTO VENTA_VISTA_VENTAS_ABONO (fecha, TIENDA, NUMFACTURA, EJERCICIO, Factura, SUPLIDOS, ESTADO, CANTIDAD, DESCRIPCION, VENDEDOR, CAJA, TIPOLINEA, FORMAPAGO, BASE, IVA, TOTAL) VALUES (#03/13/2024#, 'T1', 1, 2024, 1, 0, 1, 2, 'Corte', 'Ana', 'C1', 1, 'EF', 10, 2, 12)",
+                 "INSERT INTO VENTA_BASE_TARIFA (fecha, TIENDA, TARIFA, UNIDADES, IMPORTE) VALUES (#03/13/2024#, 'T1', 'General', 2, 12)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXServicios").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "informes")
+        Assert.Equal({"Ana 2"}, t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("VENDEDOR"))).Select(Function(r) r("VENDEDOR") & " " & r("CANTIDAD")))
+        Assert.Equal({"2 12"}, t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("C"))).Select(Function(r) r("B") & " " & r("C")))
+    End Sub
 End Class
