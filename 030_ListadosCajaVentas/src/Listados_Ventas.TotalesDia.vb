@@ -24,6 +24,8 @@ Partial Public Class Listados_Ventas
         Dim ventasTarjRegalo As Double = 0
         Dim migrar As Boolean = False
         Dim codListado As Integer = bdInformes.GrabacionBD("Select max(Codigo) from ListadosConsulta")
+        ' The lines of an earlier run are cleared before this run writes its own.
+        bdInformes.GrabacionBD("Delete * from Auxiliar")
 
         ' Ranges that start on or before the migration date also run the report of the Tpv
         ' namespace. migrar is set only when that report reports continuar, and migrar decides
@@ -213,7 +215,6 @@ Partial Public Class Listados_Ventas
         Dim cobrosTarjRegalo As Double = 0
         cobrosTarjRegalo = Principal.ObtenerTotalCobrosTarjetasRegalo(bd, Desde, Hasta, -1, tiendaSel)
 
-        bdInformes.GrabacionBD("Delete * from Auxiliar")
         ' Card, voucher and gift-card amounts count as deductions; cash sales and voucher
         ' payments count as additions. For example, cash 500, card 200, vouchers 50 and
         ' voucher payments 30 with all others zero give -200 - 50 + 500 + 30 = 280.
