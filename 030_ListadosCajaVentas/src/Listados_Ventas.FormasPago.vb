@@ -222,7 +222,7 @@ Partial Public Class Listados_Ventas
                     dr("Concepto") = rsInforme("PAR_Concepto")
                     dr("Iniciales") = Principal.ObtenerIniciales(rsInforme("FPV_Tarjeta"))
                     dr("Texto") = rsDetArticulos("SEC_Texto")
-                    dr("Cantidad") = rsInforme("FPV_Cobrado")
+                    dr("Cantidad") = rsDetArticulos("SEC_Salida")
                     dtInforme.Rows.Add(dr)
                 End While
                 Try

@@ -17,4 +17,24 @@ Partial Public Class ListadosPrincipalTests
         Dim t = TablaDelInforme(antes, "Auxiliar")
         Assert.Equal({"Champu 12.5"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Concepto") & " " & CDbl(r("Importe")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
+
+    ' Ventas por formas de pago (030): una rectificativa pagada con tarjetas (forma 3) lista cada línea de tarjeta con su importe.
+    <Fact>
+    Public Sub Menu_VentasPorFormasDePagoRectificativaConTarjetasListaCadaLineaConSuImporte()
+        Ejecutar("INSERT INTO Cajas (CAJ_Codigo, CAJ_FechaVen, CAJ_Tienda) VALUES (1, #03/13/2024#, 'T1')",
+                 "INSERT INTO DetCajas (DEC_Caja, DEC_Numero, DEC_Tipo, DEC_PagoVenta, DEC_FechaHora, DEC_Usuario, DEC_Importe) VALUES (1, 1, 0, 7, #03/13/2024 10:00#, 'Ana', 30)",
+                 "INSERT INTO FasesRectificativas (PAR_Numero, PAR_Concepto, CAR_Numero) VALUES (50, 'Rectificativa', 9)",
+                 "INSERT INTO PagosRectificativa (PAV_id, FPV_NumPedido, FPV_Forma, FPV_Sec, FPV_Cobrado, FPV_Tarjeta) VALUES (7, 50, 3, 0, 30, 'Ana')",
+                 "INSERT INTO PagosTarjetasClientes (SEC_Serie, SEC_Texto, SEC_Salida) VALUES (50, 'Visa', 10)",
+                 "INSERT INTO PagosTarjetasClientes (SEC_Serie, SEC_Texto, SEC_Salida) VALUES (50, 'Master', 20)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXFormasPago").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "TablaAuxiliarInformes")
+        Assert.Equal({"Visa 10", "Master 20"},
+                     t.Rows.Cast(Of DataRow).Where(Function(r) r("Documento").ToString() = "50").
+                         Select(Function(r) r("Texto") & " " & CDbl(r("Cantidad")).ToString(Globalization.CultureInfo.InvariantCulture)))
+    End Sub
 End Class
