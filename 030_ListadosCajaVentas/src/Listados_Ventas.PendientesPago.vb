@@ -147,8 +147,8 @@ Partial Public Class Listados_Ventas
 
         consulta = "SELECT cobropendiente.codTienda, cobropendiente.codFactura, cobropendiente.codPais, " _
             & " cobropendiente.fechaPrimerPago , cobropendiente.codNumpago, cobropendiente.importe," _
-            & " cobropendiente.unidadespendientes, cobropendiente.formaPago, cobropendiente.descripcionCobro " _
-        & " from cobropendiente where cobropendiente.fechaPrimerPago BetweeN #" & Format(Desde, formatoFecha) & "# and #" & Format(Hasta, formatoFecha) & "#"
+            & " cobropendiente.unidadespendientes, cobropendiente.formaPago, cobropendiente.descripcionCobro, formapago.nombre AS descFormaPago, formapago.descripcion AS descripcion_tpv " _
+        & " from cobropendiente LEFT JOIN formapago ON cobropendiente.formaPago = formapago.codigo where cobropendiente.fechaPrimerPago BetweeN #" & Format(Desde, formatoFecha) & "# and #" & Format(Hasta, formatoFecha) & "#"
 
         ' Single quotes are doubled so a shop code containing a quote stays inside the literal.
         ' The trailing semicolon closes the statement.

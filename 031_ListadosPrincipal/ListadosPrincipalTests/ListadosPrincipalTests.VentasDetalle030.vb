@@ -3,6 +3,22 @@ Imports Microsoft.Reporting.WinForms
 
 Partial Public Class ListadosPrincipalTests
 
+    ' Pendientes de pago (030): cada cobro pendiente del periodo con lo que falta por pagar y el nombre de su forma de pago.
+    <Fact>
+    Public Sub Menu_PendientesDePagoListaLoQueFaltaConSuFormaDePago()
+        Ejecutar("INSERT INTO formapago (codigo, nombre) VALUES (1, 'Efectivo')",
+                 "INSERT INTO cobropendiente (codTienda, codFactura, codPais, fechaPrimerPago, codNumpago, importe, formaPago) VALUES ('T1', 'F1', 'ES', #03/13/2024#, 3, 100, '1')",
+                 "INSERT INTO detalle_pago (fecha, importe, num_pago) VALUES (#03/14/2024#, 40, 3)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdPendientesPago").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "informeventa")
+        Assert.Equal({"F1 60 Efectivo"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) r("codCliente") & " " & CDbl(r("IvasinDto")).ToString(Globalization.CultureInfo.InvariantCulture) & " " & r("desFormaPago")))
+    End Sub
+
     ' Ventas totales por día (030): las líneas de las facturas del periodo quedan en el informe.
     <Fact>
     Public Sub Menu_VentasTotalesPorDiaListaLasLineasDeLasFacturasDelPeriodo()

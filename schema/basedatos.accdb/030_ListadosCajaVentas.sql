@@ -117,3 +117,6 @@ ALTER TABLE FACTURAS ADD COLUMN Ruta TEXT;
 CREATE TABLE IF NOT EXISTS formasPago (Codigo INTEGER, descripcion TEXT, Tienda TEXT, fechahora DATETIME, idTienda TEXT, Orden INTEGER, Nombre TEXT, Tipo INTEGER, total REAL, formaspago TEXT);
 CREATE TABLE IF NOT EXISTS lineasfactura (Factura INTEGER, codigo INTEGER, Concepto TEXT, Cantidad REAL, Subtotal REAL, Empleado TEXT, Talla TEXT, Compartida INTEGER, Tienda TEXT);
 ALTER TABLE ARTICULOS ADD COLUMN Tipo_Produ INTEGER;
+-- The pending payments listing reads what was paid of each debt by its payment number (026's Principal); the table is
+-- 031's (031_ListadosPrincipal.sql), made here first with that column too, as this script runs before 031's.
+CREATE TABLE IF NOT EXISTS detalle_pago (fecha DATETIME, importe REAL, tienda TEXT, num_pago INTEGER);
