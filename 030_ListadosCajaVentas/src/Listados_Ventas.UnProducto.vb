@@ -22,7 +22,7 @@ Partial Public Class Listados_Ventas
         Dim totalVenta As Double = 0
         ' The report table is emptied first, so Fill loads only the schema and Update inserts only
         ' the rows built in this run.
-        bdInformes.GrabacionBD("TRUNCATE TABLE ListVentasUnProducto")
+        bdInformes.GrabacionBD("DELETE FROM ListVentasUnProducto")
         Dim Tabla As New DataTable
         Dim Adaptador As New Data.OleDb.OleDbDataAdapter("SELECT * FROM ListVentasUnProducto", conexionInformes)
         Dim Constructor As New Data.OleDb.OleDbCommandBuilder(Adaptador)
@@ -64,7 +64,7 @@ Partial Public Class Listados_Ventas
         dtrG.Close()
         'Buscar Ventas debe*********************************************** 
         If List_Completo Then
-            Condicion = "SELECT SUM(LineasTicket.pvp) As debe,COUNT(Distinct Tickets.id) as contador FROM Tickets INNER JOIN LineasTicket ON Tickets.Id = LineasTicket.IdTicket WHERE (Tickets.Ticket >= #" & Format(Desde, formatoFecha) & "# AND Tickets.Ticket <= #" & Format(Hasta, formatoFecha) & "#) AND (LineasTicket.PVP<0)"
+            Condicion = "SELECT SUM(LineasTicket.pvp) As debe,COUNT(Distinct Tickets.id) as contador FROM Tickets INNER JOIN LineasTicket ON Tickets.Id = LineasTicket.IdTicket WHERE (NoSistema IS NOT NULL) AND (Tickets.Ticket >= #" & Format(Desde, formatoFecha) & "# AND Tickets.Ticket <= #" & Format(Hasta, formatoFecha) & "#) AND (LineasTicket.PVP<0)"
             If tiendaSel <> "" Then
                 Condicion = Condicion & " and tickets.tienda=" & tiendaSel & ""
             End If
@@ -224,7 +224,8 @@ Partial Public Class Listados_Ventas
         If List_Completo Then
 
             'Buscar Ventas a Crédito
-            Condicion = "SELECT Tickets.factura, Format(Tickets.Ticket, 'dd/MM/yy HH:nn:ss') AS Fecha, Tickets.Ticket, Tickets.Id AS IdTicket,  (LineasTicket.Pvp-LineasTicket.ivaU+LineasTicket.DtoU) AS suma, Tickets.Efectivo, Tickets.Tarjeta2, Articulos.Nombre, Articulos.Id AS idArticulo, LineasTicket.pvp, Tickets.nombre As cliente, Tickets.IdTrabajador, Tickets.ImporteEntregado2, Tickets.Tarjeta, Tickets.ImporteEntregado3, Tickets.Tarjeta3, Tickets.ImporteEntregado4, Tickets.Tarjeta FROM Tickets INNER JOIN LineasTicket ON Tickets.Id = LineasTicket.IdTicket INNER JOIN Articulos ON LineasTicket.idArticulo = Articulos.Id WHERE (Tickets.factura >= #" & Format(Desde, formatoFecha) & "# AND Tickets.factura <= #" & Format(Hasta, formatoFecha) & "#) "
+            ' Credit sales are the tickets kept out of the system (NoSistema set); the queries above read the others.
+            Condicion = "SELECT Tickets.factura, Format(Tickets.Ticket, 'dd/MM/yy HH:nn:ss') AS Fecha, Tickets.Ticket, Tickets.Id AS IdTicket,  (LineasTicket.Pvp-LineasTicket.ivaU+LineasTicket.DtoU) AS suma, Tickets.Efectivo, Tickets.Tarjeta2, Articulos.Nombre, Articulos.Id AS idArticulo, LineasTicket.pvp, Tickets.nombre As cliente, Tickets.IdTrabajador, Tickets.ImporteEntregado2, Tickets.Tarjeta, Tickets.ImporteEntregado3, Tickets.Tarjeta3, Tickets.ImporteEntregado4, Tickets.Tarjeta FROM Tickets INNER JOIN LineasTicket ON Tickets.Id = LineasTicket.IdTicket INNER JOIN Articulos ON LineasTicket.idArticulo = Articulos.Id WHERE (NoSistema IS NOT NULL) AND (Tickets.factura >= #" & Format(Desde, formatoFecha) & "# AND Tickets.factura <= #" & Format(Hasta, formatoFecha) & "#) "
             If tiendaSel <> "" Then
                 Condicion = Condicion & " and (tickets.tienda=" & tiendaSel & " or tickets.tienda=" & tiendaSel & " or tickets.tienda=" & tiendaSel & ")"
             End If

@@ -42,4 +42,32 @@ Partial Public Class ListadosPrincipalTests
         Assert.Equal({"1 Champu Ana 12.5", "2 Champu Luis 6.1"},
                      t.Rows.Cast(Of DataRow).Select(Function(r) r("Id") & " " & r("Producto") & " " & r("cliente") & " " & CDbl(r("EntradaBruto")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
+
+    ' Ventas de un producto (030), listado completo: una venta facturada normal sale una vez, como producto normal, no
+    ' también como venta a crédito; y al listarlo otra vez no quedan las líneas del listado anterior.
+    <Fact>
+    Public Sub Menu_VentasDeUnProductoNoListaLasVentasNormalesComoACredito()
+        Ejecutar("INSERT INTO Articulos (Id, Nombre, hosteleria) VALUES (10, 'Champu', False)",
+                 "INSERT INTO Tickets (Id, Ticket, factura, Efectivo, Tarjeta2, ImporteEntregado4, nombre) VALUES (1, #03/01/2024 10:30#, #03/13/2024#, 12.5, 0, 0, 'Ana')",
+                 "INSERT INTO LineasTicket (IdTicket, IdArticulo, PVP, ivaU, dtoU) VALUES (1, 10, 12.5, 2.5, 0)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasUnProducto").PerformClick(),
+             Sub(d)
+                 ContestarCodigo("10")
+                 Fechas(#3/13/2024#, #3/15/2024#)(d)
+             End Sub)
+
+        Dim t = TablaDelInforme(antes, "ListVentasUnProducto")
+        Assert.Equal({"1 Ana PRODUCTO NORMAL"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Id") & " " & r("cliente") & " " & r("AlbNum")))
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasUnProducto").PerformClick(),
+             Sub(d)
+                 ContestarCodigo("10")
+                 Fechas(#3/13/2024#, #3/15/2024#)(d)
+             End Sub)
+        t = TablaDelInforme(antes + 1, "ListVentasUnProducto")
+        Assert.Equal({"1 Ana PRODUCTO NORMAL"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Id") & " " & r("cliente") & " " & r("AlbNum")))
+    End Sub
 End Class
