@@ -124,6 +124,31 @@ Public Class BonosTests
         Assert.Contains("obtenerCodEmpleado", quitar.InnerException.StackTrace)
     End Sub
 
+    ' Con un cliente elegido, pulsar el recuadro de un servicio (el último cargado) abre su venta una sola vez.
+    <Fact>
+    Public Sub PulsarUnServicio_AbreSuVentaUnaVez()
+        Ejecutar("INSERT INTO vis_Servicios VALUES (5, 'Masaje', 1, 1, '')",
+                 "INSERT INTO tbListaServiciosBono VALUES (5, 'ALTA BONOS')")
+        Dim f = Espacio()
+        Ctl(Of Control)(f, "txtnombre").Tag = 7
+        Ctl(Of Control)(f, "frServicios").Tag = "todos"
+        Invocar(f, "LoadServicePanels", Drawing.Color.White)
+        Dim ventas As New HashSet(Of Form)
+        Dim reloj As New Timer() With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each v In Application.OpenForms.OfType(Of Bonos.frm_VenderBono)().Where(Function(m) m.Modal AndAlso m.Visible).ToList()
+                                       ventas.Add(v) : v.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+        reloj.Start()
+        Try
+            Mostrar(Sub() Pulsar(f, "panelServicios", "Masaje"))
+        Finally
+            reloj.Stop()
+        End Try
+        Assert.Equal(1, ventas.Count)
+    End Sub
+
     ' Hace la acción respondiendo Aceptar a cada aviso (MsgBox) que abra; devuelve sus títulos.
     Private Shared Function Aceptando(accion As Action) As List(Of String)
         Dim titulos As New List(Of String)
@@ -170,6 +195,24 @@ Public Class BonosTests
         Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM bonosClientes WHERE idFactura = 9")))
         Assert.Equal("bonosClientes", CStr(Leer("SELECT Tabla FROM Incidencias WHERE Codigo = 'EliminarBono'")))
         Assert.Equal(1L, CLng(Leer("SELECT activado FROM hfacturacion_lineas WHERE Id_bono = 9")))
+    End Sub
+
+    ' Con la factura electrónica activa (TicketBai), la anulación del bono se guarda con el número de factura que calcula,
+    ' no con las sesiones usadas (3).
+    <Fact>
+    Public Sub AnularUnBonoConFacturaElectronica_GuardaLaAnulacionConElNumeroDeFactura()
+        BonoDeAna(9)
+        Ejecutar("INSERT INTO Configuracion (TicketBai) VALUES (1)")
+        FacturacionElectronicaPV.FuncionesComunes.Anulaciones.Clear()
+        FacturacionElectronicaPV.FuncionesModificacionFacturas.Rectificativas.Clear()
+        Dim f = Espacio()
+        ElegirBono(f, 9)
+        Mostrar(Sub() Usar(Sub() Ctl(Of Button)(f, "cmdEliminar").PerformClick(),
+             Sub(d)
+                 Ctl(Of Button)(d, "cmdAceptar").PerformClick()
+                 Pulsar(d, "panelEmpleados", "Luis-21")
+             End Sub))
+        Assert.Equal({1L}, FacturacionElectronicaPV.FuncionesComunes.Anulaciones)
     End Sub
 
     ' Un bono cuya factura tiene deuda no se anula: la anulación muestra el aviso de deuda y esconde Aceptar.
