@@ -60,6 +60,17 @@ Public Class RenbeDexTests
         Assert.True(CBool(Leer(c, "SELECT Imagen_Mostrada FROM Cod_PromocionColaborador WHERE Id_Promocion = 7")))
     End Sub
 
+    ' La cuenta atrás de la ventana de promoción es lo que falta para su fin: el momento de control más sus horas.
+    <Fact>
+    Public Sub LaCuentaAtrasDeLaPromocionLlegaASuFin()
+        Dim f As New frmPromocion()
+        Dim fin As Date = Date.Today.AddDays(-1).AddHours(10).AddHours(72)
+        f.UpdateCountdown(Date.Today.AddDays(-1).AddHours(10), 72, f.lblHoras, f.PromoPanel, f.tmr_Promo_1)
+        Dim falta As Double = (fin - Date.Now).TotalSeconds
+        Dim partes = f.lblHoras.Text.Split(":"c)
+        Assert.InRange(CDbl(CInt(partes(0)) * 3600 + CInt(partes(1)) * 60 + CInt(partes(2))), falta - 5, falta + 1)
+    End Sub
+
     <Fact>
     Public Sub SalirMientrasSeAbreElAvisoDeActualizacionLoCierra()
         Dim c = NuevaBase()

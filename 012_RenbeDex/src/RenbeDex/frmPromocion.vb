@@ -186,7 +186,7 @@ Public Class frmPromocion
         Dim sHoras As String = ""
         Dim DtConsult As DateTime
 
-        DtConsult = New Date(Date.Now.Year, Date.Now.Month, 28, 23, 59, 59)
+        DtConsult = dFechaColab.AddHours(lHorasPromo)
 
         sHoras = DateDiff(DateInterval.Hour, Date.Now, DtConsult)
         sMinutos = DateDiff(DateInterval.Minute, Date.Now, DtConsult) Mod 60
