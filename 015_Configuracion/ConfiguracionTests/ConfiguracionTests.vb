@@ -108,6 +108,18 @@ Public Class ConfiguracionTests
         Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND TerminalActivo = -1")))
     End Sub
 
+    ' Pedir empleado se graba en cuanto se marca o desmarca, en la marca de la empresa en Configuracion que la
+    ' configuración lee para mostrarlo marcado.
+    <Fact>
+    Public Sub PedirEmpleado_SeGrabaAlMarcarYAlDesmarcar()
+        Ejecutar("INSERT INTO Configuracion (idEmpresa, PedirEmpleado) VALUES (0, 0)")
+        Dim f = CargarHastaLaLicencia()
+        Ctl(Of CheckBox)(f, "ChkPedirEmpleado").Checked = True
+        Assert.Equal(1L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND PedirEmpleado = -1")))
+        Ctl(Of CheckBox)(f, "ChkPedirEmpleado").Checked = False
+        Assert.Equal(0L, CLng(Leer("SELECT COUNT(*) FROM Configuracion WHERE idEmpresa = 0 AND PedirEmpleado = -1")))
+    End Sub
+
     ' La balanza se graba en su propia clave, la que lee su panel, y deja como estaba la elección de EAN-13.
     <Fact>
     Public Sub Balanza_SeGrabaEnSuClaveSinTocarLaDeEan13()

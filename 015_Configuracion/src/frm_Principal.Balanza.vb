@@ -174,12 +174,13 @@ Partial Public Class frm_Principal
 
     ''' <summary>
     ''' This runs on every check change, including changes made in code. Both statements run each
-    ''' time. The checkbox state is stored as the text 'true' or 'false' in primera_vez.
+    ''' time. The checkbox state is stored in PedirEmpleado of Configuracion, where MostrarConfiguracion
+    ''' reads it, and as the text 'true' or 'false' in primera_vez.
     ''' </summary>
     Private Sub ChkPedirEmpleado_CheckedChanged(sender As Object, e As EventArgs) Handles ChkPedirEmpleado.CheckedChanged
         Dim result As Integer
         Dim result1 As Integer
-        result = _database.GrabacionBD("permitir_facturar_perfil=1 where nombre_establecimiento=''")
+        result = _database.GrabacionBD("UPDATE Configuracion SET PedirEmpleado = " & IIf(ChkPedirEmpleado.Checked = True, "true", "false") & " where idEmpresa = " & globalEmpresa)
         result1 = _database.GrabacionBD("UPDATE usuarios SET primera_vez='" & IIf(ChkPedirEmpleado.Checked = True, "true", "false") & "' where nombre=''")
     End Sub
 
