@@ -68,7 +68,7 @@ Partial Public Class frmEnvio
 
     Private Sub confirmarCorreos(sender As Object, e As EventArgs) Handles cmdConfirmar.Click
         If chkCondiciones.Checked Then
-            Me.cmdConfirmar.Visible = True
+            Me.cmdConfirmar.Visible = False
             Me.Button3.Visible = False
 
             ' When the whole list fits in one batch, the text box contents go in a single send
