@@ -166,10 +166,10 @@ Public Class TiqueteElectronicoEC
             For Each drDetalle As DataRow In mDstDetalle.Tables("Detalle").Rows
                 w.WriteStartElement("Linea")
                 w.WriteElementString("Codigo", drDetalle("Codigo").ToString())
-                w.WriteElementString("NumeroLinea", drDetalle("Codigo").ToString())
-                w.WriteElementString("TipoCodigo", drDetalle("Codigo").ToString())
+                w.WriteElementString("NumeroLinea", drDetalle("NumeroLinea").ToString())
+                w.WriteElementString("TipoCodigo", drDetalle("TipoCodigoComercial").ToString())
                 w.WriteElementString("Cantidad", drDetalle("Cantidad").ToString())
-                w.WriteElementString("Detalle", drDetalle("Codigo").ToString())
+                w.WriteElementString("Detalle", drDetalle("Detalle").ToString())
                 w.WriteElementString("PrecioUnitario", String.Format("{0:00000.00}", drDetalle("PrecioUnitario").ToString().Replace((","), (".")))) 'PRECIO
                 w.WriteElementString("MontoTotal", String.Format("{0:00000.00}", drDetalle("MontoTotal").ToString().Replace((","), ("."))))
                 w.WriteElementString("Subdescuento", String.Format("{0:00000.00}", drDetalle("MontoDescuento").ToString().Replace((","), ("."))))
@@ -179,7 +179,7 @@ Public Class TiqueteElectronicoEC
                 ' inside Impuesto.
                 w.WriteStartElement("Impuesto")
                 w.WriteElementString("Codigo", drDetalle("CodigoImpuesto").ToString())
-                w.WriteElementString("CodigoTarifa", drDetalle("CodigoImpuesto").ToString())
+                w.WriteElementString("CodigoTarifa", drDetalle("CodigoTarifa").ToString())
                 w.WriteElementString("Tarifa", String.Format("{0:00000.00}", drDetalle("TarifaImpuesto").ToString().Replace((","), ("."))))
                 w.WriteElementString("Monto", String.Format("{0:00000.00}", drDetalle("MontoImpuesto").ToString().Replace((","), ("."))))
 
