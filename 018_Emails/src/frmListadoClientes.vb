@@ -195,7 +195,7 @@ Partial Public Class frmListadoClientes
 
     Private Sub cmd_Ayuda_Click(sender As Object, e As EventArgs) Handles cmd_Ayuda.Click
         Dim carpeta As String = ""
-        If IdiomaTrad = "es-ES" Then carpeta = "EN"
+        If IdiomaTrad <> "es-ES" Then carpeta = "EN"
 
         tamañoForm.AbrirAyuda(carpeta, Application.StartupPath & "\..\")
     End Sub
