@@ -140,7 +140,7 @@ Public Class FirmarSemillaCH
         Dim client As New Servicio_GetTokenFroSeed_CH_DESARROLLO.GetTokenFromSeedClient
         Try
             Dim state As String = client.getState
-            Dim soap = client.getTokenAsync(docSemilla)
+            Dim soap = client.getTokenAsync(docSemilla).Result
             Dim resp As Servicio_GetTokenFroSeed_CH_DESARROLLO.GetTokenFromSeed = soap
             userToken = resp.ToString
             ' The service response text is kept in accessSeed.

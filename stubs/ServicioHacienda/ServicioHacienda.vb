@@ -132,13 +132,13 @@ Namespace Servicio_GetTokenFroSeed_CH_DESARROLLO
         End Function
 
         ''' <summary>Un token para una semilla dada por CrSeedClient y firmada; si no, ninguno.</summary>
-        Public Function getTokenAsync(documento As String) As GetTokenFromSeed
+        Public Function getTokenAsync(documento As String) As Task(Of GetTokenFromSeed)
             Dim respuesta As New GetTokenFromSeed()
             Dim xml As New XmlDocument()
             xml.LoadXml(documento)
             Dim semilla = xml.SelectSingleNode("//Semilla")
             If semilla IsNot Nothing AndAlso Semillas.TryRemove(semilla.InnerText, Nothing) AndAlso FirmaValida(xml) Then respuesta.Token = NuevoToken()
-            Return respuesta
+            Return Task.FromResult(respuesta)
         End Function
 
         ''' <summary>El cierre del canal de un cliente de servicio web (ClientBase).</summary>
