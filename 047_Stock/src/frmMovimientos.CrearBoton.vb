@@ -37,28 +37,28 @@ Partial Public Class frmMovimientos
                 Case "cmdEntradas"
                     _ColorBoton = Color.LavenderBlush
                     tipoBot = 1
-                Case "cmdInventario"
+                Case "cmdInventario", "cmdVentas"
                     _ColorBoton = Color.PeachPuff
                     tipoBot = 2
                 Case "cmdTraspasos"
                     _ColorBoton = Color.LemonChiffon
                     tipoBot = 3
-                Case "cmdOpcion4"
+                Case "cmdOpcion4", "cmdRegularizaciones"
                     _ColorBoton = Color.PaleGreen
                     tipoBot = 4
                 Case "cmdOpcion5", "cmdInventarios"
                     _ColorBoton = Color.Turquoise
                     tipoBot = 5
-                Case "cmdOpcion6"
+                Case "cmdOpcion6", "cmdDevVentas"
                     _ColorBoton = Color.Thistle
                     tipoBot = 6
-                Case "cmdOpcion7"
+                Case "cmdOpcion7", "cmdDevProv"
                     _ColorBoton = Color.Pink
                     tipoBot = 7
-                Case "cmdOpcion8"
+                Case "cmdOpcion8", "cmdDevConsumo"
                     _ColorBoton = Color.LightGray
                     tipoBot = 8
-                Case "cmdOpcion9"
+                Case "cmdOpcion9", "cmdBajaConsumo"
                     _ColorBoton = Color.DarkGray
                     tipoBot = 9
 
