@@ -13,10 +13,9 @@ Partial Public Class Listados_Caja
 
         'Emiones de Vales
         s = "select SUM(VEN_Importe) as VEN_Importe from LPC_Cabecera_Ventas where VEN_FechaContable >='" & Format(Desde, formatoFecha) & "' and VEN_FechaContable <='" & Format(Hasta, formatoFecha) & "' and VEN_Anulado = 0 and VEN_TipoDoc IN (" & TablaTipoMovimientosTrastienda.TipoDocVentaTicket & "," & TablaTipoMovimientosTrastienda.TipoDocImpresionCopiaTicket & "," & TablaTipoMovimientosTrastienda.TipoDocVentaFactura & ")" & IIf(TerminalListado > -1, " and VEN_Terminal=" & CStr(TerminalListado), "")
-        ' A closing number also pins the terminal to TerminalListado, so it is only meaningful
-        ' together with a terminal.
+        ' A closing number keeps only that closing's tickets; the terminal stays as filtered above.
         If numCierre > -1 Then
-            s &= " and VEN_Cierre = " & CStr(numCierre) & " and VEN_Terminal = " & TerminalListado
+            s &= " and VEN_Cierre = " & CStr(numCierre)
         End If
         If tiendaSel <> "" Then
             ' Keeps rows with no auxiliary terminal, or whose auxiliary terminal belongs to the
