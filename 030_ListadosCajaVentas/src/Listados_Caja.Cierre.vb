@@ -48,7 +48,7 @@ Partial Public Class Listados_Caja
 " where cabecera_abono.fechaventa between #" + Format(Desde, formatoFecha) + "# and #" + Format(Hasta, formatoFecha) + "# and cabecera_abono.pago > 0 " & IIf(TerminalListado > -1, " and cabecera_abono.terminal='" & TerminalListado & "'", "")
         ' The store name needs two values because two ? placeholders are added. OleDb binds them
         ' by position.
-        If numCierre > -1 Then consulta = consulta & " and cabecera_abono.numcierre = " & numCierre & " and cabecera_abono.terminal = '" & TerminalListado & "'"
+        If numCierre > -1 Then consulta = consulta & " and cabecera_abono.numcierre = " & numCierre
         Dim filtro As New List(Of String)
         If tiendaSel <> "" Then
             consulta = consulta + " and cabecera_abono.tienda like ? and detalle_abono.tienda like ?"
