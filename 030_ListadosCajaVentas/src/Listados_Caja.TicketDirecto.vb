@@ -119,7 +119,7 @@ Partial Public Class Listados_Caja
         End While
 
         'Devoluciones
-        strSQL = "SELECT login,numdevolucion,sum(cantidad*pvp*(100-descuento)/100) AS total FROM devventas AS devventas LEFT JOIN formaspago AS formaspago ON " &
+        strSQL = "SELECT login,numdevolucion,sum(cantidad*pvp*(100-descuento)/100) AS total,devventas.formapago AS forma_pago,devventas.cambio,devventas.totimpuestos FROM devventas AS devventas LEFT JOIN formaspago AS formaspago ON " &
             "devventas.formapago=formaspago.codigo LEFT JOIN clientes AS clientes ON devventas.codigoCliente=clientes.codigo " &
             "WHERE  devventas.fecha BETWEEN '" & Format(Desde, formatoFecha) & "' AND '" & Format(Hasta, formatoFecha) & "'" & IIf(TerminalListado > -1, " AND devventas.terminal=" & CStr(TerminalListado) & "", "")
         If numCierre > -1 Then
@@ -128,12 +128,12 @@ Partial Public Class Listados_Caja
         If tiendaSel <> "" Then
             strSQL = strSQL & " AND devventas.tienda=" & tiendaSel & " AND devventas.tienda=" & tiendaSel & ""
         End If
-        strSQL = strSQL & " GROUP BY devventas.login,numdevolucion ORDER BY numdevolucion"
+        strSQL = strSQL & " GROUP BY devventas.login,numdevolucion,devventas.formapago,devventas.cambio,devventas.totimpuestos ORDER BY numdevolucion"
 
         dT1 = bd.ConsultaBD_DataTableReader(strSQL)
         While dT1.Read
             'Añadir a la cadena la línea con el concepto y el total
-            texto_listado = texto_listado & TextoDetalle(dT1("numventa"), " Dev.", -dT1("total"), numCaracteresImp, False, False) & New String(enter, 1)
+            texto_listado = texto_listado & TextoDetalle(dT1("numdevolucion"), " Dev.", -dT1("total"), numCaracteresImp, False, False) & New String(enter, 1)
             ' Returns lower the total. Their detail line is printed with a negative amount.
             total_ventas = total_ventas - dT1("total")
             If dT1("cambio") > 0 Then
