@@ -179,9 +179,11 @@ Partial Public Class Listados_Ventas
         '***************** DETALLE POR FECHA *****************
 
         'TOTAL DEVOLUCION
+        ' This pass reads the tickets of type 3 and -2, which its first branch lists one by one;
+        ' those of type 1 and 2 were read by the pass above.
         sSQL = "select fechahora, formaspago, tipodoc, sum(total) as total, sum(totalefec) as totalefec, sum(unidades) as unidades, sum(Devolucion) as Devolucion, sum(ValesDescuento) as ValesDescuento, sum(ValesGift) as ValesGift from tickets " &
                 "where fechahora >= '" & Format(Desde, formatoFecha) & "' and fechahora <= '" & Format(Hasta, formatoFecha) & "' and " &
-                "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=2 or tipodoc=1) and liquidada=0 "
+                "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=3 or tipodoc=-2) and liquidada=0 "
         If tiendaSel <> "" Then
             sSQL += " and (idTienda='" & Replace(tiendaSel, "'", "''") & "')"
         End If
@@ -194,11 +196,14 @@ Partial Public Class Listados_Ventas
 
 
                 'Mostrador
+                ' Only the tickets of this group (day, payment method and type) are listed, so a
+                ' day with several groups lists each ticket once.
                 Dim tickets As DataTableReader
                 tickets = bd.ConsultaBD_DataTableReader("select * from tickets" &
                                                         " where fechahora='" & Format(dr("fechahora"), formatoFecha) & "' and " &
                                                         "Anulada=0 and Pendiente_Cobro=0 and (tipodoc=3 or tipodoc=-2)" &
-                                                        " order by fechahora")
+                                                        " and formaspago=? and tipodoc=?" &
+                                                        " order by fechahora", {New Utilidades.ClaveValor With {.clave = "formaspago", .valor = dr("formaspago")}, New Utilidades.ClaveValor With {.clave = "tipodoc", .valor = dr("tipodoc")}})
 
                 'generar la fila para el dia
                 Do While tickets.Read

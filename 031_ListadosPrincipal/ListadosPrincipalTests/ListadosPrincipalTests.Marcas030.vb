@@ -91,4 +91,22 @@ Partial Public Class ListadosPrincipalTests
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
+
+    ' Formas de pago por días (030): un ticket con un giro de 10 y dos de mostrador (tipo 3) de un mismo día pagados de dos
+    ' formas: cada fila sale una vez, y el giro cuenta una vez en su fila del resumen y en sin detallar.
+    <Fact>
+    Public Sub Menu_FormasDePagoPorDiasListaCadaTicketYCadaGiroUnaVez()
+        Ejecutar("INSERT INTO tickets (fechahora, formaspago, total, totalefec, Devolucion, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/13/2024#, 'EFECTIVO', 100, 100, 10, 1, 0, 0, 0)",
+                 "INSERT INTO tickets (fechahora, formaspago, total, totalefec, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'EFECTIVO', 30, 30, 3, 0, 0, 0)",
+                 "INSERT INTO tickets (fechahora, formaspago, total, totalefec, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'TARJETA', 20, 0, 3, 0, 0, 0)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
+        Assert.Equal({"GIRO 10", "EFECTIVO 90", "EFECTIVO 30", "TARJETA 20", "EFECTIVO 100", "Giro 10", "sin detallar -10"},
+                     t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0 AndAlso CStr(r("formaspago")) <> "").
+                         Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
+    End Sub
 End Class
