@@ -36,7 +36,7 @@ Partial Public Class Listados_Ventas
         End While
 
         ' Reached only once the worker has ended and the waiting window is closed.
-        MostrarReport("Listado creado", "")
+        MostrarReport("Listados_Caja_Ventas.Vistas.Ventas.Report_VentasXFormasPago_X_Dias.rdlc", "")
 
     End Sub
 

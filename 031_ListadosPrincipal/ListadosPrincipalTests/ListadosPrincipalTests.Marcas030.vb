@@ -67,6 +67,7 @@ Partial Public Class ListadosPrincipalTests
         Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
 
         Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
+        Assert.Equal("Listados_Caja_Ventas.Vistas.Ventas.Report_VentasXFormasPago_X_Dias.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
         Assert.Equal({"Cupon Descuento 7.5", "Tarjetas Regalo 20", "sin detallar -27.5"},
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
