@@ -12,7 +12,7 @@ Partial Public Class Listados_Ventas
         Dim sql As String = ""
         Dim MyReaderP As System.Data.DataTableReader
         Dim Cobrado_Efectivo As Double = 0
-        Dim Documento_Descuento As Long = 0
+        Dim Documento_Descuento As Double = 0
         Dim otros_gastos As Double = 0
         Dim Cobro_vale As Double = 0
         Dim Cobro_devolucion As Double = 0

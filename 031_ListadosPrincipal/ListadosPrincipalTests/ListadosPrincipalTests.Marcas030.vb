@@ -17,7 +17,8 @@ Partial Public Class ListadosPrincipalTests
                  "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 10, 'Champu', 1, 'N', 100, 17, 0, 21)",
                  "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 2, 'Servicio', 1, 'N', 50, 9, 0, 21)",
                  "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/14/2024#, 'T1', 4, 8)",
-                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/20/2024#, 'T1', 40, 8)")
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/20/2024#, 'T1', 40, 8)",
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_Apunte, Origen_IDTipoApunte) VALUES (#03/14/2024#, 'T1', 2.75, 2, 8)")
         Dim f = Menu()
         Dim antes = ReportViewer.Mostrados.Count
 
@@ -31,6 +32,8 @@ Partial Public Class ListadosPrincipalTests
                      lineas.Rows.Cast(Of DataRow).Select(Function(r) r("CONCEPTO") & " " & r("MARCA") & " " & CDbl(r("NETO")).ToString(inv) & " " &
                                                                      CDbl(r("TOTAL_CONTADO")).ToString(inv) & " " & CDbl(r("DIFERENCIA")).ToString(inv)))
         Assert.Equal({"+ 30 Ventas de servicios", "- 4 Otros gastos"}, cuadre.Rows.Cast(Of DataRow).Select(Function(r) r("Signo") & " " & CDbl(r("Importe")).ToString(inv) & " " & r("Concepto")))
+        ' El otro ingreso del periodo, con sus céntimos, en el total de documentos de descuento de cada línea.
+        Assert.Equal({2.75, 2.75}, lineas.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("DOCUMENTO_DESCUENTO"))))
     End Sub
 
     ' Consumo de bonos (030): por empleado, las líneas del periodo pagadas con los bonos que vendió.
