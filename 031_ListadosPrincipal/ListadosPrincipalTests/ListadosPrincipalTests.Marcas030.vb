@@ -55,6 +55,9 @@ Partial Public Class ListadosPrincipalTests
         Assert.Equal("Listado_Consumo_Bonos", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
         Assert.Equal({"Ana Corte 3", "Luis Cajón - Tinte 4"},
                      t.Rows.Cast(Of DataRow).Select(Function(r) r("Nombre_Venta_Compartida") & " " & r("Nombre_Articulo") & " " & CDbl(r("cantidad"))))
+        ' Con el idioma del inicio (no "es") se traducen los títulos, y cada fila guarda la fecha de venta del bono y su importe.
+        Assert.Equal({"01/03/2024 60", "02/03/2024 30"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaV")).ToString("dd/MM/yyyy") & " " & CDbl(r("importe"))))
     End Sub
 
     ' Formas de pago por días (030): los cobros con vales descuento y con tarjetas regalo del periodo, en su resumen.
