@@ -33,6 +33,8 @@ Partial Public Class Listados_Ventas
         ' "ClientePr" still match FechaDesde and clientePr because DataTable column lookup falls
         ' back to a case-insensitive match.
         bdInformes.GrabacionBD("CREATE TABLE listadosVentas (NombreEmpresa Varchar(100), espacio Varchar(100),TiendaP Varchar(100), FechaDesde datetime, FechaHasta datetime,temporada Varchar(100),coleccion Varchar(100),articulo  Varchar(100), item  Varchar(100),referencia  Varchar(100),descripcion  Varchar(255),clientePr  Varchar(100), fecha  datetime,TipoMovimiento  Varchar(100),grupo  Varchar(100),Importe Double Null, impBase Double Null, iva Double Null,recargo Double Null, irpf Double Null, comision Double Null,Kilos Double Null,Txt_Articulo Varchar(100),Txt_Item Varchar(100),Txt_TipoMovimiento Varchar(100),Txt_Alquiler Varchar(100),Txt_Codigo Varchar(100),Txt_Devoluciones Varchar(100),Txt_Cobros Varchar(100),Txt_Pagos Varchar(100),Txt_Salidas Varchar(100),Txt_Entradas Varchar(100),Txt_Bonos Varchar(100),Txt_Ventas Varchar(100),Txt_Temporada Varchar(100),Txt_Desde Varchar(100),Txt_Hasta Varchar(100))")
+        ' The table stays from the last listing: its rows are deleted, so this one lists only its own.
+        bdInformes.GrabacionBD("DELETE * FROM listadosVentas")
         ' Abrimos la tabla de Listados de Caja Ventas
 
         Dim TablaVentasTemporada As New DataTable
@@ -41,8 +43,7 @@ Partial Public Class Listados_Ventas
         Dim dataAdapterVT As New OleDb.OleDbDataAdapter("SELECT  * FROM listadosVentas", conexionInformes)
         Dim cb As New OleDb.OleDbCommandBuilder(dataAdapterVT)
         dataAdapterVT.InsertCommand = cb.GetInsertCommand(True)
-        ' Fill loads the table schema and any rows already stored; Update does not send those rows
-        ' again.
+        ' Fill loads the table schema of the emptied table; Update sends only the rows added below.
         Dim K As Integer = dataAdapterVT.Fill(TablaVentasTemporada)
 
         ' Ventas del dia anterior----------------------------------------------------
