@@ -65,7 +65,7 @@ Partial Public Class frm_ProductoLibro
     Public Sub CargarSecciones()
         Dim Top As Integer = 27
         Dim VarPanelesSecciones As List(Of Object) = New List(Of Object)
-        Dim DR As DataTableReader = DatabaseHelper.ConsultaBD_DataTableReader("SELECT Codigo, Nombre, Titular, Direccion, Telefono FROM Secciones ORDER BY Nombre")
+        Dim DR As DataTableReader = DatabaseHelper.ConsultaBD_DataTableReader("SELECT Codigo, Nombre, Titular, Direccion, Telefono, Color FROM Secciones ORDER BY Nombre")
         Dim varColorFondo As Color
 
 

@@ -18,6 +18,8 @@ CREATE TABLE IF NOT EXISTS Autor (Id INTEGER, Autor TEXT, codigo INTEGER, nombre
 CREATE TABLE IF NOT EXISTS Genero (Id INTEGER, Genero TEXT);
 CREATE TABLE IF NOT EXISTS Lengua (Id INTEGER, Lengua TEXT);
 CREATE TABLE IF NOT EXISTS Editoriales (Codigo INTEGER, Nombre TEXT, Color TEXT);
+-- The sections' touch panel reads each section's holder as it does a supplier's.
+ALTER TABLE Secciones ADD COLUMN Titular TEXT;
 CREATE TABLE IF NOT EXISTS PvpProductosPapeleria (Codigo INTEGER, DescLibro TEXT, DescLibro2 TEXT, Codautor INTEGER, Editorial INTEGER, Isbn TEXT, IdIVA INTEGER, PvP REAL, Coste REAL, Seccion INTEGER, Proveedor INTEGER, TallaColor TEXT, CodigoBase TEXT, EsLibro BOOLEAN);
 CREATE TABLE IF NOT EXISTS IVAProductosPapeleriaTPV (Id INTEGER, IVA REAL);
 -- Textiles by size and colour (frm_ProductoTexTallaColor): the colours and sizes to choose from and those of each product.
