@@ -198,6 +198,35 @@ Public Class ListadosCajaVentasTpvTests
         Assert.Equal({"05/03 3 2 1", "06/03 1 1 "},
                      t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Fecha")).ToString("dd/MM") & " " & String.Join(" ", {"00-06", "H3", "H4"}.Select(Function(c) CStr(If(IsDBNull(r(c)), "", r(c)))))))
     End Sub
+    ' Un libro vendido, uno devuelto (PRES/DEV) y uno reservado antes de la migración, en el periodo: una fila por cada uno,
+    ' con su tienda, su libro, su venta, sus importes y sus unidades (los de la reserva en negativo).
+    <Fact>
+    Public Sub BeneficiosAutoresDeAntes_UnaFilaPorVentaDevolucionYReserva()
+        Dim inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(carpeta, "Informes.accdb"))
+        inf.Open()
+        For Each sentencia In {"CREATE TABLE tmp_Beneficios_Autores (id TEXT, codOperacion TEXT, CodLibro TEXT, nombre TEXT, fechaApunte REAL, fechaValor REAL, haber REAL, devoluciones TEXT, neto TEXT)",
+                               "CREATE TABLE Info_Tablas_Separadas (nomEmp TEXT, nomBd TEXT, ListoBeneficiosAutor TEXT)", "CREATE TABLE TextosInformes (codigo TEXT, Poblacion TEXT)"}
+            Call New OleDb.OleDbCommand(sentencia, inf).ExecuteNonQuery()
+        Next
+        ConBaseAnterior({"CREATE TABLE T_Ventas (codigo INTEGER, fechaVenta DATETIME, conError TEXT)", "CREATE TABLE T_Ventas_Separar (codigo INTEGER, fechaAlta DATETIME, conError TEXT)",
+                         "CREATE TABLE T_Desglose (codVenta INTEGER, CodOperacionVenta INTEGER, CodOper_Pres_Dev_Anu INTEGER, CodDetOperacion INTEGER)",
+                         "CREATE TABLE T_Desglose_VentasSepar (codVenta INTEGER, CodoperacionVenta INTEGER, CodOper_Res_Dev INTEGER, codDetOperacion INTEGER)",
+                         "CREATE TABLE T_Operacio (codigo INTEGER, fecha DATETIME)", "CREATE TABLE T_Operacio_Pres (codigo INTEGER, fecha DATETIME)", "CREATE TABLE T_Operacio_Res (codigo INTEGER, fecha DATETIME)",
+                         "CREATE TABLE T_Libros_Ventas (codDetOperacion INTEGER, referencia TEXT, tipoDocumento TEXT, apellidos REAL, nombre REAL, tUnidades REAL)",
+                         "CREATE TABLE T_Libros (referencia TEXT, codInt INTEGER)", "INSERT INTO T_Libros VALUES ('L1', 3)",
+                         "INSERT INTO T_Ventas VALUES (15, #03/05/2024#, 'T1')", "INSERT INTO T_Operacio VALUES (1, #03/05/2024#)", "INSERT INTO T_Operacio_Pres VALUES (5, #03/06/2024#)",
+                         "INSERT INTO T_Desglose VALUES (15, 1, 0, 100)", "INSERT INTO T_Libros_Ventas VALUES (100, 'L1', 'L1', 20, 12, 2)",
+                         "INSERT INTO T_Desglose VALUES (15, 0, 5, 101)", "INSERT INTO T_Libros_Ventas VALUES (101, 'L1', 'L1', 8, 5, 1)",
+                         "INSERT INTO T_Ventas_Separar VALUES (16, #03/02/2024#, 'T2')", "INSERT INTO T_Operacio_Res VALUES (7, #03/07/2024#)",
+                         "INSERT INTO T_Desglose_VentasSepar VALUES (16, 0, 7, 102)", "INSERT INTO T_Desglose VALUES (99, 0, 0, 102)", "INSERT INTO T_Libros_Ventas VALUES (102, 'L1', 'L1', 30, 30, 1)"},
+                        Sub() Call New Listados_Caja_Ventas_Tpv.Listados_Estadisticas(cn, inf, "Español", "TPV", False, #3/1/2024#, #3/31/2024#).CrearListadoBeneficiosAutores())
+
+        Dim t As New DataTable
+        Call New OleDb.OleDbDataAdapter("SELECT * FROM tmp_Beneficios_Autores", inf).Fill(t)
+        inf.Close()
+        Assert.Equal({"T1 L1 15 20 12 2", "T1 L1 15 8 5 1", "T2 L1 16 -30 30 -1"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"id", "CodLibro", "nombre", "fechaApunte", "fechaValor", "haber"}.Select(Function(c) CStr(r(c))))).OrderBy(Function(x) x, StringComparer.Ordinal))
+    End Sub
     <Fact>
     Public Sub VentasXTemporadas_ListaLasVentasDelPeriodoConLaTemporadaDeSuArticulo()
         Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",

@@ -32,7 +32,7 @@ Partial Public Class Listados_Estadisticas
         adpInformes.Fill(dtInformes)
 
         strFecha = ""
-        strFecha = "SELECT DISTINCT T_Ventas.codigo,  T_Operacio.fecha as fechaOperacion, T_Ventas.fechaVenta" _
+        strFecha = "SELECT DISTINCT T_Ventas.codigo,  T_Operacio.fecha as fechaOperacion, T_Ventas.fechaVenta, T_Ventas.conError, tipoDocumento, apellidos, nombre, tUnidades" _
         & " FROM (((T_Ventas INNER JOIN T_Desglose ON T_Ventas.codigo = T_Desglose.codVenta)" _
         & " INNER JOIN T_Operacio ON T_Desglose.CodOperacionVenta = T_Operacio.codigo)" _
         & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion)" _
@@ -42,7 +42,7 @@ Partial Public Class Listados_Estadisticas
         ' For Ventas_ and Vtsd_ program types the whole query is replaced by one on the layaway
         ' table T_Ventas_Separar. The T_Ventas query above is discarded.
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta" _
+            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta, T_Ventas_Separar.conError, tipoDocumento, apellidos, nombre, tUnidades" _
             & " FROM    ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio ON T_Desglose_VentasSepar.CodoperacionVenta = T_Operacio.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion) " _
@@ -123,7 +123,7 @@ Partial Public Class Listados_Estadisticas
 
         'REALIZO OTRA CONSULTA PARA LOS PRES/DEV Y OTRA PARA LOS ASOCIADOS A RES/DEV
 
-        strFecha = "SELECT DISTINCT T_Ventas.codigo,  T_Operacio.fecha as fechaOperacion, T_Ventas.fechaVenta" _
+        strFecha = "SELECT DISTINCT T_Ventas.codigo,  T_Operacio_Pres.fecha as fechaOperacion, T_Ventas.fechaVenta, T_Ventas.conError, tipoDocumento, apellidos, nombre, tUnidades" _
         & " FROM (((T_Ventas INNER JOIN T_Desglose ON T_Ventas.codigo = T_Desglose.codVenta)" _
         & " INNER JOIN T_Operacio_Pres ON T_Desglose.CodOper_Pres_Dev_Anu = T_Operacio_Pres.codigo)" _
         & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion)" _
@@ -131,7 +131,7 @@ Partial Public Class Listados_Estadisticas
         & " WHERE (((T_Operacio_Pres.fecha)>=#" & Format(desde, _dateFormat) & "# And" _
         & " (T_Operacio_Pres.fecha)<=#" & Format(hasta, _dateFormat) & "#) "
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio_Pres.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta" _
+            strFecha = "SELECT  DISTINCT T_Ventas_Separar.codigo, T_Operacio_Pres.fecha as fechaOperacion, T_Ventas_Separar.fechaAlta as fechaVenta, T_Ventas_Separar.conError, tipoDocumento, apellidos, nombre, tUnidades" _
             & " FROM    ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio_Pres ON T_Desglose_VentasSepar.CodoperacionVenta = T_Operacio_Pres.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion) " _
@@ -197,20 +197,20 @@ Partial Public Class Listados_Estadisticas
         'AHORA PARA LAS RESERVAS...todo la cantidad del resto q aguarda...
         ' T_operacio_res y T_ventas_separar.fechaAlta
 
-        strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta" _
-        & " FROM (((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
+        strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta, T_ventas_separar.conError, tipoDocumento, apellidos, nombre, tUnidades" _
+        & " FROM ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
         & " INNER JOIN T_Operacio_Res ON T_Desglose_VentasSepar.CodOper_Res_Dev = T_Operacio_Res.codigo)" _
         & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion)" _
-        & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion" _
+        & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion)" _
         & " INNER JOIN T_Libros ON T_Libros_Ventas.referencia = T_Libros.referencia" _
         & " WHERE (((T_Operacio_Res.fecha)>=#" & Format(desde, _dateFormat) & "# And" _
         & " (T_Operacio_Res.fecha)<=#" & Format(hasta, _dateFormat) & "#) "
         If tipo_Programa.Contains("Ventas_") Or tipo_Programa.Contains("Vtsd_") Then
-            strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta" _
-            & " FROM (((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
+            strFecha = "SELECT DISTINCT T_ventas_separar.codigo,  T_Operacio_Res.fecha as fechaOperacion, T_ventas_separar.fechaAlta as fechaVenta, T_ventas_separar.conError, tipoDocumento, apellidos, nombre, tUnidades" _
+            & " FROM ((((T_Ventas_Separar INNER JOIN T_Desglose_VentasSepar ON T_Ventas_Separar.codigo = T_Desglose_VentasSepar.codVenta)" _
             & " INNER JOIN T_Operacio_Res ON T_Desglose_VentasSepar.CodOper_Res_Dev = T_Operacio_Res.codigo)" _
             & " INNER JOIN T_Desglose ON T_Desglose_VentasSepar.codDetOperacion = T_Desglose.CodDetOperacion)" _
-            & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion" _
+            & " INNER JOIN T_Libros_Ventas ON T_Desglose.CodDetOperacion = T_Libros_Ventas.codDetOperacion)" _
             & " INNER JOIN T_Libros ON T_Libros_Ventas.referencia = T_Libros.referencia" _
             & " WHERE (((T_Operacio_Res.fecha)>=#" & Format(desde, _dateFormat) & "# And" _
             & " (T_Operacio_Res.fecha)<=#" & Format(hasta, _dateFormat) & "#) "
