@@ -17,7 +17,8 @@ Partial Public Class ListadosPrincipalTests
                  "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 10, 'Champu', 1, 'N', 100, 17, 0, 21)",
                  "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (3, 'T1', 2, 'Servicio', 1, 'N', 50, 9, 0, 21)",
                  "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/14/2024#, 'T1', 4, 8)",
-                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/20/2024#, 'T1', 40, 8)")
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_IDApunte) VALUES (#03/20/2024#, 'T1', 40, 8)",
+                 "INSERT INTO Ok_Caja (Fecha, Tienda, Importe, Origen_Apunte, Origen_IDTipoApunte) VALUES (#03/14/2024#, 'T1', 2.75, 2, 8)")
         Dim f = Menu()
         Dim antes = ReportViewer.Mostrados.Count
 
@@ -31,6 +32,8 @@ Partial Public Class ListadosPrincipalTests
                      lineas.Rows.Cast(Of DataRow).Select(Function(r) r("CONCEPTO") & " " & r("MARCA") & " " & CDbl(r("NETO")).ToString(inv) & " " &
                                                                      CDbl(r("TOTAL_CONTADO")).ToString(inv) & " " & CDbl(r("DIFERENCIA")).ToString(inv)))
         Assert.Equal({"+ 30 Ventas de servicios", "- 4 Otros gastos"}, cuadre.Rows.Cast(Of DataRow).Select(Function(r) r("Signo") & " " & CDbl(r("Importe")).ToString(inv) & " " & r("Concepto")))
+        ' El otro ingreso del periodo, con sus céntimos, en el total de documentos de descuento de cada línea.
+        Assert.Equal({2.75, 2.75}, lineas.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("DOCUMENTO_DESCUENTO"))))
     End Sub
 
     ' Consumo de bonos (030): por empleado, las líneas del periodo pagadas con los bonos que vendió.
@@ -52,6 +55,9 @@ Partial Public Class ListadosPrincipalTests
         Assert.Equal("Listado_Consumo_Bonos", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
         Assert.Equal({"Ana Corte 3", "Luis Cajón - Tinte 4"},
                      t.Rows.Cast(Of DataRow).Select(Function(r) r("Nombre_Venta_Compartida") & " " & r("Nombre_Articulo") & " " & CDbl(r("cantidad"))))
+        ' Con el idioma del inicio (no "es") se traducen los títulos, y cada fila guarda la fecha de venta del bono y su importe.
+        Assert.Equal({"01/03/2024 60", "02/03/2024 30"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaV")).ToString("dd/MM/yyyy") & " " & CDbl(r("importe"))))
     End Sub
 
     ' Formas de pago por días (030): los cobros con vales descuento y con tarjetas regalo del periodo, en su resumen.
@@ -67,6 +73,7 @@ Partial Public Class ListadosPrincipalTests
         Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
 
         Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
+        Assert.Equal("Listados_Caja_Ventas.Vistas.Ventas.Report_VentasXFormasPago_X_Dias.rdlc", ReportViewer.Mostrados.Last().ReportEmbeddedResource)
         Assert.Equal({"Cupon Descuento 7.5", "Tarjetas Regalo 20", "sin detallar -27.5"},
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
@@ -89,6 +96,24 @@ Partial Public Class ListadosPrincipalTests
         Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
         Assert.Equal({"Efectivo Caja 12", "Base Imponible 35", "Base 35", "Efectivo 12", "Cheque 30", "sin detallar -53"},
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0).
+                         Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
+    End Sub
+
+    ' Formas de pago por días (030): un ticket con un giro de 10 y dos de mostrador (tipo 3) de un mismo día pagados de dos
+    ' formas: cada fila sale una vez, y el giro cuenta una vez en su fila del resumen y en sin detallar.
+    <Fact>
+    Public Sub Menu_FormasDePagoPorDiasListaCadaTicketYCadaGiroUnaVez()
+        Ejecutar("INSERT INTO tickets (fechahora, formaspago, total, totalefec, Devolucion, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/13/2024#, 'EFECTIVO', 100, 100, 10, 1, 0, 0, 0)",
+                 "INSERT INTO tickets (fechahora, formaspago, total, totalefec, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'EFECTIVO', 30, 30, 3, 0, 0, 0)",
+                 "INSERT INTO tickets (fechahora, formaspago, total, totalefec, tipodoc, Anulada, Pendiente_Cobro, liquidada) VALUES (#03/14/2024#, 'TARJETA', 20, 0, 3, 0, 0, 0)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdFPagoXDias").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim t = TablaDelInforme(antes, "ConsultaVentasFormasPago")
+        Assert.Equal({"GIRO 10", "EFECTIVO 90", "EFECTIVO 30", "TARJETA 20", "EFECTIVO 100", "Giro 10", "sin detallar -10"},
+                     t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0 AndAlso CStr(r("formaspago")) <> "").
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 End Class
