@@ -273,32 +273,6 @@ Public Class EmailsTests
                                              Ctl(Of Button)(env, "cmdEnviar").PerformClick()
                                              Ctl(Of CheckBox)(env, "chkCondiciones").Checked = True
                                              Ctl(Of Button)(env, "cmdConfirmar").PerformClick()
-                                             cuenta = Ctl(Of Label)(env, "lblCuentaEnvios").Text
-                                             recibido.Wait(10000)
-                                             env.Close()
-                                         End Sub)
-        Ctl(Of Button)(f, "cmdEnviarEmail").PerformClick()
-        Assert.Equal("10 de 12", cuenta)
-        Assert.Equal(10, recibido.Result.Split(CChar(vbLf)).Count(Function(l) l.StartsWith("RCPT TO:")))
-    End Sub
-
-    <Fact>
-    Public Sub Enviar_MasDeUnaTanda_ConfirmarOtraVezNoEmpiezaOtroEnvio()
-        Dim puerto As Integer
-        Dim recibido = ServidorSmtp(puerto)
-        Dim f = Listado()
-        For i = 3 To 12
-            Ejecutar("INSERT INTO ListaPrueba VALUES (" & i & ", 'C', 'D', 'c" & i & "@x.es', 0, 0)")
-        Next
-        f.cargarGridClientes()
-        Ctl(Of CheckBox)(f, "chkMarcarTodos").Checked = True
-        Dim cuenta As String = Nothing
-        DarCuenta("127.0.0.1:" & puerto, Sub(env)
-                                             Ctl(Of TextBox)(env, "txtAsunto").Text = "Ofertas"
-                                             Ctl(Of TextBox)(env, "txtMensaje").Text = "Hola"
-                                             Ctl(Of Button)(env, "cmdEnviar").PerformClick()
-                                             Ctl(Of CheckBox)(env, "chkCondiciones").Checked = True
-                                             Ctl(Of Button)(env, "cmdConfirmar").PerformClick()
                                              ' Mientras la primera tanda se envía, el usuario vuelve a pulsar confirmar.
                                              Ctl(Of Button)(env, "cmdConfirmar").PerformClick()
                                              cuenta = Ctl(Of Label)(env, "lblCuentaEnvios").Text
@@ -307,5 +281,6 @@ Public Class EmailsTests
                                          End Sub)
         Ctl(Of Button)(f, "cmdEnviarEmail").PerformClick()
         Assert.Equal("10 de 12", cuenta)
+        Assert.Equal(10, recibido.Result.Split(CChar(vbLf)).Count(Function(l) l.StartsWith("RCPT TO:")))
     End Sub
 End Class

@@ -3,7 +3,8 @@ Imports Microsoft.Reporting.WinForms
 
 Partial Public Class ListadosPrincipalTests
 
-    ' Ventas por temporadas (030): cada movimiento del periodo con su propia venta y su artículo, una vez por pasada (proceso, día, completo).
+    ' Ventas por temporadas (030): cada movimiento del periodo con su propia venta y su artículo, una vez por pasada (proceso, día, completo),
+    ' y no las filas de un listado anterior (abril).
     <Fact>
     Public Sub Menu_VentasPorTemporadasUneCadaMovimientoConSuVentaYSuArticulo()
         Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/05/2024#, 13, 1, 'A1', 'P1', 0)",
@@ -11,33 +12,18 @@ Partial Public Class ListadosPrincipalTests
                  "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (1, 50, 0, 1, 0, 0, 'Camisa', #03/05/2024#, '13')",
                  "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (2, 30, 0, 1, 0, 0, 'Falda', #03/06/2024#, '13')",
                  "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (1, 2, 'C1')",
-                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (2, 2, 'C2')")
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (2, 2, 'C2')",
+                 "INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#04/20/2024#, 13, 3, 'A3', 'P1', 0)",
+                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (3, 20, 0, 1, 0, 0, 'Gorro', #04/20/2024#, '13')",
+                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (3, 2, 'C3')")
         Dim f = Menu()
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#4/13/2024#, #4/30/2024#))
         Dim antes = ReportViewer.Mostrados.Count
 
         Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#3/1/2024#, #3/31/2024#))
 
         Assert.Equal({"VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "VENTAS DEV. Camisa C1", "VENTAS DEV. Falda C2", "COMPLETO DEV. Camisa C1", "COMPLETO DEV. Falda C2"},
                      TablaDelInforme(antes, "listadosVentas").Rows.Cast(Of DataRow).Select(Function(r) r("grupo") & " " & r("descripcion") & " " & r("coleccion")))
-    End Sub
-
-    ' Ventas por temporadas (030) dos veces: el segundo informe lista las ventas de su periodo, no también las del primero.
-    <Fact>
-    Public Sub Menu_VentasPorTemporadasNoRepiteLasFilasDelListadoAnterior()
-        Ejecutar("INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#03/20/2024#, 13, 1, 'A1', 'P1', 0)",
-                 "INSERT INTO movimientosTpv (Fecha, tipo, item, id_articulo, id_proveedor, Kilos) VALUES (#04/20/2024#, 13, 2, 'A2', 'P1', 0)",
-                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (1, 50, 0, 1, 0, 0, 'Camisa', #03/20/2024#, '13')",
-                 "INSERT INTO Ventas (item, precio, Kilos, cantidad, iva, recargo, descripcion, fecha, id_concepto) VALUES (2, 30, 0, 1, 0, 0, 'Falda', #04/20/2024#, '13')",
-                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (1, 2, 'C1')",
-                 "INSERT INTO ARTICULOS (IDARTICULO, Cod_Temporada, Cod_Coleccion) VALUES (2, 2, 'C2')")
-        Dim f = Menu()
-        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#3/13/2024#, #3/31/2024#))
-        Dim antes = ReportViewer.Mostrados.Count
-
-        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXTemporadas").PerformClick(), Fechas(#4/13/2024#, #4/30/2024#))
-
-        Assert.Equal({"DEV. Falda 20/04/2024"},
-                     TablaDelInforme(antes, "listadosVentas").Rows.Cast(Of DataRow).Select(Function(r) r("descripcion") & " " & CDate(r("fecha")).ToString("dd/MM/yyyy")).Distinct())
     End Sub
 
     ' Ventas por servicios (030): las ventas del periodo quedan en el informe junto a las de tarifa.
