@@ -316,6 +316,14 @@ Partial Public Class frmDiseñoFolio
 
             ar = ar + Cadenas.Almacen.Obtener(20658) + codigo_neg + Cadenas.Almacen.Obtener(5522)
 
+            ' The centred options go in under the insert branch's column names, each as COLUMN='value'
+            ' with the same pair of values and the same separator.
+            ar = ar + Cadenas.Almacen.Obtener(20070) + "='" + If(check_nombre_cen.Checked, Cadenas.Almacen.Obtener(4389), Cadenas.Almacen.Obtener(3437)) + Cadenas.Almacen.Obtener(5522)
+            ar = ar + Cadenas.Almacen.Obtener(20101) + "='" + If(check_talla_cen.Checked, Cadenas.Almacen.Obtener(4389), Cadenas.Almacen.Obtener(3437)) + Cadenas.Almacen.Obtener(5522)
+            ar = ar + Cadenas.Almacen.Obtener(20130) + "='" + If(check_color_cen.Checked, Cadenas.Almacen.Obtener(4389), Cadenas.Almacen.Obtener(3437)) + Cadenas.Almacen.Obtener(5522)
+            ar = ar + Cadenas.Almacen.Obtener(20159) + "='" + If(check_pvp_cen.Checked, Cadenas.Almacen.Obtener(4389), Cadenas.Almacen.Obtener(3437)) + Cadenas.Almacen.Obtener(5522)
+            ar = ar + Cadenas.Almacen.Obtener(20184) + "='" + If(check_codigo_cen.Checked, Cadenas.Almacen.Obtener(4389), Cadenas.Almacen.Obtener(3437)) + Cadenas.Almacen.Obtener(5522)
+
             ' From here on the values are Integers, so they are joined with &. Joining a String
             ' and an Integer with + would try numeric addition and throw on non-numeric text.
             ar = ar & Cadenas.Almacen.Obtener(20701) & a1 & Cadenas.Almacen.Obtener(5522)
@@ -346,7 +354,7 @@ Partial Public Class frmDiseñoFolio
             ar = ar + Cadenas.Almacen.Obtener(26320) + Replace(UsuarioActual, "'", "''") + Cadenas.Almacen.Obtener(5522)
 
             ' The row to update is picked by Val of the label text, so a non-numeric label selects
-            ' code 0. The centred options are written only by the insert branch.
+            ' code 0.
             Consulta.Update_BD_Local(Cadenas.Almacen.Obtener(20903), ar, "", False, Cadenas.Almacen.Obtener(20922) & Val(lb_codigoetiqueta.Text) & Cadenas.Almacen.Obtener(2888), False, "", "", "", -1)
 
         End If
