@@ -71,4 +71,16 @@ Public Class EtiquetasTests
             Assert.True(Threading.Tasks.Task.Run(Sub() dibujar.Invoke(f, {Nothing, args})).Wait(10000))
         End Using
     End Sub
+
+    ' Guardar un diseño en modo de cambios con una medida vacía la toma como 0, como el alta, en vez de romper en
+    ' la conversión: el guardado llega a Update_BD_Local, cuyas cadenas ocultas tienen sustitutos vacíos y lo paran.
+    <Fact>
+    Public Sub GuardarCambiosConUnaMedidaVaciaLlegaAGrabar()
+        Dim f = Diseñador(0)
+        Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(frm_disenoetiquetas).GetField("_currentMode", privado).SetValue(f, "2")
+        Ctl(Of TextBox)(f, "txt_a").Text = ""
+        Dim guardar = Record.Exception(Sub() GetType(frm_disenoetiquetas).GetMethod("SaveLabelDesign", privado).Invoke(f, Nothing))
+        Assert.Contains("Update_BD_Local", guardar.InnerException.StackTrace)
+    End Sub
 End Class

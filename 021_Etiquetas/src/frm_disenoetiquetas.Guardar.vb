@@ -269,20 +269,20 @@ Partial Public Class frm_disenoetiquetas
                     RDCodigo_on = "NO"
                 End If
 
-                ' These implicit conversions throw on empty or non-numeric text, where the insert
-                ' path would store 0. Decimal text is rounded to a whole number.
-                altoPapelReal = txt_altopapel.Text
-                anchoPapelReal = txt_anchopapel.Text
-                etiquetasPorColumna = txt_etixcol.Text
-                etiquetasPorFila = txt_etiqxfila.Text
-                altoEtiqueta = txt_altoetiqueta.Text
-                anchoEtiqueta = txt_anchoetiqueta.Text
-                margenIzquierda = txt_a.Text
-                margenSuperior = txt_b.Text
-                separacionColumnas = txt_c.Text
-                separacionFilas = txt_d.Text
-                altoPapel = txt_e.Text
-                anchoPapel = txt_f.Text
+                ' Val reads the leading number as the insert path does, so empty or non-numeric
+                ' text gives 0. Decimal text is rounded to a whole number.
+                altoPapelReal = Val(txt_altopapel.Text)
+                anchoPapelReal = Val(txt_anchopapel.Text)
+                etiquetasPorColumna = Val(txt_etixcol.Text)
+                etiquetasPorFila = Val(txt_etiqxfila.Text)
+                altoEtiqueta = Val(txt_altoetiqueta.Text)
+                anchoEtiqueta = Val(txt_anchoetiqueta.Text)
+                margenIzquierda = Val(txt_a.Text)
+                margenSuperior = Val(txt_b.Text)
+                separacionColumnas = Val(txt_c.Text)
+                separacionFilas = Val(txt_d.Text)
+                altoPapel = Val(txt_e.Text)
+                anchoPapel = Val(txt_f.Text)
 
 
                 'Guardamos en una cadena todos los parametros

@@ -4,3 +4,5 @@ CREATE TABLE IF NOT EXISTS Etiquetas (Codigo INTEGER, Nombre TEXT, Fecha DATETIM
 -- The terminal's own label table (Etiquetas + disk + processor), for the machine row of Parametro ('0', '0').
 CREATE TABLE IF NOT EXISTS Etiquetas00 (Codigo INTEGER, Nombre TEXT);
 CREATE TABLE IF NOT EXISTS Param_Etq (MostrarFormasPago INTEGER, LetrasFP INTEGER);
+-- The designs' table whose highest code the designer reads before it saves a design.
+CREATE TABLE IF NOT EXISTS ETIQUETAS_DISEÑO (Cod_Etiq_Diseño INTEGER);
