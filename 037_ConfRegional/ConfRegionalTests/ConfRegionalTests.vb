@@ -81,6 +81,17 @@ Public Class ConfRegionalTests
         Assert.Equal(0L, Leer("SELECT COUNT(*) FROM PARAMETROSTIENDA"))
     End Sub
 
+    ' Unos decimales con letras (pegadas: el filtro de teclas las deja pasar así) dan el aviso de los decimales y no guardan.
+    <Fact>
+    Public Sub UnosDecimalesConLetrasDanElAvisoYNoGuardan()
+        Dim f = Abrir()
+        Ctl(Of TextBox)(f, "txtNumDecimales").Text = "dos"
+
+        Assert.Equal({"Aviso"}, PulsarCerrandoAvisos(Ctl(Of Button)(f, "cmdAceptar")))
+        Assert.True(f.Visible)
+        Assert.Equal(0L, Leer("SELECT COUNT(*) FROM PARAMETROSTIENDA"))
+    End Sub
+
     ' En una configuración con coma decimal (la española), las cotizaciones se graban con su valor.
     <Fact>
     Public Sub GuardarConComaDecimal_GrabaLasCotizaciones()

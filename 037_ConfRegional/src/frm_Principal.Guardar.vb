@@ -36,10 +36,10 @@ Partial Public Class frm_Principal
         MostrarConfRegional()
     End Sub
     Private Sub OnAcceptClick(sender As Object, e As EventArgs) Handles cmdAceptar.Click
-        ' An empty field skips the range check. CInt throws on non-numeric text. "3" is rejected
-        ' and focus returns to the field.
+        ' An empty field skips the range check. Non-numeric text (the key filter lets a paste
+        ' through) is rejected like "3", and focus returns to the field.
         If txtNumDecimales.Text.Length > 0 Then
-            If CInt(txtNumDecimales.Text) > 2 Then
+            If Not IsNumeric(txtNumDecimales.Text) OrElse CInt(txtNumDecimales.Text) > 2 Then
                 MsgBox("El número máximo de decimales es 2.", MsgBoxStyle.Information, "Aviso")
                 txtNumDecimales.Focus()
                 Exit Sub
