@@ -103,9 +103,11 @@ Public Class EnviarFacturaCH
         ' This fills the totals passed on the next line and must run first. The totals only
         ' accumulate with +=, so a second call on the same instance adds every line again.
         Dim dataset As DataSet = ObtenerItemsFactura()
-        ' Here the key is the document number itself, and consecutivoHacienda keeps its field
-        ' value. CrearTicket builds both instead.
-        clave = numero
+        ' Built as in CrearTicket, with the invoice's document type: clave feeds
+        ' ConsecutivoHaciendaCR, and fechaEmision was loaded by DatosFactura in the constructor.
+        clave = CostaRica.ClaveCR("_04886", "_04886", "_07237", numero)
+        numeroConsecutivoFactura = CostaRica.NumeroConsecutivoComprobanteCR(codSucursal, telefonoEmisorCodPais, "_04886", fechaEmision, numero)
+        consecutivoHacienda = CostaRica.ConsecutivoHaciendaCR("_07300", fechaEmision.ToString("_07307"), fechaEmision.ToString("_07312"), fechaEmision.ToString("_07317"), identificacionEmisor, clave, "_04886", numeroConsecutivoFactura)
 
         Dim FacturaElectronicaCH As New FacturaElectronicaCH(clave, consecutivoHacienda, emisor, receptor, condicionVenta, plazoCredito, situacionComprobante, dataset, "_07252", CDec("_07259"), TotalServGravados, TotalServExentos, TotalMercanciasGravadas, TotalMercanciasExentas, TotalGravado, TotalExento,
                                                                   TotalVenta, TotalDescuentos, TotalVentaNeta, TotalImpuesto, TotalComprobante, "_01423", "_07274")
