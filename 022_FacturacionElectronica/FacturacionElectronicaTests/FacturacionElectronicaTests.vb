@@ -88,7 +88,7 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     <Fact>
-    Public Sub ElTiqueteECLlevaEnCadaLineaSuNumeroTipoDetalleYTarifa()
+    Public Sub ElTiqueteECLlevaLaUbicacionYElTelefonoDelEmisorYEnCadaLineaSuNumeroTipoDetalleYTarifa()
         Dim detalle As New DataTable("Detalle")
         For Each columna In {"NumeroLinea", "Codigo", "TipoCodigoComercial", "Cantidad", "Detalle", "PrecioUnitario", "MontoTotal", "MontoDescuento", "SubTotal",
                              "CodigoImpuesto", "CodigoTarifa", "TarifaImpuesto", "MontoImpuesto", "MontoTotalLinea"}
@@ -97,8 +97,9 @@ Public Class FacturacionElectronicaTests
         detalle.Rows.Add("1", "7", "04", "2", "Café", "1500", "3000", "0", "3000", "01", "08", "13", "390", "3390")
         Dim ds As New DataSet()
         ds.Tables.Add(detalle)
-        Dim tiquete = XDocument.Parse(New TiqueteElectronicoEC(CONSECUTIVO, CLAVE, New EmisorEC With {.Nombre = "Tienda", .Identificacion_Numero = "3101123456", .serie = "001", .Ubicacion_Direccion = "Centro"},
+        Dim tiquete = XDocument.Parse(New TiqueteElectronicoEC(CONSECUTIVO, CLAVE, New EmisorEC With {.Nombre = "Tienda", .Identificacion_Numero = "3101123456", .serie = "001", .Ubicacion_Direccion = "Centro", .Telefono_Numero = "22223333"},
             "01", "", "01", ds, "USD", 1D, 0D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 0D, 3000D, 390D, 3390D, "", "").CreaXMLFacturaElectronica().OuterXml)
+        Assert.Equal({"Centro", "22223333"}, {Valor(tiquete, "Ubicacion"), Valor(tiquete, "Telefono")})
         Dim linea = tiquete.Descendants().Single(Function(e) e.Name.LocalName = "Linea")
         Dim campo = Function(nombre As String) linea.Descendants().First(Function(e) e.Name.LocalName = nombre).Value
         Assert.Equal({"7", "1", "04", "Café", "08"}, {campo("Codigo"), campo("NumeroLinea"), campo("TipoCodigo"), campo("Detalle"), campo("CodigoTarifa")})

@@ -64,4 +64,5 @@ Public Class EmisorEC
     Public Property Identificacion_Numero As String
     Public Property serie As String
     Public Property Ubicacion_Direccion As String
+    Public Property Telefono_Numero As String
 End Class
