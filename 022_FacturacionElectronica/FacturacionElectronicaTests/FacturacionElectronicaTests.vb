@@ -131,7 +131,7 @@ Public Class FacturacionElectronicaTests
     End Sub
 
     <Fact>
-    Public Sub LaFacturaCHLlevaLosImportesDeSusCampos()
+    Public Sub LaFacturaCHLlevaLosImportesYLosDatosDeSusCampos()
         Dim detalle As New DataTable("Lineas de detalle")
         For Each columna In {"NumeroLinea", "Codigo_Tipo", "Codigo_Numero", "Cantidad", "UnidadMedida", "Detalle", "PrecioUnitario", "MontoTotal"}
             detalle.Columns.Add(columna)
@@ -146,6 +146,8 @@ Public Class FacturacionElectronicaTests
         Assert.Equal("||||20||||", Valor(fe, "TotalServExentos"))
         Assert.Equal("||||150||||", Valor(fe, "TotalGravado"))
         Assert.Equal("||||1500||||", Valor(fe, "PrecioUnitario"))
+        Assert.Equal({"02", "22223333", "01"}, {Valor(fe, "TipoIdentificacion"), Valor(fe, "Telefono"),
+            fe.Descendants().First(Function(e) e.Name.LocalName = "Receptor").Elements().First(Function(e) e.Name.LocalName = "TipoIdentificacion").Value})
     End Sub
 
     <Fact>

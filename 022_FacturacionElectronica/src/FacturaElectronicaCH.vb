@@ -174,9 +174,9 @@ Public Class FacturaElectronicaCH
             xmlWriter.WriteStartElement("Clave")
             xmlWriter.WriteAttributeString("Id", "Emisor")
 
-            xmlWriter.WriteElementString("TipoIdentificacion", Me.prmv_Emisor.Identificacion_Numero)
+            xmlWriter.WriteElementString("TipoIdentificacion", Me.prmv_Emisor.Identificacion_Tipo)
             xmlWriter.WriteElementString("NumeroIdentificacion", Me.prmv_Emisor.Identificacion_Numero)
-            xmlWriter.WriteElementString("Telefono", Me.prmv_Receptor.Identificacion_Numero)
+            xmlWriter.WriteElementString("Telefono", Me.prmv_Emisor.Telefono_Numero)
             xmlWriter.WriteElementString("FechaResolucion", Me.prmv_FechaResolucion)
             xmlWriter.WriteElementString("NumeroResolucion", Me.prmv_NumeroResolucion)
             ' DateTime.Now is read separately for each timestamp, so the values in one document
@@ -221,7 +221,7 @@ Public Class FacturaElectronicaCH
 
             xmlWriter.WriteStartElement("Receptor")
 
-            xmlWriter.WriteElementString("TipoIdentificacion", Me.prmv_Receptor.Identificacion_Numero)
+            xmlWriter.WriteElementString("TipoIdentificacion", Me.prmv_Receptor.Identificacion_Tipo)
             xmlWriter.WriteElementString("NumeroIdentificacion", Me.prmv_Receptor.Identificacion_Numero)
             xmlWriter.WriteElementString("RazonSocial", "")
             xmlWriter.WriteElementString("Ubicacion", "")
