@@ -633,7 +633,7 @@ Partial Public Class Listados_Ventas
                     If impuestoincluido Then
                         Ventas_Sin_Impuestos -= MyReaderP("TOTBRUTO")
                     Else
-                        Ventas_Sin_Impuestos = Ventas_Sin_Impuestos - MyReaderP("TOTBRUTO") + MyReaderP("Impuesto")
+                        Ventas_Sin_Impuestos = Ventas_Sin_Impuestos - MyReaderP("TOTBRUTO") - MyReaderP("Impuesto")
                     End If
                 End If
                 If Me.tipo_Programa.Contains("y") Or Me.tipo_Programa.Contains("f") Or Me.tipo_Programa.Contains("h") Or Me.tipo_Programa.Contains("z") Then
@@ -646,7 +646,7 @@ Partial Public Class Listados_Ventas
                 If impuestoincluido Then
                     Ventas_Otros -= MyReaderP("TOTBRUTO")
                 Else
-                    Ventas_Otros = Ventas_Otros - MyReaderP("TOTBRUTO") + MyReaderP("Impuesto")
+                    Ventas_Otros = Ventas_Otros - MyReaderP("TOTBRUTO") - MyReaderP("Impuesto")
                 End If
             End If
             ' Only type A invoice lines reduce the returns total. Tickets add to it from type R

@@ -116,4 +116,25 @@ Partial Public Class ListadosPrincipalTests
                      t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("total")) AndAlso CDbl(r("total")) <> 0 AndAlso CStr(r("formaspago")) <> "").
                          Select(Function(r) r("formaspago") & " " & CDbl(r("total")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
+
+    ' Ventas por marcas (030), precios sin impuesto: la factura de un ticket descuenta de los totales lo que el ticket
+    ' sumó (base más impuesto), en las líneas de tipo C y en las de tipo T, y los deja a cero.
+    <Fact>
+    Public Sub Menu_VentasPorMarcasSinImpuestoIncluidoDescuentaLaFacturaDeUnTicket()
+        Ejecutar("ALTER TABLE Empresa ADD COLUMN Emp_Nombre TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_Dir TEXT", "ALTER TABLE Empresa ADD COLUMN Emp_CIF TEXT",
+                 "ALTER TABLE Empresa ADD COLUMN Emp_ImpInc BOOLEAN", "INSERT INTO Empresa (Emp_Nombre, Emp_Dir, Emp_CIF, Emp_ImpInc) VALUES ('Peluqueria', 'Mayor 1', 'B1', False)",
+                 "INSERT INTO Ok_CabeceraTickets (IDTICKET, NUMTICKET, TIENDA, TIENDAORIGEN, FECHA, TIPO) VALUES (1, 'T-1', 'T1', 'T1', #03/13/2024#, 1)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (1, 'T1', 10, 'Champu', 1, 'C', 10, 2.1, 0, 21)",
+                 "INSERT INTO Ok_LineasTickets (IDTICKET, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (1, 'T1', 11, 'Tinte', 1, 'T', 20, 4.2, 0, 21)",
+                 "INSERT INTO Ok_CabeceraFacturas (IDFACTURA, TIENDA, TIENDAORIGEN, FECHA, TIPODOC, SERIE, NUMFACTURA, ESTADO) VALUES (1, 'T1', 'T1', #03/13/2024#, 'F', 'A', 1, 0)",
+                 "INSERT INTO Ok_LineasFacturas (IDFACTURA, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (1, 'T1', 10, 'Champu', 1, 'C', 10, 2.1, 0, 21)",
+                 "INSERT INTO Ok_LineasFacturas (IDFACTURA, TIENDA, CODART, DESCART, UNID, TIPOLINEA, TOTBRUTO, IMPORTEIVA, TOTRECAR, IVA) VALUES (1, 'T1', 11, 'Tinte', 1, 'T', 20, 4.2, 0, 21)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasXMarcas").PerformClick(), Fechas(#3/13/2024#, #3/14/2024#))
+
+        Dim lineas = TablaDelInforme(antes, "Informe_Listado_Ventas_Por_Marcas")
+        Assert.Equal({"0 0", "0 0", "0 0", "0 0"}, lineas.Rows.Cast(Of DataRow).Select(Function(r) Math.Round(CDbl(r("TOTAL_SIN_IMPUESTOS")), 2) & " " & Math.Round(CDbl(r("TOTAL_CONTADO")), 2)))
+    End Sub
 End Class
