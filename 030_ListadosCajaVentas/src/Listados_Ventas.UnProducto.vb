@@ -315,8 +315,8 @@ Partial Public Class Listados_Ventas
             registro("SalidaBruto") = -dtrG("Pvp")
             registro("Bruto") = dtrG("Efectivo")
             ' These absolute values are what the branches for other series use. The "PRODUCTOS
-            ' NORMALES" branches reload the values, signed when tax is included and with pvp
-            ' signed otherwise.
+            ' NORMALES" branches reload pvp signed and keep the tax absolute, so a negative line
+            ' gets a negative base and tax.
             Dim ivaLinea As Double = Math.Abs(dtrG("suma"))
             Dim recargoLinea As Double = Math.Abs(dtrG("Tarjeta2"))
             Dim pvpLinea As Double = Math.Abs(dtrG("pvp"))
@@ -324,8 +324,8 @@ Partial Public Class Listados_Ventas
             ' IvaReal -2.10 and importebase -12.10, and totalVenta drops by 12.10.
             If impuestoincluido Then
                 If serieproducto = "PRODUCTOS NORMALES" Then
-                    ivaLinea = dtrG("suma")
-                    recargoLinea = dtrG("Tarjeta2")
+                    ivaLinea = Math.Abs(dtrG("suma"))
+                    recargoLinea = Math.Abs(dtrG("Tarjeta2"))
                     pvpLinea = dtrG("pvp")
                     ' "PRODUCTOS NORMALES", tax included, positive pvp: 12.10 with suma 2.10 gives
                     ' baseimp 10.00, IvaReal 2.10 and importebase 12.10, and the 12.10 is added to

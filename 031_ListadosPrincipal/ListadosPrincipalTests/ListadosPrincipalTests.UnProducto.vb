@@ -70,4 +70,25 @@ Partial Public Class ListadosPrincipalTests
         t = TablaDelInforme(antes + 1, "ListVentasUnProducto")
         Assert.Equal({"1 Ana PRODUCTO NORMAL"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Id") & " " & r("cliente") & " " & r("AlbNum")))
     End Sub
+
+    ' Ventas de un producto (030): una devolución de la serie normal (negativa) en un albarán, con el impuesto incluido,
+    ' lleva su base y su impuesto negativos: -12,10 con 2,10 de impuesto da base -10 e impuesto -2,10.
+    <Fact>
+    Public Sub Menu_VentasDeUnProductoDaBaseEImpuestoNegativosALaDevolucion()
+        Ejecutar("INSERT INTO Articulos (Id, Nombre, hosteleria) VALUES (10, 'Champu', False)",
+                 "INSERT INTO Albaranes (Id, Fecha, Nombre, NUMALB) VALUES (5, #03/13/2024#, 'Ana', '7')",
+                 "INSERT INTO LineasAlbaran (IdAlbaran, IdArticulo, PVP, Cantidad, ivaU, dtoU, Coste, tipolinea) VALUES (5, 10, 12.1, -1, 2.1, 0, 4, 0)")
+        Dim f = Menu()
+        Dim antes = ReportViewer.Mostrados.Count
+
+        Usar(Sub() Ctl(Of Button)(f, "cmdVentasUnProducto").PerformClick(),
+             Sub(d)
+                 ContestarCodigo("10")
+                 Fechas(#3/13/2024#, #3/15/2024#)(d)
+             End Sub)
+
+        Dim inv = Globalization.CultureInfo.InvariantCulture
+        Assert.Equal({"5 -10 -2.1 -12.1"}, TablaDelInforme(antes, "ListVentasUnProducto").Rows.Cast(Of DataRow).
+                     Select(Function(r) r("Id") & " " & Math.Round(CDbl(r("baseimp")), 2).ToString(inv) & " " & Math.Round(CDbl(r("IvaReal")), 2).ToString(inv) & " " & Math.Round(CDbl(r("importebase")), 2).ToString(inv)))
+    End Sub
 End Class
