@@ -184,6 +184,7 @@ Partial Public Class Listados_Ventas
             cadena &= ", (select IVA_Aplicado from lineaspedidovel lPedV2 where lPedV2.idPedido = lineaspedidovel.id and lPedV2.linea = 1) as IVA_Aplicado"
             cadena &= ", (select REQ_Aplicado from lineaspedidovel lPedV2 where lPedV2.idPedido = lineaspedidovel.id and lPedV2.linea = 1) as REQ_Aplicado"
             cadena &= ", fraOtTemp_2, impreso, idtienda, lineaspedidovel.idArticulo"
+            cadena &= ", (select fraOtTemp_2 from lineaspedidovel lPedV2 where lPedV2.idPedido = lineaspedidovel.id and lPedV2.linea = 1) as txIvaCategVariosVentas"
         End If
         cadena &= " from  tbordenestrabajo inner join lineaspedidovel on lineaspedidovel.idOrdenTrabajo = tbordenestrabajo.roST inner join productos " _
             & "on lineaspedidovel.idArticulo = productos.codigo where enviado=1 and categoria<>8 and fechaEntrega " _
