@@ -224,9 +224,9 @@ finEsChilePeru:
     End Function
 
     ''' <summary>
-    ''' Monthly discount totals for desde to hasta. The sources are invoice and receipt header
-    ''' discounts plus codigo = -99 detail lines, from the current and, if present, the migrated
-    ''' database.
+    ''' Monthly discount totals for desde to hasta, and with comparacion for the same range a year
+    ''' earlier. The sources are invoice and receipt header discounts plus codigo = -99 detail
+    ''' lines, from the current and, if present, the migrated database.
     ''' </summary>
     Private Sub CrearListadDescuentosXMeses()
         Dim sql As String = ""
@@ -278,9 +278,9 @@ finEsChilePeru:
 
                 Dim bdAnterior As New ConexionNet(conexionBDMigrada)
                 'FACTURA 
-                sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa " &
+                sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
                         "  from cabecera_factura " &
-                            " where cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fechaventa)"
+                            " where (cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_Factura.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") group by year(fechaventa), month(fechaventa)"
 
                 reg = bdAnterior.ConsultaBD_DataTableReader(sql)
                 Do While reg.Read()
@@ -292,25 +292,25 @@ finEsChilePeru:
                     ' Rows for the same month from different sources stay separate here. The same
                     ' month name with the same year label repeats once per source.
                     nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-                    ' Every queried total is labelled with hasta's year. Only the seed rows carry
-                    ' the previous year.
-                    nuevaFila("texto5") = hasta.Year.ToString
+                    ' Every queried total is labelled with the year of its sales. With comparacion
+                    ' the same range a year earlier is read too, and its totals carry that year.
+                    nuevaFila("texto5") = reg("anyoventa").ToString
                     dtInforme.Rows.Add(nuevaFila)
                 Loop
                 reg.Close()
 
                 'BOLETA
                 If ChilePeru Then
-                    sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa " &
+                    sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
                         "  from cabecera_boleta " &
-                            " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fechaventa)"
+                            " where (cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_boleta.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") group by year(fechaventa), month(fechaventa)"
 
                     reg = bdAnterior.ConsultaBD_DataTableReader(sql)
                     Do While reg.Read()
                         nuevaFila = dtInforme.NewRow
                         nuevaFila("numerico2") = FormatNumber(FormatNumber(reg("totalVentas"), numDecimales), numDecimales)
                         nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-                        nuevaFila("texto5") = hasta.Year.ToString
+                        nuevaFila("texto5") = reg("anyoventa").ToString
                         dtInforme.Rows.Add(nuevaFila)
                     Loop
                     reg.Close()
@@ -319,26 +319,26 @@ finEsChilePeru:
             End If
         End If
         'FACTURA 
-        sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa " &
+        sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
                 "  from cabecera_factura " &
-                    " where cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fechaventa)"
+                    " where (cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_Factura.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") group by year(fechaventa), month(fechaventa)"
 
         reg = bd.ConsultaBD_DataTableReader(sql)
         Do While reg.Read()
             nuevaFila = dtInforme.NewRow
             nuevaFila("numerico2") = FormatNumber(FormatNumber(reg("totalVentas"), numDecimales), numDecimales)
             nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-            nuevaFila("texto5") = hasta.Year.ToString
+            nuevaFila("texto5") = reg("anyoventa").ToString
             dtInforme.Rows.Add(nuevaFila)
         Loop
         reg.Close()
 
         ' These lines are selected by codigo = -99 and summed by month, separately from the header
         ' discount.
-        sql = "Select sum(detalle_factura.precio) as totalVentas, month(fechaventa) as mesventa " &
+        sql = "Select sum(detalle_factura.precio) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
               "  from cabecera_factura inner join detalle_factura on cabecera_factura.numero=detalle_factura.num_factura " &
-                  " where cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and detalle_factura.codigo = -99 " &
-                  " group by month(fechaventa)"
+                  " where (cabecera_Factura.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_Factura.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") and detalle_factura.codigo = -99 " &
+                  " group by year(fechaventa), month(fechaventa)"
 
         reg = bd.ConsultaBD_DataTableReader(sql)
         Do While reg.Read()
@@ -346,37 +346,37 @@ finEsChilePeru:
             ' The summed price is stored as its magnitude, so a total of -8.5 enters as 8.50.
             nuevaFila("numerico2") = FormatNumber(FormatNumber(Math.Abs(reg("totalVentas")), numDecimales), numDecimales)
             nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-            nuevaFila("texto5") = hasta.Year.ToString
+            nuevaFila("texto5") = reg("anyoventa").ToString
             dtInforme.Rows.Add(nuevaFila)
         Loop
         reg.Close()
 
         'BOLETA
-        sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa " &
+        sql = "Select sum(descuento) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
                 "  from  cabecera_boleta  " &
-                    " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# group by month(fechaventa)"
+                    " where (cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_boleta.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") group by year(fechaventa), month(fechaventa)"
 
         reg = bd.ConsultaBD_DataTableReader(sql)
         Do While reg.Read()
             nuevaFila = dtInforme.NewRow
             nuevaFila("numerico2") = FormatNumber(FormatNumber(reg("totalVentas"), numDecimales), numDecimales)
             nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-            nuevaFila("texto5") = hasta.Year.ToString
+            nuevaFila("texto5") = reg("anyoventa").ToString
             dtInforme.Rows.Add(nuevaFila)
         Loop
         reg.Close()
 
-        sql = "Select sum(detalle_boleta.precio) as totalVentas, month(fechaventa) as mesventa " &
+        sql = "Select sum(detalle_boleta.precio) as totalVentas, month(fechaventa) as mesventa, year(fechaventa) as anyoventa " &
               "  from cabecera_boleta inner join detalle_boleta on cabecera_boleta.numero=detalle_boleta.num_factura " &
-                  " where cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and detalle_boleta.codigo = -99 " &
-                  " group by month(fechaventa)"
+                  " where (cabecera_boleta.fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#" & IIf(comparacion, " or cabecera_boleta.fechaventa between #" & Format(desde.AddYears(-1), formatoFecha) & "# and #" & Format(hasta.AddYears(-1), formatoFecha) & "#", "") & ") and detalle_boleta.codigo = -99 " &
+                  " group by year(fechaventa), month(fechaventa)"
 
         reg = bd.ConsultaBD_DataTableReader(sql)
         Do While reg.Read()
             nuevaFila = dtInforme.NewRow
             nuevaFila("numerico2") = FormatNumber(FormatNumber(Math.Abs(reg("totalVentas")), numDecimales), numDecimales)
             nuevaFila("texto4") = ObtenerNombreMesXNumero(reg("mesventa"))
-            nuevaFila("texto5") = hasta.Year.ToString
+            nuevaFila("texto5") = reg("anyoventa").ToString
             dtInforme.Rows.Add(nuevaFila)
         Loop
         reg.Close()
