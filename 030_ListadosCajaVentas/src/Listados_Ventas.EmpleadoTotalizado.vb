@@ -313,14 +313,15 @@ Partial Public Class Listados_Ventas
             sql = sql & " and (LDV.Nombre_Tienda='" & tiendaSql & "' Or LDV.Nombre_Tienda Is Null);"
         End If
         ' Commission is Subtotal times PorcentajeRepercutir percent, only over lines marked with
-        ' selPagoComisionGeneral=1. For example, 200 at 5 gives 10, which is stored as -10.
+        ' selPagoComisionGeneral=1. For example, 200 at 5 gives 10, which is stored as -10. With no
+        ' such lines the sum is NULL and the row carries 0.
         resultado = bd.ConsultaBD_DataTableReader(sql)
         While resultado.Read()
             fila = tabla.NewRow
             fila.Item("DE_titulo") = nombreEmpleado
             fila.Item("DE_p1") = "-Comisión Empleado Total"
             fila.Item("DE_p1_orden") = -1
-            fila.Item("DE_suma2") = -resultado.Item("Importe")
+            fila.Item("DE_suma2") = -IIf(IsDBNull(resultado.Item("Importe")), 0, resultado.Item("Importe"))
             tabla.Rows.Add(fila)
         End While
 

@@ -40,4 +40,22 @@ Partial Public Class ListadosPrincipalTests
         Assert.Equal({"Ana 2"}, t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("VENDEDOR"))).Select(Function(r) r("VENDEDOR") & " " & r("CANTIDAD")))
         Assert.Equal({"2 12"}, t.Rows.Cast(Of DataRow).Where(Function(r) Not IsDBNull(r("C"))).Select(Function(r) r("B") & " " & r("C")))
     End Sub
+
+    ' Ventas por empleado totalizado (030): un empleado sin líneas de comisión general lista su venta y la comisión a cero.
+    <Fact>
+    Public Sub VentasEmpleadoTotalizado_SinLineasDeComisionListaLaComisionACero()
+        Ejecutar("INSERT INTO LDV (FechaVenta, CodEmpleado, Nombre_Producto, CodTipoIVA, prodImpuestoIncluido, Subtotal, importe_ImpIncluido, importe_Iva, importe_Recargo, importe_Descuento, ImporteDescuento, precio_compra, PorcentajeRepercutir, selPagoComisionGeneral) VALUES (#03/05/2024#, 7, 'Champu', 3, False, 100, 0, 21, 0, 0, 0, 40, 5, 0)")
+        Menu()
+        Using inf As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & IO.Path.Combine(Application.StartupPath, "Informes.accdb"))
+            inf.Open()
+            Dim v As New Listados_Caja_Ventas.Listados_Ventas(cn, inf, Drawing.Point.Empty, Drawing.Size.Empty, Nothing, Nothing, "", "", False)
+
+            GetType(Listados_Caja_Ventas.Listados_Ventas).GetMethod("CrearListadoVentasxEmpleadoIndividualTotalizado", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(v, {#3/1/2024#, #3/31/2024#, False, "", 7L, "Ana"})
+
+            Dim t As New DataTable
+            Call New OleDb.OleDbDataAdapter("SELECT DE_p1, DE_suma2 FROM Auxiliar WHERE DE_titulo = 'Ana'", inf).Fill(t)
+            Assert.Contains("-Comisión Empleado Total 0", t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DE_p1")) & " " & CDbl(r("DE_suma2"))))
+        End Using
+    End Sub
 End Class

@@ -9,3 +9,5 @@ CREATE TABLE IF NOT EXISTS tbordenestrabajo (roST INTEGER, enviado INTEGER, cate
 CREATE TABLE IF NOT EXISTS lineaspedidovel (id INTEGER, idPedido INTEGER, linea INTEGER, idOrdenTrabajo INTEGER, idArticulo INTEGER, codigo INTEGER, idTienda TEXT, IVA_Aplicado REAL, REQ_Aplicado REAL, fraOtTemp_2 TEXT, impreso TEXT);
 CREATE TABLE IF NOT EXISTS facturascabverano (bi REAL, fecha DATETIME, formapago TEXT, tienda TEXT);
 CREATE TABLE IF NOT EXISTS ordenestrabajo (id INTEGER, idcliente TEXT, idarticulo INTEGER, fechaentregast DATETIME, idmecanicoproductiv INTEGER, Observaciones TEXT);
+-- The sales by employee listing (totalled): the sale lines it sums by tax type, discount, cost and commission.
+CREATE TABLE IF NOT EXISTS LDV (FechaVenta DATETIME, CodEmpleado INTEGER, Nombre_Tienda TEXT, Nombre_Producto TEXT, CodTipoIVA INTEGER, prodImpuestoIncluido BOOLEAN, Subtotal REAL, importe_ImpIncluido REAL, importe_Iva REAL, importe_Recargo REAL, importe_Descuento REAL, ImporteDescuento REAL, precio_compra REAL, PorcentajeRepercutir REAL, selPagoComisionGeneral INTEGER);

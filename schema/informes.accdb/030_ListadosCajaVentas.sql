@@ -1,8 +1,8 @@
--- 030_ListadosCajaVentas: the report tables of the refunds (and gift cards), accounting summary and daily totals listings.
+-- 030_ListadosCajaVentas: the report tables of the refunds (and gift cards), accounting summary, daily totals and sales by employee (totalled) listings.
 CREATE TABLE IF NOT EXISTS Lis_Caja_Abonos (Importe_Abono REAL, Codigo INTEGER, Cliente TEXT, Usuario TEXT, TipoPago TEXT, CODIGO_Articulo TEXT, Precio_Vale REAL, RestarImporteVale REAL, Precio_CREDITO REAL, Importe_Cupon REAL, Serie INTEGER, Numero REAL, Importe REAL, NumAbono INTEGER, ImporteGeneraAbono REAL, NomAsociado TEXT, Apellido1Asociado TEXT, Apellido2Asociado TEXT);
 CREATE TABLE IF NOT EXISTS Lis_Caja_Usuarios (Usuario_NomMaq TEXT, Espacio TEXT, Desde DATETIME, Hasta DATETIME, Efectivo REAL, Tarjeta REAL, Vale REAL, NumAbono INTEGER);
 CREATE TABLE IF NOT EXISTS EncabFacSinListar (DescripAgrupaciones TEXT, Proveedor TEXT, Telefono TEXT, Poblacion TEXT, N_Documento TEXT, Cod_Tienda TEXT, Tipo_Vta TEXT, Nom_Prv TEXT, NIF_Prv TEXT, cod_Forma_Pago TEXT, Subtotal REAL, Base_Imponible REAL, Cuota_Iva REAL, Descuento REAL, tipoventa TEXT, Nom_Empresa TEXT, Espacio TEXT, Ventas_Mini REAL, Desde TEXT, Hasta TEXT);
-CREATE TABLE IF NOT EXISTS Auxiliar (Codigo INTEGER, Concepto TEXT, Importe REAL);
+CREATE TABLE IF NOT EXISTS Auxiliar (Codigo INTEGER, Concepto TEXT, Importe REAL, DE_titulo TEXT, DE_p1 TEXT, DE_p2_a TEXT, DE_p2_b TEXT, DE_p1_orden INTEGER, DE_suma2 REAL);
 CREATE TABLE IF NOT EXISTS ListadosTotales (Total REAL);
 -- The daily totals listing updates its one total row, and writes its captions (Listados14 to 20) and the migrated shop.
 INSERT INTO ListadosTotales (Total) VALUES (0);
