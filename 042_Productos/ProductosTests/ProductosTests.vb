@@ -125,17 +125,22 @@ Public Class ProductosTests
         Assert.Equal("978-84", isbn.Text)
     End Sub
 
-    ' Las secciones de la ficha de libros, una con su color guardado: cada una tiene su botón en el panel de secciones.
+    ' Las secciones de la ficha de libros, una con su color guardado: cada una tiene su botón en el panel de secciones,
+    ' que deja en la lista solo los productos de su sección.
     <Fact>
     Public Sub Libros_CargarSeccionesPoneUnBotonPorSeccion()
-        Ejecutar("UPDATE Secciones SET Nombre = NombreSeccion", "UPDATE Secciones SET Color = '-16776961' WHERE Codigo = 2")
+        Ejecutar("UPDATE Secciones SET Nombre = NombreSeccion", "UPDATE Secciones SET Color = '-16776961' WHERE Codigo = 2", "UPDATE Proveedores SET Codigo = 7, Nombre = 'Distribuciones'")
         Dim f = Productos.frm_ProductoLibro.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
         Dim pagina = Ctl(Of TableLayoutPanel)(Ctl(Of PanelTactil.PanelTactil)(f, "panelSecciones"), "Panel_2")
-        Record.Exception(Sub() f.Show())
+        Dim filtro = Ctl(Of Label)(f, "lblFiltro")
+        Dim lista = ListaAlMostrar(f)
         f.CargarSecciones()
         Dim botones = pagina.Controls.Cast(Of PanelTactil.ObjetoPanel)()
         Assert.Equal({"TODAS LAS SECCIONES", "Bebidas", "Panes"}, botones.Select(Function(b) b.TextoBoton))
         Assert.Equal(Color.Blue.ToArgb(), botones.Last().ColorBoton.ToArgb())
+        Ctl(Of Button)(botones.ElementAt(1), "cmdBoton").PerformClick()
+        Assert.Equal("Bebidas", filtro.Text)
+        Assert.Equal({10, 12}, lista.DefaultView.Cast(Of DataRowView)().Select(Function(r) CInt(r("Codigo"))))
     End Sub
 
     ' La ficha de textil genérico lista los productos de PvpProductosPapeleria con su impuesto y muestra el primero.

@@ -79,7 +79,7 @@ Partial Public Class frm_ProductoLibro
                 Else varColorFondo = ObtenerColorPorValor(Top Mod 19)
 
             ConfigurarPanelObjeto(objpanel_Secc, varColorFondo, CStr(DR.Item("Nombre")), "", New Principal.Seccion(DR.Item("Codigo").ToString, DR.Item("Nombre").ToString, DR.Item("Titular").ToString, DR.Item("Direccion").ToString, DR.Item("Telefono").ToString))
-            AddHandler objpanel_Secc.ClickBoton, AddressOf FiltrarPorEditorial
+            AddHandler objpanel_Secc.ClickBoton, AddressOf FiltrarPorSeccion
             VarPanelesSecciones.Add(objpanel_Secc)
 
             Top += 88
@@ -172,6 +172,24 @@ Partial Public Class frm_ProductoLibro
             lblFiltro.Text = varEditorial.nombre
         End If
         Dim Reg As Integer = MainForm.FiltrarLibro_DataGridView(varCodigo, CodigoTodas, Me.ProductBindings, grid_Productos)
+
+    End Sub
+
+    Private Sub FiltrarPorSeccion(ByVal sender As System.Object, ByVal e As System.Object)
+        Dim VarObjeto As New PanelTactil.ObjetoPanel
+        Dim varCodigo As String
+
+        VarObjeto = CType(e, PanelTactil.ObjetoPanel)
+
+        If VarObjeto.Valor Is Nothing Then
+            varCodigo = CodigoTodas
+            lblFiltro.Text = ""
+        Else
+            Dim varSeccion As Principal.Seccion = VarObjeto.Valor
+            varCodigo = varSeccion.codigo
+            lblFiltro.Text = varSeccion.nombre
+        End If
+        Dim Reg As Integer = MainForm.Filtrar_DataGridView(varCodigo, CodigoTodas, Me.ProductBindings, grid_Productos)
 
     End Sub
 
