@@ -143,6 +143,22 @@ Public Class ProductosTests
         Assert.Equal({10, 12}, lista.DefaultView.Cast(Of DataRowView)().Select(Function(r) CInt(r("Codigo"))))
     End Sub
 
+    ' Los colores asignados a un producto de talla y color: cada botón lleva la descripción de su color. Load para en
+    ' CargarProveedores (la alineación de su primer botón es un número oculto), ya con la conexión puesta.
+    <Fact>
+    Public Sub TallaColor_CadaColorAsignadoConSuDescripcion()
+        Ejecutar("INSERT INTO PRODUCTOS_TEXTIL (COD_PROD_TEXTIL, NOMBRE) VALUES (30, 'Camisa')",
+                 "INSERT INTO PRODUCTOS_TEXTIL_COLOR (COD_PROD_TEXTIL, COD_COLOR, DESCRIPCION) VALUES (30, 1, 'Rojo')",
+                 "INSERT INTO PRODUCTOS_TEXTIL_COLOR (COD_PROD_TEXTIL, COD_COLOR, DESCRIPCION) VALUES (30, 2, 'Azul')")
+        Dim f = Productos.frm_ProductoTexTallaColor.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim pagina = Ctl(Of TableLayoutPanel)(Ctl(Of PanelTactil.PanelTactil)(f, "panelColoresAsignados"), "Panel_2")
+        Record.Exception(Sub() f.Show())
+        Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        f.GetType().GetField("_productId", privado).SetValue(f, 30L)
+        f.GetType().GetMethod("LoadAssignedColors", privado).Invoke(f, Nothing)
+        Assert.Equal({"Azul", "Rojo"}, pagina.Controls.Cast(Of PanelTactil.ObjetoPanel)().Select(Function(b) b.TextoBoton))
+    End Sub
+
     ' La ficha de textil genérico lista los productos de PvpProductosPapeleria con su impuesto y muestra el primero.
     <Fact>
     Public Sub TextilGenerico_MuestraElPrimeroConSuPrecio()

@@ -15,7 +15,7 @@ Partial Public Class frm_ProductoTexTallaColor
         ' Ordered by description so the assigned colours appear alphabetically.
         Dim objdr As DataTableReader = _database.ConsultaBD_DataTableReader("SELECT P.COD_PROD_TEXTIL,P.NOMBRE, T.COD_COLOR, T.DESCRIPCION FROM PRODUCTOS_TEXTIL_COLOR T INNER JOIN PRODUCTOS_TEXTIL P ON T.COD_PROD_TEXTIL=P.COD_PROD_TEXTIL WHERE T.COD_PROD_TEXTIL = " & _productId & " ORDER BY T.DESCRIPCION ASC")
         While objdr.Read
-            CrearObjetoPanel(objpanel_ColorAsignado, objdr("COD_PROD_TEXTIL"), objdr("NOMBRE"), "", objdr("COD_COLOR"))
+            CrearObjetoPanel(objpanel_ColorAsignado, objdr("COD_PROD_TEXTIL"), objdr("DESCRIPCION"), "", objdr("COD_COLOR"))
             AddHandler objpanel_ColorAsignado.ClickBoton, AddressOf Me.RemoveAssignedColor
             _assignedColors.Add(objpanel_ColorAsignado)
         End While
