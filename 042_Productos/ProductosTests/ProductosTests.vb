@@ -125,17 +125,38 @@ Public Class ProductosTests
         Assert.Equal("978-84", isbn.Text)
     End Sub
 
-    ' Las secciones de la ficha de libros, una con su color guardado: cada una tiene su botón en el panel de secciones.
+    ' Las secciones de la ficha de libros, una con su color guardado: cada una tiene su botón en el panel de secciones,
+    ' que deja en la lista solo los productos de su sección.
     <Fact>
     Public Sub Libros_CargarSeccionesPoneUnBotonPorSeccion()
-        Ejecutar("UPDATE Secciones SET Nombre = NombreSeccion", "UPDATE Secciones SET Color = '-16776961' WHERE Codigo = 2")
+        Ejecutar("UPDATE Secciones SET Nombre = NombreSeccion", "UPDATE Secciones SET Color = '-16776961' WHERE Codigo = 2", "UPDATE Proveedores SET Codigo = 7, Nombre = 'Distribuciones'")
         Dim f = Productos.frm_ProductoLibro.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
         Dim pagina = Ctl(Of TableLayoutPanel)(Ctl(Of PanelTactil.PanelTactil)(f, "panelSecciones"), "Panel_2")
-        Record.Exception(Sub() f.Show())
+        Dim filtro = Ctl(Of Label)(f, "lblFiltro")
+        Dim lista = ListaAlMostrar(f)
         f.CargarSecciones()
         Dim botones = pagina.Controls.Cast(Of PanelTactil.ObjetoPanel)()
         Assert.Equal({"TODAS LAS SECCIONES", "Bebidas", "Panes"}, botones.Select(Function(b) b.TextoBoton))
         Assert.Equal(Color.Blue.ToArgb(), botones.Last().ColorBoton.ToArgb())
+        Ctl(Of Button)(botones.ElementAt(1), "cmdBoton").PerformClick()
+        Assert.Equal("Bebidas", filtro.Text)
+        Assert.Equal({10, 12}, lista.DefaultView.Cast(Of DataRowView)().Select(Function(r) CInt(r("Codigo"))))
+    End Sub
+
+    ' Los colores asignados a un producto de talla y color: cada botón lleva la descripción de su color. Load para en
+    ' CargarProveedores (la alineación de su primer botón es un número oculto), ya con la conexión puesta.
+    <Fact>
+    Public Sub TallaColor_CadaColorAsignadoConSuDescripcion()
+        Ejecutar("INSERT INTO PRODUCTOS_TEXTIL (COD_PROD_TEXTIL, NOMBRE) VALUES (30, 'Camisa')",
+                 "INSERT INTO PRODUCTOS_TEXTIL_COLOR (COD_PROD_TEXTIL, COD_COLOR, DESCRIPCION) VALUES (30, 1, 'Rojo')",
+                 "INSERT INTO PRODUCTOS_TEXTIL_COLOR (COD_PROD_TEXTIL, COD_COLOR, DESCRIPCION) VALUES (30, 2, 'Azul')")
+        Dim f = Productos.frm_ProductoTexTallaColor.Instance(cn, "1", "2", New Utilidades.Redimensionar(cn, "1", "2"), "castellano")
+        Dim pagina = Ctl(Of TableLayoutPanel)(Ctl(Of PanelTactil.PanelTactil)(f, "panelColoresAsignados"), "Panel_2")
+        Record.Exception(Sub() f.Show())
+        Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        f.GetType().GetField("_productId", privado).SetValue(f, 30L)
+        f.GetType().GetMethod("LoadAssignedColors", privado).Invoke(f, Nothing)
+        Assert.Equal({"Azul", "Rojo"}, pagina.Controls.Cast(Of PanelTactil.ObjetoPanel)().Select(Function(b) b.TextoBoton))
     End Sub
 
     ' La ficha de textil genérico lista los productos de PvpProductosPapeleria con su impuesto y muestra el primero.
